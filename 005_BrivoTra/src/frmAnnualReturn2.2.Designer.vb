@@ -1,0 +1,55 @@
+Partial Class frmAnnualReturn2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents mskCurrncyPeriodTo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskCurrencyPeriodFrom As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtStatutoryRate As System.Windows.Forms.TextBox
+    Friend WithEvents txtEsttAddr2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEsttAddr1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEstablishmentName As System.Windows.Forms.TextBox
+    Friend WithEvents txtFatherName As System.Windows.Forms.TextBox
+    Friend WithEvents txtAccountNo As System.Windows.Forms.TextBox
+    Friend WithEvents txtAcN As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents lblYearRange As System.Windows.Forms.Label
+    Friend WithEvents txtCertifiedRs As System.Windows.Forms.TextBox
+    Friend WithEvents mskReasonForLeaving As System.Windows.Forms.TextBox
+    Friend WithEvents mskLeavingDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtVoluntaryRate As System.Windows.Forms.TextBox
+    Friend WithEvents sprContribution As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprContribution_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents mskVerificationDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
+    Friend WithEvents btnPreview As System.Windows.Forms.Button
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents btnFillFromPaymentDetails As System.Windows.Forms.Button
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuDeleteRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrintSheet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCalculator As System.Windows.Forms.ToolStripMenuItem
+End Class

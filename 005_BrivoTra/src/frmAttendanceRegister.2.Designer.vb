@@ -1,0 +1,55 @@
+Partial Class frmAttendanceRegister
+	Inherits System.Windows.Forms.Form
+
+	Friend WithEvents sprDeductions As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents FpSpread1 As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents sprDatewise_Sheet1 As FarPoint.Win.Spread.SheetView
+	Friend WithEvents FpSpread2 As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents sprCustomizeMonthlyRegister_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprMonthly As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprDatewise As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents cmSpreadMenu As System.Windows.Forms.ContextMenuStrip
+	Friend WithEvents mnuHideColumn As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents mnuUnhideColumn As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents FpSpread3 As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents sprMonthlyRegister_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprMonthlyRegister As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents grpCustomize As System.Windows.Forms.GroupBox
+	Friend WithEvents sprCustomizeMonthlyRegister As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents butCancel As System.Windows.Forms.Button
+	Friend WithEvents butOk As System.Windows.Forms.Button
+	Friend WithEvents mnuPrintPreviewSheet As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents mnuExport As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents lblCompanyName As System.Windows.Forms.Label
+	Friend WithEvents chkRecalculatedAttendance As System.Windows.Forms.CheckBox
+	Friend WithEvents butShowResult As System.Windows.Forms.Button
+	Friend WithEvents lblReadONly As System.Windows.Forms.Label
+	Friend WithEvents Label3 As System.Windows.Forms.Label
+	Friend WithEvents lblDate As System.Windows.Forms.Label
+	Friend WithEvents mskAttenDate As System.Windows.Forms.MaskedTextBox
+	Friend WithEvents Label2 As System.Windows.Forms.Label
+	Friend WithEvents cboBranch As System.Windows.Forms.ComboBox
+	Friend WithEvents cboDepartment As System.Windows.Forms.ComboBox
+	Friend WithEvents Label5 As System.Windows.Forms.Label
+	Friend WithEvents cboAttendanceTYPE As System.Windows.Forms.ComboBox
+	Friend WithEvents lblFrom As System.Windows.Forms.Label
+	Friend WithEvents mskDateFrom As System.Windows.Forms.MaskedTextBox
+	Friend WithEvents lblTo As System.Windows.Forms.Label
+	Friend WithEvents lblMonth As System.Windows.Forms.Label
+	Friend WithEvents cboMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents mskDateTo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents butCustomize As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnSaveRegister As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents grpCustomizeDailyReg As System.Windows.Forms.GroupBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents FpSpread4 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents SheetView1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprHorizontal As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprHorizontal_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents chkHorizontalFormat As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmChallanForEmployeePF
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtTotalWagesAc21 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTotalWagesAc10 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTotalWagesAC1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txtTotalSubscriberAc21 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTotalSubscriberAc10 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTotalSubscriberAC1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents mskDateOfPayment As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtEmployerShareYear2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployerShareYear1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeShareYear2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeShareYear1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployerShareMonth2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEMployerShareMonth1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeShareMonth2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeShareMonth1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents optCash As System.Windows.Forms.RadioButton
+    Friend WithEvents optCheque As System.Windows.Forms.RadioButton
+    Friend WithEvents txtAccountGroupNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtEstablishmentCode As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents txtTotalPart1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPart1Total As System.Windows.Forms.TextBox
+    Friend WithEvents txtMiscPaY1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPenalDameges2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPenalDamages1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtINSP1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtADM1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeContShare1 As System.Windows.Forms.TextBox
+End Class

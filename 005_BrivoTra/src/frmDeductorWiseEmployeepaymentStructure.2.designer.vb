@@ -1,0 +1,60 @@
+Partial Class frmDeductorWiseEmployeepaymentStructure
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cboPFStatus As System.Windows.Forms.ComboBox
+    Friend WithEvents lblPeriodTo As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents lblPeriodFrom As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents PaymentDetails As System.Windows.Forms.Button
+    Friend WithEvents lblReadOnly As System.Windows.Forms.Label
+    Friend WithEvents lblPaymentDetailsReadOnly As System.Windows.Forms.Label
+    Friend WithEvents mnuExportPayslips As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblExport As System.Windows.Forms.Label
+    Friend WithEvents mnuGenerateEtransferFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents picExpantPaymentDetails As System.Windows.Forms.PictureBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents picExpandAttDetails As System.Windows.Forms.PictureBox
+    Friend WithEvents mnuAdjustLoan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grpLoanAdjustment As System.Windows.Forms.GroupBox
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnLoanInstallmentSave As System.Windows.Forms.Button
+    Friend WithEvents cboAdjustInstallment As System.Windows.Forms.ComboBox
+    Friend WithEvents cboEmployeeName As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents sprLoanAdjustment As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprLoanAdjustment_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents txtInstallment As System.Windows.Forms.TextBox
+    Friend WithEvents AdjustLoan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteLoanInstallment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowLoanAdjustment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cboDepartment As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents sprAdjustment As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprAdjustment_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents lblMessage As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents btnFillFromAttendanceRegister As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnFillFromManualAttendanceRegister As System.Windows.Forms.Button
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents cboWorkingAT As System.Windows.Forms.ComboBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents grpArreares As System.Windows.Forms.GroupBox
+    Friend WithEvents sprArrears As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprArrears_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents btnCloseArrears As System.Windows.Forms.Button
+    Friend WithEvents btnSaveArrears As System.Windows.Forms.Button
+
+End Class

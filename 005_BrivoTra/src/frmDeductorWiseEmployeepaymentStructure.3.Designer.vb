@@ -1,0 +1,52 @@
+Partial Class frmDeductorWiseEmployeepaymentStructure
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FpSpread1 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txtArrearsReceivedForMonths As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents cboArrearsReceivedFrom As System.Windows.Forms.ComboBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents mskArrearsReceivedFY As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents cboArrearsPayScale As System.Windows.Forms.ComboBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents mskArrearsToFY As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents cboArrearsTo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents pnlautoCalculateArrears As System.Windows.Forms.Panel
+    Friend WithEvents chkCalculateFisedDaysArrears As System.Windows.Forms.CheckBox
+    Friend WithEvents btnAutoCalculateArrears As System.Windows.Forms.Button
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents mnuRefreshFromLeaveManagment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents chkAllList As System.Windows.Forms.CheckedListBox
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrepareFullFinalSettlementStatemenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CustomizePayslipforSelectedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CustomizePayslipsForAllEmployeesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DefaultPayslipforSelectedEmployeeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DefaultPayslipForAllEmployeesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToSelectedEmployeeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToAllEmployeesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblLoadStatus As System.Windows.Forms.Label
+    Friend WithEvents mnuSaveAttRegister As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHideSalarySheetColumn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUnhideSalarySheetColumn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Separator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuModifySalaryDetails As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents butImportAttendanceTemplate As System.Windows.Forms.Button
+    Friend WithEvents butSaveAttendanceDetails As System.Windows.Forms.Button
+    Friend WithEvents butDeleteAllPaymentDetaills As System.Windows.Forms.Button
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents grpProgressBar As System.Windows.Forms.GroupBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents grpProgBarload As System.Windows.Forms.GroupBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+End Class

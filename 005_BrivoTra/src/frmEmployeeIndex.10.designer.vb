@@ -1,0 +1,53 @@
+Partial Class frmEmployeeIndex
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtEmpResAddr2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmpResAddr3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmpResAddr1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label106 As System.Windows.Forms.Label
+    Friend WithEvents Label105 As System.Windows.Forms.Label
+    Friend WithEvents Label104 As System.Windows.Forms.Label
+    Friend WithEvents Label103 As System.Windows.Forms.Label
+    Friend WithEvents Label102 As System.Windows.Forms.Label
+    Friend WithEvents Label101 As System.Windows.Forms.Label
+    Friend WithEvents Label100 As System.Windows.Forms.Label
+    Friend WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents grpPaymentModeandBankDetails As System.Windows.Forms.GroupBox
+    Friend WithEvents lnlCopyPayDate As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtPaymentMadeOn As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents chkONHold As System.Windows.Forms.CheckBox
+    Friend WithEvents chkbyCheque As System.Windows.Forms.CheckBox
+    Friend WithEvents btnCancelEmpBankDetails As System.Windows.Forms.Button
+    Friend WithEvents btnSaveEmBankdetails As System.Windows.Forms.Button
+    Friend WithEvents chkByETransfer As System.Windows.Forms.CheckBox
+    Friend WithEvents chkByCash As System.Windows.Forms.CheckBox
+    Friend WithEvents sprEmpBankDetails As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprEmpBankDetails_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents pnlEmployeeOtherInfo As System.Windows.Forms.Panel
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents txtWorkProfile As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents lblRecruitementDetails As System.Windows.Forms.Label
+    Friend WithEvents lblEmergencyDetails As System.Windows.Forms.Label
+    Friend WithEvents lblPreviousEmployement As System.Windows.Forms.Label
+    Friend WithEvents lblQualificationDetails As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents lblOtherHeading As System.Windows.Forms.Label
+    Friend WithEvents grpRecruitementDetails As System.Windows.Forms.GroupBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtCommissionToAgency As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents btnEmployeeOtherCancel As System.Windows.Forms.Button
+    Friend WithEvents btnSaveEmployeeOtherInfo As System.Windows.Forms.Button
+    Friend WithEvents grpEmergencyInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents Label139 As System.Windows.Forms.Label
+    Friend WithEvents Label140 As System.Windows.Forms.Label
+    Friend WithEvents sprEmergencyInfo As FarPoint.Win.Spread.FpSpread
+End Class

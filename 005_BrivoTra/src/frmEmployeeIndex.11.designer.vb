@@ -1,0 +1,50 @@
+Partial Class frmEmployeeIndex
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents sprEmergencyInfo_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents grpPreviousEmployementDetails As System.Windows.Forms.GroupBox
+    Friend WithEvents sprPreviousEmployementDetails As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprPreviousEmployementDetails_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents grpEducationalInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents sprEducationalInfo As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprEducationalInfo_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents txtProjectWork As System.Windows.Forms.TextBox
+    Friend WithEvents grpDeductions As System.Windows.Forms.GroupBox
+    Friend WithEvents sprDeductions As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprDeductions_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents picEmpResidentialAAddr As System.Windows.Forms.PictureBox
+    Friend WithEvents timBlinkAddUpdateButton As System.Windows.Forms.Timer
+    Friend WithEvents timFrameExpand As System.Windows.Forms.Timer
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblEmployeeHeading As System.Windows.Forms.Label
+    Friend WithEvents picPhotoPath As System.Windows.Forms.PictureBox
+    Friend WithEvents EmployeeIndexToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents cnxtSpread As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents InsertRowsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteRowsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintPreviewSheetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAssesseeList As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuMarkForSMS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSendSMSToSelected As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSendSMStoAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSendSMSToMarked As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents picDeductee As System.Windows.Forms.PictureBox
+    Friend WithEvents picOrganisation As System.Windows.Forms.PictureBox
+    Friend WithEvents picEmployee As System.Windows.Forms.PictureBox
+    Friend WithEvents picEmployeeCount As System.Windows.Forms.PictureBox
+    Friend WithEvents lblEmployeeCount As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents sprTrainingDetails As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprTrainingDetails_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents cboPaymentType As System.Windows.Forms.ComboBox
+    Friend WithEvents lblPaymentType As System.Windows.Forms.Label
+    Friend WithEvents chkDoNotComputePT As System.Windows.Forms.CheckBox
+    Friend WithEvents lblWeeklyOff As Label
+    Friend WithEvents cboWeeklyOff As ComboBox
+    Friend WithEvents pnlWeeklyOff As Panel
+    Friend WithEvents lblWeeklyOffDefinition As Label
+    Friend WithEvents sprFixedWeeklyOff As FarPoint.Win.Spread.FpSpread
+End Class

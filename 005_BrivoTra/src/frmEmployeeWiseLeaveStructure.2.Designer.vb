@@ -1,0 +1,49 @@
+Partial Class frmEmployeeWiseLeaveStructure
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents cboEmployee As System.Windows.Forms.ComboBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents cboFy As System.Windows.Forms.ComboBox
+    Friend WithEvents cboClas As System.Windows.Forms.ComboBox
+    Friend WithEvents cboDesignation As System.Windows.Forms.ComboBox
+    Friend WithEvents cboLeaveDepartment As System.Windows.Forms.ComboBox
+    Friend WithEvents cboLeaveBranch As System.Windows.Forms.ComboBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents FpSpread3 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprLeaveStructure_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprOrgLeaves As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprOrgLeaves_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents btnCopy As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents btnLeaveApplicable As System.Windows.Forms.Button
+    Friend WithEvents pnlCopyLeaveStructure As System.Windows.Forms.Panel
+    Friend WithEvents sprLeaveStructure As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents pnlLeaveMaster As System.Windows.Forms.Panel
+    Friend WithEvents btnCloseLeave As System.Windows.Forms.Button
+    Friend WithEvents btnSaveLeave As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents btnApply As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents sprEmpList As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprEmpList_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents InsertRowsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteRowssToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintPreviewSheetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents lblnAME As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents mnuSetMonthlyLeaveMinMax As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkDoNotShowLeftEmpoyee As System.Windows.Forms.CheckBox
+End Class

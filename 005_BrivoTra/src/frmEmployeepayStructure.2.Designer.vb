@@ -1,0 +1,52 @@
+Partial Class frmEmployeepayStructure
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents sprPaymentStructure As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprPaymentStructure_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cnxtMnuSpread As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuDeleteRows As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrintPreviewSheet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents EmployeePayStructureToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents mnuCalculator As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnTDSComputation As System.Windows.Forms.Button
+    Friend WithEvents btnCopyDetails As System.Windows.Forms.Button
+    Friend WithEvents mnuSearchEMployee As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cboFinancialYear As System.Windows.Forms.ComboBox
+    Friend WithEvents cboMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cboClass As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cboSearchBranch As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents chkShowPFEMployees As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lblDeductorName As System.Windows.Forms.Label
+    Friend WithEvents pnlMiddlepanel As System.Windows.Forms.Panel
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblReadOnly As System.Windows.Forms.Label
+    Friend WithEvents mnuApplyPayScaleRange As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grpPayScale As System.Windows.Forms.GroupBox
+    Friend WithEvents btnScaleOK As System.Windows.Forms.Button
+    Friend WithEvents btnScaleClose As System.Windows.Forms.Button
+    Friend WithEvents lblGrpPayScaleLable As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents lblPayScale As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cboDepartment As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents cboWorkingAt As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents AppyPayScaleToAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cboPayScalSort As System.Windows.Forms.ComboBox
+    Friend WithEvents cboEmpList As System.Windows.Forms.ComboBox
+    Friend WithEvents cboPayScaleRange As System.Windows.Forms.ComboBox
+    Friend WithEvents RemoveFormulaToolStripMenuItem As ToolStripMenuItem
+End Class

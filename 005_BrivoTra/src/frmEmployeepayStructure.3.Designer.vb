@@ -1,0 +1,53 @@
+Partial Class frmEmployeepayStructure
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ApplyFormulaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cboStatus As System.Windows.Forms.ComboBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents mnuPrepareExcelTemplate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportFromExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUpdatePayStructureAsperFormula As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents mnuAddEmployees As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grpAddEmployees As System.Windows.Forms.GroupBox
+    Friend WithEvents sprAmployeeMasterList As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprAmployeeMasterList_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents btnCloseEmployee As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuCopyPayScale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents grpProgBarload As System.Windows.Forms.GroupBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents ProgressBarl As System.Windows.Forms.ProgressBar
+    Friend WithEvents grpIncrementLetter As System.Windows.Forms.GroupBox
+    Friend WithEvents sprIncrementLetter As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprIncrementLetter_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents GenerateIncrementLetterForSelectedEmployeeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnCloseLetter As System.Windows.Forms.Button
+    Friend WithEvents btnPrintLetter As System.Windows.Forms.Button
+    Friend WithEvents btnSaveSetting As System.Windows.Forms.Button
+    Friend WithEvents GenerateIncrementLetterForAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenIncrementLetterSettingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuHideRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuShowHiddenRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBrowseLogo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLoadDefaultPayslip As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents EmployeeCTCAnnexureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtEmpCode As System.Windows.Forms.TextBox
+    Friend WithEvents lblEmpCode As System.Windows.Forms.Label
+    Friend WithEvents lblPercent As System.Windows.Forms.Label
+    Friend WithEvents btnViewPayscaleLogHistory As System.Windows.Forms.Button
+    Friend WithEvents grpLogHistory As System.Windows.Forms.GroupBox
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents sprLog As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprLog_Sheet1 As FarPoint.Win.Spread.SheetView
+End Class

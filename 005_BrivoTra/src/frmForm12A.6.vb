@@ -1,0 +1,232 @@
+Partial Public Class frmForm12A
+    Inherits System.Windows.Forms.Form
+
+#Region "Member"
+
+    Private blnFormLoading As Boolean
+
+#End Region
+
+#Region "Private Functions"
+
+    ''' <summary>
+    ''' Loads the saved Form 12A row for the assessee, AY, month and the return sequence taken from
+    ''' the selected challan. With no row it falls back to FillFromAttreg. Errors are logged, and
+    ''' the same reset runs either way.
+    ''' </summary>
+    Private Sub LoadForm()
+        On Error GoTo ErrHandler1
+        Dim lngSeqID As String() = New String(3) {}
+
+        ' The selected item is split on "-". Part 0 is the ReturnSeqID and part 2 is the challan
+        ' branch. An item with fewer than three parts fails at index 2, after the reader is open,
+        ' and goes to ErrHandler1.
+        lngSeqID = Split(cboChallanList1.Text, "-")
+        StrSql = "Select * From [Form No 12A] Where AssesseeNo=@AssesseeNo And AY=@AY And MonthOfStatement=@MonthOfStatement And ReturnSeqID=@ReturnSeqID"
+        sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intForm12AAssesseeno)
+        ' A Nothing AY is sent as an empty string, so the parameter always carries a value.
+        sqlCmdTPForms.Parameters.AddWithValue("@AY", If(strAY, ""))
+        sqlCmdTPForms.Parameters.AddWithValue("@MonthOfStatement", cboMonth.Text)
+        sqlCmdTPForms.Parameters.AddWithValue("@ReturnSeqID", lngSeqID(0).ToString.Trim)
+        sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+        txtChallanBranch.Text = Nothing
+        ' The branch comes from the challan text whether or not a saved row exists.
+        txtChallanBranch.Text = lngSeqID(2).ToString.Trim
+        If sqlReaderTPForms.HasRows = True Then
+            lblStatus.Visible = False
+            ' If more than one row matches, each overwrites the one before, so the screen shows
+            ' the last row read.
+            While sqlReaderTPForms.Read
+                txtEstablishmentStatus.Text = IIf(IsDBNull(sqlReaderTPForms.Item("EstablishmentStatus")) = True, "", sqlReaderTPForms.Item("EstablishmentStatus"))
+                txtGroupCode.Text = IIf(IsDBNull(sqlReaderTPForms.Item("GroupCode")) = True, "", sqlReaderTPForms.Item("GroupCode"))
+                txtCodeNo.Text = IIf(IsDBNull(sqlReaderTPForms.Item("CodeNo")) = True, "", sqlReaderTPForms.Item("CodeNo"))
+                txtEsttname1.Text = IIf(IsDBNull(sqlReaderTPForms.Item("EsttName1")) = True, "", sqlReaderTPForms.Item("EsttName1"))
+                txtEsttName2.Text = IIf(IsDBNull(sqlReaderTPForms.Item("EsttName2")) = True, "", sqlReaderTPForms.Item("EsttName2"))
+                txtContributionrate.Text = IIf(IsDBNull(sqlReaderTPForms.Item("ContributionRate")) = True, "", sqlReaderTPForms.Item("ContributionRate"))
+
+                ' Rows 0 to 2 hold Wages01, Wages10 and Wages21. Columns 2 to 8 hold worker share,
+                ' employer share payable, worker remitted, employer remitted, admin charge,
+                ' remitted admin charge and remittance date. Numeric cells show 0 when the value
+                ' is null.
+                sprPartcularDetails_Sheet1.Cells(0, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Wages01")) = True, 0, sqlReaderTPForms.Item("Wages01"))
+                sprPartcularDetails_Sheet1.Cells(1, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Wages10")) = True, 0, sqlReaderTPForms.Item("Wages10"))
+                sprPartcularDetails_Sheet1.Cells(2, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Wages21")) = True, 0, sqlReaderTPForms.Item("Wages21"))
+                sprPartcularDetails_Sheet1.Cells(0, 2).Text = IIf(IsDBNull(sqlReaderTPForms.Item("WorkerSharePayable1")) = True, 0, sqlReaderTPForms.Item("WorkerSharePayable1"))
+                sprPartcularDetails_Sheet1.Cells(0, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EmployerSharePayable1")) = True, 0, sqlReaderTPForms.Item("EmployerSharePayable1"))
+
+                sprPartcularDetails_Sheet1.Cells(1, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EmployerSharePayable2")) = True, 0, sqlReaderTPForms.Item("EmployerSharePayable2"))
+                sprPartcularDetails_Sheet1.Cells(2, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EmployerSharePayable3")) = True, 0, sqlReaderTPForms.Item("EmployerSharePayable3"))
+                ' Item looks fields up by name, so spellings such as WorkerShareRemiteed,
+                ' EmployerShareRemiteed3 and RemittenceDate2 must match the table's columns
+                ' exactly.
+                sprPartcularDetails_Sheet1.Cells(0, 4).Text = IIf(IsDBNull(sqlReaderTPForms.Item("WorkerShareRemiteed")) = True, 0, sqlReaderTPForms.Item("WorkerShareRemiteed"))
+                sprPartcularDetails_Sheet1.Cells(0, 5).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EmployerShareRemitted1")) = True, 0, sqlReaderTPForms.Item("EmployerShareRemitted1"))
+                sprPartcularDetails_Sheet1.Cells(1, 5).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EmployerShareRemitted2")) = True, 0, sqlReaderTPForms.Item("EmployerShareRemitted2"))
+                sprPartcularDetails_Sheet1.Cells(2, 5).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EmployerShareRemiteed3")) = True, 0, sqlReaderTPForms.Item("EmployerShareRemiteed3"))
+
+                ' The two EPS share cells in row 1 show "Nil" when null, not 0.
+                sprPartcularDetails_Sheet1.Cells(1, 2).Text = IIf(IsDBNull(sqlReaderTPForms.Item("WorkerEPSShare1")) = True, "Nil", sqlReaderTPForms.Item("WorkerEPSShare1"))
+                sprPartcularDetails_Sheet1.Cells(1, 4).Text = IIf(IsDBNull(sqlReaderTPForms.Item("WorkerEPSShare2")) = True, "Nil", sqlReaderTPForms.Item("WorkerEPSShare2"))
+
+                ' Admin charges sit in rows 0 and 2 only. Row 1 of columns 6 and 7 is never
+                ' written here or reset in ResetForm.
+                sprPartcularDetails_Sheet1.Cells(0, 6).Text = IIf(IsDBNull(sqlReaderTPForms.Item("AdministrativeCharge1")) = True, 0, sqlReaderTPForms.Item("AdministrativeCharge1"))
+                sprPartcularDetails_Sheet1.Cells(2, 6).Text = IIf(IsDBNull(sqlReaderTPForms.Item("AdministrativeCharge2")) = True, 0, sqlReaderTPForms.Item("AdministrativeCharge2"))
+
+                sprPartcularDetails_Sheet1.Cells(0, 7).Text = IIf(IsDBNull(sqlReaderTPForms.Item("RemittedAdminCharge1")) = True, 0, sqlReaderTPForms.Item("RemittedAdminCharge1"))
+                sprPartcularDetails_Sheet1.Cells(2, 7).Text = IIf(IsDBNull(sqlReaderTPForms.Item("RemittedAdminCharge2")) = True, 0, sqlReaderTPForms.Item("RemittedAdminCharge2"))
+
+                sprPartcularDetails_Sheet1.Cells(0, 8).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Remittancedate1")) = True, "", sqlReaderTPForms.Item("Remittancedate1"))
+                sprPartcularDetails_Sheet1.Cells(1, 8).Text = IIf(IsDBNull(sqlReaderTPForms.Item("RemittenceDate2")) = True, "", sqlReaderTPForms.Item("RemittenceDate2"))
+                sprPartcularDetails_Sheet1.Cells(2, 8).Text = IIf(IsDBNull(sqlReaderTPForms.Item("RemittenceDate3")) = True, "", sqlReaderTPForms.Item("RemittenceDate3"))
+
+                txtTotalNoOfEmployees.Text = IIf(IsDBNull(sqlReaderTPForms.Item("TotalEmployees")) = True, 0, sqlReaderTPForms.Item("TotalEmployees"))
+                txtContract.Text = IIf(IsDBNull(sqlReaderTPForms.Item("Contract")) = True, 0, sqlReaderTPForms.Item("Contract"))
+                txtRest.Text = IIf(IsDBNull(sqlReaderTPForms.Item("Rest")) = True, 0, sqlReaderTPForms.Item("Rest"))
+                txtTotal.Text = IIf(IsDBNull(sqlReaderTPForms.Item("total")) = True, 0, sqlReaderTPForms.Item("total"))
+
+
+                txtBankName1.Text = IIf(IsDBNull(sqlReaderTPForms.Item("BankName1")) = True, "", sqlReaderTPForms.Item("BankName1"))
+                txtBankname2.Text = IIf(IsDBNull(sqlReaderTPForms.Item("BankName2")) = True, "", sqlReaderTPForms.Item("BankName2"))
+
+                ' Rows 0 to 3 are last month, new, left and total. Columns 1 to 3 are EPF, PS and
+                ' EDLI. Totals are shown as stored, not recomputed.
+                sprSubscribersDetails_Sheet1.Cells(0, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EPFLastMonthSubscriber")) = True, 0, sqlReaderTPForms.Item("EPFLastMonthSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(1, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EPFNewSubscriber")) = True, 0, sqlReaderTPForms.Item("EPFNewSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(2, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EPFLeftSubscriber")) = True, 0, sqlReaderTPForms.Item("EPFLeftSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(3, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EPFTotalSubscriber")) = True, 0, sqlReaderTPForms.Item("EPFTotalSubscriber"))
+
+                sprSubscribersDetails_Sheet1.Cells(0, 2).Text = IIf(IsDBNull(sqlReaderTPForms.Item("PSLastSubscriber")) = True, 0, sqlReaderTPForms.Item("PSLastSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(1, 2).Text = IIf(IsDBNull(sqlReaderTPForms.Item("PSNewSubscriber")) = True, 0, sqlReaderTPForms.Item("PSNewSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(2, 2).Text = IIf(IsDBNull(sqlReaderTPForms.Item("PSLeftSubscriber")) = True, 0, sqlReaderTPForms.Item("PSLeftSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(3, 2).Text = IIf(IsDBNull(sqlReaderTPForms.Item("PSTotalSubscriber")) = True, 0, sqlReaderTPForms.Item("PSTotalSubscriber"))
+
+                sprSubscribersDetails_Sheet1.Cells(0, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EDLILastSubscriber")) = True, 0, sqlReaderTPForms.Item("EDLILastSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(1, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EDLINewSubscriber")) = True, 0, sqlReaderTPForms.Item("EDLINewSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(2, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EDLILeftSubscriber")) = True, 0, sqlReaderTPForms.Item("EDLILeftSubscriber"))
+                sprSubscribersDetails_Sheet1.Cells(3, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EDLITotalSubscriber")) = True, 0, sqlReaderTPForms.Item("EDLITotalSubscriber"))
+
+                cboRegionOffice.Text = IIf(IsDBNull(sqlReaderTPForms.Item("RegionOffice")) = True, "", sqlReaderTPForms.Item("RegionOffice"))
+            End While
+        Else
+            ' The reader is closed before the fallback, so no open reader is held while
+            ' FillFromAttreg runs.
+            sqlReaderTPForms.Close()
+            FillFromAttreg()
+        End If
+' Reached both on normal completion and through Resume from ErrHandler1, so this reset always
+' runs.
+ErrHandler:
+        blnFormLoading = False
+        ' The bank-name assignments above raise TextChanged, which sets blnUpdate. Clearing it
+        ' here, after every field is filled, keeps a fresh load from counting as an unsaved edit.
+        blnUpdate = False
+        StrSql = Nothing
+        sqlCmdTPForms = Nothing
+        sqlReaderTPForms.Close()
+        blnNewChallan = False
+        Cursor = Cursors.Default
+        Exit Sub
+ErrHandler1:
+        Call Errors.LogError(Err.Description, "frmForm12A - LoadForm", True)
+        Resume ErrHandler
+    End Sub
+    ''' <summary>
+    ''' Clears the same spread cells LoadForm fills, leaving them empty rather than 0 or "Nil".
+    ''' Establishment names, codes, status and region office are kept. Clearing non-empty bank names
+    ''' raises TextChanged, which sets blnUpdate.
+    ''' </summary>
+    Private Sub ResetForm()
+        ' A cleared form starts with a contribution rate of 12.
+        txtContributionrate.Text = 12
+        txtBankName1.Text = Nothing
+        txtBankname2.Text = Nothing
+        txtContract.Text = 0
+        txtRest.Text = 0
+        txtTotal.Text = 0
+        txtTotalNoOfEmployees.Text = 0
+
+        sprPartcularDetails_Sheet1.Cells(0, 1).ResetText()
+        sprPartcularDetails_Sheet1.Cells(1, 1).ResetText()
+        sprPartcularDetails_Sheet1.Cells(2, 1).ResetText()
+        sprPartcularDetails_Sheet1.Cells(0, 2).ResetText()
+        sprPartcularDetails_Sheet1.Cells(1, 2).ResetText()
+        sprPartcularDetails_Sheet1.Cells(0, 3).ResetText()
+        sprPartcularDetails_Sheet1.Cells(1, 3).ResetText()
+        sprPartcularDetails_Sheet1.Cells(2, 3).ResetText()
+        sprPartcularDetails_Sheet1.Cells(0, 4).ResetText()
+        sprPartcularDetails_Sheet1.Cells(1, 4).ResetText()
+        sprPartcularDetails_Sheet1.Cells(0, 5).ResetText()
+        sprPartcularDetails_Sheet1.Cells(1, 5).ResetText()
+        sprPartcularDetails_Sheet1.Cells(2, 5).ResetText()
+        sprPartcularDetails_Sheet1.Cells(0, 6).ResetText()
+        sprPartcularDetails_Sheet1.Cells(2, 6).ResetText()
+        sprPartcularDetails_Sheet1.Cells(0, 7).ResetText()
+        sprPartcularDetails_Sheet1.Cells(2, 7).ResetText()
+        sprPartcularDetails_Sheet1.Cells(0, 8).ResetText()
+        sprPartcularDetails_Sheet1.Cells(1, 8).ResetText()
+        sprPartcularDetails_Sheet1.Cells(2, 8).ResetText()
+
+        sprSubscribersDetails_Sheet1.Cells(0, 1).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(1, 1).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(2, 1).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(3, 1).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(0, 2).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(1, 2).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(2, 2).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(3, 2).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(0, 3).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(1, 3).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(2, 3).ResetText()
+        sprSubscribersDetails_Sheet1.Cells(3, 3).ResetText()
+    End Sub
+
+#End Region
+
+#Region "Form Events"
+
+    Private Sub txtContract_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtContract.KeyPress
+        ' Asc(0) converts 0 to the string "0" and gives 48, and Asc(9) gives 57, so only the keys
+        ' 0 to 9 pass. Any other key, Backspace included, becomes Chr(0), which the TextBox
+        ' ignores. Text set from code is not checked here.
+        If Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9) Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+    Private Sub txtRest_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtRest.KeyPress
+        ' Same digits-only rule as txtContract: only 48 to 57 pass, and every other key becomes
+        ' Chr(0).
+        If Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9) Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+    Private Sub txtTotalNoOfEmployees_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtTotalNoOfEmployees.KeyPress
+        ' Same digits-only rule as txtContract: only 48 to 57 pass, and every other key becomes
+        ' Chr(0).
+        If Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9) Then
+        Else
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+    ''' <summary>
+    ''' Handles both bank name boxes, so a change in either marks the form as edited.
+    ''' </summary>
+    Private Sub txtBankName1_TextChanged(sender As Object, e As EventArgs) Handles txtBankname2.TextChanged, txtBankName1.TextChanged
+        blnUpdate = True
+    End Sub
+    Private Sub txtCodeNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCodeNo.KeyPress
+        ' Nothing compares equal to an empty string here, so an empty box skips the length test.
+        If Not txtCodeNo.Text = Nothing Then
+            ' The length is tested before the key lands. With 5 characters a sixth is still
+            ' accepted, and at 6 every key, Backspace too, is dropped.
+            If Len(txtCodeNo.Text) > 5 Then
+                e.KeyChar = Chr(0)
+            End If
+        End If
+    End Sub
+#End Region
+
+End Class

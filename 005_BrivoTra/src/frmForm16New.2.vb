@@ -1,0 +1,3 @@
+Partial Public Class frmForm16New
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmForm16New
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents cboQuarter4 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboQuarter2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboQuarter1 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtTdsReceiptNo4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsReceiptNo3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsReceiptNo2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsReceiptNo1 As System.Windows.Forms.TextBox
+    Friend WithEvents cboQuarter3 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtTdsAmtdepost4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsAmtdepost3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsAmtdepost2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsAmtdepost1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsAmtdeduc4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsAmtdeduc3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsAmtdeduc2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsAmtdeduc1 As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents Label85 As System.Windows.Forms.Label
+    Friend WithEvents Label86 As System.Windows.Forms.Label
+    Friend WithEvents Label87 As System.Windows.Forms.Label
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents Label93 As System.Windows.Forms.Label
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents Label96 As System.Windows.Forms.Label
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents txtTaxOntotalIncome As System.Windows.Forms.TextBox
+    Friend WithEvents txtAggrgateDeduction As System.Windows.Forms.TextBox
+    Friend WithEvents txtTotalIncome As System.Windows.Forms.TextBox
+    Friend WithEvents txtEC As System.Windows.Forms.TextBox
+    Friend WithEvents txtRelief As System.Windows.Forms.TextBox
+    Friend WithEvents txtTaxPayable As System.Windows.Forms.TextBox
+    Friend WithEvents txtBCTT As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsDeposTotal As System.Windows.Forms.TextBox
+    Friend WithEvents txtTdsDeduTotal As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+End Class

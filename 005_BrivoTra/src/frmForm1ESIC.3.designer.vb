@@ -1,0 +1,4 @@
+Partial Class frmForm1ESIC
+    Inherits System.Windows.Forms.Form
+
+End Class

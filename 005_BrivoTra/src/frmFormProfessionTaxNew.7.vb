@@ -1,0 +1,120 @@
+Partial Public Class frmFormProfessionTaxNew
+    Inherits System.Windows.Forms.Form
+
+#Region "PTax Print "
+    ''' <summary>
+    ''' Copies the form's values into crChallanMTR6, writing each value to three report fields (no
+    ''' suffix, "1" and "2"), one per challan copy. A field added to one copy must be added to all
+    ''' three.
+    ''' </summary>
+    Private Sub PopulateChalanMTR1()
+        ' With Resume Next, a failing SetCrText call (for example a field name not in the report)
+        ' is skipped and the remaining fields are still filled, so that field stays as designed.
+        On Error Resume Next
+
+        SetCrText(crChallanMTR6, "txtGRN", txtGRN.Text)
+        SetCrText(crChallanMTR6, "txtGRN1", txtGRN.Text)
+        SetCrText(crChallanMTR6, "txtGRN2", txtGRN.Text)
+
+        ' An unchecked box writes nothing, so those fields keep the report's design-time text.
+        If chkRC.Checked = True Then
+            SetCrText(crChallanMTR6, "chkRC1", "ü")
+            SetCrText(crChallanMTR6, "chkRC2", "ü")
+            SetCrText(crChallanMTR6, "chkRC3", "ü")
+        End If
+
+        If chkEC.Checked = True Then
+            SetCrText(crChallanMTR6, "chkEC1", "ü")
+            SetCrText(crChallanMTR6, "chkEC2", "ü")
+            SetCrText(crChallanMTR6, "chkEC3", "ü")
+        End If
+
+        ' The form-ID mark is written on every print, whatever the inputs.
+        SetCrText(crChallanMTR6, "txtFormID2", "ü")
+        SetCrText(crChallanMTR6, "txtFormID21", "ü")
+        SetCrText(crChallanMTR6, "txtFormID22", "ü")
+
+        SetCrText(crChallanMTR6, "txtFormDate", tpdtDate.Text)
+        SetCrText(crChallanMTR6, "txtFormDate1", tpdtDate.Text)
+        SetCrText(crChallanMTR6, "txtFormDate2", tpdtDate.Text)
+        SetCrText(crChallanMTR6, "txtDeptId", txtProfessionTaxRegCertfctNo.Text)
+        SetCrText(crChallanMTR6, "txtDeptId1", txtProfessionTaxRegCertfctNo.Text)
+        SetCrText(crChallanMTR6, "txtDeptId2", txtProfessionTaxRegCertfctNo.Text)
+        SetCrText(crChallanMTR6, "txtTIN", txtTIN.Text)
+        SetCrText(crChallanMTR6, "txtTIN1", txtTIN.Text)
+        SetCrText(crChallanMTR6, "txtTIN2", txtTIN.Text)
+        SetCrText(crChallanMTR6, "txtLocation", CboLocPTtaxOff.Text)
+        SetCrText(crChallanMTR6, "txtLocation1", CboLocPTtaxOff.Text)
+        SetCrText(crChallanMTR6, "txtLocation2", CboLocPTtaxOff.Text)
+        SetCrText(crChallanMTR6, "txtName", txtName.Text)
+        SetCrText(crChallanMTR6, "txtName1", txtName.Text)
+        SetCrText(crChallanMTR6, "txtName2", txtName.Text)
+
+        SetCrText(crChallanMTR6, "txtFrom", tpdtPeriodFrom.Text)
+        SetCrText(crChallanMTR6, "txtFrom1", tpdtPeriodFrom.Text)
+        SetCrText(crChallanMTR6, "txtFrom2", tpdtPeriodFrom.Text)
+        SetCrText(crChallanMTR6, "txtTo", tpdtPeriodTo.Text)
+        SetCrText(crChallanMTR6, "txtTo1", tpdtPeriodTo.Text)
+        SetCrText(crChallanMTR6, "txtTo2", tpdtPeriodTo.Text)
+        SetCrText(crChallanMTR6, "txtTax", txtTaxAmount.Text)
+        SetCrText(crChallanMTR6, "txtTax1", txtTaxAmount.Text)
+        SetCrText(crChallanMTR6, "txtTax2", txtTaxAmount.Text)
+
+        ' Val reads leading digits and gives 0 for blank or non-numeric text, so "", "0" and
+        ' "0.00" all print "Nil". "12abc" reads as 12 and prints as typed.
+        SetCrText(crChallanMTR6, "txtInterest", IIf(Val(txtInterestAmount.Text) = 0, "Nil", txtInterestAmount.Text))
+        SetCrText(crChallanMTR6, "txtInterest1", IIf(Val(txtInterestAmount.Text) = 0, "Nil", txtInterestAmount.Text))
+        SetCrText(crChallanMTR6, "txtInterest2", IIf(Val(txtInterestAmount.Text) = 0, "Nil", txtInterestAmount.Text))
+
+        ' Penalty, composition, fine and fee always print "Nil"; the form has no input for them.
+        SetCrText(crChallanMTR6, "txtPanalty", "Nil")
+        SetCrText(crChallanMTR6, "txtPanalty1", "Nil")
+        SetCrText(crChallanMTR6, "txtPanalty2", "Nil")
+
+        SetCrText(crChallanMTR6, "txtComposition", "Nil")
+        SetCrText(crChallanMTR6, "txtComposition1", "Nil")
+        SetCrText(crChallanMTR6, "txtComposition2", "Nil")
+
+        SetCrText(crChallanMTR6, "txtFine", "Nil")
+        SetCrText(crChallanMTR6, "txtFine1", "Nil")
+        SetCrText(crChallanMTR6, "txtFine2", "Nil")
+
+        SetCrText(crChallanMTR6, "txtFee", "Nil")
+        SetCrText(crChallanMTR6, "txtFee1", "Nil")
+        SetCrText(crChallanMTR6, "txtFee2", "Nil")
+
+        SetCrText(crChallanMTR6, "txtAdvanced", IIf(Val(txtLessExcessPaid.Text) = 0, "Nil", txtLessExcessPaid.Text))
+        SetCrText(crChallanMTR6, "txtAdvanced1", IIf(Val(txtLessExcessPaid.Text) = 0, "Nil", txtLessExcessPaid.Text))
+        SetCrText(crChallanMTR6, "txtAdvanced2", IIf(Val(txtLessExcessPaid.Text) = 0, "Nil", txtLessExcessPaid.Text))
+
+        SetCrText(crChallanMTR6, "txtTotal", IIf(Val(txtNetAmountPayable.Text) = 0, "Nil", txtNetAmountPayable.Text))
+        SetCrText(crChallanMTR6, "txtTotal1", IIf(Val(txtNetAmountPayable.Text) = 0, "Nil", txtNetAmountPayable.Text))
+        SetCrText(crChallanMTR6, "txtTotal2", IIf(Val(txtNetAmountPayable.Text) = 0, "Nil", txtNetAmountPayable.Text))
+
+        SetCrText(crChallanMTR6, "txtRemark", "")
+        SetCrText(crChallanMTR6, "txtRemark", "")
+        SetCrText(crChallanMTR6, "txtRemark", "")
+
+        ' CLng rounds to the nearest whole number, with halves going to the even one: 1250.50
+        ' becomes 1250 and 1251.50 becomes 1252. So the words can differ from the figure printed
+        ' in txtTotal.
+        SetCrText(crChallanMTR6, "txtWord", AmtToWords(CLng(Val(txtNetAmountPayable.Text))))
+        SetCrText(crChallanMTR6, "txtWord1", AmtToWords(CLng(Val(txtNetAmountPayable.Text))))
+        SetCrText(crChallanMTR6, "txtWord2", AmtToWords(CLng(Val(txtNetAmountPayable.Text))))
+
+        SetCrText(crChallanMTR6, "txtBank", txtBankName.Text)
+        SetCrText(crChallanMTR6, "txtBank1", txtBankName.Text)
+        SetCrText(crChallanMTR6, "txtBank2", txtBankName.Text)
+        SetCrText(crChallanMTR6, "txtBranch", txtBranchName.Text)
+        SetCrText(crChallanMTR6, "txtBranch1", txtBranchName.Text)
+        SetCrText(crChallanMTR6, "txtBranch2", txtBranchName.Text)
+
+    End Sub
+
+#End Region
+
+    Private Sub Label22_Click(sender As Object, e As EventArgs) Handles Label22.Click
+
+    End Sub
+
+End Class

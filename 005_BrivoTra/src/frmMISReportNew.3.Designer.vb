@@ -1,0 +1,55 @@
+Partial Class frmMISReportNew
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cboReportFont As System.Windows.Forms.ComboBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txtRowHeight As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents btnExitReportSettings As System.Windows.Forms.Button
+    Friend WithEvents btbApplyReportSettings As System.Windows.Forms.Button
+    Friend WithEvents ToolStripDropDownButton5 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ResidentialAreaWiseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmployeeWiseYearlySalarySummaryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChallanReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChallanSummaryReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmployeeWiseTDSReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblMonth As System.Windows.Forms.Label
+    Friend WithEvents cboEmp_Ded_Purchaser As System.Windows.Forms.ComboBox
+    Friend WithEvents cboPeriod As System.Windows.Forms.ComboBox
+    Friend WithEvents lblPeriod As System.Windows.Forms.Label
+    Friend WithEvents cboMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents filterPanel As System.Windows.Forms.Panel
+    Friend WithEvents cboYear As System.Windows.Forms.ComboBox
+    Friend WithEvents lblYear As System.Windows.Forms.Label
+    Friend WithEvents CustomizeReportGroupingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkPaymentModeAndBranch As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPaymentMode As System.Windows.Forms.CheckBox
+    Friend WithEvents chkGroup As System.Windows.Forms.CheckBox
+    Friend WithEvents chkWorkingAT As System.Windows.Forms.CheckBox
+    Friend WithEvents btnSaveG As System.Windows.Forms.Button
+    Friend WithEvents btnCLoseGruping As System.Windows.Forms.Button
+    Friend WithEvents chkEmployementType As System.Windows.Forms.CheckBox
+    Friend WithEvents chkClass As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDesignation As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDepartment As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlReportGroupingCriteria As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents btnFormatClose As System.Windows.Forms.Button
+    Friend WithEvents btnFormatOK As System.Windows.Forms.Button
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents cboCellHorizontalAlighment As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCellVerticalAlignment As System.Windows.Forms.ComboBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkTop As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBottom As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRight As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLeft As System.Windows.Forms.CheckBox
+    Friend WithEvents txtBorderWidth As System.Windows.Forms.TextBox
+    Friend WithEvents lblBorderColor As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmMISReports
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents pnlEmployeeConditions As System.Windows.Forms.Panel
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents lblDeductorName As System.Windows.Forms.Label
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents HideColumnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowHiddenColumnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PreviewSheetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlTransferCondition As System.Windows.Forms.Panel
+    Friend WithEvents lblReportHeading As System.Windows.Forms.Label
+    Friend WithEvents cboFYMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents lblMonth As System.Windows.Forms.Label
+    Friend WithEvents cboFY As System.Windows.Forms.ComboBox
+    Friend WithEvents lblYear As System.Windows.Forms.Label
+    Friend WithEvents mskToJoiningDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents mskFromJoiningDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents chkEmployeeJoinedRange As System.Windows.Forms.CheckBox
+    Friend WithEvents sprDeductee As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprDeductee_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprResult As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprResult_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents pnlDeducteeCondition As System.Windows.Forms.Panel
+    Friend WithEvents lblTransName As System.Windows.Forms.Label
+    Friend WithEvents cboPeriod As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTransFY As System.Windows.Forms.Label
+    Friend WithEvents cboTransactionFY As System.Windows.Forms.ComboBox
+    Friend WithEvents lblPeriod As System.Windows.Forms.Label
+    Friend WithEvents sprTransactionDetails As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprTransactionDetails_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprOtherClient As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprOtherClient_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprSalaryIncrementDetails As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprSalaryIncrementDetails_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents lblSalMonth As System.Windows.Forms.Label
+    Friend WithEvents cboSalaryMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents lblEmployeeName As System.Windows.Forms.Label
+    Friend WithEvents btnExport1 As System.Windows.Forms.Button
+    Friend WithEvents butExportII As System.Windows.Forms.Button
+    Friend WithEvents grpPrintSetting As System.Windows.Forms.GroupBox
+    Friend WithEvents grpCustomSetting As System.Windows.Forms.GroupBox
+    Friend WithEvents chkUseAutoSetting As System.Windows.Forms.CheckBox
+    Friend WithEvents txtPageFrom As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtPageTo As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents optPageRange As System.Windows.Forms.RadioButton
+End Class

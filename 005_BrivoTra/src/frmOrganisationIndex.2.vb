@@ -1,0 +1,93 @@
+Imports TaxPro
+Imports System.Data.SqlClient
+Imports System.Math
+Imports TaxPro.frmOrganisationIndex
+
+Partial Public Class frmOrganisationIndex
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Adds the three default Maharashtra PT slabs for the current deductor, but only when no slab
+    ''' dated 01/04/2015 exists for it. If any such row is present, none are added, so a partial set
+    ''' is left as it is.
+    ''' </summary>
+    Private Sub AddPTSlab()
+        On Error Resume Next
+        Dim cmd As New SqlClient.SqlCommand
+        Dim tmpDataReader As SqlClient.SqlDataReader
+        Dim MyFlag As Boolean
+
+        'Following Slabs of PT will be checked. 
+        'Apr. 2015
+        StrSql = "Select * From [PT Slabs Details] Where DeductorAssesseeNo =" & intDeductorAssesseeNo.ToString & " And Convert(smalldatetime,PTWEF,103)=Convert(smalldatetime,'01/04/2015',103)"
+        MyFlag = False
+        CheckDatabaseConnection()
+        cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        tmpDataReader = cmd.ExecuteReader
+        If tmpDataReader.HasRows Then
+            MyFlag = True
+        End If
+        ' Close the reader before running other commands, because the connection can have only one
+        ' open reader.
+        tmpDataReader.Close()
+        cmd = Nothing
+
+        If MyFlag = False Then
+
+            ' The rows are numbered 1 to 3 to match SlabCount 3. 'Above' marks the top slab as
+            ' open-ended. For example, 9000 falls in row 2, so PT is 175.
+            StrSql = "INSERT [dbo].[PT Slabs Details] ([DeductorAssesseeNo], [FinancialYear], [FromRs], [ToRs], [PtPayable], [intRowNO], [State], [PTWEF], [SlabCount], [SlabPeriod]) VALUES (" & intDeductorAssesseeNo.ToString & ", NULL, N'0', N'7500', N'Nil', 1, N'MAHARASHTRA', CAST(0xA46D0000 AS SmallDateTime), 3, 0)"
+            cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmd.ExecuteNonQuery()
+            cmd = Nothing
+
+            StrSql = "INSERT [dbo].[PT Slabs Details] ([DeductorAssesseeNo], [FinancialYear], [FromRs], [ToRs], [PtPayable], [intRowNO], [State], [PTWEF], [SlabCount], [SlabPeriod]) VALUES (" & intDeductorAssesseeNo.ToString & ", NULL, N'7501', N'10000', N'175', 2, N'MAHARASHTRA', CAST(0xA46D0000 AS SmallDateTime), 3, 0)"
+            cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmd.ExecuteNonQuery()
+            cmd = Nothing
+
+            StrSql = "INSERT [dbo].[PT Slabs Details] ([DeductorAssesseeNo], [FinancialYear], [FromRs], [ToRs], [PtPayable], [intRowNO], [State], [PTWEF], [SlabCount], [SlabPeriod]) VALUES (" & intDeductorAssesseeNo.ToString & ", NULL, N'10001', N'Above', N'200', 3, N'MAHARASHTRA', CAST(0xA46D0000 AS SmallDateTime), 3, 0)"
+            cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmd.ExecuteNonQuery()
+            cmd = Nothing
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Returns the trimmed registered name for a PAN, or "" if the PAN is invalid or any step
+    ''' fails.
+    ''' </summary>
+    Public Function GetNameFromPAN(ByVal MyPAN As String) As String
+        Try
+
+            Me.Cursor = Cursors.WaitCursor
+
+            ' Set before validation so that every early exit and every caught error returns "".
+            GetNameFromPAN = ""
+            If CheckPan(MyPAN) = False Then
+                MsgBox("Not a valid PAN.", MsgBoxStyle.Exclamation)
+                Exit Function
+            End If
+
+            ' Delete the previous result so that a stale name is never returned. If the tool
+            ' writes no file, the read throws and the function returns "".
+            If My.Computer.FileSystem.FileExists(Application.StartupPath & "\PANName.txt") = True Then
+                My.Computer.FileSystem.DeleteFile(Application.StartupPath & "\PANName.txt")
+            End If
+
+
+            ' Wait=True blocks until the tool exits, so the file is complete before it is read.
+            Shell(Application.StartupPath & "\KnowYourPAN.exe " & MyPAN, AppWinStyle.Hide, True)
+
+            GetNameFromPAN = Trim(My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\PANName.txt"))
+
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "GetNameFromPAN", True)
+        Finally
+            ' Runs on the invalid-PAN exit too, so the wait cursor never stays on.
+            Me.Cursor = Cursors.Default
+        End Try
+    End Function
+
+End Class

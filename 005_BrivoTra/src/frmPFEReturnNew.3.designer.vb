@@ -1,0 +1,4 @@
+Partial Class frmPFEReturnNew
+    Inherits System.Windows.Forms.Form
+
+End Class

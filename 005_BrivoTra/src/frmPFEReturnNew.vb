@@ -1,0 +1,5 @@
+Partial Public Class frmPFEReturnNew
+
+    Inherits System.Windows.Forms.Form
+
+End Class

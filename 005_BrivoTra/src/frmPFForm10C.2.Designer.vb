@@ -1,0 +1,56 @@
+Partial Class frmPFForm10C
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdClose1 As System.Windows.Forms.Button
+    Friend WithEvents cmdPrint1 As System.Windows.Forms.Button
+    Friend WithEvents cmdPreview1 As System.Windows.Forms.Button
+    Friend WithEvents cmdSave1 As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents sprClaimantsDetails As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprClaimantsDetails_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents txtEsttAddr1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEsttName As System.Windows.Forms.TextBox
+    Friend WithEvents txtHusbandName As System.Windows.Forms.TextBox
+    Friend WithEvents txtfatherName As System.Windows.Forms.TextBox
+    Friend WithEvents mskDOB As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtEsttAddr2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtLeavingReason As System.Windows.Forms.TextBox
+    Friend WithEvents mskLeavingDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtPFAccNo As System.Windows.Forms.TextBox
+    Friend WithEvents txtEsttCode As System.Windows.Forms.TextBox
+    Friend WithEvents txtSRO As System.Windows.Forms.TextBox
+    Friend WithEvents txtMobile As System.Windows.Forms.TextBox
+    Friend WithEvents txtTelNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtGroupNo As System.Windows.Forms.TextBox
+    Friend WithEvents txtSrialNo As System.Windows.Forms.TextBox
+    Friend WithEvents txtAddress5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtAddress4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtAddress3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtAddressFather As System.Windows.Forms.TextBox
+    Friend WithEvents txtAddressName As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents chlAcceptLieuWithdrawal As System.Windows.Forms.CheckBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,65 @@
+Partial Class frmPrepareChallan
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents grpAdjustChallan As System.Windows.Forms.GroupBox
+    Friend WithEvents btnAdjustChallanCancel As System.Windows.Forms.Button
+    Friend WithEvents btnAdjustChallan As System.Windows.Forms.Button
+    Friend WithEvents pnlChangePeriod As System.Windows.Forms.Panel
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents txtChangeQuarter As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lblDeductorName As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents pnlMiddlepanel As System.Windows.Forms.Panel
+    Friend WithEvents mskPeriodTo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskPeriodFrom As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents pnlChangeMonth As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtChangeMonth As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents btnF8 As System.Windows.Forms.Button
+    Friend WithEvents lblReadOnly As System.Windows.Forms.Label
+    Friend WithEvents mnuGenerateCertiicates As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrint27A As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUpdatePan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblFY As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cboBranch As System.Windows.Forms.ComboBox
+    Friend WithEvents lblBranch As System.Windows.Forms.Label
+    Friend WithEvents mnuUpdateFromMonthlySalaryDetailsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents butSaveTransaction As System.Windows.Forms.Button
+    Friend WithEvents chkFillFromMonth As System.Windows.Forms.CheckBox
+    Friend WithEvents DeleteAllRowsOfSelectedQuarterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lnkDownLoadChallanFile As System.Windows.Forms.LinkLabel
+    Friend WithEvents chkRegular As System.Windows.Forms.CheckBox
+    Friend WithEvents txtPRNPrevious As System.Windows.Forms.TextBox
+    Friend WithEvents cboAdjustChallanAmount1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboEmployeeList1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboChallanList1 As System.Windows.Forms.ComboBox
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmRequestApproval
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cboDepartment As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cboBranch As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents sprApprovalList As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprApprovalList_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents mskToDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cboMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents mskFromdate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblFY As System.Windows.Forms.Label
+    Friend WithEvents cboStatus As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents lblPeriod As System.Windows.Forms.Label
+    Friend WithEvents cnxtRequest As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuDeleteRows As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RequestToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents btnLeaveHistory As System.Windows.Forms.Button
+    Friend WithEvents mnuLeaveHistory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuApproveRequest As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblReadOnly As System.Windows.Forms.Label
+    Friend WithEvents btnCustomize As System.Windows.Forms.Button
+    Friend WithEvents grpCustomize As System.Windows.Forms.GroupBox
+    Friend WithEvents butOk As System.Windows.Forms.Button
+    Friend WithEvents butCancel As System.Windows.Forms.Button
+    Friend WithEvents sprCustomizeMonthlyRegister As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprCustomizeMonthlyRegister_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents UnhideAllHiddenColumnsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SendMessageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents grpSendMessage As System.Windows.Forms.GroupBox
+    Friend WithEvents txtMessageText As System.Windows.Forms.TextBox
+    Friend WithEvents txtFrom As System.Windows.Forms.TextBox
+    Friend WithEvents txtToEmployee As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents btnMessageCancel As System.Windows.Forms.Button
+    Friend WithEvents btnSandMessage As System.Windows.Forms.Button
+    Friend WithEvents ExportToExcelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmShiftRotation
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents grpFixedRotation As System.Windows.Forms.GroupBox
+    Friend WithEvents FpSpread2 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprAssignShift_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprShiftRotation As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprShiftRotation_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents grpDatewiseRotation As System.Windows.Forms.GroupBox
+    Friend WithEvents sprDatewiseRotationDetails As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprDatewiseRotationDetails_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents btnSaveFixedRotation As System.Windows.Forms.Button
+    Friend WithEvents btnSavedateWiseShiftRotation As System.Windows.Forms.Button
+    Friend WithEvents ShiftList As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents ShiftList_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents sprAssignShift As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents cnxtAssignShift As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnyAddEmployees As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnAssignShift As System.Windows.Forms.Button
+    Friend WithEvents lblCompanyName As System.Windows.Forms.Label
+    Friend WithEvents mnuDeleteRows As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrintSheet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShiftRotationTolltip As System.Windows.Forms.ToolTip
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cboClass As System.Windows.Forms.ComboBox
+    Friend WithEvents cboDepartment As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBranch As System.Windows.Forms.ComboBox
+    Friend WithEvents cboWorkingAT As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents cboDesignation As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents cboEmpList As System.Windows.Forms.ComboBox
+    Friend WithEvents btnAssignRotationPatternToGroup As System.Windows.Forms.Button
+    Friend WithEvents cboRotationPatternList As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents mskRotationEffectiveDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents cboRotationPatternStartShiftList As System.Windows.Forms.ComboBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents btnModifyFixedRotation As System.Windows.Forms.Button
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+End Class
