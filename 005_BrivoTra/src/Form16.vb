@@ -1,0 +1,26 @@
+Option Strict Off
+Option Explicit On
+
+Imports System
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>
+''' Report class for Form16.rpt. The code reaches its text objects, sections and parameters by name
+''' through ReportDefinition and DataDefinition.
+''' </summary>
+Public Class Form16
+    Inherits ReportClass
+
+    Public Sub New()
+        MyBase.New
+    End Sub
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "Form16.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+End Class
