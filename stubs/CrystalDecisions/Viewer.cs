@@ -42,7 +42,7 @@ namespace CrystalDecisions.Windows.Forms
                 reportSource = value;
                 var cached = value as ICachedReport;
                 report = cached != null ? cached.CreateReport() : value as ReportDocument;
-                page.Content = report == null ? null : ReportContent.Of(report);
+                page.Report = report;
             }
         }
 
@@ -68,7 +68,7 @@ namespace CrystalDecisions.Windows.Forms
 
         private sealed class Page : Panel
         {
-            private ReportContent content;
+            private ReportDocument report;
 
             public Page()
             {
@@ -78,15 +78,17 @@ namespace CrystalDecisions.Windows.Forms
                 ResizeRedraw = true;
             }
 
-            public ReportContent Content
+            // Read again at each paint, so the page shows what the code set last.
+            public ReportDocument Report
             {
-                set { content = value; Invalidate(); }
+                set { report = value; Invalidate(); }
             }
 
             protected override void OnPaint(PaintEventArgs e)
             {
                 base.OnPaint(e);
-                if (content == null) return;
+                if (report == null) return;
+                var content = ReportContent.Of(report);
                 int width = Math.Max(300, Math.Min(ClientSize.Width - 40, 800));
                 var sheet = new Rectangle(20 + AutoScrollPosition.X, 20 + AutoScrollPosition.Y, width, 0);
                 float used = content.DrawAll(e.Graphics, Font, new Rectangle(sheet.Left + 30, sheet.Top + 30, width - 60, 0), false);
