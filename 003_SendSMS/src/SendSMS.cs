@@ -91,6 +91,7 @@ namespace SendSMS {
             [System.Runtime.InteropServices.In]
             [System.Runtime.InteropServices.MarshalAs(
                 System.Runtime.InteropServices.UnmanagedType.BStr)] string strIn);
+        public virtual extern event SendSMS.__BsSendSMS_UnloadEventHandler Unload;
     }
     /// <summary>
     /// Full property-level view of the control. Each property uses a single DispId for both its
@@ -337,4 +338,14 @@ namespace SendSMS {
     /// </summary>
     [System.Runtime.InteropServices.ComVisible(false)]
     public delegate void __BsSendSMS_UnloadEventHandler();
+    [System.Runtime.InteropServices.ComImport]
+    [System.Runtime.InteropServices.Guid("08FB77AA-3271-46A3-B5F1-562EF1C04291")]
+    [System.Runtime.InteropServices.CoClass(typeof(SendSMS.BsSendSMSClass))]
+    public interface BsSendSMS : SendSMS._BsSendSMS, SendSMS.__BsSendSMS_Event {
+    }
+    [System.Runtime.InteropServices.ComEventInterface(typeof(SendSMS.__BsSendSMS), typeof(SendSMS.__BsSendSMS_EventProvider))]
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public interface __BsSendSMS_Event {
+        event SendSMS.__BsSendSMS_UnloadEventHandler Unload;
+    }
 }

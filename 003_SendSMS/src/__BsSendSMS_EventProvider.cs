@@ -35,7 +35,9 @@ namespace SendSMS {
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
-        public void add_Unload(SendSMS.__BsSendSMS_UnloadEventHandler handler) {
+        public event SendSMS.__BsSendSMS_UnloadEventHandler Unload { add { AddUnload(value); } remove { RemoveUnload(value); } }
+        
+        private void AddUnload(SendSMS.__BsSendSMS_UnloadEventHandler handler) {
             // Both add and remove lock on this instance, so the helper list and the connection
             // point never change under a concurrent subscribe or unsubscribe.
             System.Threading.Monitor.Enter(this);
@@ -59,7 +61,7 @@ namespace SendSMS {
             }
         }
         
-        public void remove_Unload(SendSMS.__BsSendSMS_UnloadEventHandler handler) {
+        private void RemoveUnload(SendSMS.__BsSendSMS_UnloadEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
                 // The list is null until the first add and after the last remove, so removing then
@@ -99,7 +101,6 @@ namespace SendSMS {
         }
         
         public void Dispose() {
-            this.Finalize();
             System.GC.SuppressFinalize(this);
         }
     }
