@@ -135,6 +135,21 @@ namespace Microsoft.Office.Interop.Excel
             sheets = new SheetsImpl(this);
         }
 
+        private DataFormatter formatter;
+        private IFormulaEvaluator evaluator;
+        private IWorkbook evaluatorBook;
+
+        internal string FormatCell(ICell cell)
+        {
+            if (evaluatorBook != Book)
+            {
+                formatter = new DataFormatter(CultureInfo.CurrentCulture);
+                evaluator = Book.GetCreationHelper().CreateFormulaEvaluator();
+                evaluatorBook = Book;
+            }
+            return formatter.FormatCellValue(cell, evaluator);
+        }
+
         internal WorksheetClass SheetObject(ISheet sheet)
         {
             if (!sheetObjects.TryGetValue(sheet, out var ws)) sheetObjects[sheet] = ws = new WorksheetClass(this, sheet);
@@ -389,7 +404,7 @@ namespace Microsoft.Office.Interop.Excel
             {
                 ICell cell = FirstCell(false);
                 if (cell == null) return "";
-                return new DataFormatter(CultureInfo.CurrentCulture).FormatCellValue(cell, Book.GetCreationHelper().CreateFormulaEvaluator());
+                return Ws.Workbook.FormatCell(cell);
             }
         }
 
