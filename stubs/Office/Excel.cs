@@ -368,7 +368,11 @@ namespace Microsoft.Office.Interop.Excel
             {
                 case null: case DBNull _: cell.SetBlank(); break;
                 case bool b: cell.SetCellValue(b); break;
-                case DateTime d: cell.SetCellValue(d); break;
+                case DateTime d:
+                    // As in Excel, a date given to a cell without a date format gets the short date format.
+                    cell.SetCellValue(d);
+                    if (!DateUtil.IsCellDateFormatted(cell)) CellUtil.SetCellStyleProperty(cell, CellUtil.DATA_FORMAT, (short)14);
+                    break;
                 case string s:
                     // Text typed into a cell that is not formatted as text ("@") becomes a number when it reads as one.
                     if (cell.CellStyle.GetDataFormatString() != "@" && s.Trim().Length > 0 &&
