@@ -188,6 +188,7 @@ namespace FarPoint.Win.Spread
         public int ColumnSpan { get => D?.ColumnSpan ?? 1; set { var d = A.Store.Get(R, C); d.ColumnSpan = Math.Max(1, value); A.Sheet.Repaint(); } }
 
         public void ResetText() { Text = ""; }
+        public void ResetCellType() => Each(d => d.CellType = null);
     }
 
     /// <summary>The cells of an area, reached as Cells(r, c), Cells.Item(r, c) or Cells.Get(r, c).</summary>
@@ -267,7 +268,7 @@ namespace FarPoint.Win.Spread
         public Column Get(int index) => this[index];
         public Column Get(int index, int index2) => this[index, index2];
         public Column Default => new Column(A, -1, -1);
-        public int Count => A.ColAxis.Count;
+        public int Count { get => A.ColAxis.Count; set { A.ColAxis.Count = value; A.Sheet.Repaint(); } }
         public void Add(int index, int count) { A.ColAxis.Insert(index, count); A.Sheet.Repaint(); }
         public void Remove(int index, int count) { A.ColAxis.Remove(index, count); A.Sheet.Repaint(); }
     }
@@ -293,6 +294,8 @@ namespace FarPoint.Win.Spread
         public bool Locked { get => Info.Locked ?? false; set => Each(x => x.Locked = value); }
         public object Tag { get => Info.Tag; set => Each(x => x.Tag = value); }
         public bool PageBreak { get => Info.PageBreak; set => Each(x => x.PageBreak = value); }
+        public MergePolicy MergePolicy { get => Info.MergePolicy; set => Each(x => x.MergePolicy = value); }
+        public VisualStyles VisualStyles { get => Info.VisualStyles ?? VisualStyles.Auto; set => Each(x => x.VisualStyles = value); }
         public BaseCellType CellType { get => Info.CellType; set => Each(x => x.CellType = value); }
         public Font Font { get => Info.Font ?? A.Sheet.SpreadFont; set => Each(x => x.Font = value); }
         public Color BackColor { get => Info.BackColor ?? Color.Empty; set => Each(x => x.BackColor = value); }
@@ -331,7 +334,7 @@ namespace FarPoint.Win.Spread
         public Row Get(int index) => this[index];
         public Row Get(int index, int index2) => this[index, index2];
         public Row Default => new Row(A, -1, -1);
-        public int Count => A.RowAxis.Count;
+        public int Count { get => A.RowAxis.Count; set { A.RowAxis.Count = value; A.Sheet.Repaint(); } }
         public void Add(int index, int count) { A.RowAxis.Insert(index, count); A.Sheet.Repaint(); }
         public void Remove(int index, int count) { A.RowAxis.Remove(index, count); A.Sheet.Repaint(); }
     }
