@@ -54,7 +54,7 @@ namespace FarPoint.Win.Spread
             sb.AppendLine("</table></body></html>");
             var dir = Path.GetDirectoryName(Path.GetFullPath(fileName));
             if (!string.IsNullOrEmpty(dir)) Directory.CreateDirectory(dir);
-            File.WriteAllText(fileName, sb.ToString(), Encoding.UTF8);
+            File.WriteAllText(fileName, sb.ToString(), new UTF8Encoding(false));
         }
 
         private static void Row(StringBuilder sb, Area a, int r, System.Collections.Generic.List<int> cols, bool header, string rowHeader)

@@ -60,8 +60,11 @@ namespace FarPoint.Win.Spread
             hdrCols.Inserted += (at, n) => RowHeaderArea.Store.InsertCols(at, n);
             hdrCols.Removed += (at, n) => RowHeaderArea.Store.RemoveCols(at, n);
             hdrRows.Count = 1; hdrCols.Count = 1;
-            rows.Count = 3; cols.Count = 3;
+            rows.Count = DefaultRows; cols.Count = DefaultColumns;
         }
+
+        // Designer code leaves the counts out when it keeps these; it then reaches rows up to 199.
+        private const int DefaultRows = 500, DefaultColumns = 26;
 
         // ---- plumbing ----
         internal Font SpreadFont => Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
@@ -74,7 +77,7 @@ namespace FarPoint.Win.Spread
             if (area.Kind == AreaKind.Data)
             {
                 WriteBack(r, c, value);
-                CellChanged?.Invoke(this, new SheetViewEventArgs(this, r, c));
+                if (_init == 0) CellChanged?.Invoke(this, new SheetViewEventArgs(this, r, c));
             }
             Repaint();
         }
@@ -191,7 +194,7 @@ namespace FarPoint.Win.Spread
             DataArea.RowAxis.Default.ClearLook(); DataArea.ColAxis.Default.ClearLook();
             DataArea.Style.L.ClearLook(); ColumnHeaderArea.Style.L.ClearLook(); RowHeaderArea.Style.L.ClearLook();
             DataArea.Store.Clear(); ColumnHeaderArea.Store.Clear(); RowHeaderArea.Store.Clear();
-            ColumnHeader.RowCount = 1; RowHeader.ColumnCount = 1; RowCount = 3; ColumnCount = 3;
+            ColumnHeader.RowCount = 1; RowHeader.ColumnCount = 1; RowCount = DefaultRows; ColumnCount = DefaultColumns;
             _selections.Clear(); ActiveRowIndex = 0; ActiveColumnIndex = 0;
             _init--;
             Repaint();
