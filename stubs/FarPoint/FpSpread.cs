@@ -37,7 +37,7 @@ namespace FarPoint.Win.Spread
 
         public FpSpread()
         {
-            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.UserPaint | ControlStyles.ResizeRedraw | ControlStyles.Selectable, true);
+            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.UserPaint | ControlStyles.ResizeRedraw | ControlStyles.Selectable | ControlStyles.SupportsTransparentBackColor, true);
             Sheets = new SheetViewCollection(this);
             BackColor = SystemColors.Control;
             _v.Dock = DockStyle.Right; _h.Dock = DockStyle.Bottom;
