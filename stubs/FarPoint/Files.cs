@@ -16,6 +16,14 @@ namespace FarPoint.Win.Spread
 {
     internal static class SheetFiles
     {
+        /// <summary>Creates the folder of a file; the program's paths use backslashes.</summary>
+        internal static void EnsureFolder(string fileName)
+        {
+            var p = Path.DirectorySeparatorChar == '/' ? fileName.Replace('\\', '/') : fileName;
+            var dir = Path.GetDirectoryName(Path.GetFullPath(p));
+            if (!string.IsNullOrEmpty(dir) && !Directory.Exists(dir)) Directory.CreateDirectory(dir);
+        }
+
         private static string Html(string s) => WebUtility.HtmlEncode(s ?? "").Replace("\r\n", "<br>").Replace("\n", "<br>");
         private static string Css(Color c) => c.IsEmpty || c == Color.Transparent ? null : "#" + c.R.ToString("X2") + c.G.ToString("X2") + c.B.ToString("X2");
 
@@ -52,8 +60,7 @@ namespace FarPoint.Win.Spread
                 Row(sb, s.DataArea, r, cols, false, rowHeaders ? s.RowHeaderArea.TextAt(r, Math.Max(0, s.RowHeader.LabelColumn)) : null);
             }
             sb.AppendLine("</table></body></html>");
-            var dir = Path.GetDirectoryName(Path.GetFullPath(fileName));
-            if (!string.IsNullOrEmpty(dir)) Directory.CreateDirectory(dir);
+            EnsureFolder(fileName);
             File.WriteAllText(fileName, sb.ToString(), new UTF8Encoding(false));
         }
 
@@ -131,6 +138,7 @@ namespace FarPoint.Win.Spread
         /// <summary>Writes the active sheet as an Excel 2003 XML workbook (column header labels, then the rows).</summary>
         internal static bool SaveExcel(FpSpread sp, string fileName)
         {
+            EnsureFolder(fileName);
             var ws = new XmlWriterSettings { Indent = true, Encoding = new UTF8Encoding(false) };
             using (var w = XmlWriter.Create(fileName, ws))
             {

@@ -331,10 +331,32 @@ namespace FarPoint.Win.Spread
             return ct == null || !ct.ReadOnlyType;
         }
 
+        // column resizing by dragging the right edge of a column header
+        private int _sizingCol = -1;
+
+        private int SizingEdge(Point p)
+        {
+            if (p.Y < Body.Top || p.Y >= Body.Top + HdrH) return -1;
+            foreach (var kv in ColLayout())
+                if (Math.Abs(p.X - (kv.Value.x + kv.Value.w)) <= 2 && kv.Value.w > 0 && S.DataArea.ColAxis[kv.Key].Resizable) return kv.Key;
+            return -1;
+        }
+
+        protected override void OnMouseUp(MouseEventArgs e)
+        {
+            base.OnMouseUp(e);
+            if (_sizingCol < 0) return;
+            var cl = ColLayout();
+            if (cl.TryGetValue(_sizingCol, out var cx)) S.DataArea.ColAxis[_sizingCol].Size = Math.Max(4, e.X - cx.x);
+            _sizingCol = -1; Capture = false;
+            UpdateScrollBars(); Invalidate();
+        }
+
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
             Focus();
+            if (e.Button == MouseButtons.Left && (_sizingCol = SizingEdge(e.Location)) >= 0) { EndEdit(true); Capture = true; return; }
             var h = HitTest(e.Location, out int r, out int c);
             if (h == Hit.None || h == Hit.Corner) return;
             if (h == Hit.ColHeader)
@@ -413,6 +435,8 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseMove(MouseEventArgs e)
         {
             base.OnMouseMove(e);
+            if (_sizingCol >= 0) return;
+            Cursor = SizingEdge(e.Location) >= 0 ? Cursors.VSplit : Cursors.Default;
             if (HitTest(e.Location, out int r, out int c) != Hit.Cell) { if (_tipCell.r >= 0) { _tip.Hide(this); _tipCell = (-1, -1); } return; }
             if (_tipCell == (r, c)) return;
             _tipCell = (r, c);
