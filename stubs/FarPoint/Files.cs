@@ -1,5 +1,5 @@
 // Replacement for the FarPoint Spread grid: the file work the program asks of a grid (HTML of a range for
-// payslips, Excel export, tab-separated text import, the saved XML layout, printing), written from its calls.
+// payslips, Excel export through NPOI, tab-separated text import, the saved XML layout, printing), written from its calls.
 using System;
 using System.Drawing;
 using System.Drawing.Printing;
@@ -135,56 +135,44 @@ namespace FarPoint.Win.Spread
             s.Repaint();
         }
 
-        /// <summary>Writes the active sheet as an Excel 2003 XML workbook (column header labels, then the rows).</summary>
+        /// <summary>Writes every sheet to an Excel workbook through NPOI (.xlsx when the name says so, else .xls):
+        /// the column header rows, then the rows up to the last one with data; hidden columns are left out.</summary>
         internal static bool SaveExcel(FpSpread sp, string fileName)
         {
             EnsureFolder(fileName);
-            var ws = new XmlWriterSettings { Indent = true, Encoding = new UTF8Encoding(false) };
-            using (var w = XmlWriter.Create(fileName, ws))
+            NPOI.SS.UserModel.IWorkbook wb = fileName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase)
+                ? (NPOI.SS.UserModel.IWorkbook)new NPOI.XSSF.UserModel.XSSFWorkbook() : new NPOI.HSSF.UserModel.HSSFWorkbook();
+            int n = 0;
+            foreach (SheetView s in sp.Sheets)
             {
-                const string ss = "urn:schemas-microsoft-com:office:spreadsheet";
-                w.WriteProcessingInstruction("mso-application", "progid=\"Excel.Sheet\"");
-                w.WriteStartElement("Workbook", ss);
-                w.WriteAttributeString("xmlns", "ss", null, ss);
-                foreach (SheetView s in sp.Sheets)
+                var name = string.IsNullOrEmpty(s.SheetName) ? "Sheet" + (n + 1) : s.SheetName;
+                var ws = wb.CreateSheet(wb.GetSheet(name) == null ? name : name + " " + (n + 1)); n++;
+                var cols = Enumerable.Range(0, s.ColumnCount).Where(c => s.DataArea.ColAxis[c].Visible).ToList();
+                for (int i = 0; i < cols.Count; i++) ws.SetColumnWidth(i, Math.Min(255 * 256, (int)(s.DataArea.ColAxis.SizeOf(cols[i]) / 7f * 256) + 256));
+                int xr = 0;
+                for (int hr = 0; hr < s.ColumnHeaderArea.RowCount; hr++)
                 {
-                    w.WriteStartElement("Worksheet", ss);
-                    w.WriteAttributeString("Name", ss, string.IsNullOrEmpty(s.SheetName) ? "Sheet1" : s.SheetName);
-                    w.WriteStartElement("Table", ss);
-                    var cols = Enumerable.Range(0, s.ColumnCount).Where(c => s.DataArea.ColAxis[c].Visible).ToList();
-                    foreach (var c in cols) { w.WriteStartElement("Column", ss); w.WriteAttributeString("Width", ss, ((int)s.DataArea.ColAxis.SizeOf(c)).ToString()); w.WriteEndElement(); }
-                    for (int hr = 0; hr < s.ColumnHeaderArea.RowCount; hr++)
-                        XRow(w, ss, cols.Select(c => (object)s.ColumnHeaderArea.TextAt(hr, c)));
-                    int n = s.NonEmptyRowCount;
-                    for (int r = 0; r < n; r++)
-                    {
-                        if (!s.DataArea.RowAxis[r].Visible) continue;
-                        XRow(w, ss, cols.Select(c =>
-                        {
-                            var v = s.DataArea.ValueAt(r, c);
-                            return v is double || v is bool ? v : (object)s.DataArea.TextAt(r, c);
-                        }));
-                    }
-                    w.WriteEndElement(); w.WriteEndElement();
+                    var row = ws.CreateRow(xr++);
+                    for (int i = 0; i < cols.Count; i++) row.CreateCell(i).SetCellValue(s.ColumnHeaderArea.TextAt(hr, cols[i]));
                 }
-                w.WriteEndElement();
+                int last = s.NonEmptyRowCount;
+                for (int r = 0; r < last; r++)
+                {
+                    if (!s.DataArea.RowAxis[r].Visible) continue;
+                    var row = ws.CreateRow(xr++);
+                    for (int i = 0; i < cols.Count; i++)
+                    {
+                        var v = s.DataArea.ValueAt(r, cols[i]);
+                        if (v == null) continue;
+                        var cell = row.CreateCell(i);
+                        if (v is bool b) cell.SetCellValue(b);
+                        else if (v is double d) cell.SetCellValue(d);
+                        else cell.SetCellValue(s.DataArea.TextAt(r, cols[i]));
+                    }
+                }
             }
+            using (var f = File.Create(fileName)) wb.Write(f);
             return true;
-        }
-
-        private static void XRow(XmlWriter w, string ss, System.Collections.Generic.IEnumerable<object> values)
-        {
-            w.WriteStartElement("Row", ss);
-            foreach (var v in values)
-            {
-                w.WriteStartElement("Cell", ss);
-                w.WriteStartElement("Data", ss);
-                if (v is double d) { w.WriteAttributeString("Type", ss, "Number"); w.WriteString(d.ToString("R", CultureInfo.InvariantCulture)); }
-                else if (v is bool b) { w.WriteAttributeString("Type", ss, "Boolean"); w.WriteString(b ? "1" : "0"); }
-                else { w.WriteAttributeString("Type", ss, "String"); w.WriteString(Convert.ToString(v)); }
-                w.WriteEndElement(); w.WriteEndElement();
-            }
-            w.WriteEndElement();
         }
 
         /// <summary>Prints the sheet's visible rows and columns through the system's printing, page after page.</summary>
