@@ -181,7 +181,6 @@ namespace FarPoint.Win.Spread.CellType
     public class CheckBoxPicture
     {
         public Image True { get; set; }
-        public Image False { get; set; }
     }
 
     public class CheckBoxCellType : BaseCellType

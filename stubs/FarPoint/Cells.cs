@@ -149,9 +149,6 @@ namespace FarPoint.Win.Spread
 
         private CellData D => A.Store.Find(R, C);
 
-        public int Row => R;
-        public int Column => C;
-
         public string Text
         {
             get => A.TextAt(R, C);
@@ -199,7 +196,6 @@ namespace FarPoint.Win.Spread
         public Cell this[int row, int column] => new Cell(A, row, column, row, column);
         public Cell this[int row, int column, int row2, int column2] => new Cell(A, row, column, row2, column2);
         public Cell Get(int row, int column) => this[row, column];
-        public Cell Get(int row, int column, int row2, int column2) => this[row, column, row2, column2];
     }
 
     /// <summary>A column (or a run of columns) of an area.</summary>
@@ -217,7 +213,6 @@ namespace FarPoint.Win.Spread
             A.Sheet.Repaint();
         }
 
-        public int Index => I;
         public float Width { get => I < 0 ? A.ColAxis.Default.Size : (Info.Size >= 0 ? Info.Size : A.ColAxis.Default.Size); set => Each(x => x.Size = value); }
         public bool Visible { get => Info.Visible; set => Each(x => x.Visible = value); }
         public bool Locked { get => Info.Locked ?? A.Style.L.Locked ?? false; set => Each(x => x.Locked = value); }
@@ -270,7 +265,6 @@ namespace FarPoint.Win.Spread
         public Column Default => new Column(A, -1, -1);
         public int Count { get => A.ColAxis.Count; set { A.ColAxis.Count = value; A.Sheet.Repaint(); } }
         public void Add(int index, int count) { A.ColAxis.Insert(index, count); A.Sheet.Repaint(); }
-        public void Remove(int index, int count) { A.ColAxis.Remove(index, count); A.Sheet.Repaint(); }
     }
 
     /// <summary>A row (or a run of rows) of an area.</summary>
@@ -296,7 +290,6 @@ namespace FarPoint.Win.Spread
         public bool PageBreak { get => Info.PageBreak; set => Each(x => x.PageBreak = value); }
         public MergePolicy MergePolicy { get => Info.MergePolicy; set => Each(x => x.MergePolicy = value); }
         public VisualStyles VisualStyles { get => Info.VisualStyles ?? VisualStyles.Auto; set => Each(x => x.VisualStyles = value); }
-        public BaseCellType CellType { get => Info.CellType; set => Each(x => x.CellType = value); }
         public Font Font { get => Info.Font ?? A.Sheet.SpreadFont; set => Each(x => x.Font = value); }
         public Color BackColor { get => Info.BackColor ?? Color.Empty; set => Each(x => x.BackColor = value); }
         public Color ForeColor { get => Info.ForeColor ?? Color.Empty; set => Each(x => x.ForeColor = value); }
@@ -353,7 +346,6 @@ namespace FarPoint.Win.Spread
         public Border Border { get => L.Border; set { L.Border = value; Touch(); } }
         public VisualStyles VisualStyles { get => L.VisualStyles ?? VisualStyles.Auto; set { L.VisualStyles = value; Touch(); } }
         public BaseCellType CellType { get => L.CellType; set { L.CellType = value; Touch(); } }
-        public bool Locked { get => L.Locked ?? false; set { L.Locked = value; Touch(); } }
         public CellHorizontalAlignment HorizontalAlignment { get => L.HAlign ?? CellHorizontalAlignment.General; set { L.HAlign = value; Touch(); } }
         public CellVerticalAlignment VerticalAlignment { get => L.VAlign ?? CellVerticalAlignment.General; set { L.VAlign = value; Touch(); } }
     }

@@ -25,9 +25,9 @@ namespace FarPoint.Win.Spread
         private (int r, int c) _tipCell = (-1, -1);
         private int _anchorRow = -1;
 
-        public event EventHandler<EditorNotifyEventArgs> EditChange, ButtonClicked, ComboCloseUp, ComboSelChange, EditModeOn, EditModeOff;
+        public event EventHandler<EditorNotifyEventArgs> EditChange, ButtonClicked, ComboCloseUp, ComboSelChange;
         public event EventHandler<ChangeEventArgs> Change;
-        public event EventHandler<CellClickEventArgs> CellClick, CellDoubleClick;
+        public event EventHandler<CellClickEventArgs> CellClick;
         public event EventHandler<AdvanceEventArgs> Advance;
         public event EventHandler<TextTipFetchEventArgs> TextTipFetch;
         public event EventHandler<AutoFilteredColumnEventArgs> AutoFilteredColumn;
@@ -78,12 +78,6 @@ namespace FarPoint.Win.Spread
             {
                 if (Sheets.Count == 0) Sheets.Add(new SheetView());
                 return Sheets[Math.Min(_activeSheet, Sheets.Count - 1)];
-            }
-            set
-            {
-                int i = Sheets.IndexOf(value);
-                if (i < 0 && value != null) { Sheets.Add(value); i = Sheets.Count - 1; }
-                if (i >= 0) ActiveSheetIndex = i;
             }
         }
 
@@ -362,7 +356,7 @@ namespace FarPoint.Win.Spread
             if (h == Hit.ColHeader)
             {
                 EndEdit(true);
-                CellClick?.Invoke(this, new CellClickEventArgs(View, -1, c, e.Button, true, false));
+                CellClick?.Invoke(this, new CellClickEventArgs(-1, c));
                 if (S.DataArea.ColAxis[c].AllowAutoFilter && e.Button == MouseButtons.Left) ShowFilterMenu(c, e.Location);
                 return;
             }
@@ -371,18 +365,17 @@ namespace FarPoint.Win.Spread
                 EndEdit(true);
                 S.ActiveRowIndex = r;
                 Select(r, -1, ModifierKeys);
-                CellClick?.Invoke(this, new CellClickEventArgs(View, r, -1, e.Button, false, true));
+                CellClick?.Invoke(this, new CellClickEventArgs(r, -1));
                 return;
             }
             if (_editor != null && (r != _editRow || c != _editCol)) EndEdit(true);
             S.ActiveRowIndex = r; S.ActiveColumnIndex = c;
             Select(r, c, ModifierKeys);
-            var args = new CellClickEventArgs(View, r, c, e.Button, false, false);
-            CellClick?.Invoke(this, args);
-            if (e.Button != MouseButtons.Left || args.Cancel) { Invalidate(); return; }
+            CellClick?.Invoke(this, new CellClickEventArgs(r, c));
+            if (e.Button != MouseButtons.Left) { Invalidate(); return; }
             var ct = S.DataArea.CellTypeAt(r, c);
             if (ct is CheckBoxCellType && Editable(r, c)) ToggleCheck(r, c);
-            else if (ct is ButtonCellType && Editable(r, c)) ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(View, this, r, c));
+            else if (ct is ButtonCellType && Editable(r, c)) ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(r, c));
             else if ((ct is ComboBoxCellType || ct is MultiColumnComboBoxCellType) && Editable(r, c)) BeginEdit(r, c, null);
             Invalidate();
         }
@@ -403,16 +396,15 @@ namespace FarPoint.Win.Spread
                 if (rowMode || multi) S.AddSelection(r, -1, 1, -1); else S.AddSelection(r, c, 1, 1);
                 _anchorRow = r;
             }
-            var sel = S.GetSelections();
-            SelectionChanged?.Invoke(this, new SelectionChangedEventArgs(S, sel.Length > 0 ? sel[sel.Length - 1] : null));
+            SelectionChanged?.Invoke(this, new SelectionChangedEventArgs());
         }
 
         private void ToggleCheck(int r, int c)
         {
             var old = S.DataArea.ValueAt(r, c);
             S.DataArea.SetValue(r, c, !CheckBoxCellType.IsChecked(old), false);
-            ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(View, this, r, c));
-            Change?.Invoke(this, new ChangeEventArgs(View, r, c));
+            ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(r, c));
+            Change?.Invoke(this, new ChangeEventArgs(r, c));
         }
 
         protected override void OnDoubleClick(EventArgs e)
@@ -420,7 +412,6 @@ namespace FarPoint.Win.Spread
             base.OnDoubleClick(e);
             var p = PointToClient(MousePosition);
             if (HitTest(p, out int r, out int c) != Hit.Cell) return;
-            CellDoubleClick?.Invoke(this, new CellClickEventArgs(View, r, c, MouseButtons.Left, false, false));
             var ct = S.DataArea.CellTypeAt(r, c);
             if (!(ct is CheckBoxCellType) && !(ct is ButtonCellType) && Editable(r, c)) BeginEdit(r, c, null);
         }
@@ -445,7 +436,7 @@ namespace FarPoint.Win.Spread
             bool show = !string.IsNullOrEmpty(note);
             if (TextTipPolicy != TextTipPolicy.Off)
             {
-                var a = new TextTipFetchEventArgs(View, r, c, note);
+                var a = new TextTipFetchEventArgs(View, c, note);
                 TextTipFetch?.Invoke(this, a);
                 show = a.ShowTip && !string.IsNullOrEmpty(a.TipText); text = a.TipText;
             }
@@ -503,11 +494,11 @@ namespace FarPoint.Win.Spread
                 case Keys.F2: if (Editable(r, c)) BeginEdit(r, c, null); break;
                 case Keys.Space:
                     if (S.DataArea.CellTypeAt(r, c) is CheckBoxCellType && Editable(r, c)) ToggleCheck(r, c);
-                    else if (S.DataArea.CellTypeAt(r, c) is ButtonCellType && Editable(r, c)) ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(View, this, r, c));
+                    else if (S.DataArea.CellTypeAt(r, c) is ButtonCellType && Editable(r, c)) ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(r, c));
                     else return;
                     break;
                 case Keys.Delete:
-                    if (Editable(r, c)) { S.DataArea.SetValue(r, c, null, false); Change?.Invoke(this, new ChangeEventArgs(View, r, c)); }
+                    if (Editable(r, c)) { S.DataArea.SetValue(r, c, null, false); Change?.Invoke(this, new ChangeEventArgs(r, c)); }
                     break;
                 default: return;
             }
@@ -547,7 +538,12 @@ namespace FarPoint.Win.Spread
                 c += forward ? 1 : -1;
                 if (c >= S.ColumnCount) { c = 0; r++; }
                 if (c < 0) { c = S.ColumnCount - 1; r--; }
-                if (r < 0 || r >= S.RowCount) { Advance?.Invoke(this, new AdvanceEventArgs(forward)); return; }
+                if (r < 0 || r >= S.RowCount)
+                {
+                    // past the first or last cell; a handler may add a row, and then the cursor goes on into it
+                    Advance?.Invoke(this, new AdvanceEventArgs(forward));
+                    if (r < 0 || r >= S.RowCount) return;
+                }
             } while (S.DataArea.ColAxis.SizeOf(c) == 0 || !S.DataArea.TabStopAt(r, c));
             S.ActiveRowIndex = r; S.ActiveColumnIndex = c;
             Select(r, c, Keys.None);
@@ -580,8 +576,8 @@ namespace FarPoint.Win.Spread
                 var cur = S.DataArea.TextAt(r, c);
                 int idx = box.Items.IndexOf(cur);
                 if (idx >= 0) box.SelectedIndex = idx; else if (cb.Editable) box.Text = cur;
-                box.SelectionChangeCommitted += (s, e) => { EditorText(box.SelectedItem?.ToString() ?? box.Text); ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(View, box, r, c)); };
-                box.DropDownClosed += (s, e) => ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(View, box, r, c));
+                box.SelectionChangeCommitted += (s, e) => { EditorText(box.SelectedItem?.ToString() ?? box.Text); ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(r, c)); };
+                box.DropDownClosed += (s, e) => ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(r, c));
                 if (cb.Editable) box.TextChanged += (s, e) => EditorText(box.Text);
                 ed = box;
             }
@@ -602,7 +598,6 @@ namespace FarPoint.Win.Spread
             _editor = ed;
             Controls.Add(ed);
             ed.Focus();
-            EditModeOn?.Invoke(this, new EditorNotifyEventArgs(View, ed, r, c));
             if (typed != null && ed is TextBox) EditorText(((TextBox)ed).Text);
             if (ed is ComboBox cbx && !((ComboBoxCellType)ct).Editable) cbx.DroppedDown = true;
             if (ct is MultiColumnComboBoxCellType mct) OpenSubEditor(mct, r, c);
@@ -615,7 +610,7 @@ namespace FarPoint.Win.Spread
             if (_editor == null) return;
             S.DataArea.SetValue(_editRow, _editCol, text, true);
             _editChanged = true;
-            EditChange?.Invoke(this, new EditorNotifyEventArgs(View, _editor, _editRow, _editCol));
+            EditChange?.Invoke(this, new EditorNotifyEventArgs(_editRow, _editCol));
         }
 
         private void EditorKeyDown(object sender, KeyEventArgs e)
@@ -647,8 +642,7 @@ namespace FarPoint.Win.Spread
             if (!commit && _editChanged) S.DataArea.SetValue(r, c, _editOld, false);
             Controls.Remove(ed);
             ed.Dispose();
-            EditModeOff?.Invoke(this, new EditorNotifyEventArgs(View, ed, r, c));
-            if (commit && _editChanged && !Equals(_editOld, S.DataArea.ValueAt(r, c))) Change?.Invoke(this, new ChangeEventArgs(View, r, c));
+            if (commit && _editChanged && !Equals(_editOld, S.DataArea.ValueAt(r, c))) Change?.Invoke(this, new ChangeEventArgs(r, c));
             _editRow = _editCol = -1;
             if (!IsDisposed && Visible) Focus();
             Invalidate();
@@ -666,9 +660,8 @@ namespace FarPoint.Win.Spread
             var rect = CellRect(r, c);
             var host = new Form { FormBorderStyle = FormBorderStyle.None, ShowInTaskbar = false, StartPosition = FormStartPosition.Manual, TopMost = true };
             host.Controls.Add(sub); sub.Dock = DockStyle.Fill;
-            var open = new SubEditorOpeningEventArgs(View, sub, r, c);
+            var open = new SubEditorOpeningEventArgs(sub, c);
             SubEditorOpening?.Invoke(this, open);
-            if (open.Cancel) { host.Dispose(); return; }
             host.Size = new Size(Math.Max(sub.Width, mc.ListWidth > 0 ? mc.ListWidth : 300), 200);
             host.Location = PointToScreen(new Point(rect.Left, rect.Bottom));
             bool picked = false;
@@ -677,7 +670,7 @@ namespace FarPoint.Win.Spread
                 if (host.IsDisposed) return;
                 if (picked && sheet.ActiveRowIndex >= 0 && sheet.RowCount > 0)
                     S.DataArea.SetValue(r, c, sheet.DataArea.TextAt(sheet.ActiveRowIndex, Math.Max(0, mc.ColumnEdit)), true);
-                SubEditorClosed?.Invoke(this, new SubEditorClosedEventArgs(View, sub, r, c));
+                SubEditorClosed?.Invoke(this, new SubEditorClosedEventArgs(sub, r, c));
                 host.Close(); host.Dispose();
             }
             sub.CellClick += (s, e) => { picked = true; };

@@ -15,29 +15,20 @@ namespace FarPoint.Win.Spread
         internal readonly FpSpread Spread;
         internal SpreadView(FpSpread s) { Spread = s; }
         public TipAppearance TextTipAppearance { get => Spread.TextTipAppearance; set => Spread.TextTipAppearance = value; }
-        public SheetView Sheet => Spread.ActiveSheet;
     }
 
     public class EditorNotifyEventArgs : EventArgs
     {
-        public SpreadView View { get; }
-        public Control EditingControl { get; }
         public int Row { get; }
         public int Column { get; }
-        public EditorNotifyEventArgs(SpreadView view, Control editingControl, int row, int column) { View = view; EditingControl = editingControl; Row = row; Column = column; }
+        public EditorNotifyEventArgs(int row, int column) { Row = row; Column = column; }
     }
 
     public class CellClickEventArgs : EventArgs
     {
-        public SpreadView View { get; }
         public int Row { get; }
         public int Column { get; }
-        public MouseButtons Button { get; }
-        public bool ColumnHeader { get; }
-        public bool RowHeader { get; }
-        public bool Cancel { get; set; }
-        public CellClickEventArgs(SpreadView view, int row, int column, MouseButtons button, bool columnHeader, bool rowHeader)
-        { View = view; Row = row; Column = column; Button = button; ColumnHeader = columnHeader; RowHeader = rowHeader; }
+        public CellClickEventArgs(int row, int column) { Row = row; Column = column; }
     }
 
     public class AdvanceEventArgs : EventArgs
@@ -48,18 +39,16 @@ namespace FarPoint.Win.Spread
 
     public class SheetViewEventArgs : EventArgs
     {
-        public SheetView View { get; }
         public int Row { get; }
         public int Column { get; }
-        public SheetViewEventArgs(SheetView view, int row, int column) { View = view; Row = row; Column = column; }
+        public SheetViewEventArgs(int row, int column) { Row = row; Column = column; }
     }
 
     public class ChangeEventArgs : EventArgs
     {
-        public SpreadView View { get; }
         public int Row { get; }
         public int Column { get; }
-        public ChangeEventArgs(SpreadView view, int row, int column) { View = view; Row = row; Column = column; }
+        public ChangeEventArgs(int row, int column) { Row = row; Column = column; }
     }
 
     public class AutoFilteredColumnEventArgs : EventArgs
@@ -73,37 +62,29 @@ namespace FarPoint.Win.Spread
     public class TextTipFetchEventArgs : EventArgs
     {
         public SpreadView View { get; }
-        public int Row { get; }
         public int Column { get; }
         public bool ShowTip { get; set; }
         public string TipText { get; set; }
-        public TextTipFetchEventArgs(SpreadView view, int row, int column, string tipText) { View = view; Row = row; Column = column; TipText = tipText; ShowTip = !string.IsNullOrEmpty(tipText); }
+        public TextTipFetchEventArgs(SpreadView view, int column, string tipText) { View = view; Column = column; TipText = tipText; ShowTip = !string.IsNullOrEmpty(tipText); }
     }
 
     public class SelectionChangedEventArgs : EventArgs
     {
-        public SheetView View { get; }
-        public CellRange Range { get; }
-        public SelectionChangedEventArgs(SheetView view, CellRange range) { View = view; Range = range; }
     }
 
     public class SubEditorOpeningEventArgs : EventArgs
     {
-        public SpreadView View { get; }
         public Control SubEditor { get; }
-        public int Row { get; }
         public int Column { get; }
-        public bool Cancel { get; set; }
-        public SubEditorOpeningEventArgs(SpreadView view, Control subEditor, int row, int column) { View = view; SubEditor = subEditor; Row = row; Column = column; }
+        public SubEditorOpeningEventArgs(Control subEditor, int column) { SubEditor = subEditor; Column = column; }
     }
 
     public class SubEditorClosedEventArgs : EventArgs
     {
-        public SpreadView View { get; }
         public Control SubEditor { get; }
         public int Row { get; }
         public int Column { get; }
-        public SubEditorClosedEventArgs(SpreadView view, Control subEditor, int row, int column) { View = view; SubEditor = subEditor; Row = row; Column = column; }
+        public SubEditorClosedEventArgs(Control subEditor, int row, int column) { SubEditor = subEditor; Row = row; Column = column; }
     }
 
     /// <summary>Colours and font of the tip shown over a cell.</summary>
@@ -114,12 +95,11 @@ namespace FarPoint.Win.Spread
         public Font Font { get; set; }
     }
 
+    /// <summary>A grid line; the grid draws its type and colour (highlight and shadow colours are kept as given).</summary>
     public class GridLine
     {
-        public GridLineType Type { get; }
-        public Color Color { get; }
-        public Color HighlightColor { get; }
-        public Color ShadowColor { get; }
+        internal readonly GridLineType Type;
+        internal readonly Color Color, HighlightColor, ShadowColor;
         public GridLine() : this(GridLineType.Flat, Color.LightGray) { }
         public GridLine(GridLineType type) : this(type, Color.LightGray) { }
         public GridLine(GridLineType type, Color color) : this(type, color, SystemColors.ControlLightLight, color) { }
@@ -129,23 +109,23 @@ namespace FarPoint.Win.Spread
     /// <summary>A set of sheet colours and grid lines applied at once through SheetView.ActiveSkin.</summary>
     public class SheetSkin
     {
-        public string Name { get; }
-        public Color BackColor { get; }
-        public Color CellBackColor { get; }
-        public Color CellForeColor { get; }
-        public Color GridLineColor { get; }
-        public GridLines GridLines { get; }
-        public Color HeaderBackColor { get; }
-        public Color HeaderForeColor { get; }
-        public Color SelectionBackColor { get; }
-        public Color SelectionForeColor { get; }
-        public Color EvenRowBackColor { get; }
-        public Color OddRowBackColor { get; }
-        public bool ShowColumnHeader { get; }
-        public bool ShowRowHeader { get; }
-        public bool FlatColumnHeader { get; }
-        public bool FlatRowHeader { get; }
-        public bool FlatCorner { get; }
+        internal readonly string Name;
+        internal readonly Color BackColor;
+        internal readonly Color CellBackColor;
+        internal readonly Color CellForeColor;
+        internal readonly Color GridLineColor;
+        internal readonly GridLines GridLines;
+        internal readonly Color HeaderBackColor;
+        internal readonly Color HeaderForeColor;
+        internal readonly Color SelectionBackColor;
+        internal readonly Color SelectionForeColor;
+        internal readonly Color EvenRowBackColor;
+        internal readonly Color OddRowBackColor;
+        internal readonly bool ShowColumnHeader;
+        internal readonly bool ShowRowHeader;
+        internal readonly bool FlatColumnHeader;
+        internal readonly bool FlatRowHeader;
+        internal readonly bool FlatCorner;
 
         public SheetSkin(string name, Color backColor, Color cellBackColor, Color cellForeColor, Color gridLineColor, GridLines gridLines,
             Color headerBackColor, Color headerForeColor, Color selectionBackColor, Color selectionForeColor, Color evenRowBackColor, Color oddRowBackColor,
@@ -162,10 +142,6 @@ namespace FarPoint.Win.Spread
     {
         public int Left { get; set; }
         public int Top { get; set; }
-        public int Right { get; set; }
-        public int Bottom { get; set; }
-        public int Header { get; set; }
-        public int Footer { get; set; }
     }
 
     /// <summary>Print settings of a sheet, used by FpSpread.PrintSheet.</summary>
@@ -216,8 +192,7 @@ namespace FarPoint.Win.Spread
 
         public void AddRange(SheetView[] sheets) { foreach (var s in sheets) Add(s); }
         public void Clear() { _items.Clear(); _owner.SheetsChanged(); }
-        public void Remove(SheetView sheet) { _items.Remove(sheet); _owner.SheetsChanged(); }
-        public int IndexOf(SheetView sheet) => _items.IndexOf(sheet);
+        internal int IndexOf(SheetView sheet) => _items.IndexOf(sheet);
         public IEnumerator GetEnumerator() => _items.GetEnumerator();
     }
 }

@@ -77,7 +77,7 @@ namespace FarPoint.Win.Spread
             if (area.Kind == AreaKind.Data)
             {
                 WriteBack(r, c, value);
-                if (_init == 0) CellChanged?.Invoke(this, new SheetViewEventArgs(this, r, c));
+                if (_init == 0) CellChanged?.Invoke(this, new SheetViewEventArgs(r, c));
             }
             Repaint();
         }
@@ -218,7 +218,7 @@ namespace FarPoint.Win.Spread
         public int SelectionCount => _selections.Count;
         public void ClearSelection() { _selections.Clear(); Repaint(); }
 
-        public void AddSelection(int row, int column, int rowCount, int columnCount)
+        internal void AddSelection(int row, int column, int rowCount, int columnCount)
         {
             if (SelectionUnit == SelectionUnit.Row || OperationMode == OperationMode.RowMode || OperationMode == OperationMode.MultiSelect || OperationMode == OperationMode.ExtendedSelect) { column = -1; columnCount = -1; }
             if (SelectionPolicy != SelectionPolicy.MultiRange && OperationMode != OperationMode.MultiSelect && OperationMode != OperationMode.ExtendedSelect) _selections.Clear();
@@ -287,7 +287,6 @@ namespace FarPoint.Win.Spread
         public bool DataAutoCellTypes { get; set; } = true;
         public bool DataAutoHeadings { get; set; } = true;
         public bool DataAutoSizeColumns { get; set; } = true;
-        public string DataMember { get; set; } = "";
 
         /// <summary>A DataTable, DataView or DataSet (its first table, or DataMember) shown in the sheet; edits go back to its rows.</summary>
         public object DataSource
@@ -299,7 +298,7 @@ namespace FarPoint.Win.Spread
                 DataTable t = null; DataView view = null;
                 if (value is DataTable dt) t = dt;
                 else if (value is DataView dv) { view = dv; t = dv.Table; }
-                else if (value is DataSet ds && ds.Tables.Count > 0) t = string.IsNullOrEmpty(DataMember) || !ds.Tables.Contains(DataMember) ? ds.Tables[0] : ds.Tables[DataMember];
+                else if (value is DataSet ds && ds.Tables.Count > 0) t = ds.Tables[0];
                 if (t == null) { Unbind(); Repaint(); return; }
                 Bind(t, view);
             }

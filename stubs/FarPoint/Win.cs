@@ -17,13 +17,10 @@ namespace FarPoint.Win
     /// <summary>Common base of the cell borders; the grid draws each side that is on.</summary>
     public abstract class Border
     {
-        public Color Color { get; set; } = Color.Black;
-        public int Thickness { get; set; } = 1;
-        public bool Left { get; set; } = true;
-        public bool Top { get; set; } = true;
-        public bool Right { get; set; } = true;
-        public bool Bottom { get; set; } = true;
-        public bool DoubleLine { get; protected set; }
+        internal Color Color = Color.Black;
+        internal int Thickness = 1;
+        internal bool Left = true, Top = true, Right = true, Bottom = true;
+        internal bool DoubleLine;
 
         internal virtual void Paint(Graphics g, Rectangle r)
         {
@@ -71,22 +68,19 @@ namespace FarPoint.Win
 
     public class BevelBorder : Border
     {
-        public BevelBorderType Type { get; set; }
-        public BevelBorder(BevelBorderType type) { Type = type; Color = type == BevelBorderType.Raised ? SystemColors.ControlDark : SystemColors.ControlDarkDark; }
+        public BevelBorder(BevelBorderType type) { Color = type == BevelBorderType.Raised ? SystemColors.ControlDark : SystemColors.ControlDarkDark; }
     }
 
     public class ComplexBorderSide
     {
-        public ComplexBorderSideStyle Style { get; set; }
+        internal readonly ComplexBorderSideStyle Style;
         public ComplexBorderSide(ComplexBorderSideStyle style) { Style = style; }
     }
 
     public class ComplexBorder : Border
     {
-        public ComplexBorderSide Side { get; }
         public ComplexBorder(ComplexBorderSide side)
         {
-            Side = side;
             var s = side == null ? ComplexBorderSideStyle.None : side.Style;
             Thickness = s == ComplexBorderSideStyle.None ? 0 : ((s & ComplexBorderSideStyle.Strong) != 0 || (s & (ComplexBorderSideStyle)3) == ComplexBorderSideStyle.ThickLine ? 2 : 1);
             DoubleLine = (s & ComplexBorderSideStyle.DoubleLine) != 0;
@@ -100,12 +94,10 @@ namespace FarPoint.Win
         public RenderStyle Style { get; set; }
         public Color TransparencyColor { get; set; }
         public int TransparencyTolerance { get; set; }
-        public HorizontalAlignment AlignHorz { get; set; }
-        public VerticalAlignment AlignVert { get; set; }
-        public Picture() { }
+        /// <summary>The alignments are taken as given; the grid does not draw background pictures.</summary>
         public Picture(Image image, RenderStyle style, Color transparencyColor, int transparencyTolerance, HorizontalAlignment alignHorz, VerticalAlignment alignVert)
         {
-            Image = image; Style = style; TransparencyColor = transparencyColor; TransparencyTolerance = transparencyTolerance; AlignHorz = alignHorz; AlignVert = alignVert;
+            Image = image; Style = style; TransparencyColor = transparencyColor; TransparencyTolerance = transparencyTolerance;
         }
     }
 }
