@@ -370,6 +370,7 @@ namespace FarPoint.Win.Spread.Model
                             break;
                         case "Column": case "Row": case "HeaderRow": case "HeaderColumn":
                             {
+                                if (s == null) break;
                                 var axis = x.Name == "Column" ? s.DataArea.ColAxis : x.Name == "Row" ? s.DataArea.RowAxis : x.Name == "HeaderRow" ? s.ColumnHeaderArea.RowAxis : s.RowHeaderArea.ColAxis;
                                 var info = axis[int.Parse(x.GetAttribute("Index"))];
                                 var size = x.GetAttribute("Size");
@@ -380,6 +381,7 @@ namespace FarPoint.Win.Spread.Model
                             }
                         case "Cell": case "HeaderCell": case "RowHeaderCell":
                             {
+                                if (s == null) break;
                                 var store = x.Name == "Cell" ? s.DataArea.Store : x.Name == "HeaderCell" ? s.ColumnHeaderArea.Store : s.RowHeaderArea.Store;
                                 var d = store.Get(int.Parse(x.GetAttribute("Row")), int.Parse(x.GetAttribute("Column")));
                                 var type = x.GetAttribute("Type"); var value = x.GetAttribute("Value");

@@ -246,7 +246,7 @@ namespace FarPoint.Win.Spread
             bool hv = HorizontalScrollBarPolicy == ScrollBarPolicy.Always || HorizontalScrollBarPolicy == ScrollBarPolicy.AsNeeded && totalW > ClientSize.Width - 2;
             bool vv = VerticalScrollBarPolicy == ScrollBarPolicy.Always || VerticalScrollBarPolicy == ScrollBarPolicy.AsNeeded && totalH > ClientSize.Height - 2;
             _h.Visible = hv; _v.Visible = vv;
-            _v.Minimum = 0; _v.Maximum = Math.Max(0, S.RowCount - 1); _v.LargeChange = Math.Max(1, Body.Height / 20);
+            _v.Minimum = 0; _v.LargeChange = Math.Max(1, Body.Height / 20); _v.Maximum = Math.Max(0, S.RowCount - 1) + _v.LargeChange - 1;
             _v.Value = Math.Max(0, Math.Min(_topRow, _v.Maximum));
             _h.Minimum = 0; _h.Maximum = Math.Max(0, S.ColumnCount - 1); _h.LargeChange = 1;
             _h.Value = Math.Max(0, Math.Min(_leftCol, _h.Maximum));
@@ -285,8 +285,8 @@ namespace FarPoint.Win.Spread
         protected override void OnPaint(PaintEventArgs e)
         {
             var g = e.Graphics;
-            g.Clear(S.GrayAreaBackColor.IsEmpty || S.GrayAreaBackColor == Color.Transparent ? SystemColors.ControlDark : S.GrayAreaBackColor);
-            if (Sheets.Count == 0) return;
+            if (Sheets.Count == 0) { g.Clear(BackColor); return; }
+            g.Clear(S.GrayAreaBackColor.IsEmpty || S.GrayAreaBackColor == Color.Transparent ? (BackColor == Color.Transparent ? SystemColors.Control : BackColor) : S.GrayAreaBackColor);
             Painter.PaintSheet(g, S, this, Body, HdrW, HdrH, ColLayout(), RowLayout(), _editor == null ? (-1, -1) : (_editRow, _editCol));
             if (_border != BorderStyle.None) ControlPaint.DrawBorder(g, ClientRectangle, SystemColors.ControlDarkDark, ButtonBorderStyle.Solid);
         }
@@ -350,6 +350,7 @@ namespace FarPoint.Win.Spread
         {
             base.OnMouseDown(e);
             Focus();
+            if (Sheets.Count == 0) return;
             if (e.Button == MouseButtons.Left && (_sizingCol = SizingEdge(e.Location)) >= 0) { EndEdit(true); Capture = true; return; }
             var h = HitTest(e.Location, out int r, out int c);
             if (h == Hit.None || h == Hit.Corner) return;
@@ -410,6 +411,7 @@ namespace FarPoint.Win.Spread
         protected override void OnDoubleClick(EventArgs e)
         {
             base.OnDoubleClick(e);
+            if (Sheets.Count == 0) return;
             var p = PointToClient(MousePosition);
             if (HitTest(p, out int r, out int c) != Hit.Cell) return;
             var ct = S.DataArea.CellTypeAt(r, c);
@@ -419,6 +421,7 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseWheel(MouseEventArgs e)
         {
             base.OnMouseWheel(e);
+            if (Sheets.Count == 0) return;
             _topRow = Math.Max(0, Math.Min(Math.Max(0, S.RowCount - 1), _topRow - Math.Sign(e.Delta) * 3));
             UpdateScrollBars(); Invalidate();
         }
@@ -426,7 +429,7 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseMove(MouseEventArgs e)
         {
             base.OnMouseMove(e);
-            if (_sizingCol >= 0) return;
+            if (_sizingCol >= 0 || Sheets.Count == 0) return;
             Cursor = SizingEdge(e.Location) >= 0 ? Cursors.VSplit : Cursors.Default;
             if (HitTest(e.Location, out int r, out int c) != Hit.Cell) { if (_tipCell.r >= 0) { _tip.Hide(this); _tipCell = (-1, -1); } return; }
             if (_tipCell == (r, c)) return;
@@ -509,7 +512,7 @@ namespace FarPoint.Win.Spread
         protected override void OnKeyPress(KeyPressEventArgs e)
         {
             base.OnKeyPress(e);
-            if (e.Handled || char.IsControl(e.KeyChar) || e.KeyChar == ' ' && S.DataArea.CellTypeAt(S.ActiveRowIndex, S.ActiveColumnIndex) is CheckBoxCellType) return;
+            if (e.Handled || Sheets.Count == 0 || char.IsControl(e.KeyChar) || e.KeyChar == ' ' && S.DataArea.CellTypeAt(S.ActiveRowIndex, S.ActiveColumnIndex) is CheckBoxCellType) return;
             int r = S.ActiveRowIndex, c = S.ActiveColumnIndex;
             var ct = S.DataArea.CellTypeAt(r, c);
             if (Editable(r, c) && !(ct is CheckBoxCellType) && !(ct is ButtonCellType)) { BeginEdit(r, c, e.KeyChar.ToString()); e.Handled = true; }

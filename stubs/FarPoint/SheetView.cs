@@ -68,7 +68,7 @@ namespace FarPoint.Win.Spread
 
         // ---- plumbing ----
         internal Font SpreadFont => Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
-        internal void Repaint() { if (_init == 0) Owner?.Invalidate(); }
+        internal void Repaint() { if (_init == 0 && Owner != null && !Owner.IsDisposed) Owner.Invalidate(); }
         public void BeginInit() { _init++; }
         public void EndInit() { if (_init > 0) _init--; Repaint(); }
 
