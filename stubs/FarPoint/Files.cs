@@ -216,15 +216,22 @@ namespace FarPoint.Win.Spread
                 if (!string.IsNullOrEmpty(info.Footer)) g.DrawString(Strip(info.Footer), font, Brushes.Black, x0, e.MarginBounds.Bottom);
                 e.HasMorePages = next <= last;
             };
+            // Without a usable printer the pages go to an HTML file in the temp folder instead.
+            bool printer = PrinterSettings.InstalledPrinters.Count > 0 && doc.PrinterSettings.IsValid;
             try
             {
-                if (info.ShowPrintDialog || info.Preview)
+                if (printer && (info.ShowPrintDialog || info.Preview))
                 {
                     using (var dlg = new PrintPreviewDialog { Document = doc }) dlg.ShowDialog(sp.FindForm());
                 }
-                else doc.Print();
+                else if (printer) doc.Print();
             }
-            catch (InvalidPrinterException ex) { MessageBox.Show(ex.Message, doc.DocumentName); }
+            catch (InvalidPrinterException) { printer = false; }
+            if (!printer)
+            {
+                var name = string.Concat(doc.DocumentName.Split(Path.GetInvalidFileNameChars()));
+                SaveHtml(s, -1, -1, s.RowCount, s.ColumnCount, info.ShowColumnHeaders, false, Path.Combine(Path.GetTempPath(), (name.Length == 0 ? "Sheet" : name) + ".html"));
+            }
         }
 
         /// <summary>Header and footer texts carry /c, /fb1, /fz"12", /n style codes; they are dropped when printing.</summary>
