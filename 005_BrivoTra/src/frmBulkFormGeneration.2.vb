@@ -16,8 +16,8 @@ Partial Public Class frmBulkFormGeneration
 
 #Region "Variables Declaration"
     Dim adSalaryDEtails As SqlDataAdapter
-    Dim dsSalaryDetails As DataSet
-    Dim dtCertificates As DataTable
+    Dim dsSalaryDetails As New DataSet
+    Dim dtCertificates As New DataTable
     Dim strFromDate, strToDate As String
 #End Region
 

@@ -40,13 +40,13 @@ Partial Public Class frmBulkFormGeneration
 #Region " Windows Form Designer generated code "
 
     Private adCertificate As SqlDataAdapter
-    Private dsCertificate As DataSet
-    Private dtQuarterPresent As DataTable
+    Private dsCertificate As New DataSet
+    Private dtQuarterPresent As New DataTable
     Private strColumnName() As String
     Private I As Integer
 #End Region
 
-    Private Sub frmBulkFormGeneration_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmBulkFormGeneration_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If blnApplyColorTheme = True Then
             Panel1.BackgroundImage = frmAttaindenceRegForm.btnbackGround.BackgroundImage
             Me.BackgroundImage = frmAttaindenceRegForm.Button5.BackgroundImage
@@ -293,5 +293,67 @@ Partial Public Class frmBulkFormGeneration
         End Try
     End Sub
 
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If cboFY.SelectedIndex = -1 Or cboCertificateGenerationType.SelectedIndex = -1 Then Exit Sub
+        If intCertificateRegister = CERTIFICATEREGISTER.FORM16A Then
+            GenerateForm16A()
+        ElseIf intCertificateRegister = CERTIFICATEREGISTER.Form16new Then
+            GenerateForm16new()
+        End If
+    End Sub
+
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btnSave_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnSave)
+        End If
+    End Sub
+
+    Private Sub btnSave_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnSave)
+        End If
+    End Sub
+
+    Private Sub btnExit_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnExit)
+        End If
+    End Sub
+
+    Private Sub btnExit_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnExit)
+        End If
+    End Sub
+
+    ' Ticking or unticking a quarter (column 1) changes which salary rows the certificate list
+    ' holds, so the list is reloaded for the selected generation type.
+    Private Sub sprPartyList_ButtonClicked(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprPartyList.ButtonClicked
+        If e.Column <> 1 Then Exit Sub
+        cboCertificateGenerationType_SelectedIndexChanged(sender, EventArgs.Empty)
+    End Sub
+
+    Private Sub sprPartyList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprPartyList.KeyDown
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprPartyList, Keys.F)
+        End If
+        If e.KeyCode = Keys.N Then
+            TPFormMain.SearchInSpreadSheet(sprPartyList, Keys.N)
+        End If
+    End Sub
+
+    Private Sub sprCertificateList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprCertificateList.KeyDown
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprCertificateList, Keys.F)
+        End If
+        If e.KeyCode = Keys.N Then
+            TPFormMain.SearchInSpreadSheet(sprCertificateList, Keys.N)
+        End If
+    End Sub
 
 End Class

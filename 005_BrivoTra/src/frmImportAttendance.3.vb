@@ -275,4 +275,61 @@ L1:
     Private Sub butSaveSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSaveSetting.Click
         SaveSetting()
     End Sub
+
+    ''' <summary>
+    ''' Puts the rows read from the file (date, employee attendance ID, time) into the machine data
+    ''' table, in place of what it held, and builds the daily attendance of the period from them.
+    ''' </summary>
+    Private Sub butImportAttendanceData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butImportAttendanceData.Click
+        Dim intRow As Integer
+        Dim strDate, strTime As String
+        Dim rowNew As DataRow
+        If cboOrganisationList.SelectedIndex = -1 Then
+            MsgBox("Please select the Organisation.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If IsDate(mskFromDate.Text) = False Or IsDate(mskToDate.Text) = False Then
+            MsgBox("Please enter the period to import.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If sprLoadTextFile_Sheet1.NonEmptyRowCount = 0 Then
+            MsgBox("Please Browse the Text File that you want to Import", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            StrSql = "Delete From [Temp Attendance Machine Data]"
+            Dim cmdDelete As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmdDelete.ExecuteNonQuery()
+
+            StrSql = "Select * From [Temp Attendance Machine Data]"
+            Dim adMachineData As New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
+            Dim dtMachineData As New DataTable
+            adMachineData.Fill(dtMachineData)
+            For intRow = 0 To sprLoadTextFile_Sheet1.NonEmptyRowCount - 1
+                strDate = sprLoadTextFile_Sheet1.Cells(intRow, 0).Text.Trim
+                strTime = sprLoadTextFile_Sheet1.Cells(intRow, 2).Text.Trim
+                ' A time read as four digits (HHmm) gets its colon.
+                If strTime Like "####" Then strTime = strTime.Substring(0, 2) & ":" & strTime.Substring(2)
+                If IsDate(strDate) And IsDate(strTime) Then
+                    rowNew = dtMachineData.NewRow
+                    rowNew("AttendanceDate") = strDate
+                    rowNew("EmployeeCode") = sprLoadTextFile_Sheet1.Cells(intRow, 1).Text.Trim
+                    rowNew("AttendanceTime") = DateValue(strDate).Add(TimeValue(strTime).TimeOfDay)
+                    dtMachineData.Rows.Add(rowNew)
+                Else
+                    sprLoadTextFile_Sheet1.Rows(intRow).BackColor = Color.Red
+                End If
+            Next
+            Dim cbMachineData As New SqlClient.SqlCommandBuilder(adMachineData)
+            adMachineData.Update(dtMachineData)
+        Catch ex As Exception
+            LogError(ex.Message, Me.Name.Replace("_", " ") & " - " & "butImportAttendanceData_Click", True)
+            Exit Sub
+        Finally
+            StrSql = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+        SaveDailyAttendance()
+    End Sub
 End Class

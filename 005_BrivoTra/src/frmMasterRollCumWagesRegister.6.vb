@@ -464,4 +464,121 @@ Partial Public Class frmMasterRollCumWagesRegister
 
     End Sub
 
+    ''' <summary>The register on screen: the attendance sheet or the salary sheet.</summary>
+    Private Function ActiveRegister() As FarPoint.Win.Spread.FpSpread
+        If chkSalarySheet.Checked = True Then Return fpSalarySheet
+        Return sprMasterCumWagReg
+    End Function
+
+    Private Sub HideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideToolStripMenuItem.Click
+        Dim shtRegister As FarPoint.Win.Spread.SheetView = ActiveRegister.ActiveSheet
+        For Each crSelected As FarPoint.Win.Spread.Model.CellRange In shtRegister.GetSelections()
+            For intCol As Integer = crSelected.Column To crSelected.Column + crSelected.ColumnCount - 1
+                If intCol >= 0 And intCol < shtRegister.ColumnCount Then shtRegister.Columns(intCol).Visible = False
+            Next
+        Next
+    End Sub
+
+    Private Sub UnhideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnhideToolStripMenuItem.Click
+        Dim shtRegister As FarPoint.Win.Spread.SheetView = ActiveRegister.ActiveSheet
+        For intCol As Integer = 0 To shtRegister.ColumnCount - 1
+            shtRegister.Columns(intCol).Visible = True
+        Next
+    End Sub
+
+    ''' <summary>Reloads the register as ticking its sheet does: saved rows first, else the master roll.</summary>
+    Private Sub RefreshF5ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshF5ToolStripMenuItem.Click
+        Call LoadMRCWRfromSavedData()
+        If blnCheckSavedData = False Then
+            Call LoadMasterRollDetails()
+        End If
+        Call SpreadSettingLoad()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the column labels, visibility and widths of both registers as the deductor's
+    ''' [Spread Settings], in place of the ones saved before.
+    ''' </summary>
+    Private Sub btnSaveSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSetting.Click
+        Dim cmdSetting As SqlCommand
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            For Each sprRegister As FarPoint.Win.Spread.FpSpread In New FarPoint.Win.Spread.FpSpread() {sprMasterCumWagReg, fpSalarySheet}
+                Dim shtRegister As FarPoint.Win.Spread.SheetView = sprRegister.ActiveSheet
+                StrSql = "Delete From [Spread Settings] Where DeductorAssesseeNo=@DeductorAssesseeNo And SpreadName=@SpreadName"
+                cmdSetting = New SqlCommand(StrSql, cnTpForms)
+                cmdSetting.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+                cmdSetting.Parameters.AddWithValue("@SpreadName", sprRegister.Name)
+                cmdSetting.ExecuteNonQuery()
+                StrSql = "Insert Into [Spread Settings] (DeductorAssesseeNo,SpreadName,ColumnName,ColumnVisibleValue,ColumnWidth) " & _
+                         "Values (@DeductorAssesseeNo,@SpreadName,@ColumnName,@ColumnVisibleValue,@ColumnWidth)"
+                For intCol As Integer = 0 To shtRegister.ColumnCount - 1
+                    cmdSetting = New SqlCommand(StrSql, cnTpForms)
+                    cmdSetting.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+                    cmdSetting.Parameters.AddWithValue("@SpreadName", sprRegister.Name)
+                    cmdSetting.Parameters.AddWithValue("@ColumnName", shtRegister.Columns(intCol).Label & "")
+                    cmdSetting.Parameters.AddWithValue("@ColumnVisibleValue", shtRegister.Columns(intCol).Visible)
+                    cmdSetting.Parameters.AddWithValue("@ColumnWidth", CInt(shtRegister.Columns(intCol).Width))
+                    cmdSetting.ExecuteNonQuery()
+                Next
+            Next
+            dsReportStructure.Clear()
+            adReportStructure.Fill(dsReportStructure, "SpreadSettings")
+            MsgBox("Settings saved successfully.", MsgBoxStyle.Information)
+        Catch ex As Exception
+            LogError(ex.Message, "btnSaveSetting_Click", True)
+        Finally
+            StrSql = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub RestoreDefaultSettingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreDefaultSettingToolStripMenuItem.Click
+        Try
+            StrSql = "Delete From [Spread Settings] Where DeductorAssesseeNo=@DeductorAssesseeNo And SpreadName In (@Attendance,@Salary)"
+            Dim cmdSetting As New SqlCommand(StrSql, cnTpForms)
+            cmdSetting.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            cmdSetting.Parameters.AddWithValue("@Attendance", sprMasterCumWagReg.Name)
+            cmdSetting.Parameters.AddWithValue("@Salary", fpSalarySheet.Name)
+            cmdSetting.ExecuteNonQuery()
+            dsReportStructure.Clear()
+            For Each sprRegister As FarPoint.Win.Spread.FpSpread In New FarPoint.Win.Spread.FpSpread() {sprMasterCumWagReg, fpSalarySheet}
+                For intCol As Integer = 0 To sprRegister.ActiveSheet.ColumnCount - 1
+                    sprRegister.ActiveSheet.Columns(intCol).Visible = True
+                Next
+            Next
+        Catch ex As Exception
+            LogError(ex.Message, "RestoreDefaultSettingToolStripMenuItem_Click", True)
+        Finally
+            StrSql = Nothing
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the register saved for the month and shows the one worked out from the master roll.
+    ''' </summary>
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If cboMonth.SelectedIndex = -1 Then Exit Sub
+        If TPFormMain.DeleteSecurity = True Then
+            dlgCheckWhileDeletion.ShowDialog()
+            If TPFormMain.ExitWithoutDeletion = True Then Exit Sub
+        End If
+        If MsgBox("Are you sure you want to delete the saved Muster Roll cum Wages Register of " & cboMonth.Text & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        Try
+            StrSql = "Delete From MRCWREmlpoyeeDetails Where Month=@Month And DeductorAssesseeNo=@DeductorAssesseeNo" & vbCrLf & _
+                     "Delete From MRCWRSalaryDetails Where Month=@Month And DeductorAssesseNo=@DeductorAssesseeNo"
+            Dim cmdDelete As New SqlCommand(StrSql, cnTpForms)
+            cmdDelete.Parameters.AddWithValue("@Month", cboMonth.Text)
+            cmdDelete.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            cmdDelete.ExecuteNonQuery()
+        Catch ex As Exception
+            LogError(ex.Message, "btnDelete_Click", True)
+            Exit Sub
+        Finally
+            StrSql = Nothing
+        End Try
+        Call LoadMasterRollDetails()
+        Call SpreadSettingLoad()
+    End Sub
 End Class

@@ -125,5 +125,81 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
 
     End Sub
 
+    Private Sub frmMultipleInstancesAttendanceCalculation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim dtList As DataTable
+        Dim drAll As DataRow
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            lblCompanyName.Text = Replace(strDeductorName, "&", "&&")
 
+            ' Index 0 of both filter lists is ALL, which the loads read as no filter.
+            StrSql = "Select Distinct BranchName From [Employee Branch Info] Where DeductorAssesseeNo=@DeductorAssesseeNo And BranchName Is Not Null Order By BranchName"
+            Dim adBranch As New SqlDataAdapter(StrSql, cnTpForms)
+            adBranch.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            dtList = New DataTable
+            adBranch.Fill(dtList)
+            drAll = dtList.NewRow()
+            drAll(0) = "ALL"
+            dtList.Rows.InsertAt(drAll, 0)
+            cboBranch.DataSource = dtList
+            cboBranch.DisplayMember = dtList.Columns(0).ColumnName
+
+            StrSql = "Select Distinct Departmentname From [Employee Department Info] Where DeductorAssesseeNo=@DeductorAssesseeNo And Departmentname Is Not Null Order By Departmentname"
+            Dim adDept As New SqlDataAdapter(StrSql, cnTpForms)
+            adDept.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            dtList = New DataTable
+            adDept.Fill(dtList)
+            drAll = dtList.NewRow()
+            drAll(0) = "ALL"
+            dtList.Rows.InsertAt(drAll, 0)
+            cboDepartment.DataSource = dtList
+            cboDepartment.DisplayMember = dtList.Columns(0).ColumnName
+
+            mskAttenDate.Text = DateTime.Today.ToString("dd/MM/yyyy")
+            cboAttendanceTYPE.SelectedIndex = 0
+        Catch ex As Exception
+            LogError(ex.Message, "frmMultipleInstancesAttendanceCalculation_Load", True)
+        Finally
+            StrSql = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Enter loads the saved register of the date; with Recalculate ticked, or when nothing is
+    ''' saved for the date, it is worked out from the in and out times. Other keys go to GetCustomDate.
+    ''' </summary>
+    Private Sub mskAttenDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskAttenDate.KeyPress
+        If Asc(e.KeyChar) <> 13 Then
+            GetCustomDate(mskAttenDate, e.KeyChar)
+            Exit Sub
+        End If
+        If Not IsDate(mskAttenDate.Text) Then Exit Sub
+        If (LicenseType = License_Type.LIC_VER Or LicenseType = License_Type.LIC_MULTICO_VER) And frmOrganisationIndex.cboFinancialYear.Text >= LicenseFY Then
+            If IsDate(LicenseValidUpto) Then
+                If DateValue(mskAttenDate.Text) > LicenseValidUpto Then
+                    MsgBox("You can not process attendance from " & LicenseValidUpto.ToString("dd-MMM-yyyy") & " onwards.", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                End If
+            End If
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        If chkRecalculatedAttendance.CheckState = CheckState.Checked Then
+            If MsgBox("This will recalculate the attendance of all employees of selected critera for date " & mskAttenDate.Text & " from the In & Out Times available." & vbNewLine & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+            ComputeDailyAttendanceRegister()
+            blnDailyAttendanceChanged = True
+        Else
+            sprDatewise_Sheet1.RowCount = 0
+            sprDatewise_Sheet1.RowCount = 50
+            LoadDailyAttendanceRegister()
+            If sprDatewise_Sheet1.NonEmptyRowCount = 0 Then
+                ComputeDailyAttendanceRegister()
+                blnDailyAttendanceChanged = True
+            End If
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
 End Class
