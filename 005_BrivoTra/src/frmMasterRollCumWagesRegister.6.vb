@@ -472,10 +472,13 @@ Partial Public Class frmMasterRollCumWagesRegister
 
     Private Sub HideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideToolStripMenuItem.Click
         Dim shtRegister As FarPoint.Win.Spread.SheetView = ActiveRegister.ActiveSheet
-        For Each crSelected As FarPoint.Win.Spread.Model.CellRange In shtRegister.GetSelections()
-            For intCol As Integer = crSelected.Column To crSelected.Column + crSelected.ColumnCount - 1
-                If intCol >= 0 And intCol < shtRegister.ColumnCount Then shtRegister.Columns(intCol).Visible = False
-            Next
+        For Each crSelected As FarPoint.Win.Spread.CellRange In shtRegister.GetSelections()
+            ' A selection of whole rows (Column -1) hides nothing.
+            If crSelected.Column >= 0 Then
+                For intCol As Integer = crSelected.Column To Math.Min(crSelected.Column + crSelected.ColumnCount, shtRegister.ColumnCount) - 1
+                    shtRegister.Columns(intCol).Visible = False
+                Next
+            End If
         Next
     End Sub
 

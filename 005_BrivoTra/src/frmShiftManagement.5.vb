@@ -231,4 +231,123 @@ Partial Public Class frmShiftManagement
         End If
     End Sub
 
+    Private Sub PrintShiftRulesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintShiftRulesToolStripMenuItem.Click
+        Dim strHeader As String
+        strHeader = "/fz""11""/c/fb1Shift Rules" & _
+                    "/n/fz""11""/n/c/fb1" & strDeductorName & _
+                    "/fz""11""/n/c/fb0" & _
+                    "/n/fz""11""/n/c/fb1" & cboBranch.Text & " : " & cboDepartmentLevel1.Text
+        PrintSpreadSheet(sprShiftRules, strHeader, "Generated On:" & CStr(DateTime.Now))
+    End Sub
+
+    ''' <summary>
+    ''' Copies the shifts of the selected branch to every other branch: each load in copy mode
+    ''' leaves the rows without IDs and unlocked, so SaveShiftDetails inserts them as new shifts
+    ''' of the branch it is given.
+    ''' </summary>
+    Private Sub btnCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopy.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If cboBranch.SelectedIndex = -1 Or cboBranch.Items.Count < 2 Then Exit Sub
+        Dim strFromBranch As String = cboBranch.Text
+        If MsgBox("Do you want to copy the shifts of " & strFromBranch & " to all other branches?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        For Each objBranch As Object In cboBranch.Items
+            Dim strToBranch As String = cboBranch.GetItemText(objBranch)
+            If UCase(strToBranch) <> UCase(strFromBranch) Then
+                blnCopyFromPreviousBranch = True
+                LoadShiftDetails(strFromBranch)
+                SaveShiftDetails(CInt(0), strToBranch)
+            End If
+        Next
+        LoadShiftDetails(strFromBranch)
+    End Sub
+
+    Private Sub mnuDeleteShift_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteShift.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        Dim intRow As Integer = sprShiftDetails_Sheet1.ActiveRowIndex
+        If intRow = -1 Or intRow >= sprShiftDetails_Sheet1.NonEmptyRowCount Then Exit Sub
+        ' A row without a ShiftID has not been saved; clearing it is enough.
+        If Val(sprShiftDetails_Sheet1.Cells(intRow, 12).Text) = 0 Then
+            sprShiftDetails_Sheet1.ClearRange(intRow, 0, 1, sprShiftDetails_Sheet1.ColumnCount, True)
+            Exit Sub
+        End If
+        If MsgBox("Do you want to delete the shift " & sprShiftDetails_Sheet1.Cells(intRow, 0).Text & " and its rules?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        Try
+            StrSql = "Delete From ShiftRules Where DeductorAssesseeNo=@DeductorAssesseeNo And Upper(BranchName)=@BranchName And ShiftID=@ShiftID" & vbCrLf & _
+                     "Delete From ShiftMaster Where DeductorAssesseeNo=@DeductorAssesseeNo And Upper(BranchName)=@BranchName And ShiftID=@ShiftID"
+            sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            sqlCmdTPForms.Parameters.AddWithValue("@BranchName", UCase(cboBranch.Text))
+            sqlCmdTPForms.Parameters.AddWithValue("@ShiftID", Val(sprShiftDetails_Sheet1.Cells(intRow, 12).Text))
+            sqlCmdTPForms.ExecuteNonQuery()
+        Catch ex As Exception
+            LogError(ex.Message, "mnuDeleteShift_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+        cboBranch_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub sprShiftDetails_Advance(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.AdvanceEventArgs) Handles sprShiftDetails.Advance
+        If e.AdvanceNext And sprShiftDetails_Sheet1.ActiveRowIndex = sprShiftDetails_Sheet1.RowCount - 1 Then
+            sprShiftDetails_Sheet1.RowCount = sprShiftDetails_Sheet1.RowCount + 1
+        End If
+    End Sub
+
+    ''' <summary>Column 11 holds the shift colour: a click picks it, kept as an ARGB number in the Tag.</summary>
+    Private Sub sprShiftDetails_CellClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles sprShiftDetails.CellClick
+        If e.Row < 0 Or e.Column <> 11 Then Exit Sub
+        If sprShiftDetails_Sheet1.Rows(e.Row).Locked = True Then Exit Sub
+        Dim dlgColor As New ColorDialog
+        If dlgColor.ShowDialog() = DialogResult.OK Then
+            sprShiftDetails_Sheet1.Cells(e.Row, 11).BackColor = dlgColor.Color
+            sprShiftDetails_Sheet1.Cells(e.Row, 11).Tag = dlgColor.Color.ToArgb.ToString
+        End If
+    End Sub
+
+    ''' <summary>Without a half day (column 6) the half-day in and out times are cleared.</summary>
+    Private Sub sprShiftDetails_ComboCloseUp(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprShiftDetails.ComboCloseUp
+        If e.Column = 6 And Trim(sprShiftDetails_Sheet1.Cells(e.Row, 6).Text) = "" Then
+            sprShiftDetails_Sheet1.Cells(e.Row, 7).ResetText()
+            sprShiftDetails_Sheet1.Cells(e.Row, 8).ResetText()
+        End If
+    End Sub
+
+    Private Sub sprShiftDetails_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprShiftDetails.KeyDown
+        Dim intRow As Integer = sprShiftDetails_Sheet1.ActiveRowIndex
+        Dim intCol As Integer = sprShiftDetails_Sheet1.ActiveColumnIndex
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprShiftDetails, Keys.F)
+        ElseIf e.KeyCode = Keys.Delete And intRow <> -1 And intCol <> -1 Then
+            If sprShiftDetails_Sheet1.Rows(intRow).Locked = False And sprShiftDetails_Sheet1.IsSelected(intRow, intCol) Then
+                sprShiftDetails_Sheet1.Cells(intRow, intCol).ResetText()
+            End If
+        End If
+    End Sub
+
+    Private Sub sprShiftRules_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprShiftRules.EditChange
+        blnRuleChanged = True
+        RuleRow = e.Row
+    End Sub
+
+    ''' <summary>
+    ''' Keeps RuleRow (saved by F6) on the row being edited; Enter moves one cell right, Delete
+    ''' clears the selected cell.
+    ''' </summary>
+    Private Sub sprShiftRules_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprShiftRules.KeyDown
+        Dim intRow As Integer = sprShiftRules_Sheet1.ActiveRowIndex
+        Dim intCol As Integer = sprShiftRules_Sheet1.ActiveColumnIndex
+        If intRow = -1 Or intCol = -1 Then Exit Sub
+        RuleRow = intRow
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprShiftRules, Keys.F)
+        ElseIf e.KeyCode = Keys.Enter Then
+            If intCol < sprShiftRules_Sheet1.ColumnCount - 1 Then sprShiftRules_Sheet1.SetActiveCell(intRow, intCol + 1)
+        ElseIf e.KeyCode = Keys.Delete And intCol > 0 Then
+            If sprShiftRules_Sheet1.IsSelected(intRow, intCol) Then
+                sprShiftRules_Sheet1.Cells(intRow, intCol).ResetText()
+                blnRuleChanged = True
+            End If
+        End If
+    End Sub
 End Class

@@ -275,4 +275,106 @@ Partial Public Class frmWeeklyPaymentDetails
     Private Sub btnSave_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.MouseLeave
         frmAttaindenceRegForm.btmMouseLeaveEffect(btnSave)
     End Sub
+
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        Dim strHeader As String
+        strHeader = "/fz""11""/c/fb1Weekly Payment Details" & _
+                    "/n/fz""11""/n/c/fb1" & strDeductorName & _
+                    "/fz""11""/n/c/fb0" & _
+                    "/n/fz""11""/n/c/fb1" & cboMonth.Text & " " & cboWeek.Text
+        PrintSpreadSheet(sprAttaindenceReg, strHeader, "Generated On:" & CStr(DateTime.Now))
+    End Sub
+
+    Private Sub PrintSheetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintSheetToolStripMenuItem.Click
+        btnPrint_Click(sender, e)
+    End Sub
+
+    Private Sub ExportSheetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportSheetToolStripMenuItem.Click
+        ExportoExcel(sprAttaindenceReg)
+    End Sub
+
+    ''' <summary>
+    ''' Unlocks the entry cells of the selected saved row, so that the next save writes it again.
+    ''' </summary>
+    Private Sub ModifyPaymentDetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModifyPaymentDetailsToolStripMenuItem.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        Dim intRow As Integer = sprAttaindenceReg_Sheet1.ActiveRowIndex
+        ' The last non-empty row is the total row.
+        If intRow = -1 Or intRow >= sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1 Then Exit Sub
+        sprAttaindenceReg_Sheet1.Cells(intRow, 4).Locked = False
+        sprAttaindenceReg_Sheet1.Cells(intRow, 7).Locked = False
+        sprAttaindenceReg_Sheet1.Cells(intRow, 8).Locked = False
+        sprAttaindenceReg_Sheet1.Cells(intRow, intSpecialAllowance).Locked = False
+        sprAttaindenceReg_Sheet1.Cells(intRow, intSpecialDeduction).Locked = False
+        sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Locked = False
+        sprAttaindenceReg_Sheet1.SetActiveCell(intRow, 4)
+    End Sub
+
+    ''' <summary>Deletes the saved payment of the given grid rows for the selected week and reloads it.</summary>
+    Private Sub DeleteWeeklyPayment(ByVal intFromRow As Integer, ByVal intToRow As Integer)
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            StrSql = "Delete From [Weekly Payment Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And FY=@FY" & _
+                     " And Upper(SalMonth)=@SalMonth And WeekNo=@WeekNo And EmployeeID=@EmployeeID"
+            For intRow As Integer = intFromRow To intToRow
+                sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
+                sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+                sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(strFinancialYear, 4))
+                sqlCmdTPForms.Parameters.AddWithValue("@SalMonth", UCase(cboMonth.Text))
+                sqlCmdTPForms.Parameters.AddWithValue("@WeekNo", cboWeek.SelectedIndex)
+                sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", Val(sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text))
+                sqlCmdTPForms.ExecuteNonQuery()
+            Next
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "DeleteWeeklyPayment", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+        cboWeek_SelectedIndexChanged(cboWeek, EventArgs.Empty)
+    End Sub
+
+    Private Sub DeletePaymentDetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeletePaymentDetailsToolStripMenuItem.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        Dim intRow As Integer = sprAttaindenceReg_Sheet1.ActiveRowIndex
+        If intRow = -1 Or intRow >= sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1 Then Exit Sub
+        If MsgBox("Do you want to delete the payment details of " & sprAttaindenceReg_Sheet1.Cells(intRow, 2).Text & " for the selected week?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        DeleteWeeklyPayment(intRow, intRow)
+    End Sub
+
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If cboWeek.SelectedIndex = -1 Or sprAttaindenceReg_Sheet1.NonEmptyRowCount < 2 Then Exit Sub
+        If TPFormMain.DeleteSecurity = True Then
+            dlgCheckWhileDeletion.ShowDialog()
+            If TPFormMain.ExitWithoutDeletion = True Then Exit Sub
+        End If
+        If MsgBox("Do you want to delete the payment details of all listed employees for " & cboMonth.Text & " " & cboWeek.Text & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        DeleteWeeklyPayment(0, sprAttaindenceReg_Sheet1.NonEmptyRowCount - 2)
+    End Sub
+
+    Private Sub btnClose_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnClose)
+        End If
+    End Sub
+
+    Private Sub btnClose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnClose)
+        End If
+    End Sub
+
+    Private Sub btnDelete_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnDelete)
+        End If
+    End Sub
+
+    Private Sub btnDelete_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnDelete)
+        End If
+    End Sub
 End Class
