@@ -190,4 +190,338 @@ Partial Public Class frmRequestApproval
         End Try
 
     End Sub
+
+#Region "Event handlers of the filters, buttons, menu and grid"
+    ''' <summary>
+    ''' The data rows the user has selected in the approval list (the active row when nothing is
+    ''' selected), top to bottom.
+    ''' </summary>
+    Private Function SelectedRequestRows() As List(Of Integer)
+        Dim lstRows As New List(Of Integer)
+        For Each crSelected As FarPoint.Win.Spread.CellRange In sprApprovalList_Sheet1.GetSelections()
+            If crSelected.Row >= 0 Then
+                For intRow As Integer = crSelected.Row To crSelected.Row + Math.Max(1, crSelected.RowCount) - 1
+                    If Not lstRows.Contains(intRow) Then lstRows.Add(intRow)
+                Next
+            End If
+        Next
+        If lstRows.Count = 0 And sprApprovalList_Sheet1.ActiveRowIndex >= 0 Then lstRows.Add(sprApprovalList_Sheet1.ActiveRowIndex)
+        lstRows.RemoveAll(Function(intRow) intRow >= sprApprovalList_Sheet1.RowCount OrElse Trim(sprApprovalList_Sheet1.Cells(intRow, 0).Text) = "")
+        lstRows.Sort()
+        Return lstRows
+    End Function
+
+    Private Sub cboDepartment_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDepartment.SelectedIndexChanged
+        If blnLoaded = False Then cboBranch_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub cboStatus_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboStatus.SelectedIndexChanged
+        If blnLoaded = False Then cboBranch_SelectedIndexChanged(sender, e)
+    End Sub
+
+    ''' <summary>Puts the whole calendar month in the date range and lists its requests.</summary>
+    Private Sub cboMonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMonth.SelectedIndexChanged
+        If cboMonth.SelectedIndex = -1 Then Exit Sub
+        Dim intMonth As Integer = Array.IndexOf(New String() {"JAN", "FEB", "MAR", "APR", "MAY", "JUN", "JUL", "AUG", "SEP", "OCT", "NOV", "DEC"}, UCase(cboMonth.Text)) + 1
+        Dim intYear As Integer = Val(Strings.Left(strFY, 4))
+        If intMonth = 0 Or intYear = 0 Then Exit Sub
+        ' The list starts the year at its first item (APR or MAR); months after the year turns
+        ' fall in the second year.
+        If intMonth < Array.IndexOf(New String() {"JAN", "FEB", "MAR", "APR", "MAY", "JUN", "JUL", "AUG", "SEP", "OCT", "NOV", "DEC"}, UCase(cboMonth.Items(0).ToString)) + 1 Then intYear += 1
+        mskFromdate.Text = DateSerial(intYear, intMonth, 1).ToString("dd/MM/yyyy")
+        mskToDate.Text = DateSerial(intYear, intMonth + 1, 0).ToString("dd/MM/yyyy")
+        cboBranch_SelectedIndexChanged(sender, e)
+    End Sub
+
+    ''' <summary>Enter lists the requests of the dates; other keys go to GetCustomDate.</summary>
+    Private Sub mskFromdate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskFromdate.KeyPress
+        If Asc(e.KeyChar) = 13 Then
+            cboBranch_SelectedIndexChanged(sender, e)
+        Else
+            GetCustomDate(mskFromdate, e.KeyChar)
+        End If
+    End Sub
+
+    Private Sub mskToDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskToDate.KeyPress
+        If Asc(e.KeyChar) = 13 Then
+            cboBranch_SelectedIndexChanged(sender, e)
+        Else
+            GetCustomDate(mskToDate, e.KeyChar)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The listed requests belong to the old dates, so the grid is emptied until the new range is
+    ''' listed; this keeps them from being approved under the new range.
+    ''' </summary>
+    Private Sub mskFromdate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskFromdate.TextChanged
+        sprApprovalList_Sheet1.RowCount = 0
+        sprApprovalList_Sheet1.RowCount = 50
+    End Sub
+
+    Private Sub mskToDate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskToDate.TextChanged
+        sprApprovalList_Sheet1.RowCount = 0
+        sprApprovalList_Sheet1.RowCount = 50
+    End Sub
+
+    ''' <summary>Choosing Y or N in the Approve column records who decided and when.</summary>
+    Private Sub sprApprovalList_ComboCloseUp(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprApprovalList.ComboCloseUp
+        If e.Column <> 17 Then Exit Sub
+        If Trim(sprApprovalList_Sheet1.Cells(e.Row, 17).Text) = "" Then
+            sprApprovalList_Sheet1.Cells(e.Row, 19).ResetText()
+            sprApprovalList_Sheet1.Cells(e.Row, 20).ResetText()
+        Else
+            sprApprovalList_Sheet1.Cells(e.Row, 19).Text = strLoginUserName
+            sprApprovalList_Sheet1.Cells(e.Row, 20).Text = DateTime.Now.ToString
+        End If
+        blnRequestChanged = True
+    End Sub
+
+    ''' <summary>A click on a request shows its remarks as the grid's tip.</summary>
+    Private Sub sprApprovalList_CellClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles sprApprovalList.CellClick
+        If e.Row < 0 Or e.Row >= sprApprovalList_Sheet1.RowCount Then Exit Sub
+        Dim strRemark As String = Trim(sprApprovalList_Sheet1.Cells(e.Row, 16).Text)
+        If Trim(sprApprovalList_Sheet1.Cells(e.Row, 18).Text) <> "" Then strRemark = Trim(strRemark & vbCrLf & "Approval: " & sprApprovalList_Sheet1.Cells(e.Row, 18).Text)
+        RequestToolTip.SetToolTip(sprApprovalList, strRemark)
+    End Sub
+
+    Private Sub cnxtRequest_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cnxtRequest.Opening
+        Dim blnRows As Boolean = SelectedRequestRows.Count > 0
+        Dim blnWrite As Boolean = Not (blnReadOnly And blnAdminLevel = False)
+        mnuApproveRequest.Enabled = blnRows And blnWrite
+        mnuDeleteRows.Enabled = blnRows And blnWrite
+        SendMessageToolStripMenuItem.Enabled = blnRows
+        mnuLeaveHistory.Enabled = blnRows
+    End Sub
+
+    ''' <summary>
+    ''' Saves the decision of each selected open request; one without a decision is approved.
+    ''' </summary>
+    Private Sub mnuApproveRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuApproveRequest.Click
+        If blnReadOnly And blnAdminLevel = False Then Exit Sub
+        For Each intRow As Integer In SelectedRequestRows()
+            If sprApprovalList_Sheet1.Rows(intRow).Locked = False Then
+                If Trim(sprApprovalList_Sheet1.Cells(intRow, 17).Text) = "" Then
+                    sprApprovalList_Sheet1.Cells(intRow, 17).Text = "Y"
+                    sprApprovalList_Sheet1.Cells(intRow, 19).Text = strLoginUserName
+                    sprApprovalList_Sheet1.Cells(intRow, 20).Text = DateTime.Now.ToString
+                End If
+                SaveApprovalList(intRow)
+            End If
+        Next
+        blnRequestChanged = False
+    End Sub
+
+    ''' <summary>Deletes the selected requests that are not approved.</summary>
+    Private Sub mnuDeleteRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteRows.Click
+        If blnReadOnly And blnAdminLevel = False Then Exit Sub
+        Dim lstRows As List(Of Integer) = SelectedRequestRows()
+        lstRows.RemoveAll(Function(intRow) sprApprovalList_Sheet1.Rows(intRow).Locked)
+        If lstRows.Count = 0 Then Exit Sub
+        If MsgBox("Do you want to delete the selected " & lstRows.Count.ToString & " request(s)?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        Try
+            CheckDatabaseConnection()
+            StrSql = "Delete From [Employee Request] Where DeductorAssesseeNo=@DeductorAssesseeNo And EmployeeID=@EmployeeID And ReqSrNo=@ReqSrNo"
+            For Each intRow As Integer In lstRows
+                sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+                sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", Val(sprApprovalList_Sheet1.Cells(intRow, 0).Text))
+                sqlCmdTPForms.Parameters.AddWithValue("@ReqSrNo", Val(sprApprovalList_Sheet1.Cells(intRow, 1).Tag))
+                sqlCmdTPForms.ExecuteNonQuery()
+            Next
+        Catch ex As Exception
+            LogError(ex.Message, "mnuDeleteRows_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+        cboBranch_SelectedIndexChanged(sender, e)
+    End Sub
+
+    ''' <summary>Opens leave management on the employee of the selected request.</summary>
+    Private Sub btnLeaveHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeaveHistory.Click
+        Dim lstRows As List(Of Integer) = SelectedRequestRows()
+        frmLeaveManagement.Show()
+        frmLeaveManagement.BringToFront()
+        If lstRows.Count > 0 Then frmLeaveManagement.cboEmployeeName.Text = sprApprovalList_Sheet1.Cells(lstRows(0), 4).Text
+    End Sub
+
+    Private Sub mnuLeaveHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLeaveHistory.Click
+        btnLeaveHistory_Click(sender, e)
+    End Sub
+
+    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
+        Dim strHeader As String
+        strHeader = "/fz""11""/c/fb1Employee Requests" & _
+                    "/n/fz""11""/n/c/fb1" & strDeductorName & _
+                    "/fz""11""/n/c/fb0" & _
+                    "/n/fz""10""/n/c/fb1From " & mskFromdate.Text & " To " & mskToDate.Text
+        PrintSpreadSheet(sprApprovalList, strHeader, "Generated On:" & CStr(DateTime.Now))
+    End Sub
+
+    Private Sub ExportToExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToExcelToolStripMenuItem.Click
+        ExportoExcel(sprApprovalList)
+    End Sub
+
+    Private Sub UnhideAllHiddenColumnsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnhideAllHiddenColumnsToolStripMenuItem.Click
+        For intCol As Integer = 0 To sprApprovalList_Sheet1.ColumnCount - 1
+            sprApprovalList_Sheet1.Columns(intCol).Visible = True
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lists the columns from 3 on with a Hide tick each; the first three columns always stay.
+    ''' </summary>
+    Private Sub btnCustomize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCustomize.Click
+        sprCustomizeMonthlyRegister_Sheet1.RowCount = 0
+        sprCustomizeMonthlyRegister_Sheet1.RowCount = sprApprovalList_Sheet1.ColumnCount - 3
+        For intCol As Integer = 3 To sprApprovalList_Sheet1.ColumnCount - 1
+            sprCustomizeMonthlyRegister_Sheet1.Cells(intCol - 3, 0).Value = Not sprApprovalList_Sheet1.Columns(intCol).Visible
+            sprCustomizeMonthlyRegister_Sheet1.Cells(intCol - 3, 1).Text = sprApprovalList_Sheet1.Columns(intCol).Label
+            sprCustomizeMonthlyRegister_Sheet1.Cells(intCol - 3, 1).Tag = intCol
+        Next
+        grpCustomize.Visible = True
+        grpCustomize.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' Hides the ticked columns and keeps their indexes in Request Structure.txt, which the form
+    ''' reads when it opens.
+    ''' </summary>
+    Private Sub butOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOk.Click
+        Dim strHidden As String = ""
+        For intRow As Integer = 0 To sprCustomizeMonthlyRegister_Sheet1.RowCount - 1
+            Dim intCol As Integer = Val(sprCustomizeMonthlyRegister_Sheet1.Cells(intRow, 1).Tag)
+            If intCol >= 3 Then
+                Dim blnHide As Boolean = (sprCustomizeMonthlyRegister_Sheet1.Cells(intRow, 0).Value = True)
+                sprApprovalList_Sheet1.Columns(intCol).Visible = Not blnHide
+                If blnHide Then strHidden = IIf(strHidden = "", "", strHidden & ",") & intCol.ToString
+            End If
+        Next
+        My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\Request Structure.txt", strHidden, False)
+        grpCustomize.Visible = False
+    End Sub
+
+    Private Sub butCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCancel.Click
+        grpCustomize.Visible = False
+    End Sub
+
+    Private Sub SendMessageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendMessageToolStripMenuItem.Click
+        Dim lstRows As List(Of Integer) = SelectedRequestRows()
+        If lstRows.Count = 0 Then Exit Sub
+        txtToEmployee.Text = sprApprovalList_Sheet1.Cells(lstRows(0), 4).Text
+        txtToEmployee.Tag = sprApprovalList_Sheet1.Cells(lstRows(0), 0).Text
+        txtFrom.Text = strLoginUserName
+        txtMessageText.Text = ""
+        grpSendMessage.Visible = True
+        grpSendMessage.BringToFront()
+        txtMessageText.Focus()
+    End Sub
+
+    ''' <summary>Stores the message for the employee, unread, as the approval messages are.</summary>
+    Private Sub btnSandMessage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSandMessage.Click
+        If Trim(txtMessageText.Text) = "" Or Val(txtToEmployee.Tag) = 0 Then
+            MsgBox("Please write the message.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Try
+            StrSql = "INSERT INTO [Employee Message Management] " _
+                  & "(DeductorAssesseeNo,FromEmployeeID,MessageDate,ToEmployeeID,MessageText, ReadFlag,RespPerson) " _
+                  & "VALUES (@DeductorAssesseeNo,@FromEmployeeID,@MessageDate,@ToEmployeeID,@MessageText, @ReadFlag,@RespPerson)"
+            CheckDatabaseConnection()
+            Dim cmdMessage As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmdMessage.Parameters.Add("@DeductorAssesseeNo", SqlDbType.BigInt).Value = intDeductorAssesseeNo
+            cmdMessage.Parameters.Add("@FromEmployeeID", SqlDbType.BigInt).Value = -1
+            cmdMessage.Parameters.Add("@MessageDate", SqlDbType.DateTime).Value = Today
+            cmdMessage.Parameters.Add("@ToEmployeeID", SqlDbType.BigInt).Value = Val(txtToEmployee.Tag)
+            cmdMessage.Parameters.Add("@MessageText", SqlDbType.NText).Value = txtMessageText.Text
+            cmdMessage.Parameters.Add("@ReadFlag", SqlDbType.Bit).Value = 0
+            cmdMessage.Parameters.Add("@RespPerson", SqlDbType.NVarChar).Value = txtFrom.Text
+            cmdMessage.ExecuteNonQuery()
+            MsgBox("Message sent.", MsgBoxStyle.Information)
+            grpSendMessage.Visible = False
+        Catch ex As Exception
+            LogError(ex.Message, "btnSandMessage_Click", True)
+        Finally
+            StrSql = Nothing
+        End Try
+    End Sub
+
+    Private Sub btnMessageCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMessageCancel.Click
+        grpSendMessage.Visible = False
+    End Sub
+
+    Private Sub btnCustomize_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCustomize.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnCustomize)
+        End If
+    End Sub
+
+    Private Sub btnCustomize_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCustomize.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnCustomize)
+        End If
+    End Sub
+
+    Private Sub btnLeaveHistory_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLeaveHistory.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnLeaveHistory)
+        End If
+    End Sub
+
+    Private Sub btnLeaveHistory_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLeaveHistory.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnLeaveHistory)
+        End If
+    End Sub
+
+    Private Sub btnMessageCancel_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMessageCancel.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnMessageCancel)
+        End If
+    End Sub
+
+    Private Sub btnMessageCancel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMessageCancel.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnMessageCancel)
+        End If
+    End Sub
+
+    Private Sub btnSandMessage_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSandMessage.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnSandMessage)
+        End If
+    End Sub
+
+    Private Sub btnSandMessage_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSandMessage.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnSandMessage)
+        End If
+    End Sub
+
+    Private Sub butCancel_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles butCancel.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(butCancel)
+        End If
+    End Sub
+
+    Private Sub butCancel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles butCancel.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(butCancel)
+        End If
+    End Sub
+
+    Private Sub butOk_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles butOk.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(butOk)
+        End If
+    End Sub
+
+    Private Sub butOk_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles butOk.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(butOk)
+        End If
+    End Sub
+
+#End Region
 End Class

@@ -196,7 +196,7 @@ CatchError:
     ''' Stops the background download worker when the form closes, but only when the shared
     ''' auto-download flag is set.
     ''' </summary>
-    Private Sub frmTimeTrackInterface_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub frmTimeTrackInterface_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If TPFormMain.blnAutoDownloadAttendanceLog = True Then
             ' CancelAsync only raises CancellationPending; the DoWork code must check it and exit.
             ' It throws InvalidOperationException if WorkerSupportsCancellation is False.

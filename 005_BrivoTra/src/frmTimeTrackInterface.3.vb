@@ -10,7 +10,7 @@ Partial Public Class frmTimeTrackInterface
     ''' organisation list and loads today's last-download rows. Any error is logged and skips the
     ''' remaining steps, but the form is still marked as having device changes.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         On Error GoTo L1
         blnTimeTrackFormLoad = True

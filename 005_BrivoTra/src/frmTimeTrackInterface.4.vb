@@ -326,5 +326,224 @@ L1:
         Resume L0
     End Sub
 
+    ''' <summary>
+    ''' Takes the organisation's assessee number and ID from the selected item and reloads its
+    ''' branch list and the attendance and shift tables that the save reads.
+    ''' </summary>
+    Private Sub cboOrganisationList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboOrganisationList.SelectedIndexChanged
+        If cboOrganisationList.SelectedIndex = -1 Or blnTimeTrackFormLoad = True Then Exit Sub
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            ' Each list item carries the assessee number at index 0 and the organisation ID at index 1.
+            intOrganisationAssesseeNo = cboOrganisationList.Items.Item(cboOrganisationList.SelectedIndex)(0)
+            intOrganisationID = cboOrganisationList.Items.Item(cboOrganisationList.SelectedIndex)(1)
 
+            dsEmpDailyAttendance.Clear()
+            dsDailyAttendance.Clear()
+            dsShiftMaster.Clear()
+            StrSql = "Select DeductorAssesseeNo, EmployeeID, Convert(datetime,AttendanceDate,103) as AttendanceDate, ShiftID, RotationID, Branch, Designation, Department, Category, ShiftName, NightShift" & _
+                     " From [Employee Daily Attendance Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And EmployeeID=-1"
+            adEmpDailyAttendance = New SqlDataAdapter(StrSql, cnTpForms)
+            adEmpDailyAttendance.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intOrganisationAssesseeNo)
+            adEmpDailyAttendance.Fill(dsEmpDailyAttendance, "EmpDailyAttendance")
+
+            StrSql = "Select DeductorAssesseeNo,EmployeeID, Convert(datetime,AttendanceDate,103) as AttendanceDate, AttendanceStatus, AttendanceTime, ReasonIfAny" & _
+                     " From [Daily Attendance] Where DeductorAssesseeNo=@DeductorAssesseeNo And EmployeeID=-1"
+            adDailyAttendance = New SqlDataAdapter(StrSql, cnTpForms)
+            adDailyAttendance.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intOrganisationAssesseeNo)
+            adDailyAttendance.Fill(dsDailyAttendance, "DailyAttendance")
+
+            StrSql = "Select * From [ShiftMaster] Where DeductorAssesseeNo=@DeductorAssesseeNo Order By BranchName,ShiftID"
+            adShiftMaster = New SqlDataAdapter(StrSql, cnTpForms)
+            adShiftMaster.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intOrganisationAssesseeNo)
+            adShiftMaster.Fill(dsShiftMaster, "ShiftMaster")
+
+            ' Index 0 is ALL, which the log download reads as no branch filter.
+            StrSql = "Select Distinct BranchName From [Employee Branch Info] Where DeductorAssesseeNo=@DeductorAssesseeNo" & _
+                     " And BranchName Is Not Null And BranchName <> '' Order By BranchName"
+            Dim adBranch As New SqlDataAdapter(StrSql, cnTpForms)
+            adBranch.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intOrganisationAssesseeNo)
+            Dim dtBranch As New DataTable
+            adBranch.Fill(dtBranch)
+            Dim drAll As DataRow = dtBranch.NewRow
+            drAll.Item(0) = "ALL"
+            dtBranch.Rows.InsertAt(drAll, 0)
+            cboBranch.DataSource = Nothing
+            cboBranch.Items.Clear()
+            cboBranch.DataSource = dtBranch
+            cboBranch.DisplayMember = dtBranch.Columns(0).ColumnName
+        Catch ex As Exception
+            LogError(ex.Message, "frmTimeTrackInterface - cboOrganisationList_SelectedIndexChanged", True)
+        Finally
+            StrSql = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub mskDateFrom_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskDateFrom.KeyPress
+        GetCustomDate(mskDateFrom, e.KeyChar)
+    End Sub
+
+    Private Sub mskDateTo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskDateTo.KeyPress
+        GetCustomDate(mskDateTo, e.KeyChar)
+    End Sub
+
+    ''' <summary>Builds the daily attendance of the period from the downloaded punches.</summary>
+    Private Sub butTransferData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butTransferData.Click
+        If Not IsDate(mskDateFrom.Text) Or Not IsDate(mskDateTo.Text) Then
+            MsgBox("Please enter the proper dates.", MsgBoxStyle.Exclamation)
+            mskDateFrom.Focus()
+            Exit Sub
+        End If
+        If cboOrganisationList.SelectedIndex = -1 Then Exit Sub
+        SaveDailyAttendance()
+    End Sub
+
+    ''' <summary>Shows in the log grid the punches kept from the last download.</summary>
+    Private Sub btnLastDownlogs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLastDownlogs.Click
+        Dim intRow As Integer = 0
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            sprLog_Sheet1.RowCount = 0
+            sprLog_Sheet1.RowCount = 100
+            StrSql = "Select EmployeeCode,AttendanceTime From [Temp Attendance Machine Data] Order By AttendanceTime,EmployeeCode"
+            sqlCmd = New SqlCommand(StrSql, cnTpForms)
+            sqlReader = sqlCmd.ExecuteReader
+            Do While sqlReader.Read
+                If intRow >= sprLog_Sheet1.RowCount - 1 Then sprLog_Sheet1.RowCount = sprLog_Sheet1.RowCount + 1
+                If Not IsDBNull(sqlReader.Item("AttendanceTime")) Then
+                    sprLog_Sheet1.Cells(intRow, 0).Text = CDate(sqlReader.Item("AttendanceTime")).ToString("dd/MM/yyyy HH:mm:ss")
+                End If
+                sprLog_Sheet1.Cells(intRow, 1).Text = sqlReader.Item("EmployeeCode").ToString
+                intRow = intRow + 1
+            Loop
+            sqlReader.Close()
+        Catch ex As Exception
+            LogError(ex.Message, "frmTimeTrackInterface - btnLastDownlogs_Click", True)
+        Finally
+            StrSql = Nothing
+            If sqlReader IsNot Nothing AndAlso Not sqlReader.IsClosed Then sqlReader.Close()
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub butExportToExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butExportToExcel.Click
+        ExportoExcel(sprLog)
+    End Sub
+
+    Private Sub btnClearLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearLog.Click
+        sprLog_Sheet1.RowCount = 0
+        sprLog_Sheet1.RowCount = 100
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>Backs up the device list (AttDevices.txt) to a file the user picks.</summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If Not My.Computer.FileSystem.FileExists(Application.StartupPath & "\AttDevices.txt") Then
+            MsgBox("No device list is saved yet.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Dim dlgSave As New SaveFileDialog
+        dlgSave.Filter = "Text Files (*.txt)|*.txt"
+        dlgSave.FileName = "AttDevices.txt"
+        If dlgSave.ShowDialog() = DialogResult.OK Then
+            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\AttDevices.txt", dlgSave.FileName, True)
+        End If
+    End Sub
+
+    ''' <summary>Restores the device list from a backed-up file and shows it again.</summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim dlgOpen As New OpenFileDialog
+        dlgOpen.Filter = "Text Files (*.txt)|*.txt"
+        If dlgOpen.ShowDialog() <> DialogResult.OK Then Exit Sub
+        My.Computer.FileSystem.CopyFile(dlgOpen.FileName, Application.StartupPath & "\AttDevices.txt", True)
+        sprDevice_Sheet1.RowCount = 0
+        sprDevice_Sheet1.RowCount = 10
+        Dim strLines() As String = Split(My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\AttDevices.txt"), vbCrLf)
+        For i As Integer = 0 To strLines.Length - 1
+            If i >= sprDevice_Sheet1.RowCount - 1 Then sprDevice_Sheet1.RowCount = sprDevice_Sheet1.RowCount + 1
+            If Trim(strLines(i)) <> "" Then
+                Dim strFields() As String = Split(Trim(strLines(i)), "*$*")
+                For j As Integer = 0 To Math.Min(strFields.Length, sprDevice_Sheet1.ColumnCount - 1) - 1
+                    sprDevice_Sheet1.Cells(i, j).Text = Trim(strFields(j))
+                Next
+            End If
+        Next
+        blnDeviceChnages = False
+    End Sub
+
+    ''' <summary>Each tick starts a background download unless one is still running.</summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync()
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        DownloadLog(CType(sender, System.ComponentModel.BackgroundWorker))
+    End Sub
+
+    Private Sub butStartAutoDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butStartAutoDownload.Click
+        TPFormMain.blnAutoDownloadAttendanceLog = True
+        Timer1.Enabled = True
+        butStartAutoDownload.Enabled = False
+        butStopAutoDownload.Enabled = True
+    End Sub
+
+    Private Sub butStopAutoDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butStopAutoDownload.Click
+        Timer1.Enabled = False
+        If BackgroundWorker1.IsBusy Then BackgroundWorker1.CancelAsync()
+        TPFormMain.blnAutoDownloadAttendanceLog = False
+        butStartAutoDownload.Enabled = True
+        butStopAutoDownload.Enabled = False
+    End Sub
+
+    Private Sub Button1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(Button1)
+        End If
+    End Sub
+
+    Private Sub Button1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(Button1)
+        End If
+    End Sub
+
+    Private Sub Button2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(Button2)
+        End If
+    End Sub
+
+    Private Sub Button2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(Button2)
+        End If
+    End Sub
+
+    Private Sub btnClose_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnClose)
+        End If
+    End Sub
+
+    Private Sub btnClose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnClose)
+        End If
+    End Sub
+
+    Private Sub btnDownLoad_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDownLoad.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnDownLoad)
+        End If
+    End Sub
+
+    Private Sub btnDownLoad_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDownLoad.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnDownLoad)
+        End If
+    End Sub
 End Class

@@ -68,21 +68,21 @@ Partial Public Class frmTimeTrackInterface
     Dim intOrganisationID As Long
 
     Dim adEmployeeInfo As SqlClient.SqlDataAdapter
-    Dim dsEmployeeInfo As DataSet
-    Dim dtEmployeeInfo As DataTable
+    Dim dsEmployeeInfo As New DataSet
+    Dim dtEmployeeInfo As New DataTable
 
     Dim adEmpDailyAttendance As SqlClient.SqlDataAdapter
     Dim adDailyAttendance As SqlClient.SqlDataAdapter
     Dim adShiftMaster As SqlClient.SqlDataAdapter
-    Dim dsEmpDailyAttendance As DataSet
-    Dim dsDailyAttendance As DataSet
-    Dim dsShiftMaster As DataSet
+    Dim dsEmpDailyAttendance As New DataSet
+    Dim dsDailyAttendance As New DataSet
+    Dim dsShiftMaster As New DataSet
     Dim strAppendFileName As String
     Dim blnLogDownloaded As Boolean
 
     Dim adLastAttendance As SqlClient.SqlDataAdapter
-    Dim dsLastAttendance As DataSet
-    Dim dtLastAttendance As DataTable
+    Dim dsLastAttendance As New DataSet
+    Dim dtLastAttendance As New DataTable
 
     Dim sqlCmd As SqlClient.SqlCommand
     Dim sqlReader As SqlClient.SqlDataReader
