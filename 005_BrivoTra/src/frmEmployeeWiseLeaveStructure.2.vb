@@ -157,6 +157,9 @@ Partial Public Class frmEmployeeWiseLeaveStructure
             sprLeaveStructure_Sheet1.ClearRange(0, 0, sprLeaveStructure_Sheet1.NonEmptyRowCount, sprLeaveStructure_Sheet1.ColumnCount, True)
 
             UpdateTable()
+            ' The employee list follows the filters, which were set while blnLoading held their events back.
+            blnLoading = False
+            LoadEmployeeList()
         Catch ex As Exception
             LogError(ex.Message, "frmEmployeeWiseLeaveStructure_Load", True)
         Finally
