@@ -198,7 +198,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
     ''' <summary>
     ''' Reruns the arrears pay-scale logic so that toggling this box refreshes the same figures.
     ''' </summary>
-    Private Sub chkCalculateFisedDaysArrears2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkCalculateFisedDaysArrears2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCalculateFisedDaysArrears.Click
         cboArrearsPayScale_SelectedIndexChanged(sender, e)
     End Sub
 
