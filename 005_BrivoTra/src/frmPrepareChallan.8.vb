@@ -358,5 +358,449 @@ Partial Public Class frmPrepareChallan
         Call btnF11_Click(sender, e)
     End Sub
 
+#Region "Event handlers of the form, filters, function keys, challan menu and grids"
+    ''' <summary>Set when a challan row is edited; the challans are saved when the grid is left.</summary>
+    Private blnChallanChanged As Boolean
 
+    Private Sub frmPrepareChallan_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            blnFormLoaded = True
+            strDeductorName = Trim(frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text)
+            FormSettings()
+            cboFinancialYear.Items.Clear()
+            cboFinancialYear.Items.AddRange(frmOrganisationIndex.FinancialYearRange)
+            cboFinancialYear.SelectedIndex = frmOrganisationIndex.cboFinancialYear.SelectedIndex
+            strAssYear = (Val(Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)) + 1).ToString
+
+            ' Index 0 of the branch list is ALL, which the loads read as no filter.
+            blnBranchLoading = True
+            cboBranch.Items.Clear()
+            cboBranch.Items.Add("ALL")
+            StrSql = "Select Distinct BranchName From [Employee Branch Info] Where DeductorAssesseeNo=@DeductorAssesseeNo And BranchName Is Not Null And BranchName <> '' Order By BranchName"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            Do While sqlReaderTPForms.Read
+                cboBranch.Items.Add(sqlReaderTPForms(0).ToString)
+            Loop
+            sqlReaderTPForms.Close()
+            cboBranch.SelectedIndex = 0
+            blnBranchLoading = False
+            LoadEmployeeList()
+            cboEmployeeList1.SelectedIndex = 0
+            cboChallanStaus.SelectedIndex = 0
+            blnFormLoaded = False
+            ' The quarter of today's date within the year, Q1 from April.
+            cboQuarter.SelectedIndex = -1
+            cboQuarter.SelectedIndex = ((Date.Today.Month + 8) Mod 12) \ 3
+        Catch ex As Exception
+            LogError(ex.Message, "frmPrepareChallan_Load", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+            If sqlReaderTPForms IsNot Nothing AndAlso Not sqlReaderTPForms.IsClosed Then sqlReaderTPForms.Close()
+            blnFormLoaded = False
+            blnBranchLoading = False
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>The function keys run the jobs of the buttons and menu items that show them.</summary>
+    Private Sub frmPrepareChallan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        Select Case e.KeyCode
+            Case Keys.F2 : btnF2_Click(sender, e)
+            Case Keys.F5 : butSaveTransaction_Click(sender, e)
+            Case Keys.F6 : btnF6_Click(sender, e)
+            Case Keys.F8 : btnF8_Click(sender, e)
+            Case Keys.F9 : btnF9_Click(sender, e)
+            Case Keys.F10 : btnF10_Click(sender, e)
+            Case Keys.F11 : btnF11_Click(sender, e)
+            Case Keys.Escape
+                pnlChangePeriod.Visible = False
+                pnlChangeMonth.Visible = False
+                grpAdjustChallan.Visible = False
+        End Select
+    End Sub
+
+    Private Sub cboFinancialYear_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFinancialYear.SelectedIndexChanged
+        If cboFinancialYear.SelectedIndex = -1 Then Exit Sub
+        strAssYear = (Val(Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)) + 1).ToString
+        If blnFormLoaded = False And cboQuarter.SelectedIndex <> -1 Then cboQuarter_SelectedIndexChanged(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' The month list becomes the quarter's three months (ALL first); the quarter's challans, its
+    ''' acknowledgement number and its transactions are loaded.
+    ''' </summary>
+    Private Sub cboQuarter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboQuarter.SelectedIndexChanged
+        If cboQuarter.SelectedIndex = -1 Or blnFormLoaded = True Then Exit Sub
+        Dim strMonths()() As String = {New String() {"APR", "MAY", "JUN"}, New String() {"JUL", "AUG", "SEP"}, New String() {"OCT", "NOV", "DEC"}, New String() {"JAN", "FEB", "MAR"}}
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            blnFormLoaded = True
+            cboMonth.Items.Clear()
+            cboMonth.Items.Add("ALL")
+            cboMonth.Items.AddRange(strMonths(cboQuarter.SelectedIndex))
+            LoadChallan(strAssYear)
+            txtAckNo.Text = ""
+            StrSql = "Select * From [TDS Computation Acknowledgment Nos] Where DeductorAssesseeNo=@DeductorAssesseeNo And Quarter=@Quarter And FY=@FY And FormSRNO='Form24Q'"
+            Dim adAck As New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
+            adAck.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            adAck.SelectCommand.Parameters.AddWithValue("@Quarter", cboQuarter.Text)
+            adAck.SelectCommand.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
+            Dim dtAck As New DataTable
+            adAck.Fill(dtAck)
+            If dtAck.Rows.Count > 0 AndAlso Not IsDBNull(dtAck.Rows(0)("AckNo")) Then txtAckNo.Text = dtAck.Rows(0)("AckNo").ToString
+            txtAckNo.Tag = txtAckNo.Text
+        Catch ex As Exception
+            LogError(ex.Message, "cboQuarter_SelectedIndexChanged", True)
+        Finally
+            StrSql = Nothing
+            blnFormLoaded = False
+            Me.Cursor = Cursors.Default
+        End Try
+        cboMonth.SelectedIndex = 0
+    End Sub
+
+    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBranch.SelectedIndexChanged
+        If cboBranch.SelectedIndex = -1 Or blnBranchLoading Or blnFormLoaded Then Exit Sub
+        LoadEmployeeList()
+        blnFormLoaded = True
+        cboEmployeeList1.SelectedIndex = 0
+        blnFormLoaded = False
+        LoadChallan(strAssYear)
+        LoadEmpTDSDetailsFromSaveddata()
+    End Sub
+
+    Private Sub cboEmployeeList1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEmployeeList1.SelectedIndexChanged
+        If cboEmployeeList1.SelectedIndex = -1 Or blnFormLoaded = True Then Exit Sub
+        LoadEmpTDSDetailsFromSaveddata()
+    End Sub
+
+    Private Sub cboChallanList1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboChallanList1.SelectedIndexChanged
+        If cboChallanList1.SelectedIndex = -1 Or blnFormLoaded = True Then Exit Sub
+        LoadEmpTDSDetailsFromSaveddata()
+    End Sub
+
+    Private Sub chkFillFromMonth_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFillFromMonth.CheckedChanged
+        If blnFormLoaded = False And cboQuarter.SelectedIndex <> -1 Then LoadEmpTDSDetailsFromSaveddata()
+    End Sub
+
+    ''' <summary>F2: asks for the quarter to move to.</summary>
+    Private Sub btnF2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF2.Click
+        pnlChangePeriod.Visible = True
+        pnlChangePeriod.Left = (TPFormMain.MaxWidth - pnlChangePeriod.Width) / 2
+        txtChangeQuarter.Text = ""
+        pnlChangePeriod.BringToFront()
+        txtChangeQuarter.Focus()
+    End Sub
+
+    ''' <summary>F5: brings the TDS of the quarter over from the monthly salary details.</summary>
+    Private Sub butSaveTransaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSaveTransaction.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then
+            MsgBox("You are not authorised user.Contact your administrator.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If cboQuarter.SelectedIndex = -1 Then Exit Sub
+        SaveTransactionFromPaymentDetails()
+        LoadEmpTDSDetailsFromSaveddata()
+        blnTDSChanged = False
+    End Sub
+
+    Private Sub mnuUpdateFromMonthlySalaryDetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpdateFromMonthlySalaryDetailsToolStripMenuItem.Click
+        butSaveTransaction_Click(sender, e)
+    End Sub
+
+    ''' <summary>F6: saves the challans on screen.</summary>
+    Private Sub btnF6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF6.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then
+            MsgBox("You are not authorised user.Contact your administrator.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        SaveChallanPrepared()
+        blnChallanChanged = False
+        LoadChallan(strAssYear)
+    End Sub
+
+    Private Sub mnusaveChallan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnusaveChallan.Click
+        btnF6_Click(sender, e)
+    End Sub
+
+    ''' <summary>F9: writes the quarter's return file and runs the validation utility on it.</summary>
+    Private Sub btnF9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF9.Click
+        If TPFormMain.LicenseType = TPFormMain.License_Type.DEMO_EXPIRED Then
+            MsgBox("Demo Expired. To activate TaxPro EnterPrize contact Sample Software Solutions Pvt. Ltd." & vbCrLf & "Ph: (0000) 5550100(100 lines)", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then
+            MsgBox("You are not authorised user.Contact your administrator.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If cboQuarter.SelectedIndex = -1 Then
+            MsgBox("Select the Quarter for which you want to generate FVU File.", MsgBoxStyle.Information)
+            cboQuarter.Focus()
+            Exit Sub
+        End If
+        PrepareFVUFileFromComputation(cboQuarter.Text, strAssYear)
+    End Sub
+
+    Private Sub mnuGenerateFVU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGenerateFVU.Click
+        btnF9_Click(sender, e)
+    End Sub
+
+    Private Sub btnGenerate24Q_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate24Q.Click
+        btnF9_Click(sender, e)
+    End Sub
+
+    Private Sub mnuPrint27A_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint27A.Click
+        btnF10_Click(sender, e)
+    End Sub
+
+    Private Sub mnuPrepareChallan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrepareChallan.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        blnPrepareChallanForAll = False
+        PrepareChallan()
+    End Sub
+
+    Private Sub mnuPrepareChallanForAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrepareChallanForAll.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        blnPrepareChallanForAll = True
+        PrepareChallan()
+        blnPrepareChallanForAll = False
+    End Sub
+
+    Private Sub mnuPrintTable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrintTable.Click
+        Dim strHeader As String = "/fz""11""/c/fb1TDS Transactions of " & cboQuarter.Text & " F.Y. " & cboFinancialYear.Text & "/n/fz""11""/n/c/fb1" & strDeductorName
+        If Me.ActiveControl Is sprEChallan Then
+            PrintSpreadSheet(sprEChallan, "/fz""11""/c/fb1Challans of " & cboQuarter.Text & " F.Y. " & cboFinancialYear.Text & "/n/fz""11""/n/c/fb1" & strDeductorName, "Generated On:" & CStr(DateTime.Now))
+        Else
+            PrintSpreadSheet(sprChallanDetails, strHeader, "Generated On:" & CStr(DateTime.Now))
+        End If
+    End Sub
+
+    Private Sub mnuOpenCalculator_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpenCalculator.Click
+        Try
+            Shell("C:\WINDOWS\system32\calc.exe", AppWinStyle.NormalFocus)
+        Catch ex As Exception
+            LogError(ex.Message, "mnuOpenCalculator_Click", True)
+        End Try
+    End Sub
+
+    ''' <summary>Puts each transaction's PAN to the PAN now in the employee master.</summary>
+    Private Sub mnuUpdatePan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpdatePan.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        If cboQuarter.SelectedIndex = -1 Then Exit Sub
+        Try
+            StrSql = "Update T Set T.EmployeePan=E.PAN From [Employee Quarterly TDS Details] T Inner Join [EmployeeInfo] E On T.EmployeeID=E.EmployeeID" & _
+                     " Where T.DeductorAssesseeNo=@DeductorAssesseeNo And E.DeductorId=@DeductorId And T.FinancialYear=@FY And T.Quarter=@Quarter And E.PAN Is Not Null And E.PAN <> ''"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            sqlCmdTPForms.Parameters.AddWithValue("@DeductorId", intDeductorId)
+            sqlCmdTPForms.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
+            sqlCmdTPForms.Parameters.AddWithValue("@Quarter", cboQuarter.Text)
+            sqlCmdTPForms.ExecuteNonQuery()
+        Catch ex As Exception
+            LogError(ex.Message, "mnuUpdatePan_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+        LoadEmpTDSDetailsFromSaveddata()
+    End Sub
+
+    ''' <summary>Deletes transactions by their TransactionID (column 15), then lists the quarter again.</summary>
+    Private Sub DeleteTransactions(ByVal lstTransactions As List(Of Long))
+        If lstTransactions.Count = 0 Then Exit Sub
+        Try
+            StrSql = "Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And TransactionID=@TransactionID"
+            For Each lngTransaction As Long In lstTransactions
+                sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+                sqlCmdTPForms.Parameters.AddWithValue("@TransactionID", lngTransaction)
+                sqlCmdTPForms.ExecuteNonQuery()
+            Next
+        Catch ex As Exception
+            LogError(ex.Message, "DeleteTransactions", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+        LoadEmpTDSDetailsFromSaveddata()
+    End Sub
+
+    ''' <summary>Deletes the selected transactions that are not on a challan.</summary>
+    Private Sub mnuDeleteEmpRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteEmpRow.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        Dim lstTransactions As New List(Of Long)
+        For intSelRow As Integer = 0 To sprChallanDetails_Sheet1.NonEmptyRowCount - 1
+            If sprChallanDetails_Sheet1.IsSelected(intSelRow, 0) And Val(sprChallanDetails_Sheet1.Cells(intSelRow, 1).Text) = 0 And Val(sprChallanDetails_Sheet1.Cells(intSelRow, 15).Text) > 0 Then
+                lstTransactions.Add(CLng(Val(sprChallanDetails_Sheet1.Cells(intSelRow, 15).Text)))
+            End If
+        Next
+        If lstTransactions.Count = 0 Then Exit Sub
+        If MsgBox("Do you want to delete the selected " & lstTransactions.Count.ToString & " row(s)?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        DeleteTransactions(lstTransactions)
+    End Sub
+
+    ''' <summary>Deletes every transaction of the quarter on screen that is not on a challan.</summary>
+    Private Sub DeleteAllRowsOfSelectedQuarterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteAllRowsOfSelectedQuarterToolStripMenuItem.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        If TPFormMain.DeleteSecurity = True Then
+            dlgCheckWhileDeletion.ShowDialog()
+            If TPFormMain.ExitWithoutDeletion = True Then Exit Sub
+        End If
+        Dim lstTransactions As New List(Of Long)
+        For intSelRow As Integer = 0 To sprChallanDetails_Sheet1.NonEmptyRowCount - 1
+            If Val(sprChallanDetails_Sheet1.Cells(intSelRow, 1).Text) = 0 And Val(sprChallanDetails_Sheet1.Cells(intSelRow, 15).Text) > 0 Then
+                lstTransactions.Add(CLng(Val(sprChallanDetails_Sheet1.Cells(intSelRow, 15).Text)))
+            End If
+        Next
+        If lstTransactions.Count = 0 Then Exit Sub
+        If MsgBox("Do you want to delete all " & lstTransactions.Count.ToString & " row(s) of " & cboQuarter.Text & " that are not on a challan?", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation) = MsgBoxResult.No Then Exit Sub
+        DeleteTransactions(lstTransactions)
+    End Sub
+
+    ''' <summary>Deletes the selected challan and frees its transactions for another challan.</summary>
+    Private Sub mnuDeleteChalla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteChalla.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        Dim intChallanRow As Integer = sprEChallan_Sheet1.ActiveRowIndex
+        If intChallanRow = -1 Or intChallanRow >= sprEChallan_Sheet1.NonEmptyRowCount Then Exit Sub
+        Dim lngChallanID As Long = Val(sprEChallan_Sheet1.Cells(intChallanRow, 0).Text)
+        If lngChallanID = 0 Then Exit Sub
+        If MsgBox("Do you want to delete the selected challan?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        Try
+            StrSql = "Delete From Challan Where AssesseeNo=@AssesseeNo And ChallanID=@ChallanID And AY=@AY" & vbCrLf & _
+                     "Update [Employee Quarterly TDS Details] Set ChallanID=Null,ChallanFlag=0 Where DeductorAssesseeNo=@AssesseeNo And ChallanID=@ChallanID And FinancialYear=@FY"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
+            sqlCmdTPForms.Parameters.AddWithValue("@ChallanID", lngChallanID)
+            sqlCmdTPForms.Parameters.AddWithValue("@AY", Microsoft.VisualBasic.Left(strAssYear, 4))
+            sqlCmdTPForms.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
+            sqlCmdTPForms.ExecuteNonQuery()
+        Catch ex As Exception
+            LogError(ex.Message, "mnuDeleteChalla_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+        LoadChallan(strAssYear)
+        LoadEmpTDSDetailsFromSaveddata()
+    End Sub
+
+    ''' <summary>Offers the quarter's challans to put the selected free transactions on.</summary>
+    Private Sub mnuAdjustChallan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdjustChallan.Click
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        cboAdjustChallanAmount1.Items.Clear()
+        For intItem As Integer = 1 To cboChallanList1.Items.Count - 1
+            cboAdjustChallanAmount1.Items.Add(cboChallanList1.Items(intItem))
+        Next
+        If cboAdjustChallanAmount1.Items.Count = 0 Then
+            MsgBox("No Challan is prepared for the Quarter.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        cboAdjustChallanAmount1.SelectedIndex = 0
+        grpAdjustChallan.Visible = True
+        grpAdjustChallan.BringToFront()
+    End Sub
+
+    Private Sub btnAdjustChallan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdjustChallan.Click
+        If cboAdjustChallanAmount1.SelectedIndex = -1 Then Exit Sub
+        ' The challan items read "ChallanID | date | total".
+        Dim lngChallanID As Long = Val(Split(cboAdjustChallanAmount1.Text, "|")(0))
+        If lngChallanID = 0 Then Exit Sub
+        Try
+            StrSql = "Update [Employee Quarterly TDS Details] Set ChallanID=@ChallanID,ChallanFlag=1 Where DeductorAssesseeNo=@DeductorAssesseeNo And TransactionID=@TransactionID"
+            For intSelRow As Integer = 0 To sprChallanDetails_Sheet1.NonEmptyRowCount - 1
+                If sprChallanDetails_Sheet1.IsSelected(intSelRow, 0) And Val(sprChallanDetails_Sheet1.Cells(intSelRow, 1).Text) = 0 And Val(sprChallanDetails_Sheet1.Cells(intSelRow, 15).Text) > 0 Then
+                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                    sqlCmdTPForms.Parameters.AddWithValue("@ChallanID", lngChallanID)
+                    sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+                    sqlCmdTPForms.Parameters.AddWithValue("@TransactionID", CLng(Val(sprChallanDetails_Sheet1.Cells(intSelRow, 15).Text)))
+                    sqlCmdTPForms.ExecuteNonQuery()
+                End If
+            Next
+        Catch ex As Exception
+            LogError(ex.Message, "btnAdjustChallan_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+        grpAdjustChallan.Visible = False
+        LoadEmpTDSDetailsFromSaveddata()
+    End Sub
+
+    Private Sub btnAdjustChallanCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdjustChallanCancel.Click
+        grpAdjustChallan.Visible = False
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub sprChallanDetails_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprChallanDetails.EditChange
+        blnTDSChanged = True
+    End Sub
+
+    Private Sub sprChallanDetails_ComboCloseUp(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprChallanDetails.ComboCloseUp
+        blnTDSChanged = True
+    End Sub
+
+    Private Sub sprEChallan_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprEChallan.EditChange
+        blnChallanChanged = True
+    End Sub
+
+    Private Sub sprEChallan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprEChallan.KeyDown
+        Dim intKeyRow As Integer = sprEChallan_Sheet1.ActiveRowIndex
+        Dim intKeyCol As Integer = sprEChallan_Sheet1.ActiveColumnIndex
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprEChallan, Keys.F)
+        ElseIf e.KeyCode = Keys.Delete And intKeyRow <> -1 And intKeyCol > 0 Then
+            If sprEChallan_Sheet1.Cells(intKeyRow, intKeyCol).Locked = False Then
+                sprEChallan_Sheet1.Cells(intKeyRow, intKeyCol).ResetText()
+                blnChallanChanged = True
+            End If
+        End If
+    End Sub
+
+    ''' <summary>Bank details typed on the challans are saved when the grid is left.</summary>
+    Private Sub sprEChallan_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles sprEChallan.LostFocus
+        If blnChallanChanged = False Then Exit Sub
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        SaveChallanPrepared()
+        blnChallanChanged = False
+    End Sub
+
+    Private Sub txtAckNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAckNo.LostFocus
+        If Trim(txtAckNo.Text) = CStr(txtAckNo.Tag & "") Then Exit Sub
+        If TPFormMain.blnReadOnly = True And Not TPFormMain.blnAdminLevel Then Exit Sub
+        SaveAckNOForQuarter(cboQuarter.Text)
+        txtAckNo.Tag = Trim(txtAckNo.Text)
+    End Sub
+
+    Private Sub btnAdjustChallan_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdjustChallan.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnAdjustChallan)
+        End If
+    End Sub
+
+    Private Sub btnAdjustChallan_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdjustChallan.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnAdjustChallan)
+        End If
+    End Sub
+
+    Private Sub btnAdjustChallanCancel_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdjustChallanCancel.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnAdjustChallanCancel)
+        End If
+    End Sub
+
+    Private Sub btnAdjustChallanCancel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdjustChallanCancel.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnAdjustChallanCancel)
+        End If
+    End Sub
+
+#End Region
 End Class
