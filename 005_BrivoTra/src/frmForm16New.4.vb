@@ -552,4 +552,150 @@ Partial Public Class frmForm16New
 
 #End Region
 
+#Region "Event handlers of the certificate fields, grids and buttons"
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>The employee's PAN and designation come from the employee list (columns 2 and 1).</summary>
+    Private Sub cboEmpName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEmpName.SelectedIndexChanged
+        If cboEmpName.SelectedIndex = -1 Then Exit Sub
+        TPFormMain.blnUpdate = True
+        txtGirNo.Text = cboEmpName.Items(cboEmpName.SelectedIndex)(2).ToString
+        cboDesignation.Text = cboEmpName.Items(cboEmpName.SelectedIndex)(1).ToString
+    End Sub
+
+    Private Sub txtTotalSalary_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTotalSalary.TextChanged
+        TPFormMain.blnUpdate = True
+        txtBalance.Text = Val(txtTotalSalary.Text) - Val(txtLessAllowance.Text)
+    End Sub
+
+    ''' <summary>The aggregate of Chapter VI-A is the 80CCE and 80CCF amounts and the other deductions.</summary>
+    Private Sub txt80CCEDeductibleAmt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt80CCEDeductibleAmt.TextChanged, txt80CCF.TextChanged, txttotOtherDeduAmt.TextChanged
+        TPFormMain.blnUpdate = True
+        txtAggrgateDeduction.Text = Val(txt80CCEDeductibleAmt.Text) + Val(txt80CCF.Text) + Val(txttotOtherDeduAmt.Text)
+    End Sub
+
+    Private Sub txttotInvestAmt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txttotInvestAmt.TextChanged
+        TPFormMain.blnUpdate = True
+    End Sub
+
+    ''' <summary>The quarter amounts add up to the totals of tax deducted and of tax deposited.</summary>
+    Private Sub txtTdsAmtdeduc_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTdsAmtdeduc1.TextChanged, txtTdsAmtdeduc2.TextChanged, txtTdsAmtdeduc3.TextChanged, txtTdsAmtdeduc4.TextChanged
+        TPFormMain.blnUpdate = True
+        txtTdsDeduTotal.Text = Val(txtTdsAmtdeduc1.Text) + Val(txtTdsAmtdeduc2.Text) + Val(txtTdsAmtdeduc3.Text) + Val(txtTdsAmtdeduc4.Text)
+    End Sub
+
+    Private Sub txtTdsAmtdepost_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTdsAmtdepost1.TextChanged, txtTdsAmtdepost2.TextChanged, txtTdsAmtdepost3.TextChanged, txtTdsAmtdepost4.TextChanged
+        TPFormMain.blnUpdate = True
+        txtTdsDeposTotal.Text = Val(txtTdsAmtdepost1.Text) + Val(txtTdsAmtdepost2.Text) + Val(txtTdsAmtdepost3.Text) + Val(txtTdsAmtdepost4.Text)
+    End Sub
+
+    Private Sub txtTdsAmt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTdsAmtdeduc1.KeyPress, txtTdsAmtdeduc2.KeyPress, txtTdsAmtdeduc3.KeyPress, txtTdsAmtdeduc4.KeyPress, txtTdsAmtdepost1.KeyPress, txtTdsAmtdepost2.KeyPress, txtTdsAmtdepost3.KeyPress, txtTdsAmtdepost4.KeyPress, txtTdsDeduTotal.KeyPress, txtTdsDeposTotal.KeyPress
+        If (Asc(e.KeyChar) >= 65 And Asc(e.KeyChar) <= 90) Or (Asc(e.KeyChar) >= 97 And Asc(e.KeyChar) <= 122) Then
+            e.KeyChar = Chr(0)
+        End If
+    End Sub
+
+    Private Sub SprLessAllownace_Advance(ByVal sender As Object, ByVal e As AdvanceEventArgs) Handles SprLessAllownace.Advance
+        If e.AdvanceNext = True Then SprLessAllownace_Sheet1.RowCount = SprLessAllownace_Sheet1.RowCount + 1
+    End Sub
+
+    Private Sub SprAnyOtherIncome_Advance(ByVal sender As Object, ByVal e As AdvanceEventArgs) Handles SprAnyOtherIncome.Advance
+        If e.AdvanceNext = True Then SprAnyOtherIncome_Sheet1.RowCount = SprAnyOtherIncome_Sheet1.RowCount + 1
+    End Sub
+
+    ''' <summary>The allowances exempt under section 10 (column 1) add up to the allowance total.</summary>
+    Private Sub SprLessAllownace_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles SprLessAllownace.EditChange
+        Dim dblTotal As Double = 0
+        For intRow As Integer = 0 To SprLessAllownace_Sheet1.NonEmptyRowCount - 1
+            dblTotal = dblTotal + Val(SprLessAllownace_Sheet1.Cells(intRow, 1).Text)
+        Next
+        txtLessAllowance.Text = dblTotal
+    End Sub
+
+    ''' <summary>The other incomes reported by the employee (column 1) add up to their total.</summary>
+    Private Sub SprAnyOtherIncome_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles SprAnyOtherIncome.EditChange
+        Dim dblTotal As Double = 0
+        For intRow As Integer = 0 To SprAnyOtherIncome_Sheet1.NonEmptyRowCount - 1
+            dblTotal = dblTotal + Val(SprAnyOtherIncome_Sheet1.Cells(intRow, 1).Text)
+        Next
+        txtAnyOtherIncomeOfEmp.Text = dblTotal
+    End Sub
+
+    ''' <summary>A click past the last deduction row adds a row, as advancing past it does.</summary>
+    Private Sub sprDeductions_CellClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles sprDeductions.CellClick
+        If e.Row = sprDeductions_Sheet1.RowCount - 1 Then sprDeductions_Sheet1.RowCount = sprDeductions_Sheet1.RowCount + 1
+    End Sub
+
+    ''' <summary>Opens the certificate register, where the certificates of the year are generated.</summary>
+    Private Sub lnkCertificateRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lnkCertificateRegister.Click
+        btnFillFrom24Q_Click(sender, e)
+    End Sub
+
+    Private Sub butCloseProcedure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCloseProcedure.Click
+        grpForm16Procedure.Visible = False
+    End Sub
+
+    Private Sub btnClose_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnClose)
+        End If
+    End Sub
+
+    Private Sub btnClose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnClose)
+        End If
+    End Sub
+
+    Private Sub btnDelete_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnDelete)
+        End If
+    End Sub
+
+    Private Sub btnDelete_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnDelete)
+        End If
+    End Sub
+
+    Private Sub btnFillFrom24Q_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFillFrom24Q.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnFillFrom24Q)
+        End If
+    End Sub
+
+    Private Sub btnFillFrom24Q_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFillFrom24Q.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnFillFrom24Q)
+        End If
+    End Sub
+
+    Private Sub btnSave_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnSave)
+        End If
+    End Sub
+
+    Private Sub btnSave_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnSave)
+        End If
+    End Sub
+
+    Private Sub btnprint_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnprint.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnprint)
+        End If
+    End Sub
+
+    Private Sub btnprint_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnprint.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnprint)
+        End If
+    End Sub
+
+#End Region
 End Class
