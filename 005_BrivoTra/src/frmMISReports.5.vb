@@ -12,7 +12,7 @@ Partial Public Class frmMISReports
     Inherits System.Windows.Forms.Form
 
 #Region "Form Load Settings"
-    Private Sub frmMISReports_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMISReports_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any runtime error below is logged and resumes at L0, so the cursor is reset and an open
         ' reader is closed on every exit path.
         On Error GoTo L1

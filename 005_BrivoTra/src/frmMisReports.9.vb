@@ -451,4 +451,167 @@ Err_Handler:
         Resume Exit_Sub
     End Sub
 
+#Region "Event handlers of the report tree, filters and grids"
+    ''' <summary>
+    ''' Runs the report of the selected node. The top-level group decides which report routine
+    ''' builds it: employees, deductees (payees) or purchasers (other clients); the transfer and
+    ''' salary projection nodes have their own routines.
+    ''' </summary>
+    Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
+        If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Parent Is Nothing Then Exit Sub
+        Dim strNode As String = UCase(TreeView1.SelectedNode.Text)
+        Dim strGroup As String = UCase(TreeView1.SelectedNode.Parent.Text)
+        If strNode.Contains("TRANSFER") And Not strGroup.Contains("EMPLOYEE") Then
+            LoadTransferLogs()
+        ElseIf strNode.Contains("PROJECTION") Then
+            SalaryProjectionReport()
+        ElseIf strGroup.Contains("DEDUCTEE") Or strGroup.Contains("PAYEE") Then
+            FilterDeductee()
+        ElseIf strGroup.Contains("PURCHASER") Or strGroup.Contains("CLIENT") Then
+            FilterPurchaser()
+        Else
+            Select Case TreeView1.SelectedNode.Parent.Index
+                Case 0 : FilterEmployee()
+                Case 1 : FilterDeductee()
+                Case 2 : FilterPurchaser()
+                Case Else : FilterEmployee()
+            End Select
+        End If
+    End Sub
+
+    ''' <summary>The report on screen is built again for the changed filter.</summary>
+    Private Sub RefreshCurrentReport()
+        If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Parent Is Nothing Then Exit Sub
+        TreeView1_AfterSelect(TreeView1, Nothing)
+    End Sub
+
+    Private Sub RefreshReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshReportToolStripMenuItem.Click
+        RefreshCurrentReport()
+    End Sub
+
+    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBranch.SelectedIndexChanged
+        RefreshCurrentReport()
+    End Sub
+
+    Private Sub cboFY_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboFY.SelectedValueChanged
+        RefreshCurrentReport()
+    End Sub
+
+    Private Sub cboFYMonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFYMonth.SelectedIndexChanged
+        RefreshCurrentReport()
+    End Sub
+
+    Private Sub chkIncludeLeftEmployee_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkIncludeLeftEmployee.Click
+        RefreshCurrentReport()
+    End Sub
+
+    ''' <summary>Amounts are shown with or without their fractions, and the report is built again.</summary>
+    Private Sub ExcludeFractionInAllCoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcludeFractionInAllCoToolStripMenuItem.Click
+        blnExcludeFraction = Not blnExcludeFraction
+        ExcludeFractionInAllCoToolStripMenuItem.Checked = blnExcludeFraction
+        RefreshCurrentReport()
+    End Sub
+
+    Private Sub butExportII_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butExportII.Click
+        btnExport_Click(sender, e)
+    End Sub
+
+    Private Sub txtBorderWidth_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBorderWidth.KeyPress
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then e.Handled = True
+    End Sub
+
+    Private Sub sprResult_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprResult.KeyDown
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprResult, Keys.F)
+        End If
+        If e.KeyCode = Keys.N Then
+            TPFormMain.SearchInSpreadSheet(sprResult, Keys.N)
+        End If
+    End Sub
+
+    Private Sub sprDeductee_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprDeductee.KeyDown
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprDeductee, Keys.F)
+        End If
+        If e.KeyCode = Keys.N Then
+            TPFormMain.SearchInSpreadSheet(sprDeductee, Keys.N)
+        End If
+    End Sub
+
+    Private Sub sprOtherClient_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprOtherClient.KeyDown
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprOtherClient, Keys.F)
+        End If
+        If e.KeyCode = Keys.N Then
+            TPFormMain.SearchInSpreadSheet(sprOtherClient, Keys.N)
+        End If
+    End Sub
+
+    Private Sub sprSalaryIncrementDetails_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprSalaryIncrementDetails.KeyDown
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprSalaryIncrementDetails, Keys.F)
+        End If
+        If e.KeyCode = Keys.N Then
+            TPFormMain.SearchInSpreadSheet(sprSalaryIncrementDetails, Keys.N)
+        End If
+    End Sub
+
+    Private Sub sprColumnList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprColumnList.KeyDown
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F Then
+            TPFormMain.SearchInSpreadSheet(sprColumnList, Keys.F)
+        End If
+        If e.KeyCode = Keys.N Then
+            TPFormMain.SearchInSpreadSheet(sprColumnList, Keys.N)
+        End If
+    End Sub
+
+    Private Sub Button2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(Button2)
+        End If
+    End Sub
+
+    Private Sub Button2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(Button2)
+        End If
+    End Sub
+
+    Private Sub Button3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(Button3)
+        End If
+    End Sub
+
+    Private Sub Button3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(Button3)
+        End If
+    End Sub
+
+    Private Sub btbApplyReportSettings_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btbApplyReportSettings.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btbApplyReportSettings)
+        End If
+    End Sub
+
+    Private Sub btbApplyReportSettings_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btbApplyReportSettings.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btbApplyReportSettings)
+        End If
+    End Sub
+
+    Private Sub btnExitReportSettings_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExitReportSettings.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnExitReportSettings)
+        End If
+    End Sub
+
+    Private Sub btnExitReportSettings_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExitReportSettings.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnExitReportSettings)
+        End If
+    End Sub
+
+#End Region
 End Class
