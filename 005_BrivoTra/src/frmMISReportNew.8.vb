@@ -363,5 +363,324 @@ PC:
 
     End Sub
 
+#Region "Event handlers of the report menu items, filters and dialogs"
+    ''' <summary>An employee list of the employee group, built by FilterEmployee without filters.</summary>
+    Private Sub ShowEmployeeListReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(objItemTag)
+        filterPanel.Visible = False
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        ReportHeaderPanelSetting(strHeading)
+        FilterEmployee()
+        Me.Cursor = Cursors.Default
+    End Sub
 
+    ''' <summary>
+    ''' A report of a month: the month list is shown and the report runs when a month is picked
+    ''' (cboMonth_SelectedIndexChanged), as the staff position report does.
+    ''' </summary>
+    Private Sub ShowMonthReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(objItemTag)
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        ReportHeaderPanelSetting(strHeading)
+        filterPanel.Visible = True
+        lblEmployee_Deductee.Visible = False
+        cboEmp_Ded_Purchaser.Visible = False
+        lblMonth.Visible = True
+        cboMonth.Visible = True
+        lblMonth.Location = New Point(10, 5)
+        cboMonth.Location = New Point(100, 3)
+        LoadMonthCombo()
+        chkIncludeLeftEmployee.Visible = False
+        cboMonth.SelectedIndex = -1
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' A report of one employee: the employee list is shown and the report runs when an employee
+    ''' is picked (cboEmp_Ded_Purchaser_SelectedIndexChanged).
+    ''' </summary>
+    Private Sub ShowEmployeeReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(objItemTag)
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        ReportHeaderPanelSetting(strHeading)
+        chkIncludeLeftEmployee.Visible = False
+        filterPanel.Visible = True
+        lblMonth.Visible = False
+        cboMonth.Visible = False
+        lblEmployee_Deductee.Visible = True
+        cboEmp_Ded_Purchaser.Visible = True
+        lblEmployee_Deductee.Text = "Select Employee"
+        lblEmployee_Deductee.Location = New System.Drawing.Point(20, 5)
+        cboEmp_Ded_Purchaser.Location = New System.Drawing.Point(140, 3)
+        LoadEmployeeList()
+        cboEmp_Ded_Purchaser.SelectedIndex = -1
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>A transfer report, as the branch transfer report is run.</summary>
+    Private Sub ShowTransferReport(ByVal objItemTag As Object)
+        Me.Cursor = Cursors.WaitCursor
+        ParentTag = CStr(TransferDetailsToolStripMenuItem.Tag)
+        ChildTag = CStr(objItemTag)
+        filterPanel.Visible = False
+        FormDisplaySetting()
+        LoadTransferLogs()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub BranchWiseToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BranchWiseToolStripMenuItem1.Click
+        ShowEmployeeListReport(BranchWiseToolStripMenuItem1.Tag, "BranchWise Employee Report")
+    End Sub
+
+    Private Sub CityWiseToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CityWiseToolStripMenuItem3.Click
+        ShowEmployeeListReport(CityWiseToolStripMenuItem3.Tag, "CityWise Employee Report")
+    End Sub
+
+    Private Sub StateWiseToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StateWiseToolStripMenuItem1.Click
+        ShowEmployeeListReport(StateWiseToolStripMenuItem1.Tag, "StateWise Employee Report")
+    End Sub
+
+    Private Sub ClassLevelWiseToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClassLevelWiseToolStripMenuItem1.Click
+        ShowEmployeeListReport(ClassLevelWiseToolStripMenuItem1.Tag, "Class / LevelWise Employee Report")
+    End Sub
+
+    Private Sub ResidentialAreaWiseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResidentialAreaWiseToolStripMenuItem.Click
+        ShowEmployeeListReport(ResidentialAreaWiseToolStripMenuItem.Tag, "Residential AreaWise Employee Report")
+    End Sub
+
+    Private Sub QualificationWiseToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QualificationWiseToolStripMenuItem1.Click
+        ShowEmployeeListReport(QualificationWiseToolStripMenuItem1.Tag, "QualificationWise Employee Report")
+    End Sub
+
+    ''' <summary>Employees joined (or left) in a period: the period boxes are offered above the list.</summary>
+    Private Sub ShowJoinedLeftReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ShowEmployeeListReport(objItemTag, strHeading)
+        filterPanel.Visible = True
+        lblMonth.Visible = False
+        cboMonth.Visible = False
+        lblEmployee_Deductee.Visible = False
+        cboEmp_Ded_Purchaser.Visible = False
+        chkEmployeeJoinedRange.Visible = True
+        mskFromDate.Visible = True
+        mskToDate.Visible = True
+        mskFromDate.Enabled = chkEmployeeJoinedRange.Checked
+        mskToDate.Enabled = chkEmployeeJoinedRange.Checked
+    End Sub
+
+    Private Sub EmployeesJoinedBetweenThePeriodToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeesJoinedBetweenThePeriodToolStripMenuItem1.Click
+        ShowJoinedLeftReport(EmployeesJoinedBetweenThePeriodToolStripMenuItem1.Tag, "Employees Joined between the Period")
+    End Sub
+
+    Private Sub EmployeesLeftBetweenThePeriodToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeesLeftBetweenThePeriodToolStripMenuItem1.Click
+        ShowJoinedLeftReport(EmployeesLeftBetweenThePeriodToolStripMenuItem1.Tag, "Employees Left between the Period")
+    End Sub
+
+    ''' <summary>The period boxes apply while the box is ticked; the list is built again.</summary>
+    Private Sub chkEmployeeJoinedRange_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEmployeeJoinedRange.CheckedChanged
+        mskFromDate.Enabled = chkEmployeeJoinedRange.Checked
+        mskToDate.Enabled = chkEmployeeJoinedRange.Checked
+        If filterPanel.Visible And (CStr(ChildTag) = CStr(EmployeesJoinedBetweenThePeriodToolStripMenuItem1.Tag) Or CStr(ChildTag) = CStr(EmployeesLeftBetweenThePeriodToolStripMenuItem1.Tag)) Then
+            If Not chkEmployeeJoinedRange.Checked Or (IsDate(mskFromDate.Text) And IsDate(mskToDate.Text)) Then FilterEmployee()
+        End If
+    End Sub
+
+    Private Sub ClassLevelTransferReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClassLevelTransferReportToolStripMenuItem1.Click
+        ShowTransferReport(ClassLevelTransferReportToolStripMenuItem1.Tag)
+    End Sub
+
+    Private Sub DepartmentTransferReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DepartmentTransferReportToolStripMenuItem1.Click
+        ShowTransferReport(DepartmentTransferReportToolStripMenuItem1.Tag)
+    End Sub
+
+    Private Sub DesignationTransferReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DesignationTransferReportToolStripMenuItem1.Click
+        ShowTransferReport(DesignationTransferReportToolStripMenuItem1.Tag)
+    End Sub
+
+    Private Sub StaffPositionClassDeptWiseWithTotalPayToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StaffPositionClassDeptWiseWithTotalPayToolStripMenuItem.Click
+        ShowMonthReport(StaffPositionClassDeptWiseWithTotalPayToolStripMenuItem.Tag, "Staff Position Class / DepartmentWise with Total Pay")
+        OrganizationWiseEmployeeReport()
+    End Sub
+
+    Private Sub StaffPositionLevelClassWithTotalPayToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StaffPositionLevelClassWithTotalPayToolStripMenuItem.Click
+        ShowMonthReport(StaffPositionLevelClassWithTotalPayToolStripMenuItem.Tag, "Staff Position Level / ClassWise with Total Pay")
+        OrganizationWiseEmployeeReport()
+    End Sub
+
+    Private Sub PFSummaryReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PFSummaryReportToolStripMenuItem1.Click
+        ShowMonthReport(PFSummaryReportToolStripMenuItem1.Tag, "PF Summary Report")
+    End Sub
+
+    Private Sub ESICSummaryReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ESICSummaryReportToolStripMenuItem1.Click
+        ShowMonthReport(ESICSummaryReportToolStripMenuItem1.Tag, "ESIC Summary Report")
+    End Sub
+
+    Private Sub MonthlyPFPTDeductionDetailsToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonthlyPFPTDeductionDetailsToolStripMenuItem1.Click
+        ShowMonthReport(MonthlyPFPTDeductionDetailsToolStripMenuItem1.Tag, "Monthly PF / PT Deduction Details")
+    End Sub
+
+    Private Sub BonusPaymentSheetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BonusPaymentSheetToolStripMenuItem.Click
+        ShowMonthReport(BonusPaymentSheetToolStripMenuItem.Tag, "Bonus Payment Sheet")
+    End Sub
+
+    Private Sub MonthlyLeaveReportForAllEmployeeToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonthlyLeaveReportForAllEmployeeToolStripMenuItem1.Click
+        ShowMonthReport(MonthlyLeaveReportForAllEmployeeToolStripMenuItem1.Tag, "Monthly Leave Report for all Employees")
+    End Sub
+
+    Private Sub EmployeeESICReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeeESICReportToolStripMenuItem1.Click
+        ShowEmployeeReport(EmployeeESICReportToolStripMenuItem1.Tag, "Employee ESIC Report")
+    End Sub
+
+    Private Sub PFBalanceReportOfAnEmployeeToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PFBalanceReportOfAnEmployeeToolStripMenuItem2.Click
+        ShowEmployeeReport(PFBalanceReportOfAnEmployeeToolStripMenuItem2.Tag, "PF Balance Report of an Employee")
+    End Sub
+
+    Private Sub EmployeeWiseLeaveSummaryReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeeWiseLeaveSummaryReportToolStripMenuItem1.Click
+        ShowEmployeeReport(EmployeeWiseLeaveSummaryReportToolStripMenuItem1.Tag, "Employeewise Leave Summary Report")
+    End Sub
+
+    ''' <summary>The yearly leave summary covers every employee, so it runs at once.</summary>
+    Private Sub YearlyLeaveSummaryReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YearlyLeaveSummaryReportToolStripMenuItem1.Click
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(YearlyLeaveSummaryReportToolStripMenuItem1.Tag)
+        filterPanel.Visible = False
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        ReportHeaderPanelSetting("Yearly Leave Summary Report")
+        LeaveDetails()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>A changed branch or period builds the report on screen again for it.</summary>
+    Private Sub RefreshFilteredReport(ByVal sender As Object, ByVal e As System.EventArgs)
+        If cboMonth.Visible And cboMonth.SelectedIndex <> -1 Then
+            cboMonth_SelectedIndexChanged(sender, e)
+        ElseIf cboEmp_Ded_Purchaser.Visible And cboEmp_Ded_Purchaser.SelectedIndex <> -1 Then
+            cboEmp_Ded_Purchaser_SelectedIndexChanged(sender, e)
+        End If
+    End Sub
+
+    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBranch.SelectedIndexChanged
+        RefreshFilteredReport(sender, e)
+    End Sub
+
+    Private Sub cboPeriod_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPeriod.SelectedIndexChanged
+        RefreshFilteredReport(sender, e)
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>The organisation names are tab-separated and may be cut off; the tip shows the whole name.</summary>
+    Private Sub cboOrganizationName_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboOrganizationName.MouseHover
+        ToolTip1.SetToolTip(cboOrganizationName, Replace(cboOrganizationName.Text, vbTab, " "))
+    End Sub
+
+    Private Sub lblDeductorName_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblDeductorName.MouseHover, lblDeductorName.MouseEnter
+        ToolTip1.SetToolTip(lblDeductorName, lblDeductorName.Text)
+    End Sub
+
+    Private Sub btbApplyReportSettings_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btbApplyReportSettings.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btbApplyReportSettings)
+        End If
+    End Sub
+
+    Private Sub btbApplyReportSettings_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btbApplyReportSettings.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btbApplyReportSettings)
+        End If
+    End Sub
+
+    Private Sub btnCLoseGruping_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCLoseGruping.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnCLoseGruping)
+        End If
+    End Sub
+
+    Private Sub btnCLoseGruping_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCLoseGruping.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnCLoseGruping)
+        End If
+    End Sub
+
+    Private Sub btnExitReportSettings_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExitReportSettings.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnExitReportSettings)
+        End If
+    End Sub
+
+    Private Sub btnExitReportSettings_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExitReportSettings.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnExitReportSettings)
+        End If
+    End Sub
+
+    Private Sub btnFormatClose_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFormatClose.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnFormatClose)
+        End If
+    End Sub
+
+    Private Sub btnFormatClose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFormatClose.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnFormatClose)
+        End If
+    End Sub
+
+    Private Sub btnFormatOK_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFormatOK.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnFormatOK)
+        End If
+    End Sub
+
+    Private Sub btnFormatOK_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFormatOK.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnFormatOK)
+        End If
+    End Sub
+
+    Private Sub btnPrintCancel_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrintCancel.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnPrintCancel)
+        End If
+    End Sub
+
+    Private Sub btnPrintCancel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrintCancel.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnPrintCancel)
+        End If
+    End Sub
+
+    Private Sub btnSaveG_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveG.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnSaveG)
+        End If
+    End Sub
+
+    Private Sub btnSaveG_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveG.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnSaveG)
+        End If
+    End Sub
+
+    Private Sub cmdOk_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(cmdOk)
+        End If
+    End Sub
+
+    Private Sub cmdOk_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(cmdOk)
+        End If
+    End Sub
+
+#End Region
 End Class
