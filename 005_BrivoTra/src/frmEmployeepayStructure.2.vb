@@ -327,4 +327,47 @@ Partial Public Class frmEmployeepayStructure
         frmAbout.ShowDialog()
     End Sub
 #End Region
+
+#Region "Event handlers of the pay scale log and increment letter panels"
+    ''' <summary>Shows the saved changes of the pay structure of the active employee in the year.</summary>
+    Private Sub btnViewPayscaleLogHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewPayscaleLogHistory.Click
+        Dim intLogRow As Integer = sprPaymentStructure_Sheet1.ActiveRowIndex
+        If intLogRow = -1 OrElse Val(sprPaymentStructure_Sheet1.Cells(intLogRow, 0).Text) = 0 Then
+            MsgBox("Please select the Employee.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Try
+            StrSql = "Select * From [PayscaleModifiedLog] Where DeductorId=@DeductorId And FY=@FY And EmployeeID=@EmployeeID"
+            Dim adLog As New SqlDataAdapter(StrSql, cnTpForms)
+            adLog.SelectCommand.Parameters.AddWithValue("@DeductorId", intDeductorId)
+            adLog.SelectCommand.Parameters.AddWithValue("@FY", cboFinancialYear.Text)
+            adLog.SelectCommand.Parameters.AddWithValue("@EmployeeID", Val(sprPaymentStructure_Sheet1.Cells(intLogRow, 0).Text))
+            Dim dtLog As New DataTable
+            adLog.Fill(dtLog)
+            sprLog.DataSource = dtLog
+            grpLogHistory.Visible = True
+            grpLogHistory.BringToFront()
+        Catch ex As Exception
+            Call Errors.LogError(ex.Message, "btnViewPayscaleLogHistory_Click", True)
+        Finally
+            StrSql = Nothing
+        End Try
+    End Sub
+
+    Private Sub OpenIncrementLetterSettingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenIncrementLetterSettingToolStripMenuItem.Click
+        grpIncrementLetter.Visible = True
+        grpIncrementLetter.BringToFront()
+    End Sub
+
+    Private Sub mnuHideRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHideRow.Click
+        Dim intLetterRow As Integer = sprIncrementLetter_Sheet1.ActiveRowIndex
+        If intLetterRow <> -1 Then sprIncrementLetter_Sheet1.Rows(intLetterRow).Visible = False
+    End Sub
+
+    Private Sub mnuShowHiddenRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuShowHiddenRow.Click
+        For intLetterRow As Integer = 0 To sprIncrementLetter_Sheet1.RowCount - 1
+            sprIncrementLetter_Sheet1.Rows(intLetterRow).Visible = True
+        Next
+    End Sub
+#End Region
 End Class
