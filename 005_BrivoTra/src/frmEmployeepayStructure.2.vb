@@ -337,7 +337,7 @@ Partial Public Class frmEmployeepayStructure
             Exit Sub
         End If
         Try
-            StrSql = "Select * From [PayscaleModifiedLog] Where DeductorId=@DeductorId And FY=@FY And EmployeeID=@EmployeeID"
+            StrSql = "Select * From [PayscaleModifiedLog] Where DeductorId=@DeductorId And FY=@FY And EmpId=@EmployeeID"
             Dim adLog As New SqlDataAdapter(StrSql, cnTpForms)
             adLog.SelectCommand.Parameters.AddWithValue("@DeductorId", intDeductorId)
             adLog.SelectCommand.Parameters.AddWithValue("@FY", cboFinancialYear.Text)
