@@ -614,4 +614,60 @@ Err_Handler:
     End Sub
 
 #End Region
+
+#Region "Event handlers of the print settings"
+    ''' <summary>The paper sizes of the chosen printer, each as "name | width | height" (hundredths of an inch).</summary>
+    Private Sub cboPrinter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPrinter.SelectedIndexChanged
+        cboPaperSize1.Items.Clear()
+        If cboPrinter.SelectedIndex = -1 Then Exit Sub
+        Try
+            Dim objPrinter As New System.Drawing.Printing.PrinterSettings
+            objPrinter.PrinterName = cboPrinter.Text
+            For Each objSize As System.Drawing.Printing.PaperSize In objPrinter.PaperSizes
+                cboPaperSize1.Items.Add(objSize.PaperName & " | " & objSize.Width.ToString & " | " & objSize.Height.ToString)
+            Next
+        Catch ex As Exception
+            LogError(ex.Message, "cboPrinter_SelectedIndexChanged", True)
+        End Try
+    End Sub
+
+    Private Sub cboPaperSize1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPaperSize1.SelectedIndexChanged
+        Dim strSize() As String = Split(cboPaperSize1.Text, "|")
+        If strSize.Length >= 3 Then
+            txtPaperWidth.Text = Trim(strSize(1))
+            txtPaperHeight.Text = Trim(strSize(2))
+        End If
+    End Sub
+
+    Private Sub optAllPages_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optAllPages.CheckedChanged
+        txtPageFrom.Enabled = Not optAllPages.Checked
+        txtPageTo.Enabled = Not optAllPages.Checked
+    End Sub
+
+    ''' <summary>Prints the report with the settings chosen.</summary>
+    Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
+        If optPageRange.Checked And (Val(txtPageFrom.Text) <= 0 Or Val(txtPageTo.Text) < Val(txtPageFrom.Text)) Then
+            MsgBox("Enter a valid page range.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        grpPrintSetting.Visible = False
+        btnPrint_Click(sender, e)
+    End Sub
+
+    Private Sub btnPrintCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintCancel.Click
+        grpPrintSetting.Visible = False
+    End Sub
+
+    ''' <summary>Offers the installed printers and shows the print settings.</summary>
+    Private Sub butPrintSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPrintSetting.Click
+        cboPrinter.Items.Clear()
+        For Each strPrinter As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+            cboPrinter.Items.Add(strPrinter)
+        Next
+        If cboPrinter.Items.Count > 0 Then cboPrinter.SelectedIndex = 0
+        optAllPages_CheckedChanged(sender, e)
+        grpPrintSetting.Visible = True
+        grpPrintSetting.BringToFront()
+    End Sub
+#End Region
 End Class
