@@ -30,7 +30,7 @@ Partial Public Class frmMISReports
     ''' A comma list after Dim gives each name the same type, so both names here are DataSet fields
     ''' and both start as Nothing.
     ''' </summary>
-    Dim dsReportStructure, dsReportGrouping As DataSet
+    Dim dsReportStructure As New DataSet, dsReportGrouping As New DataSet
     Dim adReportStructure, adReportGrouping As SqlClient.SqlDataAdapter
     Dim adAllowance, adPayScale As SqlClient.SqlDataAdapter
     Dim adLeaves As SqlClient.SqlDataAdapter

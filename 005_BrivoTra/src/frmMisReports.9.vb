@@ -670,4 +670,182 @@ Err_Handler:
         grpPrintSetting.BringToFront()
     End Sub
 #End Region
+
+#Region "Event handlers of the report structure and grouping settings"
+    ''' <summary>The grid that shows the report on screen.</summary>
+    Private Function VisibleReportGrid() As FarPoint.Win.Spread.FpSpread
+        For Each sprGrid As FarPoint.Win.Spread.FpSpread In New FarPoint.Win.Spread.FpSpread() {sprDeductee, sprSalaryIncrementDetails, sprTransactionDetails, sprOtherClient}
+            If sprGrid.Visible Then Return sprGrid
+        Next
+        Return sprResult
+    End Function
+
+    ''' <summary>
+    ''' Lists the columns of the report on screen (name, shown, width) to be set, with the row
+    ''' height and font size saved for the report.
+    ''' </summary>
+    Private Sub mnuCustomizeReportStructure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCustomizeReportStructure.Click, btnCustomizeReportStructure.Click
+        If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Parent Is Nothing Then
+            MsgBox("Select the report first.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Dim shtReport As FarPoint.Win.Spread.SheetView = VisibleReportGrid.ActiveSheet
+        sprColumnList_Sheet1.RowCount = 0
+        sprColumnList_Sheet1.RowCount = shtReport.ColumnCount
+        For intCol As Integer = 0 To shtReport.ColumnCount - 1
+            sprColumnList_Sheet1.Cells(intCol, 0).Text = shtReport.Columns(intCol).Label
+            sprColumnList_Sheet1.Cells(intCol, 1).Value = shtReport.Columns(intCol).Visible
+            sprColumnList_Sheet1.Cells(intCol, 2).Text = CInt(shtReport.Columns(intCol).Width).ToString
+        Next
+        Dim drSaved() As DataRow = dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString & " And ReportID=" & TreeView1.SelectedNode.Index.ToString)
+        txtRowHeight.Text = ""
+        cboReportFont.Text = ""
+        If drSaved.Length > 0 AndAlso dsReportStructure.Tables(0).Columns.Contains("ReportRowHeight") Then
+            If Not IsDBNull(drSaved(0)("ReportRowHeight")) Then txtRowHeight.Text = drSaved(0)("ReportRowHeight").ToString
+            If Not IsDBNull(drSaved(0)("ReportFont")) Then cboReportFont.Text = drSaved(0)("ReportFont").ToString
+        End If
+        grpReportSettings.Visible = True
+        grpReportSettings.BringToFront()
+    End Sub
+
+    ''' <summary>A column ticked or unticked, or given a width, shows so at once in the report.</summary>
+    Private Sub sprColumnList_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprColumnList.EditChange, sprColumnList.ButtonClicked
+        Dim shtReport As FarPoint.Win.Spread.SheetView = VisibleReportGrid.ActiveSheet
+        If e.Row < 0 Or e.Row >= shtReport.ColumnCount Then Exit Sub
+        shtReport.Columns(e.Row).Visible = (sprColumnList_Sheet1.Cells(e.Row, 1).Value = True)
+        If Val(sprColumnList_Sheet1.Cells(e.Row, 2).Text) > 0 Then shtReport.Columns(e.Row).Width = Val(sprColumnList_Sheet1.Cells(e.Row, 2).Text)
+    End Sub
+
+    Private Sub txtRowHeight_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRowHeight.TextChanged
+        If Val(txtRowHeight.Text) <= 0 Then Exit Sub
+        Dim shtReport As FarPoint.Win.Spread.SheetView = VisibleReportGrid.ActiveSheet
+        For intRow As Integer = 0 To shtReport.NonEmptyRowCount - 1
+            shtReport.Rows(intRow).Height = Val(txtRowHeight.Text)
+        Next
+    End Sub
+
+    Private Sub cboReportFont_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboReportFont.TextChanged
+        If Val(cboReportFont.Text) <= 0 Then Exit Sub
+        Dim sprReportGrid As FarPoint.Win.Spread.FpSpread = VisibleReportGrid()
+        sprReportGrid.Font = New Font(sprReportGrid.Font.Name, CSng(Val(cboReportFont.Text)), sprReportGrid.Font.Style, GraphicsUnit.Point, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the column settings of the report as its [Report Structure Settings] rows (in place of
+    ''' the saved ones), which the report applies each time it is built.
+    ''' </summary>
+    Private Sub btbApplyReportSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btbApplyReportSettings.Click
+        If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Parent Is Nothing Then Exit Sub
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            Dim cmdSettings As New SqlCommand("Delete From [Report Structure Settings] Where DeductorAssesseeNo=@DeductorAssesseeNo And ReportParentID=@ReportParentID And ReportID=@ReportID", cnTpForms)
+            cmdSettings.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            cmdSettings.Parameters.AddWithValue("@ReportParentID", TreeView1.SelectedNode.Parent.Index)
+            cmdSettings.Parameters.AddWithValue("@ReportID", TreeView1.SelectedNode.Index)
+            cmdSettings.ExecuteNonQuery()
+            StrSql = "Insert Into [Report Structure Settings] (DeductorAssesseeNo,ReportParentID,ReportID,ColumnName,ColumnVisibleValue,ColumnWidth,ReportRowHeight,ReportFont)" & _
+                     " Values (@DeductorAssesseeNo,@ReportParentID,@ReportID,@ColumnName,@ColumnVisibleValue,@ColumnWidth,@ReportRowHeight,@ReportFont)"
+            For intRow As Integer = 0 To sprColumnList_Sheet1.RowCount - 1
+                If Trim(sprColumnList_Sheet1.Cells(intRow, 0).Text) <> "" Then
+                    cmdSettings = New SqlCommand(StrSql, cnTpForms)
+                    cmdSettings.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+                    cmdSettings.Parameters.AddWithValue("@ReportParentID", TreeView1.SelectedNode.Parent.Index)
+                    cmdSettings.Parameters.AddWithValue("@ReportID", TreeView1.SelectedNode.Index)
+                    cmdSettings.Parameters.AddWithValue("@ColumnName", sprColumnList_Sheet1.Cells(intRow, 0).Text)
+                    cmdSettings.Parameters.AddWithValue("@ColumnVisibleValue", sprColumnList_Sheet1.Cells(intRow, 1).Value = True)
+                    cmdSettings.Parameters.AddWithValue("@ColumnWidth", CInt(Val(sprColumnList_Sheet1.Cells(intRow, 2).Text)))
+                    cmdSettings.Parameters.AddWithValue("@ReportRowHeight", CInt(Val(txtRowHeight.Text)))
+                    cmdSettings.Parameters.AddWithValue("@ReportFont", CInt(Val(cboReportFont.Text)))
+                    cmdSettings.ExecuteNonQuery()
+                End If
+            Next
+            dsReportStructure.Clear()
+            adReportStructure.Fill(dsReportStructure, "ReportStructureSettings")
+            grpReportSettings.Visible = False
+        Catch ex As Exception
+            LogError(ex.Message, "btbApplyReportSettings_Click", True)
+        Finally
+            StrSql = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub btnExitReportSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExitReportSettings.Click
+        grpReportSettings.Visible = False
+    End Sub
+
+    ''' <summary>The grouping boxes and their ReportGrouping values; one box is ticked at a time.</summary>
+    Private Function GroupingBoxes() As CheckBox()
+        Return New CheckBox() {chkDepartment, chkDesignation, chkClass, chkEmployementType, chkWorkingAT, chkGroup}
+    End Function
+
+    Private Sub GroupingBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDepartment.Click, chkDesignation.Click, chkClass.Click, chkEmployementType.Click, chkWorkingAT.Click, chkGroup.Click, chkPaymentMode.Click
+        For Each chkBox As CheckBox In GroupingBoxes()
+            If Not chkBox Is sender Then chkBox.Checked = False
+        Next
+        If Not chkPaymentMode Is sender Then chkPaymentMode.Checked = False
+    End Sub
+
+    ''' <summary>Shows the grouping of the selected report, as saved (department-wise when none is saved).</summary>
+    Private Sub mnuCustomizeReportGrouping_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCustomizeReportGrouping.Click
+        If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Parent Is Nothing Then
+            MsgBox("Select the report first.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Dim intOrder As Integer = ReportGrouping.DeprtmentWise
+        Dim drSaved() As DataRow = dsReportGrouping.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString & " And ReportID=" & TreeView1.SelectedNode.Index.ToString)
+        If drSaved.Length > 0 AndAlso Not IsDBNull(drSaved(0)("intGroupingOrder")) Then intOrder = drSaved(0)("intGroupingOrder")
+        Dim chkBoxes() As CheckBox = GroupingBoxes()
+        For intBox As Integer = 0 To chkBoxes.Length - 1
+            chkBoxes(intBox).Checked = (intBox + 1 = intOrder)
+        Next
+        chkPaymentMode.Checked = False
+        grpReportGroupingCriteria.Visible = True
+        grpReportGroupingCriteria.BringToFront()
+    End Sub
+
+    ''' <summary>Saves the ticked grouping for the selected report and builds the report again.</summary>
+    Private Sub btnSaveG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveG.Click
+        If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Parent Is Nothing Then Exit Sub
+        Dim intOrder As Integer = 0
+        Dim chkBoxes() As CheckBox = GroupingBoxes()
+        For intBox As Integer = 0 To chkBoxes.Length - 1
+            If chkBoxes(intBox).Checked Then intOrder = intBox + 1
+        Next
+        If intOrder = 0 Then
+            MsgBox("Select the grouping for the report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Try
+            StrSql = "Delete From [Report Grouping Conditions] Where DeductorAssesseeNo=@DeductorAssesseeNo And ReportParentID=@ReportParentID And ReportID=@ReportID" & vbCrLf & _
+                     "Insert Into [Report Grouping Conditions] (DeductorAssesseeNo,ReportParentID,ReportID,intGroupingOrder) Values (@DeductorAssesseeNo,@ReportParentID,@ReportID,@intGroupingOrder)"
+            Dim cmdGrouping As New SqlCommand(StrSql, cnTpForms)
+            cmdGrouping.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            cmdGrouping.Parameters.AddWithValue("@ReportParentID", TreeView1.SelectedNode.Parent.Index)
+            cmdGrouping.Parameters.AddWithValue("@ReportID", TreeView1.SelectedNode.Index)
+            cmdGrouping.Parameters.AddWithValue("@intGroupingOrder", intOrder)
+            cmdGrouping.ExecuteNonQuery()
+            dsReportGrouping.Clear()
+            adReportGrouping.Fill(dsReportGrouping, "ReportGrouping")
+        Catch ex As Exception
+            LogError(ex.Message, "btnSaveG_Click", True)
+            Exit Sub
+        Finally
+            StrSql = Nothing
+        End Try
+        grpReportGroupingCriteria.Visible = False
+        RefreshCurrentReport()
+    End Sub
+
+    Private Sub btnCLoseGruping_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCLoseGruping.Click
+        grpReportGroupingCriteria.Visible = False
+    End Sub
+
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
+        Dim blnReport As Boolean = Not (TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Parent Is Nothing)
+        mnuCustomizeReportStructure.Enabled = blnReport
+        mnuCustomizeReportGrouping.Enabled = blnReport
+        RefreshReportToolStripMenuItem.Enabled = blnReport
+    End Sub
+#End Region
 End Class
