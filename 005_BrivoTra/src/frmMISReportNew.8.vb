@@ -683,4 +683,68 @@ PC:
     End Sub
 
 #End Region
+
+#Region "Event handlers of the report grouping settings"
+    ''' <summary>The grouping boxes in ReportGrouping order (department-wise first).</summary>
+    Private Function GroupingBoxes() As CheckBox()
+        Return New CheckBox() {chkDepartment, chkDesignation, chkClass, chkEmployementType, chkWorkingAT, chkGroup}
+    End Function
+
+    ''' <summary>Shows the grouping of the report on screen, as saved (department-wise when none is).</summary>
+    Private Sub CustomizeReportGroupingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomizeReportGroupingToolStripMenuItem.Click
+        If Trim(ParentTag & "") = "" Or Trim(ChildTag & "") = "" Then
+            MsgBox("Select the report first.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Dim intOrder As Integer = ReportGrouping.DeprtmentWise
+        Dim drSaved() As DataRow = dsReportGrouping.Tables(0).Select("ReportParentID=" & Val(ParentTag).ToString & " And ReportID=" & Val(ChildTag).ToString)
+        If drSaved.Length > 0 AndAlso Not IsDBNull(drSaved(0)("intGroupingOrder")) Then intOrder = drSaved(0)("intGroupingOrder")
+        Dim chkBoxes() As CheckBox = GroupingBoxes()
+        For intBox As Integer = 0 To chkBoxes.Length - 1
+            chkBoxes(intBox).Checked = (intBox + 1 = intOrder)
+        Next
+        pnlReportGroupingCriteria.Visible = True
+        pnlReportGroupingCriteria.BringToFront()
+    End Sub
+
+    ''' <summary>Saves the ticked grouping for the report and builds it again.</summary>
+    Private Sub btnSaveG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveG.Click
+        Dim intOrder As Integer = 0
+        Dim chkBoxes() As CheckBox = GroupingBoxes()
+        For intBox As Integer = 0 To chkBoxes.Length - 1
+            If chkBoxes(intBox).Checked And intOrder = 0 Then intOrder = intBox + 1
+        Next
+        If intOrder = 0 Then
+            MsgBox("Select the grouping for the report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Try
+            StrSql = "Delete From [Report Grouping Conditions] Where DeductorAssesseeNo=@DeductorAssesseeNo And ReportParentID=@ReportParentID And ReportID=@ReportID" & vbCrLf & _
+                     "Insert Into [Report Grouping Conditions] (DeductorAssesseeNo,ReportParentID,ReportID,intGroupingOrder) Values (@DeductorAssesseeNo,@ReportParentID,@ReportID,@intGroupingOrder)"
+            Dim cmdGrouping As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmdGrouping.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            cmdGrouping.Parameters.AddWithValue("@ReportParentID", CInt(Val(ParentTag)))
+            cmdGrouping.Parameters.AddWithValue("@ReportID", CInt(Val(ChildTag)))
+            cmdGrouping.Parameters.AddWithValue("@intGroupingOrder", intOrder)
+            cmdGrouping.ExecuteNonQuery()
+            dsReportGrouping.Clear()
+            adReportGrouping.Fill(dsReportGrouping, "ReportGrouping")
+        Catch ex As Exception
+            LogError(ex.Message, "btnSaveG_Click", True)
+            Exit Sub
+        Finally
+            StrSql = Nothing
+        End Try
+        pnlReportGroupingCriteria.Visible = False
+        RefreshFilteredReport(sender, e)
+    End Sub
+
+    Private Sub btnCLoseGruping_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCLoseGruping.Click
+        pnlReportGroupingCriteria.Visible = False
+    End Sub
+
+    Private Sub btnFormatClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFormatClose.Click
+        pnlFormatCells.Visible = False
+    End Sub
+#End Region
 End Class
