@@ -254,4 +254,179 @@ Partial Public Class frmForm16New
         End Try
     End Sub
 
+#Region "Saving and deleting the certificate"
+    ''' <summary>The detail tables of a certificate and its header, keyed by AssesseeNo, AY and FormSrNo.</summary>
+    Private ReadOnly strForm16Tables() As String = {"[Form16DedUnderSection10]", "[FormNo16OtherDeduction]", "[FormNo16newChapVIADeduction]", "[FormNo16newTdsBIN]", "[FormNo16newTdsCIN]", "[FormNo16NewSummTDS]", "[FormNo16NewCorp]"}
+
+    ''' <summary>A statement with the certificate key (@AssesseeNo, @AY, @FormSrNo) filled in.</summary>
+    Private Function NewForm16Command(ByVal strStatement As String, ByVal lngFormSrNo As Long) As SqlCommand
+        Dim cmdForm16 As New SqlCommand(strStatement, cnTpForms)
+        cmdForm16.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
+        cmdForm16.Parameters.AddWithValue("@AY", Microsoft.VisualBasic.Left(cboAssessmentYear.Text, 4))
+        cmdForm16.Parameters.AddWithValue("@FormSrNo", lngFormSrNo)
+        Return cmdForm16
+    End Function
+
+    ''' <summary>
+    ''' Saves the certificate on screen (a new one gets the next FormSrNo of the year): its header
+    ''' fields, the quarterly TDS summary and the rows of its grids replace what was saved, in the
+    ''' tables and columns the certificate is loaded from.
+    ''' </summary>
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If cboAssessmentYear.SelectedIndex = -1 Then
+            MsgBox("Select the Assessment Year.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If Trim(cboEmpName.Text) = "" Then
+            MsgBox("Select the Employee.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Dim cmdForm16 As SqlCommand
+        Dim lngFormSrNo As Long = Val(txtFormSrNo.Text)
+        Dim intRow As Integer
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            If lngFormSrNo = 0 Then
+                cmdForm16 = NewForm16Command("Select IsNull(Max(FormSrNo),0) From [FormNo16NewCorp] Where AssesseeNo=@AssesseeNo And AY=@AY", 0)
+                lngFormSrNo = CLng(cmdForm16.ExecuteScalar()) + 1
+            End If
+            For Each strTable As String In strForm16Tables
+                NewForm16Command("Delete From " & strTable & " Where AssesseeNo=@AssesseeNo And AY=@AY And FormSrNo=@FormSrNo", lngFormSrNo).ExecuteNonQuery()
+            Next
+
+            cmdForm16 = NewForm16Command("Insert Into [FormNo16NewCorp] (AssesseeNo,AY,FormSrNo,[EmployeeName],[SalaryA],[SalaryB],[SalaryC],[Allowance],[Balance],[PrevEmployerTaxableIncome],[EntAllow],[TaxOnEmployment],[AggregateDed],[SalaryIncome],[OtherIncome],[GrossIncome],[Ded80CCF],[TotalDeduction],[TotalIncome],[TaxOnTotalIncome],[EducationCess],[Relief89],[TDSPrevEmployer],[TaxPayable],[Place],[Date],[FullName],[VerifyDesignation],[PAN],[Tan],[TDSAuthority],[TDSAuthFather],[TDSAuthDesignation],[EmployeeDesignation],[CITAddr],[CITCity],[CITPin]) Values (@AssesseeNo,@AY,@FormSrNo,@EmployeeName,@SalaryA,@SalaryB,@SalaryC,@Allowance,@Balance,@PrevEmployerTaxableIncome,@EntAllow,@TaxOnEmployment,@AggregateDed,@SalaryIncome,@OtherIncome,@GrossIncome,@Ded80CCF,@TotalDeduction,@TotalIncome,@TaxOnTotalIncome,@EducationCess,@Relief89,@TDSPrevEmployer,@TaxPayable,@Place,@Date,@FullName,@VerifyDesignation,@PAN,@Tan,@TDSAuthority,@TDSAuthFather,@TDSAuthDesignation,@EmployeeDesignation,@CITAddr,@CITCity,@CITPin)", lngFormSrNo)
+            cmdForm16.Parameters.AddWithValue("@EmployeeName", cboEmpName.Text)
+            cmdForm16.Parameters.AddWithValue("@SalaryA", Val(txtSalaryA.Text))
+            cmdForm16.Parameters.AddWithValue("@SalaryB", Val(txtSalaryB.Text))
+            cmdForm16.Parameters.AddWithValue("@SalaryC", Val(txtSalaryC.Text))
+            cmdForm16.Parameters.AddWithValue("@Allowance", Val(txtLessAllowance.Text))
+            cmdForm16.Parameters.AddWithValue("@Balance", Val(txtBalance.Text))
+            cmdForm16.Parameters.AddWithValue("@PrevEmployerTaxableIncome", Val(txtPreviousEmployerTaxableIncome.Text))
+            cmdForm16.Parameters.AddWithValue("@EntAllow", Val(txtEntertainmentAllowance.Text))
+            cmdForm16.Parameters.AddWithValue("@TaxOnEmployment", Val(txtTaxOnEmployement.Text))
+            cmdForm16.Parameters.AddWithValue("@AggregateDed", Val(txtAggrgate.Text))
+            cmdForm16.Parameters.AddWithValue("@SalaryIncome", Val(txtSalaryIncome.Text))
+            cmdForm16.Parameters.AddWithValue("@OtherIncome", Val(txtAnyOtherIncomeOfEmp.Text))
+            cmdForm16.Parameters.AddWithValue("@GrossIncome", Val(txtGrossTotalIncome.Text))
+            cmdForm16.Parameters.AddWithValue("@Ded80CCF", Val(txt80CCF.Text))
+            cmdForm16.Parameters.AddWithValue("@TotalDeduction", Val(txtAggrgateDeduction.Text))
+            cmdForm16.Parameters.AddWithValue("@TotalIncome", Val(txtTotalIncome.Text))
+            cmdForm16.Parameters.AddWithValue("@TaxOnTotalIncome", Val(txtTaxOntotalIncome.Text))
+            cmdForm16.Parameters.AddWithValue("@EducationCess", Val(txtEC.Text))
+            cmdForm16.Parameters.AddWithValue("@Relief89", Val(txtRelief.Text))
+            cmdForm16.Parameters.AddWithValue("@TDSPrevEmployer", Val(txtTDSPrevEmployer.Text))
+            cmdForm16.Parameters.AddWithValue("@TaxPayable", Val(txtBCTT.Text))
+            cmdForm16.Parameters.AddWithValue("@Place", txtPlace.Text)
+            cmdForm16.Parameters.AddWithValue("@Date", txtDate.Text)
+            cmdForm16.Parameters.AddWithValue("@FullName", txtRespFullName.Text)
+            cmdForm16.Parameters.AddWithValue("@VerifyDesignation", txtRespDeisgnation.Text)
+            cmdForm16.Parameters.AddWithValue("@PAN", txtGirNo.Text)
+            cmdForm16.Parameters.AddWithValue("@Tan", cboTan.Text)
+            cmdForm16.Parameters.AddWithValue("@TDSAuthority", cboverificationName.Text)
+            cmdForm16.Parameters.AddWithValue("@TDSAuthFather", cboFather.Text)
+            cmdForm16.Parameters.AddWithValue("@TDSAuthDesignation", cboAuthorityDesignation.Text)
+            cmdForm16.Parameters.AddWithValue("@EmployeeDesignation", cboDesignation.Text)
+            cmdForm16.Parameters.AddWithValue("@CITAddr", txtCITAdrr.Text)
+            cmdForm16.Parameters.AddWithValue("@CITCity", txtCITCity.Text)
+            cmdForm16.Parameters.AddWithValue("@CITPin", txtCITPin.Text)
+            cmdForm16.ExecuteNonQuery()
+
+            Dim txtQuarters()() As Control = {New Control() {txtReceiptNo1, txtTdsAmtdeduc1, txtTdsAmtdepost1}, New Control() {txtReceiptNo2, txtTdsAmtdeduc2, txtTdsAmtdepost2}, _
+                                              New Control() {txtReceiptNo3, txtTdsAmtdeduc3, txtTdsAmtdepost3}, New Control() {txtReceiptNo4, txtTdsAmtdeduc4, txtTdsAmtdepost4}}
+            For intQuarter As Integer = 0 To 3
+                If Trim(txtQuarters(intQuarter)(0).Text) <> "" Or Val(txtQuarters(intQuarter)(1).Text) <> 0 Or Val(txtQuarters(intQuarter)(2).Text) <> 0 Then
+                    cmdForm16 = NewForm16Command("Insert Into [FormNo16NewSummTDS] (AssesseeNo,AY,FormSrNo,Quarter,ReceiptNoOFOrigTDS,AmtOfTaxDeduc,AmtOfTaxDeposit) Values (@AssesseeNo,@AY,@FormSrNo,@Quarter,@Receipt,@Deducted,@Deposited)", lngFormSrNo)
+                    cmdForm16.Parameters.AddWithValue("@Quarter", "Q" & (intQuarter + 1).ToString)
+                    cmdForm16.Parameters.AddWithValue("@Receipt", Trim(txtQuarters(intQuarter)(0).Text))
+                    cmdForm16.Parameters.AddWithValue("@Deducted", Val(txtQuarters(intQuarter)(1).Text))
+                    cmdForm16.Parameters.AddWithValue("@Deposited", Val(txtQuarters(intQuarter)(2).Text))
+                    cmdForm16.ExecuteNonQuery()
+                End If
+            Next
+
+            Dim shtAmounts() As FarPoint.Win.Spread.SheetView = {SprLessAllownace_Sheet1, SprAnyOtherIncome_Sheet1}
+            Dim strAmountTables() As String = {"[Form16DedUnderSection10]", "[FormNo16OtherDeduction]"}
+            For intGrid As Integer = 0 To 1
+                For intRow = 0 To shtAmounts(intGrid).NonEmptyRowCount - 1
+                    If Trim(shtAmounts(intGrid).Cells(intRow, 0).Text) <> "" Then
+                        cmdForm16 = NewForm16Command("Insert Into " & strAmountTables(intGrid) & " (AssesseeNo,AY,FormSrNo,Description,Amount) Values (@AssesseeNo,@AY,@FormSrNo,@Description,@Amount)", lngFormSrNo)
+                        cmdForm16.Parameters.AddWithValue("@Description", Trim(shtAmounts(intGrid).Cells(intRow, 0).Text))
+                        cmdForm16.Parameters.AddWithValue("@Amount", Val(shtAmounts(intGrid).Cells(intRow, 1).Text))
+                        cmdForm16.ExecuteNonQuery()
+                    End If
+                Next
+            Next
+
+            For intRow = 0 To SprInvestment_Sheet1.NonEmptyRowCount - 1
+                If Trim(SprInvestment_Sheet1.Cells(intRow, 0).Text) <> "" Then
+                    cmdForm16 = NewForm16Command("Insert Into [FormNo16newChapVIADeduction] (AssesseeNo,AY,FormSrNo,UnderSection,Description,SectionID,DeductibleAmt) Values (@AssesseeNo,@AY,@FormSrNo,'80CCE',@Description,@SectionID,@DeductibleAmt)", lngFormSrNo)
+                    cmdForm16.Parameters.AddWithValue("@Description", Trim(SprInvestment_Sheet1.Cells(intRow, 0).Text))
+                    cmdForm16.Parameters.AddWithValue("@SectionID", Trim(SprInvestment_Sheet1.Cells(intRow, 1).Text))
+                    cmdForm16.Parameters.AddWithValue("@DeductibleAmt", Val(SprInvestment_Sheet1.Cells(intRow, 2).Text))
+                    cmdForm16.ExecuteNonQuery()
+                End If
+            Next
+            For intRow = 0 To sprDeductions_Sheet1.NonEmptyRowCount - 1
+                If Trim(sprDeductions_Sheet1.Cells(intRow, 0).Text) <> "" Then
+                    cmdForm16 = NewForm16Command("Insert Into [FormNo16newChapVIADeduction] (AssesseeNo,AY,FormSrNo,UnderSection,Description,SectionID,GrossAmount,QualifyingAmt,DeductibleAmt) Values (@AssesseeNo,@AY,@FormSrNo,'Others',@Description,@SectionID,@GrossAmount,@QualifyingAmt,@DeductibleAmt)", lngFormSrNo)
+                    cmdForm16.Parameters.AddWithValue("@Description", Trim(sprDeductions_Sheet1.Cells(intRow, 0).Text))
+                    cmdForm16.Parameters.AddWithValue("@SectionID", Trim(sprDeductions_Sheet1.Cells(intRow, 1).Text))
+                    cmdForm16.Parameters.AddWithValue("@GrossAmount", Val(sprDeductions_Sheet1.Cells(intRow, 2).Text))
+                    cmdForm16.Parameters.AddWithValue("@QualifyingAmt", Val(sprDeductions_Sheet1.Cells(intRow, 3).Text))
+                    cmdForm16.Parameters.AddWithValue("@DeductibleAmt", Val(sprDeductions_Sheet1.Cells(intRow, 4).Text))
+                    cmdForm16.ExecuteNonQuery()
+                End If
+            Next
+
+            For intRow = 0 To SprTDSBIN_Sheet1.NonEmptyRowCount - 1
+                cmdForm16 = NewForm16Command("Insert Into [FormNo16newTdsBIN] (AssesseeNo,AY,FormSrNo,TaxDepResEmpBIN,ReceiptNoFrm24G,DDoSeqNo,DateOfTaxDepos) Values (@AssesseeNo,@AY,@FormSrNo,@Tax,@Receipt,@DDOSeqNo,@DateOfTaxDepos)", lngFormSrNo)
+                cmdForm16.Parameters.AddWithValue("@Tax", Val(SprTDSBIN_Sheet1.Cells(intRow, 0).Text))
+                cmdForm16.Parameters.AddWithValue("@Receipt", SprTDSBIN_Sheet1.Cells(intRow, 1).Text)
+                cmdForm16.Parameters.AddWithValue("@DDOSeqNo", SprTDSBIN_Sheet1.Cells(intRow, 2).Text)
+                cmdForm16.Parameters.AddWithValue("@DateOfTaxDepos", SprTDSBIN_Sheet1.Cells(intRow, 3).Text)
+                cmdForm16.ExecuteNonQuery()
+            Next
+            For intRow = 0 To SprTDSCIN_Sheet1.NonEmptyRowCount - 1
+                cmdForm16 = NewForm16Command("Insert Into [FormNo16newTdsCIN] (AssesseeNo,AY,FormSrNo,TaxDepResEmpCIN,BSRCode,DateOfTaxDeposCIN,ChallanSrNo) Values (@AssesseeNo,@AY,@FormSrNo,@Tax,@BSRCode,@DateOfTaxDepos,@ChallanSrNo)", lngFormSrNo)
+                cmdForm16.Parameters.AddWithValue("@Tax", Val(SprTDSCIN_Sheet1.Cells(intRow, 0).Text))
+                cmdForm16.Parameters.AddWithValue("@BSRCode", SprTDSCIN_Sheet1.Cells(intRow, 1).Text)
+                cmdForm16.Parameters.AddWithValue("@DateOfTaxDepos", SprTDSCIN_Sheet1.Cells(intRow, 2).Text)
+                cmdForm16.Parameters.AddWithValue("@ChallanSrNo", SprTDSCIN_Sheet1.Cells(intRow, 3).Text)
+                cmdForm16.ExecuteNonQuery()
+            Next
+
+            txtFormSrNo.Text = lngFormSrNo.ToString
+            TPFormMain.blnUpdate = False
+            MsgBox("Form 16 saved.", MsgBoxStyle.Information)
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "btnSave_Click", True)
+        Finally
+            StrSql = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>Deletes the certificate on screen from the header and detail tables and clears the form.</summary>
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        Dim lngFormSrNo As Long = Val(txtFormSrNo.Text)
+        If lngFormSrNo = 0 Or cboAssessmentYear.SelectedIndex = -1 Then Exit Sub
+        If TPFormMain.DeleteSecurity = True Then
+            dlgCheckWhileDeletion.ShowDialog()
+            If TPFormMain.ExitWithoutDeletion = True Then Exit Sub
+        End If
+        If MsgBox("Do you want to delete the Form 16 of " & cboEmpName.Text & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        Try
+            For Each strTable As String In strForm16Tables
+                NewForm16Command("Delete From " & strTable & " Where AssesseeNo=@AssesseeNo And AY=@AY And FormSrNo=@FormSrNo", lngFormSrNo).ExecuteNonQuery()
+            Next
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "btnDelete_Click", True)
+            Exit Sub
+        End Try
+        ResetForm16Corporate()
+        cboAssessmentYear_SelectedIndexChanged(sender, e)
+    End Sub
+#End Region
 End Class
