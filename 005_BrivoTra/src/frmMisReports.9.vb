@@ -848,4 +848,88 @@ Err_Handler:
         RefreshReportToolStripMenuItem.Enabled = blnReport
     End Sub
 #End Region
+
+#Region "Event handlers of the cell format settings"
+    ''' <summary>
+    ''' Formats the selected cells of the report: font family, size and style, alignment, text
+    ''' colour (the cell colour button), fill colour and a border of the chosen sides, width and
+    ''' colour. Values not chosen are left as they are.
+    ''' </summary>
+    Private Sub ApplyCellFormat()
+        Dim shtReport As FarPoint.Win.Spread.SheetView = VisibleReportGrid().ActiveSheet
+        For Each crSelected As FarPoint.Win.Spread.CellRange In shtReport.GetSelections()
+            Dim intRow As Integer = Math.Max(crSelected.Row, 0)
+            Dim intCol As Integer = Math.Max(crSelected.Column, 0)
+            Dim intRows As Integer = IIf(crSelected.Row < 0, shtReport.RowCount, Math.Max(1, crSelected.RowCount))
+            Dim intCols As Integer = IIf(crSelected.Column < 0, shtReport.ColumnCount, Math.Max(1, crSelected.ColumnCount))
+            If intRows <= 0 Or intCols <= 0 Then Continue For
+            Dim objCells As FarPoint.Win.Spread.Cell = shtReport.Cells(intRow, intCol, intRow + intRows - 1, intCol + intCols - 1)
+            Dim fntCell As Font = objCells.Font
+            Dim strFamily As String = IIf(Trim(cboCellFont.Text) = "", fntCell.FontFamily.Name, Trim(cboCellFont.Text))
+            Dim sngSize As Single = IIf(Val(cboCellFontSize.Text) > 0, CSng(Val(cboCellFontSize.Text)), fntCell.Size)
+            Dim styCell As FontStyle = fntCell.Style
+            If Trim(cboCellStyle.Text) <> "" Then
+                styCell = FontStyle.Regular
+                If UCase(cboCellStyle.Text).Contains("BOLD") Then styCell = styCell Or FontStyle.Bold
+                If UCase(cboCellStyle.Text).Contains("ITALIC") Then styCell = styCell Or FontStyle.Italic
+                If UCase(cboCellStyle.Text).Contains("UNDERLINE") Then styCell = styCell Or FontStyle.Underline
+            End If
+            objCells.Font = New Font(strFamily, sngSize, styCell)
+            Select Case UCase(Trim(cboCellHorizontalAlighment.Text))
+                Case "LEFT" : objCells.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
+                Case "CENTER", "CENTRE" : objCells.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+                Case "RIGHT" : objCells.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Right
+            End Select
+            Select Case UCase(Trim(cboCellVerticalAlignment.Text))
+                Case "TOP" : objCells.VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Top
+                Case "CENTER", "CENTRE" : objCells.VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+                Case "BOTTOM" : objCells.VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Bottom
+            End Select
+            If btnCellColor.Tag IsNot Nothing Then objCells.ForeColor = CType(btnCellColor.Tag, Color)
+            If btnFillColor.Tag IsNot Nothing Then objCells.BackColor = CType(btnFillColor.Tag, Color)
+            If UCase(Trim(cboCellBorderStyle.Text)) = "NONE" Then
+                objCells.Border = Nothing
+            ElseIf Trim(cboCellBorderStyle.Text) <> "" Then
+                Dim clrBorder As Color = IIf(btnBorderColor.Tag Is Nothing, Color.Black, btnBorderColor.Tag)
+                objCells.Border = New FarPoint.Win.LineBorder(clrBorder, Math.Max(1, CInt(Val(txtBorderWidth.Text))), chkLeft.Checked, chkTop.Checked, chkRight.Checked, chkBottom.Checked)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Asks for a colour, shows it on the button and keeps it in the button's Tag.</summary>
+    Private Sub PickFormatColor(ByVal btnColor As Button)
+        Dim dlgColor As New ColorDialog
+        If dlgColor.ShowDialog() <> DialogResult.OK Then Exit Sub
+        btnColor.BackColor = dlgColor.Color
+        btnColor.Tag = dlgColor.Color
+        ApplyCellFormat()
+    End Sub
+
+    Private Sub btnCellColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCellColor.Click
+        PickFormatColor(btnCellColor)
+    End Sub
+
+    Private Sub btnFillColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFillColor.Click
+        PickFormatColor(btnFillColor)
+    End Sub
+
+    Private Sub btnBorderColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorderColor.Click
+        PickFormatColor(btnBorderColor)
+    End Sub
+
+    Private Sub CellFormat_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCellFont.SelectedIndexChanged, cboCellStyle.SelectedIndexChanged, cboCellHorizontalAlighment.SelectedIndexChanged, cboCellVerticalAlignment.SelectedIndexChanged, cboCellBorderStyle.SelectedIndexChanged, txtBorderWidth.TextChanged, cboCellFontSize.TextChanged
+        ApplyCellFormat()
+    End Sub
+#End Region
+
+    ''' <summary>Shows the format settings for the selected cells of the report, with the installed fonts.</summary>
+    Private Sub FormatToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormatToolStripMenuItem.Click, btnFormat.Click
+        If cboCellFont.Items.Count = 0 Then
+            For Each ffFamily As FontFamily In FontFamily.Families
+                cboCellFont.Items.Add(ffFamily.Name)
+            Next
+        End If
+        grpFormatCells.Visible = True
+        grpFormatCells.BringToFront()
+    End Sub
 End Class
