@@ -370,4 +370,72 @@ Partial Public Class frmEmployeepayStructure
         Next
     End Sub
 #End Region
+
+#Region "Event handlers of the formula menu"
+    ''' <summary>The selected allowance cells (columns 6 up to the salary column) of rows with an employee.</summary>
+    Private Function SelectedAllowanceCells() As List(Of Point)
+        Dim lstCells As New List(Of Point)
+        For Each crSelected As FarPoint.Win.Spread.CellRange In sprPaymentStructure_Sheet1.GetSelections()
+            Dim intFirstRow As Integer = Math.Max(crSelected.Row, 0)
+            Dim intLastRow As Integer = IIf(crSelected.Row < 0, sprPaymentStructure_Sheet1.NonEmptyRowCount, crSelected.Row + Math.Max(1, crSelected.RowCount)) - 1
+            Dim intFirstCol As Integer = Math.Max(crSelected.Column, 6)
+            Dim intLastCol As Integer = Math.Min(IIf(crSelected.Column < 0, intSalaryColumn, crSelected.Column + Math.Max(1, crSelected.ColumnCount)), intSalaryColumn) - 1
+            For intSelRow As Integer = intFirstRow To intLastRow
+                If Val(sprPaymentStructure_Sheet1.Cells(intSelRow, 0).Text) > 0 Then
+                    For intSelCol As Integer = intFirstCol To intLastCol
+                        lstCells.Add(New Point(intSelCol, intSelRow))
+                    Next
+                End If
+            Next
+        Next
+        Return lstCells
+    End Function
+
+    ''' <summary>
+    ''' The selected allowances follow their formula again (a cell tagged 1 keeps the amount typed
+    ''' in it), and their rows are worked out anew.
+    ''' </summary>
+    Private Sub ApplyFormulaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyFormulaToolStripMenuItem.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        Dim lstRows As New List(Of Integer)
+        For Each ptCell As Point In SelectedAllowanceCells()
+            sprPaymentStructure_Sheet1.Cells(ptCell.Y, ptCell.X).Tag = Nothing
+            sprPaymentStructure_Sheet1.Cells(ptCell.Y, ptCell.X).ForeColor = Color.Black
+            If Not lstRows.Contains(ptCell.Y) Then lstRows.Add(ptCell.Y)
+        Next
+        For Each intFormulaRow As Integer In lstRows
+            CaculateAllowance(intFormulaRow, 0, 0)
+            MarkPayStructureRowModified(intFormulaRow)
+        Next
+    End Sub
+
+    ''' <summary>The selected allowances keep the amounts in them instead of their formula (shown in red).</summary>
+    Private Sub RemoveFormulaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveFormulaToolStripMenuItem.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        For Each ptCell As Point In SelectedAllowanceCells()
+            sprPaymentStructure_Sheet1.Cells(ptCell.Y, ptCell.X).Tag = 1
+            sprPaymentStructure_Sheet1.Cells(ptCell.Y, ptCell.X).ForeColor = Color.Red
+            MarkPayStructureRowModified(ptCell.Y)
+        Next
+    End Sub
+
+    ''' <summary>Works out the allowances of every listed employee by the formulae defined.</summary>
+    Private Sub mnuUpdatePayStructureAsperFormula_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpdatePayStructureAsperFormula.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If cboMonth.SelectedIndex <= 0 Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        For intFormulaRow As Integer = 0 To sprPaymentStructure_Sheet1.NonEmptyRowCount - 1
+            If Val(sprPaymentStructure_Sheet1.Cells(intFormulaRow, 0).Text) > 0 Then
+                CaculateAllowance(intFormulaRow, 0, 0)
+                MarkPayStructureRowModified(intFormulaRow)
+            End If
+        Next
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>The pay structure sheet, with its column headings, goes to Excel as the template to fill.</summary>
+    Private Sub mnuPrepareExcelTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrepareExcelTemplate.Click
+        ExportoExcel(sprPaymentStructure)
+    End Sub
+#End Region
 End Class
