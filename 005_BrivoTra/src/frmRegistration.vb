@@ -11,6 +11,8 @@ Public Class frmRegistration
             If m_FormDefInstance Is Nothing OrElse m_FormDefInstance.IsDisposed Then
                 m_InitializingDefInstance = True
                 m_FormDefInstance = New frmRegistration
+                ' frmTPCRN reads the boxes from DefInstance without showing the form.
+                m_FormDefInstance.ShowKeys()
                 m_InitializingDefInstance = False
             End If
             DefInstance = m_FormDefInstance
@@ -20,10 +22,15 @@ Public Class frmRegistration
         End Set
     End Property
 
-    Public Sub New()
-        InitializeComponent()
-        ' The boxes are filled at construction, because frmTPCRN reads them from DefInstance
-        ' without showing the form.
+    Private Sub frmRegistration_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ShowKeys()
+    End Sub
+
+    ''' <summary>
+    ''' The start-up only closes the default instance; the keys are read when they are shown or
+    ''' asked for.
+    ''' </summary>
+    Private Sub ShowKeys()
         txtSiteKeyServerPCName.Text = IIf(LicenseMachineName = "", Environment.MachineName, LicenseMachineName)
         Try
             txtSiteKey.Text = PrideTor.LicenseKey.GetServerBoundSiteKey()
