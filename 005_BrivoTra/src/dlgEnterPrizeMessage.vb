@@ -55,7 +55,10 @@ Public Class dlgEnterPrizeMessage
         End Select
     End Function
 
-    Private Sub dlgEnterPrizeMessage_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub dlgEnterPrizeMessage_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.VisibleChanged
+        ' The callers show the same default instance for every message, so the text is set on
+        ' each showing.
+        If Not Me.Visible Then Exit Sub
         lblMessage.Text = MessageText(intEntpMessageType)
         chkDoNotShowAgain.Checked = False
     End Sub

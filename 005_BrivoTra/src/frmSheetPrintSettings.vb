@@ -7,8 +7,12 @@
 Public Class frmSheetPrintSettings
 
     Private blnOK As Boolean
+    Private blnInitialised As Boolean
 
     Private Sub frmSheetPrintSettings_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ' The defaults are set once; later prints start from the previous choice.
+        If blnInitialised Then Exit Sub
+        blnInitialised = True
         ' Sizes are in hundredths of an inch, as System.Drawing.Printing.PaperSize takes them.
         Dim tblPaper As New DataTable("PaperSizes")
         tblPaper.Columns.Add("PaperName", GetType(String))
