@@ -146,7 +146,7 @@ static class Engine
             }
             catch (SqlError e) { results.Add(new Result { Error = e }); return false; }
             catch (SqliteException e) { results.Add(new Result { Error = Map(e.Message) }); return false; }
-            catch (InvalidOperationException e) { results.Add(new Result { Error = Map(e.Message) }); return false; }
+            catch (InvalidOperationException e) { if (Trace) Console.WriteLine(e.Message); results.Add(new Result { Error = Map(e.Message) }); return false; }
             j++;
         }
         return true;
@@ -164,7 +164,10 @@ static class Engine
         if (msg.StartsWith("UNIQUE constraint failed: ")) { var t = Arg("failed: ").Split('.')[0]; return new SqlError(2627, $"Violation of PRIMARY KEY constraint 'PK_{t}'. Cannot insert duplicate key in object 'dbo.{t}'.", 14); }
         if (msg.StartsWith("NOT NULL constraint failed: ")) { var p = Arg("failed: ").Split('.'); return new SqlError(515, $"Cannot insert the value NULL into column '{p.Last()}', table 'dbo.{p[0]}'; column does not allow nulls. INSERT fails."); }
         if (Regex.Match(msg, @"near ""(.*)"": syntax error") is { Success: true } y) return new SqlError(102, $"Incorrect syntax near '{y.Groups[1].Value}'.", 15);
-        if (msg.Contains("Must add values for the following parameters:")) return new SqlError(137, $"Must declare the scalar variable \"{msg.Split(':').Last().Trim().Split(',')[0]}\".", 15);
+        if (msg.Contains("Must add values for the following parameters")) return new SqlError(137, $"Must declare the scalar variable \"{Regex.Match(msg, @"@\w+").Value}\".", 15);
+        if (msg.StartsWith("Conversion failed when converting")) return new SqlError(245, msg);
+        if (msg.StartsWith("Error converting data type")) return new SqlError(8114, msg);
+        if (msg.Contains("is not a recognized datepart option")) return new SqlError(155, msg, 15);
         return new SqlError(50000, msg);
     }
 

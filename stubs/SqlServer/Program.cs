@@ -2,13 +2,15 @@
 // Microsoft SQL Server through System.Data.SqlClient; that server can't run here, so this small
 // program listens on 127.0.0.1, speaks the TDS protocol as Mono's SqlClient uses it (pre-login
 // without encryption, login, SQL batches, RPC sp_executesql, result sets, row counts, errors),
-// answers the SQL Server Browser request on UDP 1434 for named instances, and hands storage and
+// answers the SQL Server Browser request on UDP 1434 for named instances (any instance name is
+// this server), and hands storage and
 // queries to SQLite (Microsoft.Data.Sqlite), translating the T-SQL the programs send (Translate.cs).
 // Each database is one SQLite file in the data folder (master.db keeps the list of databases).
 // An ".mdf" that CREATE DATABASE ... FOR ATTACH names is simply this stand-in's own database file
 // format (a SQLite file), and BACKUP/RESTORE copy that file to and from the named path.
 // Usage: dotnet SqlServerStandIn.dll [port] [datafolder]   (or env SQLSTANDIN_PORT, SQLSTANDIN_DATA)
 using System.Net;
+using System.Net.NetworkInformation;
 using System.Net.Sockets;
 using System.Text;
 
@@ -21,10 +23,23 @@ static class Program
         int port = int.Parse(args.Length > 0 ? args[0] : Environment.GetEnvironmentVariable("SQLSTANDIN_PORT") ?? "1433");
         string data = args.Length > 1 ? args[1] : Environment.GetEnvironmentVariable("SQLSTANDIN_DATA") ?? Path.Combine(AppContext.BaseDirectory, "sqldata");
         Engine.Init(Path.GetFullPath(data));
-        var listener = new TcpListener(IPAddress.Loopback, port);
-        listener.Start();
+        var loop = new TcpListener(IPAddress.Loopback, port);
+        loop.Start();
+        // Mono resolves this machine's own name to its interface address, not to 127.0.0.1, so a
+        // "<machine>\<instance>" data source is served there too (this machine's addresses only).
+        foreach (var a in NetworkInterface.GetAllNetworkInterfaces().SelectMany(n => n.GetIPProperties().UnicastAddresses).Select(u => u.Address)
+                     .Where(a => a.AddressFamily == AddressFamily.InterNetwork && !IPAddress.IsLoopback(a)))
+        {
+            try { var l = new TcpListener(a, port); l.Start(); new Thread(() => Accept(l)) { IsBackground = true }.Start(); }
+            catch (SocketException e) { Console.Error.WriteLine($"not listening on {a}: {e.Message}"); }
+        }
         new Thread(() => Browser(port)) { IsBackground = true }.Start();
         Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{port}, data in {Engine.DataDir}");
+        Accept(loop);
+    }
+
+    static void Accept(TcpListener listener)
+    {
         while (true)
         {
             var client = listener.AcceptTcpClient();
@@ -38,13 +53,13 @@ static class Program
     {
         try
         {
-            using var udp = new UdpClient(new IPEndPoint(IPAddress.Loopback, 1434));
+            using var udp = new UdpClient(new IPEndPoint(IPAddress.Any, 1434));
             while (true)
             {
                 var from = new IPEndPoint(IPAddress.Any, 0);
                 var req = udp.Receive(ref from);
-                if (req.Length == 0 || (req[0] != 4 && req[0] != 3 && req[0] != 2)) continue;
-                string inst = req[0] == 4 ? Encoding.ASCII.GetString(req, 1, req.Length - 1).TrimEnd('\0') : "MSSQLSERVER";
+                if (req.Length < 2 || req[0] != 4) continue;
+                string inst = Encoding.ASCII.GetString(req, 1, req.Length - 1).TrimEnd('\0');
                 string text = $"ServerName;{Environment.MachineName};InstanceName;{inst};IsClustered;No;Version;11.0.0.0;tcp;{port};;";
                 var body = Encoding.ASCII.GetBytes(text);
                 var resp = new byte[3 + body.Length];

@@ -261,6 +261,7 @@ class Session
             if (res.Error != null) { Error(w, res.Error); Done(w, done, (ushort)(2 | (last ? 0 : 1)), 0, 0); continue; }
             if (res.Cols != null)
             {
+                for (int k = 0; k < res.Cols.Count; k++) if (res.Rows.Any(r => r[k] == null || Values.ToType(r[k], res.Cols[k].Type) == null)) res.Cols[k].Nullable = true;
                 ColMetadata(w, res.Cols);
                 if (BrowseMode) KeyInfo(w, res.Cols);
                 foreach (var row in res.Rows) Row(w, res.Cols, row);
@@ -285,6 +286,13 @@ class Session
             w.Write(new byte[4]);
             int flags = (c.Nullable ? 1 : 0) | (c.Identity ? 0x10 : 0) | (c.Table != null && !c.Identity ? 0x08 : 0);
             U16(w, flags);
+            // NOT NULL columns of fixed-size types go as the fixed types (as SQL Server sends them)
+            byte fixedType = c.Nullable ? (byte)0 : (byte)(c.Type switch
+            {
+                ColType.BigInt => 0x7F, ColType.Int => 0x38, ColType.SmallInt => 0x34, ColType.TinyInt => 0x30, ColType.Bit => 0x32,
+                ColType.Float => 0x3E, ColType.Money => 0x3C, ColType.DateTime => 0x3D, _ => 0
+            });
+            if (fixedType != 0) { w.WriteByte(fixedType); BVar(w, c.Name); continue; }
             switch (c.Type)
             {
                 case ColType.BigInt: w.WriteByte(0x26); w.WriteByte(8); break;
@@ -330,50 +338,54 @@ class Session
         for (int i = 0; i < cols.Count; i++)
         {
             var c = cols[i]; object v = Values.ToType(row[i], c.Type);
+            var x = new MemoryStream();
             switch (c.Type)
             {
                 case ColType.BigInt: case ColType.Int: case ColType.SmallInt: case ColType.TinyInt:
                     {
                         int n = c.Type switch { ColType.BigInt => 8, ColType.Int => 4, ColType.SmallInt => 2, _ => 1 };
-                        if (v == null) { w.WriteByte(0); break; }
-                        w.WriteByte((byte)n); w.Write(BitConverter.GetBytes((long)v), 0, n); break;
+                        if (v == null) { x.WriteByte(0); break; }
+                        x.WriteByte((byte)n); x.Write(BitConverter.GetBytes((long)v), 0, n); break;
                     }
-                case ColType.Bit: if (v == null) w.WriteByte(0); else { w.WriteByte(1); w.WriteByte((byte)((bool)v ? 1 : 0)); } break;
-                case ColType.Float: if (v == null) w.WriteByte(0); else { w.WriteByte(8); w.Write(BitConverter.GetBytes((double)v)); } break;
+                case ColType.Bit: if (v == null) x.WriteByte(0); else { x.WriteByte(1); x.WriteByte((byte)((bool)v ? 1 : 0)); } break;
+                case ColType.Float: if (v == null) x.WriteByte(0); else { x.WriteByte(8); x.Write(BitConverter.GetBytes((double)v)); } break;
                 case ColType.Money:
-                    if (v == null) { w.WriteByte(0); break; }
-                    { long m = (long)Math.Round((decimal)v * 10000m); w.WriteByte(8); w.Write(BitConverter.GetBytes((int)(m >> 32))); w.Write(BitConverter.GetBytes((uint)m)); }
+                    if (v == null) { x.WriteByte(0); break; }
+                    { long m = (long)Math.Round((decimal)v * 10000m); x.WriteByte(8); x.Write(BitConverter.GetBytes((int)(m >> 32))); x.Write(BitConverter.GetBytes((uint)m)); }
                     break;
                 case ColType.DateTime:
-                    if (v == null) { w.WriteByte(0); break; }
+                    if (v == null) { x.WriteByte(0); break; }
                     {
                         var d = (DateTime)v; int days = (d.Date - new DateTime(1900, 1, 1)).Days; uint ticks = (uint)Math.Round(d.TimeOfDay.TotalMilliseconds * 0.3);
                         if (ticks >= 25920000) { days++; ticks = 0; }
-                        w.WriteByte(8); w.Write(BitConverter.GetBytes(days)); w.Write(BitConverter.GetBytes(ticks));
+                        x.WriteByte(8); x.Write(BitConverter.GetBytes(days)); x.Write(BitConverter.GetBytes(ticks));
                     }
                     break;
                 case ColType.Decimal:
-                    if (v == null) { w.WriteByte(0); break; }
+                    if (v == null) { x.WriteByte(0); break; }
                     {
                         var dv = (decimal)v; var bi = new BigInteger(Math.Round(Math.Abs(dv) * (decimal)Math.Pow(10, c.Scale)));
                         var bytes = new byte[16]; var raw = bi.ToByteArray(); Array.Copy(raw, bytes, Math.Min(16, raw.Length));
-                        w.WriteByte(17); w.WriteByte((byte)(dv < 0 ? 0 : 1)); w.Write(bytes);
+                        x.WriteByte(17); x.WriteByte((byte)(dv < 0 ? 0 : 1)); x.Write(bytes);
                     }
                     break;
                 case ColType.NVarChar:
-                    if (v == null) { U16(w, 0xFFFF); break; }
-                    { var b = Encoding.Unicode.GetBytes((string)v); U16(w, b.Length); w.Write(b); }
+                    if (v == null) { U16(x, 0xFFFF); break; }
+                    { var b = Encoding.Unicode.GetBytes((string)v); U16(x, b.Length); x.Write(b); }
                     break;
                 case ColType.NText: case ColType.VarBinary:
-                    if (v == null) { w.Write(BitConverter.GetBytes(ulong.MaxValue)); break; }
+                    if (v == null) { x.Write(BitConverter.GetBytes(ulong.MaxValue)); break; }
                     {
                         var b = v as byte[] ?? Encoding.Unicode.GetBytes((string)v);
-                        w.Write(BitConverter.GetBytes((ulong)b.Length));
-                        if (b.Length > 0) { w.Write(BitConverter.GetBytes(b.Length)); w.Write(b); }
-                        w.Write(BitConverter.GetBytes(0));
+                        x.Write(BitConverter.GetBytes((ulong)b.Length));
+                        if (b.Length > 0) { x.Write(BitConverter.GetBytes(b.Length)); x.Write(b); }
+                        x.Write(BitConverter.GetBytes(0));
                     }
                     break;
             }
+            var xb = x.ToArray();
+            if (!c.Nullable && c.Type is ColType.BigInt or ColType.Int or ColType.SmallInt or ColType.TinyInt or ColType.Bit or ColType.Float or ColType.Money or ColType.DateTime) w.Write(xb, 1, xb.Length - 1);
+            else w.Write(xb);
         }
     }
 

@@ -90,7 +90,7 @@ static class Lex
             if (k.K == K.Semi && depth == 0) { Flush(); continue; }
             if (cur.Count > 0 && cur[0].Is("CREATE") && cur.Count > 1 && cur[1].Is("TRIGGER")) { cur.Add(k); continue; }
             if (k.Is("CASE")) caseDepth++;
-            if (depth == 0 && k.K == K.Word && Starters.Contains(k.S) && !(k.Is("END") && caseDepth > 0))
+            if (depth == 0 && caseDepth == 0 && k.K == K.Word && Starters.Contains(k.S))
             {
                 bool split = true; var first = cur.Count > 0 ? cur[0] : null; var prev = cur.Count > 0 ? cur[^1] : null;
                 var next = i + 1 < t.Count ? t[i + 1] : null;
@@ -100,7 +100,7 @@ static class Lex
                 else if ((k.Is("ALTER") || k.Is("DROP")) && first.Is("ALTER") && next != null && (next.Is("COLUMN") || next.Is("CONSTRAINT"))) split = false;
                 else if (k.Is("DROP") && first.Is("ALTER") && next != null && next.K is K.Name or K.Word && !next.Is("TABLE")) split = false;
                 if (split) Flush();
-                if (k.Is("IF") || k.Is("ELSE") || k.Is("BEGIN") || (k.Is("END") && caseDepth == 0)) { cur.Add(k); if (!k.Is("IF")) Flush(); continue; }
+                if (k.Is("IF") || k.Is("ELSE") || k.Is("BEGIN") || k.Is("END")) { cur.Add(k); if (!k.Is("IF")) Flush(); continue; }
             }
             if (k.Is("END") && caseDepth > 0) caseDepth--;
             cur.Add(k);
