@@ -34,9 +34,9 @@ static class Engine
         c.CreateFunction("typelen", (string d) => Regex.Match(d ?? "", @"\((\d+)").Groups[1].Value is var s && s != "" ? long.Parse(s) : d != null && Regex.IsMatch(d, "max|text", RegexOptions.IgnoreCase) ? -1 : (long?)null, true);
         const string tbl = "FROM main.sqlite_master m WHERE m.type='table' AND m.name NOT LIKE 'sqlite%'";
         Exec(c, $"CREATE TEMP VIEW sys_tables AS SELECT m.name COLLATE NOCASE AS name, m.rowid AS object_id, 1 AS schema_id, 'U' AS type, 'USER_TABLE' AS type_desc, 0 AS parent_object_id {tbl}");
-        Exec(c, $@"CREATE TEMP VIEW sys_objects AS SELECT m.name COLLATE NOCASE AS name, m.rowid AS object_id, 1 AS schema_id, 'U' AS type, 'USER_TABLE' AS type_desc, 0 AS parent_object_id {tbl}
+        Exec(c, $@"CREATE TEMP VIEW sys_objects AS SELECT m.name COLLATE NOCASE AS name, m.rowid AS object_id, 1 AS schema_id, 'U' AS type, 'USER_TABLE' AS type_desc, 0 AS parent_object_id, NULL AS parent_name {tbl}
             UNION ALL SELECT m.name, m.rowid, 1, CASE m.type WHEN 'trigger' THEN 'TR' ELSE 'PK' END, CASE m.type WHEN 'trigger' THEN 'SQL_TRIGGER' ELSE 'PRIMARY_KEY_CONSTRAINT' END,
-              (SELECT t.rowid FROM main.sqlite_master t WHERE t.type='table' AND t.name=m.tbl_name) FROM main.sqlite_master m
+              (SELECT t.rowid FROM main.sqlite_master t WHERE t.type='table' AND t.name=m.tbl_name), m.tbl_name FROM main.sqlite_master m
               WHERE (m.type='trigger' AND m.name NOT LIKE '\_\_%' ESCAPE '\') OR (m.type='index' AND m.sql LIKE 'CREATE UNIQUE%')");
         Exec(c, $"CREATE TEMP VIEW sys_identity_columns AS SELECT p.name COLLATE NOCASE AS name, m.rowid AS object_id, 1 AS seed_value, 1 AS increment_value FROM main.sqlite_master m, pragma_table_info(m.name) p WHERE m.type='table' AND p.type LIKE '%identity%'");
         Exec(c, $"CREATE TEMP VIEW sys_columns AS SELECT p.name COLLATE NOCASE AS name, m.rowid AS object_id, p.cid + 1 AS column_id, CASE WHEN p.type LIKE '%identity%' THEN 1 ELSE 0 END AS is_identity FROM main.sqlite_master m, pragma_table_info(m.name) p WHERE m.type='table'");
@@ -90,7 +90,7 @@ static class Engine
     class Ctx
     {
         public Session S; public List<Param> Ps; public SqliteConnection C;
-        public Dictionary<string, Param> ByName;
+        public Dictionary<string, Param> ByName; public bool InTrigger;
     }
 
     static readonly bool Trace = Environment.GetEnvironmentVariable("SQLSTANDIN_TRACE") == "1";
@@ -315,7 +315,7 @@ static class Engine
     {
         using var cmd = Cmd(ctx, sql);
         using var r = cmd.ExecuteReader();
-        var res = new Result { Cols = new List<Col>() };
+        var res = new Result { Cols = new List<Col>(), KeyInfo = keyInfo };
         int n = r.FieldCount;
         var schema = r.GetSchemaTable();
         var decls = new string[n]; var bases = new (string t, string c)[n];
@@ -430,7 +430,7 @@ static class Engine
             }
             else fromSql = " FROM " + tx.Seq(from + 1, fromEnd);
         }
-        var ti = MustTable(ctx, target);
+        var ti = Table(ctx.C, target) ?? (ctx.InTrigger ? new TableInfo { Name = target } : throw new SqlError(208, $"Invalid object name '{target}'."));
         var sets = new List<string>();
         foreach (var (a, b) in Lex.Items(s, p + 1, setEnd))
         {
@@ -444,7 +444,8 @@ static class Engine
     static string Delete(Ctx ctx, List<Tok> s, Tx tx)
     {
         int p = 1; if (s[p].Is("FROM")) p++;
-        var ti = MustTable(ctx, TableName(s, p, out p));
+        string dt = TableName(s, p, out p);
+        var ti = Table(ctx.C, dt) ?? (ctx.InTrigger ? new TableInfo { Name = dt } : throw new SqlError(208, $"Invalid object name '{dt}'."));
         return $"DELETE FROM {Lex.Q(ti.Name)}" + (p < s.Count ? " " + tx.Seq(p, s.Count) : "");
     }
 
@@ -663,12 +664,13 @@ static class Engine
         string ofCol = null;
         var stmts = Lex.Split(body).Where(x => !(x.Count == 1 && (x[0].Is("BEGIN") || x[0].Is("END")))).ToList();
         if (stmts.Count > 0 && stmts[0][0].Is("IF") && stmts[0].Count >= 5 && stmts[0][1].Is("UPDATE")) { ofCol = stmts[0][3].S; stmts.RemoveAt(0); }
-        var sqls = new List<string>();
+        var sqls = new List<string>(); ctx.InTrigger = true;
         foreach (var st in stmts)
         {
             var tx = NewTx(ctx, st);
             sqls.Add(st[0].S.ToUpperInvariant() switch { "UPDATE" => Update(ctx, st, tx), "DELETE" => Delete(ctx, st, tx), _ => throw new SqlError(102, $"Incorrect syntax near '{st[0].S}'.", 15) });
         }
+        ctx.InTrigger = false;
         if (Scalar(ctx.C, "SELECT name FROM sqlite_master WHERE name = @n COLLATE NOCASE", ("@n", name)) != null) throw new SqlError(2714, $"There is already an object named '{name}' in the database.");
         int n = 0;
         foreach (var ev in events)

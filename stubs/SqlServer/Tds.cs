@@ -16,7 +16,7 @@ class Col
 class Result
 {
     public List<Col> Cols; public List<object[]> Rows = new();
-    public long Count = -1; public byte CurCmd = 0xC1; public string OldDb;
+    public long Count = -1; public byte CurCmd = 0xC1; public string OldDb; public bool KeyInfo;
     public SqlError Error;
 }
 
@@ -263,7 +263,7 @@ class Session
             {
                 for (int k = 0; k < res.Cols.Count; k++) if (res.Rows.Any(r => r[k] == null || Values.ToType(r[k], res.Cols[k].Type) == null)) res.Cols[k].Nullable = true;
                 ColMetadata(w, res.Cols);
-                if (BrowseMode) KeyInfo(w, res.Cols);
+                if (res.KeyInfo) KeyInfo(w, res.Cols);
                 foreach (var row in res.Rows) Row(w, res.Cols, row);
             }
             if (res.OldDb != null) EnvChange(w, 1, Database, res.OldDb);

@@ -94,7 +94,7 @@ static class Lex
             {
                 bool split = true; var first = cur.Count > 0 ? cur[0] : null; var prev = cur.Count > 0 ? cur[^1] : null;
                 var next = i + 1 < t.Count ? t[i + 1] : null;
-                if (first == null) split = false;
+                if (first == null || prev.Is("IF")) split = false;
                 else if (k.Is("SELECT") && (prev.Is("UNION") || prev.Is("ALL") || prev.Is("EXCEPT") || prev.Is("INTERSECT") || (first.Is("INSERT") && !cur.Any(x => x.Is("VALUES") || x.Is("SELECT"))))) split = false;
                 else if (k.Is("SET") && ((first.Is("UPDATE") && !cur.Any(x => x.Is("SET"))) || (first.Is("ALTER") && cur.Count > 1 && cur[1].Is("DATABASE")))) split = false;
                 else if ((k.Is("ALTER") || k.Is("DROP")) && first.Is("ALTER") && next != null && (next.Is("COLUMN") || next.Is("CONSTRAINT"))) split = false;
@@ -364,7 +364,14 @@ class Tx
                 }
             case "GETDATE": case "CURRENT_TIMESTAMP": case "SYSDATETIME": return new("getdate()", Kind.Date, false);
             case "SCOPE_IDENTITY": case "IDENT_CURRENT": return new(Identity?.ToString() ?? "NULL", Kind.Num, false);
-            case "OBJECT_NAME": return new($"(SELECT name FROM sys_objects WHERE object_id = {Args()})", Kind.Str, false);
+            case "OBJECT_NAME":
+                {
+                    // inside sys.objects, OBJECT_NAME(object_id / parent_object_id) reads the row's own columns
+                    string arg = close == open + 2 ? T[open + 1].S.ToLowerInvariant() : null;
+                    if (arg == "object_id") return new("name", Kind.Str, false);
+                    if (arg == "parent_object_id") return new("parent_name", Kind.Str, false);
+                    return new($"(SELECT o2.name FROM sys_objects o2 WHERE o2.object_id = {Args()})", Kind.Str, false);
+                }
             case "OBJECT_ID": return new($"(SELECT object_id FROM sys_objects WHERE name = {Args()} COLLATE NOCASE)", Kind.Num, false);
             case "SCHEMA_NAME": return new("'dbo'", Kind.Str, false);
             case "DB_NAME": return new(Lex.Lit(DbName ?? "master"), Kind.Str, false);
