@@ -144,9 +144,13 @@ static class Engine
                 }
                 if (!(s.Count == 1 && (s[0].Is("BEGIN") || s[0].Is("END")))) { var r = Stmt(ctx, s); if (r != null) results.Add(r); }
             }
-            catch (SqlError e) { results.Add(new Result { Error = e }); return false; }
-            catch (SqliteException e) { results.Add(new Result { Error = Map(e.Message) }); return false; }
-            catch (InvalidOperationException e) { if (Trace) Console.WriteLine(e.Message); results.Add(new Result { Error = Map(e.Message) }); return false; }
+            catch (Exception e) when (e is SqlError or SqliteException or InvalidOperationException)
+            {
+                var err = e as SqlError ?? Map(e.Message);
+                results.Add(new Result { Error = err });
+                // as in SQL Server, these end only their statement; the others end the batch
+                if (err.Number is not (2714 or 2705 or 2627 or 515 or 3701 or 1779 or 1505 or 1801 or 4924 or 4922 or 3728 or 544 or 213)) return false;
+            }
             j++;
         }
         return true;
@@ -255,8 +259,13 @@ static class Engine
     {
         var cmd = ctx.C.CreateCommand(); cmd.CommandText = sql;
         if (Trace) Console.WriteLine("  sqlite: " + sql);
-        foreach (var (n, p) in ctx.ByName)
-            if (Regex.IsMatch(sql, "@" + Regex.Escape(n) + @"\b")) cmd.Parameters.AddWithValue("@" + n, Values.Bind(p.Value));
+        foreach (Match m in Regex.Matches(Regex.Replace(sql, "'[^']*'", ""), @"@(\w+)"))
+        {
+            string n = m.Groups[1].Value;
+            if (cmd.Parameters.Contains("@" + n)) continue;
+            if (!ctx.ByName.TryGetValue(n, out var p)) throw new SqlError(137, $"Must declare the scalar variable \"@{n}\".", 15);
+            cmd.Parameters.AddWithValue("@" + n, Values.Bind(p.Value));
+        }
         return cmd;
     }
 

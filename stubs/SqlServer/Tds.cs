@@ -37,7 +37,7 @@ class Session
     public bool FmtOnly, BrowseMode, IdentityInsert;
     public long? Identity;
 
-    public Session(TcpClient c) { net = c.GetStream(); }
+    public Session(TcpClient c) { c.NoDelay = true; net = c.GetStream(); }
 
     public void Run()
     {
@@ -86,13 +86,13 @@ class Session
     void Send(MemoryStream payload, byte type = 4)
     {
         var d = payload.ToArray(); int max = packetSize - 8, o = 0; byte id = 1;
+        var all = new MemoryStream();
         do
         {
             int n = Math.Min(max, d.Length - o);
-            var h = new byte[] { type, (byte)(o + n >= d.Length ? 1 : 0), (byte)((n + 8) >> 8), (byte)(n + 8), 0, 0, id++, 0 };
-            net.Write(h); net.Write(d, o, n); o += n;
+            all.Write(new byte[] { type, (byte)(o + n >= d.Length ? 1 : 0), (byte)((n + 8) >> 8), (byte)(n + 8), 0, 0, id++, 0 }); all.Write(d, o, n); o += n;
         } while (o < d.Length);
-        net.Flush();
+        net.Write(all.ToArray()); net.Flush();
     }
 
     static int SkipHeaders(byte[] d) => d.Length >= 4 && BitConverter.ToInt32(d, 0) is int n && n >= 4 && n <= d.Length && n < 256 ? n : 0;
