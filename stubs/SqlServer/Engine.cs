@@ -19,14 +19,15 @@ static class Engine
     public static void Init(string dir)
     {
         DataDir = dir; Directory.CreateDirectory(dir);
-        master = Open(Path.Combine(dir, "master.mdf"), "master");
+        master = Open(Path.Combine(dir, "master.mdf"), "master", true);
         Exec(master, "CREATE TABLE IF NOT EXISTS sysdb(name TEXT PRIMARY KEY COLLATE NOCASE, file TEXT)");
         Exec(master, "INSERT OR IGNORE INTO sysdb VALUES ('master', @f)", ("@f", Path.Combine(dir, "master.mdf")));
         conns["master"] = master;
     }
 
-    static SqliteConnection Open(string file, string db)
+    static SqliteConnection Open(string file, string db, bool create = false)
     {
+        if (!create && !File.Exists(file)) throw new SqlError(5120, $"Unable to open the physical file \"{file}\". Operating system error 2: \"2(The system cannot find the file specified.)\".");
         var c = new SqliteConnection(new SqliteConnectionStringBuilder { DataSource = file, Pooling = false }.ToString());
         c.Open();
         Values.Register(c);
@@ -181,7 +182,7 @@ static class Engine
     {
         string key = c.DataSource + "|" + name;
         if (tables.TryGetValue(key, out var ti)) return ti;
-        if (Scalar(c, "SELECT name FROM sqlite_master WHERE type='table' AND name = @n COLLATE NOCASE", ("@n", name)) is not string real) return null;
+        if (Scalar(c, "SELECT name FROM sqlite_master WHERE type='table' AND name = @n COLLATE NOCASE", ("@n", name)) is not string real) return tables[key] = null;
         ti = new TableInfo { Name = real };
         using (var cmd = c.CreateCommand())
         {
@@ -314,7 +315,7 @@ static class Engine
     static Result NonQuery(Ctx ctx, string sql, byte cmdCode)
     {
         using var cmd = Cmd(ctx, sql);
-        int n = cmd.ExecuteNonQuery(); tables.Clear();
+        int n = cmd.ExecuteNonQuery();
         return new Result { Count = n, CurCmd = cmdCode };
     }
 
@@ -689,11 +690,22 @@ static class Engine
 
     // ---------- server level: databases, backup, restore ----------
 
+    // a path as the programs send it (backslashes, any case, as Mono's MONO_IOMAP lets them write it)
     static string HostPath(string p)
     {
         p = p.Trim();
-        if (Path.DirectorySeparatorChar == '/') p = p.Replace('\\', '/');
-        return p;
+        if (Path.DirectorySeparatorChar != '/') return p;
+        p = p.Replace('\\', '/');
+        if (File.Exists(p) || !p.StartsWith("/")) return p;
+        string cur = "/";
+        foreach (var part in p.Split('/', StringSplitOptions.RemoveEmptyEntries))
+        {
+            string next = Path.Combine(cur, part);
+            if (!Path.Exists(next) && Directory.Exists(cur))
+                next = Directory.EnumerateFileSystemEntries(cur).FirstOrDefault(e => Path.GetFileName(e).Equals(part, StringComparison.OrdinalIgnoreCase)) ?? next;
+            cur = next;
+        }
+        return cur;
     }
 
     static void FillDbList(SqliteConnection c)
@@ -740,6 +752,7 @@ static class Engine
                         file = fn >= 0 ? HostPath(Str(ctx, s[fn + 2])) : Path.Combine(DataDir, db + ".mdf");
                         if (File.Exists(file)) throw new SqlError(5170, $"Cannot create file '{file}' because it already exists. Change the file path or the file name, and retry the operation.");
                         Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(file)));
+                        Open(file, db, true).Dispose();
                     }
                     Exec(master, "INSERT INTO sysdb VALUES (@n, @f)", ("@n", db), ("@f", Path.GetFullPath(file)));
                     Conn(db);
