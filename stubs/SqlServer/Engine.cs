@@ -408,7 +408,7 @@ static class Engine
     }
 
     static string Wrap(TableInfo ti, string col, string expr) =>
-        ti.Cols.FirstOrDefault(c => c.Name.Equals(col, StringComparison.OrdinalIgnoreCase)) is ColInfo ci && KindOf(ci.Decl) == Kind.Date ? $"tconv('datetime', {expr})" : expr;
+        ti.Cols.FirstOrDefault(c => c.Name.Equals(col, StringComparison.OrdinalIgnoreCase)) is ColInfo ci && KindOf(ci.Decl) == Kind.Date ? $"tconv({Lex.Lit(Regex.Match(ci.Decl, @"^\w+").Value)}, {expr})" : expr;
 
     static string Update(Ctx ctx, List<Tok> s, Tx tx)
     {

@@ -16,7 +16,13 @@ static class Values
         "MMM d yyyy", "MMM d, yyyy", "d MMM yyyy", "MMMM d yyyy", "MMMM d, yyyy", "d MMMM yyyy", "MMM d yyyy h:mmtt", "yyyy/MM/dd", "M/d/yy", "HH:mm:ss", "H:mm", "h:mm:ss tt" };
     static readonly string[] Dmy = { "d/M/yyyy", "d/M/yyyy H:mm:ss", "d/M/yyyy h:mm:ss tt", "d/M/yyyy H:mm", "d-M-yyyy", "d.M.yyyy", "d/M/yy" };
 
-    public static string Iso(DateTime d) => d.ToString(IsoFormat, Inv);
+    // kept at SQL Server's datetime precision (1/300 s), so values read back and sent again compare equal
+    public static string Iso(DateTime d)
+    {
+        double ms = d.TimeOfDay.TotalMilliseconds % 1000;
+        var r = d.AddTicks(-d.Ticks % TimeSpan.TicksPerSecond).AddMilliseconds(Math.Round(Math.Round(ms * 0.3) / 0.3));
+        return r.ToString(IsoFormat, Inv);
+    }
 
     public static DateTime? ParseDate(object v, int style = 0)
     {
@@ -88,7 +94,7 @@ static class Values
                 if (bt == "smalldatetime" && v is long hex && hex > 65535) return Iso(new DateTime(1900, 1, 1).AddDays(hex >> 16).AddMinutes(hex & 0xFFFF));
                 var d = ParseDate(v, style);
                 if (d == null) return null;
-                return Iso(bt == "date" ? d.Value.Date : bt == "smalldatetime" ? d.Value.AddSeconds(-d.Value.Second).AddMilliseconds(-d.Value.Millisecond) : d.Value);
+                return Iso(bt == "date" ? d.Value.Date : bt == "smalldatetime" ? new DateTime(d.Value.AddSeconds(30).Ticks / TimeSpan.TicksPerMinute * TimeSpan.TicksPerMinute) : d.Value);
             case "int": case "bigint": case "smallint": case "tinyint":
                 if (v is string si) { si = si.Trim(); if (si == "") return 0L; if (long.TryParse(si, out var li)) return li; throw new SqlError(245, $"Conversion failed when converting the nvarchar value '{si}' to data type {bt}."); }
                 return (long)Math.Truncate(Convert.ToDouble(v, Inv));
