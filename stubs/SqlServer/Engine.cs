@@ -109,6 +109,7 @@ static class Engine
                 Run(ctx, stmts, 0, stmts.Count, results);
             }
             catch (SqlError e) { results.Add(new Result { Error = e }); }
+            catch (Exception e) { Console.Error.WriteLine(e); results.Add(new Result { Error = new SqlError(102, "Incorrect syntax near the end of the statement.", 15) }); }
         }
         return results;
     }
@@ -145,9 +146,11 @@ static class Engine
                 }
                 if (!(s.Count == 1 && (s[0].Is("BEGIN") || s[0].Is("END")))) { var r = Stmt(ctx, s); if (r != null) results.Add(r); }
             }
-            catch (Exception e) when (e is SqlError or SqliteException or InvalidOperationException)
+            catch (Exception e)
             {
-                var err = e as SqlError ?? Map(e.Message);
+                // anything the translation does not know ends the batch as a syntax error, as SQL Server would
+                if (e is not (SqlError or SqliteException or InvalidOperationException)) Console.Error.WriteLine($"not understood: {string.Join(" ", s)}: {e}");
+                var err = e as SqlError ?? (e is SqliteException or InvalidOperationException ? Map(e.Message) : new SqlError(102, $"Incorrect syntax near '{s[^1]}'.", 15));
                 results.Add(new Result { Error = err });
                 // as in SQL Server, these end only their statement; the others end the batch
                 if (err.Number is not (2714 or 2705 or 2627 or 515 or 3701 or 1779 or 1505 or 1801 or 4924 or 4922 or 3728 or 544 or 213)) return false;
