@@ -1,6 +1,7 @@
 // Stand-in for the SQL Server host (this is NOT SQL Server). The programs of this repo talk to a
 // Microsoft SQL Server through System.Data.SqlClient; that server can't run here, so this small
-// program listens on 127.0.0.1, speaks the TDS protocol as Mono's SqlClient uses it (pre-login
+// program listens on 127.0.0.1 (and on this machine's own addresses, which Mono gives for the
+// machine's name), speaks the TDS protocol as Mono's SqlClient uses it (pre-login
 // without encryption, login, SQL batches, RPC sp_executesql, result sets, row counts, errors),
 // answers the SQL Server Browser request on UDP 1434 for named instances (any instance name is
 // this server), and hands storage and
