@@ -4,9 +4,9 @@
 // machine's name), speaks the TDS protocol as Mono's SqlClient uses it (pre-login
 // without encryption, login, SQL batches, RPC sp_executesql, result sets, row counts, errors),
 // answers the SQL Server Browser request on UDP 1434 for named instances (any instance name is
-// this server), and hands storage and
-// queries to SQLite (Microsoft.Data.Sqlite), translating the T-SQL the programs send (Translate.cs).
-// Each database is one SQLite file in the data folder (master.db keeps the list of databases).
+// this server), and hands storage and queries to SQLite (Microsoft.Data.Sqlite), translating
+// the T-SQL the programs send (Translate.cs).
+// Each database is one SQLite file in the data folder (master.mdf keeps the list of databases).
 // An ".mdf" that CREATE DATABASE ... FOR ATTACH names is simply this stand-in's own database file
 // format (a SQLite file), and BACKUP/RESTORE copy that file to and from the named path.
 // Usage: dotnet SqlServerStandIn.dll [port] [datafolder]   (or env SQLSTANDIN_PORT, SQLSTANDIN_DATA)
