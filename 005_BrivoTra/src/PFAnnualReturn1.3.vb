@@ -8,6 +8,10 @@ Partial Public Class PFAnnualReturn1
 
     Friend WithEvents sprMemberParticulars As FarPoint.Win.Spread.FpSpread
     Friend WithEvents sprRemitances As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents mnuInsertRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDeleteRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrintSheet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCalculator As System.Windows.Forms.ToolStripMenuItem
 
     Private Sub btnFillFromPaymentDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFillFromPaymentDetails.Click
 

@@ -13,7 +13,6 @@ Imports Newtonsoft.Json
 Imports RestSharp
 Module TPFormMain
 
-    Public StrSql As String
     Public sqlCmdTPForms As SqlCommand
     Public cnTpForms As SqlConnection
 

@@ -1,4 +1,4 @@
-Partial Class frmGalreRenMainForm
+Partial Class frmTaxProMainForm
     Inherits System.Windows.Forms.Form
 
     'NOTE: The following procedure is required by the Windows Form Designer
@@ -8,7 +8,7 @@ Partial Class frmGalreRenMainForm
     Private Sub InitializeComponent()
 		Me.components = New System.ComponentModel.Container()
 		Dim ToolStripMenuItem19 As System.Windows.Forms.ToolStripMenuItem
-		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmGalreRenMainForm))
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmTaxProMainForm))
 		Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
 		Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
 		Me.Separator = New System.Windows.Forms.ToolStripStatusLabel()
@@ -73,7 +73,7 @@ Partial Class frmGalreRenMainForm
 		Me.UserManualToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
 		Me.ToolStripSeparator13 = New System.Windows.Forms.ToolStripSeparator()
 		Me.TechnicalSupportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-		Me.AboutGalreRenEnterPrizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+		Me.AboutTaxProEnterPrizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
 		Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
 		Me.menuModules = New System.Windows.Forms.ToolStripMenuItem()
 		Me.MenuAttendance = New System.Windows.Forms.ToolStripMenuItem()
@@ -556,7 +556,7 @@ Partial Class frmGalreRenMainForm
 		'
 		'ToolStripMenuItem14
 		'
-		Me.ToolStripMenuItem14.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UserManualToolStripMenuItem, Me.ToolStripSeparator13, Me.TechnicalSupportToolStripMenuItem, Me.AboutGalreRenEnterPrizeToolStripMenuItem})
+		Me.ToolStripMenuItem14.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UserManualToolStripMenuItem, Me.ToolStripSeparator13, Me.TechnicalSupportToolStripMenuItem, Me.AboutTaxProEnterPrizeToolStripMenuItem})
 		resources.ApplyResources(Me.ToolStripMenuItem14, "ToolStripMenuItem14")
 		Me.ToolStripMenuItem14.Name = "ToolStripMenuItem14"
 		'
@@ -577,8 +577,8 @@ Partial Class frmGalreRenMainForm
 		'
 		'AboutGalreRenEnterPrizeToolStripMenuItem
 		'
-		Me.AboutGalreRenEnterPrizeToolStripMenuItem.Name = "AboutGalreRenEnterPrizeToolStripMenuItem"
-		resources.ApplyResources(Me.AboutGalreRenEnterPrizeToolStripMenuItem, "AboutGalreRenEnterPrizeToolStripMenuItem")
+		Me.AboutTaxProEnterPrizeToolStripMenuItem.Name = "AboutGalreRenEnterPrizeToolStripMenuItem"
+		resources.ApplyResources(Me.AboutTaxProEnterPrizeToolStripMenuItem, "AboutGalreRenEnterPrizeToolStripMenuItem")
 		'
 		'ToolStripSeparator5
 		'

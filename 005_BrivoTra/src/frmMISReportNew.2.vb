@@ -25,7 +25,7 @@ Partial Public Class frmMISReportNew
    Public Sub New()
       InitializeComponent()
       ' Setting MdiParent in the constructor makes the form open inside the main window.
-      Me.MdiParent = frmGalreRenMainForm
+      Me.MdiParent = frmTaxProMainForm
    End Sub
 
    Private Sub frmMISReportNew_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing

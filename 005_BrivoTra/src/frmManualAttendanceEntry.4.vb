@@ -8,6 +8,9 @@ Partial Public Class frmManualAttendanceEntry
     Friend WithEvents txtEmpCode As System.Windows.Forms.TextBox
     Friend WithEvents mskFromDate As System.Windows.Forms.MaskedTextBox
     Friend WithEvents mskToDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents DeleteRowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintSheetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
 
     Private Sub btnSaveEmpAtt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveEmpAtt.Click
         On Error GoTo SaveError

@@ -261,7 +261,7 @@ ErrHandler:
 
         ' Delegating to the main form's menu handler keeps the toolbar and menu behaviour
         ' identical.
-        frmGalreRenMainForm.ImportMasterDataFromExcelSheetToolStripMenuItem1_Click(sender, e)
+        frmTaxProMainForm.ImportMasterDataFromExcelSheetToolStripMenuItem1_Click(sender, e)
 
 ExitHandler:
         If Not sqlReaderTPForms.IsClosed Then sqlReaderTPForms.Close()
@@ -325,7 +325,7 @@ ErrHandler:
             Exit Sub
         End If
         ' This reuses the main form's deduction setup handler once an organisation is selected.
-        frmGalreRenMainForm.DefineTDSDetailsToolStripMenuItem1_Click(sender, e)
+        frmTaxProMainForm.DefineTDSDetailsToolStripMenuItem1_Click(sender, e)
 ExitHandler:
         If Not sqlReaderTPForms.IsClosed Then sqlReaderTPForms.Close()
         FileClose(4)
@@ -352,7 +352,7 @@ ErrHandler:
 
         ' User management runs through the main form's menu handler, so its own permission rules
         ' apply.
-        frmGalreRenMainForm.UserManagementToolStripMenuItem_Click(sender, e)
+        frmTaxProMainForm.UserManagementToolStripMenuItem_Click(sender, e)
 ExitHandler:
         If Not sqlReaderTPForms.IsClosed Then sqlReaderTPForms.Close()
         FileClose(4)

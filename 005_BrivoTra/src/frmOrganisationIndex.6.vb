@@ -122,14 +122,14 @@ Partial Public Class frmOrganisationIndex
         ' Licence types other than these two lose the challan, certificate, MIS and TDS menus and
         ' the Salary TDS button. The certificates menu is hidden in every case.
         If LicenseType <> License_Type.LIC_MULTICO_VER And LicenseType <> License_Type.LIC_VER Then
-            frmGalreRenMainForm.ChallanToolStripMenuItem.Visible = False
-            frmGalreRenMainForm.CertificatesToolStripMenuItem.Visible = False
-            frmGalreRenMainForm.ToolStripMenuItem12.Visible = False
-            frmGalreRenMainForm.MISReportsToolStripMenuItem.Visible = False
-            frmGalreRenMainForm.TDSReportsToolStripMenuItem.Visible = False
+            frmTaxProMainForm.ChallanToolStripMenuItem.Visible = False
+            frmTaxProMainForm.CertificatesToolStripMenuItem.Visible = False
+            frmTaxProMainForm.ToolStripMenuItem12.Visible = False
+            frmTaxProMainForm.MISReportsToolStripMenuItem.Visible = False
+            frmTaxProMainForm.TDSReportsToolStripMenuItem.Visible = False
             Me.btnSalaryTDS.Visible = False
         Else
-            frmGalreRenMainForm.CertificatesToolStripMenuItem.Visible = False
+            frmTaxProMainForm.CertificatesToolStripMenuItem.Visible = False
         End If
 
         If blnApplyColorTheme Then

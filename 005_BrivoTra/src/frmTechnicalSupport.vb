@@ -2,7 +2,7 @@ Public Class frmTechnicalSupport
 
     Public Sub New()
         InitializeComponent()
-        Me.MdiParent = frmGalreRenMainForm
+        Me.MdiParent = frmTaxProMainForm
     End Sub
 
     Private Sub frmTechnicalSupport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
