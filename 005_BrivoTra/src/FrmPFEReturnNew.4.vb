@@ -105,7 +105,7 @@ Partial Public Class frmPFEReturnNew
                     If IsDate(IIf(IsDBNull(ReadPFDetails("DOB")), Now, ReadPFDetails("DOB"))) = True Then
                         ' Age is whole months divided by 12, up to the date in mskDateFrom. For
                         ' example, 702 months gives 58.5.
-                        dblAge = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(ReadPFDetails("DOB")), Now, ReadPFDetails("DOB"))), mskDateFrom.Text, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
+                        dblAge = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(ReadPFDetails("DOB")), Now, ReadPFDetails("DOB"))), CDate(mskDateFrom.Text), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                     End If
                 End If
                 intCnt = Val(ReadPFDetails("EmpID").ToString)

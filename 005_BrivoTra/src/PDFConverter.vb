@@ -20,7 +20,7 @@ Module PDFConverter
         Dim srHTMLText As StringReader = New StringReader(strHTMLContent)
 
         Dim objHTMLContent As Object
-        Dim parsedHtmlElements As ArrayList
+        Dim parsedHtmlElements As IList
         Using srPDFContent As New FileStream(strOutPutFile, FileMode.Create)
 
             Dim pdfDoc As Document = New Document(PageSize.A4, 10, 10, 10, 10)

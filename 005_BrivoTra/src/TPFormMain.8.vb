@@ -155,10 +155,10 @@ Partial Module TPFormMain
 
     End Function
 
-    Public Function ValidatePAN(ByVal strPAN As String) As Boolean
+    Public Function CheckPan(ByVal strPAN As String) As Boolean
         Dim i As Integer
         Dim strPanCharacter As String
-        ValidatePAN = True
+        CheckPan = True
 
         If strPAN = "" Then
             Return False
@@ -170,21 +170,21 @@ Partial Module TPFormMain
                     If i = 4 Then
                         strPanCharacter = Mid(strPAN, i, 1)
                         If strPanCharacter = "P" Or strPanCharacter = "H" Or strPanCharacter = "C" Or strPanCharacter = "F" Or strPanCharacter = "A" Or strPanCharacter = "T" Or strPanCharacter = "B" Or strPanCharacter = "L" Or strPanCharacter = "J" Or strPanCharacter = "G" Then
-                            ValidatePAN = True
+                            CheckPan = True
                         Else
-                            ValidatePAN = False
+                            CheckPan = False
                             Exit For
                         End If
                     End If
                     If Asc(UCase(Mid(strPAN, i, 1))) >= 65 And Asc(UCase(Mid(strPAN, i, 1))) <= 90 Then
                         'Character is ok
                     Else
-                        ValidatePAN = False
+                        CheckPan = False
                         Exit For
                     End If
                 Case 6 To 9
                     If Not IsNumeric(Mid(strPAN, i, 1)) Then
-                        ValidatePAN = False
+                        CheckPan = False
                         Exit For
                     End If
             End Select

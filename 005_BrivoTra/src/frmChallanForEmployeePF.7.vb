@@ -116,8 +116,8 @@ Partial Public Class frmChallanForEmployeePF
         ' never used. Months 1 to 9 give "0" as the first digit and months 10 to 12 give their
         ' leading digit. For example, 3 gives "0" and "3", and 11 gives "1" and "1". DateValue
         ' throws if cboMonth.Text cannot be read as a month.
-        txtEmployeeShareMonth1.Text = IIf(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString.Length = 1, "0", Left(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString, 1))
-        txtEmployeeShareMonth2.Text = Right(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString, 1)
+        txtEmployeeShareMonth1.Text = IIf(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString.Length = 1, "0", Strings.Left(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString, 1))
+        txtEmployeeShareMonth2.Text = Strings.Right(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString, 1)
 
         txtEMployerShareMonth1.Text = txtEmployeeShareMonth1.Text
         txtEmployerShareMonth2.Text = txtEmployeeShareMonth2.Text

@@ -94,7 +94,7 @@ Partial Public Class frmChallanForEmployeePF
         ' The bare mask "  /  /" means no date was entered. The day, month and year strings then
         ' stay Nothing, Left and Right return empty text, and the date boxes print blank.
         If Not mskDateOfPayment.Text = "  /  /" Then
-            iDay = Day(mskDateOfPayment.Text)
+            iDay = DateAndTime.Day(mskDateOfPayment.Text)
             strDay = iDay.ToString
             iDay = Month(mskDateOfPayment.Text)
             strMonth = iDay.ToString

@@ -35,94 +35,94 @@ Partial Public Class frmEmployeeInfoUpdate
                     ' land on the intended day only under a day-first date format. Month End
                     ' covers the whole calendar month, and DaysInMonth allows for leap years, so
                     ' February 2024 ends on the 29th.
-                    StartDate = CDate("01/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
-                    intDaysMonth = DateTime.DaysInMonth(Right(cboFinancialYear.Text, 4), intMonth)
-                    EndDate = CDate(intDaysMonth.ToString & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    StartDate = CDate("01/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    intDaysMonth = DateTime.DaysInMonth(Strings.Right(cboFinancialYear.Text, 4), intMonth)
+                    EndDate = CDate(intDaysMonth.ToString & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                 ElseIf MonthStartStatuas = 1 Then
                     ' With MonthStartStatuas = 1 the period runs from strMonthStart of the chosen
                     ' month to strMonthEnd of the next. For example, start 26, end 25, month 5 and
                     ' year 2023 give 26/05/2023 to 25/06/2023.
-                    StartDate = CDate(strMonthStart & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    StartDate = CDate(strMonthStart & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                     strDaysMonth = strMonthEnd & "/" & IIf(Len((intMonth + 1).ToString) = 1, "0" & (intMonth + 1).ToString, (intMonth + 1).ToString)
-                    EndDate = CDate(strDaysMonth & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    EndDate = CDate(strDaysMonth & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                 Else
                     ' January's previous month is December of the earlier year, so this start date
                     ' switches to Left.
                     If intMonth = 1 Then
-                        StartDate = CDate(strMonthStart & "/12/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                        StartDate = CDate(strMonthStart & "/12/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     Else
-                        StartDate = CDate(strMonthStart & "/" & IIf(Len((intMonth - 1).ToString) = 1, "0" & (intMonth - 1).ToString, (intMonth - 1).ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                        StartDate = CDate(strMonthStart & "/" & IIf(Len((intMonth - 1).ToString) = 1, "0" & (intMonth - 1).ToString, (intMonth - 1).ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                     End If
                     ' Otherwise the period ends in the chosen month and starts in the month
                     ' before. With the same settings, month 5 gives 26/04/2023 to 25/05/2023.
-                    EndDate = CDate(strMonthEnd & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    EndDate = CDate(strMonthEnd & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                 End If
             Else
                 If strMonthEnd = "Month End" Then
-                    StartDate = CDate("01/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
-                    intDaysMonth = DateTime.DaysInMonth(Left(cboFinancialYear.Text, 4), intMonth)
-                    EndDate = CDate(intDaysMonth.ToString & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                    StartDate = CDate("01/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
+                    intDaysMonth = DateTime.DaysInMonth(Strings.Left(cboFinancialYear.Text, 4), intMonth)
+                    EndDate = CDate(intDaysMonth.ToString & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                 ElseIf MonthStartStatuas = 1 Then
-                    StartDate = CDate(strMonthStart & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                    StartDate = CDate(strMonthStart & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     ' December's next month is January of the later year, so the end date uses
                     ' month 01 with Right.
                     If intMonth = 12 Then
-                        EndDate = CDate(strMonthEnd & "/01/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                        EndDate = CDate(strMonthEnd & "/01/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                     Else
                         strDaysMonth = strMonthEnd & "/" & IIf(Len((intMonth + 1).ToString) = 1, "0" & (intMonth + 1).ToString, (intMonth + 1).ToString)
-                        EndDate = CDate(strDaysMonth & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                        EndDate = CDate(strDaysMonth & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     End If
                 Else
                     If intMonth = 4 Then
-                        StartDate = CDate(strMonthStart & "/03/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                        StartDate = CDate(strMonthStart & "/03/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     Else
-                        StartDate = CDate(strMonthStart & "/" & IIf(Len((intMonth - 1).ToString) = 1, "0" & (intMonth - 1).ToString, (intMonth - 1).ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                        StartDate = CDate(strMonthStart & "/" & IIf(Len((intMonth - 1).ToString) = 1, "0" & (intMonth - 1).ToString, (intMonth - 1).ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     End If
-                    EndDate = CDate(strMonthEnd & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                    EndDate = CDate(strMonthEnd & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                 End If
             End If
         Else
             If cboMonth.SelectedIndex > 9 Then
                 If strMonthEnd = "Month End" Then
-                    StartDate = CDate("01/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
-                    intDaysMonth = DateTime.DaysInMonth(Right(cboFinancialYear.Text, 4), intMonth)
-                    EndDate = CDate(intDaysMonth.ToString & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    StartDate = CDate("01/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    intDaysMonth = DateTime.DaysInMonth(Strings.Right(cboFinancialYear.Text, 4), intMonth)
+                    EndDate = CDate(intDaysMonth.ToString & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                 ElseIf MonthStartStatuas = 1 Then
-                    StartDate = CDate(strMonthStart & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    StartDate = CDate(strMonthStart & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                     If intMonth = 2 Then
-                        EndDate = CDate(strMonthEnd & "/03/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                        EndDate = CDate(strMonthEnd & "/03/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                     Else
                         strDaysMonth = strMonthEnd & "/" & IIf(Len((intMonth + 1).ToString) = 1, "0" & (intMonth + 1).ToString, (intMonth + 1).ToString)
-                        EndDate = CDate(strDaysMonth & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                        EndDate = CDate(strDaysMonth & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                     End If
                 Else
                     If intMonth = 1 Then
-                        StartDate = CDate(strMonthStart & "/12/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                        StartDate = CDate(strMonthStart & "/12/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     Else
-                        StartDate = CDate(strMonthStart & "/" & IIf(Len((intMonth - 1).ToString) = 1, "0" & (intMonth - 1).ToString, (intMonth - 1).ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                        StartDate = CDate(strMonthStart & "/" & IIf(Len((intMonth - 1).ToString) = 1, "0" & (intMonth - 1).ToString, (intMonth - 1).ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                     End If
-                    EndDate = CDate(strMonthEnd & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                    EndDate = CDate(strMonthEnd & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                 End If
             Else
                 If strMonthEnd = "Month End" Then
-                    StartDate = CDate("01/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
-                    intDaysMonth = DateTime.DaysInMonth(Left(cboFinancialYear.Text, 4), intMonth)
-                    EndDate = CDate(intDaysMonth.ToString & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                    StartDate = CDate("01/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
+                    intDaysMonth = DateTime.DaysInMonth(Strings.Left(cboFinancialYear.Text, 4), intMonth)
+                    EndDate = CDate(intDaysMonth.ToString & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                 ElseIf MonthStartStatuas = 1 Then
-                    StartDate = CDate(strMonthStart & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                    StartDate = CDate(strMonthStart & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     If intMonth = 12 Then
-                        EndDate = CDate(strMonthEnd & "/01/" & Right(cboFinancialYear.Text, 4)).ToShortDateString
+                        EndDate = CDate(strMonthEnd & "/01/" & Strings.Right(cboFinancialYear.Text, 4)).ToShortDateString
                     Else
                         strDaysMonth = strMonthEnd & "/" & IIf(Len((intMonth + 1).ToString) = 1, "0" & (intMonth + 1).ToString, (intMonth + 1).ToString)
-                        EndDate = CDate(strDaysMonth & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                        EndDate = CDate(strDaysMonth & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     End If
                 Else
                     If intMonth = 3 Then
-                        StartDate = CDate(strMonthStart & "/02/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                        StartDate = CDate(strMonthStart & "/02/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     Else
-                        StartDate = CDate(strMonthStart & "/" & IIf(Len((intMonth - 1).ToString) = 1, "0" & (intMonth - 1).ToString, (intMonth - 1).ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                        StartDate = CDate(strMonthStart & "/" & IIf(Len((intMonth - 1).ToString) = 1, "0" & (intMonth - 1).ToString, (intMonth - 1).ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                     End If
-                    EndDate = CDate(strMonthEnd & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Left(cboFinancialYear.Text, 4)).ToShortDateString
+                    EndDate = CDate(strMonthEnd & "/" & IIf(Len(intMonth.ToString) = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Strings.Left(cboFinancialYear.Text, 4)).ToShortDateString
                 End If
             End If
         End If

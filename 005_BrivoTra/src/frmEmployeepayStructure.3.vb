@@ -50,15 +50,15 @@ Partial Public Class frmEmployeepayStructure
 				Case "MAR" 'the year start with March
 					
 					If Month(DateValue(strEndDate)) >= 3 And Month(DateValue(strEndDate)) <= 12 Then
-                        strEndDate = CStr(System.DateTime.DaysInMonth(CInt(Left(cboFinancialYear.Text, 4)), Month(DateValue(strEndDate)))) & "/" & Month(DateValue(strEndDate)) & "/" & Left(cboFinancialYear.Text, 4)
+                        strEndDate = CStr(System.DateTime.DaysInMonth(CInt(Strings.Left(cboFinancialYear.Text, 4)), Month(DateValue(strEndDate)))) & "/" & Month(DateValue(strEndDate)) & "/" & Strings.Left(cboFinancialYear.Text, 4)
 					Else
-                        strEndDate = CStr(System.DateTime.DaysInMonth(CInt(Right(cboFinancialYear.Text, 4)), Month(DateValue(strEndDate)))) & "/" & Month(DateValue(strEndDate)) & "/" & Right(cboFinancialYear.Text, 4)
+                        strEndDate = CStr(System.DateTime.DaysInMonth(CInt(Strings.Right(cboFinancialYear.Text, 4)), Month(DateValue(strEndDate)))) & "/" & Month(DateValue(strEndDate)) & "/" & Strings.Right(cboFinancialYear.Text, 4)
 					End If
 				Case Else
 					If Month(DateValue(strEndDate)) >= 4 And Month(DateValue(strEndDate)) <= 12 Then
-                        strEndDate = CStr(System.DateTime.DaysInMonth(CInt(Left(cboFinancialYear.Text, 4)), Month(DateValue(strEndDate)))) & "/" & Month(DateValue(strEndDate)) & "/" & Left(cboFinancialYear.Text, 4)
+                        strEndDate = CStr(System.DateTime.DaysInMonth(CInt(Strings.Left(cboFinancialYear.Text, 4)), Month(DateValue(strEndDate)))) & "/" & Month(DateValue(strEndDate)) & "/" & Strings.Left(cboFinancialYear.Text, 4)
 					Else
-                        strEndDate = CStr(System.DateTime.DaysInMonth(CInt(Right(cboFinancialYear.Text, 4)), Month(DateValue(strEndDate)))) & "/" & Month(DateValue(strEndDate)) & "/" & Right(cboFinancialYear.Text, 4)
+                        strEndDate = CStr(System.DateTime.DaysInMonth(CInt(Strings.Right(cboFinancialYear.Text, 4)), Month(DateValue(strEndDate)))) & "/" & Month(DateValue(strEndDate)) & "/" & Strings.Right(cboFinancialYear.Text, 4)
 					End If
 			End Select
 		End If

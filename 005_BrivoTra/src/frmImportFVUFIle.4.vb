@@ -11,7 +11,6 @@ Imports Microsoft.Office.Interop
 Imports CrystalDecisions.Windows.Forms
 Imports FarPoint.Win.Spread
 Imports Microsoft.VisualBasic.FileIO
-Imports System.Data.DataTableReader
 Imports FarPoint.Win.Spread.CellType
 Imports System.Runtime.InteropServices
 Imports Newtonsoft.Json

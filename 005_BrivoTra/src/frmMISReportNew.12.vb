@@ -231,7 +231,7 @@ Partial Public Class frmMISReportNew
                         sprReport_Sheet1.Rows(I).VerticalAlignment = CellVerticalAlignment.Center
                         sprReport_Sheet1.Cells(I, 0).Text = "Total"
                         sprReport_Sheet1.Rows(I).Border = (New FarPoint.Win.LineBorder(Black, 1))
-                        sprReport_Sheet1.Rows(I).Font = New Font("Arial", 8.0!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+                        sprReport_Sheet1.Rows(I).Font = New System.Drawing.Font("Arial", 8.0!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
                         sprReport_Sheet1.Rows(I).BackColor = WhiteSmoke
                         sprReport_Sheet1.Rows(I).ForeColor = MidnightBlue
                         For J = J To I - 1
@@ -279,7 +279,7 @@ Partial Public Class frmMISReportNew
             sprReport_Sheet1.Rows(I).VerticalAlignment = CellVerticalAlignment.Center
             sprReport_Sheet1.Cells(I, 0).Text = "Total"
             sprReport_Sheet1.Rows(I).Border = (New FarPoint.Win.LineBorder(Black, 1))
-            sprReport_Sheet1.Rows(I).Font = New Font("Arial", 8.0!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+            sprReport_Sheet1.Rows(I).Font = New System.Drawing.Font("Arial", 8.0!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
             sprReport_Sheet1.Rows(I).BackColor = WhiteSmoke
             sprReport_Sheet1.Rows(I).ForeColor = MidnightBlue
             For J = J To I - 1

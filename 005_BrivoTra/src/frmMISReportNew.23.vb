@@ -92,59 +92,59 @@ Partial Public Class frmMISReportNew
                         ' "Month End" means the calendar month. Otherwise strMonthStart and
                         ' strMonthEnd are day numbers of a custom pay period.
                         If strMonthEnd = "Month End" Then
-                            strFromDate = "01/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
-                            strToDate = DateTime.DaysInMonth(IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), CInt(IIf(cboMonth.SelectedIndex + 4 > 12, cboMonth.SelectedIndex + 4 - 12, cboMonth.SelectedIndex + 4))).ToString() & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                            strFromDate = "01/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                            strToDate = DateTime.DaysInMonth(IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), CInt(IIf(cboMonth.SelectedIndex + 4 > 12, cboMonth.SelectedIndex + 4 - 12, cboMonth.SelectedIndex + 4))).ToString() & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                         Else
                             ' When MonthStartStatus is 1, the period starts in the selected month
                             ' and ends in the next one. Otherwise it starts in the previous month
                             ' and ends in the selected one.
                             If MonthStartStatus = 1 Then
-                                strFromDate = strMonthStart & "/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
-                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.Text = "DEC", Right(frmOrganisationIndex.cboFinancialYear.Text, 4), IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4)))
+                                strFromDate = strMonthStart & "/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.Text = "DEC", Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)))
                             Else
                                 If cboMonth.Text = "MAR" Then
-                                    strFromDate = strMonthStart & "/02/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                    strFromDate = strMonthStart & "/02/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                 Else
                                     If cboMonth.SelectedIndex > 8 Then
-                                        strFromDate = strMonthStart & "/" & IIf(cboMonth.SelectedIndex = 8, "12/" & (Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), "01/" & (Right(frmOrganisationIndex.cboFinancialYear.Text, 4)))
+                                        strFromDate = strMonthStart & "/" & IIf(cboMonth.SelectedIndex = 8, "12/" & (Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), "01/" & (Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4)))
                                     Else
-                                        strFromDate = strMonthStart & "/" & (cboMonth.SelectedIndex + 3 - 1).ToString & "/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                        strFromDate = strMonthStart & "/" & (cboMonth.SelectedIndex + 3 - 1).ToString & "/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                     End If
                                 End If
-                                strToDate = strMonthEnd & "/" & (cboMonth.SelectedIndex + 4).ToString & "/" & IIf(cboMonth.SelectedIndex > 8, Left(frmOrganisationIndex.cboFinancialYear.Text, 4), Right(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                                strToDate = strMonthEnd & "/" & (cboMonth.SelectedIndex + 4).ToString & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4))
                             End If
                         End If
                     Else
                         ' April-based list: index 9 gives 9+4-12 = 1, January, taken in the
                         ' closing year.
                         If strMonthEnd = "Month End" Then
-                            strFromDate = "01/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                            strFromDate = "01/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                             ' The to date is the last day of the from date's month, so a February
                             ' in a leap year ends on the 29th.
-                            strToDate = DateTime.DaysInMonth(IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), Month(DateValue(strFromDate))).ToString() & "/" & Month(DateValue(strFromDate)).ToString & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                            strToDate = DateTime.DaysInMonth(IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), Month(DateValue(strFromDate))).ToString() & "/" & Month(DateValue(strFromDate)).ToString & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                         Else
                             If MonthStartStatus = 1 Then
-                                strFromDate = strMonthStart & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                                strFromDate = strMonthStart & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                                 ' For index 8, December, the end month is 8+5-12 = 1, and the DEC
                                 ' check moves its year to the closing year.
-                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 5) > 12, (cboMonth.SelectedIndex + 5 - 12).ToString, (cboMonth.SelectedIndex + 5).ToString) & "/" & IIf(cboMonth.Text = "DEC", Right(frmOrganisationIndex.cboFinancialYear.Text, 4), IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4)))
+                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 5) > 12, (cboMonth.SelectedIndex + 5 - 12).ToString, (cboMonth.SelectedIndex + 5).ToString) & "/" & IIf(cboMonth.Text = "DEC", Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)))
                             Else
                                 ' April's period begins in March of the opening year.
                                 If cboMonth.Text = "APR" Then
-                                    strFromDate = strMonthStart & "/03/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                    strFromDate = strMonthStart & "/03/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                 Else
                                     If cboMonth.SelectedIndex = 8 Then
-                                        strFromDate = strMonthStart & "/12/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                        strFromDate = strMonthStart & "/12/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                     Else
                                         If cboMonth.SelectedIndex > 8 Then
-                                            strFromDate = strMonthStart & "/" & IIf(cboMonth.Text = "FEB", "01/" & (Right(frmOrganisationIndex.cboFinancialYear.Text, 4)), "02/" & (Right(frmOrganisationIndex.cboFinancialYear.Text, 4)))
+                                            strFromDate = strMonthStart & "/" & IIf(cboMonth.Text = "FEB", "01/" & (Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4)), "02/" & (Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4)))
 
                                         Else
-                                            strFromDate = strMonthStart & "/" & (cboMonth.SelectedIndex + 3 - 1).ToString & "/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                            strFromDate = strMonthStart & "/" & (cboMonth.SelectedIndex + 3 - 1).ToString & "/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                         End If
                                     End If
                                 End If
-                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 5) > 12, (cboMonth.SelectedIndex + 5 - 12).ToString, (cboMonth.SelectedIndex + 5).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 5) > 12, (cboMonth.SelectedIndex + 5 - 12).ToString, (cboMonth.SelectedIndex + 5).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                             End If
                         End If
                     End If
@@ -289,67 +289,67 @@ Partial Public Class frmMISReportNew
                         If strMonthEnd = "Month End" Then
                             ' MAR-based list: index 10 gives 13-12 = 1, January, with the closing
                             ' year.
-                            strFromDate = "01/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 9, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                            strFromDate = "01/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 9, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                             ' The to date is the last day of the selected month itself. For index
                             ' 10 that is 31 January.
-                            strToDate = DateTime.DaysInMonth(IIf(cboMonth.SelectedIndex > 9, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), CInt(IIf(cboMonth.SelectedIndex + 3 > 12, cboMonth.SelectedIndex + 3 - 12, cboMonth.SelectedIndex + 3))).ToString() & "/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 9, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                            strToDate = DateTime.DaysInMonth(IIf(cboMonth.SelectedIndex > 9, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), CInt(IIf(cboMonth.SelectedIndex + 3 > 12, cboMonth.SelectedIndex + 3 - 12, cboMonth.SelectedIndex + 3))).ToString() & "/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 9, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                         Else
                             If MonthStartStatus = 1 Then
                                 ' Custom period that starts in the selected month and ends in the
                                 ' next. December's end month moves to the closing year.
-                                strFromDate = strMonthStart & "/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 9, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
-                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.Text = "DEC", Right(frmOrganisationIndex.cboFinancialYear.Text, 4), IIf(cboMonth.SelectedIndex > 9, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4)))
+                                strFromDate = strMonthStart & "/" & IIf((cboMonth.SelectedIndex + 3) > 12, (cboMonth.SelectedIndex + 3 - 12).ToString, (cboMonth.SelectedIndex + 3).ToString) & "/" & IIf(cboMonth.SelectedIndex > 9, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.Text = "DEC", Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), IIf(cboMonth.SelectedIndex > 9, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)))
                             Else
                                 If cboMonth.Text = "MAR" Then
                                     ' March's period begins in February of the opening year.
-                                    strFromDate = strMonthStart & "/02/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                    strFromDate = strMonthStart & "/02/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                 Else
                                     If cboMonth.SelectedIndex > 9 Then
                                         ' Index 10 (January) starts in December of the opening
                                         ' year. Index 11 (February) starts in January of the
                                         ' closing year.
-                                        strFromDate = strMonthStart & "/" & IIf(cboMonth.SelectedIndex = 10, "12/" & (Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), "01/" & (Right(frmOrganisationIndex.cboFinancialYear.Text, 4)))
+                                        strFromDate = strMonthStart & "/" & IIf(cboMonth.SelectedIndex = 10, "12/" & (Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), "01/" & (Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4)))
                                     Else
                                         ' Index 1 (April) gives 1+3-1 = 3, so the period starts in
                                         ' March.
-                                        strFromDate = strMonthStart & "/" & (cboMonth.SelectedIndex + 3 - 1).ToString & "/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                        strFromDate = strMonthStart & "/" & (cboMonth.SelectedIndex + 3 - 1).ToString & "/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                     End If
                                 End If
-                                strToDate = strMonthEnd & "/" & (cboMonth.SelectedIndex + 3).ToString & "/" & IIf(cboMonth.SelectedIndex > 9, Left(frmOrganisationIndex.cboFinancialYear.Text, 4), Right(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                                strToDate = strMonthEnd & "/" & (cboMonth.SelectedIndex + 3).ToString & "/" & IIf(cboMonth.SelectedIndex > 9, Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4))
                             End If
                         End If
                     Else
                         If strMonthEnd = "Month End" Then
                             ' April-based list again: index 9 and above wrap into January to March
                             ' of the closing year.
-                            strFromDate = "01/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
-                            strToDate = DateTime.DaysInMonth(IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), Month(DateValue(strFromDate))).ToString() & "/" & Month(DateValue(strFromDate)).ToString() & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                            strFromDate = "01/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                            strToDate = DateTime.DaysInMonth(IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)), Month(DateValue(strFromDate))).ToString() & "/" & Month(DateValue(strFromDate)).ToString() & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                         Else
                             If MonthStartStatus = 1 Then
-                                strFromDate = strMonthStart & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                                strFromDate = strMonthStart & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                                 ' For index 8, December, the end month wraps to 1 and the DEC
                                 ' check gives the closing year.
-                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 5) > 12, (cboMonth.SelectedIndex + 5 - 12).ToString, (cboMonth.SelectedIndex + 5).ToString) & "/" & IIf(cboMonth.Text = "DEC", Right(frmOrganisationIndex.cboFinancialYear.Text, 4), IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4)))
+                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 5) > 12, (cboMonth.SelectedIndex + 5 - 12).ToString, (cboMonth.SelectedIndex + 5).ToString) & "/" & IIf(cboMonth.Text = "DEC", Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)))
                             Else
                                 If cboMonth.Text = "APR" Then
-                                    strFromDate = strMonthStart & "/03/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                    strFromDate = strMonthStart & "/03/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                 Else
                                     ' January (index 9) starts in December of the opening year.
                                     If cboMonth.SelectedIndex = 9 Then
-                                        strFromDate = strMonthStart & "/12/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                        strFromDate = strMonthStart & "/12/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                     Else
                                         If cboMonth.SelectedIndex > 9 Then
                                             ' February starts in January and March starts in
                                             ' February, both in the closing year.
-                                            strFromDate = strMonthStart & "/" & IIf(cboMonth.Text = "FEB", "01/" & (Right(frmOrganisationIndex.cboFinancialYear.Text, 4)), "02/" & (Right(frmOrganisationIndex.cboFinancialYear.Text, 4)))
+                                            strFromDate = strMonthStart & "/" & IIf(cboMonth.Text = "FEB", "01/" & (Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4)), "02/" & (Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4)))
                                         Else
                                             ' Index 1 (May) gives 1+4-1 = 4, so the period runs
                                             ' from a day in April to a day in May.
-                                            strFromDate = strMonthStart & "/" & (cboMonth.SelectedIndex + 4 - 1).ToString & "/" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                                            strFromDate = strMonthStart & "/" & (cboMonth.SelectedIndex + 4 - 1).ToString & "/" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                                         End If
                                     End If
                                 End If
-                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                                strToDate = strMonthEnd & "/" & IIf((cboMonth.SelectedIndex + 4) > 12, (cboMonth.SelectedIndex + 4 - 12).ToString, (cboMonth.SelectedIndex + 4).ToString) & "/" & IIf(cboMonth.SelectedIndex > 8, Strings.Right(frmOrganisationIndex.cboFinancialYear.Text, 4), Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                             End If
                         End If
                     End If

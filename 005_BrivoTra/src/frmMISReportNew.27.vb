@@ -53,7 +53,7 @@ Partial Public Class frmMISReportNew
                 If blnUseCalendarYearForLeaveManagement = True Then
                     ' Calendar-year mode shows only the first four characters of the FY text; the
                     ' same four characters serve as the AY in every lookup.
-                    sprReport_Sheet1.ColumnHeader.Cells(0, 2).Text = "Leaves Utilised In A.Y. : " & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                    sprReport_Sheet1.ColumnHeader.Cells(0, 2).Text = "Leaves Utilised In A.Y. : " & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
                 Else
                     sprReport_Sheet1.ColumnHeader.Cells(0, 2).Text = "Leaves Utilised In F.Y. : " & frmOrganisationIndex.cboFinancialYear.Text
                 End If
@@ -80,7 +80,7 @@ Partial Public Class frmMISReportNew
                     Exit Sub
                 End If
                 If blnUseCalendarYearForLeaveManagement = True Then
-                    ReportHeaderPanelSetting("Leave Summary Report of " & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(1) & " for A.Y. " & Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                    ReportHeaderPanelSetting("Leave Summary Report of " & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(1) & " for A.Y. " & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                 Else
                     ReportHeaderPanelSetting("Leave Summary Report of " & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(1) & " for F.Y. " & frmOrganisationIndex.cboFinancialYear.Text)
 
@@ -114,7 +114,7 @@ Partial Public Class frmMISReportNew
                                 ' reads it. If no such row exists, the (0) index raises and the
                                 ' error handler ends the report.
                                 sprReport_Sheet1.Cells(intleaveRowC, 0).Tag =
-                                                      IIf(IIf(IsDBNull(dsLeaves.Tables(0).Select("PaidLeave='" & dtLeaves.Rows(IntColumnCntr)("PaidLeave") & "' And FY<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FY DESC")(0)("CarryForward")), False, (dsLeaves.Tables(0).Select("PaidLeave='" & dtLeaves.Rows(IntColumnCntr)("PaidLeave") & "' And FY<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FY DESC")(0)("CarryForward"))) = True, 1, 0)
+                                                      IIf(IIf(IsDBNull(dsLeaves.Tables(0).Select("PaidLeave='" & dtLeaves.Rows(IntColumnCntr)("PaidLeave") & "' And FY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FY DESC")(0)("CarryForward")), False, (dsLeaves.Tables(0).Select("PaidLeave='" & dtLeaves.Rows(IntColumnCntr)("PaidLeave") & "' And FY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FY DESC")(0)("CarryForward"))) = True, 1, 0)
                                 ' An unassigned String equals "" in VB comparisons, so the first
                                 ' leave name gets no leading comma. The resulting list, for
                                 ' example "[CL],[SL]", becomes the column list of the register
@@ -210,7 +210,7 @@ Partial Public Class frmMISReportNew
                             ' StructureEffectiveFY and the combo text must start with a four-digit
                             ' year. A null StructureEffectiveFY leaves strMaxFY empty, CInt then
                             ' raises, and the error handler ends the report.
-                            iny = CInt(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - CInt(Left(strMaxFY, 4))
+                            iny = CInt(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - CInt(Strings.Left(strMaxFY, 4))
                             ' Adds one year's allowance for every year between the structure's
                             ' effective year and the selected year. A gap of 0 or less adds
                             ' nothing, and any gap of 1 or more works out to allowance × gap.
@@ -226,14 +226,14 @@ Partial Public Class frmMISReportNew
                                     ' which orders correctly only for four-digit years. Continuing
                                     ' the example, 6 days taken in AY 2021 to 2023 brings 41 down
                                     ' to 35.
-                                    dblLeaveUtilised = dblLeaveUtilised + IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
+                                    dblLeaveUtilised = dblLeaveUtilised + IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
                                 End If
                                 ' Encashed days reduce the balance too, but only when the fetched
                                 ' table has a column named "Encash" followed by the leave name,
                                 ' that is, when such a name is itself among the columns in
                                 ' strColumnList.
                                 If dstLeaveUtilisation.Tables(0).Columns.Contains("Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text) = True Then
-                                    dblLeaveUtilised = dblLeaveUtilised + IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
+                                    dblLeaveUtilised = dblLeaveUtilised + IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
                                 End If
                             End If
                             dblBalance = dblBalance - dblLeaveUtilised
@@ -255,12 +255,12 @@ Partial Public Class frmMISReportNew
                             If blnUseCalendarYearForLeaveManagement = True Then
                                 If strFYStartMonth = "MAR" Then
                                     If UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "JAN" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "FEB" Then
-                                        If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
+                                        If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
                                             ' Only the first register row for that month and AY is
                                             ' read, and a null field counts as 0. The total is
                                             ' taken back from the cell through Val, so it adds
                                             ' what the grid holds.
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             ' A month with no register row shows 0.00 and adds
@@ -269,8 +269,8 @@ Partial Public Class frmMISReportNew
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         End If
                                     Else
-                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -279,16 +279,16 @@ Partial Public Class frmMISReportNew
                                     End If
                                 ElseIf strFYStartMonth = "APR" Then
                                     If UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "JAN" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "FEB" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "MAR" Then
-                                        If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         End If
                                     Else
-                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -297,8 +297,8 @@ Partial Public Class frmMISReportNew
                                     End If
                                 End If
                             Else
-                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                 Else
                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -311,7 +311,7 @@ Partial Public Class frmMISReportNew
                         ' another closes at 30.
                         sprReport_Sheet1.Cells(intleaveRowC, sprReport_Sheet1.ColumnCount - 1).Text = dblBalance - dblBLeave
                     Else
-                        ssql = "PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(2) & "' And FY<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"
+                        ssql = "PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(2) & "' And FY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"
                         ' The newest row for this leave type and category with FY up to the
                         ' selected year supplies the base entitlement. If the category has no such
                         ' row, the (0) index raises and the handler ends the report.
@@ -330,21 +330,21 @@ Partial Public Class frmMISReportNew
                                     Exit For
                                 End If
                                 Dim inty As Integer
-                                inty = CInt(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - CInt(Left(dsLeaves.Tables(0).Select(ssql, "FY DESC")(IntColumnCntr)("FY"), 4))
+                                inty = CInt(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - CInt(Strings.Left(dsLeaves.Tables(0).Select(ssql, "FY DESC")(IntColumnCntr)("FY"), 4))
                                 strMaxFY = dsLeaves.Tables(0).Select(ssql, "FY DESC")(IntColumnCntr)("FY")
                                 ' Worked numbers: rows 2024 (10 days) and 2022 (8 days), both
                                 ' carry-forward, selected 2024. The balance starts at 10. Row 2024
                                 ' adds 0 × 10, and row 2022 adds 2 × 8 = 16, giving 26 before
                                 ' usage is taken off.
-                                dblBalance = dblBalance + inty * IIf(IsDBNull(dsLeaves.Tables(0).Select("PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(2) & "' And FY='" & Left(strMaxFY, 4) & "'")(0)("AnnualLeaves")), 0, dsLeaves.Tables(0).Select("PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(2) & "' And FY='" & Left(strMaxFY, 4) & "'")(0)("AnnualLeaves"))
+                                dblBalance = dblBalance + inty * IIf(IsDBNull(dsLeaves.Tables(0).Select("PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(2) & "' And FY='" & Strings.Left(strMaxFY, 4) & "'")(0)("AnnualLeaves")), 0, dsLeaves.Tables(0).Select("PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & cboEmp_Ded_Purchaser.Items(cboEmp_Ded_Purchaser.SelectedIndex)(2) & "' And FY='" & Strings.Left(strMaxFY, 4) & "'")(0)("AnnualLeaves"))
                             Next
                             ' strMaxFY is compared with the four-character year here, so a run
                             ' that never leaves the selected year subtracts no past usage.
                             ' Otherwise leave taken from strMaxFY up to the year before is
                             ' subtracted. For example, 5 days used in AY 2022 and 2023 gives 26 −
                             ' 5 = 21. Encashed days are not counted in this branch.
-                            If Left(frmOrganisationIndex.cboFinancialYear.Text, 4) <> strMaxFY Then
-                                dblLeaveUtilised = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
+                            If Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) <> strMaxFY Then
+                                dblLeaveUtilised = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
                             End If
                             dblBalance = dblBalance - dblLeaveUtilised
                         End If
@@ -354,16 +354,16 @@ Partial Public Class frmMISReportNew
                             If blnUseCalendarYearForLeaveManagement = True Then
                                 If strFYStartMonth = "MAR" Then
                                     If UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "JAN" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "FEB" Then
-                                        If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         End If
                                     Else
-                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -372,16 +372,16 @@ Partial Public Class frmMISReportNew
                                     End If
                                 ElseIf strFYStartMonth = "APR" Then
                                     If UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "JAN" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "FEB" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "MAR" Then
-                                        If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         End If
                                     Else
-                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -390,8 +390,8 @@ Partial Public Class frmMISReportNew
                                     End If
                                 End If
                             Else
-                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                 Else
                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -505,7 +505,7 @@ Partial Public Class frmMISReportNew
                     Exit Sub
                 End If
                 If blnUseCalendarYearForLeaveManagement = True Then
-                    ReportHeaderPanelSetting("Monthly Leave Summary Report - " & cboMonth.Text & " of A.Y." & Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                    ReportHeaderPanelSetting("Monthly Leave Summary Report - " & cboMonth.Text & " of A.Y." & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                 Else
                     ReportHeaderPanelSetting("Monthly Leave Summary Report - " & cboMonth.Text & " of F.Y." & frmOrganisationIndex.cboFinancialYear.Text)
                 End If
@@ -523,13 +523,13 @@ Partial Public Class frmMISReportNew
                                  " From [EmployeeInfo] A ,[Employee Attaindence Register] B Where " & _
                                  " A.EmployeeId=B.EmployeeId And  A.DeductorId=B.DeductorId And A.DeductorId =" & intDeductorId.ToString & _
                                  " And B.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
-                                 " And B.AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "' And B.MonthName=@MonthName"
+                                 " And B.AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "' And B.MonthName=@MonthName"
                         Else
                             StrSql = "Select A.EmpID, A.FirstName,A.MiddleName,A.LastName,A.Designation,A.Department,A.ERUA,A.Branch,B.MonthName,A.SrNo," & strLeaveColumns & _
                                  " From [EmployeeInfo] A ,[Employee Attaindence Register] B Where " & _
                                  " A.EmployeeId=B.EmployeeId And  A.DeductorId=B.DeductorId And A.DeductorId =" & intDeductorId.ToString & _
                                  " And B.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
-                                 " And B.AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And B.MonthName=@MonthName"
+                                 " And B.AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And B.MonthName=@MonthName"
                         End If
                     ElseIf strFYStartMonth = "APR" Then
                         If Trim(UCase(cboMonth.Text)) = "JAN" Or Trim(UCase(cboMonth.Text)) = "FEB" Or Trim(UCase(cboMonth.Text)) = "MAR" Then
@@ -537,13 +537,13 @@ Partial Public Class frmMISReportNew
                                 " From [EmployeeInfo] A ,[Employee Attaindence Register] B Where " & _
                                 " A.EmployeeId=B.EmployeeId And  A.DeductorId=B.DeductorId And A.DeductorId =" & intDeductorId.ToString & _
                                 " And B.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
-                                " And B.AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "' And B.MonthName=@MonthName"
+                                " And B.AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "' And B.MonthName=@MonthName"
                         Else
                             StrSql = "Select A.EmpID, A.FirstName,A.MiddleName,A.LastName,A.Designation,A.Department,A.ERUA,A.Branch,B.MonthName,A.SrNo," & strLeaveColumns & _
                                " From [EmployeeInfo] A ,[Employee Attaindence Register] B Where " & _
                                " A.EmployeeId=B.EmployeeId And  A.DeductorId=B.DeductorId And A.DeductorId =" & intDeductorId.ToString & _
                                " And B.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
-                               " And B.AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And B.MonthName=@MonthName"
+                               " And B.AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And B.MonthName=@MonthName"
                         End If
                     End If
                 Else
@@ -551,7 +551,7 @@ Partial Public Class frmMISReportNew
                              " From [EmployeeInfo] A ,[Employee Attaindence Register] B Where " & _
                              " A.EmployeeId=B.EmployeeId And  A.DeductorId=B.DeductorId And A.DeductorId =" & intDeductorId.ToString & _
                              " And B.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
-                             " And B.AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And B.MonthName=@MonthName"
+                             " And B.AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And B.MonthName=@MonthName"
                 End If
                 ' Show_R treats a null ERUA the same as 1. Any other varRUSDA value adds no ERUA
                 ' filter.
@@ -678,8 +678,8 @@ Partial Public Class frmMISReportNew
 
                 sprReport_Sheet1.ColumnHeader.Cells(0, 2).ColumnSpan = 12
                 If blnUseCalendarYearForLeaveManagement = True Then
-                    sprReport_Sheet1.ColumnHeader.Cells(0, 2).Text = " Yearly Leaves Utilised In A.Y. : " & Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
-                    ReportHeaderPanelSetting("Leave Summary Report of A.Y. : " & Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+                    sprReport_Sheet1.ColumnHeader.Cells(0, 2).Text = " Yearly Leaves Utilised In A.Y. : " & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+                    ReportHeaderPanelSetting("Leave Summary Report of A.Y. : " & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                 Else
                     sprReport_Sheet1.ColumnHeader.Cells(0, 2).Text = " Yearly Leaves Utilised In F.Y. : " & frmOrganisationIndex.cboFinancialYear.Text
                     ReportHeaderPanelSetting("Leave Summary Report of F.Y. : " & frmOrganisationIndex.cboFinancialYear.Text)
@@ -731,7 +731,7 @@ Partial Public Class frmMISReportNew
                                     End If
                                     sprReport_Sheet1.Cells(intEmpRowCounter, 0).Text = IIf(IsDBNull(dtLeaves.Rows(intleaveRowC)("PaidLeave")), "", dtLeaves.Rows(intleaveRowC)("PaidLeave"))
                                     sprReport_Sheet1.Cells(intEmpRowCounter, 0).Tag =
-                                          IIf(IIf(IsDBNull(dsLeaves.Tables(0).Select("PaidLeave='" & dtLeaves.Rows(intleaveRowC)("PaidLeave") & "' And FY<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FY DESC")(0)("CarryForward")), False, (dsLeaves.Tables(0).Select("PaidLeave='" & dtLeaves.Rows(intleaveRowC)("PaidLeave") & "' And FY<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FY DESC")(0)("CarryForward"))) = True, 1, 0)
+                                          IIf(IIf(IsDBNull(dsLeaves.Tables(0).Select("PaidLeave='" & dtLeaves.Rows(intleaveRowC)("PaidLeave") & "' And FY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FY DESC")(0)("CarryForward")), False, (dsLeaves.Tables(0).Select("PaidLeave='" & dtLeaves.Rows(intleaveRowC)("PaidLeave") & "' And FY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FY DESC")(0)("CarryForward"))) = True, 1, 0)
                                     If strEmpColumnList = "" Then
 
                                         strEmpColumnList = "[" & sprReport_Sheet1.Cells(intEmpRowCounter, 0).Text & "]"
@@ -821,14 +821,14 @@ Partial Public Class frmMISReportNew
                                     End If
 
                                     Dim iny As Int64
-                                    iny = CInt(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - CInt(Left(strMaxFY, 4))
+                                    iny = CInt(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - CInt(Strings.Left(strMaxFY, 4))
                                     dblBalance = dblBalance + IIf(iny > 1, (dblLeaveAdded * iny), (IIf(iny <= 0, 0, dblLeaveAdded)))
                                     If strMaxFY <> frmOrganisationIndex.cboFinancialYear.Text Then
                                         If dstLeaveUtilisation.Tables(0).Columns.Contains(sprReport_Sheet1.Cells(intleaveRowC, 0).Text) = True Then
-                                            dblLeaveUtilised = dblLeaveUtilised + IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
+                                            dblLeaveUtilised = dblLeaveUtilised + IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
                                         End If
                                         If dstLeaveUtilisation.Tables(0).Columns.Contains("Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text) = True Then
-                                            dblLeaveUtilised = dblLeaveUtilised + IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
+                                            dblLeaveUtilised = dblLeaveUtilised + IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([Encash" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
                                         End If
                                     End If
                                     dblBalance = dblBalance - dblLeaveUtilised
@@ -843,16 +843,16 @@ Partial Public Class frmMISReportNew
                                     If blnUseCalendarYearForLeaveManagement = True Then
                                         If strFYStartMonth = "MAR" Then
                                             If UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "JAN" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "FEB" Then
-                                                If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
-                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                                If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
+                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 Else
                                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 End If
                                             Else
-                                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 Else
                                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -861,16 +861,16 @@ Partial Public Class frmMISReportNew
                                             End If
                                         ElseIf strFYStartMonth = "APR" Then
                                             If UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "JAN" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "FEB" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "MAR" Then
-                                                If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
-                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                                If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
+                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 Else
                                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 End If
                                             Else
-                                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 Else
                                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -879,8 +879,8 @@ Partial Public Class frmMISReportNew
                                             End If
                                         End If
                                     Else
-                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -892,7 +892,7 @@ Partial Public Class frmMISReportNew
                             Else
                                 ' StrSql is reused here as a DataTable filter, not as SQL; it is
                                 ' rebuilt before each use.
-                                StrSql = "PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & dtEmp.Rows(intColumnCntr)(2).ToString & "' And FY<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"
+                                StrSql = "PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & dtEmp.Rows(intColumnCntr)(2).ToString & "' And FY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"
                                 ' Guards the (0) lookup below: a leave type with no category row
                                 ' up to the selected year is zero-filled.
                                 If dsLeaves.Tables(0).Select(StrSql, "FY DESC").Length = 0 Then
@@ -912,12 +912,12 @@ Partial Public Class frmMISReportNew
                                             Exit For
                                         End If
                                         Dim inty As Integer
-                                        inty = CInt(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - CInt(Left(dsLeaves.Tables(0).Select(StrSql, "FY DESC")(intCarryCntr)("FY"), 4))
+                                        inty = CInt(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - CInt(Strings.Left(dsLeaves.Tables(0).Select(StrSql, "FY DESC")(intCarryCntr)("FY"), 4))
                                         strMaxFY = dsLeaves.Tables(0).Select(StrSql, "FY DESC")(intCarryCntr)("FY")
-                                        dblBalance = dblBalance + inty * IIf(IsDBNull(dsLeaves.Tables(0).Select("PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & dtEmp.Rows(intColumnCntr)(2).ToString & "' And FY='" & Left(strMaxFY, 4) & "'")(0)("AnnualLeaves")), 0, dsLeaves.Tables(0).Select("PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & dtEmp.Rows(intColumnCntr)(2).ToString & "' And FY='" & Left(strMaxFY, 4) & "'")(0)("AnnualLeaves"))
+                                        dblBalance = dblBalance + inty * IIf(IsDBNull(dsLeaves.Tables(0).Select("PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & dtEmp.Rows(intColumnCntr)(2).ToString & "' And FY='" & Strings.Left(strMaxFY, 4) & "'")(0)("AnnualLeaves")), 0, dsLeaves.Tables(0).Select("PaidLeave='" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "' And CategoryName='" & dtEmp.Rows(intColumnCntr)(2).ToString & "' And FY='" & Strings.Left(strMaxFY, 4) & "'")(0)("AnnualLeaves"))
                                     Next
-                                    If Left(frmOrganisationIndex.cboFinancialYear.Text, 4) <> strMaxFY Then
-                                        dblLeaveUtilised = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Left(strMaxFY, 4) & "' And AY<'" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
+                                    If Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) <> strMaxFY Then
+                                        dblLeaveUtilised = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")), 0, dstLeaveUtilisation.Tables(0).Compute("Sum([" & sprReport_Sheet1.Cells(intleaveRowC, 0).Text & "])", "AY>='" & Strings.Left(strMaxFY, 4) & "' And AY<'" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'"))
                                     End If
                                     dblBalance = dblBalance - dblLeaveUtilised
                                 End If
@@ -927,16 +927,16 @@ Partial Public Class frmMISReportNew
                                     If blnUseCalendarYearForLeaveManagement = True Then
                                         If strFYStartMonth = "MAR" Then
                                             If UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "JAN" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "FEB" Then
-                                                If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
-                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                                If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
+                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 Else
                                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 End If
                                             Else
-                                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 Else
                                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -945,16 +945,16 @@ Partial Public Class frmMISReportNew
                                             End If
                                         ElseIf strFYStartMonth = "APR" Then
                                             If UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "JAN" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "FEB" Or UCase(sprReport_Sheet1.ColumnHeader.Cells(1, X).Text) = "MAR" Then
-                                                If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
-                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                                If (dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'").Length > 0) Then
+                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & (Val(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 Else
                                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 End If
                                             Else
-                                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                                If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                                    sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                                     dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                                 Else
                                                     sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"
@@ -963,8 +963,8 @@ Partial Public Class frmMISReportNew
                                             End If
                                         End If
                                     Else
-                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
-                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
+                                        If dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'").Length > 0 Then
+                                            sprReport_Sheet1.Cells(intleaveRowC, X).Text = IIf(IsDBNull(dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text)), 0, dstLeaveUtilisation.Tables(0).Select("MonthName='" & sprReport_Sheet1.ColumnHeader.Cells(1, X).Text & "' And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'")(0)(sprReport_Sheet1.Cells(intleaveRowC, 0).Text))
                                             dblBLeave = dblBLeave + Val(sprReport_Sheet1.Cells(intleaveRowC, X).Value)
                                         Else
                                             sprReport_Sheet1.Cells(intleaveRowC, X).Text = "0.00"

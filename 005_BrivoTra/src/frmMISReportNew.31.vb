@@ -108,19 +108,19 @@ Partial Public Class frmMISReportNew
         ' Rows are sorted descending, strYear takes the first row's year, and the loop stops at
         ' the first different year. With definitions for 2019 and 2021 and 2022 selected, only the
         ' 2021 rows become columns.
-        For c = 0 To dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC").Length - 1
+        For c = 0 To dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC").Length - 1
             If strYear = "-1" Then
-                strYear = dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("FinancialYear")
+                strYear = dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("FinancialYear")
             End If
-            If strYear <> dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("FinancialYear") Then
+            If strYear <> dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("FinancialYear") Then
                 Exit For
             End If
-            If Trim(IIf(IsDBNull(dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("SalaryDetails")), "", dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("SalaryDetails"))) <> "" Then
+            If Trim(IIf(IsDBNull(dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("SalaryDetails")), "", dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("SalaryDetails"))) <> "" Then
                 ' Keeps the sheet at least one column wider than the index about to be labelled.
                 If ColumnCount <= (sprReport_Sheet1.ColumnCount - 1) Then
                     sprReport_Sheet1.ColumnCount = sprReport_Sheet1.ColumnCount + 1
                 End If
-                sprReport_Sheet1.Columns(ColumnCount).Label = IIf(IsDBNull(dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("SalaryDetails")), "", dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("SalaryDetails"))
+                sprReport_Sheet1.Columns(ColumnCount).Label = IIf(IsDBNull(dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("SalaryDetails")), "", dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("SalaryDetails"))
                 sprReport_Sheet1.Columns(ColumnCount).CellType = nct
                 ' Each label is also a column name in [Monthly Salary Details] and later a reader
                 ' field name, so a label with no matching column makes the query fail. A ']' in a
@@ -139,18 +139,18 @@ Partial Public Class frmMISReportNew
         ColumnCount = ColumnCount + 1
         strYear = "-1"
 
-        For c = 0 To dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC").Length - 1
+        For c = 0 To dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC").Length - 1
             If strYear = "-1" Then
-                strYear = dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("FinancialYear")
+                strYear = dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("FinancialYear")
             End If
-            If strYear <> dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("FinancialYear") Then
+            If strYear <> dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("FinancialYear") Then
                 Exit For
             End If
-            If Trim(IIf(IsDBNull(dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("DeductionDetails")), "", dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("DeductionDetails"))) <> "" Then
+            If Trim(IIf(IsDBNull(dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("DeductionDetails")), "", dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("DeductionDetails"))) <> "" Then
                 If ColumnCount <= (sprReport_Sheet1.ColumnCount - 1) Then
                     sprReport_Sheet1.ColumnCount = sprReport_Sheet1.ColumnCount + 1
                 End If
-                sprReport_Sheet1.Columns(ColumnCount).Label = IIf(IsDBNull(dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("DeductionDetails")), "", dsAllowance.Tables(0).Select("FinancialYear<='" & Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("DeductionDetails"))
+                sprReport_Sheet1.Columns(ColumnCount).Label = IIf(IsDBNull(dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("DeductionDetails")), "", dsAllowance.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(c).Item("DeductionDetails"))
                 sprReport_Sheet1.Columns(ColumnCount).CellType = nct
                 strSelectedColumns = strSelectedColumns & ",[" & sprReport_Sheet1.Columns(ColumnCount).Label.Replace("]", "]]") & "]"
                 ColumnCount = ColumnCount + 1
@@ -248,7 +248,7 @@ Partial Public Class frmMISReportNew
         If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
         CheckDatabaseConnection()
         sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-        sqlCmdTPForms.Parameters.AddWithValue("@FY", Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+        sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
         ' A timeout of 0 means the command waits however long the query runs.
         sqlCmdTPForms.CommandTimeout = 0
         sqlReaderTPForms = sqlCmdTPForms.ExecuteReader

@@ -227,7 +227,7 @@ Partial Public Class frmMISReportNew
         CheckDatabaseConnection()
         sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
         ' @AY is the first four characters of the selected financial year text.
-        sqlCmdTPForms.Parameters.AddWithValue("@AY", Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+        sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
         sqlCmdTPForms.Parameters.AddWithValue("@UserName", UCase(strLoginUserName))
         ' A CommandTimeout of 0 lets the query run without a time limit.
         sqlCmdTPForms.CommandTimeout = 0

@@ -101,7 +101,7 @@ PC:
         StrSql = "Select StartingYear,MonthStartFrom,MonthEndAT,MonthOF From [Deductor FY Range Info] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  FinancialYear=(Select Max(FinancialYear) From  [Deductor FY Range Info] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And FinancialYear<=@FinancialYear)"
         CheckDatabaseConnection()
         sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-        sqlCmdTPForms.Parameters.AddWithValue("@FinancialYear", Left(strFinancialYear, 4))
+        sqlCmdTPForms.Parameters.AddWithValue("@FinancialYear", Strings.Left(strFinancialYear, 4))
         sqlCmdTPForms.CommandTimeout = 0
         sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
         If sqlReaderTPForms.Read Then

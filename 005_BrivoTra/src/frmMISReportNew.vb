@@ -116,7 +116,6 @@ Partial Public Class frmMISReportNew
     ''' </summary>
     Dim ParentTag As String
     Dim ChildTag As String
-    Dim OrderByCheck As String
     Dim StringToCheck As String
     Dim strOrderBy As String
     ''' <summary>

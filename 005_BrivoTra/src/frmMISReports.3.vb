@@ -69,7 +69,7 @@ Partial Public Class frmMISReports
         sprTransactionDetails_Sheet1.Columns(0).Tag = ""
 
         ' Only the first four characters, the start year, are passed as @Fy.
-        FyParam = Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
+        FyParam = Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
         ' The left join keeps deductees with no work-status row for the year; their WorkStatus
         ' comes back null. @Fy is bound when the command is built below.
         StrSql = "Select A.*,B.WorkStatus From [DeducteeInfo] A" _
@@ -110,7 +110,7 @@ Partial Public Class frmMISReports
                        & " And  B.WorkStatus Is Not Null And B.WorkStatus <> ' '"
                 ' Case 2 binds @Fy from strFinancialYear, while cases 0 and 1 use the year from
                 ' the organisation index combo box.
-                FyParam = Left(strFinancialYear, 4)
+                FyParam = Strings.Left(strFinancialYear, 4)
 
                 StrSql = StrSql & " Order By B.WorkStatus,A.Name"
                 reportHeadingSet = True
@@ -136,7 +136,7 @@ Partial Public Class frmMISReports
                     ' The heading uses the first four characters of FY, followed by FY + 1. For N
                     ' it shows "F.Y.N-(N+1)". Convert.ToInt32 takes the whole FY value, so an FY
                     ' that is not numeric raises an error and goes to the handler.
-                    sprTransactionDetails_Sheet1.Cells(CntRow, 0).Text = "F.Y." & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "-" & (Convert.ToInt32((DsFyList.Tables(0).Rows(CurRow).Item(0))) + 1).ToString
+                    sprTransactionDetails_Sheet1.Cells(CntRow, 0).Text = "F.Y." & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "-" & (Convert.ToInt32((DsFyList.Tables(0).Rows(CurRow).Item(0))) + 1).ToString
                     sprTransactionDetails_Sheet1.Cells(CntRow, 0).ColumnSpan = sprTransactionDetails_Sheet1.ColumnCount + 1
                     sprTransactionDetails_Sheet1.Cells(CntRow, 0).BackColor = Color.AliceBlue
                     sprTransactionDetails_Sheet1.Cells(CntRow, 0).Font = New Font("Microsoft Sans Serif", 10, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
@@ -154,7 +154,7 @@ Partial Public Class frmMISReports
                             'get list of months for the specific Fy 
                             StrSql = "Select Distinct Month(DeductionDate) From [TDS Other Than Salary Computation Details]" _
                                    & " Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & "" _
-                                   & " And FY='" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "'" _
+                                   & " And FY='" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "'" _
                                    & " And  DeductionDate Is Not Null" _
                                    & " Order By Month(DeductionDate)"
 
@@ -182,7 +182,7 @@ Partial Public Class frmMISReports
                                 'Get details of transactions for that month
                                 StrSql = "Select * From [TDS Other Than Salary Computation Details]" _
                                       & " Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & "" _
-                                      & " And  FY='" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "'" _
+                                      & " And  FY='" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "'" _
                                       & " And Month(DeductionDate)=" & DsMonthList.Tables(0).Rows(CntRow1).Item(0).ToString _
                                       & " Order By DeducteeName"
                                 ' A CommandTimeout of 0 makes the command wait with no time limit.
@@ -229,19 +229,19 @@ Partial Public Class frmMISReports
                         Case 1
                             lblReportHeading.Text = "Quarterly Transaction Details for all F.Y."
                             '    Get Start dates and End dates of the months  in  a year
-                            QStartDate = "01/04/" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
-                            QEndDate = "30/06/" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
-                            Q1StartDate = "01/07/" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
-                            Q1EndDate = "30/09/" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
-                            Q2StartDate = "01/10/" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
-                            Q2EndDate = "31/12/" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
-                            Q3StartDate = "01/01/" & (Convert.ToInt32(Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)) + 1).ToString
-                            Q3EndDate = "31/03/" & (Convert.ToInt32(Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)) + 1).ToString
+                            QStartDate = "01/04/" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
+                            QEndDate = "30/06/" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
+                            Q1StartDate = "01/07/" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
+                            Q1EndDate = "30/09/" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
+                            Q2StartDate = "01/10/" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
+                            Q2EndDate = "31/12/" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)
+                            Q3StartDate = "01/01/" & (Convert.ToInt32(Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)) + 1).ToString
+                            Q3EndDate = "31/03/" & (Convert.ToInt32(Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4)) + 1).ToString
 
                             For CntRow1 = 0 To 3
                                 StrSql = "Select * From [TDS Other Than Salary Computation Details]" _
                                    & " Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & "" _
-                                   & " And  FY='" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "' "
+                                   & " And  FY='" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "' "
 
                                 Select Case CntRow1
                                     Case 0
@@ -312,7 +312,7 @@ Partial Public Class frmMISReports
                             lblReportHeading.Text = "Annually Transaction Details For all F.Y."
                             StrSql = "Select * From [TDS Other Than Salary Computation Details]" _
                                       & " Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & "" _
-                                      & " And  FY='" & Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "'" _
+                                      & " And  FY='" & Strings.Left(DsFyList.Tables(0).Rows(CurRow).Item(0), 4) & "'" _
                                       & " Order By DeducteeName"
                             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                             sqlCmdTPForms.CommandTimeout = 0
@@ -357,16 +357,16 @@ Partial Public Class frmMISReports
                 If cboTransactionFY.SelectedIndex = -1 Then Exit Sub
                 strFinancialYear = cboTransactionFY.Text
                 'Get Start dates and End dates of the months  in  a year
-                QStartDate = "01/04/" & Left(strFinancialYear, 4)
-                QEndDate = "30/06/" & Left(strFinancialYear, 4)
-                Q1StartDate = "01/07/" & Left(strFinancialYear, 4)
-                Q1EndDate = "30/09/" & Left(strFinancialYear, 4)
-                Q2StartDate = "01/10/" & Left(strFinancialYear, 4)
-                Q2EndDate = "31/12/" & Left(strFinancialYear, 4)
+                QStartDate = "01/04/" & Strings.Left(strFinancialYear, 4)
+                QEndDate = "30/06/" & Strings.Left(strFinancialYear, 4)
+                Q1StartDate = "01/07/" & Strings.Left(strFinancialYear, 4)
+                Q1EndDate = "30/09/" & Strings.Left(strFinancialYear, 4)
+                Q2StartDate = "01/10/" & Strings.Left(strFinancialYear, 4)
+                Q2EndDate = "31/12/" & Strings.Left(strFinancialYear, 4)
                 ' The January to March year comes from the last four characters, so the text must
                 ' end with the closing year.
-                Q3StartDate = "01/01/" & Right(strFinancialYear, 4)
-                Q3EndDate = "31/03/" & Right(strFinancialYear, 4)
+                Q3StartDate = "01/01/" & Strings.Right(strFinancialYear, 4)
+                Q3EndDate = "31/03/" & Strings.Right(strFinancialYear, 4)
 
             Case Else
                 StrSql = Nothing

@@ -48,7 +48,7 @@ Partial Public Class frmMISReports
         sprTransactionDetails_Sheet1.RowCount = 50
 
         ' @FY takes the first four characters of the year text, e.g. "2015-2016" gives "2015".
-        strFYValue = Left(strFinancialYear, 4)
+        strFYValue = Strings.Left(strFinancialYear, 4)
         ' The LEFT JOIN keeps purchasers with no work-status row for that year. Their WorkStatus
         ' comes back NULL.
         StrSql = "Select A.* ,B.WorkStatus From [PurchaserInfo] A LEFT JOIN (Select WorkStatus,PurchaserID From [Work Status Info]  Where " & _
@@ -76,7 +76,7 @@ Partial Public Class frmMISReports
                 ' The year is re-read from the organisation form, so @FY must be recomputed from
                 ' it.
                 strFinancialYear = frmOrganisationIndex.cboFinancialYear.Text
-                strFYValue = Left(strFinancialYear, 4)
+                strFYValue = Strings.Left(strFinancialYear, 4)
                 ' This is an inner join, so only purchasers with a work-status row for the chosen
                 ' year are listed.
                 StrSql = "Select A.* ,B.WorkStatus From [PurchaserInfo] A, [Work Status Info] B Where  " & _
@@ -111,7 +111,7 @@ Partial Public Class frmMISReports
                         ' Convert.ToInt32 is applied to the whole FY value, which must be a plain
                         ' year or the error handler takes over. For example, FY 2015 gives
                         ' "F.Y.2015-2016".
-                        sprTransactionDetails_Sheet1.Cells(intRowIndex, 0).Text = "F.Y." & Left(.Rows(l1).Item(0), 4) & "-" & (Convert.ToInt32(.Rows(l1).Item(0)) + 1).ToString
+                        sprTransactionDetails_Sheet1.Cells(intRowIndex, 0).Text = "F.Y." & Strings.Left(.Rows(l1).Item(0), 4) & "-" & (Convert.ToInt32(.Rows(l1).Item(0)) + 1).ToString
                         ' The span covers all columns but the last.
                         sprTransactionDetails_Sheet1.Cells(intRowIndex, 0).ColumnSpan = sprTransactionDetails_Sheet1.ColumnCount - 1
                         sprTransactionDetails_Sheet1.Cells(intRowIndex, 0).BackColor = Color.AliceBlue
@@ -144,7 +144,7 @@ Partial Public Class frmMISReports
                                 ' years.
                                 DtstItem.Clear()
                                 WorkAdapTPForms = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
-                                WorkAdapTPForms.SelectCommand.Parameters.AddWithValue("@FY", Left(.Rows(l1).Item(0), 4))
+                                WorkAdapTPForms.SelectCommand.Parameters.AddWithValue("@FY", Strings.Left(.Rows(l1).Item(0), 4))
                                 WorkAdapTPForms.Fill(DtstItem, "MonthList")
 
                                 With DtstItem.Tables(0)
@@ -170,7 +170,7 @@ Partial Public Class frmMISReports
                                         sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                                         ' Dtst is named in full because inside this With, .Rows
                                         ' would mean the month list.
-                                        sqlCmdTPForms.Parameters.AddWithValue("@FY", Left(Dtst.Tables(0).Rows(l1).Item(0), 4))
+                                        sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(Dtst.Tables(0).Rows(l1).Item(0), 4))
                                         ' A timeout of 0 lets the command run with no time limit.
                                         sqlCmdTPForms.CommandTimeout = 0
                                         sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
@@ -216,16 +216,16 @@ Partial Public Class frmMISReports
 
                                 ' Quarter bounds are written as day/month/year. For FY 2015, Q1 is
                                 ' 01/04/2015–30/06/2015 and Q4 is 01/01/2016–31/03/2016.
-                                Str1 = "01/04/" & Left(.Rows(l1).Item(0), 4)
-                                Str2 = "30/06/" & Left(.Rows(l1).Item(0), 4)
-                                Str3 = "01/07/" & Left(.Rows(l1).Item(0), 4)
-                                Str4 = "30/09/" & Left(.Rows(l1).Item(0), 4)
-                                Str5 = "01/10/" & Left(.Rows(l1).Item(0), 4)
-                                Str6 = "31/12/" & Left(.Rows(l1).Item(0), 4)
+                                Str1 = "01/04/" & Strings.Left(.Rows(l1).Item(0), 4)
+                                Str2 = "30/06/" & Strings.Left(.Rows(l1).Item(0), 4)
+                                Str3 = "01/07/" & Strings.Left(.Rows(l1).Item(0), 4)
+                                Str4 = "30/09/" & Strings.Left(.Rows(l1).Item(0), 4)
+                                Str5 = "01/10/" & Strings.Left(.Rows(l1).Item(0), 4)
+                                Str6 = "31/12/" & Strings.Left(.Rows(l1).Item(0), 4)
                                 ' January–March fall in the calendar year after the FY's start
                                 ' year.
-                                Str7 = "01/01/" & (Convert.ToInt32(Left(.Rows(l1).Item(0), 4)) + 1).ToString
-                                Str8 = "31/03/" & (Convert.ToInt32(Left(.Rows(l1).Item(0), 4)) + 1).ToString
+                                Str7 = "01/01/" & (Convert.ToInt32(Strings.Left(.Rows(l1).Item(0), 4)) + 1).ToString
+                                Str8 = "31/03/" & (Convert.ToInt32(Strings.Left(.Rows(l1).Item(0), 4)) + 1).ToString
 
 
                                 For k = 0 To 3
@@ -262,7 +262,7 @@ Partial Public Class frmMISReports
                                     StrSql = StrSql & " Order By PurchaserName"
 
                                     sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-                                    sqlCmdTPForms.Parameters.AddWithValue("@FY", Left(.Rows(l1).Item(0), 4))
+                                    sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(.Rows(l1).Item(0), 4))
                                     sqlCmdTPForms.CommandTimeout = 0
                                     sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
                                     ' A quarter heading is printed only when that quarter has
@@ -315,7 +315,7 @@ Partial Public Class frmMISReports
                                     "FY=@FY Order By PurchaserName"
 
                                 sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-                                sqlCmdTPForms.Parameters.AddWithValue("@FY", Left(.Rows(l1).Item(0), 4))
+                                sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(.Rows(l1).Item(0), 4))
                                 sqlCmdTPForms.CommandTimeout = 0
                                 sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
                                 If sqlReaderTPForms.HasRows = True Then
@@ -359,14 +359,14 @@ Partial Public Class frmMISReports
                 strFinancialYear = cboTransactionFY.Text
                 ' With year text like "2015-2016", Left gives 2015 for April–December and Right
                 ' gives 2016 for January–March.
-                Str1 = "01/04/" & Left(strFinancialYear, 4)
-                Str2 = "30/06/" & Left(strFinancialYear, 4)
-                Str3 = "01/07/" & Left(strFinancialYear, 4)
-                Str4 = "30/09/" & Left(strFinancialYear, 4)
-                Str5 = "01/10/" & Left(strFinancialYear, 4)
-                Str6 = "31/12/" & Left(strFinancialYear, 4)
-                Str7 = "01/01/" & Right(strFinancialYear, 4)
-                Str8 = "31/03/" & Right(strFinancialYear, 4)
+                Str1 = "01/04/" & Strings.Left(strFinancialYear, 4)
+                Str2 = "30/06/" & Strings.Left(strFinancialYear, 4)
+                Str3 = "01/07/" & Strings.Left(strFinancialYear, 4)
+                Str4 = "30/09/" & Strings.Left(strFinancialYear, 4)
+                Str5 = "01/10/" & Strings.Left(strFinancialYear, 4)
+                Str6 = "31/12/" & Strings.Left(strFinancialYear, 4)
+                Str7 = "01/01/" & Strings.Right(strFinancialYear, 4)
+                Str8 = "31/03/" & Strings.Right(strFinancialYear, 4)
             ' With no query, the grid stays blank and only the column widths are reset.
             Case Else
                 StrSql = Nothing

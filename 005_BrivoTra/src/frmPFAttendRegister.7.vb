@@ -79,7 +79,7 @@ L1:
         Resume L0
     End Sub
 
-    Public Sub ExportoExcell(ByVal sprActiveCintrol As Control)
+    Public Shared Sub ExportoExcell(ByVal sprActiveCintrol As Control)
         Dim sprActive As FpSpread
         ' Every step that fails below is skipped and the next one still runs, so the closing
         ' message shows even if saving or opening the workbook failed.

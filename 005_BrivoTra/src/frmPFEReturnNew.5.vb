@@ -100,7 +100,7 @@ Partial Public Class frmPFEReturnNew
             Me.Cursor = Cursors.WaitCursor
             If IIf(IsDBNull(aRow("DOB")) = True, Date.Now, aRow("DOB")) <> Nothing Then
                 If IsDate(IIf(IsDBNull(aRow("DOB")) = True, Date.Now, aRow("DOB"))) = True Then
-                    If Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(aRow("DOB")) = True, Date.Now, aRow("DOB"))), mskDateFrom.Text, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12 < 0 Then
+                    If Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(aRow("DOB")) = True, Date.Now, aRow("DOB"))), CDate(mskDateFrom.Text), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12 < 0 Then
                     End If
                 End If
             End If

@@ -55,7 +55,7 @@ Partial Public Class frmPFeReturn
                 ' which keeps the row under both age limits.
                 If (IIf(IsDBNull(objDr("DOB")), Date.Now, objDr("DOB"))) <> Nothing Then
                     If IsDate(IIf(IsDBNull(objDr("DOB")), Date.Now, objDr("DOB"))) Then
-                        dblWagesPF = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(objDr("DOB")), Date.Now, objDr("DOB"))), mskDateFrom.Text, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
+                        dblWagesPF = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(objDr("DOB")), Date.Now, objDr("DOB"))), CDate(mskDateFrom.Text), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                     End If
                 End If
 

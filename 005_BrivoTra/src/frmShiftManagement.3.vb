@@ -174,8 +174,8 @@ Partial Public Class frmShiftManagement
                                     sqlCmdTPForms.Parameters.Add("BranchName", SqlDbType.NVarChar).Value = strBranch
                                     sqlCmdTPForms.Parameters.Add("ShiftID", SqlDbType.BigInt).Value = .Cells(intRowCounter, 12).Text
                                     ' The name is cut to 100 characters and the code to 50.
-                                    sqlCmdTPForms.Parameters.Add("ShiftName", SqlDbType.NVarChar).Value = Left(.Cells(intRowCounter, 0).Text, 100)
-                                    sqlCmdTPForms.Parameters.Add("ShiftCode", SqlDbType.NVarChar).Value = Left(.Cells(intRowCounter, 1).Text, 50)
+                                    sqlCmdTPForms.Parameters.Add("ShiftName", SqlDbType.NVarChar).Value = Strings.Left(.Cells(intRowCounter, 0).Text, 100)
+                                    sqlCmdTPForms.Parameters.Add("ShiftCode", SqlDbType.NVarChar).Value = Strings.Left(.Cells(intRowCounter, 1).Text, 50)
                                     sqlCmdTPForms.Parameters.Add("WeekDayOff1", SqlDbType.NVarChar).Value = .Cells(intRowCounter, 2).Text
                                     sqlCmdTPForms.Parameters.Add("WeekDayOff2", SqlDbType.NVarChar).Value = .Cells(intRowCounter, 3).Text
                                     sqlCmdTPForms.Parameters.Add("InTime", SqlDbType.SmallDateTime).Value = .Cells(intRowCounter, 4).Value

@@ -374,7 +374,7 @@ Partial Public Class frmTDSComputation
 						End If
 
 					ElseIf sprEmployeeTDSSheet_Sheet1.Cells(intRow, 5).Value = True Then
-						dblNetTax = dblActualTDS.Item(intRow)
+						dblNetTax = dblActualTDS(intRow)
 						If dblNetTax >= 0 Then
 							If cboFinancialYear.Text >= "2018-2019" Then
 								' This branch reads the surcharge flag from column 7's tag,

@@ -105,7 +105,7 @@ Partial Public Class frmWeeklyPaymentDetails
             ' FY is matched on the first four characters of strFinancialYear. Text values are
             ' upper-cased to match the Upper() comparisons in the SQL. All filter parameters are
             ' added even when the SQL does not reference them.
-            sqlCmdTPForms.Parameters.AddWithValue("@FY", Left(strFinancialYear, 4))
+            sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(strFinancialYear, 4))
             sqlCmdTPForms.Parameters.AddWithValue("@SalMonth", UCase(cboMonth.Text))
             sqlCmdTPForms.Parameters.AddWithValue("@Branch", UCase(cboBranch.Text))
             sqlCmdTPForms.Parameters.AddWithValue("@WorkingAt", UCase(cboWorkingAT.Text))

@@ -56,7 +56,7 @@ Namespace GalreRenLiense
         ''' </summary>
         Public Sub New()
             MyBase.New
-            Me.Url = My.MySettings.Default.GalreRen_EnterPrize_GalreRenLiense_GetLicenseFile
+            Me.Url = My.MySettings.Default.TaxPro_EnterPrize_TaxProLiense_GetLicenseFile
             ' Only a localhost address on a port of 1024 or above gets the current Windows login
             ' by default. Every other URL leaves the credential setting at its base value.
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then

@@ -54,7 +54,7 @@ Namespace UpdateGSTIN
             ' The endpoint comes from application settings, so a config change retargets every
             ' operation. This assignment goes through the shadowed Url setter below, not straight
             ' to the base.
-            Me.Url = My.MySettings.Default.GalreRen_EnterPrize_GalreRenLiense_GetLicenseFile
+            Me.Url = My.MySettings.Default.TaxPro_EnterPrize_UpdateGSTIN_GetLicenseFile
             ' A localhost endpoint on a port of 1024 or above gets the Windows credentials of the
             ' current user without being asked.
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
