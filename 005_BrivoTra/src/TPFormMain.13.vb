@@ -219,7 +219,79 @@ Partial Module TPFormMain
         LeavingDate = 12
         JoinDate = 13
     End Enum
+
+    Public Enum SECURED_FORM
+        Organisation_Details = TPESecurables.OrganisationDetails
+    End Enum
+
+    Public Enum SecurableItems
+        MISReports_New = TPESecurables.MIS_Reports
+    End Enum
+
+    ''' <summary>
+    ''' MarkForSMS of an employee or deductee row; a null MarkForSMS counts as marked.
+    ''' </summary>
+    Public Enum BusinessSMSStatus
+        MarkForSMS = 1
+    End Enum
+
+    ''' <summary>
+    ''' ApproveStatus of an [Employee Request] row: 1 approved.
+    ''' </summary>
+    Public Enum LeaveStatus
+        Granted = 1
+    End Enum
+
+    ''' <summary>
+    ''' intMonthRange: 2 when the year's months start in April (StartingYear "APR").
+    ''' </summary>
+    Public Enum Calendar_Year
+        Starting_with_April = 2
+    End Enum
+
+    ''' <summary>
+    ''' OptionforFormulaDefinition of the organisation options: the employee field that formula
+    ''' definitions are filtered by (1 class, 2 group, 3 designation).
+    ''' </summary>
+    Public Enum FormulaFilterParameter
+        [Class] = 1
+        Group = 2
+        Designation = 3
+        Branch = 4
+    End Enum
+
+    ''' <summary>
+    ''' FeatureIDs of [Enterprize Feature Management] rows (stored encrypted) that switch on
+    ''' optional employee-master features.
+    ''' </summary>
+    Public Enum Feature
+        EMPLOYEE_ID_PREFIX = 3
+    End Enum
+
+    Public Enum FORMS
+        CUSTOMIZED_PF_RULE_AT_EMPLOYEE_MASTER = 7
+        CUSTOMIZED_PT_RULE_AT_EMPLOYEE_MASTER = 9
+    End Enum
+
+    Public Class EnumCollection
+        Public Enum TaxProFeatures
+            EmployeeRegularDeduction = 8
+        End Enum
+    End Class
 #End Region
+
+    ''' <summary>
+    ''' Organisation setting AlwaysConsiderOvertimeInDays of the selected organisation.
+    ''' </summary>
+    Public AlwaysConsiderOTInDays As Boolean
+
+    ''' <summary>
+    ''' Every licensed installation consumes its licence, so the renewal-date check of the salary
+    ''' entry applies to all of them; intLicenseType is the licence's own type, IntenetBanking
+    ''' exempting a banking-only licence.
+    ''' </summary>
+    Public blnLicenseConsumer As Boolean = True
+    Public intLicenseType As Integer = License_Type.LIC_VER
 
     Public Structure EmpID
         Dim lnEmployeeID As Long

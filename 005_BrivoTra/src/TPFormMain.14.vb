@@ -4,11 +4,6 @@ Imports FarPoint.Win.Spread
 Partial Module TPFormMain
 
     ''' <summary>
-    ''' Text of the last spreadsheet search; Next searches for it again after the active cell.
-    ''' </summary>
-    Private strLastSearchText As String = ""
-
-    ''' <summary>
     ''' intSearch is a key code or SearchFlags. Keys.F (Ctrl+F) asks for a text and finds it in any
     ''' column, ignoring case; Keys.N finds the next cell with the same text. With flags, the text
     ''' is asked for unless Next is set, and only the active column is searched unless AllColumns
@@ -20,10 +15,10 @@ Partial Module TPFormMain
         If intSearch = Keys.F Then Flags = SearchFlags.NoCaseSensitive Or SearchFlags.AllColumns
         If intSearch = Keys.N Then Flags = SearchFlags.NoCaseSensitive Or SearchFlags.AllColumns Or SearchFlags.Next
         Dim shtView As SheetView = sprSheet.ActiveSheet
-        If (Flags And SearchFlags.Next) = 0 Or strLastSearchText = "" Then
-            Dim strText As String = InputBox("Find what:", "Search", strLastSearchText)
+        If (Flags And SearchFlags.Next) = 0 Or frmTaxProMainForm.strSearchString = "" Then
+            Dim strText As String = InputBox("Find what:", "Search", frmTaxProMainForm.strSearchString)
             If strText = "" Then Exit Sub
-            strLastSearchText = strText
+            frmTaxProMainForm.strSearchString = strText
         End If
         Dim cmpMethod As CompareMethod = IIf((Flags And SearchFlags.NoCaseSensitive) <> 0, CompareMethod.Text, CompareMethod.Binary)
         Dim intFirstCol As Integer = 0
@@ -39,13 +34,13 @@ Partial Module TPFormMain
             Dim intCell As Integer = (intStart + i) Mod intCells
             Dim intRow As Integer = intCell \ (intLastCol - intFirstCol + 1)
             Dim intCol As Integer = intFirstCol + intCell Mod (intLastCol - intFirstCol + 1)
-            If InStr(1, shtView.Cells(intRow, intCol).Text & "", strLastSearchText, cmpMethod) > 0 Then
+            If InStr(1, shtView.Cells(intRow, intCol).Text & "", frmTaxProMainForm.strSearchString, cmpMethod) > 0 Then
                 shtView.SetActiveCell(intRow, intCol)
                 sprSheet.Focus()
                 Exit Sub
             End If
         Next
-        MsgBox("'" & strLastSearchText & "' not found.", MsgBoxStyle.Information)
+        MsgBox("'" & frmTaxProMainForm.strSearchString & "' not found.", MsgBoxStyle.Information)
     End Sub
 
     ''' <summary>

@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmDeducteeIndex
     Inherits System.Windows.Forms.Form
 
-    Public Function GenerateAssesseeNo() As Long
+    Public Shared Function GenerateAssesseeNo() As Long
         On Error GoTo err_Renamed
 
         Dim strAssesseeSql As String

@@ -235,12 +235,12 @@ Partial Public Class frmDeductorOptions
         If e.Modifiers = Keys.Control Then
             ' Ctrl+F clears the stored search text before searching, so each search starts fresh.
             If e.KeyCode = Keys.F Then
-                MDIMain.strSearchString = ""
+                frmTaxProMainForm.strSearchString = ""
                 SearchInSpreadSheet(sprContractorDetails, Keys.F)
             End If
         End If
         If e.KeyCode = Keys.N Then
-            MDIMain.strSearchString = ""
+            frmTaxProMainForm.strSearchString = ""
             SearchInSpreadSheet(sprContractorDetails, Keys.N)
         End If
     End Sub

@@ -189,29 +189,29 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                             ' Extra hours are summed in minutes through ConvertHoursToMinits and
                             ' written back as hours text. CInt rounds the total to a whole minute.
                             For intOVERRow As Integer = 0 To dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5").Length - 1
-                                dblOTHoliday = dblOTHoliday + ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5")(intOVERRow).Item("ExtraWorkingHr")))
+                                dblOTHoliday = dblOTHoliday + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5")(intOVERRow).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForHoliday).Text = ConvertMinitsToHour(CInt(dblOTHoliday))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForHoliday).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTHoliday))
                         End If
                         If dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3").Length > 0 Then
                             For intBWOFFRow As Integer = 0 To dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3").Length - 1
-                                dblOTWeekDayOff = dblOTWeekDayOff + ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3")(intBWOFFRow).Item("ExtraWorkingHr")))
+                                dblOTWeekDayOff = dblOTWeekDayOff + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3")(intBWOFFRow).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayoff).Text = ConvertMinitsToHour(CInt(dblOTWeekDayOff))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayoff).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTWeekDayOff))
                         End If
 
                         If dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16").Length > 0 Then
                             For intBWHOD As Integer = 0 To dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16").Length - 1
-                                dblOTWeekDayCumHoliday = dblOTWeekDayCumHoliday + ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16")(intBWHOD).Item("ExtraWorkingHr")))
+                                dblOTWeekDayCumHoliday = dblOTWeekDayCumHoliday + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16")(intBWHOD).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayCumHoliday).Text = ConvertMinitsToHour(CInt(dblOTWeekDayCumHoliday))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayCumHoliday).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTWeekDayCumHoliday))
                         End If
 
                         If dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16").Length > 0 Then
                             For intNFHRow As Integer = 0 To dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16").Length - 1
-                                dblOTOther = dblOTOther + ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16")(intNFHRow).Item("ExtraWorkingHr")))
+                                dblOTOther = dblOTOther + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16")(intNFHRow).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeHrsColumn).Text = ConvertMinitsToHour(CInt(dblOTOther))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeHrsColumn).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTOther))
                         End If
                     End If
 
@@ -513,29 +513,29 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     If blnShowOvertimeColumn Then
                         If dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5").Length > 0 Then
                             For intOVERRow As Integer = 0 To dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5").Length - 1
-                                dblOTHoliday = dblOTHoliday + ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5")(intOVERRow).Item("ExtraWorkingHr")))
+                                dblOTHoliday = dblOTHoliday + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5")(intOVERRow).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForHoliday).Text = ConvertMinitsToHour(CInt(dblOTHoliday))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForHoliday).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTHoliday))
                         End If
                         If dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3").Length > 0 Then
                             For intBWOFFRow As Integer = 0 To dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3").Length - 1
-                                dblOTWeekDayOff = dblOTWeekDayOff + ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3")(intBWOFFRow).Item("ExtraWorkingHr")))
+                                dblOTWeekDayOff = dblOTWeekDayOff + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3")(intBWOFFRow).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayoff).Text = ConvertMinitsToHour(CInt(dblOTWeekDayOff))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayoff).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTWeekDayOff))
                         End If
 
                         If dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16").Length > 0 Then
                             For intBWHOD As Integer = 0 To dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16").Length - 1
-                                dblOTWeekDayCumHoliday = dblOTWeekDayCumHoliday + ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16")(intBWHOD).Item("ExtraWorkingHr")))
+                                dblOTWeekDayCumHoliday = dblOTWeekDayCumHoliday + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16")(intBWHOD).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayCumHoliday).Text = ConvertMinitsToHour(CInt(dblOTWeekDayCumHoliday))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayCumHoliday).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTWeekDayCumHoliday))
                         End If
 
                         If dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16").Length > 0 Then
                             For intNFHRow As Integer = 0 To dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16").Length - 1
-                                dblOTOther = dblOTOther + ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16")(intNFHRow).Item("ExtraWorkingHr")))
+                                dblOTOther = dblOTOther + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16")(intNFHRow).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeHrsColumn).Text = ConvertMinitsToHour(CInt(dblOTOther))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeHrsColumn).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTOther))
                         End If
                     End If
                     ' With no working days left after the adjustments, no paid offs are granted.
@@ -757,30 +757,30 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     If blnShowOvertimeColumn Then
                         If dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5").Length > 0 Then
                             For intOVERRow As Integer = 0 To dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5").Length - 1
-                                dblOTHoliday = dblOTHoliday + ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5")(intOVERRow).Item("ExtraWorkingHr")))
+                                dblOTHoliday = dblOTHoliday + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5")(intOVERRow).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForHoliday).Text = ConvertMinitsToHour(CInt(dblOTHoliday))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForHoliday).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTHoliday))
                         End If
                         If dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3").Length > 0 Then
                             For intBWOFFRow As Integer = 0 To dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3").Length - 1
-                                dblOTWeekDayOff = dblOTWeekDayOff + ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3")(intBWOFFRow).Item("ExtraWorkingHr")))
+                                dblOTWeekDayOff = dblOTWeekDayOff + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3")(intBWOFFRow).Item("ExtraWorkingHr")))
                             Next
 
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayoff).Text = ConvertMinitsToHour(CInt(dblOTWeekDayOff))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayoff).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTWeekDayOff))
                         End If
 
                         If dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16").Length > 0 Then
                             For intBWHOD As Integer = 0 To dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16").Length - 1
-                                dblOTWeekDayCumHoliday = dblOTWeekDayCumHoliday + ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16")(intBWHOD).Item("ExtraWorkingHr")))
+                                dblOTWeekDayCumHoliday = dblOTWeekDayCumHoliday + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16")(intBWHOD).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayCumHoliday).Text = ConvertMinitsToHour(CInt(dblOTWeekDayCumHoliday))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayCumHoliday).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTWeekDayCumHoliday))
                         End If
 
                         If dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16").Length > 0 Then
                             For intNFHRow As Integer = 0 To dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16").Length - 1
-                                dblOTOther = dblOTOther + ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16")(intNFHRow).Item("ExtraWorkingHr")))
+                                dblOTOther = dblOTOther + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendanceCode.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16")(intNFHRow).Item("ExtraWorkingHr")))
                             Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeHrsColumn).Text = ConvertMinitsToHour(CInt(dblOTOther))
+                            sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeHrsColumn).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTOther))
                         End If
                     End If
 

@@ -115,7 +115,7 @@ Partial Public Class frmEmployeeIndex
         adCodeGeneration = Nothing
         CodeGeneration.Clear()
 
-        intEmployeeAssesseeNo = frmOrganisationIndex.GenerateAssesseeNo
+        intEmployeeAssesseeNo = frmDeducteeIndex.GenerateAssesseeNo
         ' The prefix block below may overwrite txtEmployeeId after this call.
         Call GenerateEmpId()
 

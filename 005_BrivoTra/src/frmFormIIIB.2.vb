@@ -157,7 +157,7 @@ Err_Handler1:
         ' Earlier figures and challans are cleared first, so nothing from the previous month
         ' survives if LoadForm fills less.
         Call clearFormProfession()
-        intMonth = FindMonth(cboMonths.Text)
+        intMonth = frmFormProfessionTax.FindMonth(cboMonths.Text)
         ' Months at index 9 and above take the year from the last four characters of the year
         ' text, and the rest from the first four.
         If cboMonths.SelectedIndex > 8 Then

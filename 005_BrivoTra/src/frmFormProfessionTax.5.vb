@@ -23,7 +23,7 @@ Partial Public Class frmFormProfessionTax
     ''' Maps a three-letter month abbreviation to its calendar number, and returns 0 for any other
     ''' text.
     ''' </summary>
-    Private Function FindMonth(ByVal strMonth As String) As Integer
+    Friend Shared Function FindMonth(ByVal strMonth As String) As Integer
         Select Case strMonth
             Case "APR"
                 FindMonth = 4

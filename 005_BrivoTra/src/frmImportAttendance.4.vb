@@ -149,7 +149,7 @@ Partial Public Class frmImportAttendance
                                                     Dim lngNewShiftIDFromMappedShiftMaster As Integer = strShiftID
                                                     If dsTemp.Tables(0).Select("EmployeeCode='" & dtEmployeecollection.Rows(Kr).Item(0) & "' And AttendanceDate='" & dtFromDate & "'", "AttendanceTime ASC").Length > 0 Then
                                                         Dim dtCurrentDate As Date = CDate(dsTemp.Tables(0).Select("EmployeeCode='" & dtEmployeecollection.Rows(Kr).Item(0) & "' And AttendanceDate='" & dtFromDate & "'", "AttendanceTime ASC")(0).Item("AttendanceTime"))
-                                                        lngNewShiftIDFromMappedShiftMaster = FindShiftApplicableToTime(dtCurrentDate, dtFrom, dsAttendanceregister, lngEmployeeID, dtFromDate, dtAttendanceregister)
+                                                        lngNewShiftIDFromMappedShiftMaster = FindShiftApplicableToTime(dtCurrentDate, dtFrom, dsAttendanceregister, lngEmployeeID, dtFromDate, dtAttendanceregister, dsShiftMaster)
                                                     End If
                                                     ' The rotation slot is checked against the first
                                                     ' punch of the day. If FindShiftApplicableToTime
@@ -265,7 +265,7 @@ Partial Public Class frmImportAttendance
                                                     Dim lngNewShiftIDFromMappedShiftMaster As Integer = strShiftID
                                                     If dsTemp.Tables(0).Select("EmployeeCode='" & dtEmployeecollection.Rows(Kr).Item(0) & "' And AttendanceDate='" & dtFromDate & "'", "AttendanceTime ASC").Length > 0 Then
                                                         Dim dtCurrentDate As Date = CDate(dsTemp.Tables(0).Select("EmployeeCode='" & dtEmployeecollection.Rows(Kr).Item(0) & "' And AttendanceDate='" & dtFromDate & "'", "AttendanceTime ASC")(0).Item("AttendanceTime"))
-                                                        lngNewShiftIDFromMappedShiftMaster = FindShiftApplicableToTime(dtCurrentDate, dtFrom, dsAttendanceregister, lngEmployeeID, dtFromDate, dtAttendanceregister)
+                                                        lngNewShiftIDFromMappedShiftMaster = FindShiftApplicableToTime(dtCurrentDate, dtFrom, dsAttendanceregister, lngEmployeeID, dtFromDate, dtAttendanceregister, dsShiftMaster)
                                                     End If
                                                     If strShiftID = lngNewShiftIDFromMappedShiftMaster Then
                                                         Exit For

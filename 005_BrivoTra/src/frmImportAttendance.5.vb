@@ -6,7 +6,7 @@ Partial Public Class frmImportAttendance
 #End Region
 
 #Region "Find Shift Applicable"
-    Private Function FindShiftApplicableToTime(ByVal dtFirstInTime As DateTime, ByVal dtRotationDate As DateTime, ByRef dsShiftDetails As DataSet, ByVal lnEmployeeID As Long, ByVal dtCurrentDate As Date, ByRef dtEmployeeDailyAttendance As DataTable) As Integer
+    Friend Shared Function FindShiftApplicableToTime(ByVal dtFirstInTime As DateTime, ByVal dtRotationDate As DateTime, ByRef dsShiftDetails As DataSet, ByVal lnEmployeeID As Long, ByVal dtCurrentDate As Date, ByRef dtEmployeeDailyAttendance As DataTable, ByVal dsShiftMaster As DataSet) As Integer
 
         Dim strFilterText As String
         Dim dtBaseInTime, dtBaseOutTime As Date

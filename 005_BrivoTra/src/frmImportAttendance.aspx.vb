@@ -141,7 +141,7 @@ PROC_EXIT:
     ''' Returns hours and minutes packed as H.MM, with the minutes as the two decimal digits. It is
     ''' not decimal hours. Example: 135 gives 2 + 15/100 = 2.15, and 45 gives 0.45.
     ''' </summary>
-    Private Function ConvertMinitsToHour(ByVal intMinits As Integer) As Double
+    Friend Shared Function ConvertMinitsToHour(ByVal intMinits As Integer) As Double
         If intMinits = 0 Then
             ConvertMinitsToHour = 0
         Else
@@ -161,7 +161,7 @@ PROC_EXIT:
     ''' 2.15 gives 120 + 15 = 135. A fraction of .60 or more is not rejected, so 1.75 gives 60 + 75
     ''' = 135.
     ''' </summary>
-    Private Function ConvertHoursToMinits(ByVal dblHours As Double) As Integer
+    Friend Shared Function ConvertHoursToMinits(ByVal dblHours As Double) As Integer
         If dblHours = 0 Then
             ConvertHoursToMinits = 0
         Else

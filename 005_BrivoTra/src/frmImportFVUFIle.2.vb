@@ -324,7 +324,7 @@ Partial Public Class frmImportFVUFIle
 
             ' GenerateAssesseeNo gives the next free number. Subtracting one lets each new
             ' deductee increment before use.
-            lnAssesseeNo = frmOrganisationIndex.GenerateAssesseeNo   'Generate New Assessee No for Deductee, 
+            lnAssesseeNo = frmDeducteeIndex.GenerateAssesseeNo   'Generate New Assessee No for Deductee, 
             lnAssesseeNo = lnAssesseeNo - 1
 
             fs = CreateObject("Scripting.FileSystemObject")                 'For reading file

@@ -190,7 +190,7 @@ Partial Public Class frmOrganisationIndex
                                                     ' assignment RDate, and its result replaces the
                                                     ' slot's shift.
                                                     If DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "' And AttendanceDate='" + iDate + "'", "AttendanceTime ASC").Length > 0 Then
-                                                        iFlagRot = FindShiftApplicableToTime(DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "' And AttendanceDate='" + iDate + "'", "AttendanceTime ASC")(0).Item("AttendanceTime"), htIn1, dsNew, iEmpName, iDate, dtEmpDailyAttendance, dsShiftMaster)
+                                                        iFlagRot = frmImportAttendance.FindShiftApplicableToTime(DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "' And AttendanceDate='" + iDate + "'", "AttendanceTime ASC")(0).Item("AttendanceTime"), htIn1, dsNew, iEmpName, iDate, dtEmpDailyAttendance, dsShiftMaster)
                                                     End If
                                                     ' Either branch leaves iCRot equal to iFlagRot and
                                                     ' ends the search.
@@ -296,7 +296,7 @@ Partial Public Class frmOrganisationIndex
                                                     If DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "' And AttendanceDate='" + iDate + "'", "AttendanceTime ASC").Length > 0 Then
                                                         ' As in the weekly case, the first punch time can
                                                         ' replace the slot's shift.
-                                                        iFlagRot = FindShiftApplicableToTime(DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "' And AttendanceDate='" + iDate + "'", "AttendanceTime ASC")(0).Item("AttendanceTime"), htOt2, dsNew, iEmpName, iDate, dtEmpDailyAttendance, dsShiftMaster)
+                                                        iFlagRot = frmImportAttendance.FindShiftApplicableToTime(DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "' And AttendanceDate='" + iDate + "'", "AttendanceTime ASC")(0).Item("AttendanceTime"), htOt2, dsNew, iEmpName, iDate, dtEmpDailyAttendance, dsShiftMaster)
                                                     End If
                                                     If iCRot = iFlagRot Then
                                                         Exit Do

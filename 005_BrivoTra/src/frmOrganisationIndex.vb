@@ -103,7 +103,7 @@ Partial Public Class frmOrganisationIndex
     Public blnWorkInitialised As Boolean
     Public blnReadOnlyOrgDetails As Boolean
     'Global Array variables
-    Public FinancialYearRange() As String
+    Public FinancialYearRange() As String = FinancialYearList()
     ''' <summary>
     ''' Both arrays are declared without bounds, so they stay Nothing until one is assigned. Reading
     ''' Length or an element before then throws NullReferenceException.

@@ -180,7 +180,7 @@ Partial Public Class frmTimeTrackInterface
                                             If dsTempAttendance.Tables(0).Select("EmployeeCode='" + dtDailyEmployees.Rows(intRowCount3).Item(0) + "' And AttendanceDate='" + dtAttendanceDate + "'", "AttendanceTime ASC").Length > 0 Then
                                                 Dim strAttendanceTime2 As Date
                                                 strAttendanceTime2 = dsTempAttendance.Tables(0).Select("EmployeeCode='" + dtDailyEmployees.Rows(intRowCount3).Item(0) + "' And AttendanceDate='" + dtAttendanceDate + "'", "AttendanceTime ASC")(0).Item("AttendanceTime")
-                                                intAttendanceShift = FindShiftApplicableToTime(strAttendanceTime2, dtEffectiveFrom, dsDailyShifts, lngEmployeeID, dtAttendanceDate, dtEmpDailyAttendanceAsatMonth)
+                                                intAttendanceShift = frmImportAttendance.FindShiftApplicableToTime(strAttendanceTime2, dtEffectiveFrom, dsDailyShifts, lngEmployeeID, dtAttendanceDate, dtEmpDailyAttendanceAsatMonth, dsShiftMaster)
                                             End If
 
                                             If intShiftID <> intAttendanceShift Then
@@ -302,7 +302,7 @@ Partial Public Class frmTimeTrackInterface
                                             If dsTempAttendance.Tables(0).Select("EmployeeCode='" + dtDailyEmployees.Rows(intRowCount3).Item(0) + "' And AttendanceDate='" + dtAttendanceDate + "'", "AttendanceTime ASC").Length > 0 Then
                                                 Dim strAttendanceTime2 As Date
                                                 strAttendanceTime2 = dsTempAttendance.Tables(0).Select("EmployeeCode='" + dtDailyEmployees.Rows(intRowCount3).Item(0) + "' And AttendanceDate='" + dtAttendanceDate + "'", "AttendanceTime ASC")(0).Item("AttendanceTime")
-                                                intAttendanceShift = FindShiftApplicableToTime(strAttendanceTime2, dtEffectiveFrom, dsDailyShifts, lngEmployeeID, dtAttendanceDate, dtEmpDailyAttendanceAsatMonth)
+                                                intAttendanceShift = frmImportAttendance.FindShiftApplicableToTime(strAttendanceTime2, dtEffectiveFrom, dsDailyShifts, lngEmployeeID, dtAttendanceDate, dtEmpDailyAttendanceAsatMonth, dsShiftMaster)
 
                                             End If
                                             If intShiftID <> intAttendanceShift Then
