@@ -174,4 +174,34 @@ Partial Module TPFormMain
         Return ""
     End Function
 
+    ''' <summary>
+    ''' Puts in intEmpIDCount the number of employees of the selected organisation who have not
+    ''' left.
+    ''' </summary>
+    Public Sub EmployeeCount()
+        Try
+            CheckDatabaseConnection()
+            Dim cmdCount As New SqlCommand("Select Count(*) From [EmployeeInfo] Where DeductorId = @DeductorId And LeavingDate Is Null", cnTpForms)
+            cmdCount.Parameters.AddWithValue("@DeductorId", intDeductorId)
+            intEmpIDCount = CInt(cmdCount.ExecuteScalar())
+        Catch ex As Exception
+            intEmpIDCount = 0
+            LogError(ex.Message, "EmployeeCount", True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Puts in intNomineeId the next free gratuity nominee number (1 for an empty table).
+    ''' </summary>
+    Public Sub GenerateNomineeID()
+        Try
+            CheckDatabaseConnection()
+            Dim cmdNominee As New SqlCommand("Select Max(NomineeID) From [GratuityNomineeDetails]", cnTpForms)
+            Dim objMax As Object = cmdNominee.ExecuteScalar()
+            intNomineeId = IIf(objMax Is Nothing OrElse IsDBNull(objMax), 0, Val(objMax & "")) + 1
+        Catch ex As Exception
+            LogError(ex.Message, "GenerateNomineeID", True)
+        End Try
+    End Sub
+
 End Module

@@ -7,7 +7,7 @@ Partial Public Class frmAnnualReturn2
     ''' <param name="strName"> Name  of File</param>
     ''' <param name="strFormNo">No</param>
     ''' <returns>Open or Not Open</returns>
-    Private Function OpenSaveDialog(ByVal strName As String, ByVal strFormNo As String) As Boolean
+    Friend Function OpenSaveDialog(ByVal strName As String, ByVal strFormNo As String) As Boolean
         Dim Name As String = ""
         Dim namesplit As Object = Split(strName, " ")
         For Each n In namesplit

@@ -30,7 +30,7 @@ Partial Public Class frmEmployeeIndex
     ''' parentheses group. For example, with Basic Pay* at 1000, the tokens Basic Pay*, +, 100, *, 2
     ''' give (1000 + 100) * 2 = 2200, not 1200.
     ''' </summary>
-    Private Function CalculateAllowanceForIncrement(ByVal strFormula() As String, _
+    Friend Shared Function CalculateAllowanceForIncrement(ByVal strFormula() As String, _
              ByVal i As Integer, ByVal rStructure As DataRow, Optional ByRef intPos As Integer = 0) As Object
 
         'Function to calculate payble allowance on the basis of prrovided rule 

@@ -242,7 +242,7 @@ Partial Public Class frmEmployeepayStructure
                                                 ' After this line, strFormulaToapply holds an array,
                                                 ' not a string.
                                                 strFormulaToapply = Split(strFormulaToapply, Space(3))
-                                                dbFormulaCtc = CalculateAllowanceForIncrement(strFormulaToapply, 0, rwIncrementDone, 0)
+                                                dbFormulaCtc = frmEmployeeIndex.CalculateAllowanceForIncrement(strFormulaToapply, 0, rwIncrementDone, 0)
                                             End If
                                             ' A percentage applies to the formula result when that
                                             ' result is positive, and otherwise to the new basic
@@ -274,7 +274,7 @@ Partial Public Class frmEmployeepayStructure
                                                     If Trim(strSlabCondition) <> "" Then
                                                         strFormulaToapply = objSlab(intJ)("AlternateFormula").ToString
                                                         strFormulaToapply = Split(strFormulaToapply, Space(3))
-                                                        dbAllFrom = CalculateAllowanceForIncrement(strFormulaToapply, 0, rwIncrementDone, 0)
+                                                        dbAllFrom = frmEmployeeIndex.CalculateAllowanceForIncrement(strFormulaToapply, 0, rwIncrementDone, 0)
                                                         dbAllTo = IIf(IsDBNull(objSlab(intJ)("OtherCompareValue")), 0, objSlab(intJ)("OtherCompareValue"))
                                                         strSlabCondition = strSlabCondition & Space(1) & dbAllFrom.ToString
                                                         strSlabCondition = strSlabCondition + Space(1) + IIf(IsDBNull(objSlab(intJ)("AlternateCompareOperator")), "", objSlab(intJ)("AlternateCompareOperator"))

@@ -27,7 +27,7 @@ Partial Public Class frmPFeReturn
         If MsgBox("The ECR generated through this function is based on the data entered or uploaded through the various functions of this software and the employers who wish to generate the ECR for uploading the electronic return for remittance should satisfy themselves on the correctness of the data of this monthly return.! Are you sure you want to create ECR file", MsgBoxStyle.YesNo) = vbNo Then Exit Sub
         ' The loop below writes to file number 3 and closes it, so that number must be open once
         ' this returns True.
-        If OpenSaveDialog(strFileName, "") = False Then Exit Sub
+        If frmAnnualReturn2.OpenSaveDialog(strFileName, "") = False Then Exit Sub
         Try
             ' NonEmptyRowCount runs up to the last used row, so blank rows inside that range still
             ' produce a line of empty fields.

@@ -179,7 +179,7 @@ Partial Public Class frmPrepareChallan
         dsEmpIDCollection = Nothing
 
         ' If the dialog returns False, no record has been written yet.
-        If Not OpenSaveDialog(strDeductorName, "24" & strQuarter) Then
+        If Not frmAnnualReturn2.OpenSaveDialog(strDeductorName, "24" & strQuarter) Then
             Exit Sub
         End If
         ' Q1 to Q3 take dates from the start year and Q4 from the end year. For example, with
