@@ -229,13 +229,6 @@ Partial Module TPFormMain
     End Enum
 
     ''' <summary>
-    ''' MarkForSMS of an employee or deductee row; a null MarkForSMS counts as marked.
-    ''' </summary>
-    Public Enum BusinessSMSStatus
-        MarkForSMS = 1
-    End Enum
-
-    ''' <summary>
     ''' ApproveStatus of an [Employee Request] row: 1 approved.
     ''' </summary>
     Public Enum LeaveStatus

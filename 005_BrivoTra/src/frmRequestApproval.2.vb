@@ -197,7 +197,7 @@ Partial Public Class frmRequestApproval
                     ' gets no approval line. A NULL AttCodeType gives an empty type name.
                     If dsReqType.Tables(0).Select("AttCodeID=" & Val(sprApprovalList_Sheet1.Cells(i, 2).Text).ToString).Length > 0 Then
                         StrMessage = StrMessage & vbCrLf & vbCrLf & "Your request for " &
-                            IIf(IsDBNull(dsReqType.Tables(0).Select("AttCodeID=" & Val(sprApprovalList_Sheet1.Cells(i, 2).Text).ToString).Item(0).Item("AttCodeType")), "", dsReqType.Tables(0).Select("AttCodeID=" & Val(sprApprovalList_Sheet1.Cells(i, 2).Text).ToString).Item(0).Item("AttCodeType")).ToString & " has been approved."
+                            IIf(IsDBNull(dsReqType.Tables(0).Select("AttCodeID=" & Val(sprApprovalList_Sheet1.Cells(i, 2).Text).ToString)(0).Item("AttCodeType")), "", dsReqType.Tables(0).Select("AttCodeID=" & Val(sprApprovalList_Sheet1.Cells(i, 2).Text).ToString)(0).Item("AttCodeType")).ToString & " has been approved."
                     End If
 
                     ' A Tag of 0, or one Val cannot read, means the request has no stored row yet,
