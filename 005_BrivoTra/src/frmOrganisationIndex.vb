@@ -127,8 +127,8 @@ Partial Public Class frmOrganisationIndex
     Public adFYRange As SqlDataAdapter
 
     'DataSet Declaration
-    Public UserPermissions As DataSet
-    Public MessageCollection As DataSet
+    Public UserPermissions As New DataSet
+    Public MessageCollection As New DataSet
     Public TDSAuthority As DataSet
     Public dsAlternativeName As DataSet
     Public dsGradePay As DataSet
