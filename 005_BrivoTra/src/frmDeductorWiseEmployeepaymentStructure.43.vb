@@ -23,4 +23,17 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         Return Date.DaysInMonth(intYear, intMonth)
     End Function
 
+    ''' <summary>
+    ''' Recalculates a row of the attendance grid after present days (column 5) or absent days
+    ''' (column 7) were written by an import, exactly as an edit of that cell does: through the
+    ''' grid's CellChanged handler.
+    ''' </summary>
+    Private Sub ChangeEventForPresentDays(ByVal lngRow As Long)
+        sprAttaindenceReg_Sheet1_CellChanged(sprAttaindenceReg_Sheet1, New FarPoint.Win.Spread.SheetViewEventArgs(lngRow, 5))
+    End Sub
+
+    Private Sub ChangeEventForAbsentDays(ByVal lngRow As Long)
+        sprAttaindenceReg_Sheet1_CellChanged(sprAttaindenceReg_Sheet1, New FarPoint.Win.Spread.SheetViewEventArgs(lngRow, 7))
+    End Sub
+
 End Class
