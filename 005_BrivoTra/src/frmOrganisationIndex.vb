@@ -103,7 +103,7 @@ Partial Public Class frmOrganisationIndex
     Public blnWorkInitialised As Boolean
     Public blnReadOnlyOrgDetails As Boolean
     'Global Array variables
-    Public FinancialYearRange() As String
+    Public FinancialYearRange() As String = FinancialYearList()
     ''' <summary>
     ''' Both arrays are declared without bounds, so they stay Nothing until one is assigned. Reading
     ''' Length or an element before then throws NullReferenceException.
@@ -127,8 +127,8 @@ Partial Public Class frmOrganisationIndex
     Public adFYRange As SqlDataAdapter
 
     'DataSet Declaration
-    Public UserPermissions As DataSet
-    Public MessageCollection As DataSet
+    Public UserPermissions As New DataSet
+    Public MessageCollection As New DataSet
     Public TDSAuthority As DataSet
     Public dsAlternativeName As DataSet
     Public dsGradePay As DataSet
