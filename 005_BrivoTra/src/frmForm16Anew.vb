@@ -217,12 +217,12 @@ Public Class frmForm16Anew
     End Sub
 
     ''' <summary>
-    ''' A double click on a listed certificate brings it to the entry fields for changing.
+    ''' A click on a listed certificate brings it to the entry fields for changing.
     ''' </summary>
-    Private Sub sprCertificates_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles sprCertificates.CellDoubleClick
+    Private Sub sprCertificates_CellClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles sprCertificates.CellClick
         Dim adCertificate As SqlDataAdapter
         Dim dtCertificate As New DataTable
-        If e.ColumnHeader Or e.Row < 0 Or e.Row >= sprCertificates_Sheet1.RowCount Then Exit Sub
+        If e.Row < 0 Or e.Row >= sprCertificates_Sheet1.RowCount Then Exit Sub
         Try
             CheckDatabaseConnection()
             StrSql = "Select * From [FormNo16New] Where DeductorId=@DeductorId And SrNo=@SrNo"
@@ -249,7 +249,7 @@ Public Class frmForm16Anew
                 mskDateVer.Text = .Item("DateVer").ToString
             End With
         Catch ex As Exception
-            LogError(ex.Message, "frmForm16Anew - sprCertificates_CellDoubleClick", True)
+            LogError(ex.Message, "frmForm16Anew - sprCertificates_CellClick", True)
         Finally
             StrSql = Nothing
         End Try
