@@ -480,7 +480,7 @@ Partial Class frmForm16Anew
         Me.sprCertificates_Sheet1.Columns.Get(5).Locked = True
         Me.sprCertificates_Sheet1.Columns.Get(5).Width = 90.0!
         Me.sprCertificates_Sheet1.GrayAreaBackColor = System.Drawing.Color.WhiteSmoke
-        Me.sprCertificates_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.SingleSelect
+        Me.sprCertificates_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.ReadOnly
         Me.sprCertificates_Sheet1.RowHeader.DefaultStyle.BackColor = System.Drawing.Color.WhiteSmoke
         Me.sprCertificates_Sheet1.Rows.Default.Height = 22.0!
         Me.sprCertificates_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.A1

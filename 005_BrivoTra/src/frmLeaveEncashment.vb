@@ -101,14 +101,26 @@ Public Class frmLeaveEncashment
                     alLeaveColumns.Add(dcColumn.ColumnName)
                 End If
             Next
+            ' The leave columns sit between the month and the two totals, so the totals' headers
+            ' and formats are set again for their new places.
+            Dim intNumbers As New FarPoint.Win.Spread.CellType.NumberCellType
+            intNumbers.DecimalPlaces = 2
             sprLeaveEncashment_Sheet1.RowCount = 0
-            sprLeaveEncashment_Sheet1.ColumnCount = 5
-            If alLeaveColumns.Count > 0 Then sprLeaveEncashment_Sheet1.AddColumns(3, alLeaveColumns.Count)
-            For intCol As Integer = 0 To alLeaveColumns.Count - 1
-                sprLeaveEncashment_Sheet1.ColumnHeader.Cells(0, 3 + intCol).Text = Mid(alLeaveColumns(intCol), 7)
-                sprLeaveEncashment_Sheet1.Columns(3 + intCol).Width = 60
-                sprLeaveEncashment_Sheet1.Columns(3 + intCol).Locked = True
-                sprLeaveEncashment_Sheet1.Columns(3 + intCol).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Right
+            sprLeaveEncashment_Sheet1.ColumnCount = 5 + alLeaveColumns.Count
+            For intCol As Integer = 3 To sprLeaveEncashment_Sheet1.ColumnCount - 1
+                If intCol < 3 + alLeaveColumns.Count Then
+                    sprLeaveEncashment_Sheet1.ColumnHeader.Cells(0, intCol).Text = Mid(alLeaveColumns(intCol - 3), 7)
+                    sprLeaveEncashment_Sheet1.Columns(intCol).Width = 60
+                ElseIf intCol = 3 + alLeaveColumns.Count Then
+                    sprLeaveEncashment_Sheet1.ColumnHeader.Cells(0, intCol).Text = "Leaves Encashed"
+                    sprLeaveEncashment_Sheet1.Columns(intCol).Width = 90
+                Else
+                    sprLeaveEncashment_Sheet1.ColumnHeader.Cells(0, intCol).Text = "Encashment Amount"
+                    sprLeaveEncashment_Sheet1.Columns(intCol).Width = 100
+                End If
+                sprLeaveEncashment_Sheet1.Columns(intCol).CellType = intNumbers
+                sprLeaveEncashment_Sheet1.Columns(intCol).Locked = True
+                sprLeaveEncashment_Sheet1.Columns(intCol).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Right
             Next
             Dim intDaysColumn As Integer = 3 + alLeaveColumns.Count
             Dim intAmountColumn As Integer = intDaysColumn + 1
