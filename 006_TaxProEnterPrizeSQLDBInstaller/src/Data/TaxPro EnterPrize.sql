@@ -28,6 +28,9 @@ CREATE TABLE [dbo].[Annual Return Contribution Info] (
 	[EmployeeID] [bigint] NULL,
 	[Name] [nvarchar] (100) NULL,
 	[AccountNo] [nvarchar] (100) NULL,
+	[Annual] [nvarchar] (100) NULL,
+	[Contribution] [float] NULL,
+	[Info] [nvarchar] (100) NULL,
 	[SrNo] [bigint] NULL,
 	[Wages] [float] NULL
 )
@@ -66,6 +69,7 @@ GO
 CREATE TABLE [dbo].[Attendance Allowance Slab] (
 	[DeductorID] [bigint] NULL,
 	[EmployeeID] [bigint] NULL,
+	[Slab] [nvarchar] (100) NULL,
 	[ProductionAllow75Amt] [float] NULL,
 	[ProductionAllow100Amt] [float] NULL,
 	[Slab1PerDayAllowance] [float] NULL,
@@ -79,7 +83,7 @@ GO
 
 CREATE TABLE [dbo].[AttendanceMachineLogs] (
 	[AttendanceDate] [nvarchar] (25) NULL,
-	[ImportFlag] [nvarchar] (100) NULL,
+	[ImportFlag] [int] NULL,
 	[EmployeeCode] [nvarchar] (100) NULL,
 	[AttendanceTime] [nvarchar] (100) NULL
 )
@@ -187,19 +191,20 @@ GO
 CREATE TABLE [dbo].[Deduction] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[DataFlag] [nvarchar] (100) NULL,
+	[DataFlag] [int] NULL,
+	[Deduction] [int] NULL,
 	[SalDeductions] [nvarchar] (100) NULL
 )
 GO
 
 CREATE TABLE [dbo].[Deductor FY Range Info] (
 	[FinancialYear] [nvarchar] (100) NULL,
-	[MonthEndAT] [int] NULL,
+	[MonthEndAT] [nvarchar] (100) NULL,
 	[DeductorAssesseeNo] [bigint] NULL,
-	[MonthStartFrom] [int] NULL,
+	[MonthStartFrom] [nvarchar] (100) NULL,
 	[MonthOf] [nvarchar] (100) NULL,
-	[StartingYear] [int] NULL,
-	[WeekStartFrom] [int] NULL
+	[StartingYear] [nvarchar] (100) NULL,
+	[WeekStartFrom] [nvarchar] (100) NULL
 )
 GO
 
@@ -423,7 +428,7 @@ GO
 CREATE TABLE [dbo].[Donation] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[DataFlag] [nvarchar] (100) NULL
+	[DataFlag] [int] NULL
 )
 GO
 
@@ -490,6 +495,7 @@ GO
 
 CREATE TABLE [dbo].[Employee Designation Info] (
 	[DeductorAssesseeNo] [bigint] NULL,
+	[Designation] [nvarchar] (100) NULL,
 	[DesignationCode] [nvarchar] (100) NULL,
 	[DesignaionList] [nvarchar] (100) NULL
 )
@@ -594,6 +600,7 @@ CREATE TABLE [dbo].[Employee Monthly Advance Details] (
 	[DeductorAssesseeNo] [bigint] NULL,
 	[MonAdvID] [bigint] NULL,
 	[AdvanceDate] [nvarchar] (25) NULL,
+	[Advance] [float] NULL,
 	[MonthID] [int] NULL
 )
 GO
@@ -808,7 +815,7 @@ CREATE TABLE [dbo].[Employee Quarterly TDS Details] (
 	[FinancialYear] [nvarchar] (100) NULL,
 	[Quarter] [nvarchar] (100) NULL,
 	[EmployeeID] [bigint] NULL,
-	[ChallanFlag] [nvarchar] (100) NULL,
+	[ChallanFlag] [int] NULL,
 	[EmployeePan] [nvarchar] (100) NULL,
 	[EMPTDSDetails] [nvarchar] (100) NULL,
 	[DateofPayment] [nvarchar] (100) NULL,
@@ -893,6 +900,7 @@ CREATE TABLE [dbo].[Employee TDS Details] (
 	[ESIC] [nvarchar] (100) NULL,
 	[WorkingDays] [float] NULL,
 	[Advance] [float] NULL,
+	[TDS] [float] NULL,
 	[HousingLoanInterest] [float] NULL,
 	[VPF] [nvarchar] (100) NULL,
 	[SalaryPayable] [float] NULL,
@@ -967,7 +975,7 @@ CREATE TABLE [dbo].[EmployeeInfo] (
 	[EntryDate] [nvarchar] (25) NULL,
 	[ERUA] [nvarchar] (100) NULL,
 	[SrNo] [bigint] NULL,
-	[MappedFlag] [bit] NULL,
+	[MappedFlag] [int] NULL,
 	[PaymentType] [nvarchar] (100) NULL,
 	[MappedTO] [nvarchar] (100) NULL,
 	[EligibleForABRY] [bit] NULL,
@@ -1045,8 +1053,10 @@ GO
 
 CREATE TABLE [dbo].[EnterPrize City Pin Collection] (
 	[DeductorAssesseeNo] [bigint] NULL,
+	[City] [nvarchar] (100) NULL,
 	[District] [nvarchar] (100) NULL,
 	[State] [nvarchar] (100) NULL,
+	[Pin] [nvarchar] (100) NULL,
 	[SeqNo] [bigint] NULL
 )
 GO
@@ -1110,6 +1120,7 @@ CREATE TABLE [dbo].[Form 16A TDS] (
 	[DateCG] [nvarchar] (100) NULL,
 	[ChallanNo] [nvarchar] (100) NULL,
 	[BSRCode] [nvarchar] (100) NULL,
+	[TDS] [float] NULL,
 	[Surcharge] [float] NULL,
 	[EducationCess] [float] NULL,
 	[Interest] [float] NULL,
@@ -1413,6 +1424,7 @@ GO
 CREATE TABLE [dbo].[Form No 16 TDS] (
 	[FormSrNo] [nvarchar] (100) NULL,
 	[TDSFormSrNo] [nvarchar] (100) NULL,
+	[TDS] [float] NULL,
 	[SalTDS] [float] NULL,
 	[Surcharge] [float] NULL,
 	[SalSC] [nvarchar] (100) NULL,
@@ -1647,7 +1659,7 @@ GO
 CREATE TABLE [dbo].[Investment80CCE] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[DataFlag] [nvarchar] (100) NULL
+	[DataFlag] [int] NULL
 )
 GO
 
@@ -1667,8 +1679,7 @@ CREATE TABLE [dbo].[LicenseDetails] (
 	[UnlimitedClientFlag] [bit] NULL,
 	[EmployeeStrength] [int] NULL,
 	[VisibleModules] [nvarchar] (100) NULL,
-	[RenewalDue] [nvarchar] (100) NULL,
-	[Enterprize] [nvarchar] (100) NULL
+	[RenewalDue] [nvarchar] (100) NULL
 )
 GO
 
@@ -1678,7 +1689,7 @@ CREATE TABLE [dbo].[LicenseProducts] (
 GO
 
 CREATE TABLE [dbo].[Login Details] (
-	[UserID] [bit] NULL,
+	[UserID] [nvarchar] (100) NULL,
 	[Password] [nvarchar] (100) NULL
 )
 GO
@@ -1719,7 +1730,7 @@ CREATE TABLE [dbo].[OthIncome] (
 GO
 
 CREATE TABLE [dbo].[Password For Deletion] (
-	[DeductorAssesseeNo] [bigint] NULL
+	[Password] [nvarchar] (100) NULL
 )
 GO
 
@@ -1873,7 +1884,7 @@ CREATE TABLE [dbo].[ProfTaxNoOfEmployees] (
 	[DoNotExcedd2500To3500] [bit] NULL,
 	[DoNotExceed3500To5000] [bit] NULL,
 	[DoNotExceed5000To10000] [bit] NULL,
-	[DonotExceed10000] [bit] NULL
+	[DonotExceed10000] [float] NULL
 )
 GO
 
@@ -1982,7 +1993,7 @@ CREATE TABLE [dbo].[Report Monthly Salary Details] (
 	[IncomeHead] [nvarchar] (100) NULL,
 	[Income] [float] NULL,
 	[DeductionHead] [nvarchar] (100) NULL,
-	[Deduction] [float] NULL,
+	[Deduction] [int] NULL,
 	[YtoDFig] [nvarchar] (100) NULL,
 	[YtoDDeduction] [float] NULL
 )
@@ -2011,7 +2022,7 @@ CREATE TABLE [dbo].[ReportFormNo16New] (
 GO
 
 CREATE TABLE [dbo].[SalAllowances] (
-	[DataFlag] [nvarchar] (100) NULL,
+	[DataFlag] [int] NULL,
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL
 )
@@ -2062,8 +2073,9 @@ CREATE TABLE [dbo].[TCS Transaction Entry Table] (
 	[PurchaserPAN] [nvarchar] (100) NULL,
 	[ChallanID] [bigint] NULL,
 	[PurchaserID] [bigint] NULL,
-	[ChallanFlag] [nvarchar] (100) NULL,
-	[AmountAfterTDS] [float] NULL
+	[ChallanFlag] [int] NULL,
+	[AmountAfterTDS] [float] NULL,
+	[Transaction] [nvarchar] (100) NULL
 )
 GO
 
@@ -2099,7 +2111,7 @@ CREATE TABLE [dbo].[TDS Other Than Salary Computation Details] (
 	[DeducteePAN] [nvarchar] (100) NULL,
 	[ChllanID] [bigint] NULL,
 	[DeducteeID] [bigint] NULL,
-	[ChallanFlag] [nvarchar] (100) NULL,
+	[ChallanFlag] [int] NULL,
 	[NatureOfPayment] [nvarchar] (100) NULL,
 	[AmtAfterTDS] [float] NULL,
 	[Transaction] [nvarchar] (100) NULL
@@ -2118,6 +2130,7 @@ GO
 CREATE TABLE [dbo].[Working Status] (
 	[DedeductorAssesseeNo] [bigint] NULL,
 	[DeducteeStatus] [nvarchar] (100) NULL,
+	[Status] [nvarchar] (100) NULL,
 	[Color] [nvarchar] (100) NULL,
 	[DeductorAssesseeNo] [bigint] NULL
 )
