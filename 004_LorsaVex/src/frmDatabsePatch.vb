@@ -127,9 +127,9 @@ Public Class frmDatabsePatch
                         End Select
                     End While
                 Else
-                    ' When Major is above 9, every step from 9.8.0 on runs in this order on each
-                    ' launch, whatever the stored minor version.
-                    Call UpdateDatabaseFrom980()
+                    ' When Major is above 9, every step from 10.0.0 on runs in this order on each
+                    ' launch, whatever the stored minor version. The 9.8.0 step is what wrote 10.0.0,
+                    ' and run again it would shift [Deduction] and reset OURA/ERUA once more.
                     Call UpdateDatabaseFrom1000()
                     dbVersion = "10.1.0"
                     Call UpdateDatabaseFrom101()

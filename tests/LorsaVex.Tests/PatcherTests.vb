@@ -93,12 +93,20 @@ Public Class PatcherTests
     Public Sub PatchRunsBringTheBaseDatabaseToTheNewestVersion()
         ' From 8.0.0 the Major <= 9 path climbs case by case and stops at 10.0.0 ("10.0.0" < "9.8.0" as text);
         ' the next launch takes the Major > 9 path through every step to 19.0.0.
+        ' The 9.8.0 step moves the deduction codes from 24 up by one; that happens once, not on every launch.
+        Using con As SqlConnection = Open(), cmd As New SqlCommand("Insert Into [Deduction] (AssesseeNo, AY, Deduction) Values (@No, @AY, @Deduction)", con)
+            cmd.Parameters.AddWithValue("@No", 1)
+            cmd.Parameters.AddWithValue("@AY", "2024")
+            cmd.Parameters.AddWithValue("@Deduction", 24)
+            cmd.ExecuteNonQuery()
+        End Using
         PatchRun()
         Assert.Equal({"Database updated to 10.0.0"}, Messages)
         Assert.Equal("10.0.0", Scalar("Select Max(Version) From [DatabaseVersion]"))
         PatchRun()
         Assert.Equal("Database updated to 19.0.0", Messages.Last())
         Assert.Equal("19.0.0", Scalar("Select Version From [DatabaseVersion]"))
+        Assert.Equal(25, CInt(Scalar("Select Deduction From [Deduction]")))
         ' Tables that only the patches create, from the first step (8.1.0) to the 11.1 to 12.1 step.
         For Each table In {"Employee TDS Adjustment Details", "Monthly Salary Details", "FormA", "GratuityNomineeDetails"}
             Assert.Equal(1, CInt(Scalar("Select Count(*) From INFORMATION_SCHEMA.COLUMNS Where Table_Name='" & table & "' And Ordinal_Position=1")))

@@ -626,6 +626,7 @@ CREATE TABLE [dbo].[Employee Monthly Pension Nominee Details] (
 GO
 
 CREATE TABLE [dbo].[Employee Monthly Salary Details] (
+	[Month] [nvarchar] (100) NULL,
 	[DeductorAssesseeNo] [bigint] NULL,
 	[EmployeeId] [bigint] NULL,
 	[FY] [nvarchar] (100) NULL
@@ -682,6 +683,7 @@ CREATE TABLE [dbo].[Employee PFVPF Details] (
 	[PFRegistrationDate] [nvarchar] (25) NULL,
 	[PFAmountConsidered] [nvarchar] (100) NULL,
 	[PFEmpID] [nvarchar] (100) NULL,
+	[RIGHT] [nvarchar] (100) NULL,
 	[FullName] [nvarchar] (100) NULL,
 	[Wages] [float] NULL,
 	[PFSettlementDate] [nvarchar] (25) NULL,
@@ -992,6 +994,7 @@ CREATE TABLE [dbo].[EmployeeInfo] (
 	[RecruitementMedia] [nvarchar] (100) NULL,
 	[ContractorName] [nvarchar] (100) NULL,
 	[ContractorCommission] [float] NULL,
+	[Left] [nvarchar] (100) NULL,
 	[NamePrefix] [nvarchar] (100) NULL,
 	[MasterID] [nvarchar] (100) NULL,
 	[MarkForSMS] [bit] NULL,
@@ -1009,6 +1012,7 @@ CREATE TABLE [dbo].[EmployeeInfo] (
 	[ExtraWorkingDays] [float] NULL,
 	[SPLAllowance] [float] NULL,
 	[NoOfEmployee] [nvarchar] (100) NULL,
+	[month] [nvarchar] (100) NULL,
 	[ClassName] [nvarchar] (100) NULL,
 	[DeducteeDetails] [nvarchar] (100) NULL
 )
