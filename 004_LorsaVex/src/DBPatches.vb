@@ -42,7 +42,9 @@ Partial Module DBPatches
 
                     For i = 0 To ResultArr.length - 1
 
-                        If UCase(Trim(ResultArr(i))) = UCase(Trim("Initial Catalog =TaxPro EnterPrize")) Then
+                        ' The installer writes "Initial Catalog = TaxPro EnterPrize" and the main program
+                        ' "Initial Catalog =TaxPro EnterPrize", so spaces are left out of the comparison.
+                        If UCase(Replace(ResultArr(i), " ", "")) = "INITIALCATALOG=TAXPROENTERPRIZE" Then
                             ResultArr(i) = "Initial Catalog = master "
                             Exit For
                         End If

@@ -16,7 +16,8 @@ Public Class PatcherTests
 
     Public Sub New()
         Directory.CreateDirectory(Work)
-        RegistryAccess.SetKeyValue(AppKey, "SQLConnectionString", New TPUtility.TPUtility().EncryptString(Server & " Initial Catalog =TaxPro EnterPrize ; timeout = 0 "))
+        ' The connection string in the form the installer writes it.
+        RegistryAccess.SetKeyValue(AppKey, "SQLConnectionString", New TPUtility.TPUtility().EncryptString(Server & " Initial Catalog = TaxPro EnterPrize ; timeout=30 "))
         DBPatches.ConnectToBackDatabase = False
         NewDatabase()
     End Sub
