@@ -1,6 +1,7 @@
 // Makes "TaxPro EnterPrize.mdf", the database file that the installer copies and attaches, from the base schema
 // script: the script runs in a scratch database on the database server and BACKUP DATABASE writes that database
-// to the file in the server's own form. Used by make-mdf.sh and by the installer's tests.
+// to the file in the server's own form. Used by make-mdf.sh and by the installer's tests. With "attach" it also
+// copies the file to ..\SQL Database and attaches it there, as the installer does where it finds the server.
 using System;
 using System.Data.SqlClient;
 using System.IO;
@@ -36,10 +37,28 @@ static class MakeMdf
         using (var cmd = new SqlCommand(sql, con)) { cmd.CommandTimeout = 0; cmd.ExecuteNonQuery(); }
     }
 
+    static void Attach(string connectionString, string mdfPath)
+    {
+        string folder = Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(Path.GetDirectoryName(Path.GetFullPath(mdfPath)))), "SQL Database");
+        Directory.CreateDirectory(folder);
+        File.Copy(mdfPath, Path.Combine(folder, "TaxPro EnterPrize.mdf"), true);
+        using (var master = new SqlConnection(connectionString + ";Initial Catalog=master"))
+        {
+            master.Open();
+            Run(master, "IF NOT EXISTS (select * from sys.databases sd where name = N'TaxPro EnterPrize') BEGIN CREATE DATABASE [TaxPro EnterPrize] ON (FILENAME = N'"
+                + Path.Combine(folder, "TaxPro EnterPrize.mdf").Replace("'", "''") + "') FOR ATTACH END");
+        }
+    }
+
     static int Main(string[] args)
     {
         Make(args[0], args[1], args[2]);
         Console.WriteLine("written " + args[2]);
+        if (args.Length > 3 && args[3] == "attach")
+        {
+            Attach(args[0], args[2]);
+            Console.WriteLine("attached [TaxPro EnterPrize]");
+        }
         return 0;
     }
 }
