@@ -239,7 +239,7 @@ Partial Module DBPatches
         DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms) : DBUpdateCommand.CommandTimeout = 0 : DBUpdateCommand.ExecuteNonQuery()
 
         ' Deduction values of 24 and above move up by one, so 24 becomes 25 and 30 becomes 31, and
-        ' 24 is left free. There is no check here, so every run shifts the values again.
+        ' 24 is left free. There is no check here; the step runs once, from the 9.8.0 case of the patch run.
         DBUpdatestring = "Update Deduction Set Deduction=Deduction+1 Where Deduction >=24"
         DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms) : DBUpdateCommand.CommandTimeout = 0 : DBUpdateCommand.ExecuteNonQuery()
 
