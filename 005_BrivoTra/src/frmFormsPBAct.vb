@@ -99,7 +99,7 @@ Public Class frmFormsPBAct
             lblFiilFromSave.Visible = False
             Dim dt As DataTable = FillTable("SELECT * FROM dbo.[FormNoA_PBAct] WHERE AssesseeNo=@AssesseeNo And FY=@FY")
             For i As Integer = 0 To strFormAItems.Length - 1
-                SprFormA_Sheet1.Cells(i, 1).Text = IIf(dt.Rows.Count > 0, dt.Rows(0)(strFormAItems(i)(1)).ToString, "")
+                SprFormA_Sheet1.Cells(i, 1).Text = If(dt.Rows.Count > 0, dt.Rows(0)(strFormAItems(i)(1)).ToString, "")
             Next
             If dt.Rows.Count > 0 Then lblFiilFromSave.Visible = True
 
@@ -114,7 +114,7 @@ Public Class frmFormsPBAct
 
             dt = FillTable("SELECT * FROM dbo.[FormNoD_PBAct] WHERE AssesseeNo=@AssesseeNo And FY=@FY")
             For i As Integer = 0 To strFormDItems.Length - 1
-                SprFormD_Sheet1.Cells(i, 1).Text = IIf(dt.Rows.Count > 0, dt.Rows(0)(strFormDItems(i)(1)).ToString, "")
+                SprFormD_Sheet1.Cells(i, 1).Text = If(dt.Rows.Count > 0, dt.Rows(0)(strFormDItems(i)(1)).ToString, "")
             Next
 
             dt = FillTable("SELECT * FROM dbo.[FormNoC_PBAct] WHERE AssesseeNo=@AssesseeNo And FY=@FY Order By EmpName")
