@@ -23,7 +23,9 @@ Partial Class frmMahLabourWelfare
         Me.lblFiilFromSave = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
+        Me.btnSave = New System.Windows.Forms.Button
         Me.btnPreview = New System.Windows.Forms.Button
+        Me.btnDelete = New System.Windows.Forms.Button
         Me.btnClose = New System.Windows.Forms.Button
         Me.Panel2 = New System.Windows.Forms.Panel
         Me.Label4 = New System.Windows.Forms.Label
@@ -31,35 +33,37 @@ Partial Class frmMahLabourWelfare
         Me.Label5 = New System.Windows.Forms.Label
         Me.cboPeriod = New System.Windows.Forms.ComboBox
         Me.Label6 = New System.Windows.Forms.Label
-        Me.txtEstName = New System.Windows.Forms.TextBox
+        Me.txtRegion = New System.Windows.Forms.TextBox
         Me.Label7 = New System.Windows.Forms.Label
-        Me.txtRegNo = New System.Windows.Forms.TextBox
+        Me.txtEstCode = New System.Windows.Forms.TextBox
         Me.Label8 = New System.Windows.Forms.Label
-        Me.txtEstAddress = New System.Windows.Forms.TextBox
+        Me.txtEstName = New System.Windows.Forms.TextBox
         Me.Label9 = New System.Windows.Forms.Label
-        Me.txtNoOfEmployees = New System.Windows.Forms.TextBox
+        Me.txtEstAddress = New System.Windows.Forms.TextBox
         Me.Label10 = New System.Windows.Forms.Label
-        Me.txtEmployeeRate = New System.Windows.Forms.TextBox
+        Me.txtEmployerName = New System.Windows.Forms.TextBox
         Me.Label11 = New System.Windows.Forms.Label
-        Me.txtEmployerRate = New System.Windows.Forms.TextBox
+        Me.txtEstClass = New System.Windows.Forms.TextBox
         Me.Label12 = New System.Windows.Forms.Label
-        Me.txtEmployeeContribution = New System.Windows.Forms.TextBox
+        Me.txtNoOfEstablishments = New System.Windows.Forms.TextBox
         Me.Label13 = New System.Windows.Forms.Label
-        Me.txtEmployerContribution = New System.Windows.Forms.TextBox
+        Me.txtNoOfEmployees = New System.Windows.Forms.TextBox
         Me.Label14 = New System.Windows.Forms.Label
-        Me.txtUnpaidAccumulations = New System.Windows.Forms.TextBox
+        Me.txtEmployeeRate = New System.Windows.Forms.TextBox
         Me.Label15 = New System.Windows.Forms.Label
-        Me.txtFines = New System.Windows.Forms.TextBox
+        Me.txtEmployerRate = New System.Windows.Forms.TextBox
         Me.Label16 = New System.Windows.Forms.Label
-        Me.txtTotal = New System.Windows.Forms.TextBox
+        Me.txtEmployeeContribution = New System.Windows.Forms.TextBox
         Me.Label17 = New System.Windows.Forms.Label
-        Me.txtChequeNo = New System.Windows.Forms.TextBox
+        Me.txtEmployerContribution = New System.Windows.Forms.TextBox
         Me.Label18 = New System.Windows.Forms.Label
-        Me.txtBankName = New System.Windows.Forms.TextBox
+        Me.txtFines = New System.Windows.Forms.TextBox
         Me.Label19 = New System.Windows.Forms.Label
-        Me.txtPlace = New System.Windows.Forms.TextBox
+        Me.txtPenalInterest = New System.Windows.Forms.TextBox
         Me.Label20 = New System.Windows.Forms.Label
-        Me.mskDate = New System.Windows.Forms.MaskedTextBox
+        Me.txtTotal = New System.Windows.Forms.TextBox
+        Me.Label21 = New System.Windows.Forms.Label
+        Me.txtContPaidDet = New System.Windows.Forms.TextBox
         Me.Panel1.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.SuspendLayout()
@@ -72,7 +76,9 @@ Partial Class frmMahLabourWelfare
         Me.Panel1.Controls.Add(Me.lblFiilFromSave)
         Me.Panel1.Controls.Add(Me.Label1)
         Me.Panel1.Controls.Add(Me.Label2)
+        Me.Panel1.Controls.Add(Me.btnSave)
         Me.Panel1.Controls.Add(Me.btnPreview)
+        Me.Panel1.Controls.Add(Me.btnDelete)
         Me.Panel1.Controls.Add(Me.btnClose)
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
@@ -118,17 +124,41 @@ Partial Class frmMahLabourWelfare
         Me.Label2.Text = "FORM A-1"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
+        'btnSave
+        '
+        Me.btnSave.BackColor = System.Drawing.Color.Gainsboro
+        Me.btnSave.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnSave.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnSave.Location = New System.Drawing.Point(744, 42)
+        Me.btnSave.Name = "btnSave"
+        Me.btnSave.Size = New System.Drawing.Size(55, 23)
+        Me.btnSave.TabIndex = 200
+        Me.btnSave.Text = "&Save"
+        Me.btnSave.UseVisualStyleBackColor = False
+        '
         'btnPreview
         '
         Me.btnPreview.BackColor = System.Drawing.Color.Gainsboro
         Me.btnPreview.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.btnPreview.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btnPreview.Location = New System.Drawing.Point(858, 42)
+        Me.btnPreview.Location = New System.Drawing.Point(801, 42)
         Me.btnPreview.Name = "btnPreview"
         Me.btnPreview.Size = New System.Drawing.Size(64, 23)
-        Me.btnPreview.TabIndex = 200
+        Me.btnPreview.TabIndex = 201
         Me.btnPreview.Text = "&Preview"
         Me.btnPreview.UseVisualStyleBackColor = False
+        '
+        'btnDelete
+        '
+        Me.btnDelete.BackColor = System.Drawing.Color.Gainsboro
+        Me.btnDelete.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnDelete.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnDelete.Location = New System.Drawing.Point(867, 42)
+        Me.btnDelete.Name = "btnDelete"
+        Me.btnDelete.Size = New System.Drawing.Size(55, 23)
+        Me.btnDelete.TabIndex = 202
+        Me.btnDelete.Text = "Delete"
+        Me.btnDelete.UseVisualStyleBackColor = False
         '
         'btnClose
         '
@@ -138,7 +168,7 @@ Partial Class frmMahLabourWelfare
         Me.btnClose.Location = New System.Drawing.Point(924, 42)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(55, 23)
-        Me.btnClose.TabIndex = 201
+        Me.btnClose.TabIndex = 203
         Me.btnClose.Text = "&Close"
         Me.btnClose.UseVisualStyleBackColor = False
         '
@@ -164,23 +194,25 @@ Partial Class frmMahLabourWelfare
         Me.Panel2.Controls.Add(Me.Label18)
         Me.Panel2.Controls.Add(Me.Label19)
         Me.Panel2.Controls.Add(Me.Label20)
+        Me.Panel2.Controls.Add(Me.Label21)
         Me.Panel2.Controls.Add(Me.cboFY)
         Me.Panel2.Controls.Add(Me.cboPeriod)
+        Me.Panel2.Controls.Add(Me.txtRegion)
+        Me.Panel2.Controls.Add(Me.txtEstCode)
         Me.Panel2.Controls.Add(Me.txtEstName)
-        Me.Panel2.Controls.Add(Me.txtRegNo)
         Me.Panel2.Controls.Add(Me.txtEstAddress)
+        Me.Panel2.Controls.Add(Me.txtEmployerName)
+        Me.Panel2.Controls.Add(Me.txtEstClass)
+        Me.Panel2.Controls.Add(Me.txtNoOfEstablishments)
         Me.Panel2.Controls.Add(Me.txtNoOfEmployees)
         Me.Panel2.Controls.Add(Me.txtEmployeeRate)
         Me.Panel2.Controls.Add(Me.txtEmployerRate)
         Me.Panel2.Controls.Add(Me.txtEmployeeContribution)
         Me.Panel2.Controls.Add(Me.txtEmployerContribution)
-        Me.Panel2.Controls.Add(Me.txtUnpaidAccumulations)
         Me.Panel2.Controls.Add(Me.txtFines)
+        Me.Panel2.Controls.Add(Me.txtPenalInterest)
         Me.Panel2.Controls.Add(Me.txtTotal)
-        Me.Panel2.Controls.Add(Me.txtChequeNo)
-        Me.Panel2.Controls.Add(Me.txtBankName)
-        Me.Panel2.Controls.Add(Me.txtPlace)
-        Me.Panel2.Controls.Add(Me.mskDate)
+        Me.Panel2.Controls.Add(Me.txtContPaidDet)
         Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel2.Location = New System.Drawing.Point(0, 71)
         Me.Panel2.Name = "Panel2"
@@ -212,7 +244,7 @@ Partial Class frmMahLabourWelfare
         Me.Label6.Location = New System.Drawing.Point(15, 44)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(205, 18)
-        Me.Label6.Text = "Name of establishment"
+        Me.Label6.Text = "Region"
         '
         'Label7
         '
@@ -221,7 +253,7 @@ Partial Class frmMahLabourWelfare
         Me.Label7.Location = New System.Drawing.Point(495, 44)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(205, 18)
-        Me.Label7.Text = "Registration No."
+        Me.Label7.Text = "Establishment code"
         '
         'Label8
         '
@@ -230,7 +262,7 @@ Partial Class frmMahLabourWelfare
         Me.Label8.Location = New System.Drawing.Point(15, 71)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(205, 18)
-        Me.Label8.Text = "Address"
+        Me.Label8.Text = "Name of establishment"
         '
         'Label9
         '
@@ -239,7 +271,7 @@ Partial Class frmMahLabourWelfare
         Me.Label9.Location = New System.Drawing.Point(495, 71)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(205, 18)
-        Me.Label9.Text = "No. of employees"
+        Me.Label9.Text = "Address"
         '
         'Label10
         '
@@ -248,7 +280,7 @@ Partial Class frmMahLabourWelfare
         Me.Label10.Location = New System.Drawing.Point(15, 98)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(205, 18)
-        Me.Label10.Text = "Employee's contribution per employee Rs."
+        Me.Label10.Text = "Name of employer"
         '
         'Label11
         '
@@ -257,7 +289,7 @@ Partial Class frmMahLabourWelfare
         Me.Label11.Location = New System.Drawing.Point(495, 98)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(205, 18)
-        Me.Label11.Text = "Employer's contribution per employee Rs."
+        Me.Label11.Text = "Class of establishment"
         '
         'Label12
         '
@@ -266,7 +298,7 @@ Partial Class frmMahLabourWelfare
         Me.Label12.Location = New System.Drawing.Point(15, 125)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(205, 18)
-        Me.Label12.Text = "Employees' contribution Rs."
+        Me.Label12.Text = "No. of establishments"
         '
         'Label13
         '
@@ -275,7 +307,7 @@ Partial Class frmMahLabourWelfare
         Me.Label13.Location = New System.Drawing.Point(495, 125)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(205, 18)
-        Me.Label13.Text = "Employer's contribution Rs."
+        Me.Label13.Text = "No. of employees"
         '
         'Label14
         '
@@ -284,7 +316,7 @@ Partial Class frmMahLabourWelfare
         Me.Label14.Location = New System.Drawing.Point(15, 152)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(205, 18)
-        Me.Label14.Text = "Unpaid accumulations Rs."
+        Me.Label14.Text = "Employee's contribution per employee Rs."
         '
         'Label15
         '
@@ -293,7 +325,7 @@ Partial Class frmMahLabourWelfare
         Me.Label15.Location = New System.Drawing.Point(495, 152)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(205, 18)
-        Me.Label15.Text = "Fines Rs."
+        Me.Label15.Text = "Employer's contribution per employee Rs."
         '
         'Label16
         '
@@ -302,7 +334,7 @@ Partial Class frmMahLabourWelfare
         Me.Label16.Location = New System.Drawing.Point(15, 179)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(205, 18)
-        Me.Label16.Text = "Total Rs."
+        Me.Label16.Text = "Employees' contribution Rs."
         '
         'Label17
         '
@@ -311,7 +343,7 @@ Partial Class frmMahLabourWelfare
         Me.Label17.Location = New System.Drawing.Point(495, 179)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(205, 18)
-        Me.Label17.Text = "Cheque / D.D. No."
+        Me.Label17.Text = "Employer's contribution Rs."
         '
         'Label18
         '
@@ -320,7 +352,7 @@ Partial Class frmMahLabourWelfare
         Me.Label18.Location = New System.Drawing.Point(15, 206)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(205, 18)
-        Me.Label18.Text = "Name of bank"
+        Me.Label18.Text = "Fines realised from employees Rs."
         '
         'Label19
         '
@@ -329,7 +361,7 @@ Partial Class frmMahLabourWelfare
         Me.Label19.Location = New System.Drawing.Point(495, 206)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(205, 18)
-        Me.Label19.Text = "Place"
+        Me.Label19.Text = "Penal interest Rs."
         '
         'Label20
         '
@@ -338,7 +370,16 @@ Partial Class frmMahLabourWelfare
         Me.Label20.Location = New System.Drawing.Point(15, 233)
         Me.Label20.Name = "Label20"
         Me.Label20.Size = New System.Drawing.Size(205, 18)
-        Me.Label20.Text = "Date"
+        Me.Label20.Text = "Total Rs."
+        '
+        'Label21
+        '
+        Me.Label21.BackColor = System.Drawing.Color.Transparent
+        Me.Label21.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label21.Location = New System.Drawing.Point(495, 233)
+        Me.Label21.Name = "Label21"
+        Me.Label21.Size = New System.Drawing.Size(205, 18)
+        Me.Label21.Text = "Paid by (cheque / D.D., bank, date)"
         '
         'cboFY
         '
@@ -359,144 +400,150 @@ Partial Class frmMahLabourWelfare
         Me.cboPeriod.Size = New System.Drawing.Size(250, 21)
         Me.cboPeriod.TabIndex = 2
         '
+        'txtRegion
+        '
+        Me.txtRegion.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtRegion.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtRegion.Location = New System.Drawing.Point(225, 42)
+        Me.txtRegion.Name = "txtRegion"
+        Me.txtRegion.Size = New System.Drawing.Size(250, 21)
+        Me.txtRegion.TabIndex = 3
+        '
+        'txtEstCode
+        '
+        Me.txtEstCode.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtEstCode.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtEstCode.Location = New System.Drawing.Point(705, 42)
+        Me.txtEstCode.Name = "txtEstCode"
+        Me.txtEstCode.Size = New System.Drawing.Size(250, 21)
+        Me.txtEstCode.TabIndex = 4
+        '
         'txtEstName
         '
         Me.txtEstName.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtEstName.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtEstName.Location = New System.Drawing.Point(225, 42)
+        Me.txtEstName.Location = New System.Drawing.Point(225, 69)
         Me.txtEstName.Name = "txtEstName"
         Me.txtEstName.Size = New System.Drawing.Size(250, 21)
-        Me.txtEstName.TabIndex = 3
-        '
-        'txtRegNo
-        '
-        Me.txtRegNo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtRegNo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtRegNo.Location = New System.Drawing.Point(705, 42)
-        Me.txtRegNo.Name = "txtRegNo"
-        Me.txtRegNo.Size = New System.Drawing.Size(250, 21)
-        Me.txtRegNo.TabIndex = 4
+        Me.txtEstName.TabIndex = 5
         '
         'txtEstAddress
         '
         Me.txtEstAddress.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtEstAddress.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtEstAddress.Location = New System.Drawing.Point(225, 69)
+        Me.txtEstAddress.Location = New System.Drawing.Point(705, 69)
         Me.txtEstAddress.Name = "txtEstAddress"
         Me.txtEstAddress.Size = New System.Drawing.Size(250, 21)
-        Me.txtEstAddress.TabIndex = 5
+        Me.txtEstAddress.TabIndex = 6
+        '
+        'txtEmployerName
+        '
+        Me.txtEmployerName.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtEmployerName.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtEmployerName.Location = New System.Drawing.Point(225, 96)
+        Me.txtEmployerName.Name = "txtEmployerName"
+        Me.txtEmployerName.Size = New System.Drawing.Size(250, 21)
+        Me.txtEmployerName.TabIndex = 7
+        '
+        'txtEstClass
+        '
+        Me.txtEstClass.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtEstClass.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtEstClass.Location = New System.Drawing.Point(705, 96)
+        Me.txtEstClass.Name = "txtEstClass"
+        Me.txtEstClass.Size = New System.Drawing.Size(250, 21)
+        Me.txtEstClass.TabIndex = 8
+        '
+        'txtNoOfEstablishments
+        '
+        Me.txtNoOfEstablishments.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtNoOfEstablishments.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNoOfEstablishments.Location = New System.Drawing.Point(225, 123)
+        Me.txtNoOfEstablishments.Name = "txtNoOfEstablishments"
+        Me.txtNoOfEstablishments.Size = New System.Drawing.Size(250, 21)
+        Me.txtNoOfEstablishments.TabIndex = 9
         '
         'txtNoOfEmployees
         '
         Me.txtNoOfEmployees.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtNoOfEmployees.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtNoOfEmployees.Location = New System.Drawing.Point(705, 69)
+        Me.txtNoOfEmployees.Location = New System.Drawing.Point(705, 123)
         Me.txtNoOfEmployees.Name = "txtNoOfEmployees"
         Me.txtNoOfEmployees.Size = New System.Drawing.Size(250, 21)
-        Me.txtNoOfEmployees.TabIndex = 6
+        Me.txtNoOfEmployees.TabIndex = 10
         '
         'txtEmployeeRate
         '
         Me.txtEmployeeRate.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtEmployeeRate.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtEmployeeRate.Location = New System.Drawing.Point(225, 96)
+        Me.txtEmployeeRate.Location = New System.Drawing.Point(225, 150)
         Me.txtEmployeeRate.Name = "txtEmployeeRate"
         Me.txtEmployeeRate.Size = New System.Drawing.Size(250, 21)
-        Me.txtEmployeeRate.TabIndex = 7
+        Me.txtEmployeeRate.TabIndex = 11
         '
         'txtEmployerRate
         '
         Me.txtEmployerRate.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtEmployerRate.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtEmployerRate.Location = New System.Drawing.Point(705, 96)
+        Me.txtEmployerRate.Location = New System.Drawing.Point(705, 150)
         Me.txtEmployerRate.Name = "txtEmployerRate"
         Me.txtEmployerRate.Size = New System.Drawing.Size(250, 21)
-        Me.txtEmployerRate.TabIndex = 8
+        Me.txtEmployerRate.TabIndex = 12
         '
         'txtEmployeeContribution
         '
         Me.txtEmployeeContribution.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtEmployeeContribution.ReadOnly = True
         Me.txtEmployeeContribution.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtEmployeeContribution.Location = New System.Drawing.Point(225, 123)
+        Me.txtEmployeeContribution.Location = New System.Drawing.Point(225, 177)
         Me.txtEmployeeContribution.Name = "txtEmployeeContribution"
         Me.txtEmployeeContribution.Size = New System.Drawing.Size(250, 21)
-        Me.txtEmployeeContribution.TabIndex = 9
+        Me.txtEmployeeContribution.TabIndex = 13
         '
         'txtEmployerContribution
         '
         Me.txtEmployerContribution.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtEmployerContribution.ReadOnly = True
         Me.txtEmployerContribution.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtEmployerContribution.Location = New System.Drawing.Point(705, 123)
+        Me.txtEmployerContribution.Location = New System.Drawing.Point(705, 177)
         Me.txtEmployerContribution.Name = "txtEmployerContribution"
         Me.txtEmployerContribution.Size = New System.Drawing.Size(250, 21)
-        Me.txtEmployerContribution.TabIndex = 10
-        '
-        'txtUnpaidAccumulations
-        '
-        Me.txtUnpaidAccumulations.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtUnpaidAccumulations.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtUnpaidAccumulations.Location = New System.Drawing.Point(225, 150)
-        Me.txtUnpaidAccumulations.Name = "txtUnpaidAccumulations"
-        Me.txtUnpaidAccumulations.Size = New System.Drawing.Size(250, 21)
-        Me.txtUnpaidAccumulations.TabIndex = 11
+        Me.txtEmployerContribution.TabIndex = 14
         '
         'txtFines
         '
         Me.txtFines.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtFines.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtFines.Location = New System.Drawing.Point(705, 150)
+        Me.txtFines.Location = New System.Drawing.Point(225, 204)
         Me.txtFines.Name = "txtFines"
         Me.txtFines.Size = New System.Drawing.Size(250, 21)
-        Me.txtFines.TabIndex = 12
+        Me.txtFines.TabIndex = 15
+        '
+        'txtPenalInterest
+        '
+        Me.txtPenalInterest.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtPenalInterest.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPenalInterest.Location = New System.Drawing.Point(705, 204)
+        Me.txtPenalInterest.Name = "txtPenalInterest"
+        Me.txtPenalInterest.Size = New System.Drawing.Size(250, 21)
+        Me.txtPenalInterest.TabIndex = 16
         '
         'txtTotal
         '
         Me.txtTotal.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtTotal.ReadOnly = True
         Me.txtTotal.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtTotal.Location = New System.Drawing.Point(225, 177)
+        Me.txtTotal.Location = New System.Drawing.Point(225, 231)
         Me.txtTotal.Name = "txtTotal"
         Me.txtTotal.Size = New System.Drawing.Size(250, 21)
-        Me.txtTotal.TabIndex = 13
+        Me.txtTotal.TabIndex = 17
         '
-        'txtChequeNo
+        'txtContPaidDet
         '
-        Me.txtChequeNo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtChequeNo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtChequeNo.Location = New System.Drawing.Point(705, 177)
-        Me.txtChequeNo.Name = "txtChequeNo"
-        Me.txtChequeNo.Size = New System.Drawing.Size(250, 21)
-        Me.txtChequeNo.TabIndex = 14
-        '
-        'txtBankName
-        '
-        Me.txtBankName.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtBankName.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtBankName.Location = New System.Drawing.Point(225, 204)
-        Me.txtBankName.Name = "txtBankName"
-        Me.txtBankName.Size = New System.Drawing.Size(250, 21)
-        Me.txtBankName.TabIndex = 15
-        '
-        'txtPlace
-        '
-        Me.txtPlace.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtPlace.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtPlace.Location = New System.Drawing.Point(705, 204)
-        Me.txtPlace.Name = "txtPlace"
-        Me.txtPlace.Size = New System.Drawing.Size(250, 21)
-        Me.txtPlace.TabIndex = 16
-        '
-        'mskDate
-        '
-        Me.mskDate.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.mskDate.Mask = "00/00/0000"
-        Me.mskDate.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.mskDate.Location = New System.Drawing.Point(225, 231)
-        Me.mskDate.Name = "mskDate"
-        Me.mskDate.Size = New System.Drawing.Size(250, 21)
-        Me.mskDate.TabIndex = 17
+        Me.txtContPaidDet.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtContPaidDet.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtContPaidDet.Location = New System.Drawing.Point(705, 231)
+        Me.txtContPaidDet.Name = "txtContPaidDet"
+        Me.txtContPaidDet.Size = New System.Drawing.Size(250, 21)
+        Me.txtContPaidDet.TabIndex = 18
         '
         'frmMahLabourWelfare
         '
@@ -520,7 +567,9 @@ Partial Class frmMahLabourWelfare
     Friend WithEvents lblFiilFromSave As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents btnPreview As System.Windows.Forms.Button
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
     Friend WithEvents btnClose As System.Windows.Forms.Button
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents Label4 As System.Windows.Forms.Label
@@ -528,33 +577,35 @@ Partial Class frmMahLabourWelfare
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents cboPeriod As System.Windows.Forms.ComboBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents txtEstName As System.Windows.Forms.TextBox
+    Friend WithEvents txtRegion As System.Windows.Forms.TextBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents txtRegNo As System.Windows.Forms.TextBox
+    Friend WithEvents txtEstCode As System.Windows.Forms.TextBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents txtEstAddress As System.Windows.Forms.TextBox
+    Friend WithEvents txtEstName As System.Windows.Forms.TextBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents txtNoOfEmployees As System.Windows.Forms.TextBox
+    Friend WithEvents txtEstAddress As System.Windows.Forms.TextBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents txtEmployeeRate As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployerName As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
-    Friend WithEvents txtEmployerRate As System.Windows.Forms.TextBox
+    Friend WithEvents txtEstClass As System.Windows.Forms.TextBox
     Friend WithEvents Label12 As System.Windows.Forms.Label
-    Friend WithEvents txtEmployeeContribution As System.Windows.Forms.TextBox
+    Friend WithEvents txtNoOfEstablishments As System.Windows.Forms.TextBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
-    Friend WithEvents txtEmployerContribution As System.Windows.Forms.TextBox
+    Friend WithEvents txtNoOfEmployees As System.Windows.Forms.TextBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
-    Friend WithEvents txtUnpaidAccumulations As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeRate As System.Windows.Forms.TextBox
     Friend WithEvents Label15 As System.Windows.Forms.Label
-    Friend WithEvents txtFines As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployerRate As System.Windows.Forms.TextBox
     Friend WithEvents Label16 As System.Windows.Forms.Label
-    Friend WithEvents txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeContribution As System.Windows.Forms.TextBox
     Friend WithEvents Label17 As System.Windows.Forms.Label
-    Friend WithEvents txtChequeNo As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployerContribution As System.Windows.Forms.TextBox
     Friend WithEvents Label18 As System.Windows.Forms.Label
-    Friend WithEvents txtBankName As System.Windows.Forms.TextBox
+    Friend WithEvents txtFines As System.Windows.Forms.TextBox
     Friend WithEvents Label19 As System.Windows.Forms.Label
-    Friend WithEvents txtPlace As System.Windows.Forms.TextBox
+    Friend WithEvents txtPenalInterest As System.Windows.Forms.TextBox
     Friend WithEvents Label20 As System.Windows.Forms.Label
-    Friend WithEvents mskDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents txtContPaidDet As System.Windows.Forms.TextBox
 End Class
