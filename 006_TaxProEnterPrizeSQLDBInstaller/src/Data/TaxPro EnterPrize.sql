@@ -1371,6 +1371,32 @@ CREATE TABLE [dbo].[Form 6A Remittance Details] (
 )
 GO
 
+CREATE TABLE [dbo].[Form No 10] (
+	[AssesseeNo] [bigint] NULL,
+	[AY] [nvarchar] (100) NULL,
+	[Month] [nvarchar] (100) NULL,
+	[EstablishmentName] [nvarchar] (max) NULL,
+	[EstablishmentAddr] [nvarchar] (max) NULL,
+	[CodeNo] [nvarchar] (100) NULL,
+	[GroupCode] [nvarchar] (100) NULL,
+	[VerificationDate] [nvarchar] (25) NULL
+)
+GO
+
+CREATE TABLE [dbo].[Form No 10 Info] (
+	[AssesseeNo] [bigint] NULL,
+	[AY] [nvarchar] (100) NULL,
+	[Month] [nvarchar] (100) NULL,
+	[SrNo] [int] NULL,
+	[AccountNo] [nvarchar] (100) NULL,
+	[EmployeeName] [nvarchar] (max) NULL,
+	[FatherName] [nvarchar] (max) NULL,
+	[LeavingDate] [nvarchar] (25) NULL,
+	[ReasonForLeaving] [nvarchar] (max) NULL,
+	[Remarks] [nvarchar] (max) NULL
+)
+GO
+
 CREATE TABLE [dbo].[Form No 12A] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
