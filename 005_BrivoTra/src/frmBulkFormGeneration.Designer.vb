@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmBulkFormGeneration
     Inherits System.Windows.Forms.Form
 
@@ -404,4 +405,5 @@ Partial Class frmBulkFormGeneration
 
     End Sub
 
+    Private components As System.ComponentModel.IContainer
 End Class

@@ -1003,4 +1003,42 @@ Partial Class frmEmployeeIndex
         Call Me.InitializeComponentPart5()
         Call Me.InitializeComponentPart6()
     End Sub
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents CopySelectedEmployeeToToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnCloseDocument As System.Windows.Forms.Button
+    Friend WithEvents btnAddDoc As System.Windows.Forms.Button
+    Friend WithEvents txtChilds As System.Windows.Forms.TextBox
+    Friend WithEvents butUpdateAllEmployeeInformation As System.Windows.Forms.Button
+    Friend WithEvents chkAttendBonus As System.Windows.Forms.CheckBox
+    Friend WithEvents mskEID As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtEIDName As System.Windows.Forms.TextBox
+    Friend WithEvents mskAadharNo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox10 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox12 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox14 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox18 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox34 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents btnWeeklyOff As System.Windows.Forms.Button
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents lstDocList As System.Windows.Forms.ListView
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents btnAppointmentLetter As System.Windows.Forms.Button
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents lblEmpRemark As System.Windows.Forms.Label
+    Friend WithEvents lblEmpAttID As System.Windows.Forms.Label
+    Friend WithEvents lblSrNo As System.Windows.Forms.Label
 End Class

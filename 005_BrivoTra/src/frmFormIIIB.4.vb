@@ -4,18 +4,6 @@ Partial Public Class frmFormIIIB
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' These four values plus DeductorID form the key of a saved return, and the same key columns
-    ''' exist in all three tables. The key always comes from the combo text as currently shown, not
-    ''' from the row that was loaded.
-    ''' </summary>
-    Private Sub AddFormKeyParameters(ByVal cmd As SqlClient.SqlCommand)
-        cmd.Parameters.AddWithValue("@FY", Me.cboFY.Text)
-        cmd.Parameters.AddWithValue("@ReturnMonth", Me.cboMonths.Text)
-        cmd.Parameters.AddWithValue("@ReturnType", Me.cboReturnType.Text)
-        cmd.Parameters.AddWithValue("@Branch", Me.cboBranch.Text)
-    End Sub
-
-    ''' <summary>
     ''' Fills the form from the saved return that matches the current key. If nothing matches, it
     ''' leaves every control as it was. If several rows match, only the first is used, because the
     ''' table has no key that prevents duplicates.
