@@ -941,10 +941,6 @@ Partial Class PFAnnualReturn1
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents mnuInsertRow As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuDeleteRow As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuPrintSheet As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuCalculator As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents Label12 As System.Windows.Forms.Label
