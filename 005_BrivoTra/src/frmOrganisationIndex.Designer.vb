@@ -434,9 +434,9 @@ Partial Class frmOrganisationIndex
         '
         'lstState
         '
-        Me.lstState.Location = New System.Drawing.Point(174, 293)
+        Me.lstState.Location = New System.Drawing.Point(718, 320)
         Me.lstState.Name = "lstState"
-        Me.lstState.Size = New System.Drawing.Size(160, 80)
+        Me.lstState.Size = New System.Drawing.Size(160, 60)
         Me.lstState.TabIndex = 27
         Me.lstState.Visible = False
         '
@@ -506,16 +506,16 @@ Partial Class frmOrganisationIndex
         '
         'txtFactoryNature
         '
-        Me.txtFactoryNature.Location = New System.Drawing.Point(612, 212)
+        Me.txtFactoryNature.Location = New System.Drawing.Point(426, 212)
         Me.txtFactoryNature.Name = "txtFactoryNature"
         Me.txtFactoryNature.Size = New System.Drawing.Size(160, 21)
         Me.txtFactoryNature.TabIndex = 39
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(476, 212)
+        Me.Label4.Location = New System.Drawing.Point(300, 212)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(130, 20)
+        Me.Label4.Size = New System.Drawing.Size(120, 20)
         Me.Label4.Text = "Nature of Factory"
         '
         'cboSearchBy
@@ -569,7 +569,6 @@ Partial Class frmOrganisationIndex
         Me.grpDeductorInfo.Controls.Add(Me.cboHeadOfficeList)
         Me.grpDeductorInfo.Controls.Add(Me.lblGroup)
         Me.grpDeductorInfo.Controls.Add(Me.cboAssesseeGroup)
-        Me.grpDeductorInfo.Controls.Add(Me.chkUnregisteredFirm)
         Me.grpDeductorInfo.Controls.Add(Me.lblFirstName)
         Me.grpDeductorInfo.Controls.Add(Me.txtFirstName)
         Me.grpDeductorInfo.Controls.Add(Me.lblMiddleName)
@@ -598,6 +597,7 @@ Partial Class frmOrganisationIndex
         Me.grpDeductorInfo.Controls.Add(Me.cboWard)
         Me.grpDeductorInfo.Controls.Add(Me.Label4)
         Me.grpDeductorInfo.Controls.Add(Me.txtFactoryNature)
+        Me.grpDeductorInfo.Controls.Add(Me.chkUnregisteredFirm)
         Me.grpDeductorInfo.Controls.Add(Me.lblAdrr1)
         Me.grpDeductorInfo.Controls.Add(Me.txtAddress1)
         Me.grpDeductorInfo.Controls.Add(Me.lblAddr2)
@@ -612,7 +612,6 @@ Partial Class frmOrganisationIndex
         Me.grpDeductorInfo.Controls.Add(Me.txtDistrict)
         Me.grpDeductorInfo.Controls.Add(Me.lblState)
         Me.grpDeductorInfo.Controls.Add(Me.cboState)
-        Me.grpDeductorInfo.Controls.Add(Me.lstState)
         Me.grpDeductorInfo.Controls.Add(Me.lblPIN)
         Me.grpDeductorInfo.Controls.Add(Me.txtPIN)
         Me.grpDeductorInfo.Controls.Add(Me.lblPhNo)
@@ -623,6 +622,7 @@ Partial Class frmOrganisationIndex
         Me.grpDeductorInfo.Controls.Add(Me.lblEmail)
         Me.grpDeductorInfo.Controls.Add(Me.txtEmail)
         Me.grpDeductorInfo.Controls.Add(Me.Label1)
+        Me.grpDeductorInfo.Controls.Add(Me.lstState)
         Me.grpDeductorInfo.Controls.Add(Me.chkEligibleForPMGKY)
         Me.grpDeductorInfo.Controls.Add(Me.lnkNotesOnPMGKY)
         Me.grpDeductorInfo.Controls.Add(Me.LinkLabel1)
@@ -641,7 +641,7 @@ Partial Class frmOrganisationIndex
         Me.grpDeductorInfo.Controls.Add(Me.grpLoginDetails)
         Me.grpDeductorInfo.Location = New System.Drawing.Point(310, 8)
         Me.grpDeductorInfo.Name = "grpDeductorInfo"
-        Me.grpDeductorInfo.Size = New System.Drawing.Size(926, 760)
+        Me.grpDeductorInfo.Size = New System.Drawing.Size(912, 733)
         Me.grpDeductorInfo.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         '
         'sprBranchInfo
@@ -657,82 +657,82 @@ Partial Class frmOrganisationIndex
         '
         Me.lblOrgCode.Location = New System.Drawing.Point(8, 50)
         Me.lblOrgCode.Name = "lblOrgCode"
-        Me.lblOrgCode.Size = New System.Drawing.Size(130, 20)
+        Me.lblOrgCode.Size = New System.Drawing.Size(120, 20)
         Me.lblOrgCode.Text = "Organisation Code"
         '
         'txtOrganisationCode
         '
-        Me.txtOrganisationCode.Location = New System.Drawing.Point(144, 50)
+        Me.txtOrganisationCode.Location = New System.Drawing.Point(134, 50)
         Me.txtOrganisationCode.Name = "txtOrganisationCode"
         Me.txtOrganisationCode.Size = New System.Drawing.Size(160, 21)
         Me.txtOrganisationCode.TabIndex = 49
         '
         'lblDeductorType
         '
-        Me.lblDeductorType.Location = New System.Drawing.Point(310, 50)
+        Me.lblDeductorType.Location = New System.Drawing.Point(300, 50)
         Me.lblDeductorType.Name = "lblDeductorType"
-        Me.lblDeductorType.Size = New System.Drawing.Size(130, 20)
+        Me.lblDeductorType.Size = New System.Drawing.Size(120, 20)
         Me.lblDeductorType.Text = "Organisation Type"
         '
         'lblOfficeType
         '
         Me.lblOfficeType.Location = New System.Drawing.Point(8, 77)
         Me.lblOfficeType.Name = "lblOfficeType"
-        Me.lblOfficeType.Size = New System.Drawing.Size(130, 20)
+        Me.lblOfficeType.Size = New System.Drawing.Size(120, 20)
         Me.lblOfficeType.Text = "Office Type"
         '
         'lblCorporateOffice
         '
-        Me.lblCorporateOffice.Location = New System.Drawing.Point(310, 77)
+        Me.lblCorporateOffice.Location = New System.Drawing.Point(300, 77)
         Me.lblCorporateOffice.Name = "lblCorporateOffice"
-        Me.lblCorporateOffice.Size = New System.Drawing.Size(130, 20)
+        Me.lblCorporateOffice.Size = New System.Drawing.Size(120, 20)
         Me.lblCorporateOffice.Text = "Corporate Office"
         '
         'lblLastName
         '
-        Me.lblLastName.Location = New System.Drawing.Point(788, 104)
+        Me.lblLastName.Location = New System.Drawing.Point(592, 104)
         Me.lblLastName.Name = "lblLastName"
-        Me.lblLastName.Size = New System.Drawing.Size(130, 20)
+        Me.lblLastName.Size = New System.Drawing.Size(120, 20)
         Me.lblLastName.Text = "Last Name"
         '
         'lblMiddleName
         '
-        Me.lblMiddleName.Location = New System.Drawing.Point(486, 104)
+        Me.lblMiddleName.Location = New System.Drawing.Point(300, 104)
         Me.lblMiddleName.Name = "lblMiddleName"
-        Me.lblMiddleName.Size = New System.Drawing.Size(130, 20)
+        Me.lblMiddleName.Size = New System.Drawing.Size(120, 20)
         Me.lblMiddleName.Text = "Middle Name"
         '
         'lblPhNo
         '
-        Me.lblPhNo.Location = New System.Drawing.Point(642, 293)
+        Me.lblPhNo.Location = New System.Drawing.Point(592, 293)
         Me.lblPhNo.Name = "lblPhNo"
-        Me.lblPhNo.Size = New System.Drawing.Size(130, 20)
+        Me.lblPhNo.Size = New System.Drawing.Size(120, 20)
         Me.lblPhNo.Text = "Phone (STD / No.)"
         '
         'lblAddr4
         '
-        Me.lblAddr4.Location = New System.Drawing.Point(778, 239)
+        Me.lblAddr4.Location = New System.Drawing.Point(8, 266)
         Me.lblAddr4.Name = "lblAddr4"
-        Me.lblAddr4.Size = New System.Drawing.Size(130, 20)
+        Me.lblAddr4.Size = New System.Drawing.Size(120, 20)
         Me.lblAddr4.Text = "Address 4"
         '
         'lblAddr3
         '
-        Me.lblAddr3.Location = New System.Drawing.Point(476, 239)
+        Me.lblAddr3.Location = New System.Drawing.Point(592, 239)
         Me.lblAddr3.Name = "lblAddr3"
-        Me.lblAddr3.Size = New System.Drawing.Size(130, 20)
+        Me.lblAddr3.Size = New System.Drawing.Size(120, 20)
         Me.lblAddr3.Text = "Address 3"
         '
         'lblAddr2
         '
-        Me.lblAddr2.Location = New System.Drawing.Point(174, 239)
+        Me.lblAddr2.Location = New System.Drawing.Point(300, 239)
         Me.lblAddr2.Name = "lblAddr2"
-        Me.lblAddr2.Size = New System.Drawing.Size(130, 20)
+        Me.lblAddr2.Size = New System.Drawing.Size(120, 20)
         Me.lblAddr2.Text = "Address 2"
         '
         'cmdDeductorCancel
         '
-        Me.cmdDeductorCancel.Location = New System.Drawing.Point(124, 439)
+        Me.cmdDeductorCancel.Location = New System.Drawing.Point(356, 412)
         Me.cmdDeductorCancel.Name = "cmdDeductorCancel"
         Me.cmdDeductorCancel.Size = New System.Drawing.Size(110, 27)
         Me.cmdDeductorCancel.TabIndex = 59
@@ -740,7 +740,7 @@ Partial Class frmOrganisationIndex
         '
         'cmdAddUpdateDeductor1
         '
-        Me.cmdAddUpdateDeductor1.Location = New System.Drawing.Point(798, 406)
+        Me.cmdAddUpdateDeductor1.Location = New System.Drawing.Point(124, 412)
         Me.cmdAddUpdateDeductor1.Name = "cmdAddUpdateDeductor1"
         Me.cmdAddUpdateDeductor1.Size = New System.Drawing.Size(110, 27)
         Me.cmdAddUpdateDeductor1.TabIndex = 60
@@ -748,7 +748,7 @@ Partial Class frmOrganisationIndex
         '
         'mskDOB
         '
-        Me.mskDOB.Location = New System.Drawing.Point(8, 185)
+        Me.mskDOB.Location = New System.Drawing.Point(718, 158)
         Me.mskDOB.Name = "mskDOB"
         Me.mskDOB.Size = New System.Drawing.Size(100, 21)
         Me.mskDOB.TabIndex = 61
@@ -756,14 +756,14 @@ Partial Class frmOrganisationIndex
         '
         'txtAddress2
         '
-        Me.txtAddress2.Location = New System.Drawing.Point(310, 239)
+        Me.txtAddress2.Location = New System.Drawing.Point(426, 239)
         Me.txtAddress2.Name = "txtAddress2"
         Me.txtAddress2.Size = New System.Drawing.Size(160, 21)
         Me.txtAddress2.TabIndex = 62
         '
         'txtPAN
         '
-        Me.txtPAN.Location = New System.Drawing.Point(250, 185)
+        Me.txtPAN.Location = New System.Drawing.Point(134, 185)
         Me.txtPAN.Name = "txtPAN"
         Me.txtPAN.Size = New System.Drawing.Size(160, 21)
         Me.txtPAN.TabIndex = 63
@@ -779,121 +779,121 @@ Partial Class frmOrganisationIndex
         '
         'lblGroup
         '
-        Me.lblGroup.Location = New System.Drawing.Point(612, 77)
+        Me.lblGroup.Location = New System.Drawing.Point(592, 77)
         Me.lblGroup.Name = "lblGroup"
-        Me.lblGroup.Size = New System.Drawing.Size(130, 20)
+        Me.lblGroup.Size = New System.Drawing.Size(120, 20)
         Me.lblGroup.Text = "Group"
         '
         'txtTAN
         '
-        Me.txtTAN.Location = New System.Drawing.Point(552, 185)
+        Me.txtTAN.Location = New System.Drawing.Point(426, 185)
         Me.txtTAN.Name = "txtTAN"
         Me.txtTAN.Size = New System.Drawing.Size(160, 21)
         Me.txtTAN.TabIndex = 66
         '
         'lblDTAN
         '
-        Me.lblDTAN.Location = New System.Drawing.Point(416, 185)
+        Me.lblDTAN.Location = New System.Drawing.Point(300, 185)
         Me.lblDTAN.Name = "lblDTAN"
-        Me.lblDTAN.Size = New System.Drawing.Size(130, 20)
+        Me.lblDTAN.Size = New System.Drawing.Size(120, 20)
         Me.lblDTAN.Text = "TAN"
         '
         'lblTDSCircle
         '
-        Me.lblTDSCircle.Location = New System.Drawing.Point(174, 212)
+        Me.lblTDSCircle.Location = New System.Drawing.Point(8, 212)
         Me.lblTDSCircle.Name = "lblTDSCircle"
-        Me.lblTDSCircle.Size = New System.Drawing.Size(130, 20)
+        Me.lblTDSCircle.Size = New System.Drawing.Size(120, 20)
         Me.lblTDSCircle.Text = "TDS Circle / Ward"
         '
         'lblSex
         '
-        Me.lblSex.Location = New System.Drawing.Point(476, 158)
+        Me.lblSex.Location = New System.Drawing.Point(300, 158)
         Me.lblSex.Name = "lblSex"
-        Me.lblSex.Size = New System.Drawing.Size(130, 20)
+        Me.lblSex.Size = New System.Drawing.Size(120, 20)
         Me.lblSex.Text = "Sex"
         '
         'lblFormationDate
         '
-        Me.lblFormationDate.Location = New System.Drawing.Point(778, 158)
+        Me.lblFormationDate.Location = New System.Drawing.Point(592, 158)
         Me.lblFormationDate.Name = "lblFormationDate"
-        Me.lblFormationDate.Size = New System.Drawing.Size(130, 20)
+        Me.lblFormationDate.Size = New System.Drawing.Size(120, 20)
         Me.lblFormationDate.Text = "Date of Formation"
         '
         'txtEmail
         '
-        Me.txtEmail.Location = New System.Drawing.Point(556, 379)
+        Me.txtEmail.Location = New System.Drawing.Point(426, 320)
         Me.txtEmail.Name = "txtEmail"
         Me.txtEmail.Size = New System.Drawing.Size(160, 21)
         Me.txtEmail.TabIndex = 71
         '
         'lblEmail
         '
-        Me.lblEmail.Location = New System.Drawing.Point(420, 379)
+        Me.lblEmail.Location = New System.Drawing.Point(300, 320)
         Me.lblEmail.Name = "lblEmail"
-        Me.lblEmail.Size = New System.Drawing.Size(130, 20)
+        Me.lblEmail.Size = New System.Drawing.Size(120, 20)
         Me.lblEmail.Text = "E-mail"
         '
         'txtDesignation
         '
-        Me.txtDesignation.Location = New System.Drawing.Point(8, 158)
+        Me.txtDesignation.Location = New System.Drawing.Point(718, 131)
         Me.txtDesignation.Name = "txtDesignation"
         Me.txtDesignation.Size = New System.Drawing.Size(160, 21)
         Me.txtDesignation.TabIndex = 73
         '
         'lblDesignation
         '
-        Me.lblDesignation.Location = New System.Drawing.Point(778, 131)
+        Me.lblDesignation.Location = New System.Drawing.Point(592, 131)
         Me.lblDesignation.Name = "lblDesignation"
-        Me.lblDesignation.Size = New System.Drawing.Size(130, 20)
+        Me.lblDesignation.Size = New System.Drawing.Size(120, 20)
         Me.lblDesignation.Text = "Designation"
         '
         'txtCellNo
         '
-        Me.txtCellNo.Location = New System.Drawing.Point(254, 379)
+        Me.txtCellNo.Location = New System.Drawing.Point(134, 320)
         Me.txtCellNo.Name = "txtCellNo"
         Me.txtCellNo.Size = New System.Drawing.Size(160, 21)
         Me.txtCellNo.TabIndex = 75
         '
         'lblcellNo
         '
-        Me.lblcellNo.Location = New System.Drawing.Point(118, 379)
+        Me.lblcellNo.Location = New System.Drawing.Point(8, 320)
         Me.lblcellNo.Name = "lblcellNo"
-        Me.lblcellNo.Size = New System.Drawing.Size(130, 20)
+        Me.lblcellNo.Size = New System.Drawing.Size(120, 20)
         Me.lblcellNo.Text = "Cell No."
         '
         'txtPhone
         '
-        Me.txtPhone.Location = New System.Drawing.Point(8, 379)
+        Me.txtPhone.Location = New System.Drawing.Point(774, 293)
         Me.txtPhone.Name = "txtPhone"
         Me.txtPhone.Size = New System.Drawing.Size(104, 21)
         Me.txtPhone.TabIndex = 77
         '
         'txtSTDCode
         '
-        Me.txtSTDCode.Location = New System.Drawing.Point(778, 293)
+        Me.txtSTDCode.Location = New System.Drawing.Point(718, 293)
         Me.txtSTDCode.Name = "txtSTDCode"
         Me.txtSTDCode.Size = New System.Drawing.Size(50, 21)
         Me.txtSTDCode.TabIndex = 78
         '
         'txtPIN
         '
-        Me.txtPIN.Location = New System.Drawing.Point(476, 293)
+        Me.txtPIN.Location = New System.Drawing.Point(426, 293)
         Me.txtPIN.Name = "txtPIN"
         Me.txtPIN.Size = New System.Drawing.Size(160, 21)
         Me.txtPIN.TabIndex = 79
         '
         'lblPIN
         '
-        Me.lblPIN.Location = New System.Drawing.Point(340, 293)
+        Me.lblPIN.Location = New System.Drawing.Point(300, 293)
         Me.lblPIN.Name = "lblPIN"
-        Me.lblPIN.Size = New System.Drawing.Size(130, 20)
+        Me.lblPIN.Size = New System.Drawing.Size(120, 20)
         Me.lblPIN.Text = "PIN"
         '
         'lblState
         '
-        Me.lblState.Location = New System.Drawing.Point(778, 266)
+        Me.lblState.Location = New System.Drawing.Point(8, 293)
         Me.lblState.Name = "lblState"
-        Me.lblState.Size = New System.Drawing.Size(130, 20)
+        Me.lblState.Size = New System.Drawing.Size(120, 20)
         Me.lblState.Text = "State"
         '
         'sprBranchInfo_Sheet1
@@ -908,209 +908,209 @@ Partial Class frmOrganisationIndex
         '
         'txtDistrict
         '
-        Me.txtDistrict.Location = New System.Drawing.Point(612, 266)
+        Me.txtDistrict.Location = New System.Drawing.Point(718, 266)
         Me.txtDistrict.Name = "txtDistrict"
         Me.txtDistrict.Size = New System.Drawing.Size(160, 21)
         Me.txtDistrict.TabIndex = 84
         '
         'lblDistrict
         '
-        Me.lblDistrict.Location = New System.Drawing.Point(476, 266)
+        Me.lblDistrict.Location = New System.Drawing.Point(592, 266)
         Me.lblDistrict.Name = "lblDistrict"
-        Me.lblDistrict.Size = New System.Drawing.Size(130, 20)
+        Me.lblDistrict.Size = New System.Drawing.Size(120, 20)
         Me.lblDistrict.Text = "District"
         '
         'lblCity
         '
-        Me.lblCity.Location = New System.Drawing.Point(174, 266)
+        Me.lblCity.Location = New System.Drawing.Point(300, 266)
         Me.lblCity.Name = "lblCity"
-        Me.lblCity.Size = New System.Drawing.Size(130, 20)
+        Me.lblCity.Size = New System.Drawing.Size(120, 20)
         Me.lblCity.Text = "City"
         '
         'txtAddress4
         '
-        Me.txtAddress4.Location = New System.Drawing.Point(8, 266)
+        Me.txtAddress4.Location = New System.Drawing.Point(134, 266)
         Me.txtAddress4.Name = "txtAddress4"
         Me.txtAddress4.Size = New System.Drawing.Size(160, 21)
         Me.txtAddress4.TabIndex = 87
         '
         'txtAddress3
         '
-        Me.txtAddress3.Location = New System.Drawing.Point(612, 239)
+        Me.txtAddress3.Location = New System.Drawing.Point(718, 239)
         Me.txtAddress3.Name = "txtAddress3"
         Me.txtAddress3.Size = New System.Drawing.Size(160, 21)
         Me.txtAddress3.TabIndex = 88
         '
         'txtAddress1
         '
-        Me.txtAddress1.Location = New System.Drawing.Point(8, 239)
+        Me.txtAddress1.Location = New System.Drawing.Point(134, 239)
         Me.txtAddress1.Name = "txtAddress1"
         Me.txtAddress1.Size = New System.Drawing.Size(160, 21)
         Me.txtAddress1.TabIndex = 89
         '
         'lblAdrr1
         '
-        Me.lblAdrr1.Location = New System.Drawing.Point(778, 212)
+        Me.lblAdrr1.Location = New System.Drawing.Point(8, 239)
         Me.lblAdrr1.Name = "lblAdrr1"
-        Me.lblAdrr1.Size = New System.Drawing.Size(130, 20)
+        Me.lblAdrr1.Size = New System.Drawing.Size(120, 20)
         Me.lblAdrr1.Text = "Address 1"
         '
         'lblPrFatherName
         '
-        Me.lblPrFatherName.Location = New System.Drawing.Point(174, 131)
+        Me.lblPrFatherName.Location = New System.Drawing.Point(8, 131)
         Me.lblPrFatherName.Name = "lblPrFatherName"
-        Me.lblPrFatherName.Size = New System.Drawing.Size(130, 20)
+        Me.lblPrFatherName.Size = New System.Drawing.Size(120, 20)
         Me.lblPrFatherName.Text = "Father's Name"
         '
         'txtPRFatherName
         '
-        Me.txtPRFatherName.Location = New System.Drawing.Point(310, 131)
+        Me.txtPRFatherName.Location = New System.Drawing.Point(134, 131)
         Me.txtPRFatherName.Name = "txtPRFatherName"
         Me.txtPRFatherName.Size = New System.Drawing.Size(160, 21)
         Me.txtPRFatherName.TabIndex = 92
         '
         'txtFatherName
         '
-        Me.txtFatherName.Location = New System.Drawing.Point(612, 131)
+        Me.txtFatherName.Location = New System.Drawing.Point(426, 131)
         Me.txtFatherName.Name = "txtFatherName"
         Me.txtFatherName.Size = New System.Drawing.Size(160, 21)
         Me.txtFatherName.TabIndex = 93
         '
         'lblAuthPerson
         '
-        Me.lblAuthPerson.Location = New System.Drawing.Point(476, 131)
+        Me.lblAuthPerson.Location = New System.Drawing.Point(300, 131)
         Me.lblAuthPerson.Name = "lblAuthPerson"
-        Me.lblAuthPerson.Size = New System.Drawing.Size(130, 20)
+        Me.lblAuthPerson.Size = New System.Drawing.Size(120, 20)
         Me.lblAuthPerson.Text = "Responsible Person"
         '
         'lblResStatus
         '
-        Me.lblResStatus.Location = New System.Drawing.Point(174, 158)
+        Me.lblResStatus.Location = New System.Drawing.Point(8, 158)
         Me.lblResStatus.Name = "lblResStatus"
-        Me.lblResStatus.Size = New System.Drawing.Size(130, 20)
+        Me.lblResStatus.Size = New System.Drawing.Size(120, 20)
         Me.lblResStatus.Text = "Residential Status"
         '
         'txtLastName
         '
-        Me.txtLastName.Location = New System.Drawing.Point(8, 131)
+        Me.txtLastName.Location = New System.Drawing.Point(718, 104)
         Me.txtLastName.Name = "txtLastName"
         Me.txtLastName.Size = New System.Drawing.Size(160, 21)
         Me.txtLastName.TabIndex = 96
         '
         'txtMiddleName
         '
-        Me.txtMiddleName.Location = New System.Drawing.Point(622, 104)
+        Me.txtMiddleName.Location = New System.Drawing.Point(426, 104)
         Me.txtMiddleName.Name = "txtMiddleName"
         Me.txtMiddleName.Size = New System.Drawing.Size(160, 21)
         Me.txtMiddleName.TabIndex = 97
         '
         'txtFirstName
         '
-        Me.txtFirstName.Location = New System.Drawing.Point(320, 104)
+        Me.txtFirstName.Location = New System.Drawing.Point(134, 104)
         Me.txtFirstName.Name = "txtFirstName"
         Me.txtFirstName.Size = New System.Drawing.Size(160, 21)
         Me.txtFirstName.TabIndex = 98
         '
         'lblFirstName
         '
-        Me.lblFirstName.Location = New System.Drawing.Point(184, 104)
+        Me.lblFirstName.Location = New System.Drawing.Point(8, 104)
         Me.lblFirstName.Name = "lblFirstName"
-        Me.lblFirstName.Size = New System.Drawing.Size(130, 20)
+        Me.lblFirstName.Size = New System.Drawing.Size(120, 20)
         Me.lblFirstName.Text = "Name"
         '
         'lblStatus
         '
-        Me.lblStatus.Location = New System.Drawing.Point(612, 50)
+        Me.lblStatus.Location = New System.Drawing.Point(592, 50)
         Me.lblStatus.Name = "lblStatus"
-        Me.lblStatus.Size = New System.Drawing.Size(130, 20)
+        Me.lblStatus.Size = New System.Drawing.Size(120, 20)
         Me.lblStatus.Text = "Status"
         '
         'lblPan
         '
-        Me.lblPan.Location = New System.Drawing.Point(114, 185)
+        Me.lblPan.Location = New System.Drawing.Point(8, 185)
         Me.lblPan.Name = "lblPan"
-        Me.lblPan.Size = New System.Drawing.Size(130, 20)
+        Me.lblPan.Size = New System.Drawing.Size(120, 20)
         Me.lblPan.Text = "PAN"
         '
         'cboStatus
         '
-        Me.cboStatus.Location = New System.Drawing.Point(748, 50)
+        Me.cboStatus.Location = New System.Drawing.Point(718, 50)
         Me.cboStatus.Name = "cboStatus"
         Me.cboStatus.Size = New System.Drawing.Size(160, 21)
         Me.cboStatus.TabIndex = 102
         '
         'cboWard
         '
-        Me.cboWard.Location = New System.Drawing.Point(310, 212)
+        Me.cboWard.Location = New System.Drawing.Point(134, 212)
         Me.cboWard.Name = "cboWard"
         Me.cboWard.Size = New System.Drawing.Size(160, 21)
         Me.cboWard.TabIndex = 103
         '
         'cbodeductorType
         '
-        Me.cbodeductorType.Location = New System.Drawing.Point(446, 50)
+        Me.cbodeductorType.Location = New System.Drawing.Point(426, 50)
         Me.cbodeductorType.Name = "cbodeductorType"
         Me.cbodeductorType.Size = New System.Drawing.Size(160, 21)
         Me.cbodeductorType.TabIndex = 104
         '
         'cboResStatus
         '
-        Me.cboResStatus.Location = New System.Drawing.Point(310, 158)
+        Me.cboResStatus.Location = New System.Drawing.Point(134, 158)
         Me.cboResStatus.Name = "cboResStatus"
         Me.cboResStatus.Size = New System.Drawing.Size(160, 21)
         Me.cboResStatus.TabIndex = 105
         '
         'cboSex
         '
-        Me.cboSex.Location = New System.Drawing.Point(612, 158)
+        Me.cboSex.Location = New System.Drawing.Point(426, 158)
         Me.cboSex.Name = "cboSex"
         Me.cboSex.Size = New System.Drawing.Size(160, 21)
         Me.cboSex.TabIndex = 106
         '
         'cboState
         '
-        Me.cboState.Location = New System.Drawing.Point(8, 293)
+        Me.cboState.Location = New System.Drawing.Point(134, 293)
         Me.cboState.Name = "cboState"
         Me.cboState.Size = New System.Drawing.Size(160, 21)
         Me.cboState.TabIndex = 107
         '
         'cboAssesseeGroup
         '
-        Me.cboAssesseeGroup.Location = New System.Drawing.Point(748, 77)
+        Me.cboAssesseeGroup.Location = New System.Drawing.Point(718, 77)
         Me.cboAssesseeGroup.Name = "cboAssesseeGroup"
         Me.cboAssesseeGroup.Size = New System.Drawing.Size(160, 21)
         Me.cboAssesseeGroup.TabIndex = 108
         '
         'cboOfficeType
         '
-        Me.cboOfficeType.Location = New System.Drawing.Point(144, 77)
+        Me.cboOfficeType.Location = New System.Drawing.Point(134, 77)
         Me.cboOfficeType.Name = "cboOfficeType"
         Me.cboOfficeType.Size = New System.Drawing.Size(160, 21)
         Me.cboOfficeType.TabIndex = 109
         '
         'cboCity
         '
-        Me.cboCity.Location = New System.Drawing.Point(310, 266)
+        Me.cboCity.Location = New System.Drawing.Point(426, 266)
         Me.cboCity.Name = "cboCity"
         Me.cboCity.Size = New System.Drawing.Size(160, 21)
         Me.cboCity.TabIndex = 110
         '
         'cboHeadOfficeList
         '
-        Me.cboHeadOfficeList.Location = New System.Drawing.Point(446, 77)
+        Me.cboHeadOfficeList.Location = New System.Drawing.Point(426, 77)
         Me.cboHeadOfficeList.Name = "cboHeadOfficeList"
         Me.cboHeadOfficeList.Size = New System.Drawing.Size(160, 21)
         Me.cboHeadOfficeList.TabIndex = 111
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(722, 379)
+        Me.Label1.Location = New System.Drawing.Point(592, 320)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(130, 20)
+        Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'cmdUpdateDeductor1
         '
-        Me.cmdUpdateDeductor1.Location = New System.Drawing.Point(8, 439)
+        Me.cmdUpdateDeductor1.Location = New System.Drawing.Point(240, 412)
         Me.cmdUpdateDeductor1.Name = "cmdUpdateDeductor1"
         Me.cmdUpdateDeductor1.Size = New System.Drawing.Size(110, 27)
         Me.cmdUpdateDeductor1.TabIndex = 113
@@ -1118,7 +1118,7 @@ Partial Class frmOrganisationIndex
         '
         'cmdNewDeductor
         '
-        Me.cmdNewDeductor.Location = New System.Drawing.Point(682, 406)
+        Me.cmdNewDeductor.Location = New System.Drawing.Point(8, 412)
         Me.cmdNewDeductor.Name = "cmdNewDeductor"
         Me.cmdNewDeductor.Size = New System.Drawing.Size(110, 27)
         Me.cmdNewDeductor.TabIndex = 114
@@ -1144,7 +1144,7 @@ Partial Class frmOrganisationIndex
         Me.GroupBox1.Controls.Add(Me.btnAttendanceAllowanceSlab)
         Me.GroupBox1.Controls.Add(Me.btnLoadAttendanceMachineLogs)
         Me.GroupBox1.Controls.Add(Me.chkAutoDownloadAttendance)
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 774)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 748)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(1178, 88)
         '
@@ -1217,7 +1217,7 @@ Partial Class frmOrganisationIndex
         '
         'chkUnregisteredFirm
         '
-        Me.chkUnregisteredFirm.Location = New System.Drawing.Point(8, 104)
+        Me.chkUnregisteredFirm.Location = New System.Drawing.Point(592, 212)
         Me.chkUnregisteredFirm.Name = "chkUnregisteredFirm"
         Me.chkUnregisteredFirm.Size = New System.Drawing.Size(170, 20)
         Me.chkUnregisteredFirm.TabIndex = 123
@@ -1256,14 +1256,14 @@ Partial Class frmOrganisationIndex
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(718, 185)
+        Me.Label2.Location = New System.Drawing.Point(592, 185)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(130, 20)
+        Me.Label2.Size = New System.Drawing.Size(120, 20)
         Me.Label2.Text = "TAN Reg. No."
         '
         'txtTANRegNo
         '
-        Me.txtTANRegNo.Location = New System.Drawing.Point(8, 212)
+        Me.txtTANRegNo.Location = New System.Drawing.Point(718, 185)
         Me.txtTANRegNo.Name = "txtTANRegNo"
         Me.txtTANRegNo.Size = New System.Drawing.Size(160, 21)
         Me.txtTANRegNo.TabIndex = 131
@@ -1293,7 +1293,7 @@ Partial Class frmOrganisationIndex
         '
         Me.grpCorporateOfficeAndBranchDetails.Controls.Add(Me.sprBranchInfo)
         Me.grpCorporateOfficeAndBranchDetails.Controls.Add(Me.sprSubBranchDetails)
-        Me.grpCorporateOfficeAndBranchDetails.Location = New System.Drawing.Point(8, 498)
+        Me.grpCorporateOfficeAndBranchDetails.Location = New System.Drawing.Point(8, 471)
         Me.grpCorporateOfficeAndBranchDetails.Name = "grpCorporateOfficeAndBranchDetails"
         Me.grpCorporateOfficeAndBranchDetails.Size = New System.Drawing.Size(896, 254)
         Me.grpCorporateOfficeAndBranchDetails.Text = "Corporate Office and Branch Details"
@@ -1301,7 +1301,7 @@ Partial Class frmOrganisationIndex
         'grpWorkingLocation
         '
         Me.grpWorkingLocation.Controls.Add(Me.sprWorkingLocation)
-        Me.grpWorkingLocation.Location = New System.Drawing.Point(8, 498)
+        Me.grpWorkingLocation.Location = New System.Drawing.Point(8, 471)
         Me.grpWorkingLocation.Name = "grpWorkingLocation"
         Me.grpWorkingLocation.Size = New System.Drawing.Size(896, 138)
         Me.grpWorkingLocation.Text = "Working Locations"
@@ -1310,7 +1310,7 @@ Partial Class frmOrganisationIndex
         'grpBank
         '
         Me.grpBank.Controls.Add(Me.sprBank)
-        Me.grpBank.Location = New System.Drawing.Point(8, 498)
+        Me.grpBank.Location = New System.Drawing.Point(8, 471)
         Me.grpBank.Name = "grpBank"
         Me.grpBank.Size = New System.Drawing.Size(896, 138)
         Me.grpBank.Text = "Bank Details"
@@ -1318,7 +1318,7 @@ Partial Class frmOrganisationIndex
         '
         'radBankDetails
         '
-        Me.radBankDetails.Location = New System.Drawing.Point(416, 439)
+        Me.radBankDetails.Location = New System.Drawing.Point(184, 445)
         Me.radBankDetails.Name = "radBankDetails"
         Me.radBankDetails.Size = New System.Drawing.Size(170, 20)
         Me.radBankDetails.TabIndex = 137
@@ -1326,7 +1326,7 @@ Partial Class frmOrganisationIndex
         '
         'radCorpOfficeAndBranchDetails
         '
-        Me.radCorpOfficeAndBranchDetails.Location = New System.Drawing.Point(240, 439)
+        Me.radCorpOfficeAndBranchDetails.Location = New System.Drawing.Point(8, 445)
         Me.radCorpOfficeAndBranchDetails.Name = "radCorpOfficeAndBranchDetails"
         Me.radCorpOfficeAndBranchDetails.Size = New System.Drawing.Size(170, 20)
         Me.radCorpOfficeAndBranchDetails.TabIndex = 138
@@ -1335,7 +1335,7 @@ Partial Class frmOrganisationIndex
         '
         'radLoginDetails
         '
-        Me.radLoginDetails.Location = New System.Drawing.Point(8, 472)
+        Me.radLoginDetails.Location = New System.Drawing.Point(536, 445)
         Me.radLoginDetails.Name = "radLoginDetails"
         Me.radLoginDetails.Size = New System.Drawing.Size(170, 20)
         Me.radLoginDetails.TabIndex = 139
@@ -1343,7 +1343,7 @@ Partial Class frmOrganisationIndex
         '
         'radWorkingLocation
         '
-        Me.radWorkingLocation.Location = New System.Drawing.Point(592, 439)
+        Me.radWorkingLocation.Location = New System.Drawing.Point(360, 445)
         Me.radWorkingLocation.Name = "radWorkingLocation"
         Me.radWorkingLocation.Size = New System.Drawing.Size(170, 20)
         Me.radWorkingLocation.TabIndex = 140
@@ -1359,9 +1359,9 @@ Partial Class frmOrganisationIndex
         Me.grpLoginDetails.Controls.Add(Me.txtESICLogin)
         Me.grpLoginDetails.Controls.Add(Me.Label9)
         Me.grpLoginDetails.Controls.Add(Me.txtESICPassword)
-        Me.grpLoginDetails.Location = New System.Drawing.Point(8, 498)
+        Me.grpLoginDetails.Location = New System.Drawing.Point(8, 471)
         Me.grpLoginDetails.Name = "grpLoginDetails"
-        Me.grpLoginDetails.Size = New System.Drawing.Size(750, 76)
+        Me.grpLoginDetails.Size = New System.Drawing.Size(594, 76)
         Me.grpLoginDetails.Text = "PF / ESIC Login Details"
         Me.grpLoginDetails.Visible = False
         '
@@ -1369,19 +1369,19 @@ Partial Class frmOrganisationIndex
         '
         Me.Label3.Location = New System.Drawing.Point(8, 20)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(130, 20)
+        Me.Label3.Size = New System.Drawing.Size(120, 20)
         Me.Label3.Text = "PF Login"
         '
         'txtPFLogin
         '
-        Me.txtPFLogin.Location = New System.Drawing.Point(144, 20)
+        Me.txtPFLogin.Location = New System.Drawing.Point(134, 20)
         Me.txtPFLogin.Name = "txtPFLogin"
         Me.txtPFLogin.Size = New System.Drawing.Size(160, 21)
         Me.txtPFLogin.TabIndex = 143
         '
         'txtPFPassword
         '
-        Me.txtPFPassword.Location = New System.Drawing.Point(446, 20)
+        Me.txtPFPassword.Location = New System.Drawing.Point(426, 20)
         Me.txtPFPassword.Name = "txtPFPassword"
         Me.txtPFPassword.Size = New System.Drawing.Size(160, 21)
         Me.txtPFPassword.TabIndex = 144
@@ -1389,14 +1389,14 @@ Partial Class frmOrganisationIndex
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(310, 20)
+        Me.Label5.Location = New System.Drawing.Point(300, 20)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(130, 20)
+        Me.Label5.Size = New System.Drawing.Size(120, 20)
         Me.Label5.Text = "PF Password"
         '
         'txtESICPassword
         '
-        Me.txtESICPassword.Location = New System.Drawing.Point(310, 47)
+        Me.txtESICPassword.Location = New System.Drawing.Point(426, 47)
         Me.txtESICPassword.Name = "txtESICPassword"
         Me.txtESICPassword.Size = New System.Drawing.Size(160, 21)
         Me.txtESICPassword.TabIndex = 146
@@ -1404,28 +1404,28 @@ Partial Class frmOrganisationIndex
         '
         'txtESICLogin
         '
-        Me.txtESICLogin.Location = New System.Drawing.Point(8, 47)
+        Me.txtESICLogin.Location = New System.Drawing.Point(134, 47)
         Me.txtESICLogin.Name = "txtESICLogin"
         Me.txtESICLogin.Size = New System.Drawing.Size(160, 21)
         Me.txtESICLogin.TabIndex = 147
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(612, 20)
+        Me.Label8.Location = New System.Drawing.Point(8, 47)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(130, 20)
+        Me.Label8.Size = New System.Drawing.Size(120, 20)
         Me.Label8.Text = "ESIC Login"
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(174, 47)
+        Me.Label9.Location = New System.Drawing.Point(300, 47)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(130, 20)
+        Me.Label9.Size = New System.Drawing.Size(120, 20)
         Me.Label9.Text = "ESIC Password"
         '
         'lnkEPFQuickLink
         '
-        Me.lnkEPFQuickLink.Location = New System.Drawing.Point(516, 406)
+        Me.lnkEPFQuickLink.Location = New System.Drawing.Point(516, 386)
         Me.lnkEPFQuickLink.Name = "lnkEPFQuickLink"
         Me.lnkEPFQuickLink.Size = New System.Drawing.Size(160, 20)
         Me.lnkEPFQuickLink.TabIndex = 150
@@ -1442,7 +1442,7 @@ Partial Class frmOrganisationIndex
         '
         'lnkNotesOnPMGKY
         '
-        Me.lnkNotesOnPMGKY.Location = New System.Drawing.Point(184, 406)
+        Me.lnkNotesOnPMGKY.Location = New System.Drawing.Point(184, 386)
         Me.lnkNotesOnPMGKY.Name = "lnkNotesOnPMGKY"
         Me.lnkNotesOnPMGKY.Size = New System.Drawing.Size(160, 20)
         Me.lnkNotesOnPMGKY.TabIndex = 152
@@ -1450,7 +1450,7 @@ Partial Class frmOrganisationIndex
         '
         'chkEligibleForPMGKY
         '
-        Me.chkEligibleForPMGKY.Location = New System.Drawing.Point(8, 406)
+        Me.chkEligibleForPMGKY.Location = New System.Drawing.Point(8, 386)
         Me.chkEligibleForPMGKY.Name = "chkEligibleForPMGKY"
         Me.chkEligibleForPMGKY.Size = New System.Drawing.Size(170, 20)
         Me.chkEligibleForPMGKY.TabIndex = 153
@@ -1458,7 +1458,7 @@ Partial Class frmOrganisationIndex
         '
         'LinkLabel1
         '
-        Me.LinkLabel1.Location = New System.Drawing.Point(350, 406)
+        Me.LinkLabel1.Location = New System.Drawing.Point(350, 386)
         Me.LinkLabel1.Name = "LinkLabel1"
         Me.LinkLabel1.Size = New System.Drawing.Size(160, 20)
         Me.LinkLabel1.TabIndex = 154
@@ -1468,7 +1468,7 @@ Partial Class frmOrganisationIndex
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1244, 870)
+        Me.ClientSize = New System.Drawing.Size(1230, 844)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.grpDeductorInfo)
         Me.Controls.Add(Me.GroupBox1)
