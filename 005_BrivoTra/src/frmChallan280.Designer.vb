@@ -140,25 +140,23 @@ Partial Class frmChallan280
         '
         Me.Label28.Location = New System.Drawing.Point(8, 8)
         Me.Label28.Name = "Label28"
-        Me.Label28.Size = New System.Drawing.Size(130, 20)
-        Me.Label28.Text = "Label 28"
+        Me.Label28.Size = New System.Drawing.Size(120, 20)
         '
         'Label29
         '
-        Me.Label29.Location = New System.Drawing.Point(144, 8)
+        Me.Label29.Location = New System.Drawing.Point(134, 8)
         Me.Label29.Name = "Label29"
-        Me.Label29.Size = New System.Drawing.Size(130, 20)
-        Me.Label29.Text = "Label 29"
+        Me.Label29.Size = New System.Drawing.Size(120, 20)
         '
         'Panel3
         '
-        Me.Panel3.Location = New System.Drawing.Point(280, 8)
+        Me.Panel3.Location = New System.Drawing.Point(260, 8)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(108, 48)
         '
         'Panel4
         '
-        Me.Panel4.Location = New System.Drawing.Point(394, 8)
+        Me.Panel4.Location = New System.Drawing.Point(374, 8)
         Me.Panel4.Name = "Panel4"
         Me.Panel4.Size = New System.Drawing.Size(108, 48)
         '
@@ -166,10 +164,9 @@ Partial Class frmChallan280
         '
         Me.GroupBox2.Controls.Add(Me.optTaxOtherCompany)
         Me.GroupBox2.Controls.Add(Me.optTaxOnCompany)
-        Me.GroupBox2.Location = New System.Drawing.Point(508, 8)
+        Me.GroupBox2.Location = New System.Drawing.Point(488, 8)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(362, 48)
-        Me.GroupBox2.Text = "GroupBox 2"
         '
         'optTaxOtherCompany
         '
@@ -196,8 +193,7 @@ Partial Class frmChallan280
         Me.GroupBox3.Controls.Add(Me.Label6)
         Me.GroupBox3.Location = New System.Drawing.Point(8, 62)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(448, 76)
-        Me.GroupBox3.Text = "GroupBox 3"
+        Me.GroupBox3.Size = New System.Drawing.Size(428, 76)
         '
         'chkPanBarcode
         '
@@ -225,15 +221,13 @@ Partial Class frmChallan280
         '
         Me.Label9.Location = New System.Drawing.Point(174, 47)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(130, 20)
-        Me.Label9.Text = "Label 9"
+        Me.Label9.Size = New System.Drawing.Size(120, 20)
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(310, 47)
+        Me.Label6.Location = New System.Drawing.Point(300, 47)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(130, 20)
-        Me.Label6.Text = "Label 6"
+        Me.Label6.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox5
         '
@@ -250,10 +244,9 @@ Partial Class frmChallan280
         Me.GroupBox5.Controls.Add(Me.txtname)
         Me.GroupBox5.Controls.Add(Me.Label8)
         Me.GroupBox5.Controls.Add(Me.Label7)
-        Me.GroupBox5.Location = New System.Drawing.Point(462, 62)
+        Me.GroupBox5.Location = New System.Drawing.Point(442, 62)
         Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(478, 180)
-        Me.GroupBox5.Text = "GroupBox 5"
+        Me.GroupBox5.Size = New System.Drawing.Size(468, 180)
         '
         'optDistributedIncomTax
         '
@@ -314,12 +307,11 @@ Partial Class frmChallan280
         '
         Me.Label11.Location = New System.Drawing.Point(174, 98)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(130, 20)
-        Me.Label11.Text = "Label 11"
+        Me.Label11.Size = New System.Drawing.Size(120, 20)
         '
         'txtAddress2
         '
-        Me.txtAddress2.Location = New System.Drawing.Point(310, 98)
+        Me.txtAddress2.Location = New System.Drawing.Point(300, 98)
         Me.txtAddress2.Name = "txtAddress2"
         Me.txtAddress2.Size = New System.Drawing.Size(160, 21)
         Me.txtAddress2.TabIndex = 22
@@ -342,15 +334,13 @@ Partial Class frmChallan280
         '
         Me.Label8.Location = New System.Drawing.Point(340, 125)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(130, 20)
-        Me.Label8.Text = "Label 8"
+        Me.Label8.Size = New System.Drawing.Size(120, 20)
         '
         'Label7
         '
         Me.Label7.Location = New System.Drawing.Point(8, 152)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(130, 20)
-        Me.Label7.Text = "Label 7"
+        Me.Label7.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox8
         '
@@ -365,8 +355,7 @@ Partial Class frmChallan280
         Me.GroupBox8.Controls.Add(Me.Label23)
         Me.GroupBox8.Location = New System.Drawing.Point(8, 248)
         Me.GroupBox8.Name = "GroupBox8"
-        Me.GroupBox8.Size = New System.Drawing.Size(418, 108)
-        Me.GroupBox8.Text = "GroupBox 8"
+        Me.GroupBox8.Size = New System.Drawing.Size(408, 108)
         '
         'cmdPrintCheque
         '
@@ -408,37 +397,32 @@ Partial Class frmChallan280
         '
         Me.Label26.Location = New System.Drawing.Point(280, 53)
         Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(130, 20)
-        Me.Label26.Text = "Label 26"
+        Me.Label26.Size = New System.Drawing.Size(120, 20)
         '
         'Label25
         '
         Me.Label25.Location = New System.Drawing.Point(8, 80)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(130, 20)
-        Me.Label25.Text = "Label 25"
+        Me.Label25.Size = New System.Drawing.Size(120, 20)
         '
         'Label24
         '
-        Me.Label24.Location = New System.Drawing.Point(144, 80)
+        Me.Label24.Location = New System.Drawing.Point(134, 80)
         Me.Label24.Name = "Label24"
-        Me.Label24.Size = New System.Drawing.Size(130, 20)
-        Me.Label24.Text = "Label 24"
+        Me.Label24.Size = New System.Drawing.Size(120, 20)
         '
         'Label23
         '
-        Me.Label23.Location = New System.Drawing.Point(280, 80)
+        Me.Label23.Location = New System.Drawing.Point(260, 80)
         Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(130, 20)
-        Me.Label23.Text = "Label 23"
+        Me.Label23.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox6
         '
         Me.GroupBox6.Controls.Add(Me.txtTotalPayment)
-        Me.GroupBox6.Location = New System.Drawing.Point(432, 248)
+        Me.GroupBox6.Location = New System.Drawing.Point(422, 248)
         Me.GroupBox6.Name = "GroupBox6"
         Me.GroupBox6.Size = New System.Drawing.Size(176, 49)
-        Me.GroupBox6.Text = "GroupBox 6"
         '
         'txtTotalPayment
         '
@@ -464,7 +448,7 @@ Partial Class frmChallan280
         Me.Panel1.Controls.Add(Me.Label10)
         Me.Panel1.Location = New System.Drawing.Point(8, 362)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(478, 143)
+        Me.Panel1.Size = New System.Drawing.Size(468, 143)
         '
         'txtOther
         '
@@ -512,50 +496,43 @@ Partial Class frmChallan280
         '
         Me.Label18.Location = New System.Drawing.Point(340, 62)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(130, 20)
-        Me.Label18.Text = "Label 18"
+        Me.Label18.Size = New System.Drawing.Size(120, 20)
         '
         'Label16
         '
         Me.Label16.Location = New System.Drawing.Point(8, 89)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(130, 20)
-        Me.Label16.Text = "Label 16"
+        Me.Label16.Size = New System.Drawing.Size(120, 20)
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(144, 89)
+        Me.Label15.Location = New System.Drawing.Point(134, 89)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(130, 20)
-        Me.Label15.Text = "Label 15"
+        Me.Label15.Size = New System.Drawing.Size(120, 20)
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(280, 89)
+        Me.Label14.Location = New System.Drawing.Point(260, 89)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(130, 20)
-        Me.Label14.Text = "Label 14"
+        Me.Label14.Size = New System.Drawing.Size(120, 20)
         '
         'Label13
         '
         Me.Label13.Location = New System.Drawing.Point(8, 115)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(130, 20)
-        Me.Label13.Text = "Label 13"
+        Me.Label13.Size = New System.Drawing.Size(120, 20)
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(144, 115)
+        Me.Label12.Location = New System.Drawing.Point(134, 115)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(130, 20)
-        Me.Label12.Text = "Label 12"
+        Me.Label12.Size = New System.Drawing.Size(120, 20)
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(280, 115)
+        Me.Label10.Location = New System.Drawing.Point(260, 115)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(130, 20)
-        Me.Label10.Text = "Label 10"
+        Me.Label10.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox1
         '
@@ -567,10 +544,9 @@ Partial Class frmChallan280
         Me.GroupBox1.Controls.Add(Me.Label3)
         Me.GroupBox1.Controls.Add(Me.Label4)
         Me.GroupBox1.Controls.Add(Me.Label5)
-        Me.GroupBox1.Location = New System.Drawing.Point(492, 362)
+        Me.GroupBox1.Location = New System.Drawing.Point(482, 362)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(448, 102)
-        Me.GroupBox1.Text = "GroupBox 1"
         '
         'txtChallanNo
         '
@@ -604,29 +580,25 @@ Partial Class frmChallan280
         '
         Me.Label1.Location = New System.Drawing.Point(174, 47)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(130, 20)
-        Me.Label1.Text = "Label 1"
+        Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(310, 47)
+        Me.Label3.Location = New System.Drawing.Point(300, 47)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(130, 20)
-        Me.Label3.Text = "Label 3"
+        Me.Label3.Size = New System.Drawing.Size(120, 20)
         '
         'Label4
         '
         Me.Label4.Location = New System.Drawing.Point(8, 74)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(130, 20)
-        Me.Label4.Text = "Label 4"
+        Me.Label4.Size = New System.Drawing.Size(120, 20)
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(144, 74)
+        Me.Label5.Location = New System.Drawing.Point(134, 74)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(130, 20)
-        Me.Label5.Text = "Label 5"
+        Me.Label5.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox4
         '
@@ -639,19 +611,17 @@ Partial Class frmChallan280
         Me.GroupBox4.Controls.Add(Me.butSave)
         Me.GroupBox4.Location = New System.Drawing.Point(8, 511)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(474, 88)
-        Me.GroupBox4.Text = "GroupBox 4"
+        Me.GroupBox4.Size = New System.Drawing.Size(484, 88)
         '
         'Label30
         '
         Me.Label30.Location = New System.Drawing.Point(8, 20)
         Me.Label30.Name = "Label30"
-        Me.Label30.Size = New System.Drawing.Size(130, 20)
-        Me.Label30.Text = "Label 30"
+        Me.Label30.Size = New System.Drawing.Size(120, 20)
         '
         'butClose
         '
-        Me.butClose.Location = New System.Drawing.Point(144, 20)
+        Me.butClose.Location = New System.Drawing.Point(134, 20)
         Me.butClose.Name = "butClose"
         Me.butClose.Size = New System.Drawing.Size(110, 27)
         Me.butClose.TabIndex = 64
@@ -659,7 +629,7 @@ Partial Class frmChallan280
         '
         'butDelete
         '
-        Me.butDelete.Location = New System.Drawing.Point(260, 20)
+        Me.butDelete.Location = New System.Drawing.Point(250, 20)
         Me.butDelete.Name = "butDelete"
         Me.butDelete.Size = New System.Drawing.Size(110, 27)
         Me.butDelete.TabIndex = 65
@@ -667,7 +637,7 @@ Partial Class frmChallan280
         '
         'butPrintCheque
         '
-        Me.butPrintCheque.Location = New System.Drawing.Point(8, 53)
+        Me.butPrintCheque.Location = New System.Drawing.Point(366, 20)
         Me.butPrintCheque.Name = "butPrintCheque"
         Me.butPrintCheque.Size = New System.Drawing.Size(110, 27)
         Me.butPrintCheque.TabIndex = 66
@@ -675,7 +645,7 @@ Partial Class frmChallan280
         '
         'butPrint
         '
-        Me.butPrint.Location = New System.Drawing.Point(124, 53)
+        Me.butPrint.Location = New System.Drawing.Point(8, 53)
         Me.butPrint.Name = "butPrint"
         Me.butPrint.Size = New System.Drawing.Size(110, 27)
         Me.butPrint.TabIndex = 67
@@ -683,7 +653,7 @@ Partial Class frmChallan280
         '
         'butPreview
         '
-        Me.butPreview.Location = New System.Drawing.Point(240, 53)
+        Me.butPreview.Location = New System.Drawing.Point(124, 53)
         Me.butPreview.Name = "butPreview"
         Me.butPreview.Size = New System.Drawing.Size(110, 27)
         Me.butPreview.TabIndex = 68
@@ -691,7 +661,7 @@ Partial Class frmChallan280
         '
         'butSave
         '
-        Me.butSave.Location = New System.Drawing.Point(356, 53)
+        Me.butSave.Location = New System.Drawing.Point(240, 53)
         Me.butSave.Name = "butSave"
         Me.butSave.Size = New System.Drawing.Size(110, 27)
         Me.butSave.TabIndex = 69
@@ -703,9 +673,9 @@ Partial Class frmChallan280
         Me.Panel5.Controls.Add(Me.btnEPayment)
         Me.Panel5.Controls.Add(Me.Label2)
         Me.Panel5.Controls.Add(Me.cboChallanList1)
-        Me.Panel5.Location = New System.Drawing.Point(488, 511)
+        Me.Panel5.Location = New System.Drawing.Point(498, 511)
         Me.Panel5.Name = "Panel5"
-        Me.Panel5.Size = New System.Drawing.Size(378, 70)
+        Me.Panel5.Size = New System.Drawing.Size(368, 70)
         '
         'btnNew
         '
@@ -727,8 +697,7 @@ Partial Class frmChallan280
         '
         Me.Label2.Location = New System.Drawing.Point(240, 8)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(130, 20)
-        Me.Label2.Text = "Label 2"
+        Me.Label2.Size = New System.Drawing.Size(120, 20)
         '
         'cboChallanList1
         '
@@ -741,7 +710,7 @@ Partial Class frmChallan280
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(948, 607)
+        Me.ClientSize = New System.Drawing.Size(938, 607)
         Me.Controls.Add(Me.Label28)
         Me.Controls.Add(Me.Label29)
         Me.Controls.Add(Me.Panel3)

@@ -145,18 +145,18 @@ Partial Class frmChallan281
         Me.Panel4.Controls.Add(Me.txtFileno)
         Me.Panel4.Location = New System.Drawing.Point(8, 8)
         Me.Panel4.Name = "Panel4"
-        Me.Panel4.Size = New System.Drawing.Size(312, 48)
+        Me.Panel4.Size = New System.Drawing.Size(302, 48)
         '
         'lblDeductorName
         '
         Me.lblDeductorName.Location = New System.Drawing.Point(8, 8)
         Me.lblDeductorName.Name = "lblDeductorName"
-        Me.lblDeductorName.Size = New System.Drawing.Size(130, 20)
+        Me.lblDeductorName.Size = New System.Drawing.Size(120, 20)
         Me.lblDeductorName.Text = "Deductor Name"
         '
         'txtFileno
         '
-        Me.txtFileno.Location = New System.Drawing.Point(144, 8)
+        Me.txtFileno.Location = New System.Drawing.Point(134, 8)
         Me.txtFileno.Name = "txtFileno"
         Me.txtFileno.Size = New System.Drawing.Size(160, 21)
         Me.txtFileno.TabIndex = 2
@@ -165,10 +165,9 @@ Partial Class frmChallan281
         '
         Me.GroupBox3.Controls.Add(Me.optNonCompanyDeductee)
         Me.GroupBox3.Controls.Add(Me.optCompanyDeductee)
-        Me.GroupBox3.Location = New System.Drawing.Point(326, 8)
+        Me.GroupBox3.Location = New System.Drawing.Point(316, 8)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(362, 48)
-        Me.GroupBox3.Text = "GroupBox 3"
         '
         'optNonCompanyDeductee
         '
@@ -202,8 +201,7 @@ Partial Class frmChallan281
         Me.GroupBox2.Controls.Add(Me.Label6)
         Me.GroupBox2.Location = New System.Drawing.Point(8, 62)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(488, 156)
-        Me.GroupBox2.Text = "GroupBox 2"
+        Me.GroupBox2.Size = New System.Drawing.Size(478, 156)
         '
         'txtaddress2
         '
@@ -230,15 +228,13 @@ Partial Class frmChallan281
         '
         Me.Label11.Location = New System.Drawing.Point(174, 47)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(130, 20)
-        Me.Label11.Text = "Label 11"
+        Me.Label11.Size = New System.Drawing.Size(120, 20)
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(310, 47)
+        Me.Label10.Location = New System.Drawing.Point(300, 47)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(130, 20)
-        Me.Label10.Text = "Label 10"
+        Me.Label10.Size = New System.Drawing.Size(120, 20)
         '
         'txtPan
         '
@@ -273,22 +269,19 @@ Partial Class frmChallan281
         '
         Me.Label9.Location = New System.Drawing.Point(350, 101)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(130, 20)
-        Me.Label9.Text = "Label 9"
+        Me.Label9.Size = New System.Drawing.Size(120, 20)
         '
         'Label8
         '
         Me.Label8.Location = New System.Drawing.Point(8, 128)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(130, 20)
-        Me.Label8.Text = "Label 8"
+        Me.Label8.Size = New System.Drawing.Size(120, 20)
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(144, 128)
+        Me.Label6.Location = New System.Drawing.Point(134, 128)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(130, 20)
-        Me.Label6.Text = "Label 6"
+        Me.Label6.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox4
         '
@@ -297,10 +290,9 @@ Partial Class frmChallan281
         Me.GroupBox4.Controls.Add(Me.cboQurter)
         Me.GroupBox4.Controls.Add(Me.Label15)
         Me.GroupBox4.Controls.Add(Me.Label13)
-        Me.GroupBox4.Location = New System.Drawing.Point(502, 62)
+        Me.GroupBox4.Location = New System.Drawing.Point(492, 62)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(448, 75)
-        Me.GroupBox4.Text = "GroupBox 4"
+        Me.GroupBox4.Size = New System.Drawing.Size(428, 75)
         '
         'chkRegularAssessment
         '
@@ -329,22 +321,19 @@ Partial Class frmChallan281
         '
         Me.Label15.Location = New System.Drawing.Point(174, 46)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(130, 20)
-        Me.Label15.Text = "Label 15"
+        Me.Label15.Size = New System.Drawing.Size(120, 20)
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(310, 46)
+        Me.Label13.Location = New System.Drawing.Point(300, 46)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(130, 20)
-        Me.Label13.Text = "Label 13"
+        Me.Label13.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox5
         '
         Me.GroupBox5.Location = New System.Drawing.Point(8, 224)
         Me.GroupBox5.Name = "GroupBox5"
         Me.GroupBox5.Size = New System.Drawing.Size(108, 48)
-        Me.GroupBox5.Text = "GroupBox 5"
         '
         'Panel1
         '
@@ -364,7 +353,7 @@ Partial Class frmChallan281
         Me.Panel1.Controls.Add(Me.Label7)
         Me.Panel1.Location = New System.Drawing.Point(122, 224)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(448, 170)
+        Me.Panel1.Size = New System.Drawing.Size(428, 170)
         '
         'txtTotalPayment
         '
@@ -419,50 +408,43 @@ Partial Class frmChallan281
         '
         Me.Label21.Location = New System.Drawing.Point(174, 89)
         Me.Label21.Name = "Label21"
-        Me.Label21.Size = New System.Drawing.Size(130, 20)
-        Me.Label21.Text = "Label 21"
+        Me.Label21.Size = New System.Drawing.Size(120, 20)
         '
         'Label20
         '
-        Me.Label20.Location = New System.Drawing.Point(310, 89)
+        Me.Label20.Location = New System.Drawing.Point(300, 89)
         Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(130, 20)
-        Me.Label20.Text = "Label 20"
+        Me.Label20.Size = New System.Drawing.Size(120, 20)
         '
         'Label19
         '
         Me.Label19.Location = New System.Drawing.Point(8, 116)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(130, 20)
-        Me.Label19.Text = "Label 19"
+        Me.Label19.Size = New System.Drawing.Size(120, 20)
         '
         'Label18
         '
-        Me.Label18.Location = New System.Drawing.Point(144, 116)
+        Me.Label18.Location = New System.Drawing.Point(134, 116)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(130, 20)
-        Me.Label18.Text = "Label 18"
+        Me.Label18.Size = New System.Drawing.Size(120, 20)
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(280, 116)
+        Me.Label17.Location = New System.Drawing.Point(260, 116)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(130, 20)
-        Me.Label17.Text = "Label 17"
+        Me.Label17.Size = New System.Drawing.Size(120, 20)
         '
         'Label16
         '
         Me.Label16.Location = New System.Drawing.Point(8, 142)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(130, 20)
-        Me.Label16.Text = "Label 16"
+        Me.Label16.Size = New System.Drawing.Size(120, 20)
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(144, 142)
+        Me.Label7.Location = New System.Drawing.Point(134, 142)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(130, 20)
-        Me.Label7.Text = "Label 7"
+        Me.Label7.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox6
         '
@@ -477,7 +459,6 @@ Partial Class frmChallan281
         Me.GroupBox6.Location = New System.Drawing.Point(8, 400)
         Me.GroupBox6.Name = "GroupBox6"
         Me.GroupBox6.Size = New System.Drawing.Size(448, 102)
-        Me.GroupBox6.Text = "GroupBox 6"
         '
         'txtChallanNo
         '
@@ -511,29 +492,25 @@ Partial Class frmChallan281
         '
         Me.Label26.Location = New System.Drawing.Point(174, 47)
         Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(130, 20)
-        Me.Label26.Text = "Label 26"
+        Me.Label26.Size = New System.Drawing.Size(120, 20)
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(310, 47)
+        Me.Label25.Location = New System.Drawing.Point(300, 47)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(130, 20)
-        Me.Label25.Text = "Label 25"
+        Me.Label25.Size = New System.Drawing.Size(120, 20)
         '
         'Label24
         '
         Me.Label24.Location = New System.Drawing.Point(8, 74)
         Me.Label24.Name = "Label24"
-        Me.Label24.Size = New System.Drawing.Size(130, 20)
-        Me.Label24.Text = "Label 24"
+        Me.Label24.Size = New System.Drawing.Size(120, 20)
         '
         'Label23
         '
-        Me.Label23.Location = New System.Drawing.Point(144, 74)
+        Me.Label23.Location = New System.Drawing.Point(134, 74)
         Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(130, 20)
-        Me.Label23.Text = "Label 23"
+        Me.Label23.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox8
         '
@@ -541,7 +518,6 @@ Partial Class frmChallan281
         Me.GroupBox8.Location = New System.Drawing.Point(462, 400)
         Me.GroupBox8.Name = "GroupBox8"
         Me.GroupBox8.Size = New System.Drawing.Size(126, 55)
-        Me.GroupBox8.Text = "GroupBox 8"
         '
         'cmdPrintCheque
         '
@@ -564,7 +540,7 @@ Partial Class frmChallan281
         Me.Panel2.Controls.Add(Me.Label12)
         Me.Panel2.Location = New System.Drawing.Point(8, 508)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(448, 90)
+        Me.Panel2.Size = New System.Drawing.Size(428, 90)
         '
         'mskChallanDate
         '
@@ -598,40 +574,35 @@ Partial Class frmChallan281
         '
         Me.Label27.Location = New System.Drawing.Point(174, 35)
         Me.Label27.Name = "Label27"
-        Me.Label27.Size = New System.Drawing.Size(130, 20)
-        Me.Label27.Text = "Label 27"
+        Me.Label27.Size = New System.Drawing.Size(120, 20)
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(310, 35)
+        Me.Label3.Location = New System.Drawing.Point(300, 35)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(130, 20)
-        Me.Label3.Text = "Label 3"
+        Me.Label3.Size = New System.Drawing.Size(120, 20)
         '
         'Label4
         '
         Me.Label4.Location = New System.Drawing.Point(8, 62)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(130, 20)
-        Me.Label4.Text = "Label 4"
+        Me.Label4.Size = New System.Drawing.Size(120, 20)
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(144, 62)
+        Me.Label5.Location = New System.Drawing.Point(134, 62)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(130, 20)
-        Me.Label5.Text = "Label 5"
+        Me.Label5.Size = New System.Drawing.Size(120, 20)
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(280, 62)
+        Me.Label12.Location = New System.Drawing.Point(260, 62)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(130, 20)
-        Me.Label12.Text = "Label 12"
+        Me.Label12.Size = New System.Drawing.Size(120, 20)
         '
         'Panel5
         '
-        Me.Panel5.Location = New System.Drawing.Point(462, 508)
+        Me.Panel5.Location = New System.Drawing.Point(442, 508)
         Me.Panel5.Name = "Panel5"
         Me.Panel5.Size = New System.Drawing.Size(108, 48)
         '
@@ -652,19 +623,17 @@ Partial Class frmChallan281
         Me.GroupBox1.Controls.Add(Me.Label2)
         Me.GroupBox1.Location = New System.Drawing.Point(8, 604)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(478, 148)
-        Me.GroupBox1.Text = "GroupBox 1"
+        Me.GroupBox1.Size = New System.Drawing.Size(484, 148)
         '
         'Label1
         '
         Me.Label1.Location = New System.Drawing.Point(8, 20)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(130, 20)
-        Me.Label1.Text = "Label 1"
+        Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'btnPrepareNewChallan
         '
-        Me.btnPrepareNewChallan.Location = New System.Drawing.Point(144, 20)
+        Me.btnPrepareNewChallan.Location = New System.Drawing.Point(134, 20)
         Me.btnPrepareNewChallan.Name = "btnPrepareNewChallan"
         Me.btnPrepareNewChallan.Size = New System.Drawing.Size(110, 27)
         Me.btnPrepareNewChallan.TabIndex = 65
@@ -672,7 +641,7 @@ Partial Class frmChallan281
         '
         'butClose
         '
-        Me.butClose.Location = New System.Drawing.Point(260, 20)
+        Me.butClose.Location = New System.Drawing.Point(250, 20)
         Me.butClose.Name = "butClose"
         Me.butClose.Size = New System.Drawing.Size(110, 27)
         Me.butClose.TabIndex = 66
@@ -680,7 +649,7 @@ Partial Class frmChallan281
         '
         'butDelete
         '
-        Me.butDelete.Location = New System.Drawing.Point(8, 53)
+        Me.butDelete.Location = New System.Drawing.Point(366, 20)
         Me.butDelete.Name = "butDelete"
         Me.butDelete.Size = New System.Drawing.Size(110, 27)
         Me.butDelete.TabIndex = 67
@@ -688,7 +657,7 @@ Partial Class frmChallan281
         '
         'butPrintCheque
         '
-        Me.butPrintCheque.Location = New System.Drawing.Point(124, 53)
+        Me.butPrintCheque.Location = New System.Drawing.Point(8, 53)
         Me.butPrintCheque.Name = "butPrintCheque"
         Me.butPrintCheque.Size = New System.Drawing.Size(110, 27)
         Me.butPrintCheque.TabIndex = 68
@@ -696,7 +665,7 @@ Partial Class frmChallan281
         '
         'butPrint
         '
-        Me.butPrint.Location = New System.Drawing.Point(240, 53)
+        Me.butPrint.Location = New System.Drawing.Point(124, 53)
         Me.butPrint.Name = "butPrint"
         Me.butPrint.Size = New System.Drawing.Size(110, 27)
         Me.butPrint.TabIndex = 69
@@ -704,7 +673,7 @@ Partial Class frmChallan281
         '
         'butPreview
         '
-        Me.butPreview.Location = New System.Drawing.Point(356, 53)
+        Me.butPreview.Location = New System.Drawing.Point(240, 53)
         Me.butPreview.Name = "butPreview"
         Me.butPreview.Size = New System.Drawing.Size(110, 27)
         Me.butPreview.TabIndex = 70
@@ -712,7 +681,7 @@ Partial Class frmChallan281
         '
         'butSave
         '
-        Me.butSave.Location = New System.Drawing.Point(8, 86)
+        Me.butSave.Location = New System.Drawing.Point(356, 53)
         Me.butSave.Name = "butSave"
         Me.butSave.Size = New System.Drawing.Size(110, 27)
         Me.butSave.TabIndex = 71
@@ -720,7 +689,7 @@ Partial Class frmChallan281
         '
         'btnEPayment
         '
-        Me.btnEPayment.Location = New System.Drawing.Point(124, 86)
+        Me.btnEPayment.Location = New System.Drawing.Point(8, 86)
         Me.btnEPayment.Name = "btnEPayment"
         Me.btnEPayment.Size = New System.Drawing.Size(110, 27)
         Me.btnEPayment.TabIndex = 72
@@ -728,37 +697,36 @@ Partial Class frmChallan281
         '
         'cboCode
         '
-        Me.cboCode.Location = New System.Drawing.Point(240, 86)
+        Me.cboCode.Location = New System.Drawing.Point(124, 86)
         Me.cboCode.Name = "cboCode"
         Me.cboCode.Size = New System.Drawing.Size(160, 21)
         Me.cboCode.TabIndex = 73
         '
         'cboChallanList1
         '
-        Me.cboChallanList1.Location = New System.Drawing.Point(8, 119)
+        Me.cboChallanList1.Location = New System.Drawing.Point(290, 86)
         Me.cboChallanList1.Name = "cboChallanList1"
         Me.cboChallanList1.Size = New System.Drawing.Size(160, 21)
         Me.cboChallanList1.TabIndex = 74
         '
         'txtFees
         '
-        Me.txtFees.Location = New System.Drawing.Point(174, 119)
+        Me.txtFees.Location = New System.Drawing.Point(8, 119)
         Me.txtFees.Name = "txtFees"
         Me.txtFees.Size = New System.Drawing.Size(160, 21)
         Me.txtFees.TabIndex = 75
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(340, 119)
+        Me.Label2.Location = New System.Drawing.Point(174, 119)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(130, 20)
-        Me.Label2.Text = "Label 2"
+        Me.Label2.Size = New System.Drawing.Size(120, 20)
         '
         'frmChallan281
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(958, 760)
+        Me.ClientSize = New System.Drawing.Size(928, 760)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.GroupBox3)
         Me.Controls.Add(Me.GroupBox2)

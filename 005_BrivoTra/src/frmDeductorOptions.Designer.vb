@@ -243,12 +243,12 @@ Partial Class frmDeductorOptions
         '
         Me.lblNamePrefix.Location = New System.Drawing.Point(8, 8)
         Me.lblNamePrefix.Name = "lblNamePrefix"
-        Me.lblNamePrefix.Size = New System.Drawing.Size(130, 20)
+        Me.lblNamePrefix.Size = New System.Drawing.Size(120, 20)
         Me.lblNamePrefix.Text = "Name Prefix"
         '
         'btnCOpyOrganosationSettings
         '
-        Me.btnCOpyOrganosationSettings.Location = New System.Drawing.Point(144, 8)
+        Me.btnCOpyOrganosationSettings.Location = New System.Drawing.Point(134, 8)
         Me.btnCOpyOrganosationSettings.Name = "btnCOpyOrganosationSettings"
         Me.btnCOpyOrganosationSettings.Size = New System.Drawing.Size(110, 27)
         Me.btnCOpyOrganosationSettings.TabIndex = 1
@@ -256,7 +256,7 @@ Partial Class frmDeductorOptions
         '
         'chk24HrsFormat
         '
-        Me.chk24HrsFormat.Location = New System.Drawing.Point(260, 8)
+        Me.chk24HrsFormat.Location = New System.Drawing.Point(250, 8)
         Me.chk24HrsFormat.Name = "chk24HrsFormat"
         Me.chk24HrsFormat.Size = New System.Drawing.Size(170, 20)
         Me.chk24HrsFormat.TabIndex = 2
@@ -264,7 +264,7 @@ Partial Class frmDeductorOptions
         '
         'chkAlwaysLoadEmpByCode
         '
-        Me.chkAlwaysLoadEmpByCode.Location = New System.Drawing.Point(436, 8)
+        Me.chkAlwaysLoadEmpByCode.Location = New System.Drawing.Point(426, 8)
         Me.chkAlwaysLoadEmpByCode.Name = "chkAlwaysLoadEmpByCode"
         Me.chkAlwaysLoadEmpByCode.Size = New System.Drawing.Size(170, 20)
         Me.chkAlwaysLoadEmpByCode.TabIndex = 3
@@ -272,10 +272,9 @@ Partial Class frmDeductorOptions
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(612, 8)
+        Me.Label17.Location = New System.Drawing.Point(602, 8)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(130, 20)
-        Me.Label17.Text = "Label 17"
+        Me.Label17.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox6
         '
@@ -304,8 +303,7 @@ Partial Class frmDeductorOptions
         Me.GroupBox6.Controls.Add(Me.chkAdjustPaidLeaveinNextYear)
         Me.GroupBox6.Location = New System.Drawing.Point(8, 41)
         Me.GroupBox6.Name = "GroupBox6"
-        Me.GroupBox6.Size = New System.Drawing.Size(478, 389)
-        Me.GroupBox6.Text = "GroupBox 6"
+        Me.GroupBox6.Size = New System.Drawing.Size(468, 389)
         '
         'cboFont
         '
@@ -318,12 +316,11 @@ Partial Class frmDeductorOptions
         '
         Me.Label19.Location = New System.Drawing.Point(174, 20)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(130, 20)
-        Me.Label19.Text = "Label 19"
+        Me.Label19.Size = New System.Drawing.Size(120, 20)
         '
         'cboFontName
         '
-        Me.cboFontName.Location = New System.Drawing.Point(310, 20)
+        Me.cboFontName.Location = New System.Drawing.Point(300, 20)
         Me.cboFontName.Name = "cboFontName"
         Me.cboFontName.Size = New System.Drawing.Size(160, 21)
         Me.cboFontName.TabIndex = 8
@@ -332,12 +329,11 @@ Partial Class frmDeductorOptions
         '
         Me.Label18.Location = New System.Drawing.Point(8, 47)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(130, 20)
-        Me.Label18.Text = "Label 18"
+        Me.Label18.Size = New System.Drawing.Size(120, 20)
         '
         'rtxtInstruction
         '
-        Me.rtxtInstruction.Location = New System.Drawing.Point(144, 47)
+        Me.rtxtInstruction.Location = New System.Drawing.Point(134, 47)
         Me.rtxtInstruction.Name = "rtxtInstruction"
         Me.rtxtInstruction.Size = New System.Drawing.Size(320, 100)
         Me.rtxtInstruction.TabIndex = 10
@@ -489,58 +485,54 @@ Partial Class frmDeductorOptions
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.Label20)
-        Me.Panel2.Location = New System.Drawing.Point(492, 41)
+        Me.Panel2.Location = New System.Drawing.Point(482, 41)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(146, 48)
+        Me.Panel2.Size = New System.Drawing.Size(136, 48)
         '
         'Label20
         '
         Me.Label20.Location = New System.Drawing.Point(8, 8)
         Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(130, 20)
-        Me.Label20.Text = "Label 20"
+        Me.Label20.Size = New System.Drawing.Size(120, 20)
         '
         'Panel3
         '
         Me.Panel3.Controls.Add(Me.Label21)
-        Me.Panel3.Location = New System.Drawing.Point(644, 41)
+        Me.Panel3.Location = New System.Drawing.Point(624, 41)
         Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(146, 48)
+        Me.Panel3.Size = New System.Drawing.Size(136, 48)
         '
         'Label21
         '
         Me.Label21.Location = New System.Drawing.Point(8, 8)
         Me.Label21.Name = "Label21"
-        Me.Label21.Size = New System.Drawing.Size(130, 20)
-        Me.Label21.Text = "Label 21"
+        Me.Label21.Size = New System.Drawing.Size(120, 20)
         '
         'Panel4
         '
         Me.Panel4.Controls.Add(Me.Label22)
-        Me.Panel4.Location = New System.Drawing.Point(796, 41)
+        Me.Panel4.Location = New System.Drawing.Point(766, 41)
         Me.Panel4.Name = "Panel4"
-        Me.Panel4.Size = New System.Drawing.Size(146, 48)
+        Me.Panel4.Size = New System.Drawing.Size(136, 48)
         '
         'Label22
         '
         Me.Label22.Location = New System.Drawing.Point(8, 8)
         Me.Label22.Name = "Label22"
-        Me.Label22.Size = New System.Drawing.Size(130, 20)
-        Me.Label22.Text = "Label 22"
+        Me.Label22.Size = New System.Drawing.Size(120, 20)
         '
         'Panel5
         '
         Me.Panel5.Controls.Add(Me.Label23)
         Me.Panel5.Location = New System.Drawing.Point(8, 436)
         Me.Panel5.Name = "Panel5"
-        Me.Panel5.Size = New System.Drawing.Size(146, 48)
+        Me.Panel5.Size = New System.Drawing.Size(136, 48)
         '
         'Label23
         '
         Me.Label23.Location = New System.Drawing.Point(8, 8)
         Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(130, 20)
-        Me.Label23.Text = "Label 23"
+        Me.Label23.Size = New System.Drawing.Size(120, 20)
         '
         'Panel6
         '
@@ -553,7 +545,7 @@ Partial Class frmDeductorOptions
         Me.Panel6.Controls.Add(Me.chkAutoDownloadLogs)
         Me.Panel6.Controls.Add(Me.Label25)
         Me.Panel6.Controls.Add(Me.txtWorkingHour)
-        Me.Panel6.Location = New System.Drawing.Point(160, 436)
+        Me.Panel6.Location = New System.Drawing.Point(150, 436)
         Me.Panel6.Name = "Panel6"
         Me.Panel6.Size = New System.Drawing.Size(488, 116)
         '
@@ -568,12 +560,12 @@ Partial Class frmDeductorOptions
         '
         Me.lblFormulaDefinitionOption.Location = New System.Drawing.Point(174, 8)
         Me.lblFormulaDefinitionOption.Name = "lblFormulaDefinitionOption"
-        Me.lblFormulaDefinitionOption.Size = New System.Drawing.Size(130, 20)
+        Me.lblFormulaDefinitionOption.Size = New System.Drawing.Size(120, 20)
         Me.lblFormulaDefinitionOption.Text = "Formula Definition Option"
         '
         'chkDoNotComputeSalaryForWhomePayModeIsONHOLD
         '
-        Me.chkDoNotComputeSalaryForWhomePayModeIsONHOLD.Location = New System.Drawing.Point(310, 8)
+        Me.chkDoNotComputeSalaryForWhomePayModeIsONHOLD.Location = New System.Drawing.Point(300, 8)
         Me.chkDoNotComputeSalaryForWhomePayModeIsONHOLD.Name = "chkDoNotComputeSalaryForWhomePayModeIsONHOLD"
         Me.chkDoNotComputeSalaryForWhomePayModeIsONHOLD.Size = New System.Drawing.Size(170, 20)
         Me.chkDoNotComputeSalaryForWhomePayModeIsONHOLD.TabIndex = 40
@@ -613,14 +605,13 @@ Partial Class frmDeductorOptions
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(8, 87)
+        Me.Label25.Location = New System.Drawing.Point(360, 61)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(130, 20)
-        Me.Label25.Text = "Label 25"
+        Me.Label25.Size = New System.Drawing.Size(120, 20)
         '
         'txtWorkingHour
         '
-        Me.txtWorkingHour.Location = New System.Drawing.Point(144, 87)
+        Me.txtWorkingHour.Location = New System.Drawing.Point(8, 87)
         Me.txtWorkingHour.Name = "txtWorkingHour"
         Me.txtWorkingHour.Size = New System.Drawing.Size(160, 21)
         Me.txtWorkingHour.TabIndex = 46
@@ -630,21 +621,20 @@ Partial Class frmDeductorOptions
         Me.grpOT.Controls.Add(Me.Label26)
         Me.grpOT.Controls.Add(Me.chkEmailDefaultPayPassProt)
         Me.grpOT.Controls.Add(Me.chkHourlyAttendanceRegister)
-        Me.grpOT.Location = New System.Drawing.Point(654, 436)
+        Me.grpOT.Location = New System.Drawing.Point(8, 558)
         Me.grpOT.Name = "grpOT"
-        Me.grpOT.Size = New System.Drawing.Size(322, 74)
+        Me.grpOT.Size = New System.Drawing.Size(488, 48)
         Me.grpOT.Text = "OT"
         '
         'Label26
         '
         Me.Label26.Location = New System.Drawing.Point(8, 20)
         Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(130, 20)
-        Me.Label26.Text = "Label 26"
+        Me.Label26.Size = New System.Drawing.Size(120, 20)
         '
         'chkEmailDefaultPayPassProt
         '
-        Me.chkEmailDefaultPayPassProt.Location = New System.Drawing.Point(144, 20)
+        Me.chkEmailDefaultPayPassProt.Location = New System.Drawing.Point(134, 20)
         Me.chkEmailDefaultPayPassProt.Name = "chkEmailDefaultPayPassProt"
         Me.chkEmailDefaultPayPassProt.Size = New System.Drawing.Size(170, 20)
         Me.chkEmailDefaultPayPassProt.TabIndex = 49
@@ -652,7 +642,7 @@ Partial Class frmDeductorOptions
         '
         'chkHourlyAttendanceRegister
         '
-        Me.chkHourlyAttendanceRegister.Location = New System.Drawing.Point(8, 46)
+        Me.chkHourlyAttendanceRegister.Location = New System.Drawing.Point(310, 20)
         Me.chkHourlyAttendanceRegister.Name = "chkHourlyAttendanceRegister"
         Me.chkHourlyAttendanceRegister.Size = New System.Drawing.Size(170, 20)
         Me.chkHourlyAttendanceRegister.TabIndex = 50
@@ -670,7 +660,7 @@ Partial Class frmDeductorOptions
         Me.pnlhourlyCalculation.Controls.Add(Me.cboCustomiseOption1)
         Me.pnlhourlyCalculation.Controls.Add(Me.chkAlwaysCalculateLWF)
         Me.pnlhourlyCalculation.Controls.Add(Me.sprDefinedEmployeeLevels)
-        Me.pnlhourlyCalculation.Location = New System.Drawing.Point(8, 558)
+        Me.pnlhourlyCalculation.Location = New System.Drawing.Point(8, 612)
         Me.pnlhourlyCalculation.Name = "pnlhourlyCalculation"
         Me.pnlhourlyCalculation.Size = New System.Drawing.Size(576, 612)
         '
@@ -692,19 +682,17 @@ Partial Class frmDeductorOptions
         '
         Me.Label27.Location = New System.Drawing.Point(340, 8)
         Me.Label27.Name = "Label27"
-        Me.Label27.Size = New System.Drawing.Size(130, 20)
-        Me.Label27.Text = "Label 27"
+        Me.Label27.Size = New System.Drawing.Size(120, 20)
         '
         'Label24
         '
         Me.Label24.Location = New System.Drawing.Point(8, 35)
         Me.Label24.Name = "Label24"
-        Me.Label24.Size = New System.Drawing.Size(130, 20)
-        Me.Label24.Text = "Label 24"
+        Me.Label24.Size = New System.Drawing.Size(120, 20)
         '
         'chkDoNotShowTDSDetailsINPayslip
         '
-        Me.chkDoNotShowTDSDetailsINPayslip.Location = New System.Drawing.Point(144, 35)
+        Me.chkDoNotShowTDSDetailsINPayslip.Location = New System.Drawing.Point(134, 35)
         Me.chkDoNotShowTDSDetailsINPayslip.Name = "chkDoNotShowTDSDetailsINPayslip"
         Me.chkDoNotShowTDSDetailsINPayslip.Size = New System.Drawing.Size(170, 20)
         Me.chkDoNotShowTDSDetailsINPayslip.TabIndex = 56
@@ -712,7 +700,7 @@ Partial Class frmDeductorOptions
         '
         'cboSelectListOption
         '
-        Me.cboSelectListOption.Location = New System.Drawing.Point(320, 35)
+        Me.cboSelectListOption.Location = New System.Drawing.Point(310, 35)
         Me.cboSelectListOption.Name = "cboSelectListOption"
         Me.cboSelectListOption.Size = New System.Drawing.Size(160, 21)
         Me.cboSelectListOption.TabIndex = 57
@@ -773,7 +761,7 @@ Partial Class frmDeductorOptions
         Me.grpCustomiseList.Controls.Add(Me.chkShowYtoDDetailsInPayslip)
         Me.grpCustomiseList.Controls.Add(Me.sprBankList)
         Me.grpCustomiseList.Controls.Add(Me.sprContractorDetails)
-        Me.grpCustomiseList.Location = New System.Drawing.Point(8, 1176)
+        Me.grpCustomiseList.Location = New System.Drawing.Point(8, 1230)
         Me.grpCustomiseList.Name = "grpCustomiseList"
         Me.grpCustomiseList.Size = New System.Drawing.Size(576, 1053)
         Me.grpCustomiseList.Text = "Customise List"
@@ -945,10 +933,9 @@ Partial Class frmDeductorOptions
         '
         Me.GroupBox3.Controls.Add(Me.btnCustomize)
         Me.GroupBox3.Controls.Add(Me.cboRecruitementType)
-        Me.GroupBox3.Location = New System.Drawing.Point(590, 1176)
+        Me.GroupBox3.Location = New System.Drawing.Point(590, 1230)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(292, 55)
-        Me.GroupBox3.Text = "GroupBox 3"
         '
         'btnCustomize
         '
@@ -970,29 +957,29 @@ Partial Class frmDeductorOptions
         Me.Panel1.Controls.Add(Me.lblOtherOption)
         Me.Panel1.Controls.Add(Me.lblCityPin)
         Me.Panel1.Controls.Add(Me.lblBank)
-        Me.Panel1.Location = New System.Drawing.Point(8, 2235)
+        Me.Panel1.Location = New System.Drawing.Point(8, 2289)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(418, 48)
+        Me.Panel1.Size = New System.Drawing.Size(388, 48)
         '
         'lblOtherOption
         '
         Me.lblOtherOption.Location = New System.Drawing.Point(8, 8)
         Me.lblOtherOption.Name = "lblOtherOption"
-        Me.lblOtherOption.Size = New System.Drawing.Size(130, 20)
+        Me.lblOtherOption.Size = New System.Drawing.Size(120, 20)
         Me.lblOtherOption.Text = "Other Option"
         '
         'lblCityPin
         '
-        Me.lblCityPin.Location = New System.Drawing.Point(144, 8)
+        Me.lblCityPin.Location = New System.Drawing.Point(134, 8)
         Me.lblCityPin.Name = "lblCityPin"
-        Me.lblCityPin.Size = New System.Drawing.Size(130, 20)
+        Me.lblCityPin.Size = New System.Drawing.Size(120, 20)
         Me.lblCityPin.Text = "City Pin"
         '
         'lblBank
         '
-        Me.lblBank.Location = New System.Drawing.Point(280, 8)
+        Me.lblBank.Location = New System.Drawing.Point(260, 8)
         Me.lblBank.Name = "lblBank"
-        Me.lblBank.Size = New System.Drawing.Size(130, 20)
+        Me.lblBank.Size = New System.Drawing.Size(120, 20)
         Me.lblBank.Text = "Bank"
         '
         'grpOther
@@ -1006,31 +993,28 @@ Partial Class frmDeductorOptions
         Me.grpOther.Controls.Add(Me.Label15)
         Me.grpOther.Controls.Add(Me.lblEMployeeType)
         Me.grpOther.Controls.Add(Me.Label16)
-        Me.grpOther.Location = New System.Drawing.Point(432, 2235)
+        Me.grpOther.Location = New System.Drawing.Point(402, 2289)
         Me.grpOther.Name = "grpOther"
-        Me.grpOther.Size = New System.Drawing.Size(488, 101)
+        Me.grpOther.Size = New System.Drawing.Size(478, 101)
         Me.grpOther.Text = "Other"
         '
         'Label13
         '
         Me.Label13.Location = New System.Drawing.Point(8, 20)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(130, 20)
-        Me.Label13.Text = "Label 13"
+        Me.Label13.Size = New System.Drawing.Size(120, 20)
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(144, 20)
+        Me.Label12.Location = New System.Drawing.Point(134, 20)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(130, 20)
-        Me.Label12.Text = "Label 12"
+        Me.Label12.Size = New System.Drawing.Size(120, 20)
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(280, 20)
+        Me.Label11.Location = New System.Drawing.Point(260, 20)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(130, 20)
-        Me.Label11.Text = "Label 11"
+        Me.Label11.Size = New System.Drawing.Size(120, 20)
         '
         'chkAskEmpPwdForAttn
         '
@@ -1051,29 +1035,26 @@ Partial Class frmDeductorOptions
         '
         Me.Label14.Location = New System.Drawing.Point(350, 46)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(130, 20)
-        Me.Label14.Text = "Label 14"
+        Me.Label14.Size = New System.Drawing.Size(120, 20)
         '
         'Label15
         '
         Me.Label15.Location = New System.Drawing.Point(8, 73)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(130, 20)
-        Me.Label15.Text = "Label 15"
+        Me.Label15.Size = New System.Drawing.Size(120, 20)
         '
         'lblEMployeeType
         '
-        Me.lblEMployeeType.Location = New System.Drawing.Point(144, 73)
+        Me.lblEMployeeType.Location = New System.Drawing.Point(134, 73)
         Me.lblEMployeeType.Name = "lblEMployeeType"
-        Me.lblEMployeeType.Size = New System.Drawing.Size(130, 20)
+        Me.lblEMployeeType.Size = New System.Drawing.Size(120, 20)
         Me.lblEMployeeType.Text = "E Mployee Type"
         '
         'Label16
         '
-        Me.Label16.Location = New System.Drawing.Point(280, 73)
+        Me.Label16.Location = New System.Drawing.Point(260, 73)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(130, 20)
-        Me.Label16.Text = "Label 16"
+        Me.Label16.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox1
         '
@@ -1083,10 +1064,9 @@ Partial Class frmDeductorOptions
         Me.GroupBox1.Controls.Add(Me.chkComputeTdsOnYtoDBasis)
         Me.GroupBox1.Controls.Add(Me.Label1)
         Me.GroupBox1.Controls.Add(Me.btnOk)
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 2342)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 2396)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(362, 107)
-        Me.GroupBox1.Text = "GroupBox 1"
+        Me.GroupBox1.Size = New System.Drawing.Size(488, 107)
         '
         'chkPupulateDeductorAddress
         '
@@ -1122,14 +1102,13 @@ Partial Class frmDeductorOptions
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(8, 72)
+        Me.Label1.Location = New System.Drawing.Point(360, 46)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(130, 20)
-        Me.Label1.Text = "Label 1"
+        Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'btnOk
         '
-        Me.btnOk.Location = New System.Drawing.Point(144, 72)
+        Me.btnOk.Location = New System.Drawing.Point(8, 72)
         Me.btnOk.Name = "btnOk"
         Me.btnOk.Size = New System.Drawing.Size(110, 27)
         Me.btnOk.TabIndex = 110
@@ -1151,28 +1130,26 @@ Partial Class frmDeductorOptions
         Me.GroupBox2.Controls.Add(Me.chkGovtEstt)
         Me.GroupBox2.Controls.Add(Me.Label8)
         Me.GroupBox2.Controls.Add(Me.chkPrivateEstt)
-        Me.GroupBox2.Location = New System.Drawing.Point(376, 2342)
+        Me.GroupBox2.Location = New System.Drawing.Point(502, 2396)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(478, 162)
-        Me.GroupBox2.Text = "GroupBox 2"
+        Me.GroupBox2.Size = New System.Drawing.Size(468, 162)
         '
         'Label4
         '
         Me.Label4.Location = New System.Drawing.Point(8, 20)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(130, 20)
-        Me.Label4.Text = "Label 4"
+        Me.Label4.Size = New System.Drawing.Size(120, 20)
         '
         'txtEstablishmentPhNo
         '
-        Me.txtEstablishmentPhNo.Location = New System.Drawing.Point(144, 20)
+        Me.txtEstablishmentPhNo.Location = New System.Drawing.Point(134, 20)
         Me.txtEstablishmentPhNo.Name = "txtEstablishmentPhNo"
         Me.txtEstablishmentPhNo.Size = New System.Drawing.Size(160, 21)
         Me.txtEstablishmentPhNo.TabIndex = 113
         '
         'txtEstablishmentAddr2
         '
-        Me.txtEstablishmentAddr2.Location = New System.Drawing.Point(310, 20)
+        Me.txtEstablishmentAddr2.Location = New System.Drawing.Point(300, 20)
         Me.txtEstablishmentAddr2.Name = "txtEstablishmentAddr2"
         Me.txtEstablishmentAddr2.Size = New System.Drawing.Size(160, 21)
         Me.txtEstablishmentAddr2.TabIndex = 114
@@ -1195,40 +1172,36 @@ Partial Class frmDeductorOptions
         '
         Me.Label3.Location = New System.Drawing.Point(340, 47)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(130, 20)
-        Me.Label3.Text = "Label 3"
+        Me.Label3.Size = New System.Drawing.Size(120, 20)
         '
         'Label2
         '
         Me.Label2.Location = New System.Drawing.Point(8, 74)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(130, 20)
-        Me.Label2.Text = "Label 2"
+        Me.Label2.Size = New System.Drawing.Size(120, 20)
         '
         'txtEstablishmentFaxNo
         '
-        Me.txtEstablishmentFaxNo.Location = New System.Drawing.Point(144, 74)
+        Me.txtEstablishmentFaxNo.Location = New System.Drawing.Point(134, 74)
         Me.txtEstablishmentFaxNo.Name = "txtEstablishmentFaxNo"
         Me.txtEstablishmentFaxNo.Size = New System.Drawing.Size(160, 21)
         Me.txtEstablishmentFaxNo.TabIndex = 119
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(310, 74)
+        Me.Label5.Location = New System.Drawing.Point(300, 74)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(130, 20)
-        Me.Label5.Text = "Label 5"
+        Me.Label5.Size = New System.Drawing.Size(120, 20)
         '
         'Label6
         '
         Me.Label6.Location = New System.Drawing.Point(8, 101)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(130, 20)
-        Me.Label6.Text = "Label 6"
+        Me.Label6.Size = New System.Drawing.Size(120, 20)
         '
         'btnCancel
         '
-        Me.btnCancel.Location = New System.Drawing.Point(144, 101)
+        Me.btnCancel.Location = New System.Drawing.Point(134, 101)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(110, 27)
         Me.btnCancel.TabIndex = 122
@@ -1236,7 +1209,7 @@ Partial Class frmDeductorOptions
         '
         'chkGovtEstt
         '
-        Me.chkGovtEstt.Location = New System.Drawing.Point(260, 101)
+        Me.chkGovtEstt.Location = New System.Drawing.Point(250, 101)
         Me.chkGovtEstt.Name = "chkGovtEstt"
         Me.chkGovtEstt.Size = New System.Drawing.Size(170, 20)
         Me.chkGovtEstt.TabIndex = 123
@@ -1246,12 +1219,11 @@ Partial Class frmDeductorOptions
         '
         Me.Label8.Location = New System.Drawing.Point(8, 134)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(130, 20)
-        Me.Label8.Text = "Label 8"
+        Me.Label8.Size = New System.Drawing.Size(120, 20)
         '
         'chkPrivateEstt
         '
-        Me.chkPrivateEstt.Location = New System.Drawing.Point(144, 134)
+        Me.chkPrivateEstt.Location = New System.Drawing.Point(134, 134)
         Me.chkPrivateEstt.Name = "chkPrivateEstt"
         Me.chkPrivateEstt.Size = New System.Drawing.Size(170, 20)
         Me.chkPrivateEstt.TabIndex = 125
@@ -1271,10 +1243,9 @@ Partial Class frmDeductorOptions
         Me.GroupBox7.Controls.Add(Me.chkSHowLogoinPayslip)
         Me.GroupBox7.Controls.Add(Me.chkSHowHeadOfficeNameinPayslip)
         Me.GroupBox7.Controls.Add(Me.btnLogo)
-        Me.GroupBox7.Location = New System.Drawing.Point(8, 2510)
+        Me.GroupBox7.Location = New System.Drawing.Point(8, 2564)
         Me.GroupBox7.Name = "GroupBox7"
         Me.GroupBox7.Size = New System.Drawing.Size(576, 488)
-        Me.GroupBox7.Text = "GroupBox 7"
         '
         'sprDefinedEmpClass
         '
@@ -1303,15 +1274,13 @@ Partial Class frmDeductorOptions
         '
         Me.Label10.Location = New System.Drawing.Point(174, 196)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(130, 20)
-        Me.Label10.Text = "Label 10"
+        Me.Label10.Size = New System.Drawing.Size(120, 20)
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(310, 196)
+        Me.Label9.Location = New System.Drawing.Point(300, 196)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(130, 20)
-        Me.Label9.Text = "Label 9"
+        Me.Label9.Size = New System.Drawing.Size(120, 20)
         '
         'txtState
         '
@@ -1337,12 +1306,11 @@ Partial Class frmDeductorOptions
         '
         Me.Label7.Location = New System.Drawing.Point(8, 426)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(130, 20)
-        Me.Label7.Text = "Label 7"
+        Me.Label7.Size = New System.Drawing.Size(120, 20)
         '
         'chkSHowOtherInfoDetailsInMonthlyPayslip
         '
-        Me.chkSHowOtherInfoDetailsInMonthlyPayslip.Location = New System.Drawing.Point(144, 426)
+        Me.chkSHowOtherInfoDetailsInMonthlyPayslip.Location = New System.Drawing.Point(134, 426)
         Me.chkSHowOtherInfoDetailsInMonthlyPayslip.Name = "chkSHowOtherInfoDetailsInMonthlyPayslip"
         Me.chkSHowOtherInfoDetailsInMonthlyPayslip.Size = New System.Drawing.Size(170, 20)
         Me.chkSHowOtherInfoDetailsInMonthlyPayslip.TabIndex = 137
@@ -1350,7 +1318,7 @@ Partial Class frmDeductorOptions
         '
         'txtEmployeePrefix
         '
-        Me.txtEmployeePrefix.Location = New System.Drawing.Point(320, 426)
+        Me.txtEmployeePrefix.Location = New System.Drawing.Point(310, 426)
         Me.txtEmployeePrefix.Name = "txtEmployeePrefix"
         Me.txtEmployeePrefix.Size = New System.Drawing.Size(160, 21)
         Me.txtEmployeePrefix.TabIndex = 138
@@ -1383,10 +1351,9 @@ Partial Class frmDeductorOptions
         '
         Me.GroupBox4.Controls.Add(Me.picLogo)
         Me.GroupBox4.Controls.Add(Me.chkHideTanBarcode)
-        Me.GroupBox4.Location = New System.Drawing.Point(590, 2510)
+        Me.GroupBox4.Location = New System.Drawing.Point(590, 2564)
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Size = New System.Drawing.Size(240, 76)
-        Me.GroupBox4.Text = "GroupBox 4"
         '
         'picLogo
         '
@@ -1415,10 +1382,9 @@ Partial Class frmDeductorOptions
         Me.GroupBox5.Controls.Add(Me.chkShowOvertimeColumn)
         Me.GroupBox5.Controls.Add(Me.chkConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime)
         Me.GroupBox5.Controls.Add(Me.chkDoNotDeductTDSForAllEmployee)
-        Me.GroupBox5.Location = New System.Drawing.Point(8, 3004)
+        Me.GroupBox5.Location = New System.Drawing.Point(8, 3058)
         Me.GroupBox5.Name = "GroupBox5"
         Me.GroupBox5.Size = New System.Drawing.Size(408, 140)
-        Me.GroupBox5.Text = "GroupBox 5"
         '
         'cboDefineWorkStatusList
         '
@@ -1497,7 +1463,7 @@ Partial Class frmDeductorOptions
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(984, 3152)
+        Me.ClientSize = New System.Drawing.Size(978, 3206)
         Me.Controls.Add(Me.lblNamePrefix)
         Me.Controls.Add(Me.btnCOpyOrganosationSettings)
         Me.Controls.Add(Me.chk24HrsFormat)

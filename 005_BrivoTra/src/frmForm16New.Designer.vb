@@ -432,46 +432,41 @@ Partial Class frmForm16New
         Me.GroupBox4.Location = New System.Drawing.Point(8, 184)
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Size = New System.Drawing.Size(576, 966)
-        Me.GroupBox4.Text = "GroupBox 4"
         '
         'Label145
         '
         Me.Label145.Location = New System.Drawing.Point(8, 20)
         Me.Label145.Name = "Label145"
-        Me.Label145.Size = New System.Drawing.Size(130, 20)
-        Me.Label145.Text = "Label 145"
+        Me.Label145.Size = New System.Drawing.Size(120, 20)
         '
         'Label144
         '
-        Me.Label144.Location = New System.Drawing.Point(144, 20)
+        Me.Label144.Location = New System.Drawing.Point(134, 20)
         Me.Label144.Name = "Label144"
-        Me.Label144.Size = New System.Drawing.Size(130, 20)
-        Me.Label144.Text = "Label 144"
+        Me.Label144.Size = New System.Drawing.Size(120, 20)
         '
         'Label143
         '
-        Me.Label143.Location = New System.Drawing.Point(280, 20)
+        Me.Label143.Location = New System.Drawing.Point(260, 20)
         Me.Label143.Name = "Label143"
-        Me.Label143.Size = New System.Drawing.Size(130, 20)
-        Me.Label143.Text = "Label 143"
+        Me.Label143.Size = New System.Drawing.Size(120, 20)
         '
         'Label142
         '
         Me.Label142.Location = New System.Drawing.Point(8, 46)
         Me.Label142.Name = "Label142"
-        Me.Label142.Size = New System.Drawing.Size(130, 20)
-        Me.Label142.Text = "Label 142"
+        Me.Label142.Size = New System.Drawing.Size(120, 20)
         '
         'txtRespDeisgnation
         '
-        Me.txtRespDeisgnation.Location = New System.Drawing.Point(144, 46)
+        Me.txtRespDeisgnation.Location = New System.Drawing.Point(134, 46)
         Me.txtRespDeisgnation.Name = "txtRespDeisgnation"
         Me.txtRespDeisgnation.Size = New System.Drawing.Size(160, 21)
         Me.txtRespDeisgnation.TabIndex = 8
         '
         'txtRespFullName
         '
-        Me.txtRespFullName.Location = New System.Drawing.Point(310, 46)
+        Me.txtRespFullName.Location = New System.Drawing.Point(300, 46)
         Me.txtRespFullName.Name = "txtRespFullName"
         Me.txtRespFullName.Size = New System.Drawing.Size(160, 21)
         Me.txtRespFullName.TabIndex = 9
@@ -480,40 +475,36 @@ Partial Class frmForm16New
         '
         Me.Label114.Location = New System.Drawing.Point(8, 73)
         Me.Label114.Name = "Label114"
-        Me.Label114.Size = New System.Drawing.Size(130, 20)
-        Me.Label114.Text = "Label 114"
+        Me.Label114.Size = New System.Drawing.Size(120, 20)
         '
         'Label113
         '
-        Me.Label113.Location = New System.Drawing.Point(144, 73)
+        Me.Label113.Location = New System.Drawing.Point(134, 73)
         Me.Label113.Name = "Label113"
-        Me.Label113.Size = New System.Drawing.Size(130, 20)
-        Me.Label113.Text = "Label 113"
+        Me.Label113.Size = New System.Drawing.Size(120, 20)
         '
         'Label112
         '
-        Me.Label112.Location = New System.Drawing.Point(280, 73)
+        Me.Label112.Location = New System.Drawing.Point(260, 73)
         Me.Label112.Name = "Label112"
-        Me.Label112.Size = New System.Drawing.Size(130, 20)
-        Me.Label112.Text = "Label 112"
+        Me.Label112.Size = New System.Drawing.Size(120, 20)
         '
         'Label111
         '
         Me.Label111.Location = New System.Drawing.Point(8, 99)
         Me.Label111.Name = "Label111"
-        Me.Label111.Size = New System.Drawing.Size(130, 20)
-        Me.Label111.Text = "Label 111"
+        Me.Label111.Size = New System.Drawing.Size(120, 20)
         '
         'txtDate
         '
-        Me.txtDate.Location = New System.Drawing.Point(144, 99)
+        Me.txtDate.Location = New System.Drawing.Point(134, 99)
         Me.txtDate.Name = "txtDate"
         Me.txtDate.Size = New System.Drawing.Size(160, 21)
         Me.txtDate.TabIndex = 14
         '
         'txtPlace
         '
-        Me.txtPlace.Location = New System.Drawing.Point(310, 99)
+        Me.txtPlace.Location = New System.Drawing.Point(300, 99)
         Me.txtPlace.Name = "txtPlace"
         Me.txtPlace.Size = New System.Drawing.Size(160, 21)
         Me.txtPlace.TabIndex = 15
@@ -522,19 +513,17 @@ Partial Class frmForm16New
         '
         Me.Label110.Location = New System.Drawing.Point(8, 126)
         Me.Label110.Name = "Label110"
-        Me.Label110.Size = New System.Drawing.Size(130, 20)
-        Me.Label110.Text = "Label 110"
+        Me.Label110.Size = New System.Drawing.Size(120, 20)
         '
         'Label109
         '
-        Me.Label109.Location = New System.Drawing.Point(144, 126)
+        Me.Label109.Location = New System.Drawing.Point(134, 126)
         Me.Label109.Name = "Label109"
-        Me.Label109.Size = New System.Drawing.Size(130, 20)
-        Me.Label109.Text = "Label 109"
+        Me.Label109.Size = New System.Drawing.Size(120, 20)
         '
         'txtRs
         '
-        Me.txtRs.Location = New System.Drawing.Point(280, 126)
+        Me.txtRs.Location = New System.Drawing.Point(260, 126)
         Me.txtRs.Name = "txtRs"
         Me.txtRs.Size = New System.Drawing.Size(160, 21)
         Me.txtRs.TabIndex = 18
@@ -564,33 +553,30 @@ Partial Class frmForm16New
         '
         Me.Label108.Location = New System.Drawing.Point(174, 180)
         Me.Label108.Name = "Label108"
-        Me.Label108.Size = New System.Drawing.Size(130, 20)
-        Me.Label108.Text = "Label 108"
+        Me.Label108.Size = New System.Drawing.Size(120, 20)
         '
         'Label140
         '
-        Me.Label140.Location = New System.Drawing.Point(310, 180)
+        Me.Label140.Location = New System.Drawing.Point(300, 180)
         Me.Label140.Name = "Label140"
-        Me.Label140.Size = New System.Drawing.Size(130, 20)
-        Me.Label140.Text = "Label 140"
+        Me.Label140.Size = New System.Drawing.Size(120, 20)
         '
         'Label141
         '
         Me.Label141.Location = New System.Drawing.Point(8, 207)
         Me.Label141.Name = "Label141"
-        Me.Label141.Size = New System.Drawing.Size(130, 20)
-        Me.Label141.Text = "Label 141"
+        Me.Label141.Size = New System.Drawing.Size(120, 20)
         '
         'txtEmpAddr2
         '
-        Me.txtEmpAddr2.Location = New System.Drawing.Point(144, 207)
+        Me.txtEmpAddr2.Location = New System.Drawing.Point(134, 207)
         Me.txtEmpAddr2.Name = "txtEmpAddr2"
         Me.txtEmpAddr2.Size = New System.Drawing.Size(160, 21)
         Me.txtEmpAddr2.TabIndex = 25
         '
         'txtEmpAddr1
         '
-        Me.txtEmpAddr1.Location = New System.Drawing.Point(310, 207)
+        Me.txtEmpAddr1.Location = New System.Drawing.Point(300, 207)
         Me.txtEmpAddr1.Name = "txtEmpAddr1"
         Me.txtEmpAddr1.Size = New System.Drawing.Size(160, 21)
         Me.txtEmpAddr1.TabIndex = 26
@@ -708,7 +694,7 @@ Partial Class frmForm16New
         '
         Me.lblDeductorNamr.Location = New System.Drawing.Point(340, 503)
         Me.lblDeductorNamr.Name = "lblDeductorNamr"
-        Me.lblDeductorNamr.Size = New System.Drawing.Size(130, 20)
+        Me.lblDeductorNamr.Size = New System.Drawing.Size(120, 20)
         Me.lblDeductorNamr.Text = "Deductor Namr"
         '
         'lnkCertificateRegister
@@ -738,22 +724,20 @@ Partial Class frmForm16New
         '
         Me.Label27.Location = New System.Drawing.Point(8, 563)
         Me.Label27.Name = "Label27"
-        Me.Label27.Size = New System.Drawing.Size(130, 20)
-        Me.Label27.Text = "Label 27"
+        Me.Label27.Size = New System.Drawing.Size(120, 20)
         '
         'txtCITAdrr
         '
-        Me.txtCITAdrr.Location = New System.Drawing.Point(144, 563)
+        Me.txtCITAdrr.Location = New System.Drawing.Point(134, 563)
         Me.txtCITAdrr.Name = "txtCITAdrr"
         Me.txtCITAdrr.Size = New System.Drawing.Size(160, 21)
         Me.txtCITAdrr.TabIndex = 48
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(310, 563)
+        Me.Label1.Location = New System.Drawing.Point(300, 563)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(130, 20)
-        Me.Label1.Text = "Label 1"
+        Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'txtCITPin
         '
@@ -766,12 +750,11 @@ Partial Class frmForm16New
         '
         Me.Label28.Location = New System.Drawing.Point(174, 590)
         Me.Label28.Name = "Label28"
-        Me.Label28.Size = New System.Drawing.Size(130, 20)
-        Me.Label28.Text = "Label 28"
+        Me.Label28.Size = New System.Drawing.Size(120, 20)
         '
         'txtCITCity
         '
-        Me.txtCITCity.Location = New System.Drawing.Point(310, 590)
+        Me.txtCITCity.Location = New System.Drawing.Point(300, 590)
         Me.txtCITCity.Name = "txtCITCity"
         Me.txtCITCity.Size = New System.Drawing.Size(160, 21)
         Me.txtCITCity.TabIndex = 52
@@ -780,103 +763,89 @@ Partial Class frmForm16New
         '
         Me.Label6.Location = New System.Drawing.Point(8, 617)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(130, 20)
-        Me.Label6.Text = "Label 6"
+        Me.Label6.Size = New System.Drawing.Size(120, 20)
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(144, 617)
+        Me.Label3.Location = New System.Drawing.Point(134, 617)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(130, 20)
-        Me.Label3.Text = "Label 3"
+        Me.Label3.Size = New System.Drawing.Size(120, 20)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(280, 617)
+        Me.Label2.Location = New System.Drawing.Point(260, 617)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(130, 20)
-        Me.Label2.Text = "Label 2"
+        Me.Label2.Size = New System.Drawing.Size(120, 20)
         '
         'Label33
         '
         Me.Label33.Location = New System.Drawing.Point(8, 643)
         Me.Label33.Name = "Label33"
-        Me.Label33.Size = New System.Drawing.Size(130, 20)
-        Me.Label33.Text = "Label 33"
+        Me.Label33.Size = New System.Drawing.Size(120, 20)
         '
         'Label29
         '
-        Me.Label29.Location = New System.Drawing.Point(144, 643)
+        Me.Label29.Location = New System.Drawing.Point(134, 643)
         Me.Label29.Name = "Label29"
-        Me.Label29.Size = New System.Drawing.Size(130, 20)
-        Me.Label29.Text = "Label 29"
+        Me.Label29.Size = New System.Drawing.Size(120, 20)
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(280, 643)
+        Me.Label13.Location = New System.Drawing.Point(260, 643)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(130, 20)
-        Me.Label13.Text = "Label 13"
+        Me.Label13.Size = New System.Drawing.Size(120, 20)
         '
         'Label7
         '
         Me.Label7.Location = New System.Drawing.Point(8, 669)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(130, 20)
-        Me.Label7.Text = "Label 7"
+        Me.Label7.Size = New System.Drawing.Size(120, 20)
         '
         'Label54
         '
-        Me.Label54.Location = New System.Drawing.Point(144, 669)
+        Me.Label54.Location = New System.Drawing.Point(134, 669)
         Me.Label54.Name = "Label54"
-        Me.Label54.Size = New System.Drawing.Size(130, 20)
-        Me.Label54.Text = "Label 54"
+        Me.Label54.Size = New System.Drawing.Size(120, 20)
         '
         'Label53
         '
-        Me.Label53.Location = New System.Drawing.Point(280, 669)
+        Me.Label53.Location = New System.Drawing.Point(260, 669)
         Me.Label53.Name = "Label53"
-        Me.Label53.Size = New System.Drawing.Size(130, 20)
-        Me.Label53.Text = "Label 53"
+        Me.Label53.Size = New System.Drawing.Size(120, 20)
         '
         'Label52
         '
         Me.Label52.Location = New System.Drawing.Point(8, 695)
         Me.Label52.Name = "Label52"
-        Me.Label52.Size = New System.Drawing.Size(130, 20)
-        Me.Label52.Text = "Label 52"
+        Me.Label52.Size = New System.Drawing.Size(120, 20)
         '
         'Label50
         '
-        Me.Label50.Location = New System.Drawing.Point(144, 695)
+        Me.Label50.Location = New System.Drawing.Point(134, 695)
         Me.Label50.Name = "Label50"
-        Me.Label50.Size = New System.Drawing.Size(130, 20)
-        Me.Label50.Text = "Label 50"
+        Me.Label50.Size = New System.Drawing.Size(120, 20)
         '
         'Label49
         '
-        Me.Label49.Location = New System.Drawing.Point(280, 695)
+        Me.Label49.Location = New System.Drawing.Point(260, 695)
         Me.Label49.Name = "Label49"
-        Me.Label49.Size = New System.Drawing.Size(130, 20)
-        Me.Label49.Text = "Label 49"
+        Me.Label49.Size = New System.Drawing.Size(120, 20)
         '
         'Label48
         '
         Me.Label48.Location = New System.Drawing.Point(8, 721)
         Me.Label48.Name = "Label48"
-        Me.Label48.Size = New System.Drawing.Size(130, 20)
-        Me.Label48.Text = "Label 48"
+        Me.Label48.Size = New System.Drawing.Size(120, 20)
         '
         'Label55
         '
-        Me.Label55.Location = New System.Drawing.Point(144, 721)
+        Me.Label55.Location = New System.Drawing.Point(134, 721)
         Me.Label55.Name = "Label55"
-        Me.Label55.Size = New System.Drawing.Size(130, 20)
-        Me.Label55.Text = "Label 55"
+        Me.Label55.Size = New System.Drawing.Size(120, 20)
         '
         'cboQuarter4
         '
-        Me.cboQuarter4.Location = New System.Drawing.Point(280, 721)
+        Me.cboQuarter4.Location = New System.Drawing.Point(260, 721)
         Me.cboQuarter4.Name = "cboQuarter4"
         Me.cboQuarter4.Size = New System.Drawing.Size(160, 21)
         Me.cboQuarter4.TabIndex = 67
@@ -1013,110 +982,96 @@ Partial Class frmForm16New
         Me.TableLayoutPanel2.Controls.Add(Me.txtTdsDeduTotal)
         Me.TableLayoutPanel2.Location = New System.Drawing.Point(8, 1156)
         Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
-        Me.TableLayoutPanel2.Size = New System.Drawing.Size(448, 249)
+        Me.TableLayoutPanel2.Size = New System.Drawing.Size(428, 249)
         Me.TableLayoutPanel2.Text = "Table Layout Panel2"
         '
         'Label84
         '
         Me.Label84.Location = New System.Drawing.Point(8, 8)
         Me.Label84.Name = "Label84"
-        Me.Label84.Size = New System.Drawing.Size(130, 20)
-        Me.Label84.Text = "Label 84"
+        Me.Label84.Size = New System.Drawing.Size(120, 20)
         '
         'Label85
         '
-        Me.Label85.Location = New System.Drawing.Point(144, 8)
+        Me.Label85.Location = New System.Drawing.Point(134, 8)
         Me.Label85.Name = "Label85"
-        Me.Label85.Size = New System.Drawing.Size(130, 20)
-        Me.Label85.Text = "Label 85"
+        Me.Label85.Size = New System.Drawing.Size(120, 20)
         '
         'Label86
         '
-        Me.Label86.Location = New System.Drawing.Point(280, 8)
+        Me.Label86.Location = New System.Drawing.Point(260, 8)
         Me.Label86.Name = "Label86"
-        Me.Label86.Size = New System.Drawing.Size(130, 20)
-        Me.Label86.Text = "Label 86"
+        Me.Label86.Size = New System.Drawing.Size(120, 20)
         '
         'Label87
         '
         Me.Label87.Location = New System.Drawing.Point(8, 34)
         Me.Label87.Name = "Label87"
-        Me.Label87.Size = New System.Drawing.Size(130, 20)
-        Me.Label87.Text = "Label 87"
+        Me.Label87.Size = New System.Drawing.Size(120, 20)
         '
         'Label88
         '
-        Me.Label88.Location = New System.Drawing.Point(144, 34)
+        Me.Label88.Location = New System.Drawing.Point(134, 34)
         Me.Label88.Name = "Label88"
-        Me.Label88.Size = New System.Drawing.Size(130, 20)
-        Me.Label88.Text = "Label 88"
+        Me.Label88.Size = New System.Drawing.Size(120, 20)
         '
         'Label89
         '
-        Me.Label89.Location = New System.Drawing.Point(280, 34)
+        Me.Label89.Location = New System.Drawing.Point(260, 34)
         Me.Label89.Name = "Label89"
-        Me.Label89.Size = New System.Drawing.Size(130, 20)
-        Me.Label89.Text = "Label 89"
+        Me.Label89.Size = New System.Drawing.Size(120, 20)
         '
         'Label90
         '
         Me.Label90.Location = New System.Drawing.Point(8, 60)
         Me.Label90.Name = "Label90"
-        Me.Label90.Size = New System.Drawing.Size(130, 20)
-        Me.Label90.Text = "Label 90"
+        Me.Label90.Size = New System.Drawing.Size(120, 20)
         '
         'Label93
         '
-        Me.Label93.Location = New System.Drawing.Point(144, 60)
+        Me.Label93.Location = New System.Drawing.Point(134, 60)
         Me.Label93.Name = "Label93"
-        Me.Label93.Size = New System.Drawing.Size(130, 20)
-        Me.Label93.Text = "Label 93"
+        Me.Label93.Size = New System.Drawing.Size(120, 20)
         '
         'Label94
         '
-        Me.Label94.Location = New System.Drawing.Point(280, 60)
+        Me.Label94.Location = New System.Drawing.Point(260, 60)
         Me.Label94.Name = "Label94"
-        Me.Label94.Size = New System.Drawing.Size(130, 20)
-        Me.Label94.Text = "Label 94"
+        Me.Label94.Size = New System.Drawing.Size(120, 20)
         '
         'Label96
         '
         Me.Label96.Location = New System.Drawing.Point(8, 86)
         Me.Label96.Name = "Label96"
-        Me.Label96.Size = New System.Drawing.Size(130, 20)
-        Me.Label96.Text = "Label 96"
+        Me.Label96.Size = New System.Drawing.Size(120, 20)
         '
         'Label97
         '
-        Me.Label97.Location = New System.Drawing.Point(144, 86)
+        Me.Label97.Location = New System.Drawing.Point(134, 86)
         Me.Label97.Name = "Label97"
-        Me.Label97.Size = New System.Drawing.Size(130, 20)
-        Me.Label97.Text = "Label 97"
+        Me.Label97.Size = New System.Drawing.Size(120, 20)
         '
         'Label98
         '
-        Me.Label98.Location = New System.Drawing.Point(280, 86)
+        Me.Label98.Location = New System.Drawing.Point(260, 86)
         Me.Label98.Name = "Label98"
-        Me.Label98.Size = New System.Drawing.Size(130, 20)
-        Me.Label98.Text = "Label 98"
+        Me.Label98.Size = New System.Drawing.Size(120, 20)
         '
         'Label99
         '
         Me.Label99.Location = New System.Drawing.Point(8, 112)
         Me.Label99.Name = "Label99"
-        Me.Label99.Size = New System.Drawing.Size(130, 20)
-        Me.Label99.Text = "Label 99"
+        Me.Label99.Size = New System.Drawing.Size(120, 20)
         '
         'Label56
         '
-        Me.Label56.Location = New System.Drawing.Point(144, 112)
+        Me.Label56.Location = New System.Drawing.Point(134, 112)
         Me.Label56.Name = "Label56"
-        Me.Label56.Size = New System.Drawing.Size(130, 20)
-        Me.Label56.Text = "Label 56"
+        Me.Label56.Size = New System.Drawing.Size(120, 20)
         '
         'txtTaxOntotalIncome
         '
-        Me.txtTaxOntotalIncome.Location = New System.Drawing.Point(280, 112)
+        Me.txtTaxOntotalIncome.Location = New System.Drawing.Point(260, 112)
         Me.txtTaxOntotalIncome.Name = "txtTaxOntotalIncome"
         Me.txtTaxOntotalIncome.Size = New System.Drawing.Size(160, 21)
         Me.txtTaxOntotalIncome.TabIndex = 98
@@ -1186,59 +1141,52 @@ Partial Class frmForm16New
         Me.TableLayoutPanel3.Controls.Add(Me.Label67)
         Me.TableLayoutPanel3.Controls.Add(Me.Label68)
         Me.TableLayoutPanel3.Controls.Add(Me.Label69)
-        Me.TableLayoutPanel3.Location = New System.Drawing.Point(462, 1156)
+        Me.TableLayoutPanel3.Location = New System.Drawing.Point(442, 1156)
         Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
-        Me.TableLayoutPanel3.Size = New System.Drawing.Size(418, 88)
+        Me.TableLayoutPanel3.Size = New System.Drawing.Size(388, 88)
         Me.TableLayoutPanel3.Text = "Table Layout Panel3"
         '
         'Label63
         '
         Me.Label63.Location = New System.Drawing.Point(8, 8)
         Me.Label63.Name = "Label63"
-        Me.Label63.Size = New System.Drawing.Size(130, 20)
-        Me.Label63.Text = "Label 63"
+        Me.Label63.Size = New System.Drawing.Size(120, 20)
         '
         'Label64
         '
-        Me.Label64.Location = New System.Drawing.Point(144, 8)
+        Me.Label64.Location = New System.Drawing.Point(134, 8)
         Me.Label64.Name = "Label64"
-        Me.Label64.Size = New System.Drawing.Size(130, 20)
-        Me.Label64.Text = "Label 64"
+        Me.Label64.Size = New System.Drawing.Size(120, 20)
         '
         'Label65
         '
-        Me.Label65.Location = New System.Drawing.Point(280, 8)
+        Me.Label65.Location = New System.Drawing.Point(260, 8)
         Me.Label65.Name = "Label65"
-        Me.Label65.Size = New System.Drawing.Size(130, 20)
-        Me.Label65.Text = "Label 65"
+        Me.Label65.Size = New System.Drawing.Size(120, 20)
         '
         'Label66
         '
         Me.Label66.Location = New System.Drawing.Point(8, 34)
         Me.Label66.Name = "Label66"
-        Me.Label66.Size = New System.Drawing.Size(130, 20)
-        Me.Label66.Text = "Label 66"
+        Me.Label66.Size = New System.Drawing.Size(120, 20)
         '
         'Label67
         '
-        Me.Label67.Location = New System.Drawing.Point(144, 34)
+        Me.Label67.Location = New System.Drawing.Point(134, 34)
         Me.Label67.Name = "Label67"
-        Me.Label67.Size = New System.Drawing.Size(130, 20)
-        Me.Label67.Text = "Label 67"
+        Me.Label67.Size = New System.Drawing.Size(120, 20)
         '
         'Label68
         '
-        Me.Label68.Location = New System.Drawing.Point(280, 34)
+        Me.Label68.Location = New System.Drawing.Point(260, 34)
         Me.Label68.Name = "Label68"
-        Me.Label68.Size = New System.Drawing.Size(130, 20)
-        Me.Label68.Text = "Label 68"
+        Me.Label68.Size = New System.Drawing.Size(120, 20)
         '
         'Label69
         '
         Me.Label69.Location = New System.Drawing.Point(8, 60)
         Me.Label69.Name = "Label69"
-        Me.Label69.Size = New System.Drawing.Size(130, 20)
-        Me.Label69.Text = "Label 69"
+        Me.Label69.Size = New System.Drawing.Size(120, 20)
         '
         'TableLayoutPanel4
         '
@@ -1314,15 +1262,13 @@ Partial Class frmForm16New
         Me.GroupBox5.Controls.Add(Me.Label72)
         Me.GroupBox5.Location = New System.Drawing.Point(8, 1779)
         Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(576, 740)
-        Me.GroupBox5.Text = "GroupBox 5"
+        Me.GroupBox5.Size = New System.Drawing.Size(576, 734)
         '
         'Label12
         '
         Me.Label12.Location = New System.Drawing.Point(8, 20)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(130, 20)
-        Me.Label12.Text = "Label 12"
+        Me.Label12.Size = New System.Drawing.Size(120, 20)
         '
         'SprTDSBIN
         '
@@ -1341,8 +1287,7 @@ Partial Class frmForm16New
         '
         Me.Label41.Location = New System.Drawing.Point(8, 222)
         Me.Label41.Name = "Label41"
-        Me.Label41.Size = New System.Drawing.Size(130, 20)
-        Me.Label41.Text = "Label 41"
+        Me.Label41.Size = New System.Drawing.Size(120, 20)
         '
         'SprTDSCIN
         '
@@ -1361,40 +1306,35 @@ Partial Class frmForm16New
         '
         Me.Label43.Location = New System.Drawing.Point(8, 424)
         Me.Label43.Name = "Label43"
-        Me.Label43.Size = New System.Drawing.Size(130, 20)
-        Me.Label43.Text = "Label 43"
+        Me.Label43.Size = New System.Drawing.Size(120, 20)
         '
         'Label42
         '
-        Me.Label42.Location = New System.Drawing.Point(144, 424)
+        Me.Label42.Location = New System.Drawing.Point(134, 424)
         Me.Label42.Name = "Label42"
-        Me.Label42.Size = New System.Drawing.Size(130, 20)
-        Me.Label42.Text = "Label 42"
+        Me.Label42.Size = New System.Drawing.Size(120, 20)
         '
         'Label45
         '
-        Me.Label45.Location = New System.Drawing.Point(280, 424)
+        Me.Label45.Location = New System.Drawing.Point(260, 424)
         Me.Label45.Name = "Label45"
-        Me.Label45.Size = New System.Drawing.Size(130, 20)
-        Me.Label45.Text = "Label 45"
+        Me.Label45.Size = New System.Drawing.Size(120, 20)
         '
         'Label44
         '
         Me.Label44.Location = New System.Drawing.Point(8, 450)
         Me.Label44.Name = "Label44"
-        Me.Label44.Size = New System.Drawing.Size(130, 20)
-        Me.Label44.Text = "Label 44"
+        Me.Label44.Size = New System.Drawing.Size(120, 20)
         '
         'Label46
         '
-        Me.Label46.Location = New System.Drawing.Point(144, 450)
+        Me.Label46.Location = New System.Drawing.Point(134, 450)
         Me.Label46.Name = "Label46"
-        Me.Label46.Size = New System.Drawing.Size(130, 20)
-        Me.Label46.Text = "Label 46"
+        Me.Label46.Size = New System.Drawing.Size(120, 20)
         '
         'txttotOtherDeduAmt
         '
-        Me.txttotOtherDeduAmt.Location = New System.Drawing.Point(280, 450)
+        Me.txttotOtherDeduAmt.Location = New System.Drawing.Point(260, 450)
         Me.txttotOtherDeduAmt.Name = "txttotOtherDeduAmt"
         Me.txttotOtherDeduAmt.Size = New System.Drawing.Size(160, 21)
         Me.txttotOtherDeduAmt.TabIndex = 132
@@ -1403,33 +1343,30 @@ Partial Class frmForm16New
         '
         Me.Label47.Location = New System.Drawing.Point(8, 477)
         Me.Label47.Name = "Label47"
-        Me.Label47.Size = New System.Drawing.Size(130, 20)
-        Me.Label47.Text = "Label 47"
+        Me.Label47.Size = New System.Drawing.Size(120, 20)
         '
         'txttotInvestAmt
         '
-        Me.txttotInvestAmt.Location = New System.Drawing.Point(144, 477)
+        Me.txttotInvestAmt.Location = New System.Drawing.Point(134, 477)
         Me.txttotInvestAmt.Name = "txttotInvestAmt"
         Me.txttotInvestAmt.Size = New System.Drawing.Size(160, 21)
         Me.txttotInvestAmt.TabIndex = 134
         '
         'Label58
         '
-        Me.Label58.Location = New System.Drawing.Point(310, 477)
+        Me.Label58.Location = New System.Drawing.Point(300, 477)
         Me.Label58.Name = "Label58"
-        Me.Label58.Size = New System.Drawing.Size(130, 20)
-        Me.Label58.Text = "Label 58"
+        Me.Label58.Size = New System.Drawing.Size(120, 20)
         '
         'Label57
         '
         Me.Label57.Location = New System.Drawing.Point(8, 504)
         Me.Label57.Name = "Label57"
-        Me.Label57.Size = New System.Drawing.Size(130, 20)
-        Me.Label57.Text = "Label 57"
+        Me.Label57.Size = New System.Drawing.Size(120, 20)
         '
         'Button4
         '
-        Me.Button4.Location = New System.Drawing.Point(144, 504)
+        Me.Button4.Location = New System.Drawing.Point(134, 504)
         Me.Button4.Name = "Button4"
         Me.Button4.Size = New System.Drawing.Size(110, 27)
         Me.Button4.TabIndex = 137
@@ -1437,7 +1374,7 @@ Partial Class frmForm16New
         '
         'Button3
         '
-        Me.Button3.Location = New System.Drawing.Point(260, 504)
+        Me.Button3.Location = New System.Drawing.Point(250, 504)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(110, 27)
         Me.Button3.TabIndex = 138
@@ -1445,7 +1382,7 @@ Partial Class frmForm16New
         '
         'Button2
         '
-        Me.Button2.Location = New System.Drawing.Point(8, 537)
+        Me.Button2.Location = New System.Drawing.Point(366, 504)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(110, 27)
         Me.Button2.TabIndex = 139
@@ -1453,42 +1390,41 @@ Partial Class frmForm16New
         '
         'txtReceiptNo4
         '
-        Me.txtReceiptNo4.Location = New System.Drawing.Point(124, 537)
+        Me.txtReceiptNo4.Location = New System.Drawing.Point(8, 537)
         Me.txtReceiptNo4.Name = "txtReceiptNo4"
         Me.txtReceiptNo4.Size = New System.Drawing.Size(160, 21)
         Me.txtReceiptNo4.TabIndex = 140
         '
         'txtReceiptNo3
         '
-        Me.txtReceiptNo3.Location = New System.Drawing.Point(290, 537)
+        Me.txtReceiptNo3.Location = New System.Drawing.Point(174, 537)
         Me.txtReceiptNo3.Name = "txtReceiptNo3"
         Me.txtReceiptNo3.Size = New System.Drawing.Size(160, 21)
         Me.txtReceiptNo3.TabIndex = 141
         '
         'txtReceiptNo2
         '
-        Me.txtReceiptNo2.Location = New System.Drawing.Point(8, 570)
+        Me.txtReceiptNo2.Location = New System.Drawing.Point(8, 564)
         Me.txtReceiptNo2.Name = "txtReceiptNo2"
         Me.txtReceiptNo2.Size = New System.Drawing.Size(160, 21)
         Me.txtReceiptNo2.TabIndex = 142
         '
         'Label59
         '
-        Me.Label59.Location = New System.Drawing.Point(174, 570)
+        Me.Label59.Location = New System.Drawing.Point(174, 564)
         Me.Label59.Name = "Label59"
-        Me.Label59.Size = New System.Drawing.Size(130, 20)
-        Me.Label59.Text = "Label 59"
+        Me.Label59.Size = New System.Drawing.Size(120, 20)
         '
         'txtReceiptNo1
         '
-        Me.txtReceiptNo1.Location = New System.Drawing.Point(310, 570)
+        Me.txtReceiptNo1.Location = New System.Drawing.Point(300, 564)
         Me.txtReceiptNo1.Name = "txtReceiptNo1"
         Me.txtReceiptNo1.Size = New System.Drawing.Size(160, 21)
         Me.txtReceiptNo1.TabIndex = 144
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(8, 597)
+        Me.Button1.Location = New System.Drawing.Point(8, 591)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(110, 27)
         Me.Button1.TabIndex = 145
@@ -1496,87 +1432,81 @@ Partial Class frmForm16New
         '
         'Label60
         '
-        Me.Label60.Location = New System.Drawing.Point(124, 597)
+        Me.Label60.Location = New System.Drawing.Point(124, 591)
         Me.Label60.Name = "Label60"
-        Me.Label60.Size = New System.Drawing.Size(130, 20)
-        Me.Label60.Text = "Label 60"
+        Me.Label60.Size = New System.Drawing.Size(120, 20)
         '
         'cboReturnType4
         '
-        Me.cboReturnType4.Location = New System.Drawing.Point(260, 597)
+        Me.cboReturnType4.Location = New System.Drawing.Point(250, 591)
         Me.cboReturnType4.Name = "cboReturnType4"
         Me.cboReturnType4.Size = New System.Drawing.Size(160, 21)
         Me.cboReturnType4.TabIndex = 147
         '
         'cboReturnType3
         '
-        Me.cboReturnType3.Location = New System.Drawing.Point(8, 630)
+        Me.cboReturnType3.Location = New System.Drawing.Point(8, 624)
         Me.cboReturnType3.Name = "cboReturnType3"
         Me.cboReturnType3.Size = New System.Drawing.Size(160, 21)
         Me.cboReturnType3.TabIndex = 148
         '
         'cboReturnType2
         '
-        Me.cboReturnType2.Location = New System.Drawing.Point(174, 630)
+        Me.cboReturnType2.Location = New System.Drawing.Point(174, 624)
         Me.cboReturnType2.Name = "cboReturnType2"
         Me.cboReturnType2.Size = New System.Drawing.Size(160, 21)
         Me.cboReturnType2.TabIndex = 149
         '
         'cboReturnType1
         '
-        Me.cboReturnType1.Location = New System.Drawing.Point(8, 657)
+        Me.cboReturnType1.Location = New System.Drawing.Point(8, 651)
         Me.cboReturnType1.Name = "cboReturnType1"
         Me.cboReturnType1.Size = New System.Drawing.Size(160, 21)
         Me.cboReturnType1.TabIndex = 150
         '
         'Label71
         '
-        Me.Label71.Location = New System.Drawing.Point(174, 657)
+        Me.Label71.Location = New System.Drawing.Point(174, 651)
         Me.Label71.Name = "Label71"
-        Me.Label71.Size = New System.Drawing.Size(130, 20)
-        Me.Label71.Text = "Label 71"
+        Me.Label71.Size = New System.Drawing.Size(120, 20)
         '
         'Label70
         '
-        Me.Label70.Location = New System.Drawing.Point(310, 657)
+        Me.Label70.Location = New System.Drawing.Point(300, 651)
         Me.Label70.Name = "Label70"
-        Me.Label70.Size = New System.Drawing.Size(130, 20)
-        Me.Label70.Text = "Label 70"
+        Me.Label70.Size = New System.Drawing.Size(120, 20)
         '
         'Label61
         '
-        Me.Label61.Location = New System.Drawing.Point(8, 684)
+        Me.Label61.Location = New System.Drawing.Point(8, 678)
         Me.Label61.Name = "Label61"
-        Me.Label61.Size = New System.Drawing.Size(130, 20)
-        Me.Label61.Text = "Label 61"
+        Me.Label61.Size = New System.Drawing.Size(120, 20)
         '
         'txt80CCEDeductibleAmt
         '
-        Me.txt80CCEDeductibleAmt.Location = New System.Drawing.Point(144, 684)
+        Me.txt80CCEDeductibleAmt.Location = New System.Drawing.Point(134, 678)
         Me.txt80CCEDeductibleAmt.Name = "txt80CCEDeductibleAmt"
         Me.txt80CCEDeductibleAmt.Size = New System.Drawing.Size(160, 21)
         Me.txt80CCEDeductibleAmt.TabIndex = 154
         '
         'Label73
         '
-        Me.Label73.Location = New System.Drawing.Point(310, 684)
+        Me.Label73.Location = New System.Drawing.Point(300, 678)
         Me.Label73.Name = "Label73"
-        Me.Label73.Size = New System.Drawing.Size(130, 20)
-        Me.Label73.Text = "Label 73"
+        Me.Label73.Size = New System.Drawing.Size(120, 20)
         '
         'txt80CCF
         '
-        Me.txt80CCF.Location = New System.Drawing.Point(8, 711)
+        Me.txt80CCF.Location = New System.Drawing.Point(8, 705)
         Me.txt80CCF.Name = "txt80CCF"
         Me.txt80CCF.Size = New System.Drawing.Size(160, 21)
         Me.txt80CCF.TabIndex = 156
         '
         'Label72
         '
-        Me.Label72.Location = New System.Drawing.Point(174, 711)
+        Me.Label72.Location = New System.Drawing.Point(174, 705)
         Me.Label72.Name = "Label72"
-        Me.Label72.Size = New System.Drawing.Size(130, 20)
-        Me.Label72.Text = "Label 72"
+        Me.Label72.Size = New System.Drawing.Size(120, 20)
         '
         'grpForm16Procedure
         '
@@ -1595,70 +1525,62 @@ Partial Class frmForm16New
         Me.grpForm16Procedure.Controls.Add(Me.Label62)
         Me.grpForm16Procedure.Controls.Add(Me.Label91)
         Me.grpForm16Procedure.Controls.Add(Me.txtPreviousEmployerTaxableIncome)
-        Me.grpForm16Procedure.Location = New System.Drawing.Point(8, 2525)
+        Me.grpForm16Procedure.Location = New System.Drawing.Point(8, 2519)
         Me.grpForm16Procedure.Name = "grpForm16Procedure"
-        Me.grpForm16Procedure.Size = New System.Drawing.Size(448, 160)
+        Me.grpForm16Procedure.Size = New System.Drawing.Size(428, 160)
         Me.grpForm16Procedure.Text = "Form16 Procedure"
         '
         'Label77
         '
         Me.Label77.Location = New System.Drawing.Point(8, 20)
         Me.Label77.Name = "Label77"
-        Me.Label77.Size = New System.Drawing.Size(130, 20)
-        Me.Label77.Text = "Label 77"
+        Me.Label77.Size = New System.Drawing.Size(120, 20)
         '
         'Label76
         '
-        Me.Label76.Location = New System.Drawing.Point(144, 20)
+        Me.Label76.Location = New System.Drawing.Point(134, 20)
         Me.Label76.Name = "Label76"
-        Me.Label76.Size = New System.Drawing.Size(130, 20)
-        Me.Label76.Text = "Label 76"
+        Me.Label76.Size = New System.Drawing.Size(120, 20)
         '
         'Label75
         '
-        Me.Label75.Location = New System.Drawing.Point(280, 20)
+        Me.Label75.Location = New System.Drawing.Point(260, 20)
         Me.Label75.Name = "Label75"
-        Me.Label75.Size = New System.Drawing.Size(130, 20)
-        Me.Label75.Text = "Label 75"
+        Me.Label75.Size = New System.Drawing.Size(120, 20)
         '
         'Label74
         '
         Me.Label74.Location = New System.Drawing.Point(8, 46)
         Me.Label74.Name = "Label74"
-        Me.Label74.Size = New System.Drawing.Size(130, 20)
-        Me.Label74.Text = "Label 74"
+        Me.Label74.Size = New System.Drawing.Size(120, 20)
         '
         'Label79
         '
-        Me.Label79.Location = New System.Drawing.Point(144, 46)
+        Me.Label79.Location = New System.Drawing.Point(134, 46)
         Me.Label79.Name = "Label79"
-        Me.Label79.Size = New System.Drawing.Size(130, 20)
-        Me.Label79.Text = "Label 79"
+        Me.Label79.Size = New System.Drawing.Size(120, 20)
         '
         'Label78
         '
-        Me.Label78.Location = New System.Drawing.Point(280, 46)
+        Me.Label78.Location = New System.Drawing.Point(260, 46)
         Me.Label78.Name = "Label78"
-        Me.Label78.Size = New System.Drawing.Size(130, 20)
-        Me.Label78.Text = "Label 78"
+        Me.Label78.Size = New System.Drawing.Size(120, 20)
         '
         'Label81
         '
         Me.Label81.Location = New System.Drawing.Point(8, 72)
         Me.Label81.Name = "Label81"
-        Me.Label81.Size = New System.Drawing.Size(130, 20)
-        Me.Label81.Text = "Label 81"
+        Me.Label81.Size = New System.Drawing.Size(120, 20)
         '
         'Label80
         '
-        Me.Label80.Location = New System.Drawing.Point(144, 72)
+        Me.Label80.Location = New System.Drawing.Point(134, 72)
         Me.Label80.Name = "Label80"
-        Me.Label80.Size = New System.Drawing.Size(130, 20)
-        Me.Label80.Text = "Label 80"
+        Me.Label80.Size = New System.Drawing.Size(120, 20)
         '
         'butCloseProcedure
         '
-        Me.butCloseProcedure.Location = New System.Drawing.Point(280, 72)
+        Me.butCloseProcedure.Location = New System.Drawing.Point(260, 72)
         Me.butCloseProcedure.Name = "butCloseProcedure"
         Me.butCloseProcedure.Size = New System.Drawing.Size(110, 27)
         Me.butCloseProcedure.TabIndex = 167
@@ -1676,33 +1598,29 @@ Partial Class frmForm16New
         '
         Me.Label82.Location = New System.Drawing.Point(144, 105)
         Me.Label82.Name = "Label82"
-        Me.Label82.Size = New System.Drawing.Size(130, 20)
-        Me.Label82.Text = "Label 82"
+        Me.Label82.Size = New System.Drawing.Size(120, 20)
         '
         'Label83
         '
-        Me.Label83.Location = New System.Drawing.Point(280, 105)
+        Me.Label83.Location = New System.Drawing.Point(270, 105)
         Me.Label83.Name = "Label83"
-        Me.Label83.Size = New System.Drawing.Size(130, 20)
-        Me.Label83.Text = "Label 83"
+        Me.Label83.Size = New System.Drawing.Size(120, 20)
         '
         'Label62
         '
         Me.Label62.Location = New System.Drawing.Point(8, 131)
         Me.Label62.Name = "Label62"
-        Me.Label62.Size = New System.Drawing.Size(130, 20)
-        Me.Label62.Text = "Label 62"
+        Me.Label62.Size = New System.Drawing.Size(120, 20)
         '
         'Label91
         '
-        Me.Label91.Location = New System.Drawing.Point(144, 131)
+        Me.Label91.Location = New System.Drawing.Point(134, 131)
         Me.Label91.Name = "Label91"
-        Me.Label91.Size = New System.Drawing.Size(130, 20)
-        Me.Label91.Text = "Label 91"
+        Me.Label91.Size = New System.Drawing.Size(120, 20)
         '
         'txtPreviousEmployerTaxableIncome
         '
-        Me.txtPreviousEmployerTaxableIncome.Location = New System.Drawing.Point(280, 131)
+        Me.txtPreviousEmployerTaxableIncome.Location = New System.Drawing.Point(260, 131)
         Me.txtPreviousEmployerTaxableIncome.Name = "txtPreviousEmployerTaxableIncome"
         Me.txtPreviousEmployerTaxableIncome.Size = New System.Drawing.Size(160, 21)
         Me.txtPreviousEmployerTaxableIncome.TabIndex = 173
@@ -1710,21 +1628,20 @@ Partial Class frmForm16New
         'Panel1
         '
         Me.Panel1.Controls.Add(Me.Label139)
-        Me.Panel1.Location = New System.Drawing.Point(462, 2525)
+        Me.Panel1.Location = New System.Drawing.Point(442, 2519)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(146, 48)
+        Me.Panel1.Size = New System.Drawing.Size(136, 48)
         '
         'Label139
         '
         Me.Label139.Location = New System.Drawing.Point(8, 8)
         Me.Label139.Name = "Label139"
-        Me.Label139.Size = New System.Drawing.Size(130, 20)
-        Me.Label139.Text = "Label 139"
+        Me.Label139.Size = New System.Drawing.Size(120, 20)
         '
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.txtFormSrNo)
-        Me.Panel2.Location = New System.Drawing.Point(614, 2525)
+        Me.Panel2.Location = New System.Drawing.Point(584, 2519)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(176, 48)
         '
@@ -1761,10 +1678,9 @@ Partial Class frmForm16New
         Me.GroupBox2.Controls.Add(Me.Label4)
         Me.GroupBox2.Controls.Add(Me.Label5)
         Me.GroupBox2.Controls.Add(Me.Label8)
-        Me.GroupBox2.Location = New System.Drawing.Point(8, 2691)
+        Me.GroupBox2.Location = New System.Drawing.Point(8, 2685)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(448, 233)
-        Me.GroupBox2.Text = "GroupBox 2"
+        Me.GroupBox2.Size = New System.Drawing.Size(428, 233)
         '
         'cboAssessmentYear
         '
@@ -1777,12 +1693,11 @@ Partial Class frmForm16New
         '
         Me.Label34.Location = New System.Drawing.Point(174, 20)
         Me.Label34.Name = "Label34"
-        Me.Label34.Size = New System.Drawing.Size(130, 20)
-        Me.Label34.Text = "Label 34"
+        Me.Label34.Size = New System.Drawing.Size(120, 20)
         '
         'mskPeriodTo
         '
-        Me.mskPeriodTo.Location = New System.Drawing.Point(310, 20)
+        Me.mskPeriodTo.Location = New System.Drawing.Point(300, 20)
         Me.mskPeriodTo.Name = "mskPeriodTo"
         Me.mskPeriodTo.Size = New System.Drawing.Size(100, 21)
         Me.mskPeriodTo.TabIndex = 181
@@ -1798,33 +1713,29 @@ Partial Class frmForm16New
         '
         Me.Label32.Location = New System.Drawing.Point(114, 47)
         Me.Label32.Name = "Label32"
-        Me.Label32.Size = New System.Drawing.Size(130, 20)
-        Me.Label32.Text = "Label 32"
+        Me.Label32.Size = New System.Drawing.Size(120, 20)
         '
         'Label31
         '
-        Me.Label31.Location = New System.Drawing.Point(250, 47)
+        Me.Label31.Location = New System.Drawing.Point(240, 47)
         Me.Label31.Name = "Label31"
-        Me.Label31.Size = New System.Drawing.Size(130, 20)
-        Me.Label31.Text = "Label 31"
+        Me.Label31.Size = New System.Drawing.Size(120, 20)
         '
         'Label30
         '
         Me.Label30.Location = New System.Drawing.Point(8, 74)
         Me.Label30.Name = "Label30"
-        Me.Label30.Size = New System.Drawing.Size(130, 20)
-        Me.Label30.Text = "Label 30"
+        Me.Label30.Size = New System.Drawing.Size(120, 20)
         '
         'Label26
         '
-        Me.Label26.Location = New System.Drawing.Point(144, 74)
+        Me.Label26.Location = New System.Drawing.Point(134, 74)
         Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(130, 20)
-        Me.Label26.Text = "Label 26"
+        Me.Label26.Size = New System.Drawing.Size(120, 20)
         '
         'txtGirNo
         '
-        Me.txtGirNo.Location = New System.Drawing.Point(280, 74)
+        Me.txtGirNo.Location = New System.Drawing.Point(260, 74)
         Me.txtGirNo.Name = "txtGirNo"
         Me.txtGirNo.Size = New System.Drawing.Size(160, 21)
         Me.txtGirNo.TabIndex = 187
@@ -1833,113 +1744,97 @@ Partial Class frmForm16New
         '
         Me.Label25.Location = New System.Drawing.Point(8, 101)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(130, 20)
-        Me.Label25.Text = "Label 25"
+        Me.Label25.Size = New System.Drawing.Size(120, 20)
         '
         'Label24
         '
-        Me.Label24.Location = New System.Drawing.Point(144, 101)
+        Me.Label24.Location = New System.Drawing.Point(134, 101)
         Me.Label24.Name = "Label24"
-        Me.Label24.Size = New System.Drawing.Size(130, 20)
-        Me.Label24.Text = "Label 24"
+        Me.Label24.Size = New System.Drawing.Size(120, 20)
         '
         'Label23
         '
-        Me.Label23.Location = New System.Drawing.Point(280, 101)
+        Me.Label23.Location = New System.Drawing.Point(260, 101)
         Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(130, 20)
-        Me.Label23.Text = "Label 23"
+        Me.Label23.Size = New System.Drawing.Size(120, 20)
         '
         'Label21
         '
         Me.Label21.Location = New System.Drawing.Point(8, 127)
         Me.Label21.Name = "Label21"
-        Me.Label21.Size = New System.Drawing.Size(130, 20)
-        Me.Label21.Text = "Label 21"
+        Me.Label21.Size = New System.Drawing.Size(120, 20)
         '
         'Label22
         '
-        Me.Label22.Location = New System.Drawing.Point(144, 127)
+        Me.Label22.Location = New System.Drawing.Point(134, 127)
         Me.Label22.Name = "Label22"
-        Me.Label22.Size = New System.Drawing.Size(130, 20)
-        Me.Label22.Text = "Label 22"
+        Me.Label22.Size = New System.Drawing.Size(120, 20)
         '
         'Label20
         '
-        Me.Label20.Location = New System.Drawing.Point(280, 127)
+        Me.Label20.Location = New System.Drawing.Point(260, 127)
         Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(130, 20)
-        Me.Label20.Text = "Label 20"
+        Me.Label20.Size = New System.Drawing.Size(120, 20)
         '
         'Label19
         '
         Me.Label19.Location = New System.Drawing.Point(8, 153)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(130, 20)
-        Me.Label19.Text = "Label 19"
+        Me.Label19.Size = New System.Drawing.Size(120, 20)
         '
         'Label18
         '
-        Me.Label18.Location = New System.Drawing.Point(144, 153)
+        Me.Label18.Location = New System.Drawing.Point(134, 153)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(130, 20)
-        Me.Label18.Text = "Label 18"
+        Me.Label18.Size = New System.Drawing.Size(120, 20)
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(280, 153)
+        Me.Label17.Location = New System.Drawing.Point(260, 153)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(130, 20)
-        Me.Label17.Text = "Label 17"
+        Me.Label17.Size = New System.Drawing.Size(120, 20)
         '
         'Label16
         '
         Me.Label16.Location = New System.Drawing.Point(8, 179)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(130, 20)
-        Me.Label16.Text = "Label 16"
+        Me.Label16.Size = New System.Drawing.Size(120, 20)
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(144, 179)
+        Me.Label15.Location = New System.Drawing.Point(134, 179)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(130, 20)
-        Me.Label15.Text = "Label 15"
+        Me.Label15.Size = New System.Drawing.Size(120, 20)
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(280, 179)
+        Me.Label14.Location = New System.Drawing.Point(260, 179)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(130, 20)
-        Me.Label14.Text = "Label 14"
+        Me.Label14.Size = New System.Drawing.Size(120, 20)
         '
         'Label4
         '
         Me.Label4.Location = New System.Drawing.Point(8, 205)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(130, 20)
-        Me.Label4.Text = "Label 4"
+        Me.Label4.Size = New System.Drawing.Size(120, 20)
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(144, 205)
+        Me.Label5.Location = New System.Drawing.Point(134, 205)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(130, 20)
-        Me.Label5.Text = "Label 5"
+        Me.Label5.Size = New System.Drawing.Size(120, 20)
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(280, 205)
+        Me.Label8.Location = New System.Drawing.Point(260, 205)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(130, 20)
-        Me.Label8.Text = "Label 8"
+        Me.Label8.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox1
         '
-        Me.GroupBox1.Location = New System.Drawing.Point(462, 2691)
+        Me.GroupBox1.Location = New System.Drawing.Point(442, 2685)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(108, 48)
-        Me.GroupBox1.Text = "GroupBox 1"
         '
         'TableLayoutPanel1
         '
@@ -1964,7 +1859,7 @@ Partial Class frmForm16New
         Me.TableLayoutPanel1.Controls.Add(Me.Label10)
         Me.TableLayoutPanel1.Controls.Add(Me.Label9)
         Me.TableLayoutPanel1.Controls.Add(Me.SprInvestment)
-        Me.TableLayoutPanel1.Location = New System.Drawing.Point(8, 2930)
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(8, 2924)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         Me.TableLayoutPanel1.Size = New System.Drawing.Size(576, 426)
         Me.TableLayoutPanel1.Text = "Table Layout Panel1"
@@ -1973,43 +1868,37 @@ Partial Class frmForm16New
         '
         Me.Label35.Location = New System.Drawing.Point(8, 8)
         Me.Label35.Name = "Label35"
-        Me.Label35.Size = New System.Drawing.Size(130, 20)
-        Me.Label35.Text = "Label 35"
+        Me.Label35.Size = New System.Drawing.Size(120, 20)
         '
         'Label36
         '
-        Me.Label36.Location = New System.Drawing.Point(144, 8)
+        Me.Label36.Location = New System.Drawing.Point(134, 8)
         Me.Label36.Name = "Label36"
-        Me.Label36.Size = New System.Drawing.Size(130, 20)
-        Me.Label36.Text = "Label 36"
+        Me.Label36.Size = New System.Drawing.Size(120, 20)
         '
         'Label37
         '
-        Me.Label37.Location = New System.Drawing.Point(280, 8)
+        Me.Label37.Location = New System.Drawing.Point(260, 8)
         Me.Label37.Name = "Label37"
-        Me.Label37.Size = New System.Drawing.Size(130, 20)
-        Me.Label37.Text = "Label 37"
+        Me.Label37.Size = New System.Drawing.Size(120, 20)
         '
         'Label38
         '
         Me.Label38.Location = New System.Drawing.Point(8, 34)
         Me.Label38.Name = "Label38"
-        Me.Label38.Size = New System.Drawing.Size(130, 20)
-        Me.Label38.Text = "Label 38"
+        Me.Label38.Size = New System.Drawing.Size(120, 20)
         '
         'Label39
         '
-        Me.Label39.Location = New System.Drawing.Point(144, 34)
+        Me.Label39.Location = New System.Drawing.Point(134, 34)
         Me.Label39.Name = "Label39"
-        Me.Label39.Size = New System.Drawing.Size(130, 20)
-        Me.Label39.Text = "Label 39"
+        Me.Label39.Size = New System.Drawing.Size(120, 20)
         '
         'Label40
         '
-        Me.Label40.Location = New System.Drawing.Point(280, 34)
+        Me.Label40.Location = New System.Drawing.Point(260, 34)
         Me.Label40.Name = "Label40"
-        Me.Label40.Size = New System.Drawing.Size(130, 20)
-        Me.Label40.Text = "Label 40"
+        Me.Label40.Size = New System.Drawing.Size(120, 20)
         '
         'txtSalaryB
         '
@@ -2099,15 +1988,13 @@ Partial Class frmForm16New
         '
         Me.Label10.Location = New System.Drawing.Point(340, 195)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(130, 20)
-        Me.Label10.Text = "Label 10"
+        Me.Label10.Size = New System.Drawing.Size(120, 20)
         '
         'Label9
         '
         Me.Label9.Location = New System.Drawing.Point(8, 222)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(130, 20)
-        Me.Label9.Text = "Label 9"
+        Me.Label9.Size = New System.Drawing.Size(120, 20)
         '
         'SprInvestment
         '
@@ -2141,28 +2028,25 @@ Partial Class frmForm16New
         Me.GroupBox3.Controls.Add(Me.txtTotalTDS)
         Me.GroupBox3.Controls.Add(Me.txtBalanceTaxPayable)
         Me.GroupBox3.Controls.Add(Me.cboPayeeList1)
-        Me.GroupBox3.Location = New System.Drawing.Point(8, 3362)
+        Me.GroupBox3.Location = New System.Drawing.Point(8, 3356)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(478, 183)
-        Me.GroupBox3.Text = "GroupBox 3"
+        Me.GroupBox3.Size = New System.Drawing.Size(468, 183)
         '
         'Label11
         '
         Me.Label11.Location = New System.Drawing.Point(8, 20)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(130, 20)
-        Me.Label11.Text = "Label 11"
+        Me.Label11.Size = New System.Drawing.Size(120, 20)
         '
         'Label92
         '
-        Me.Label92.Location = New System.Drawing.Point(144, 20)
+        Me.Label92.Location = New System.Drawing.Point(134, 20)
         Me.Label92.Name = "Label92"
-        Me.Label92.Size = New System.Drawing.Size(130, 20)
-        Me.Label92.Text = "Label 92"
+        Me.Label92.Size = New System.Drawing.Size(120, 20)
         '
         'txtTotalSal
         '
-        Me.txtTotalSal.Location = New System.Drawing.Point(280, 20)
+        Me.txtTotalSal.Location = New System.Drawing.Point(260, 20)
         Me.txtTotalSal.Name = "txtTotalSal"
         Me.txtTotalSal.Size = New System.Drawing.Size(160, 21)
         Me.txtTotalSal.TabIndex = 230
@@ -2171,19 +2055,17 @@ Partial Class frmForm16New
         '
         Me.Label95.Location = New System.Drawing.Point(8, 47)
         Me.Label95.Name = "Label95"
-        Me.Label95.Size = New System.Drawing.Size(130, 20)
-        Me.Label95.Text = "Label 95"
+        Me.Label95.Size = New System.Drawing.Size(120, 20)
         '
         'Label100
         '
-        Me.Label100.Location = New System.Drawing.Point(144, 47)
+        Me.Label100.Location = New System.Drawing.Point(134, 47)
         Me.Label100.Name = "Label100"
-        Me.Label100.Size = New System.Drawing.Size(130, 20)
-        Me.Label100.Text = "Label 100"
+        Me.Label100.Size = New System.Drawing.Size(120, 20)
         '
         'txtSurcharge
         '
-        Me.txtSurcharge.Location = New System.Drawing.Point(280, 47)
+        Me.txtSurcharge.Location = New System.Drawing.Point(260, 47)
         Me.txtSurcharge.Name = "txtSurcharge"
         Me.txtSurcharge.Size = New System.Drawing.Size(160, 21)
         Me.txtSurcharge.TabIndex = 233
@@ -2192,61 +2074,55 @@ Partial Class frmForm16New
         '
         Me.Label101.Location = New System.Drawing.Point(8, 74)
         Me.Label101.Name = "Label101"
-        Me.Label101.Size = New System.Drawing.Size(130, 20)
-        Me.Label101.Text = "Label 101"
+        Me.Label101.Size = New System.Drawing.Size(120, 20)
         '
         'Label51
         '
-        Me.Label51.Location = New System.Drawing.Point(144, 74)
+        Me.Label51.Location = New System.Drawing.Point(134, 74)
         Me.Label51.Name = "Label51"
-        Me.Label51.Size = New System.Drawing.Size(130, 20)
-        Me.Label51.Text = "Label 51"
+        Me.Label51.Size = New System.Drawing.Size(120, 20)
         '
         'Label102
         '
-        Me.Label102.Location = New System.Drawing.Point(280, 74)
+        Me.Label102.Location = New System.Drawing.Point(260, 74)
         Me.Label102.Name = "Label102"
-        Me.Label102.Size = New System.Drawing.Size(130, 20)
-        Me.Label102.Text = "Label 102"
+        Me.Label102.Size = New System.Drawing.Size(120, 20)
         '
         'Label103
         '
         Me.Label103.Location = New System.Drawing.Point(8, 100)
         Me.Label103.Name = "Label103"
-        Me.Label103.Size = New System.Drawing.Size(130, 20)
-        Me.Label103.Text = "Label 103"
+        Me.Label103.Size = New System.Drawing.Size(120, 20)
         '
         'txtTDSCurrEmployer
         '
-        Me.txtTDSCurrEmployer.Location = New System.Drawing.Point(144, 100)
+        Me.txtTDSCurrEmployer.Location = New System.Drawing.Point(134, 100)
         Me.txtTDSCurrEmployer.Name = "txtTDSCurrEmployer"
         Me.txtTDSCurrEmployer.Size = New System.Drawing.Size(160, 21)
         Me.txtTDSCurrEmployer.TabIndex = 238
         '
         'Label104
         '
-        Me.Label104.Location = New System.Drawing.Point(310, 100)
+        Me.Label104.Location = New System.Drawing.Point(300, 100)
         Me.Label104.Name = "Label104"
-        Me.Label104.Size = New System.Drawing.Size(130, 20)
-        Me.Label104.Text = "Label 104"
+        Me.Label104.Size = New System.Drawing.Size(120, 20)
         '
         'Label105
         '
         Me.Label105.Location = New System.Drawing.Point(8, 127)
         Me.Label105.Name = "Label105"
-        Me.Label105.Size = New System.Drawing.Size(130, 20)
-        Me.Label105.Text = "Label 105"
+        Me.Label105.Size = New System.Drawing.Size(120, 20)
         '
         'txtTDSPrevEmployer
         '
-        Me.txtTDSPrevEmployer.Location = New System.Drawing.Point(144, 127)
+        Me.txtTDSPrevEmployer.Location = New System.Drawing.Point(134, 127)
         Me.txtTDSPrevEmployer.Name = "txtTDSPrevEmployer"
         Me.txtTDSPrevEmployer.Size = New System.Drawing.Size(160, 21)
         Me.txtTDSPrevEmployer.TabIndex = 241
         '
         'txtTotalTDS
         '
-        Me.txtTotalTDS.Location = New System.Drawing.Point(310, 127)
+        Me.txtTotalTDS.Location = New System.Drawing.Point(300, 127)
         Me.txtTotalTDS.Name = "txtTotalTDS"
         Me.txtTotalTDS.Size = New System.Drawing.Size(160, 21)
         Me.txtTotalTDS.TabIndex = 242
@@ -2269,7 +2145,7 @@ Partial Class frmForm16New
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(888, 3553)
+        Me.ClientSize = New System.Drawing.Size(838, 3547)
         Me.Controls.Add(Me.sprDeductions)
         Me.Controls.Add(Me.TextBox73)
         Me.Controls.Add(Me.GroupBox4)

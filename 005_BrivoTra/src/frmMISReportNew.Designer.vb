@@ -499,26 +499,24 @@ Partial Class frmMISReportNew
         '
         Me.Label19.Location = New System.Drawing.Point(174, 8)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(130, 20)
-        Me.Label19.Text = "Label 19"
+        Me.Label19.Size = New System.Drawing.Size(120, 20)
         '
         'txtRowHeight
         '
-        Me.txtRowHeight.Location = New System.Drawing.Point(310, 8)
+        Me.txtRowHeight.Location = New System.Drawing.Point(300, 8)
         Me.txtRowHeight.Name = "txtRowHeight"
         Me.txtRowHeight.Size = New System.Drawing.Size(160, 21)
         Me.txtRowHeight.TabIndex = 38
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(476, 8)
+        Me.Label10.Location = New System.Drawing.Point(466, 8)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(130, 20)
-        Me.Label10.Text = "Label 10"
+        Me.Label10.Size = New System.Drawing.Size(120, 20)
         '
         'btnExitReportSettings
         '
-        Me.btnExitReportSettings.Location = New System.Drawing.Point(612, 8)
+        Me.btnExitReportSettings.Location = New System.Drawing.Point(592, 8)
         Me.btnExitReportSettings.Name = "btnExitReportSettings"
         Me.btnExitReportSettings.Size = New System.Drawing.Size(110, 27)
         Me.btnExitReportSettings.TabIndex = 40
@@ -526,7 +524,7 @@ Partial Class frmMISReportNew
         '
         'btbApplyReportSettings
         '
-        Me.btbApplyReportSettings.Location = New System.Drawing.Point(728, 8)
+        Me.btbApplyReportSettings.Location = New System.Drawing.Point(708, 8)
         Me.btbApplyReportSettings.Name = "btbApplyReportSettings"
         Me.btbApplyReportSettings.Size = New System.Drawing.Size(110, 27)
         Me.btbApplyReportSettings.TabIndex = 41
@@ -563,9 +561,9 @@ Partial Class frmMISReportNew
         '
         'lblMonth
         '
-        Me.lblMonth.Location = New System.Drawing.Point(844, 8)
+        Me.lblMonth.Location = New System.Drawing.Point(824, 8)
         Me.lblMonth.Name = "lblMonth"
-        Me.lblMonth.Size = New System.Drawing.Size(130, 20)
+        Me.lblMonth.Size = New System.Drawing.Size(120, 20)
         Me.lblMonth.Text = "Month"
         '
         'cboEmp_Ded_Purchaser
@@ -586,12 +584,12 @@ Partial Class frmMISReportNew
         '
         Me.lblPeriod.Location = New System.Drawing.Point(340, 41)
         Me.lblPeriod.Name = "lblPeriod"
-        Me.lblPeriod.Size = New System.Drawing.Size(130, 20)
+        Me.lblPeriod.Size = New System.Drawing.Size(120, 20)
         Me.lblPeriod.Text = "Period"
         '
         'cboMonth
         '
-        Me.cboMonth.Location = New System.Drawing.Point(476, 41)
+        Me.cboMonth.Location = New System.Drawing.Point(466, 41)
         Me.cboMonth.Name = "cboMonth"
         Me.cboMonth.Size = New System.Drawing.Size(160, 21)
         Me.cboMonth.TabIndex = 52
@@ -612,7 +610,7 @@ Partial Class frmMISReportNew
         Me.filterPanel.Controls.Add(Me.chkDepartment)
         Me.filterPanel.Location = New System.Drawing.Point(8, 68)
         Me.filterPanel.Name = "filterPanel"
-        Me.filterPanel.Size = New System.Drawing.Size(488, 148)
+        Me.filterPanel.Size = New System.Drawing.Size(478, 148)
         '
         'cboYear
         '
@@ -625,7 +623,7 @@ Partial Class frmMISReportNew
         '
         Me.lblYear.Location = New System.Drawing.Point(174, 8)
         Me.lblYear.Name = "lblYear"
-        Me.lblYear.Size = New System.Drawing.Size(130, 20)
+        Me.lblYear.Size = New System.Drawing.Size(120, 20)
         Me.lblYear.Text = "Year"
         '
         'CustomizeReportGroupingToolStripMenuItem
@@ -635,7 +633,7 @@ Partial Class frmMISReportNew
         '
         'chkPaymentModeAndBranch
         '
-        Me.chkPaymentModeAndBranch.Location = New System.Drawing.Point(310, 8)
+        Me.chkPaymentModeAndBranch.Location = New System.Drawing.Point(300, 8)
         Me.chkPaymentModeAndBranch.Name = "chkPaymentModeAndBranch"
         Me.chkPaymentModeAndBranch.Size = New System.Drawing.Size(170, 20)
         Me.chkPaymentModeAndBranch.TabIndex = 57
@@ -719,27 +717,25 @@ Partial Class frmMISReportNew
         Me.pnlReportGroupingCriteria.Controls.Add(Me.Label31)
         Me.pnlReportGroupingCriteria.Controls.Add(Me.btnFormatClose)
         Me.pnlReportGroupingCriteria.Controls.Add(Me.btnFormatOK)
-        Me.pnlReportGroupingCriteria.Location = New System.Drawing.Point(502, 68)
+        Me.pnlReportGroupingCriteria.Location = New System.Drawing.Point(492, 68)
         Me.pnlReportGroupingCriteria.Name = "pnlReportGroupingCriteria"
-        Me.pnlReportGroupingCriteria.Size = New System.Drawing.Size(398, 76)
+        Me.pnlReportGroupingCriteria.Size = New System.Drawing.Size(378, 76)
         '
         'Label1
         '
         Me.Label1.Location = New System.Drawing.Point(8, 8)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(130, 20)
-        Me.Label1.Text = "Label 1"
+        Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'Label31
         '
-        Me.Label31.Location = New System.Drawing.Point(144, 8)
+        Me.Label31.Location = New System.Drawing.Point(134, 8)
         Me.Label31.Name = "Label31"
-        Me.Label31.Size = New System.Drawing.Size(130, 20)
-        Me.Label31.Text = "Label 31"
+        Me.Label31.Size = New System.Drawing.Size(120, 20)
         '
         'btnFormatClose
         '
-        Me.btnFormatClose.Location = New System.Drawing.Point(280, 8)
+        Me.btnFormatClose.Location = New System.Drawing.Point(260, 8)
         Me.btnFormatClose.Name = "btnFormatClose"
         Me.btnFormatClose.Size = New System.Drawing.Size(110, 27)
         Me.btnFormatClose.TabIndex = 70
@@ -759,7 +755,7 @@ Partial Class frmMISReportNew
         Me.TabControl1.Controls.Add(Me.TabPage3)
         Me.TabControl1.Controls.Add(Me.TabPage4)
         Me.TabControl1.Controls.Add(Me.TabPage2)
-        Me.TabControl1.Location = New System.Drawing.Point(8, 222)
+        Me.TabControl1.Location = New System.Drawing.Point(876, 68)
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.Size = New System.Drawing.Size(120, 78)
         Me.TabControl1.TabIndex = 72
@@ -769,49 +765,44 @@ Partial Class frmMISReportNew
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Size = New System.Drawing.Size(112, 52)
-        Me.TabPage1.Text = "TabPage 1"
         '
         'cboCellHorizontalAlighment
         '
-        Me.cboCellHorizontalAlighment.Location = New System.Drawing.Point(134, 222)
+        Me.cboCellHorizontalAlighment.Location = New System.Drawing.Point(8, 222)
         Me.cboCellHorizontalAlighment.Name = "cboCellHorizontalAlighment"
         Me.cboCellHorizontalAlighment.Size = New System.Drawing.Size(160, 21)
         Me.cboCellHorizontalAlighment.TabIndex = 74
         '
         'cboCellVerticalAlignment
         '
-        Me.cboCellVerticalAlignment.Location = New System.Drawing.Point(300, 222)
+        Me.cboCellVerticalAlignment.Location = New System.Drawing.Point(174, 222)
         Me.cboCellVerticalAlignment.Name = "cboCellVerticalAlignment"
         Me.cboCellVerticalAlignment.Size = New System.Drawing.Size(160, 21)
         Me.cboCellVerticalAlignment.TabIndex = 75
         '
         'Label24
         '
-        Me.Label24.Location = New System.Drawing.Point(466, 222)
+        Me.Label24.Location = New System.Drawing.Point(340, 222)
         Me.Label24.Name = "Label24"
-        Me.Label24.Size = New System.Drawing.Size(130, 20)
-        Me.Label24.Text = "Label 24"
+        Me.Label24.Size = New System.Drawing.Size(120, 20)
         '
         'Label23
         '
-        Me.Label23.Location = New System.Drawing.Point(602, 222)
+        Me.Label23.Location = New System.Drawing.Point(466, 222)
         Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(130, 20)
-        Me.Label23.Text = "Label 23"
+        Me.Label23.Size = New System.Drawing.Size(120, 20)
         '
         'Label22
         '
-        Me.Label22.Location = New System.Drawing.Point(738, 222)
+        Me.Label22.Location = New System.Drawing.Point(592, 222)
         Me.Label22.Name = "Label22"
-        Me.Label22.Size = New System.Drawing.Size(130, 20)
-        Me.Label22.Text = "Label 22"
+        Me.Label22.Size = New System.Drawing.Size(120, 20)
         '
         'TabPage3
         '
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
         Me.TabPage3.Size = New System.Drawing.Size(112, 52)
-        Me.TabPage3.Text = "TabPage 3"
         '
         'GroupBox4
         '
@@ -841,10 +832,9 @@ Partial Class frmMISReportNew
         Me.GroupBox4.Controls.Add(Me.Label27)
         Me.GroupBox4.Controls.Add(Me.Label26)
         Me.GroupBox4.Controls.Add(Me.Label25)
-        Me.GroupBox4.Location = New System.Drawing.Point(8, 306)
+        Me.GroupBox4.Location = New System.Drawing.Point(8, 249)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(478, 293)
-        Me.GroupBox4.Text = "GroupBox 4"
+        Me.GroupBox4.Size = New System.Drawing.Size(468, 293)
         '
         'chkTop
         '
@@ -889,47 +879,43 @@ Partial Class frmMISReportNew
         '
         Me.lblBorderColor.Location = New System.Drawing.Point(174, 72)
         Me.lblBorderColor.Name = "lblBorderColor"
-        Me.lblBorderColor.Size = New System.Drawing.Size(130, 20)
+        Me.lblBorderColor.Size = New System.Drawing.Size(120, 20)
         Me.lblBorderColor.Text = "Border Color"
         '
         'Label34
         '
-        Me.Label34.Location = New System.Drawing.Point(310, 72)
+        Me.Label34.Location = New System.Drawing.Point(300, 72)
         Me.Label34.Name = "Label34"
-        Me.Label34.Size = New System.Drawing.Size(130, 20)
-        Me.Label34.Text = "Label 34"
+        Me.Label34.Size = New System.Drawing.Size(120, 20)
         '
         'Label33
         '
         Me.Label33.Location = New System.Drawing.Point(8, 99)
         Me.Label33.Name = "Label33"
-        Me.Label33.Size = New System.Drawing.Size(130, 20)
-        Me.Label33.Text = "Label 33"
+        Me.Label33.Size = New System.Drawing.Size(120, 20)
         '
         'cboCellBorderStyle
         '
-        Me.cboCellBorderStyle.Location = New System.Drawing.Point(144, 99)
+        Me.cboCellBorderStyle.Location = New System.Drawing.Point(134, 99)
         Me.cboCellBorderStyle.Name = "cboCellBorderStyle"
         Me.cboCellBorderStyle.Size = New System.Drawing.Size(160, 21)
         Me.cboCellBorderStyle.TabIndex = 89
         '
         'Label32
         '
-        Me.Label32.Location = New System.Drawing.Point(310, 99)
+        Me.Label32.Location = New System.Drawing.Point(300, 99)
         Me.Label32.Name = "Label32"
-        Me.Label32.Size = New System.Drawing.Size(130, 20)
-        Me.Label32.Text = "Label 32"
+        Me.Label32.Size = New System.Drawing.Size(120, 20)
         '
         'Label30
         '
         Me.Label30.Location = New System.Drawing.Point(8, 126)
         Me.Label30.Name = "Label30"
-        Me.Label30.Size = New System.Drawing.Size(130, 20)
-        Me.Label30.Text = "Label 30"
+        Me.Label30.Size = New System.Drawing.Size(120, 20)
         '
         'btnBorderColor
         '
-        Me.btnBorderColor.Location = New System.Drawing.Point(144, 126)
+        Me.btnBorderColor.Location = New System.Drawing.Point(134, 126)
         Me.btnBorderColor.Name = "btnBorderColor"
         Me.btnBorderColor.Size = New System.Drawing.Size(110, 27)
         Me.btnBorderColor.TabIndex = 92
@@ -940,60 +926,55 @@ Partial Class frmMISReportNew
         Me.TabPage4.Location = New System.Drawing.Point(4, 22)
         Me.TabPage4.Name = "TabPage4"
         Me.TabPage4.Size = New System.Drawing.Size(112, 52)
-        Me.TabPage4.Text = "TabPage 4"
         '
         'lblFillColor
         '
-        Me.lblFillColor.Location = New System.Drawing.Point(260, 126)
+        Me.lblFillColor.Location = New System.Drawing.Point(250, 126)
         Me.lblFillColor.Name = "lblFillColor"
-        Me.lblFillColor.Size = New System.Drawing.Size(130, 20)
+        Me.lblFillColor.Size = New System.Drawing.Size(120, 20)
         Me.lblFillColor.Text = "Fill Color"
         '
         'Label36
         '
         Me.Label36.Location = New System.Drawing.Point(8, 159)
         Me.Label36.Name = "Label36"
-        Me.Label36.Size = New System.Drawing.Size(130, 20)
-        Me.Label36.Text = "Label 36"
+        Me.Label36.Size = New System.Drawing.Size(120, 20)
         '
         'Label37
         '
-        Me.Label37.Location = New System.Drawing.Point(144, 159)
+        Me.Label37.Location = New System.Drawing.Point(134, 159)
         Me.Label37.Name = "Label37"
-        Me.Label37.Size = New System.Drawing.Size(130, 20)
-        Me.Label37.Text = "Label 37"
+        Me.Label37.Size = New System.Drawing.Size(120, 20)
         '
         'TabPage2
         '
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Size = New System.Drawing.Size(112, 52)
-        Me.TabPage2.Text = "TabPage 2"
         '
         'lblColor
         '
-        Me.lblColor.Location = New System.Drawing.Point(280, 159)
+        Me.lblColor.Location = New System.Drawing.Point(260, 159)
         Me.lblColor.Name = "lblColor"
-        Me.lblColor.Size = New System.Drawing.Size(130, 20)
+        Me.lblColor.Size = New System.Drawing.Size(120, 20)
         Me.lblColor.Text = "Color"
         '
         'Label35
         '
         Me.Label35.Location = New System.Drawing.Point(8, 185)
         Me.Label35.Name = "Label35"
-        Me.Label35.Size = New System.Drawing.Size(130, 20)
-        Me.Label35.Text = "Label 35"
+        Me.Label35.Size = New System.Drawing.Size(120, 20)
         '
         'cboCellFontSize
         '
-        Me.cboCellFontSize.Location = New System.Drawing.Point(144, 185)
+        Me.cboCellFontSize.Location = New System.Drawing.Point(134, 185)
         Me.cboCellFontSize.Name = "cboCellFontSize"
         Me.cboCellFontSize.Size = New System.Drawing.Size(160, 21)
         Me.cboCellFontSize.TabIndex = 100
         '
         'cboCellStyle
         '
-        Me.cboCellStyle.Location = New System.Drawing.Point(310, 185)
+        Me.cboCellStyle.Location = New System.Drawing.Point(300, 185)
         Me.cboCellStyle.Name = "cboCellStyle"
         Me.cboCellStyle.Size = New System.Drawing.Size(160, 21)
         Me.cboCellStyle.TabIndex = 101
@@ -1016,55 +997,49 @@ Partial Class frmMISReportNew
         '
         Me.Label29.Location = New System.Drawing.Point(340, 212)
         Me.Label29.Name = "Label29"
-        Me.Label29.Size = New System.Drawing.Size(130, 20)
-        Me.Label29.Text = "Label 29"
+        Me.Label29.Size = New System.Drawing.Size(120, 20)
         '
         'Label28
         '
         Me.Label28.Location = New System.Drawing.Point(8, 239)
         Me.Label28.Name = "Label28"
-        Me.Label28.Size = New System.Drawing.Size(130, 20)
-        Me.Label28.Text = "Label 28"
+        Me.Label28.Size = New System.Drawing.Size(120, 20)
         '
         'Label27
         '
-        Me.Label27.Location = New System.Drawing.Point(144, 239)
+        Me.Label27.Location = New System.Drawing.Point(134, 239)
         Me.Label27.Name = "Label27"
-        Me.Label27.Size = New System.Drawing.Size(130, 20)
-        Me.Label27.Text = "Label 27"
+        Me.Label27.Size = New System.Drawing.Size(120, 20)
         '
         'Label26
         '
-        Me.Label26.Location = New System.Drawing.Point(280, 239)
+        Me.Label26.Location = New System.Drawing.Point(260, 239)
         Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(130, 20)
-        Me.Label26.Text = "Label 26"
+        Me.Label26.Size = New System.Drawing.Size(120, 20)
         '
         'Label25
         '
         Me.Label25.Location = New System.Drawing.Point(8, 265)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(130, 20)
-        Me.Label25.Text = "Label 25"
+        Me.Label25.Size = New System.Drawing.Size(120, 20)
         '
         'pnlFormatCells
         '
         Me.pnlFormatCells.Controls.Add(Me.Label2)
         Me.pnlFormatCells.Controls.Add(Me.btnPrintCancel)
-        Me.pnlFormatCells.Location = New System.Drawing.Point(492, 306)
+        Me.pnlFormatCells.Location = New System.Drawing.Point(482, 249)
         Me.pnlFormatCells.Name = "pnlFormatCells"
-        Me.pnlFormatCells.Size = New System.Drawing.Size(262, 48)
+        Me.pnlFormatCells.Size = New System.Drawing.Size(252, 48)
         '
         'Label2
         '
         Me.Label2.Location = New System.Drawing.Point(8, 8)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(130, 20)
-        Me.Label2.Text = "Label 2"
+        Me.Label2.Size = New System.Drawing.Size(120, 20)
         '
         'btnPrintCancel
         '
-        Me.btnPrintCancel.Location = New System.Drawing.Point(144, 8)
+        Me.btnPrintCancel.Location = New System.Drawing.Point(134, 8)
         Me.btnPrintCancel.Name = "btnPrintCancel"
         Me.btnPrintCancel.Size = New System.Drawing.Size(110, 27)
         Me.btnPrintCancel.TabIndex = 111
@@ -1076,28 +1051,26 @@ Partial Class frmMISReportNew
         Me.GroupBox1.Controls.Add(Me.txtLeftMargin)
         Me.GroupBox1.Controls.Add(Me.txtTopMargin)
         Me.GroupBox1.Controls.Add(Me.Label4)
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 605)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 548)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(478, 75)
-        Me.GroupBox1.Text = "GroupBox 1"
+        Me.GroupBox1.Size = New System.Drawing.Size(468, 75)
         '
         'Label3
         '
         Me.Label3.Location = New System.Drawing.Point(8, 20)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(130, 20)
-        Me.Label3.Text = "Label 3"
+        Me.Label3.Size = New System.Drawing.Size(120, 20)
         '
         'txtLeftMargin
         '
-        Me.txtLeftMargin.Location = New System.Drawing.Point(144, 20)
+        Me.txtLeftMargin.Location = New System.Drawing.Point(134, 20)
         Me.txtLeftMargin.Name = "txtLeftMargin"
         Me.txtLeftMargin.Size = New System.Drawing.Size(160, 21)
         Me.txtLeftMargin.TabIndex = 114
         '
         'txtTopMargin
         '
-        Me.txtTopMargin.Location = New System.Drawing.Point(310, 20)
+        Me.txtTopMargin.Location = New System.Drawing.Point(300, 20)
         Me.txtTopMargin.Name = "txtTopMargin"
         Me.txtTopMargin.Size = New System.Drawing.Size(160, 21)
         Me.txtTopMargin.TabIndex = 115
@@ -1106,17 +1079,15 @@ Partial Class frmMISReportNew
         '
         Me.Label4.Location = New System.Drawing.Point(8, 47)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(130, 20)
-        Me.Label4.Text = "Label 4"
+        Me.Label4.Size = New System.Drawing.Size(120, 20)
         '
         'GroupBox3
         '
         Me.GroupBox3.Controls.Add(Me.optPotrate)
         Me.GroupBox3.Controls.Add(Me.optLandScape)
-        Me.GroupBox3.Location = New System.Drawing.Point(492, 605)
+        Me.GroupBox3.Location = New System.Drawing.Point(482, 548)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(362, 48)
-        Me.GroupBox3.Text = "GroupBox 3"
         '
         'optPotrate
         '
@@ -1144,31 +1115,28 @@ Partial Class frmMISReportNew
         Me.GroupBox2.Controls.Add(Me.Label8)
         Me.GroupBox2.Controls.Add(Me.txtPaperWidth)
         Me.GroupBox2.Controls.Add(Me.cmdOk)
-        Me.GroupBox2.Location = New System.Drawing.Point(8, 686)
+        Me.GroupBox2.Location = New System.Drawing.Point(8, 629)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(448, 109)
-        Me.GroupBox2.Text = "GroupBox 2"
+        Me.GroupBox2.Size = New System.Drawing.Size(428, 109)
         '
         'Label18
         '
         Me.Label18.Location = New System.Drawing.Point(8, 20)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(130, 20)
-        Me.Label18.Text = "Label 18"
+        Me.Label18.Size = New System.Drawing.Size(120, 20)
         '
         'cboPrinter
         '
-        Me.cboPrinter.Location = New System.Drawing.Point(144, 20)
+        Me.cboPrinter.Location = New System.Drawing.Point(134, 20)
         Me.cboPrinter.Name = "cboPrinter"
         Me.cboPrinter.Size = New System.Drawing.Size(160, 21)
         Me.cboPrinter.TabIndex = 122
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(310, 20)
+        Me.Label17.Location = New System.Drawing.Point(300, 20)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(130, 20)
-        Me.Label17.Text = "Label 17"
+        Me.Label17.Size = New System.Drawing.Size(120, 20)
         '
         'txtPaperHeight
         '
@@ -1181,15 +1149,13 @@ Partial Class frmMISReportNew
         '
         Me.Label9.Location = New System.Drawing.Point(174, 47)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(130, 20)
-        Me.Label9.Text = "Label 9"
+        Me.Label9.Size = New System.Drawing.Size(120, 20)
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(310, 47)
+        Me.Label8.Location = New System.Drawing.Point(300, 47)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(130, 20)
-        Me.Label8.Text = "Label 8"
+        Me.Label8.Size = New System.Drawing.Size(120, 20)
         '
         'txtPaperWidth
         '
@@ -1215,9 +1181,9 @@ Partial Class frmMISReportNew
         Me.grpCustomSetting.Controls.Add(Me.txtPageFrom)
         Me.grpCustomSetting.Controls.Add(Me.Label5)
         Me.grpCustomSetting.Controls.Add(Me.chkUseAutoSetting)
-        Me.grpCustomSetting.Location = New System.Drawing.Point(462, 686)
+        Me.grpCustomSetting.Location = New System.Drawing.Point(442, 629)
         Me.grpCustomSetting.Name = "grpCustomSetting"
-        Me.grpCustomSetting.Size = New System.Drawing.Size(488, 102)
+        Me.grpCustomSetting.Size = New System.Drawing.Size(478, 102)
         Me.grpCustomSetting.Text = "Custom Setting"
         '
         'txtPageTo
@@ -1231,12 +1197,11 @@ Partial Class frmMISReportNew
         '
         Me.Label7.Location = New System.Drawing.Point(174, 20)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(130, 20)
-        Me.Label7.Text = "Label 7"
+        Me.Label7.Size = New System.Drawing.Size(120, 20)
         '
         'optPageRange
         '
-        Me.optPageRange.Location = New System.Drawing.Point(310, 20)
+        Me.optPageRange.Location = New System.Drawing.Point(300, 20)
         Me.optPageRange.Name = "optPageRange"
         Me.optPageRange.Size = New System.Drawing.Size(170, 20)
         Me.optPageRange.TabIndex = 132
@@ -1261,8 +1226,7 @@ Partial Class frmMISReportNew
         '
         Me.Label5.Location = New System.Drawing.Point(350, 47)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(130, 20)
-        Me.Label5.Text = "Label 5"
+        Me.Label5.Size = New System.Drawing.Size(120, 20)
         '
         'chkUseAutoSetting
         '
@@ -1283,20 +1247,20 @@ Partial Class frmMISReportNew
         Me.pnlPrintSetting.Controls.Add(Me.mskFromDate)
         Me.pnlPrintSetting.Controls.Add(Me.mskToDate)
         Me.pnlPrintSetting.Controls.Add(Me.Label6)
-        Me.pnlPrintSetting.Location = New System.Drawing.Point(8, 801)
+        Me.pnlPrintSetting.Location = New System.Drawing.Point(8, 744)
         Me.pnlPrintSetting.Name = "pnlPrintSetting"
-        Me.pnlPrintSetting.Size = New System.Drawing.Size(488, 97)
+        Me.pnlPrintSetting.Size = New System.Drawing.Size(478, 97)
         '
         'lblDeductorName
         '
         Me.lblDeductorName.Location = New System.Drawing.Point(8, 8)
         Me.lblDeductorName.Name = "lblDeductorName"
-        Me.lblDeductorName.Size = New System.Drawing.Size(130, 20)
+        Me.lblDeductorName.Size = New System.Drawing.Size(120, 20)
         Me.lblDeductorName.Text = "Deductor Name"
         '
         'btnFillColor
         '
-        Me.btnFillColor.Location = New System.Drawing.Point(144, 8)
+        Me.btnFillColor.Location = New System.Drawing.Point(134, 8)
         Me.btnFillColor.Name = "btnFillColor"
         Me.btnFillColor.Size = New System.Drawing.Size(110, 27)
         Me.btnFillColor.TabIndex = 139
@@ -1304,7 +1268,7 @@ Partial Class frmMISReportNew
         '
         'btnCellColor
         '
-        Me.btnCellColor.Location = New System.Drawing.Point(260, 8)
+        Me.btnCellColor.Location = New System.Drawing.Point(250, 8)
         Me.btnCellColor.Name = "btnCellColor"
         Me.btnCellColor.Size = New System.Drawing.Size(110, 27)
         Me.btnCellColor.TabIndex = 140
@@ -1314,19 +1278,19 @@ Partial Class frmMISReportNew
         '
         Me.lblBranch.Location = New System.Drawing.Point(8, 41)
         Me.lblBranch.Name = "lblBranch"
-        Me.lblBranch.Size = New System.Drawing.Size(130, 20)
+        Me.lblBranch.Size = New System.Drawing.Size(120, 20)
         Me.lblBranch.Text = "Branch"
         '
         'cboBranch
         '
-        Me.cboBranch.Location = New System.Drawing.Point(144, 41)
+        Me.cboBranch.Location = New System.Drawing.Point(134, 41)
         Me.cboBranch.Name = "cboBranch"
         Me.cboBranch.Size = New System.Drawing.Size(160, 21)
         Me.cboBranch.TabIndex = 142
         '
         'chkEmployeeJoinedRange
         '
-        Me.chkEmployeeJoinedRange.Location = New System.Drawing.Point(310, 41)
+        Me.chkEmployeeJoinedRange.Location = New System.Drawing.Point(300, 41)
         Me.chkEmployeeJoinedRange.Name = "chkEmployeeJoinedRange"
         Me.chkEmployeeJoinedRange.Size = New System.Drawing.Size(170, 20)
         Me.chkEmployeeJoinedRange.TabIndex = 143
@@ -1350,16 +1314,15 @@ Partial Class frmMISReportNew
         '
         Me.Label6.Location = New System.Drawing.Point(220, 68)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(130, 20)
-        Me.Label6.Text = "Label 6"
+        Me.Label6.Size = New System.Drawing.Size(120, 20)
         '
         'Panel1
         '
         Me.Panel1.Controls.Add(Me.ToolStrip1)
         Me.Panel1.Controls.Add(Me.lblHeading)
-        Me.Panel1.Location = New System.Drawing.Point(502, 801)
+        Me.Panel1.Location = New System.Drawing.Point(492, 744)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(146, 48)
+        Me.Panel1.Size = New System.Drawing.Size(136, 48)
         '
         'ToolStrip1
         '
@@ -1610,7 +1573,7 @@ Partial Class frmMISReportNew
         '
         Me.lblHeading.Location = New System.Drawing.Point(8, 8)
         Me.lblHeading.Name = "lblHeading"
-        Me.lblHeading.Size = New System.Drawing.Size(130, 20)
+        Me.lblHeading.Size = New System.Drawing.Size(120, 20)
         Me.lblHeading.Text = "Heading"
         '
         'pnlHeader
@@ -1622,20 +1585,20 @@ Partial Class frmMISReportNew
         Me.pnlHeader.Controls.Add(Me.btnFormat)
         Me.pnlHeader.Controls.Add(Me.btnExport1)
         Me.pnlHeader.Controls.Add(Me.btnPrint)
-        Me.pnlHeader.Location = New System.Drawing.Point(8, 904)
+        Me.pnlHeader.Location = New System.Drawing.Point(8, 847)
         Me.pnlHeader.Name = "pnlHeader"
-        Me.pnlHeader.Size = New System.Drawing.Size(474, 76)
+        Me.pnlHeader.Size = New System.Drawing.Size(484, 76)
         '
         'lblEmployee_Deductee
         '
         Me.lblEmployee_Deductee.Location = New System.Drawing.Point(8, 8)
         Me.lblEmployee_Deductee.Name = "lblEmployee_Deductee"
-        Me.lblEmployee_Deductee.Size = New System.Drawing.Size(130, 20)
+        Me.lblEmployee_Deductee.Size = New System.Drawing.Size(120, 20)
         Me.lblEmployee_Deductee.Text = "Employee Deductee"
         '
         'btnSaveSettings
         '
-        Me.btnSaveSettings.Location = New System.Drawing.Point(144, 8)
+        Me.btnSaveSettings.Location = New System.Drawing.Point(134, 8)
         Me.btnSaveSettings.Name = "btnSaveSettings"
         Me.btnSaveSettings.Size = New System.Drawing.Size(110, 27)
         Me.btnSaveSettings.TabIndex = 200
@@ -1643,7 +1606,7 @@ Partial Class frmMISReportNew
         '
         'butPrintSetting
         '
-        Me.butPrintSetting.Location = New System.Drawing.Point(260, 8)
+        Me.butPrintSetting.Location = New System.Drawing.Point(250, 8)
         Me.butPrintSetting.Name = "butPrintSetting"
         Me.butPrintSetting.Size = New System.Drawing.Size(110, 27)
         Me.butPrintSetting.TabIndex = 201
@@ -1651,7 +1614,7 @@ Partial Class frmMISReportNew
         '
         'btnCustomize
         '
-        Me.btnCustomize.Location = New System.Drawing.Point(8, 41)
+        Me.btnCustomize.Location = New System.Drawing.Point(366, 8)
         Me.btnCustomize.Name = "btnCustomize"
         Me.btnCustomize.Size = New System.Drawing.Size(110, 27)
         Me.btnCustomize.TabIndex = 202
@@ -1659,7 +1622,7 @@ Partial Class frmMISReportNew
         '
         'btnFormat
         '
-        Me.btnFormat.Location = New System.Drawing.Point(124, 41)
+        Me.btnFormat.Location = New System.Drawing.Point(8, 41)
         Me.btnFormat.Name = "btnFormat"
         Me.btnFormat.Size = New System.Drawing.Size(110, 27)
         Me.btnFormat.TabIndex = 203
@@ -1667,7 +1630,7 @@ Partial Class frmMISReportNew
         '
         'btnExport1
         '
-        Me.btnExport1.Location = New System.Drawing.Point(240, 41)
+        Me.btnExport1.Location = New System.Drawing.Point(124, 41)
         Me.btnExport1.Name = "btnExport1"
         Me.btnExport1.Size = New System.Drawing.Size(110, 27)
         Me.btnExport1.TabIndex = 204
@@ -1675,7 +1638,7 @@ Partial Class frmMISReportNew
         '
         'btnPrint
         '
-        Me.btnPrint.Location = New System.Drawing.Point(356, 41)
+        Me.btnPrint.Location = New System.Drawing.Point(240, 41)
         Me.btnPrint.Name = "btnPrint"
         Me.btnPrint.Size = New System.Drawing.Size(110, 27)
         Me.btnPrint.TabIndex = 205
@@ -1685,7 +1648,7 @@ Partial Class frmMISReportNew
         '
         Me.Panel2.Controls.Add(Me.chkIncludeLeftEmployee)
         Me.Panel2.Controls.Add(Me.sprReport)
-        Me.Panel2.Location = New System.Drawing.Point(8, 986)
+        Me.Panel2.Location = New System.Drawing.Point(8, 929)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(576, 212)
         '
@@ -1762,7 +1725,7 @@ Partial Class frmMISReportNew
         '
         Me.pnlCustomize.Controls.Add(Me.sprColumnList)
         Me.pnlCustomize.Controls.Add(Me.lblCustomizeReportText)
-        Me.pnlCustomize.Location = New System.Drawing.Point(8, 1204)
+        Me.pnlCustomize.Location = New System.Drawing.Point(8, 1147)
         Me.pnlCustomize.Name = "pnlCustomize"
         Me.pnlCustomize.Size = New System.Drawing.Size(576, 212)
         '
@@ -1783,31 +1746,31 @@ Partial Class frmMISReportNew
         '
         Me.lblCustomizeReportText.Location = New System.Drawing.Point(8, 184)
         Me.lblCustomizeReportText.Name = "lblCustomizeReportText"
-        Me.lblCustomizeReportText.Size = New System.Drawing.Size(130, 20)
+        Me.lblCustomizeReportText.Size = New System.Drawing.Size(120, 20)
         Me.lblCustomizeReportText.Text = "Customize Report Text"
         '
         'Panel3
         '
-        Me.Panel3.Location = New System.Drawing.Point(590, 1204)
+        Me.Panel3.Location = New System.Drawing.Point(590, 1147)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(108, 48)
         '
         'Panel4
         '
-        Me.Panel4.Location = New System.Drawing.Point(704, 1204)
+        Me.Panel4.Location = New System.Drawing.Point(704, 1147)
         Me.Panel4.Name = "Panel4"
         Me.Panel4.Size = New System.Drawing.Size(108, 48)
         '
         'Panel5
         '
-        Me.Panel5.Location = New System.Drawing.Point(818, 1204)
+        Me.Panel5.Location = New System.Drawing.Point(818, 1147)
         Me.Panel5.Name = "Panel5"
         Me.Panel5.Size = New System.Drawing.Size(108, 48)
         '
         'Panel6
         '
         Me.Panel6.Controls.Add(Me.btnClose)
-        Me.Panel6.Location = New System.Drawing.Point(8, 1422)
+        Me.Panel6.Location = New System.Drawing.Point(8, 1365)
         Me.Panel6.Name = "Panel6"
         Me.Panel6.Size = New System.Drawing.Size(126, 48)
         '
@@ -1821,7 +1784,7 @@ Partial Class frmMISReportNew
         '
         'Panel7
         '
-        Me.Panel7.Location = New System.Drawing.Point(140, 1422)
+        Me.Panel7.Location = New System.Drawing.Point(140, 1365)
         Me.Panel7.Name = "Panel7"
         Me.Panel7.Size = New System.Drawing.Size(108, 48)
         '
@@ -1844,7 +1807,7 @@ Partial Class frmMISReportNew
         '
         Me.pnlLeftJoin.Controls.Add(Me.cboOrganizationName)
         Me.pnlLeftJoin.Controls.Add(Me.cboPaperSize1)
-        Me.pnlLeftJoin.Location = New System.Drawing.Point(254, 1422)
+        Me.pnlLeftJoin.Location = New System.Drawing.Point(254, 1365)
         Me.pnlLeftJoin.Name = "pnlLeftJoin"
         Me.pnlLeftJoin.Size = New System.Drawing.Size(342, 48)
         '
@@ -1871,7 +1834,7 @@ Partial Class frmMISReportNew
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(982, 1478)
+        Me.ClientSize = New System.Drawing.Size(1004, 1421)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.cboReportFont)
         Me.Controls.Add(Me.Label19)

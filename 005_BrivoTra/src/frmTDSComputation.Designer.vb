@@ -114,14 +114,14 @@ Partial Class frmTDSComputation
         '
         Me.lblEmployeeName.Location = New System.Drawing.Point(574, 8)
         Me.lblEmployeeName.Name = "lblEmployeeName"
-        Me.lblEmployeeName.Size = New System.Drawing.Size(130, 20)
+        Me.lblEmployeeName.Size = New System.Drawing.Size(120, 20)
         Me.lblEmployeeName.Text = "Employee Name"
         '
         'lblName
         '
-        Me.lblName.Location = New System.Drawing.Point(710, 8)
+        Me.lblName.Location = New System.Drawing.Point(700, 8)
         Me.lblName.Name = "lblName"
-        Me.lblName.Size = New System.Drawing.Size(130, 20)
+        Me.lblName.Size = New System.Drawing.Size(120, 20)
         Me.lblName.Text = "Name"
         '
         'Timer1
@@ -129,21 +129,19 @@ Partial Class frmTDSComputation
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(846, 8)
+        Me.Label10.Location = New System.Drawing.Point(826, 8)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(130, 20)
-        Me.Label10.Text = "Label 10"
+        Me.Label10.Size = New System.Drawing.Size(120, 20)
         '
         'Label9
         '
         Me.Label9.Location = New System.Drawing.Point(8, 184)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(130, 20)
-        Me.Label9.Text = "Label 9"
+        Me.Label9.Size = New System.Drawing.Size(120, 20)
         '
         'chkTDSContainingEC
         '
-        Me.chkTDSContainingEC.Location = New System.Drawing.Point(144, 184)
+        Me.chkTDSContainingEC.Location = New System.Drawing.Point(134, 184)
         Me.chkTDSContainingEC.Name = "chkTDSContainingEC"
         Me.chkTDSContainingEC.Size = New System.Drawing.Size(170, 20)
         Me.chkTDSContainingEC.TabIndex = 7
@@ -161,7 +159,7 @@ Partial Class frmTDSComputation
         '
         'chkBifurcateTDS
         '
-        Me.chkBifurcateTDS.Location = New System.Drawing.Point(320, 184)
+        Me.chkBifurcateTDS.Location = New System.Drawing.Point(310, 184)
         Me.chkBifurcateTDS.Name = "chkBifurcateTDS"
         Me.chkBifurcateTDS.Size = New System.Drawing.Size(170, 20)
         Me.chkBifurcateTDS.TabIndex = 10
@@ -170,15 +168,15 @@ Partial Class frmTDSComputation
         'Panel1
         '
         Me.Panel1.Controls.Add(Me.lblTDSCaption)
-        Me.Panel1.Location = New System.Drawing.Point(496, 184)
+        Me.Panel1.Location = New System.Drawing.Point(486, 184)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(146, 48)
+        Me.Panel1.Size = New System.Drawing.Size(136, 48)
         '
         'lblTDSCaption
         '
         Me.lblTDSCaption.Location = New System.Drawing.Point(8, 8)
         Me.lblTDSCaption.Name = "lblTDSCaption"
-        Me.lblTDSCaption.Size = New System.Drawing.Size(130, 20)
+        Me.lblTDSCaption.Size = New System.Drawing.Size(120, 20)
         Me.lblTDSCaption.Text = "TDS Caption"
         '
         'GroupBox1
@@ -186,10 +184,9 @@ Partial Class frmTDSComputation
         Me.GroupBox1.Controls.Add(Me.btnSaveTDSDetails)
         Me.GroupBox1.Controls.Add(Me.btnClose)
         Me.GroupBox1.Controls.Add(Me.Label1)
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 238)
+        Me.GroupBox1.Location = New System.Drawing.Point(628, 184)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(378, 55)
-        Me.GroupBox1.Text = "GroupBox 1"
+        Me.GroupBox1.Size = New System.Drawing.Size(368, 55)
         '
         'btnSaveTDSDetails
         '
@@ -211,8 +208,7 @@ Partial Class frmTDSComputation
         '
         Me.Label1.Location = New System.Drawing.Point(240, 20)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(130, 20)
-        Me.Label1.Text = "Label 1"
+        Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'grpTDSDetails
         '
@@ -224,7 +220,7 @@ Partial Class frmTDSComputation
         Me.grpTDSDetails.Controls.Add(Me.cboClass)
         Me.grpTDSDetails.Controls.Add(Me.Label47)
         Me.grpTDSDetails.Controls.Add(Me.lblDeductorName)
-        Me.grpTDSDetails.Location = New System.Drawing.Point(392, 238)
+        Me.grpTDSDetails.Location = New System.Drawing.Point(8, 245)
         Me.grpTDSDetails.Name = "grpTDSDetails"
         Me.grpTDSDetails.Size = New System.Drawing.Size(576, 284)
         Me.grpTDSDetails.Text = "TDS Details"
@@ -300,14 +296,13 @@ Partial Class frmTDSComputation
         '
         Me.Label47.Location = New System.Drawing.Point(340, 229)
         Me.Label47.Name = "Label47"
-        Me.Label47.Size = New System.Drawing.Size(130, 20)
-        Me.Label47.Text = "Label 47"
+        Me.Label47.Size = New System.Drawing.Size(120, 20)
         '
         'lblDeductorName
         '
         Me.lblDeductorName.Location = New System.Drawing.Point(8, 256)
         Me.lblDeductorName.Name = "lblDeductorName"
-        Me.lblDeductorName.Size = New System.Drawing.Size(130, 20)
+        Me.lblDeductorName.Size = New System.Drawing.Size(120, 20)
         Me.lblDeductorName.Text = "Deductor Name"
         '
         'pnlMiddlepanel
@@ -327,7 +322,7 @@ Partial Class frmTDSComputation
         Me.pnlMiddlepanel.Controls.Add(Me.Label8)
         Me.pnlMiddlepanel.Controls.Add(Me.sprTaxRate)
         Me.pnlMiddlepanel.Controls.Add(Me.lblTDSCOmputationMonth)
-        Me.pnlMiddlepanel.Location = New System.Drawing.Point(8, 528)
+        Me.pnlMiddlepanel.Location = New System.Drawing.Point(8, 535)
         Me.pnlMiddlepanel.Name = "pnlMiddlepanel"
         Me.pnlMiddlepanel.Size = New System.Drawing.Size(576, 344)
         '
@@ -335,36 +330,31 @@ Partial Class frmTDSComputation
         '
         Me.Label3.Location = New System.Drawing.Point(8, 8)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(130, 20)
-        Me.Label3.Text = "Label 3"
+        Me.Label3.Size = New System.Drawing.Size(120, 20)
         '
         'Label51
         '
-        Me.Label51.Location = New System.Drawing.Point(144, 8)
+        Me.Label51.Location = New System.Drawing.Point(134, 8)
         Me.Label51.Name = "Label51"
-        Me.Label51.Size = New System.Drawing.Size(130, 20)
-        Me.Label51.Text = "Label 51"
+        Me.Label51.Size = New System.Drawing.Size(120, 20)
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(280, 8)
+        Me.Label14.Location = New System.Drawing.Point(260, 8)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(130, 20)
-        Me.Label14.Text = "Label 14"
+        Me.Label14.Size = New System.Drawing.Size(120, 20)
         '
         'Label25
         '
         Me.Label25.Location = New System.Drawing.Point(8, 34)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(130, 20)
-        Me.Label25.Text = "Label 25"
+        Me.Label25.Size = New System.Drawing.Size(120, 20)
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(144, 34)
+        Me.Label4.Location = New System.Drawing.Point(134, 34)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(130, 20)
-        Me.Label4.Text = "Label 4"
+        Me.Label4.Size = New System.Drawing.Size(120, 20)
         '
         'mnuAddRows
         '
@@ -373,9 +363,9 @@ Partial Class frmTDSComputation
         '
         'lblReadOnly
         '
-        Me.lblReadOnly.Location = New System.Drawing.Point(280, 34)
+        Me.lblReadOnly.Location = New System.Drawing.Point(260, 34)
         Me.lblReadOnly.Name = "lblReadOnly"
-        Me.lblReadOnly.Size = New System.Drawing.Size(130, 20)
+        Me.lblReadOnly.Size = New System.Drawing.Size(120, 20)
         Me.lblReadOnly.Text = "Read Only"
         '
         'cboDepartment
@@ -389,33 +379,29 @@ Partial Class frmTDSComputation
         '
         Me.Label5.Location = New System.Drawing.Point(174, 60)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(130, 20)
-        Me.Label5.Text = "Label 5"
+        Me.Label5.Size = New System.Drawing.Size(120, 20)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(310, 60)
+        Me.Label2.Location = New System.Drawing.Point(300, 60)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(130, 20)
-        Me.Label2.Text = "Label 2"
+        Me.Label2.Size = New System.Drawing.Size(120, 20)
         '
         'Label7
         '
         Me.Label7.Location = New System.Drawing.Point(8, 87)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(130, 20)
-        Me.Label7.Text = "Label 7"
+        Me.Label7.Size = New System.Drawing.Size(120, 20)
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(144, 87)
+        Me.Label6.Location = New System.Drawing.Point(134, 87)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(130, 20)
-        Me.Label6.Text = "Label 6"
+        Me.Label6.Size = New System.Drawing.Size(120, 20)
         '
         'cboWorkingAT
         '
-        Me.cboWorkingAT.Location = New System.Drawing.Point(280, 87)
+        Me.cboWorkingAT.Location = New System.Drawing.Point(260, 87)
         Me.cboWorkingAT.Name = "cboWorkingAT"
         Me.cboWorkingAT.Size = New System.Drawing.Size(160, 21)
         Me.cboWorkingAT.TabIndex = 44
@@ -424,8 +410,7 @@ Partial Class frmTDSComputation
         '
         Me.Label8.Location = New System.Drawing.Point(8, 114)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(130, 20)
-        Me.Label8.Text = "Label 8"
+        Me.Label8.Size = New System.Drawing.Size(120, 20)
         '
         'sprTaxRate
         '
@@ -444,7 +429,7 @@ Partial Class frmTDSComputation
         '
         Me.lblTDSCOmputationMonth.Location = New System.Drawing.Point(8, 316)
         Me.lblTDSCOmputationMonth.Name = "lblTDSCOmputationMonth"
-        Me.lblTDSCOmputationMonth.Size = New System.Drawing.Size(130, 20)
+        Me.lblTDSCOmputationMonth.Size = New System.Drawing.Size(120, 20)
         Me.lblTDSCOmputationMonth.Text = "TDSC Omputation Month"
         '
         'grpTDSAdjustment
@@ -458,7 +443,7 @@ Partial Class frmTDSComputation
         Me.grpTDSAdjustment.Controls.Add(Me.sprTDSAdjustment)
         Me.grpTDSAdjustment.Controls.Add(Me.btnAutocalculateTDSForAllEmployees)
         Me.grpTDSAdjustment.Controls.Add(Me.lblTDS)
-        Me.grpTDSAdjustment.Location = New System.Drawing.Point(8, 878)
+        Me.grpTDSAdjustment.Location = New System.Drawing.Point(8, 885)
         Me.grpTDSAdjustment.Name = "grpTDSAdjustment"
         Me.grpTDSAdjustment.Size = New System.Drawing.Size(576, 324)
         Me.grpTDSAdjustment.Text = "TDS Adjustment"
@@ -532,14 +517,14 @@ Partial Class frmTDSComputation
         '
         Me.lblTDS.Location = New System.Drawing.Point(124, 289)
         Me.lblTDS.Name = "lblTDS"
-        Me.lblTDS.Size = New System.Drawing.Size(130, 20)
+        Me.lblTDS.Size = New System.Drawing.Size(120, 20)
         Me.lblTDS.Text = "TDS"
         '
         'frmTDSComputation
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(984, 1210)
+        Me.ClientSize = New System.Drawing.Size(1004, 1217)
         Me.Controls.Add(Me.sprEmployeeTDSSheet)
         Me.Controls.Add(Me.lblEmployeeName)
         Me.Controls.Add(Me.lblName)
