@@ -401,6 +401,8 @@ Partial Class frmOrganisationIndex
         Me.cboSearchOfficeType.Name = "cboSearchOfficeType"
         Me.cboSearchOfficeType.Size = New System.Drawing.Size(190, 21)
         Me.cboSearchOfficeType.TabIndex = 22
+        Me.cboSearchOfficeType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboSearchOfficeType.Items.AddRange(New Object() {"All", "Head Office", "Branch Office", "Other Office"})
         '
         'Label7
         '
@@ -438,6 +440,7 @@ Partial Class frmOrganisationIndex
         Me.lstState.Name = "lstState"
         Me.lstState.Size = New System.Drawing.Size(160, 60)
         Me.lstState.TabIndex = 27
+        Me.lstState.Items.AddRange(New Object() {"ANDAMAN AND NICOBAR ISLANDS", "ANDHRA PRADESH", "ARUNACHAL PRADESH", "ASSAM", "BIHAR", "CHANDIGARH", "DADRA AND NAGAR HAVELI", "DAMAN AND DIU", "DELHI", "GOA", "GUJARAT", "HARYANA", "HIMACHAL PRADESH", "JAMMU AND KASHMIR", "KARNATAKA", "KERALA", "LAKHSWADEEP", "MADHYA PRADESH", "MAHARASHTRA", "MANIPUR", "MEGHALAYA", "MIZORAM", "NAGALAND", "ORISSA", "PONDICHERRY", "PUNJAB", "RAJASTHAN", "SIKKIM", "TAMILNADU", "TRIPURA", "UTTAR PRADESH", "WEST BENGAL", "CHHATISHGARH", "UTTARANCHAL", "JHARKHAND"})
         Me.lstState.Visible = False
         '
         'AIToolTIP
@@ -524,6 +527,8 @@ Partial Class frmOrganisationIndex
         Me.cboSearchBy.Name = "cboSearchBy"
         Me.cboSearchBy.Size = New System.Drawing.Size(190, 21)
         Me.cboSearchBy.TabIndex = 41
+        Me.cboSearchBy.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboSearchBy.Items.AddRange(New Object() {"Name", "Organisation Code", "PAN", "TAN", "TDS Circle", "City", "District"})
         '
         'cmdFind
         '
@@ -1038,6 +1043,7 @@ Partial Class frmOrganisationIndex
         Me.cboStatus.Name = "cboStatus"
         Me.cboStatus.Size = New System.Drawing.Size(160, 21)
         Me.cboStatus.TabIndex = 102
+        Me.cboStatus.Items.AddRange(New Object() {"Individual", "HUF", "Firm", "Professional Firm", "Unregistered Firm", "AOP", "AOP (Trusts)", "BOI", "Artificial Juridical Person", "Co-operative Society", "Public Company", "Private Company", "Local Authority", "Foreign Company"})
         '
         'cboWard
         '
@@ -1052,6 +1058,8 @@ Partial Class frmOrganisationIndex
         Me.cbodeductorType.Name = "cbodeductorType"
         Me.cbodeductorType.Size = New System.Drawing.Size(160, 21)
         Me.cbodeductorType.TabIndex = 104
+        Me.cbodeductorType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbodeductorType.Items.AddRange(New Object() {"Government", "Others"})
         '
         'cboResStatus
         '
@@ -1059,6 +1067,7 @@ Partial Class frmOrganisationIndex
         Me.cboResStatus.Name = "cboResStatus"
         Me.cboResStatus.Size = New System.Drawing.Size(160, 21)
         Me.cboResStatus.TabIndex = 105
+        Me.cboResStatus.Items.AddRange(New Object() {"Resident", "Non-Resident", "R-NOR"})
         '
         'cboSex
         '
@@ -1066,6 +1075,7 @@ Partial Class frmOrganisationIndex
         Me.cboSex.Name = "cboSex"
         Me.cboSex.Size = New System.Drawing.Size(160, 21)
         Me.cboSex.TabIndex = 106
+        Me.cboSex.Items.AddRange(New Object() {"Male", "Female"})
         '
         'cboState
         '
@@ -1073,6 +1083,7 @@ Partial Class frmOrganisationIndex
         Me.cboState.Name = "cboState"
         Me.cboState.Size = New System.Drawing.Size(160, 21)
         Me.cboState.TabIndex = 107
+        Me.cboState.Items.AddRange(New Object() {"ANDAMAN AND NICOBAR ISLANDS", "ANDHRA PRADESH", "ARUNACHAL PRADESH", "ASSAM", "BIHAR", "CHANDIGARH", "DADRA AND NAGAR HAVELI", "DAMAN AND DIU", "DELHI", "GOA", "GUJARAT", "HARYANA", "HIMACHAL PRADESH", "JAMMU AND KASHMIR", "KARNATAKA", "KERALA", "LAKHSWADEEP", "MADHYA PRADESH", "MAHARASHTRA", "MANIPUR", "MEGHALAYA", "MIZORAM", "NAGALAND", "ORISSA", "PONDICHERRY", "PUNJAB", "RAJASTHAN", "SIKKIM", "TAMILNADU", "TRIPURA", "UTTAR PRADESH", "WEST BENGAL", "CHHATISHGARH", "UTTARANCHAL", "JHARKHAND"})
         '
         'cboAssesseeGroup
         '
@@ -1087,6 +1098,8 @@ Partial Class frmOrganisationIndex
         Me.cboOfficeType.Name = "cboOfficeType"
         Me.cboOfficeType.Size = New System.Drawing.Size(160, 21)
         Me.cboOfficeType.TabIndex = 109
+        Me.cboOfficeType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboOfficeType.Items.AddRange(New Object() {"Head Office", "Branch Office", "Other Office"})
         '
         'cboCity
         '
