@@ -555,6 +555,8 @@ Partial Class frmDeductorOptions
         Me.cboFormulaDefinitionOption.Name = "cboFormulaDefinitionOption"
         Me.cboFormulaDefinitionOption.Size = New System.Drawing.Size(160, 21)
         Me.cboFormulaDefinitionOption.TabIndex = 38
+        Me.cboFormulaDefinitionOption.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboFormulaDefinitionOption.Items.AddRange(New Object() {"None", "Class", "Group", "Designation"})
         '
         'lblFormulaDefinitionOption
         '
@@ -704,6 +706,8 @@ Partial Class frmDeductorOptions
         Me.cboSelectListOption.Name = "cboSelectListOption"
         Me.cboSelectListOption.Size = New System.Drawing.Size(160, 21)
         Me.cboSelectListOption.TabIndex = 57
+        Me.cboSelectListOption.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboSelectListOption.Items.AddRange(New Object() {"Employee Class", "Employee Levels / Grades", "Designations"})
         '
         'lstWorkStatusList
         '

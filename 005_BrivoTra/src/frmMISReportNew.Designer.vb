@@ -579,6 +579,8 @@ Partial Class frmMISReportNew
         Me.cboPeriod.Name = "cboPeriod"
         Me.cboPeriod.Size = New System.Drawing.Size(160, 21)
         Me.cboPeriod.TabIndex = 50
+        Me.cboPeriod.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPeriod.Items.AddRange(New Object() {"Monthly", "Quarterly", "Annually"})
         '
         'lblPeriod
         '
