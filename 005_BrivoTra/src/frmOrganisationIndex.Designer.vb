@@ -905,11 +905,36 @@ Partial Class frmOrganisationIndex
         '
         Me.sprBranchInfo_Sheet1.Reset()
         Me.sprBranchInfo_Sheet1.SheetName = "Sheet1"
+        Me.sprBranchInfo_Sheet1.ColumnCount = 16
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 0).Value = "Branch Name"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 1).Value = "Location"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 2).Value = "Branch Code"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 3).Value = "State"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 4).Value = "Responsible Person"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 5).Value = "Designation"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 6).Value = "Flat No."
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 7).Value = "Building Name"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 8).Value = "Road"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 9).Value = "Area"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 10).Value = "Town"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 11).Value = "PIN"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 12).Value = "STD"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 13).Value = "Phone No."
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 14).Value = "E-mail"
+        Me.sprBranchInfo_Sheet1.ColumnHeader.Cells.Get(0, 15).Value = "Branch State"
         '
         'sprBank_Sheet1
         '
         Me.sprBank_Sheet1.Reset()
         Me.sprBank_Sheet1.SheetName = "Sheet1"
+        Me.sprBank_Sheet1.ColumnCount = 7
+        Me.sprBank_Sheet1.ColumnHeader.Cells.Get(0, 0).Value = "Bank Name"
+        Me.sprBank_Sheet1.ColumnHeader.Cells.Get(0, 1).Value = "Branch Name"
+        Me.sprBank_Sheet1.ColumnHeader.Cells.Get(0, 2).Value = "Account Type"
+        Me.sprBank_Sheet1.ColumnHeader.Cells.Get(0, 3).Value = "BSR Code"
+        Me.sprBank_Sheet1.ColumnHeader.Cells.Get(0, 4).Value = "MICR Code"
+        Me.sprBank_Sheet1.ColumnHeader.Cells.Get(0, 5).Value = "ECS"
+        Me.sprBank_Sheet1.ColumnHeader.Cells.Get(0, 6).Value = "Account No."
         '
         'txtDistrict
         '
@@ -1177,6 +1202,13 @@ Partial Class frmOrganisationIndex
         '
         Me.sprSubBranchDetails_Sheet1.Reset()
         Me.sprSubBranchDetails_Sheet1.SheetName = "Sheet1"
+        Me.sprSubBranchDetails_Sheet1.ColumnCount = 6
+        Me.sprSubBranchDetails_Sheet1.ColumnHeader.Cells.Get(0, 0).Value = "Branch Name"
+        Me.sprSubBranchDetails_Sheet1.ColumnHeader.Cells.Get(0, 1).Value = "Branch Location"
+        Me.sprSubBranchDetails_Sheet1.ColumnHeader.Cells.Get(0, 2).Value = "Sub-Branch Code"
+        Me.sprSubBranchDetails_Sheet1.ColumnHeader.Cells.Get(0, 3).Value = "State"
+        Me.sprSubBranchDetails_Sheet1.ColumnHeader.Cells.Get(0, 4).Value = "Responsible Person"
+        Me.sprSubBranchDetails_Sheet1.ColumnHeader.Cells.Get(0, 5).Value = "Address"
         '
         'sprWorkingLocation
         '
@@ -1191,6 +1223,9 @@ Partial Class frmOrganisationIndex
         '
         Me.sprWorkingLocation_Sheet1.Reset()
         Me.sprWorkingLocation_Sheet1.SheetName = "Sheet1"
+        Me.sprWorkingLocation_Sheet1.ColumnCount = 2
+        Me.sprWorkingLocation_Sheet1.ColumnHeader.Cells.Get(0, 0).Value = "Unit"
+        Me.sprWorkingLocation_Sheet1.ColumnHeader.Cells.Get(0, 1).Value = "Unit Description"
         '
         'Panel1
         '
