@@ -261,11 +261,6 @@ Partial Module TPFormMain
         EMPLOYEE_ID_PREFIX = 3
     End Enum
 
-    Public Enum FORMS
-        CUSTOMIZED_PF_RULE_AT_EMPLOYEE_MASTER = 7
-        CUSTOMIZED_PT_RULE_AT_EMPLOYEE_MASTER = 9
-    End Enum
-
     Public Class EnumCollection
         Public Enum TaxProFeatures
             EmployeeRegularDeduction = 8
