@@ -529,6 +529,32 @@ Partial Public Class frmAnnualReturn2
     End Sub
 #End Region
 
+#Region "State and Region Office"
+    Private Sub cboState_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboState.SelectedIndexChanged
+        ' The PF master row of the chosen state gives the establishment code and group code; with
+        ' no state chosen, the row with no state gives them. With no match the boxes keep their text.
+        Dim drPFMaster() As DataRow
+        If cboState.SelectedIndex = -1 Then
+            drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("Isnull(PFState,'Null Column')='Null Column'")
+        Else
+            drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & Replace(cboState.Text, "'", "''") & "'")
+        End If
+        If drPFMaster.Length > 0 Then
+            txtCodeNo.Text = IIf(IsDBNull(drPFMaster(0).Item("CodeNo")) = True, "", drPFMaster(0).Item("CodeNo"))
+            txtGroupCode.Text = IIf(IsDBNull(drPFMaster(0).Item("GroupCode")) = True, "", drPFMaster(0).Item("GroupCode"))
+        End If
+    End Sub
+
+    Private Sub cboRegionOffice_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboRegionOffice.SelectedIndexChanged
+        ' The return file's name begins with the region and office codes of the office chosen from
+        ' RegionCode.xml.
+        Dim drvRegion As DataRowView = TryCast(cboRegionOffice.SelectedItem, DataRowView)
+        If drvRegion Is Nothing Then Exit Sub
+        If drvRegion.Row.Table.Columns.Contains("RegionCode") Then lblRegionCode.Text = drvRegion("RegionCode").ToString
+        If drvRegion.Row.Table.Columns.Contains("OfficeCode") Then lblOfficeCode.Text = drvRegion("OfficeCode").ToString
+    End Sub
+#End Region
+
 #Region "Fill Form Details According Selected Combobox"
     Private Sub cboEmployeeList_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEmployeeList.SelectedValueChanged
         'This Area is Used to Fill The Details of a Particular Employee Who is Selected
@@ -567,7 +593,7 @@ Partial Public Class frmAnnualReturn2
     ''' <summary>
     ''' One handler serves all header text boxes, so any of them marks the form changed.
     ''' </summary>
-    Private Sub txtAccountNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAccountNo.TextChanged, txtAcN.TextChanged, txtFatherName.TextChanged, txtStatutoryRate.TextChanged, txtCertifiedRs.TextChanged, txtVoluntaryRate.TextChanged, txtEsttAddr1.TextChanged, txtEsttAddr2.TextChanged, txtEstablishmentName.TextChanged
+    Private Sub txtAccountNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAccountNo.TextChanged, txtAcN.TextChanged, txtFatherName.TextChanged, txtStatutoryRate.TextChanged, txtCertifiedRs.TextChanged, txtVoluntaryRate.TextChanged, txtEsttAddr1.TextChanged, txtEsttAddr2.TextChanged, txtEstablishmentName.TextChanged, mskReasonForLeaving.TextChanged
         blnFormChanged = True
     End Sub
 #End Region

@@ -252,9 +252,10 @@ Partial Public Class frmChallan280
         Call RestoreBackSetting(txtPenalty)
     End Sub
 
-    Private Sub txtPenalty_TextChanged(Sender As Object, e As EventArgs) Handles txtPenalty.TextChanged
+    Private Sub txtPenalty_TextChanged(Sender As Object, e As EventArgs) Handles txtPenalty.TextChanged, txtEducationcess.TextChanged, txtInterest.TextChanged, txtOther.TextChanged
         blnUpdate = True
-        ' A penalty change recomputes only the total. The cess depends on tax and surcharge alone.
+        ' A change of penalty, cess, interest or other recomputes only the total. The cess depends
+        ' on tax and surcharge alone.
         txtTotalPayment.Text = Val(txtTax.Text) + Val(txtSurcharge.Text) + Val(txtEducationcess.Text) + Val(txtPenalty.Text) + Val(txtOther.Text) + Val(txtInterest.Text)
     End Sub
 
@@ -322,7 +323,7 @@ Partial Public Class frmChallan280
         Call RestoreBackSetting(txtPan)
     End Sub
 
-    Private Sub txtPan_TextChanged(Sender As Object, e As EventArgs) Handles txtPan.TextChanged
+    Private Sub txtPan_TextChanged(Sender As Object, e As EventArgs) Handles txtPan.TextChanged, txtAddress1.TextChanged, txtAddress2.TextChanged, txtBSRCode.TextChanged, txtChallanNo.TextChanged, txtChequeNo.TextChanged, txtInstallmentNo.TextChanged, txtTotalPayment.TextChanged, txtname.TextChanged, cboDrawnBank.TextChanged, cboPaymentBank.TextChanged, mskChallanDate.TextChanged, mskDateOfCheque.TextChanged, mskDateOfPayment.TextChanged
         blnUpdate = True
     End Sub
 

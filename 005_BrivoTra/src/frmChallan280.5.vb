@@ -285,4 +285,162 @@ Partial Public Class frmChallan280
             Me.Cursor = Cursors.Default
         End Try
     End Sub
+
+    Private Sub btnNew_Click(sender As Object, e As EventArgs) Handles btnNew.Click
+        Try
+            ' The fields are cleared before a new id is generated, so the new challan starts
+            ' empty. ResetChallan clears blnNewChallan, so it is set again afterwards.
+            ResetChallan()
+            GenrateChallanID()
+            blnNewChallan = True
+        Catch ex As Exception
+            LogError(ex.Message, "btnNew_Click", True)
+        End Try
+    End Sub
+
+    Private Sub butSave_Click(sender As Object, e As EventArgs) Handles butSave.Click
+        ' An id of -1 means no challan is loaded or prepared on this screen.
+        If intChallanId = -1 Then
+            MsgBox("Press 'New' Button to prepare new challan then save.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        SaveChallan280()
+    End Sub
+
+    Private Sub butPreview_Click(sender As Object, e As EventArgs) Handles butPreview.Click
+        Try
+            Cursor = Cursors.WaitCursor
+            If blnIncomeTaxModule = False And blnTDSCorporateModule = False And blnSalaryTDSModule = False And TrialVersionExpired = True Then
+                MsgBox("Trail Version Expired.Contact Lakeview Softworks Pvt. Ltd.", vbInformation)
+                Exit Sub
+            End If
+            crChallan280 = New Challan280
+            ' The margins are those frmPrint saves for this challan, in millimetres; Crystal
+            ' Reports takes twips (about 56.7 to the millimetre).
+            Dim pm As CrystalDecisions.Shared.PageMargins = crChallan280.PrintOptions.PageMargins
+            pm.topMargin = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Challan 280 Top Margin")) * 56.7
+            pm.leftMargin = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Challan 280 Left Margin")) * 56.7
+            PopulateChallan280ForPreview()
+            crChallan280.PrintOptions.ApplyPageMargins(pm)
+
+            frmRepPreview.crsReportViewer.ReportSource = crChallan280
+            frmRepPreview.Show()
+        Catch ex As Exception
+            LogError(ex.Message, "butPreview_Click", True)
+        Finally
+            Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub butPrint_Click(sender As Object, e As EventArgs) Handles butPrint.Click
+        Try
+            If blnIncomeTaxModule = False And blnTDSCorporateModule = False And blnSalaryTDSModule = False And TrialVersionExpired = True Then
+                MsgBox("Trail Version Expired.Contact Lakeview Softworks Pvt. Ltd.", vbInformation)
+                Exit Sub
+            End If
+            Dim frmChallanPrint As New frmPrint
+            crChallan280 = New Challan280
+            PopulateChallan280ForPreview()
+            ' frmPrint prints the report filled above, with the settings it keeps for this form.
+            bytePrintForm = Print_Forms.Challan_280
+            frmChallanPrint.Show()
+        Catch ex As Exception
+            LogError(ex.Message, "butPrint_Click", True)
+        End Try
+    End Sub
+
+    Private Sub butPrintCheque_Click(sender As Object, e As EventArgs) Handles butPrintCheque.Click
+        Try
+            If blnIncomeTaxModule = False And blnTDSCorporateModule = False And blnSalaryTDSModule = False And TrialVersionExpired = True Then
+                MsgBox("Trail Version Expired.Contact Lakeview Softworks Pvt. Ltd.", vbInformation)
+                Exit Sub
+            End If
+            frmChqPrintingForm.txtClientName.Text = txtname.Text
+            frmChqPrintingForm.txtAmountInFig.Text = txtTotalPayment.Text
+            frmChqPrintingForm.Show()
+        Catch ex As Exception
+            LogError(ex.Message, "butPrintCheque_Click", True)
+        End Try
+    End Sub
+
+    Private Sub butDelete_Click(sender As Object, e As EventArgs) Handles butDelete.Click
+        Try
+            If cboChallanList1.SelectedIndex = -1 Then Exit Sub
+            If MsgBox("This will delete the selected Challan for - " & txtname.Text & " for A.Y. " & cboAssessmentYear.Text & vbCrLf & "Do you want to continue.?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub
+
+            ' The list text is "AY | date | type | total | id": the year starts field 0 and the id
+            ' is field 4, as cboChallanList1_SelectedIndexChanged reads them.
+            Dim strToken() As String = Split(cboChallanList1.Text, "|")
+            StrSql = "Delete From [Challan] Where ChallanID=@ChallanID And AssesseeNo=@AssesseeNo And AY=@AY"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@ChallanID", CLng(strToken(4).Trim))
+            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
+            sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Left(strToken(0).Trim, 4))
+            sqlCmdTPForms.ExecuteNonQuery()
+            ResetChallan()
+            cboChallanList1.Items.RemoveAt(cboChallanList1.SelectedIndex)
+            If cboChallanList1.Items.Count > 0 Then
+                cboChallanList1.SelectedIndex = 0
+            End If
+            ' Clearing the fields is no edit to offer for saving.
+            blnUpdate = False
+        Catch ex As Exception
+            LogError(ex.Message, "butDelete_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+    End Sub
+
+    Private Sub butClose_Click(sender As Object, e As EventArgs) Handles butClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub optadvetax_Click(sender As Object, e As EventArgs) Handles optadvetax.Click
+        blnUpdate = True
+        ' Advance tax is paid in installments, numbered from the challan date.
+        SetAdvTaxInstallmentNo()
+    End Sub
+
+    Private Sub optSATax_Click(sender As Object, e As EventArgs) Handles optSATax.Click, optSurtax.Click, optRegularAssTax.Click, optTaxOnCompany.Click, optDomesticCompTax.Click, optDistributedIncomTax.Click
+        ' A changed type of payment or tax is an edit to offer for saving.
+        blnUpdate = True
+    End Sub
+
+    Private Sub cboAssessmentYear_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboAssessmentYear.SelectedIndexChanged
+        ' The load fills the list for its own year, so the list is only rebuilt for a later change.
+        If cboAssessmentYear.SelectedIndex <> -1 And blnFormLoadInprogress = False Then
+            LoadChallnForAssessee()
+        End If
+    End Sub
+
+    Private Sub cboAssessmentYear_TextChanged(sender As Object, e As EventArgs) Handles cboAssessmentYear.TextChanged
+        ' The cess rate follows the assessment year, so the cess and total are worked out again.
+        txtTax_TextChanged(sender, e)
+    End Sub
+
+    Private Sub cboAssessmentYear_Enter(sender As Object, e As EventArgs) Handles cboAssessmentYear.Enter, cboDrawnBank.Enter, cboPaymentBank.Enter
+        CType(sender, ComboBox).SelectAll()
+    End Sub
+
+    Private Sub mskChallanDate_Enter(sender As Object, e As EventArgs) Handles mskChallanDate.Enter, mskDateOfCheque.Enter, mskDateOfPayment.Enter
+        CType(sender, MaskedTextBox).SelectAll()
+    End Sub
+
+    Private Sub mskChallanDate_KeyPress(sender As Object, e As KeyPressEventArgs) Handles mskChallanDate.KeyPress, mskDateOfCheque.KeyPress, mskDateOfPayment.KeyPress
+        GetCustomDate(sender, e.KeyChar)
+    End Sub
+
+    Private Sub cboAssessmentYear_GotFocus(sender As Object, e As EventArgs) Handles cboAssessmentYear.GotFocus, cboDrawnBank.GotFocus, cboPaymentBank.GotFocus, mskChallanDate.GotFocus, mskDateOfCheque.GotFocus, mskDateOfPayment.GotFocus, txtInterest.GotFocus, txtOther.GotFocus, txtTotalPayment.GotFocus, txtname.GotFocus
+        ' Each field highlighted here is restored by RestoreBackSetting when it loses focus.
+        SetBackSetting(CType(sender, Control))
+    End Sub
+
+    Private Sub cboAssessmentYear_LostFocus(sender As Object, e As EventArgs) Handles cboAssessmentYear.LostFocus, cboDrawnBank.LostFocus, cboPaymentBank.LostFocus, mskChallanDate.LostFocus, mskDateOfCheque.LostFocus, mskDateOfPayment.LostFocus, txtInterest.LostFocus, txtOther.LostFocus, txtTotalPayment.LostFocus, txtname.LostFocus
+        RestoreBackSetting(CType(sender, Control))
+        ' The advance-tax installment follows the challan date.
+        If sender Is mskChallanDate And optadvetax.Checked = True Then
+            SetAdvTaxInstallmentNo()
+        End If
+    End Sub
 End Class

@@ -253,7 +253,7 @@ Partial Public Class frmChallanForEmployeePF
         lblDeductorname.Text = txtPart1Establishmentname.Text
     End Sub
 
-    Private Sub txtEmployeeContShare1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEmployeeContShare1.KeyPress, txtEmployeeContShare2.KeyPress, txtEmployeeContShare3.KeyPress
+    Private Sub txtEmployeeContShare1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEmployeeContShare1.KeyPress, txtEmployeeContShare2.KeyPress, txtEmployeeContShare3.KeyPress, txtEmployerContShare1.KeyPress, txtEmployerContShare2.KeyPress, txtEmployerContShare3.KeyPress, txtEmpoyerContShare4.KeyPress
         ' Asc(0) and Asc(9) turn the integers into the strings "0" and "9", giving 48 and 57, so
         ' only the digits 0 to 9 pass. Any other key, including Backspace and a decimal point,
         ' becomes a null character and is dropped, which keeps these amounts whole numbers. The
