@@ -23,24 +23,24 @@ Partial Public Class frmChallanForEmployeePF
     Private Sub mskPart2RealisationDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskPart2RealisationDate.KeyPress
         GetCustomDate(mskPart2RealisationDate, e.KeyChar)
     End Sub
-    Private Sub chkStateWise_Click(sender As Object, e As EventArgs)
+    Private Sub chkStateWise_Click(sender As Object, e As EventArgs) Handles chkStateWise.Click
         ' Click is raised after Checked has toggled, so this sees the new state. Unchecking either
         ' box leaves both unchecked.
         If chkStateWise.Checked = True Then
             chkRegistrationNoWise.Checked = False
         End If
     End Sub
-    Private Sub chkRegistrationNoWise_Click(sender As Object, e As EventArgs)
+    Private Sub chkRegistrationNoWise_Click(sender As Object, e As EventArgs) Handles chkRegistrationNoWise.Click
         If chkRegistrationNoWise.Checked = True Then
             chkStateWise.Checked = False
         End If
     End Sub
-    Private Sub cboRegistrationNo_Click(sender As Object, e As EventArgs)
+    Private Sub cboRegistrationNo_Click(sender As Object, e As EventArgs) Handles cboRegistrationNo.Click
         ' The code is the combo's visible text copied as is, with no lookup.
         txtEstablishmentCode.Text = cboRegistrationNo.Text
     End Sub
 
-    Private Sub cboChallanList1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cboChallanList1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboChallanList1.SelectedIndexChanged
         Try
             Me.Cursor = Cursors.WaitCursor
 
@@ -66,7 +66,7 @@ Partial Public Class frmChallanForEmployeePF
         End Try
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         System.Diagnostics.Process.Start("https://www.epfindia.gov.in/site_docs/PDFs/MiscPDFs/ContributionRate.pdf")
     End Sub
 End Class

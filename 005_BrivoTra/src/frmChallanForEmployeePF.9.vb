@@ -168,7 +168,7 @@ Partial Public Class frmChallanForEmployeePF
         End Try
     End Sub
 
-    Private Sub cboBranch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboBranch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBranch.Click
         If chklstBranchList.Visible = True Then
             chklstBranchList.Visible = False
         Else
@@ -176,14 +176,14 @@ Partial Public Class frmChallanForEmployeePF
         End If
     End Sub
 
-    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBranch.SelectedIndexChanged
         If cboBranch.SelectedIndex <> -1 Then
             ' A branch change reloads the data for the selected month.
             cboMonth_SelectedIndexChanged(sender, e)
         End If
     End Sub
 
-    Private Sub txtInterest1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtInterest1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtInterest1.TextChanged, txtInterest2.TextChanged, txtInterest10.TextChanged, txtInterest21.TextChanged, txtInterest22.TextChanged
         txtInterestTotal.Text = Val(txtInterest1.Text) + Val(txtInterest2.Text) + Val(txtInterest10.Text) + Val(txtInterest21.Text) + Val(txtInterest22.Text)
         txtpart1Total1.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployeeContShare1.Text) + Val(txtPenalDamages1.Text) + Val(txtInterest1.Text) + Val(txtMiscPaY1.Text)
         txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtInterest2.Text) + Val(txtMiscPay2.Text)
@@ -286,7 +286,7 @@ Partial Public Class frmChallanForEmployeePF
         e.KeyChar = Chr(0)
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If chklstBranchList.Visible = True Then
             chklstBranchList.Visible = False
         Else
@@ -295,7 +295,7 @@ Partial Public Class frmChallanForEmployeePF
         End If
 
     End Sub
-    Private Sub chklstBranchList_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chklstBranchList_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chklstBranchList.Leave
 
         Dim strBranchList As String
         Dim intCount As Integer
@@ -323,7 +323,7 @@ Partial Public Class frmChallanForEmployeePF
         chklstBranchList.Visible = False
     End Sub
 
-    Private Sub btnFromComputation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFromComputation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFromComputation.Click
 
         If MsgBox("this will clear the existing challan & freshly loads from the Payment details available for the selected month & criteria." & vbNewLine & "Do you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
@@ -339,7 +339,7 @@ Partial Public Class frmChallanForEmployeePF
         End If
     End Sub
 
-    Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         ' Pending edits are offered for saving, and the change flag is cleared whether or not they
         ' are saved.
         If blnUpdate = True Then
@@ -355,7 +355,7 @@ Partial Public Class frmChallanForEmployeePF
         blnNewChallan = True
     End Sub
 
-    Private Sub cboState_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboState_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboState.SelectedIndexChanged
         Dim i As Integer
         chklstBranchList.Items.Clear()
 

@@ -1,7 +1,7 @@
 Partial Public Class frmESICEmployerRegistration
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmESICEmployerRegistration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmESICEmployerRegistration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         Me.ControlBox = True
 

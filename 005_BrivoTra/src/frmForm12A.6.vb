@@ -227,6 +227,138 @@ ErrHandler1:
             End If
         End If
     End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' The small button beside the branch box shows or hides the list of branches to tick.
+        If chklstBranchList.Visible = True Then
+            chklstBranchList.Visible = False
+        Else
+            chklstBranchList.Visible = True
+            chklstBranchList.BringToFront()
+        End If
+    End Sub
+
+    Private Sub chklstBranchList_Leave(sender As Object, e As EventArgs) Handles chklstBranchList.Leave
+        ' The ticked branches go to the branch box as "North,South". "ALL" is item 0, as
+        ' cboState_SelectedIndexChanged inserts it; ticking it, or ticking nothing, gives "ALL".
+        Dim strBranchList As String = ""
+        If chklstBranchList.Items.Count > 0 AndAlso chklstBranchList.CheckedItems.Contains(chklstBranchList.Items(0)) = False Then
+            For intCount As Integer = 0 To chklstBranchList.CheckedItems.Count - 1
+                If strBranchList = "" Then
+                    strBranchList = chklstBranchList.CheckedItems(intCount)
+                Else
+                    strBranchList = strBranchList + "," + chklstBranchList.CheckedItems(intCount)
+                End If
+            Next
+        End If
+        If strBranchList = "" Then
+            strBranchList = "ALL"
+        End If
+        txtChallanBranch.Text = strBranchList
+        chklstBranchList.Visible = False
+    End Sub
+
+    Private Sub cboState_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboState.SelectedIndexChanged
+        ' The branch list holds the branches of the chosen state (all branches with no state),
+        ' from the branch grid while it is shown and from the sub-branch grid otherwise.
+        chklstBranchList.Items.Clear()
+        Dim sprBranches As FarPoint.Win.Spread.SheetView
+        If frmOrganisationIndex.sprBranchInfo.Visible = True Then
+            sprBranches = frmOrganisationIndex.sprBranchInfo_Sheet1
+        Else
+            sprBranches = frmOrganisationIndex.sprSubBranchDetails_Sheet1
+        End If
+        For i As Integer = 0 To sprBranches.NonEmptyRowCount - 1
+            If Trim(sprBranches.Cells(i, 0).Text) <> "" Then
+                If cboState.SelectedIndex = -1 OrElse UCase(sprBranches.Cells(i, 3).Text) = UCase(cboState.Text) Then
+                    chklstBranchList.Items.Add(sprBranches.Cells(i, 0).Text)
+                End If
+            End If
+        Next
+        chklstBranchList.Items.Insert(0, "ALL")
+
+        ' The PF master row of the state, or the row with no state, gives the code and group
+        ' code. With no match the boxes keep their text.
+        Dim drPFMaster() As DataRow
+        If cboState.SelectedIndex = -1 Then
+            drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("Isnull(PFState,'Null Column')='Null Column'")
+        Else
+            drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & Replace(cboState.Text, "'", "''") & "'")
+        End If
+        If drPFMaster.Length > 0 Then
+            txtCodeNo.Text = IIf(IsDBNull(drPFMaster(0).Item("CodeNo")) = True, "", drPFMaster(0).Item("CodeNo"))
+            txtGroupCode.Text = IIf(IsDBNull(drPFMaster(0).Item("GroupCode")) = True, "", drPFMaster(0).Item("GroupCode"))
+        End If
+    End Sub
+
+    Private Sub btnNew_Click(sender As Object, e As EventArgs) Handles btnNew.Click
+        ' Pending edits are offered for saving first; the flag is cleared either way.
+        If blnUpdate = True Then
+            If MsgBox("Do you want to save the changes?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                SaveForm()
+            End If
+            blnUpdate = False
+        End If
+        ResetForm()
+        ' Refills the branch list and codes for the state still selected.
+        cboState_SelectedIndexChanged(sender, e)
+        blnNewChallan = True
+    End Sub
+
+    Private Sub btnFromComputation_Click(sender As Object, e As EventArgs) Handles btnFromComputation.Click
+        If MsgBox("this will clear the existing return & freshly loads from the Payment details available for the selected month & criteria." & vbNewLine & "Do you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+            Exit Sub
+        End If
+        ' LoadEmployerWagesNew adds onto the grid, so the grid is cleared first. The filled
+        ' figures are an edit for SaveForm to write.
+        ResetForm()
+        LoadEmployerWagesNew()
+        blnUpdate = True
+    End Sub
+
+    Private Sub cboChallanList1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboChallanList1.SelectedIndexChanged
+        If cboChallanList1.SelectedIndex = -1 Then Exit Sub
+        Cursor = Cursors.WaitCursor
+        ' Cleared first so no cell keeps a value of the return shown before. LoadForm restores
+        ' the cursor.
+        ResetForm()
+        LoadForm()
+    End Sub
+
+    Private Sub cboRegionOffice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboRegionOffice.SelectedIndexChanged
+        ' The region office is saved with the return, so a change is an edit.
+        blnUpdate = True
+    End Sub
+
+    Private Sub btndelete_Click(sender As Object, e As EventArgs) Handles btndelete.Click
+        Try
+            If cboChallanList1.SelectedIndex = -1 Then Exit Sub
+            If MsgBox("This will delete the selected return for " & cboMonth.Text & "." & vbCrLf & "Do you want to continue.?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub
+
+            ' The return sequence id is the text before the first "-" of the entry, as LoadForm
+            ' and SaveForm read it.
+            Dim strChallanNumber() As String = Split(cboChallanList1.Text, "-")
+            StrSql = "Delete From [Form No 12A] Where AssesseeNo=@AssesseeNo And AY=@AY And MonthOfStatement=@MonthOfStatement And ReturnSeqID=@ReturnSeqID"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intForm12AAssesseeno)
+            sqlCmdTPForms.Parameters.AddWithValue("@AY", If(strAY, ""))
+            sqlCmdTPForms.Parameters.AddWithValue("@MonthOfStatement", cboMonth.Text)
+            sqlCmdTPForms.Parameters.AddWithValue("@ReturnSeqID", strChallanNumber(0).Trim())
+            sqlCmdTPForms.ExecuteNonQuery()
+
+            cboChallanList1.Items.RemoveAt(cboChallanList1.SelectedIndex)
+            ResetForm()
+            blnUpdate = False
+            If cboChallanList1.Items.Count > 0 Then
+                cboChallanList1.SelectedIndex = 0
+            End If
+        Catch ex As Exception
+            LogError(ex.Message, "frmForm12A - btndelete_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+    End Sub
 #End Region
 
 End Class

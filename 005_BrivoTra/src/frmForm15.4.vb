@@ -305,4 +305,251 @@ Partial Public Class frmForm15
                 blnUpdate = True
         End Select
     End Sub
+
+    Private Sub cboMonth_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboMonth.SelectedIndexChanged
+        ' Lists the returns saved for the year and month, newest first, as "FormSrNo - Month -
+        ' Branch": LoadForm5info, SaveForm15Info and the preview take the serial number before the
+        ' first "-" and the branch list after the second.
+        Try
+            cboChallanList1.Items.Clear()
+            If cboAY.SelectedIndex = -1 Or cboMonth.SelectedIndex = -1 Then Exit Sub
+            StrSql = "Select FormSrNo, Branch From [Form No 5 Basic Info] Where AssesseeNo=@AssesseeNo And AY=@AY And Month=@Month Order By FormSrNo Desc"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
+            sqlCmdTPForms.Parameters.AddWithValue("@AY", Microsoft.VisualBasic.Left(cboAY.Text, 4))
+            sqlCmdTPForms.Parameters.AddWithValue("@Month", cboMonth.Text)
+            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            Do While sqlReaderTPForms.Read()
+                cboChallanList1.Items.Add(sqlReaderTPForms("FormSrNo").ToString & " - " & cboMonth.Text & " - " & IIf(IsDBNull(sqlReaderTPForms("Branch")), "ALL", sqlReaderTPForms("Branch")))
+            Loop
+            ' Closed before a selection loads the return on the same connection.
+            sqlReaderTPForms.Close()
+            If cboChallanList1.Items.Count > 0 Then
+                cboChallanList1.SelectedIndex = 0
+            Else
+                ResetForm5()
+                blnUpdate = False
+            End If
+        Catch ex As Exception
+            LogError(ex.Message, "cboMonth_SelectedIndexChanged", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
+        End Try
+    End Sub
+
+    Private Sub cboAY_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboAY.SelectedIndexChanged
+        ' The list of returns is per year and month.
+        cboMonth_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub cboChallanList1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboChallanList1.SelectedIndexChanged
+        If cboChallanList1.SelectedIndex = -1 Then Exit Sub
+        ' Cleared first so no row of the return shown before stays in the grid.
+        ResetForm5()
+        LoadForm5info()
+    End Sub
+
+    Private Sub cboState_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboState.SelectedIndexChanged
+        ' The branch list holds the branches of the chosen state (all branches with no state),
+        ' from the branch grid while it is shown and from the sub-branch grid otherwise.
+        chklstBranchList.Items.Clear()
+        Dim sprBranches As FarPoint.Win.Spread.SheetView
+        If frmOrganisationIndex.sprBranchInfo.Visible = True Then
+            sprBranches = frmOrganisationIndex.sprBranchInfo_Sheet1
+        Else
+            sprBranches = frmOrganisationIndex.sprSubBranchDetails_Sheet1
+        End If
+        For i As Integer = 0 To sprBranches.NonEmptyRowCount - 1
+            If Trim(sprBranches.Cells(i, 0).Text) <> "" Then
+                If cboState.SelectedIndex = -1 OrElse UCase(sprBranches.Cells(i, 3).Text) = UCase(cboState.Text) Then
+                    chklstBranchList.Items.Add(sprBranches.Cells(i, 0).Text)
+                End If
+            End If
+        Next
+        chklstBranchList.Items.Insert(0, "ALL")
+
+        ' The PF master row of the state, or the row with no state, gives the code and group
+        ' code. With no match the boxes keep their text.
+        Dim drPFMaster() As DataRow
+        If cboState.SelectedIndex = -1 Then
+            drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("Isnull(PFState,'Null Column')='Null Column'")
+        Else
+            drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & Replace(cboState.Text, "'", "''") & "'")
+        End If
+        If drPFMaster.Length > 0 Then
+            txtCodeNo.Text = IIf(IsDBNull(drPFMaster(0).Item("CodeNo")) = True, "", drPFMaster(0).Item("CodeNo"))
+            txtGroupCode.Text = IIf(IsDBNull(drPFMaster(0).Item("GroupCode")) = True, "", drPFMaster(0).Item("GroupCode"))
+        End If
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        ' The small button beside the branch box shows or hides the list of branches to tick.
+        If chklstBranchList.Visible = True Then
+            chklstBranchList.Visible = False
+        Else
+            chklstBranchList.Visible = True
+            chklstBranchList.BringToFront()
+        End If
+    End Sub
+
+    Private Sub chklstBranchList_Click(sender As Object, e As EventArgs) Handles chklstBranchList.Click
+        ' Ticking a branch changes the return's branch list.
+        blnUpdate = True
+    End Sub
+
+    Private Sub chklstBranchList_Leave(sender As Object, e As EventArgs) Handles chklstBranchList.Leave
+        ' The ticked branches go to the branch box as "North,South". "ALL" is item 0, as
+        ' cboState_SelectedIndexChanged inserts it; ticking it, or ticking nothing, gives "ALL".
+        Dim strBranchList As String = ""
+        If chklstBranchList.Items.Count > 0 AndAlso chklstBranchList.CheckedItems.Contains(chklstBranchList.Items(0)) = False Then
+            For intCount As Integer = 0 To chklstBranchList.CheckedItems.Count - 1
+                If strBranchList = "" Then
+                    strBranchList = chklstBranchList.CheckedItems(intCount)
+                Else
+                    strBranchList = strBranchList + "," + chklstBranchList.CheckedItems(intCount)
+                End If
+            Next
+        End If
+        If strBranchList = "" Then
+            strBranchList = "ALL"
+        End If
+        txtBranchList.Text = strBranchList
+        chklstBranchList.Visible = False
+    End Sub
+
+    Private Sub btnNew_Click(sender As Object, e As EventArgs) Handles btnNew.Click
+        ' Pending edits are offered for saving first; SaveForm15Info clears the flag.
+        If blnUpdate = True Then
+            If MsgBox("Do you want to save the changes for " & txtEstablishmentName.Text & ".", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
+                SaveForm15Info()
+            End If
+            blnUpdate = False
+        End If
+        cboChallanList1.SelectedIndex = -1
+        ResetForm5()
+        ' Refills the branch list and codes for the state still selected.
+        cboState_SelectedIndexChanged(sender, e)
+        blnNewForm = True
+        ' SaveForm15Info hides the status again once the new return is saved.
+        lblStatus.Text = "New Form No. 5"
+        lblStatus.Visible = True
+    End Sub
+
+    Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
+        Try
+            If cboChallanList1.SelectedIndex = -1 Then Exit Sub
+            If MsgBox("This will delete the selected Form No. 5 for " & cboMonth.Text & "." & vbCrLf & "Do you want to continue.?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub
+
+            ' The serial number is the text before the first "-" of the entry; its employee rows
+            ' go with it.
+            StrSql = "Delete From [Form No 5 Info] Where FormSrNo=@FormSrNo" & vbCrLf & _
+                     "Delete From [Form No 5 Basic Info] Where FormSrNo=@FormSrNo And AssesseeNo=@AssesseeNo"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@FormSrNo", CLng(Split(cboChallanList1.Text, "-")(0).Trim))
+            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
+            sqlCmdTPForms.ExecuteNonQuery()
+
+            cboChallanList1.Items.RemoveAt(cboChallanList1.SelectedIndex)
+            ResetForm5()
+            blnUpdate = False
+            If cboChallanList1.Items.Count > 0 Then
+                cboChallanList1.SelectedIndex = 0
+            End If
+        Catch ex As Exception
+            LogError(ex.Message, "btnDelete_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+    End Sub
+
+    Private Sub cmdPrint_Click(sender As Object, e As EventArgs) Handles cmdPrint.Click
+        If cboChallanList1.SelectedIndex = -1 Then Exit Sub
+        ' The preview builds the report of the selected return into crForm5; frmPrint then
+        ' prints that report with the settings it keeps for Form No. 5.
+        cmdPreview_Click(sender, e)
+        If crForm5 Is Nothing Then Exit Sub
+        bytePrintForm = Print_Forms.Form_5
+        frmPrint.Show()
+    End Sub
+
+    Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btnNew_MouseHover(sender As Object, e As EventArgs) Handles btnNew.MouseHover, btnDelete.MouseHover, cmdSave.MouseHover, cmdPreview.MouseHover, cmdPrint.MouseHover, cmdClose.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(CType(sender, Button))
+        End If
+    End Sub
+
+    Private Sub btnNew_MouseLeave(sender As Object, e As EventArgs) Handles btnNew.MouseLeave, btnDelete.MouseLeave, cmdSave.MouseLeave, cmdPreview.MouseLeave, cmdPrint.MouseLeave, cmdClose.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(CType(sender, Button))
+        End If
+    End Sub
+
+    Private Sub mskVerificationDate_KeyPress(sender As Object, e As KeyPressEventArgs) Handles mskVerificationDate.KeyPress
+        GetCustomDate(mskVerificationDate, e.KeyChar)
+    End Sub
+
+    Private Sub mnuAddRow_Click(sender As Object, e As EventArgs) Handles mnuAddRow.Click
+        Try
+            ' A row goes in at the active row, or before the last row when none is active.
+            Dim intRow As Integer = sprEmpInfo_Sheet1.ActiveRowIndex
+            If intRow = -1 Then intRow = sprEmpInfo_Sheet1.RowCount - 1
+            If intRow = -1 Then Exit Sub
+            sprEmpInfo_Sheet1.AddRows(intRow, 1)
+            blnUpdate = True
+        Catch ex As Exception
+            LogError(ex.Message, "mnuAddRow_Click", True)
+        End Try
+    End Sub
+
+    Private Sub mnuDeleteRows_Click(sender As Object, e As EventArgs) Handles mnuDeleteRows.Click
+        Try
+            Dim intRow As Integer = sprEmpInfo_Sheet1.ActiveRowIndex
+            If intRow = -1 Then Exit Sub
+            sprEmpInfo_Sheet1.RemoveRows(intRow, 1)
+            blnUpdate = True
+        Catch ex As Exception
+            LogError(ex.Message, "mnuDeleteRows_Click", True)
+        End Try
+    End Sub
+
+    Private Sub mnuPrintSheet_Click(sender As Object, e As EventArgs) Handles mnuPrintSheet.Click
+        Try
+            PrintSpreadSheet(sprEmpInfo, "Form No. 5 For : " & UCase(txtEstablishmentName.Text) & " - " & cboMonth.Text & " " & cboAY.Text, Format(Today, "dd/MM/yyyy"))
+        Catch ex As Exception
+            LogError(ex.Message, "mnuPrintSheet_Click", True)
+        End Try
+    End Sub
+
+    Private Sub sprEmpInfo_SubEditorOpening(sender As Object, e As FarPoint.Win.Spread.SubEditorOpeningEventArgs) Handles sprEmpInfo.SubEditorOpening
+        ' The load calls this with no list open (e is Nothing); the list is set up as it opens.
+        If e Is Nothing Then Exit Sub
+        If e.Column <> 1 Then Exit Sub
+        Dim spr As FarPoint.Win.Spread.FpSpread = CType(e.SubEditor, FarPoint.Win.Spread.FpSpread)
+        spr.Width = 600
+        ' No row starts active, so the check on closing sees a real pick.
+        spr.ActiveSheet.ActiveRowIndex = -1
+    End Sub
+
+    Private Sub sprEmpInfo_SubEditorClosed(sender As Object, e As FarPoint.Win.Spread.SubEditorClosedEventArgs) Handles sprEmpInfo.SubEditorClosed
+        ' The picked employee's details go into the row. The list columns are those
+        ' LoaddataFromAi selects: 0 name, 1 leaving date, 2 father's name, 3 date of birth, 4
+        ' joining date, 5 sex, 6 PF account number.
+        If e.Column <> 1 Then Exit Sub
+        Dim spr As FarPoint.Win.Spread.FpSpread = CType(e.SubEditor, FarPoint.Win.Spread.FpSpread)
+        Dim intPick As Integer = spr.ActiveSheet.ActiveRowIndex
+        If intPick = -1 Or spr.ActiveSheet.NonEmptyRowCount = 0 Then Exit Sub
+        sprEmpInfo_Sheet1.Cells(e.Row, 0).Text = spr.ActiveSheet.Cells(intPick, 6).Text
+        sprEmpInfo_Sheet1.Cells(e.Row, 2).Text = spr.ActiveSheet.Cells(intPick, 2).Text
+        sprEmpInfo_Sheet1.Cells(e.Row, 3).Text = spr.ActiveSheet.Cells(intPick, 3).Text
+        sprEmpInfo_Sheet1.Cells(e.Row, 4).Text = spr.ActiveSheet.Cells(intPick, 5).Text
+        sprEmpInfo_Sheet1.Cells(e.Row, 5).Text = spr.ActiveSheet.Cells(intPick, 4).Text
+        blnUpdate = True
+    End Sub
 End Class
