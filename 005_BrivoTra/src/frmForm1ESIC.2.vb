@@ -249,4 +249,102 @@ Partial Public Class frmForm1ESIC
         ' Delete the From1 Information 
 
     End Sub
+
+    Private Sub cboempName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboempName.SelectedIndexChanged
+        ' The declaration of the chosen employee replaces the one shown.
+        If cboempName.SelectedIndex = -1 Then Exit Sub
+        Try
+            ClearForm()
+            LoadForm1ESICInfo()
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "cboempName_SelectedIndexChanged", True)
+        End Try
+    End Sub
+
+    Private Sub sprNomineeDetails_Advance(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.AdvanceEventArgs) Handles sprNomineeDetails.Advance
+        If e.AdvanceNext Then
+            ' Advancing past the last cell adds a blank row, as in the family grid.
+            Me.sprNomineeDetails_Sheet1.RowCount = Me.sprNomineeDetails_Sheet1.RowCount + 1
+        End If
+    End Sub
+
+    Private Sub sprFamilyParticulars_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprFamilyParticulars.KeyDown, sprNomineeDetails.KeyDown
+        ' Delete clears the active cell of either grid, when it is selected.
+        If e.KeyCode <> Keys.Delete Then Exit Sub
+        Dim sheet As FarPoint.Win.Spread.SheetView = CType(sender, FarPoint.Win.Spread.FpSpread).ActiveSheet
+        Dim intRow As Integer = sheet.ActiveRowIndex
+        Dim intCol As Integer = sheet.ActiveColumnIndex
+        If intRow <> -1 And intCol <> -1 AndAlso sheet.IsSelected(intRow, intCol) Then
+            sheet.Cells(intRow, intCol).ResetText()
+        End If
+    End Sub
+
+    Private Sub PrintSheetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintSheetToolStripMenuItem.Click
+        ' Prints the grid the menu was opened on.
+        If ContextMenuStrip1.SourceControl Is Nothing Then Exit Sub
+        Try
+            PrintSpreadSheet(ContextMenuStrip1.SourceControl, "Form No. 1 (ESIC) - " & UCase(cboempName.Text), Format(Today, "dd/MM/yyyy"))
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "PrintSheetToolStripMenuItem_Click", True)
+        End Try
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Builds the Form No. 1 report of the chosen employee into crForm1ESIC. The report reads the
+    ''' declaration saved under the employee's AssesseeNo, the key SaveForm1ESICInfo writes.
+    ''' </summary>
+    Private Sub BuildForm1ESICReport()
+        crForm1ESIC = New FormNo1ESIC
+        Dim intOptIntegrated As Integer = Val(GetKeyValue("Software\Chartered Information System\TaxPro Enterprize", "AuthenticationMode"))
+        If intOptIntegrated = 1 Then
+            crForm1ESIC.DataSourceConnections(0).SetConnection(strSQLServerName, "Taxpro EnterPrize", True)
+        Else
+            crForm1ESIC.DataSourceConnections(0).SetConnection(strSQLServerName, "Taxpro EnterPrize", False)
+            crForm1ESIC.DataSourceConnections(0).SetLogon(DecryptString(GetKeyValue("Software\Chartered Information System\TaxPro Enterprize", "UserName")), DecryptString(GetKeyValue("Software\Chartered Information System\TaxPro Enterprize", "Password")))
+        End If
+        crForm1ESIC.SetParameterValue("AssesseeNo", cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString)
+    End Sub
+
+    Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
+        Try
+            If cboempName.SelectedIndex = -1 Then Exit Sub
+            Me.Cursor = Cursors.WaitCursor
+            If LicenseType <> License_Type.LIC_VER And TrialVersionExpired = True Then
+                MsgBox("Trail Version Expired.Contact Contoso Softech Pvt. Ltd.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            BuildForm1ESICReport()
+            Dim frmPreview As New frmRepPreview
+            frmPreview.Text = "Form No.1 Preview For - " & UCase(cboempName.Text)
+            frmPreview.crsReportViewer.ReportSource = crForm1ESIC
+            frmPreview.Show()
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "btnPreview_Click", True)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub cmdbulkPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdbulkPrint.Click
+        Try
+            If cboempName.SelectedIndex = -1 Then Exit Sub
+            Me.Cursor = Cursors.WaitCursor
+            If LicenseType <> License_Type.LIC_VER And TrialVersionExpired = True Then
+                MsgBox("Trail Version Expired.Contact Contoso Softech Pvt. Ltd.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            BuildForm1ESICReport()
+            ' frmPrint prints crForm1ESIC with the settings it keeps for this form.
+            bytePrintForm = Print_Forms.Form_1AESIC
+            frmPrint.Show()
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "cmdbulkPrint_Click", True)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
 End Class

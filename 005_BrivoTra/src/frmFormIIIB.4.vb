@@ -337,4 +337,104 @@ ErrHandler:
         Resume ErrHandler1
     End Sub
 
+    ''' <summary>
+    ''' Replaces this return's challan rows with the filled rows of the challan sheet, as
+    ''' LoadChallan reads them back: 0 CIN, 1 amount, 2 payment date, 3 bank, 4 branch.
+    ''' </summary>
+    Private Sub SaveChallan()
+        On Error GoTo Line1
+        Dim cmd As SqlClient.SqlCommand
+        StrSql = "Delete From [FormIIIB_Challan] Where DeductorID = @DeductorID And FY = @FY And ReturnMonth = @ReturnMonth And ReturnType = @ReturnType And Branch = @Branch"
+        cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        AddChallanKeyParameters(cmd)
+        cmd.ExecuteNonQuery()
+
+        StrSql = "Insert Into [FormIIIB_Challan] (DeductorID,FY,ReturnMonth,ReturnType,Branch,CIN,Amt,PaymentDate,BankName,BranchName) " & _
+                 "Values (@DeductorID,@FY,@ReturnMonth,@ReturnType,@Branch,@CIN,@Amt,@PaymentDate,@BankName,@BranchName)"
+        For iRow As Integer = 0 To sprChallan_Sheet1.NonEmptyRowCount - 1
+            ' Rows with neither a CIN nor an amount are blank entry rows.
+            If Trim(sprChallan_Sheet1.Cells(iRow, 0).Text) = "" And Val(sprChallan_Sheet1.Cells(iRow, 1).Text) = 0 Then Continue For
+            cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            AddChallanKeyParameters(cmd)
+            cmd.Parameters.AddWithValue("@CIN", sprChallan_Sheet1.Cells(iRow, 0).Text)
+            cmd.Parameters.AddWithValue("@Amt", Val(sprChallan_Sheet1.Cells(iRow, 1).Text))
+            cmd.Parameters.AddWithValue("@PaymentDate", sprChallan_Sheet1.Cells(iRow, 2).Text)
+            cmd.Parameters.AddWithValue("@BankName", sprChallan_Sheet1.Cells(iRow, 3).Text)
+            cmd.Parameters.AddWithValue("@BranchName", sprChallan_Sheet1.Cells(iRow, 4).Text)
+            cmd.ExecuteNonQuery()
+        Next iRow
+
+ExitPath:
+        StrSql = Nothing
+        Exit Sub
+Line1:
+        MsgBox("Error at frmFormIIIB : SaveChallan " & vbCrLf & Err.Description, vbInformation)
+        Resume ExitPath
+    End Sub
+
+    Private Sub AddChallanKeyParameters(ByVal cmd As SqlClient.SqlCommand)
+        ' The five-part key of the return, as the other statements of this form use it.
+        cmd.Parameters.AddWithValue("@DeductorID", intDeductorId)
+        cmd.Parameters.AddWithValue("@FY", cboFY.Text)
+        cmd.Parameters.AddWithValue("@ReturnMonth", cboMonths.Text)
+        cmd.Parameters.AddWithValue("@ReturnType", cboReturnType.Text)
+        cmd.Parameters.AddWithValue("@Branch", cboBranch.Text)
+    End Sub
+
+    Private Sub butSave1_Click(sender As System.Object, e As System.EventArgs) Handles butSave1.Click
+        If cboFY.SelectedIndex = -1 Or cboMonths.SelectedIndex = -1 Then Exit Sub
+        Cursor = Cursors.WaitCursor
+        ' Each part reports its own failure, so a failed part does not stop the others.
+        SaveMainForm()
+        SaveComputation()
+        SaveChallan()
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub cboBranch_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboBranch.SelectedIndexChanged, cboReturnType.SelectedIndexChanged
+        ' Branch and return type are part of the return's key, so the return of the new key is
+        ' loaded. During form load the month selection loads it once.
+        If blnFormLoad = True Or CType(sender, ComboBox).SelectedIndex = -1 Then Exit Sub
+        cboMonths_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub sprComputation_Sheet1_CellChanged(sender As Object, e As FarPoint.Win.Spread.SheetViewEventArgs) Handles sprComputation_Sheet1.CellChanged
+        ' Only the month columns, 2 (March) to 13 (February), hold employee counts; the totals
+        ' written below are in columns 14 and 15, so writing them does not come back here.
+        If e.Row < 0 Or e.Row > 5 Or e.Column < 2 Or e.Column > 13 Then Exit Sub
+        Dim dblEmployees As Double = 0
+        Dim dblTax As Double = 0
+        For intCol As Integer = 2 To 13
+            Dim dblCount As Double = Val(sprComputation_Sheet1.Cells(e.Row, intCol).Text)
+            dblEmployees = dblEmployees + dblCount
+            ' The rate column gives the tax per employee per month. The top slab pays 200, and
+            ' 300 in February; the first slab is Nil, and the 5000 to 7500 slab is Nil after July
+            ' 2014.
+            Select Case e.Row
+                Case 0, 3
+                Case 5
+                    dblTax = dblTax + dblCount * IIf(intCol = 13, 300, 200)
+                Case Else
+                    dblTax = dblTax + dblCount * Val(sprComputation_Sheet1.Cells(e.Row, 1).Text)
+            End Select
+        Next
+        sprComputation_Sheet1.Cells(e.Row, 14).Value = dblEmployees
+        sprComputation_Sheet1.Cells(e.Row, 15).Value = dblTax
+        Dim dblTotalTax As Double = 0
+        For intRow As Integer = 0 To 5
+            dblTotalTax = dblTotalTax + Val(sprComputation_Sheet1.Cells(intRow, 15).Value)
+        Next
+        txtTotalTaxPayable.Text = dblTotalTax
+    End Sub
+
+    ''' <summary>
+    ''' The return adds the difference amount, interest, penalty and late fee to the tax payable and
+    ''' takes off the excess paid; the balance is what is left after the amount already paid, a
+    ''' minus balance being a refund. Writing the net amount raises this again once, and it stops
+    ''' there because setting the same text raises no TextChanged.
+    ''' </summary>
+    Private Sub txtTotalTaxPayable_TextChanged(sender As Object, e As System.EventArgs) Handles txtTotalTaxPayable.TextChanged, txtDifferencePaid.TextChanged, txtInterestAmount.TextChanged, txtPenalty.TextChanged, txtLateFee.TextChanged, txtExcessPaid.TextChanged, txtNetPayable.TextChanged, txtAmtAlreadyPaid.TextChanged
+        txtNetPayable.Text = Val(txtTotalTaxPayable.Text) + Val(txtDifferencePaid.Text) + Val(txtInterestAmount.Text) + Val(txtPenalty.Text) + Val(txtLateFee.Text) - Val(txtExcessPaid.Text)
+        txtBalanceOrRefund.Text = Val(txtNetPayable.Text) - Val(txtAmtAlreadyPaid.Text)
+    End Sub
 End Class

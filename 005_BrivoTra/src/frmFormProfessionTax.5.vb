@@ -328,4 +328,311 @@ Partial Public Class frmFormProfessionTax
     End Sub
 
 #End Region
+
+#Region "Buttons"
+
+    Private Sub butSave1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSave1.Click
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            ' Exit Sub inside the Try still runs the Finally block, so the cursor is restored even
+            ' when no year or month is picked.
+            If cboFY.SelectedIndex = -1 Or cboMonths.SelectedIndex = -1 Then Exit Sub
+            ' Save replaces the return by deleting and then reinserting it. The key is the
+            ' assessee, the first four characters of the FY text, the month text and the branch.
+            ' The branch is compared in upper case, so branch names differing only in case count
+            ' as the same return.
+            StrSql = "Delete From ProfessionTax Where AssesseeNo=" & intDeductorAssesseeNo.ToString & _
+            " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+            sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
+            sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = UCase(cboBranch.Text)
+            sqlCmdTPForms.ExecuteNonQuery()
+            StrSql = "Insert Into ProfessionTax (AssesseeNo,FY,ReturnPeriod,AssesseeName,Address1,Address2,CertificateNo,BSTRCNO,TaxAmount,InterestAmount,LessExcessTaxPaid,NetAmountPayable,PeriodFrom,PeriodTo,PeriodFrom_PARTB,PeriodTo_PARTB,Emp3500,Emp5000,Emp10000,EmpGrtThn10000,Branch,LocOfPTOff,GRN,TIN,TypeOfPayment,BankName,BranchName) Values (@AssesseeNo,@FY,@ReturnPeriod,@AssesseeName,@Address1,@Address2,@CertificateNo,@BSTRCNO,@TaxAmount,@InterestAmount,@LessExcessTaxPaid,@NetAmountPayable,@PeriodFrom,@PeriodTo,@PeriodFrom_PARTB,@PeriodTo_PARTB,@Emp3500,@Emp5000,@Emp10000,@EmpGrtThn10000,@Branch,@LocOfPTOff,@GRN,@TIN,@TypeOfPayment,@BankName,@BranchName)"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            ' The row is stored with the branch exactly as typed, and later deletes match it
+            ' case-insensitively.
+            sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = CStr(intDeductorAssesseeNo.ToString)
+            sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = CStr(Strings.Left(cboFY.Text, 4))
+            sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = CStr(cboMonths.Text)
+            sqlCmdTPForms.Parameters.Add("@AssesseeName", SqlDbType.NVarChar).Value = CStr(txtName.Text)
+            sqlCmdTPForms.Parameters.Add("@Address1", SqlDbType.NVarChar).Value = CStr(txtAddress1.Text)
+            sqlCmdTPForms.Parameters.Add("@Address2", SqlDbType.NVarChar).Value = CStr(txtAddress2.Text)
+            sqlCmdTPForms.Parameters.Add("@CertificateNo", SqlDbType.NVarChar).Value = CStr(txtProfessionTaxRegCertfctNo.Text)
+            sqlCmdTPForms.Parameters.Add("@BSTRCNO", SqlDbType.NVarChar).Value = CStr(txtBSTRCNO.Text)
+            sqlCmdTPForms.Parameters.Add("@TaxAmount", SqlDbType.Float).Value = Val(txtTaxAmount.Text)
+            sqlCmdTPForms.Parameters.Add("@InterestAmount", SqlDbType.Float).Value = Val(txtInterestAmount.Text)
+            sqlCmdTPForms.Parameters.Add("@LessExcessTaxPaid", SqlDbType.Float).Value = Val(txtLessExcessPaid.Text)
+            sqlCmdTPForms.Parameters.Add("@NetAmountPayable", SqlDbType.Float).Value = Val(txtNetAmountPayable.Text)
+            ' CDate throws on text that does not parse. The delete above has already run by then,
+            ' and no transaction wraps these statements, so each one commits on its own.
+            sqlCmdTPForms.Parameters.Add("@PeriodFrom", SqlDbType.SmallDateTime).Value = CDate(tpdtPeriodFrom.Text)
+            sqlCmdTPForms.Parameters.Add("@PeriodTo", SqlDbType.SmallDateTime).Value = CDate(tpdtPeriodTo.Text)
+            sqlCmdTPForms.Parameters.Add("@PeriodFrom_PARTB", SqlDbType.SmallDateTime).Value = CDate(tpdtDatedfrom.Text)
+            sqlCmdTPForms.Parameters.Add("@PeriodTo_PARTB", SqlDbType.SmallDateTime).Value = CDate(tpdtDatedto.Text)
+            sqlCmdTPForms.Parameters.Add("@Emp2500", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(0, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 0).Text).ToString
+            ' The stored count is the slab count in column 2 of the taxes sheet less row 12 of the
+            ' monthly sheet for that slab. For example, 40 and 15 give 25.
+            sqlCmdTPForms.Parameters.Add("@Emp3500", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(1, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 1).Text).ToString
+            sqlCmdTPForms.Parameters.Add("@Emp5000", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(2, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 2).Text).ToString
+            sqlCmdTPForms.Parameters.Add("@Emp7500", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(3, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 3).Text).ToString
+            sqlCmdTPForms.Parameters.Add("@Emp10000", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(4, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 4).Text).ToString
+            sqlCmdTPForms.Parameters.Add("@EmpGrtThn10000", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(5, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 5).Text).ToString
+            sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = CStr(cboBranch.Text)
+            sqlCmdTPForms.Parameters.Add("@LocOfPTOff", SqlDbType.NVarChar).Value = CStr(CboLocPTtaxOff.Text)
+            sqlCmdTPForms.Parameters.Add("@GRN", SqlDbType.NVarChar).Value = CStr(txtGRN.Text)
+            sqlCmdTPForms.Parameters.Add("@TIN", SqlDbType.NVarChar).Value = CStr(txtTIN.Text)
+            If chkEC.Checked Then
+                sqlCmdTPForms.Parameters.Add("@TypeOfPayment", SqlDbType.TinyInt).Value = CInt(1)
+            Else
+                sqlCmdTPForms.Parameters.Add("@TypeOfPayment", SqlDbType.TinyInt).Value = CInt(0)
+            End If
+            sqlCmdTPForms.Parameters.Add("@BankName", SqlDbType.NVarChar).Value = CStr(txtBankName.Text)
+            sqlCmdTPForms.Parameters.Add("@BranchName", SqlDbType.NVarChar).Value = CStr(txtBranchName.Text)
+            sqlCmdTPForms.ExecuteNonQuery()
+
+            'To store the sheet in the TaxesFromEmployement table
+            StrSql = "Delete From TaxesFromEmployements Where AssesseeNo=" & intDeductorAssesseeNo.ToString & _
+            " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+            sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
+            sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = UCase(cboBranch.Text)
+            sqlCmdTPForms.ExecuteNonQuery()
+            ' The last non-empty row is not stored. With 7 non-empty rows, rows 0 to 5 are saved.
+            ' intRowID keeps the sheet row index of each stored row.
+            For i As Integer = 0 To sprTaxesOnEmployments_Sheet1.NonEmptyRowCount - 2
+                StrSql = "Insert Into TaxesFromEmployements (AssesseeNo,FY,ReturnPeriod,NoOfEmployees,TaxDeducted,intRowID,Branch) Values (@AssesseeNo,@FY,@ReturnPeriod,@NoOfEmployees,@TaxDeducted,@intRowID,@Branch)"
+                sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = CStr(intDeductorAssesseeNo.ToString)
+                sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = CStr(Strings.Left(cboFY.Text, 4))
+                sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = CStr(cboMonths.Text)
+                sqlCmdTPForms.Parameters.Add("@NoOfEmployees", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(i, 2).Text).ToString
+                sqlCmdTPForms.Parameters.Add("@TaxDeducted", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(i, 3).Text).ToString
+                sqlCmdTPForms.Parameters.Add("@intRowID", SqlDbType.Int).Value = i.ToString
+                sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = CStr(cboBranch.Text)
+                sqlCmdTPForms.ExecuteNonQuery()
+                StrSql = Nothing : sqlCmdTPForms = Nothing
+            Next
+            StrSql = "Delete From ProfTaxNoOfEmployees Where AssesseeNo=" & intDeductorAssesseeNo.ToString & _
+           " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+            sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
+            sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = UCase(cboBranch.Text)
+            sqlCmdTPForms.ExecuteNonQuery()
+            ' Row 12 of the monthly sheet goes into the Total columns and every other row into the
+            ' per-slab columns. If the sheet has fewer than 13 non-empty rows, no totals row is
+            ' written.
+            For i As Integer = 0 To sprEmployeeMonthly_Sheet1.NonEmptyRowCount - 1
+                If i = 12 Then
+                    StrSql = "Insert Into ProfTaxNoOfEmployees (AssesseeNo,FY,ReturnPeriod,Total2500,Total3500,Total5000,Total10000,TotalBeyond10000,intRowID,Branch)  Values (@AssesseeNo,@FY,@ReturnPeriod,@Total2500,@Total3500,@Total5000,@Total10000,@TotalBeyond10000,@intRowID,@Branch)"
+                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                    sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = CStr(intDeductorAssesseeNo.ToString)
+                    sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = CStr(Strings.Left(cboFY.Text, 4))
+                    sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = CStr(cboMonths.Text)
+
+                    sqlCmdTPForms.Parameters.Add("@Total2500", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 0).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@Total3500", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 1).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@Total5000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 2).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@Total10000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 3).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@TotalBeyond10000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 4).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@intRowID", SqlDbType.Int).Value = i.ToString
+                    sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = CStr(cboBranch.Text)
+                Else
+                    StrSql = "Insert Into ProfTaxNoOfEmployees (AssesseeNo,FY,ReturnPeriod,DoNotExceed2500,DoNotExcedd2500To3500,DoNotExceed3500To5000,DoNotExceed5000To10000,DonotExceed10000,intRowID,Branch)  Values (@AssesseeNo,@FY,@ReturnPeriod,@DoNotExceed2500,@DoNotExcedd2500To3500,@DoNotExceed3500To5000,@DoNotExceed5000To10000,@DonotExceed10000,@intRowID,@Branch)"
+                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                    sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = CStr(intDeductorAssesseeNo.ToString)
+                    sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = CStr(Strings.Left(cboFY.Text, 4))
+                    sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = CStr(cboMonths.Text)
+                    sqlCmdTPForms.Parameters.Add("@DoNotExceed2500", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 0).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@DoNotExcedd2500To3500", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 1).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@DoNotExceed3500To5000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 2).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@DoNotExceed5000To10000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 3).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@DonotExceed10000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 4).Text).ToString
+                    sqlCmdTPForms.Parameters.Add("@intRowID", SqlDbType.Int).Value = i.ToString
+                    sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = CStr(cboBranch.Text)
+                End If
+                sqlCmdTPForms.ExecuteNonQuery()
+                StrSql = Nothing : sqlCmdTPForms = Nothing
+            Next
+            labReadOnly.Visible = False
+            ' Challan details, and the success message, are handled only when blnbankdetails is
+            ' set.
+            If blnbankdetails Then
+                Dim adp As New SqlClient.SqlDataAdapter  ' For table PTChallanDetails
+                Dim dt As New DataTable
+                Dim r, r1 As DataRow
+                Dim intSerias As Integer
+                Dim strFillter As String
+                StrSql = ""
+                ' This table spells its key column AssesseNo, unlike AssesseeNo in the tables
+                ' above.
+                StrSql = "select * from PTChallanDetails Where AssesseNo=" & intDeductorAssesseeNo.ToString & _
+                " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
+                adp = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
+                adp.SelectCommand.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+                adp.SelectCommand.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
+                adp.SelectCommand.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = UCase(cboBranch.Text)
+                adp.Fill(dt)
+                For i As Integer = 0 To sprChallandet_Sheet1.NonEmptyRowCount - 1
+                    ' Column 5 holds the serial number that matches a sheet row to a saved challan
+                    ' row. An empty cell gives 0.
+                    intSerias = CInt(Val(sprChallandet_Sheet1.Cells(i, 5).Value))
+                    strFillter = "SrNo = " & intSerias.ToString & " "
+                    ' A matching SrNo updates the saved row in place, and an unmatched one adds a
+                    ' new row. Saved rows whose SrNo is not in the sheet are left as they are.
+                    If dt.Select(strFillter).Length > 0 Then
+                        r = dt.Select(strFillter)(0)
+                        r("AssesseNo") = intDeductorAssesseeNo.ToString
+                        r("FY") = Strings.Left(cboFY.Text, 4)
+                        r("ReturnPeriod") = cboMonths.Text
+                        r("Branch") = cboBranch.Text
+                        r("ChalanNo") = sprChallandet_Sheet1.Cells(i, 0).Text
+                        r("Amount") = Val(sprChallandet_Sheet1.Cells(i, 1).Value)
+                        r("PaymentDate") = sprChallandet_Sheet1.Cells(i, 2).Text
+                        r("NameofBank") = sprChallandet_Sheet1.Cells(i, 3).Text
+                        r("BranchName") = sprChallandet_Sheet1.Cells(i, 4).Text
+                    Else
+                        'add new row
+                        r1 = dt.NewRow
+                        r1("AssesseNo") = intDeductorAssesseeNo.ToString
+                        r1("FY") = Strings.Left(cboFY.Text, 4)
+                        r1("ReturnPeriod") = cboMonths.Text
+                        r1("Branch") = cboBranch.Text
+                        r1("ChalanNo") = sprChallandet_Sheet1.Cells(i, 0).Text
+                        r1("Amount") = Val(sprChallandet_Sheet1.Cells(i, 1).Value)
+                        r1("PaymentDate") = sprChallandet_Sheet1.Cells(i, 2).Text
+                        r1("NameofBank") = sprChallandet_Sheet1.Cells(i, 3).Text
+                        r1("BranchName") = sprChallandet_Sheet1.Cells(i, 4).Text
+                        dt.Rows.Add(r1)
+                    End If
+                Next
+                Dim bldr As New SqlClient.SqlCommandBuilder
+                ' The builder derives insert and update commands from the select. Updating
+                ' existing rows needs the select to return a primary key or unique column.
+                bldr = New SqlClient.SqlCommandBuilder(adp)
+                adp.Update(dt)
+                dt.AcceptChanges()
+                MsgBox("Save Sucessfully")
+            End If
+        Catch ex As Exception
+            ' An exception stops the remaining statements, and anything that already ran stays in
+            ' the database.
+            LogError(ex.Message, "butSave1_Click", True)
+        Finally
+            StrSql = Nothing : sqlCmdTPForms = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    '@ DELETE - To delete the data from the database for a various tuple
+    Private Sub butDelete1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDelete1.Click
+        If MsgBox("Do you want to Delete Return Cum Challan For - " & txtName.Text & " for month of " & cboMonths.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+        ' All four deletes are sent as one batch and share the same three parameters. Branch is
+        ' matched case-insensitively, as in Save.
+        StrSql = "Delete From ProfessionTax Where AssesseeNo=" & intDeductorAssesseeNo.ToString & _
+           " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
+        StrSql = StrSql & vbCrLf & "Delete From ProfTaxNoOfEmployees Where AssesseeNo=" & intDeductorAssesseeNo.ToString & _
+               " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
+        StrSql = StrSql & vbCrLf & "Delete From TaxesFromEmployements Where AssesseeNo=" & intDeductorAssesseeNo.ToString & _
+               " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
+        StrSql = StrSql & vbCrLf & "Delete From PTChallanDetails Where AssesseNo=" & intDeductorAssesseeNo.ToString & _
+               " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
+        sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+        sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
+        sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = UCase(cboBranch.Text)
+        sqlCmdTPForms.ExecuteNonQuery()
+        MsgBox("Form Deleted Successfully.")
+        labReadOnly.Visible = False
+        ' The form is cleared only after the delete batch has run without throwing.
+        clearFormProfession()
+    End Sub
+
+    '@ CLOSE
+    Private Sub butClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub butPreview1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPreview1.Click
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            ' Preview is blocked only when the payroll module flag is off and the trial has
+            ' expired.
+            If Not blnPayRollModule And TrialVersionExpired Then
+                MsgBox("Trail Version of Payroll Module is Expired.Contact Northwind Software Pvt. Ltd.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            Dim frm As New frmRepPreview
+            Dim TMargin As CrystalDecisions.Shared.PageMargins
+            Me.Cursor = Cursors.WaitCursor
+            frm.Text = "Returm Cum Challan For Month - " & cboMonths.Text & " of F.Y. - " & cboFY.Text
+            ' A fresh report object is built for every preview. It must be populated before its
+            ' margins are read and changed below.
+            crFormProfession = Nothing
+            crFormProfession = New FormProfessionTax
+            PopulateFormProfessionTax()
+
+            TMargin = crFormProfession.PrintOptions.PageMargins
+            ' The registry value is scaled by 56.7, so a stored 10 becomes 567. A blank value
+            ' gives a margin of 0.
+            TMargin.topMargin = CInt(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Profession Tax Top Margin")) * 56.7)
+            TMargin.leftMargin = CInt(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Profession Tax Left Margin")) * 56.7)
+
+            ' Changing TMargin alone does not alter the report. The margins take effect only when
+            ' they are applied here.
+            crFormProfession.PrintOptions.ApplyPageMargins(TMargin)
+            frm.crsReportViewer.ReportSource = crFormProfession
+            frm.Show()
+        Catch Ex As Exception
+            LogError(Ex.Message, "cmdPreview_Click", True)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+#End Region
+
+    Private Sub sprEmployeeMonthly_EditChange(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprEmployeeMonthly.EditChange
+        blnFormChanged = True
+        ' Any edit to the monthly sheet marks the form changed and recomputes the employee totals.
+        ComputeTotalEmployees()
+    End Sub
+
+    Private Sub sprTaxesOnEmployments_EditChange(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprTaxesOnEmployments.EditChange
+        ' Only edits to the employee-count column recompute tax. The total is reset to 0 and
+        ' rebuilt from column 3 of every non-empty row.
+        If e.Column = 2 Then
+            txtTaxAmount.Text = 0
+            Select Case e.Row
+                ' Row 0 carries no tax, so its tax cell is left unchanged.
+                Case 0
+                Case 4
+                    ' Row 4 uses a flat rate of 300 in MAR and 200 in other months. Five employees
+                    ' give 1500 in MAR and 1000 otherwise.
+                    Dim dblMultiplierForFourthRow As Double = IIf(cboMonths.Text = "MAR", 300, 200)
+                    sprTaxesOnEmployments_Sheet1.Cells(e.Row, 3).Text = dblMultiplierForFourthRow * Val(sprTaxesOnEmployments_Sheet1.Cells(e.Row, 2).Text)
+                Case Else
+                    ' The rate is read from the row's column 1 label, starting after its first
+                    ' three characters. A label shorter than three characters makes Substring
+                    ' throw. If the text after those characters is "175" and there are 10
+                    ' employees, the tax is 1750.
+                    Dim dbl As Double = Val(sprTaxesOnEmployments_Sheet1.Cells(e.Row, 1).Text.Substring(3))
+                    sprTaxesOnEmployments_Sheet1.Cells(e.Row, 3).Text = dbl * Val(sprTaxesOnEmployments_Sheet1.Cells(e.Row, 2).Text)
+            End Select
+            For r As Integer = 0 To sprTaxesOnEmployments_Sheet1.NonEmptyRowCount - 1
+                ' The running sum goes through the textbox text, and Val reparses it on each pass.
+                txtTaxAmount.Text = Val(txtTaxAmount.Text) + Val(sprTaxesOnEmployments_Sheet1.Cells(r, 3).Text)
+            Next
+        End If
+        blnFormChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' Edits in any of these header and date fields mark the form as changed.
+    ''' </summary>
+    Private Sub tpdtDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBSTRCNO.TextChanged, txtAddress1.TextChanged, txtDesignation.TextChanged, txtAddress2.TextChanged, txtCertificateNo.TextChanged, tpdtPeriodFrom.TextChanged, tpdtPeriodTo.TextChanged, tpdtDatedfrom.TextChanged, tpdtDatedto.TextChanged, tpdtDate.TextChanged
+        blnFormChanged = True
+    End Sub
 End Class
