@@ -334,7 +334,7 @@ ErrHandler:
         Dim cmd As SqlClient.SqlCommand
         StrSql = "Delete From [FormIIIB_Challan] Where DeductorID = @DeductorID And FY = @FY And ReturnMonth = @ReturnMonth And ReturnType = @ReturnType And Branch = @Branch"
         cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
-        AddChallanKeyParameters(cmd)
+        AddFormKeyParameters(cmd)
         cmd.ExecuteNonQuery()
 
         StrSql = "Insert Into [FormIIIB_Challan] (DeductorID,FY,ReturnMonth,ReturnType,Branch,CIN,Amt,PaymentDate,BankName,BranchName) " & _
@@ -343,7 +343,7 @@ ErrHandler:
             ' Rows with neither a CIN nor an amount are blank entry rows.
             If Trim(sprChallan_Sheet1.Cells(iRow, 0).Text) = "" And Val(sprChallan_Sheet1.Cells(iRow, 1).Text) = 0 Then Continue For
             cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
-            AddChallanKeyParameters(cmd)
+            AddFormKeyParameters(cmd)
             cmd.Parameters.AddWithValue("@CIN", sprChallan_Sheet1.Cells(iRow, 0).Text)
             cmd.Parameters.AddWithValue("@Amt", Val(sprChallan_Sheet1.Cells(iRow, 1).Text))
             cmd.Parameters.AddWithValue("@PaymentDate", sprChallan_Sheet1.Cells(iRow, 2).Text)
@@ -358,15 +358,6 @@ ExitPath:
 Line1:
         MsgBox("Error at frmFormIIIB : SaveChallan " & vbCrLf & Err.Description, vbInformation)
         Resume ExitPath
-    End Sub
-
-    Private Sub AddChallanKeyParameters(ByVal cmd As SqlClient.SqlCommand)
-        ' The five-part key of the return, as the other statements of this form use it.
-        cmd.Parameters.AddWithValue("@DeductorID", intDeductorId)
-        cmd.Parameters.AddWithValue("@FY", cboFY.Text)
-        cmd.Parameters.AddWithValue("@ReturnMonth", cboMonths.Text)
-        cmd.Parameters.AddWithValue("@ReturnType", cboReturnType.Text)
-        cmd.Parameters.AddWithValue("@Branch", cboBranch.Text)
     End Sub
 
     Private Sub butSave1_Click(sender As System.Object, e As System.EventArgs) Handles butSave1.Click

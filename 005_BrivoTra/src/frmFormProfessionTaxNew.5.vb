@@ -503,7 +503,7 @@ Partial Public Class frmFormProfessionTaxNew
             labReadOnly.Visible = False
             ' FindMonth returns 0 for unknown text. Date.DaysInMonth then throws, and the Catch
             ' logs the error.
-            intMonthNo = FindMonth(cboMonths.Text)
+            intMonthNo = frmFormProfessionTax.FindMonth(cboMonths.Text)
             If cboMonths.SelectedIndex > 8 Then
                 ' The masked boxes take eight digits, day then two-digit month then year. For
                 ' example, month 4 becomes "04", and FEB in a leap end-year gets a period-to day

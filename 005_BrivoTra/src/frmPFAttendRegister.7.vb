@@ -122,7 +122,7 @@ L1:
 
         Dim filexls As New Microsoft.Office.Interop.Excel.Application
         Dim filewb As New Microsoft.Office.Interop.Excel.Workbook
-        Dim filewbb As New Microsoft.Office.Interop.Excel.Workbook
+        Dim filewbb As Microsoft.Office.Interop.Excel.Workbooks
         Dim fileWs As New Microsoft.Office.Interop.Excel.Worksheet
         filewbb = filexls.Workbooks
         filewb = filewbb.Open(My.Computer.FileSystem.GetParentPath(FileSpreadStruct.FileName) & "\" & FileName)
@@ -134,4 +134,117 @@ L1:
 
     End Sub
 
+    Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBranch.SelectedIndexChanged, cboClass.SelectedIndexChanged, cboDepartment.SelectedIndexChanged, cboWorkingAT.SelectedIndexChanged
+        ' Each filter narrows the saved register, which is read again. LoadPFAttendReg does
+        ' nothing while the form loads.
+        If CType(sender, ComboBox).SelectedIndex = -1 Then Exit Sub
+        LoadPFAttendReg()
+    End Sub
+
+    Private Sub mskDateTo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mskDateTo.KeyDown
+        ' Enter after typing the end date shows the register for the period typed.
+        If e.KeyCode = Keys.Enter Then
+            LoadPFAttendReg()
+        End If
+    End Sub
+
+    Private Sub PrintStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintStripMenuItem.Click
+        Try
+            PrintSpreadSheet(sprPFAttendRegister, "PF Attendance Register - " & cboMonth.Text & " " & cboFinancialYear.Text, Format(Today, "dd/MM/yyyy"))
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "frmPFAttendRegister - PrintStripMenuItem_Click", True)
+        End Try
+    End Sub
+
+    Private Sub ExptoExlStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExptoExlStripMenuItem.Click
+        Try
+            ExportoExcell(sprPFAttendRegister)
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "frmPFAttendRegister - ExptoExlStripMenuItem_Click", True)
+        End Try
+    End Sub
+
+    Private Sub HideRowStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HideRowStripMenuItem.Click
+        If sprPFAttendRegister_Sheet1.ActiveRowIndex = -1 Then Exit Sub
+        sprPFAttendRegister_Sheet1.Rows(sprPFAttendRegister_Sheet1.ActiveRowIndex).Visible = False
+    End Sub
+
+    Private Sub HidecolumnStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HidecolumnStripMenuItem.Click
+        If sprPFAttendRegister_Sheet1.ActiveColumnIndex = -1 Then Exit Sub
+        sprPFAttendRegister_Sheet1.Columns(sprPFAttendRegister_Sheet1.ActiveColumnIndex).Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Saves the register shown for the selected criteria in place of the one saved before: one
+    ''' row per employee, from the columns LoadPFAttendReg fills. Rows with no employee id are
+    ''' left out.
+    ''' </summary>
+    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        On Error GoTo L1
+        Me.Cursor = Cursors.WaitCursor
+        ' Grid column of each saved field; Day1 to Day31 are columns 8 to 38. Text fields first,
+        ' then the amounts, which are stored as numbers.
+        Dim strTextFields() As String = {"EmployeeName", "EmpAgeSex", "EmpFrmToWorkingHrs", "EmpNatureOfDesig", "EmpIntervalforMeal", "EmpDateOfPayWages"}
+        Dim intTextCols() As Integer = {2, 3, 4, 6, 7, 57}
+        Dim strNumFields() As String = {"EmployeeID", "EmpTotalDaysWorked", "EmpMinRateOfWages", "EmpActualRateOfWages", "EmptotProdIncaseofRate", "EmpNormalEarning", "EmpGrossWagesPay", "EmpPT", "EmpAdvance", "EmpPF", "EmptotDeduc", "EmpNetWages"}
+        Dim intNumCols() As Integer = {0, 39, 40, 41, 42, 44, 46, 47, 48, 50, 53, 54}
+        Dim strKey As String = "DeductorAssesseNo = @DeductorAssesseNo AND Month = @Month AND [Branch] = @Branch AND [Group] = @Group AND [Department] = @Department AND [WorkingAt] = @WorkingAt AND [FinancialYear] = @FinancialYear"
+        Dim strColumns As String = "DeductorAssesseNo,Month,[Branch],[Group],[Department],[WorkingAt],[FinancialYear]"
+        Dim strValues As String = "@DeductorAssesseNo,@Month,@Branch,@Group,@Department,@WorkingAt,@FinancialYear"
+        Dim i As Integer
+        For i = 0 To strTextFields.Length - 1
+            strColumns = strColumns & ",[" & strTextFields(i) & "]" : strValues = strValues & ",@" & strTextFields(i)
+        Next
+        For i = 0 To strNumFields.Length - 1
+            strColumns = strColumns & ",[" & strNumFields(i) & "]" : strValues = strValues & ",@" & strNumFields(i)
+        Next
+        For i = 1 To 31
+            strColumns = strColumns & ",[Day" & i & "]" : strValues = strValues & ",@Day" & i
+        Next
+
+        ' The register saved before for these criteria is replaced.
+        Dim sqlCmd As New SqlClient.SqlCommand("Delete From [EmpPFAttendanceDetails] Where " & strKey, cnTpForms)
+        AddRegisterKeyParameters(sqlCmd)
+        sqlCmd.ExecuteNonQuery()
+        For intRow As Integer = 0 To sprPFAttendRegister_Sheet1.NonEmptyRowCount - 1
+            If Val(sprPFAttendRegister_Sheet1.Cells(intRow, 0).Text) = 0 Then Continue For
+            sqlCmd = New SqlClient.SqlCommand("Insert Into [EmpPFAttendanceDetails] (" & strColumns & ") Values (" & strValues & ")", cnTpForms)
+            AddRegisterKeyParameters(sqlCmd)
+            For i = 0 To strTextFields.Length - 1
+                sqlCmd.Parameters.AddWithValue("@" & strTextFields(i), sprPFAttendRegister_Sheet1.Cells(intRow, intTextCols(i)).Text)
+            Next
+            For i = 0 To strNumFields.Length - 1
+                sqlCmd.Parameters.AddWithValue("@" & strNumFields(i), Val(sprPFAttendRegister_Sheet1.Cells(intRow, intNumCols(i)).Text))
+            Next
+            For i = 1 To 31
+                sqlCmd.Parameters.AddWithValue("@Day" & i, sprPFAttendRegister_Sheet1.Cells(intRow, 7 + i).Text)
+            Next
+            sqlCmd.ExecuteNonQuery()
+        Next
+        ' Reading the saved register back shows what was stored, with its serial numbers.
+        LoadPFAttendReg()
+        MsgBox("Data saved succesfully!")
+L0:
+        Me.Cursor = Cursors.Default
+        Exit Sub
+L1:
+        Errors.LogError(Err.Description, "frmPFAttendRegister - btnSave_Click", True)
+        Resume L0
+    End Sub
+
+    Private Sub AddRegisterKeyParameters(ByVal sqlCmd As SqlClient.SqlCommand)
+        ' The criteria a saved register is kept under, as btnDelete_Click and LoadPFAttendReg
+        ' match them.
+        sqlCmd.Parameters.AddWithValue("@DeductorAssesseNo", intDeductorAssesseeNo)
+        sqlCmd.Parameters.AddWithValue("@Month", cboMonth.Text)
+        sqlCmd.Parameters.AddWithValue("@Branch", cboBranch.Text)
+        sqlCmd.Parameters.AddWithValue("@Group", cboClass.Text)
+        sqlCmd.Parameters.AddWithValue("@Department", cboDepartment.Text)
+        sqlCmd.Parameters.AddWithValue("@WorkingAt", cboWorkingAT.Text)
+        sqlCmd.Parameters.AddWithValue("@FinancialYear", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
+    End Sub
 End Class
