@@ -210,4 +210,80 @@ Err_Handler:
 
     End Sub
 
+    Private Sub cboEmpName_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboEmpName.SelectedIndexChanged
+        ' Binding the list during load raises this before the form is ready; the load calls it
+        ' itself once it is.
+        If blnFormLoadInprogress = True Or cboEmpName.SelectedIndex = -1 Then Exit Sub
+        Try
+            ' The list row holds the employee's own record, in the order the load selects it.
+            Dim drvEmp As DataRowView = CType(cboEmpName.SelectedItem, DataRowView)
+            intEmpIDNo = drvEmp("EmployeeId")
+            intEmpAssesseeNo = IIf(IsDBNull(drvEmp("AssesseeNo")), -1, drvEmp("AssesseeNo"))
+            txtFatherName.Text = drvEmp("FatherName") & ""
+            txtDOB.Text = drvEmp("DOB") & ""
+            cboSex.Text = drvEmp("Sex") & ""
+            txtJoiningDate.Text = drvEmp("JoinDate") & ""
+            txtAccountNo.Text = drvEmp("PFAccountNo") & ""
+            txtPAddr1.Text = drvEmp("Address1") & ""
+            txtPAddr2.Text = drvEmp("Address2") & ""
+            txtTAddr1.Text = drvEmp("ResidentialAddress1") & ""
+            txtTAddr2.Text = drvEmp("ResidentialAddress2") & ""
+            cboMarritalStatus.Text = ""
+            mskEPSDate.Text = ""
+            ' No nominee of the employee shown before may stay in the grids. A saved form then
+            ' replaces these details.
+            sprEPFNominee_Sheet1.ClearRange(0, 0, sprEPFNominee_Sheet1.RowCount, sprEPFNominee_Sheet1.ColumnCount, True)
+            sprEPSFamilyMember_Sheet1.ClearRange(0, 0, sprEPSFamilyMember_Sheet1.RowCount, sprEPSFamilyMember_Sheet1.ColumnCount, True)
+            sprMonthlyPensionNominee_Sheet1.ClearRange(0, 0, sprMonthlyPensionNominee_Sheet1.RowCount, sprMonthlyPensionNominee_Sheet1.ColumnCount, True)
+            LoadEmployeeNomineeDetails()
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "cboEmpName_SelectedIndexChanged", True)
+        End Try
+    End Sub
+
+    Private Sub sprMonthlyPensionNominee_EditChange(sender As Object, e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprMonthlyPensionNominee.EditChange
+        ' Only a changed grid is rewritten on save.
+        blnEMPPensionMemberChange = True
+    End Sub
+
+    ''' <summary>
+    ''' Marks the grid the menu acted on as changed, so that save rewrites it.
+    ''' </summary>
+    Private Sub MarkGridChanged(ByVal sprGrid As FarPoint.Win.Spread.FpSpread)
+        Select Case sprGrid.Name
+            Case "sprEPFNominee"
+                blnEPFNomineeChanges = True
+            Case "sprEPSFamilyMember"
+                blnEPFFamilyChange = True
+            Case "sprMonthlyPensionNominee"
+                blnEMPPensionMemberChange = True
+        End Select
+    End Sub
+
+    Private Sub mnuInsertRow_Click(sender As Object, e As EventArgs) Handles mnuInsertRow.Click
+        ' A row goes in above the active row of the grid the menu was opened on, or at the end.
+        Dim sprGrid As FarPoint.Win.Spread.FpSpread = TryCast(mnuSpread.SourceControl, FarPoint.Win.Spread.FpSpread)
+        If sprGrid Is Nothing Then Exit Sub
+        Dim intRow As Integer = sprGrid.ActiveSheet.ActiveRowIndex
+        If intRow = -1 Then intRow = sprGrid.ActiveSheet.RowCount
+        sprGrid.ActiveSheet.AddRows(intRow, 1)
+        MarkGridChanged(sprGrid)
+    End Sub
+
+    Private Sub mnuDeleteRows_Click(sender As Object, e As EventArgs) Handles mnuDeleteRows.Click
+        Dim sprGrid As FarPoint.Win.Spread.FpSpread = TryCast(mnuSpread.SourceControl, FarPoint.Win.Spread.FpSpread)
+        If sprGrid Is Nothing OrElse sprGrid.ActiveSheet.ActiveRowIndex = -1 Then Exit Sub
+        If MsgBox("Do you want to delete the selected row. ?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+        sprGrid.ActiveSheet.RemoveRows(sprGrid.ActiveSheet.ActiveRowIndex, 1)
+        MarkGridChanged(sprGrid)
+    End Sub
+
+    Private Sub mnuPrintSheet_Click(sender As Object, e As EventArgs) Handles mnuPrintSheet.Click
+        If mnuSpread.SourceControl Is Nothing Then Exit Sub
+        Try
+            PrintSpreadSheet(mnuSpread.SourceControl, "Nomination Form - " & UCase(cboEmpName.Text), Format(Today, "dd/MM/yyyy"))
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "mnuPrintSheet_Click", True)
+        End Try
+    End Sub
 End Class

@@ -236,4 +236,93 @@ L1:
         ' Label text is parsed with Val, so any label that is not yet filled contributes 0.
         lblTotalContributionRemitted.Text = Val(lblEmployeeContributionRemitted.Text) + Val(lblEmployerContributionRemitted.Text) + Val(lblEPSContributionRemitted.Text) + Val(lblEDLIContributionRemitted.Text) + Val(lblRefundOfAdvancesRemitted.Text)
     End Sub
+
+    ''' <summary>
+    ''' Each of the three contribution accounts nets its benefit off what was remitted, as
+    ''' txtEmployerShare1Ac1Benefit_TextChanged does for the employer share, and the totals of
+    ''' remitted and benefit amounts follow.
+    ''' </summary>
+    Private Sub txtTotalEmployeeShareAc1Remitted_TextChanged(sender As Object, e As EventArgs) Handles txtTotalEmployeeShareAc1Remitted.TextChanged, txtTotalEmployeeShareAc1Benefit.TextChanged, txtTotalEPSContributionAc10Remitted.TextChanged, txtTotalEPSContributionAc10Benefit.TextChanged, txtEmployerShare1Ac1Remitted.TextChanged
+        txtTotalEmployeeShareAc1NetPayable.Text = Val(txtTotalEmployeeShareAc1Remitted.Text) - Val(txtTotalEmployeeShareAc1Benefit.Text)
+        txtTotalEPSContributionAc10NetPayable.Text = Val(txtTotalEPSContributionAc10Remitted.Text) - Val(txtTotalEPSContributionAc10Benefit.Text)
+        txtEmployerShare1Ac1NetPayable.Text = Val(txtEmployerShare1Ac1Remitted.Text) - Val(txtEmployerShare1Ac1Benefit.Text)
+        txtTotalBenefit.Text = Val(txtTotalEmployeeShareAc1Benefit.Text) + Val(txtTotalEPSContributionAc10Benefit.Text) + Val(txtEmployerShare1Ac1Benefit.Text)
+        txtTotalRemittedInECR.Text = Val(txtTotalEmployeeShareAc1Remitted.Text) + Val(txtTotalEPSContributionAc10Remitted.Text) + Val(txtEmployerShare1Ac1Remitted.Text) + Val(txtEDLIContributionAc21Remitted.Text) + Val(txtTotalAdminChargesAc2Remitted.Text) + Val(txtTotalInspectionChargesAc2Remitted.Text) + Val(txtTotalEDLIAc22AdminChargesRemitted.Text) + Val(txtTotalEDLIAc22InspectionChargesRemitted.Text) + Val(txtTotalRefundAdvanceAc1Remitted.Text)
+    End Sub
+
+    Private Sub sprECR_Advance(sender As Object, e As FarPoint.Win.Spread.AdvanceEventArgs) Handles sprECR.Advance, sprArrearECR.Advance
+        ' Moving on past the last cell adds a row for the next member.
+        If e.AdvanceNext Then
+            Dim sheet As FarPoint.Win.Spread.SheetView = CType(sender, FarPoint.Win.Spread.FpSpread).ActiveSheet
+            sheet.RowCount = sheet.RowCount + 1
+        End If
+    End Sub
+
+    Private Sub lnkNotesOnABRY_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkNotesOnABRY.LinkClicked
+        Dim frmNotes As New frmEPFABRY
+        frmNotes.Show()
+        frmNotes.BringToFront()
+    End Sub
+
+    Private Sub lnkNotesOnPMGKY_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkNotesOnPMGKY.LinkClicked
+        Dim frmNotes As New frmEPFPMGKY
+        frmNotes.Show()
+        frmNotes.BringToFront()
+    End Sub
+
+    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+        ' The grid shown is the one saved: index 0 is the regular return, 1 the arrear return.
+        Select Case cboECRType.SelectedIndex
+            Case 0
+                SaveECRDetails()
+            Case 1
+                SaveArrearECRDetails()
+        End Select
+    End Sub
+
+    Private Sub btnPreview_Click(sender As Object, e As EventArgs) Handles btnPreview.Click
+        Select Case cboECRType.SelectedIndex
+            Case 0
+                PrintSpreadSheet(sprECR, "ECR For " & cboMonth.Text & " " & cboFinancialYear.Text, Format(Today, "dd/MM/yyyy"))
+            Case 1
+                PrintSpreadSheet(sprArrearECR, "Arrear ECR For " & cboMonth.Text & " " & cboFinancialYear.Text, Format(Today, "dd/MM/yyyy"))
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Writes the return shown as an ECR text file: one line per member with a UAN, its grid
+    ''' columns after the row id joined by "#~#".
+    ''' </summary>
+    Private Sub btnGenerateECRFile_Click(sender As Object, e As EventArgs) Handles btnGenerateECRFile.Click
+        Try
+            Dim sheet As FarPoint.Win.Spread.SheetView
+            If cboECRType.SelectedIndex = 1 Then
+                sheet = sprArrearECR_Sheet1
+            Else
+                sheet = sprECR_Sheet1
+            End If
+            Dim sbECR As New System.Text.StringBuilder
+            For intRow As Integer = 0 To sheet.NonEmptyRowCount - 1
+                ' Column 0 is the row id and column 1 the UAN; a row with no UAN is no member.
+                If Trim(sheet.Cells(intRow, 1).Text) = "" Then Continue For
+                Dim strFields(sheet.ColumnCount - 2) As String
+                For intCol As Integer = 1 To sheet.ColumnCount - 1
+                    strFields(intCol - 1) = Trim(sheet.Cells(intRow, intCol).Text)
+                Next
+                sbECR.AppendLine(String.Join("#~#", strFields))
+            Next
+            If sbECR.Length = 0 Then
+                MsgBox("There is no member with a UAN to write.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            Dim dlgSave As New SaveFileDialog
+            dlgSave.Filter = "Text Files (*.txt)|*.txt"
+            dlgSave.FileName = IIf(cboECRType.SelectedIndex = 1, "Arrear ECR ", "ECR ") & cboMonth.Text & " " & cboFinancialYear.Text & ".txt"
+            If dlgSave.ShowDialog() <> DialogResult.OK Then Exit Sub
+            System.IO.File.WriteAllText(dlgSave.FileName, sbECR.ToString)
+            MsgBox("ECR file created at " & dlgSave.FileName, MsgBoxStyle.Information)
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "frmPFEReturnNew - btnGenerateECRFile_Click", True)
+        End Try
+    End Sub
 End Class
