@@ -309,10 +309,15 @@ ErrHandler1:
         If MsgBox("this will clear the existing return & freshly loads from the Payment details available for the selected month & criteria." & vbNewLine & "Do you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
         End If
-        ' LoadEmployerWagesNew adds onto the grid, so the grid is cleared first. The filled
-        ' figures are an edit for SaveForm to write.
+        ' The wage loaders add onto the grid, so the grid is cleared first. From SEP of 2014-2015
+        ' on, the new wage loader is used, as FillFromAttreg chooses it. The filled figures are an
+        ' edit for SaveForm to write.
         ResetForm()
-        LoadEmployerWagesNew()
+        If cboMonth.SelectedIndex >= cboMonth.Items.IndexOf("SEP") And cboAY.Text = "2014-2015" Or cboAY.Text >= "2015-2016" Then
+            LoadEmployerWagesNew()
+        Else
+            LoadEmployerWages()
+        End If
         blnUpdate = True
     End Sub
 

@@ -178,4 +178,205 @@ Partial Public Class frmPfWithdrawalForm
         End Try
     End Sub
 
+    Private Sub frmPfWithdrawalForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            If blnApplyColorTheme = True Then
+                btnSave.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
+                btnPreview.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
+                btnPrint.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
+                btnDelete.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
+                btnClose.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
+            End If
+            ' Binding the member list raises its selection change, which waits for the flag.
+            blnFormLoadInprogress = True
+            ' The contribution grid holds the year chosen on the organisation index.
+            strFinacialYear = frmOrganisationIndex.cboFinancialYear.Text
+            txtEsttname.Text = frmOrganisationIndex.txtFirstName.Text + Space(1) + frmOrganisationIndex.txtMiddleName.Text + Space(1) + frmOrganisationIndex.txtLastName.Text
+            txtEsttAddr1.Text = frmOrganisationIndex.txtAddress1.Text
+            txtEsttAddr2.Text = frmOrganisationIndex.txtAddress2.Text
+
+            ' The members, as frmPFForm10C lists them: the name is the unaliased column 3.
+            StrSql = "Select A.AssesseeNo,A.EmployeeId,A.DeductorId,A.FirstName + ' ' + A.MiddleName + ' ' + A.LastName, " & _
+                     " A.LeavingDate,A.Address1,A.Address2,A.Address3,A.PINCode,A.FatherName,B.*" & _
+                     " From [EmployeeInfo] A LEFT JOIN " & _
+                     " (Select Distinct EmployeeID As PFID, PFAccountNo From [Employee PFVPF Details] Where DeductorAssesseeNo=@DeductorAssesseeNo) B" & _
+                     " On A.EmployeeId=B.PFID Where A.DeductorId=@DeductorId Order By A.FirstName"
+            Dim daMemberList As New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
+            daMemberList.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            daMemberList.SelectCommand.Parameters.AddWithValue("@DeductorId", intDeductorId)
+            Dim dtMemberList As New DataTable("MemberList")
+            daMemberList.Fill(dtMemberList)
+            cboMemberList.DataSource = dtMemberList
+            cboMemberList.DisplayMember = dtMemberList.Columns(3).ColumnName
+            blnFormLoadInprogress = False
+            cboMemberList_SelectedIndexChanged(sender, e)
+        Catch ex As Exception
+            LogError(ex.Message, "frmPfWithdrawalForm_Load", True)
+        Finally
+            StrSql = Nothing
+            blnFormLoadInprogress = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Blanks everything that belongs to one member: the text boxes LoadForm19 fills, the payment
+    ''' mode boxes and the three grids (the month labels and the total row labels stay).
+    ''' </summary>
+    Private Sub ClearForm19()
+        For Each ctlMember As Control In New Control() {txtFathername, txtPfAccountNo, txtLeavingDate, txtReasonForLeaving, txtAddName, txtAddrFatherName, _
+                                                        txtPostalAddr1, txtPostalAddr2, txtPostalAddr3, txtPostalPIN, txtSBAccountNO, txtBankName, txtBranchName, _
+                                                        txtBranchAddr1, txtBranchAddr2, txtBranchAddr3, mskInformationDate, txtEncl, mskNonemployementDeclarationDate, _
+                                                        txtAdvancedRs, txtAdvancedRs1, txtSRO, txtUnderRs, txtPINo, txtMoAccountNo, txtSection, txtpassedRs, txtPassedRs1, _
+                                                        txtMOCommissioner, txtNetAmountPaidByMO, mskMODate, txtChqNo, mskChqDate, txtDebtItemNo, txtRemarks}
+            ctlMember.Text = ""
+        Next
+        chkMO.Checked = False
+        chkAccountPayee.Checked = False
+        sprContribution_Sheet1.ClearRange(0, 1, 13, sprContribution_Sheet1.ColumnCount - 1, True)
+        sprForm5_Sheet1.ClearRange(0, 0, sprForm5_Sheet1.RowCount, sprForm5_Sheet1.ColumnCount, True)
+        sprForm10_Sheet1.ClearRange(0, 0, sprForm10_Sheet1.RowCount, sprForm10_Sheet1.ColumnCount, True)
+    End Sub
+
+    Private Sub cboMemberList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMemberList.SelectedIndexChanged
+        If cboMemberList.SelectedIndex = -1 Or blnFormLoadInprogress Then Exit Sub
+        Try
+            ClearForm19()
+            ' The member's own record fills the form; a saved Form 19 then replaces it.
+            Dim drvMember As DataRowView = CType(cboMemberList.SelectedItem, DataRowView)
+            intEmpAssesseeNo = drvMember("AssesseeNo")
+            txtFathername.Text = drvMember("FatherName") & ""
+            txtPfAccountNo.Text = drvMember("PFAccountNo") & ""
+            txtLeavingDate.Text = drvMember("LeavingDate") & ""
+            txtAddName.Text = cboMemberList.Text
+            txtAddrFatherName.Text = txtFathername.Text
+            txtPostalAddr1.Text = drvMember("Address1") & ""
+            txtPostalAddr2.Text = drvMember("Address2") & ""
+            txtPostalAddr3.Text = drvMember("Address3") & ""
+            txtPostalPIN.Text = drvMember("PINCode") & ""
+            ' LoadForm19 clears the change flags once it has filled the form.
+            LoadForm19()
+        Catch ex As Exception
+            LogError(ex.Message, "cboMemberList_SelectedIndexChanged", True)
+        End Try
+    End Sub
+
+    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        SaveForm19()
+    End Sub
+
+    Private Sub btnPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPreview.Click
+        Try
+            If cboMemberList.SelectedIndex = -1 Then Exit Sub
+            Me.Cursor = Cursors.WaitCursor
+            If Not blnPayRollModule And TrialVersionExpired Then MsgBox("Trail Version of Payroll Module is Expired.Contact JalviDex's Pvt. Ltd.", MsgBoxStyle.Information) : Exit Sub
+            ' A new report each time, so nothing of an earlier member carries over.
+            crFormPFWithdrawal = New PFWithdrawalForm
+            PopulateForm19()
+            Dim frmPreview As New frmRepPreview
+            frmPreview.Text = "PF Form No.19 Preview - " & cboMemberList.Text
+            frmPreview.crsReportViewer.ReportSource = crFormPFWithdrawal
+            frmPreview.Show()
+            frmPreview.BringToFront()
+        Catch ex As Exception
+            LogError(ex.Message, "btnPreview_Click", True)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        If cboMemberList.SelectedIndex = -1 Then Exit Sub
+        If Not blnPayRollModule And TrialVersionExpired Then MsgBox("Trail Version of Payroll Module is Expired.Contact JalviDex's Pvt. Ltd.", MsgBoxStyle.Information) : Exit Sub
+        Dim frmRepPrint As New frmPrint
+        crFormPFWithdrawal = New PFWithdrawalForm
+        bytePrintForm = Print_Forms.PFWithdrawal_Form
+        PopulateForm19()
+        frmRepPrint.Show()
+        frmRepPrint.BringToFront()
+    End Sub
+
+    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        Try
+            If cboMemberList.SelectedIndex = -1 Then Exit Sub
+            If MsgBox("This will delete the Form No. 19 for " & cboMemberList.Text & vbCrLf & _
+                      "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub
+            StrSql = "Delete From [Form No 19 Details] Where AssesseeNo=@AssesseeNo" & vbCrLf & _
+                     "Delete From [Form 19 Contribution Details] Where AssesseeNo=@AssesseeNo" & vbCrLf & _
+                     "Delete From [Form 19 Form 5 Details] Where AssesseeNo=@AssesseeNo" & vbCrLf & _
+                     "Delete From [Form 19 Form 10 Details] Where AssesseeNo=@AssesseeNo"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intEmpAssesseeNo)
+            sqlCmdTPForms.ExecuteNonQuery()
+            ' The member is shown again as he stands without a saved form.
+            cboMemberList_SelectedIndexChanged(sender, e)
+            MsgBox("Form deleted successfully.", MsgBoxStyle.Information)
+        Catch ex As Exception
+            LogError(ex.Message, "btnDelete_Click", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+        End Try
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub chkMO_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMO.Click, chkAccountPayee.Click
+        ' The amount goes by money order or by account payee cheque, not both.
+        If sender Is chkMO And chkMO.Checked Then chkAccountPayee.Checked = False
+        If sender Is chkAccountPayee And chkAccountPayee.Checked Then chkMO.Checked = False
+        blnFormChanged = True
+    End Sub
+
+    Private Sub txtAddName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAddName.TextChanged, txtAddrFatherName.TextChanged, txtAdvancedRs.TextChanged, txtAdvancedRs1.TextChanged, txtBankName.TextChanged, txtBranchAddr1.TextChanged, txtBranchAddr2.TextChanged, txtBranchAddr3.TextChanged, txtBranchName.TextChanged, txtChqNo.TextChanged, txtDebtItemNo.TextChanged, txtEmployerDesignation.TextChanged, txtEncl.TextChanged, txtEsttAddr1.TextChanged, txtEsttAddr2.TextChanged, txtEsttname.TextChanged, txtFathername.TextChanged, txtLeavingDate.TextChanged, txtMOCommissioner.TextChanged, txtMoAccountNo.TextChanged, txtNetAmountPaidByMO.TextChanged, txtPINo.TextChanged, txtPfAccountNo.TextChanged, txtPostalAddr1.TextChanged, txtPostalAddr2.TextChanged, txtPostalPIN.TextChanged, txtReasonForLeaving.TextChanged, txtRemarks.TextChanged, txtSBAccountNO.TextChanged, txtSRO.TextChanged, txtSection.TextChanged, txtUnderRs.TextChanged, txtpassedRs.TextChanged, mskChqDate.TextChanged, mskInformationDate.TextChanged, mskMODate.TextChanged, mskNonemployementDeclarationDate.TextChanged
+        ' Any edit of the form's own fields is written on the next save.
+        blnFormChanged = True
+    End Sub
+
+    Private Sub sprContribution_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprContribution.EditChange
+        blnContributionChange = True
+    End Sub
+
+    Private Sub sprForm5_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprForm5.EditChange
+        blnForm5Change = True
+    End Sub
+
+    Private Sub sprForm10_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprForm10.EditChange
+        blnForm10Changed = True
+    End Sub
+
+    Private Sub sprContribution_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprContribution.KeyDown, sprForm5.KeyDown, sprForm10.KeyDown
+        ' Delete clears the active cell of a grid, when it is selected, and marks that grid
+        ' changed. The month labels of the contribution grid stay.
+        If e.KeyCode <> Keys.Delete Then Exit Sub
+        Dim sheet As FarPoint.Win.Spread.SheetView = CType(sender, FarPoint.Win.Spread.FpSpread).ActiveSheet
+        Dim intRow As Integer = sheet.ActiveRowIndex
+        Dim intCol As Integer = sheet.ActiveColumnIndex
+        If intRow = -1 Or intCol = -1 Then Exit Sub
+        If sender Is sprContribution And intCol = 0 Then Exit Sub
+        If sheet.IsSelected(intRow, intCol) = False Then Exit Sub
+        sheet.Cells(intRow, intCol).ResetText()
+        If sender Is sprContribution Then
+            blnContributionChange = True
+        ElseIf sender Is sprForm5 Then
+            blnForm5Change = True
+        Else
+            blnForm10Changed = True
+        End If
+    End Sub
+
+    Private Sub sprContribution_Sheet1_CellChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs) Handles sprContribution_Sheet1.CellChanged
+        ' Row 12 totals the twelve months of each amount column: wages, EPF, EPF difference,
+        ' pension fund and contributing days. Writing the total row does not come back here.
+        If e.Row < 0 Or e.Row > 11 Then Exit Sub
+        Select Case e.Column
+            Case 1, 2, 3, 4, 6
+                Dim dblTotal As Double = 0
+                For intRow As Integer = 0 To 11
+                    dblTotal = dblTotal + Val(sprContribution_Sheet1.Cells(intRow, e.Column).Text)
+                Next
+                sprContribution_Sheet1.Cells(12, e.Column).Value = dblTotal
+        End Select
+    End Sub
 End Class
