@@ -414,4 +414,37 @@ Partial Public Class frmChallanForEmployeePF
     Private Sub mskPart1ChqDate_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskPart1ChqDate.KeyPress
         GetCustomDate(mskPart1ChqDate, e.KeyChar)
     End Sub
+
+    Private Sub cboMonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMonth.SelectedIndexChanged, cboAY.SelectedIndexChanged
+        ' Lists the challans saved for the year and month as "ChallanSeqID | Month | Branch":
+        ' LoadData, the save and the delete read the sequence id from field 0 and the branch from
+        ' field 2. With none saved, the form is cleared for the month.
+        Try
+            cboChallanList1.Items.Clear()
+            If cboAY.SelectedIndex = -1 Or cboMonth.SelectedIndex = -1 Then Exit Sub
+            StrSql = "Select ChallanSeqID, Branch From [Employee Provident Fund Challan Details] Where AssesseeNo=@AssesseeNo And AY=@AY And Month=@Month Order By ChallanSeqID"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intChallanForEPFAssesseeNo)
+            sqlCmdTPForms.Parameters.AddWithValue("@AY", Microsoft.VisualBasic.Left(cboAY.Text, 4))
+            sqlCmdTPForms.Parameters.AddWithValue("@Month", cboMonth.Text)
+            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            Do While sqlReaderTPForms.Read()
+                cboChallanList1.Items.Add(sqlReaderTPForms("ChallanSeqID").ToString & " | " & cboMonth.Text & " | " & IIf(IsDBNull(sqlReaderTPForms("Branch")), "ALL", sqlReaderTPForms("Branch")))
+            Loop
+            ' Closed before a selection loads the challan on the same connection.
+            sqlReaderTPForms.Close()
+            If cboChallanList1.Items.Count > 0 Then
+                cboChallanList1.SelectedIndex = 0
+            Else
+                ResetForm()
+                blnUpdate = False
+            End If
+        Catch ex As Exception
+            LogError(ex.Message, "cboMonth_SelectedIndexChanged", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
+        End Try
+    End Sub
 End Class

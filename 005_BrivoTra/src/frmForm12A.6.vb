@@ -366,4 +366,36 @@ ErrHandler1:
     End Sub
 #End Region
 
+    Private Sub cboMonth_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboMonth.SelectedIndexChanged
+        ' Lists the returns saved for the year and month as "ReturnSeqID - Month - Branch":
+        ' LoadForm, SaveForm and the delete read the sequence id from part 0 and the branch from
+        ' part 2. With none saved, the form is cleared for the month.
+        Try
+            cboChallanList1.Items.Clear()
+            If cboMonth.SelectedIndex = -1 Then Exit Sub
+            StrSql = "Select ReturnSeqID, Branch From [Form No 12A] Where AssesseeNo=@AssesseeNo And AY=@AY And MonthOfStatement=@MonthOfStatement Order By ReturnSeqID"
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intForm12AAssesseeno)
+            sqlCmdTPForms.Parameters.AddWithValue("@AY", If(strAY, ""))
+            sqlCmdTPForms.Parameters.AddWithValue("@MonthOfStatement", cboMonth.Text)
+            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            Do While sqlReaderTPForms.Read()
+                cboChallanList1.Items.Add(sqlReaderTPForms("ReturnSeqID").ToString & " - " & cboMonth.Text & " - " & IIf(IsDBNull(sqlReaderTPForms("Branch")), "ALL", sqlReaderTPForms("Branch")))
+            Loop
+            ' Closed before a selection loads the return on the same connection.
+            sqlReaderTPForms.Close()
+            If cboChallanList1.Items.Count > 0 Then
+                cboChallanList1.SelectedIndex = 0
+            Else
+                ResetForm()
+                blnUpdate = False
+            End If
+        Catch ex As Exception
+            LogError(ex.Message, "frmForm12A - cboMonth_SelectedIndexChanged", True)
+        Finally
+            StrSql = Nothing
+            sqlCmdTPForms = Nothing
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
+        End Try
+    End Sub
 End Class
