@@ -279,16 +279,20 @@ ErrHandler1:
 
         ' The PF master row of the state, or the row with no state, gives the code and group
         ' code. With no match the boxes keep their text.
-        Dim drPFMaster() As DataRow
-        If cboState.SelectedIndex = -1 Then
-            drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("Isnull(PFState,'Null Column')='Null Column'")
-        Else
-            drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & Replace(cboState.Text, "'", "''") & "'")
-        End If
-        If drPFMaster.Length > 0 Then
-            txtCodeNo.Text = IIf(IsDBNull(drPFMaster(0).Item("CodeNo")) = True, "", drPFMaster(0).Item("CodeNo"))
-            txtGroupCode.Text = IIf(IsDBNull(drPFMaster(0).Item("GroupCode")) = True, "", drPFMaster(0).Item("GroupCode"))
-        End If
+        Try
+            Dim drPFMaster() As DataRow
+            If cboState.SelectedIndex = -1 Then
+                drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("Isnull(PFState,'Null Column')='Null Column'")
+            Else
+                drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & Replace(cboState.Text, "'", "''") & "'")
+            End If
+            If drPFMaster.Length > 0 Then
+                txtCodeNo.Text = IIf(IsDBNull(drPFMaster(0).Item("CodeNo")) = True, "", drPFMaster(0).Item("CodeNo"))
+                txtGroupCode.Text = IIf(IsDBNull(drPFMaster(0).Item("GroupCode")) = True, "", drPFMaster(0).Item("GroupCode"))
+            End If
+        Catch ex As Exception
+            LogError(ex.Message, "frmForm12A - cboState_SelectedIndexChanged", True)
+        End Try
     End Sub
 
     Private Sub btnNew_Click(sender As Object, e As EventArgs) Handles btnNew.Click
