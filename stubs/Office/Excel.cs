@@ -71,6 +71,7 @@ namespace Microsoft.Office.Interop.Excel
         object WrapText { get; set; }
         object NumberFormat { get; set; }
         object MergeCells { get; set; }
+        void Merge(object Across = null);
         object ColumnWidth { get; set; }
         object RowHeight { get; set; }
         Range EntireRow { get; }
@@ -429,6 +430,8 @@ namespace Microsoft.Office.Interop.Excel
                 foreach (ICell cell in AllCells()) CellUtil.SetCellStyleProperty(cell, CellUtil.DATA_FORMAT, format);
             }
         }
+
+        public void Merge(object Across = null) => MergeCells = true;
 
         public object MergeCells
         {
