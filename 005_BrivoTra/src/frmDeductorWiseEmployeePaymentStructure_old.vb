@@ -24,7 +24,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End If
         Dim intLoopCheck As Integer
         Dim strCheckDate As String
-        Dim frmBulkChequePrintObj As New frmBulkChequePrintUtility
+        Dim frmBulkChequePrintObj As New frmRepPreview
         CheckDatabaseConnection()
         intCheckCount = 0
         If MsgBox("It will print the cheque for all the employees whose Payment Mode is 'By Cheque'.", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
@@ -130,6 +130,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             sqlCmdTPForms.CommandTimeout = 0
             sqlCmdTPForms.ExecuteNonQuery()
         Next
+        ' The bulk cheque report prints the rows just written to [Report Check Table].
+        crBulkCheque = New BulkCheQue
+        frmBulkChequePrintObj.crsReportViewer.ReportSource = crBulkCheque
         frmBulkChequePrintObj.Show()
 ' The success path falls through into this block, so it serves as cleanup for both outcomes.
 Err_Handler:
