@@ -128,7 +128,7 @@ Partial Public Class frmAttendanceRegister
     ''' Fills the shift columns of a row appended for an employee with no punches: the shift of the
     ''' employee's rotation on the row's date (a fixed shift, or for a rotating one the shift
     ''' reached from the rotation's current shift after the weeks, fortnights or months since the
-    ''' rotation date), its name, weekly offs, times, half day and break from [ShiftMaster], and the
+    ''' rotation date, or the one whose date range holds the day), its name, weekly offs, times, half day and break from [ShiftMaster], and the
     ''' rule of that shift for the row's branch, department and level, or the branch's default rule.
     ''' </summary>
     Private Sub LoadShiftDetailsOfEmployee(ByVal intRow As Integer, ByVal lnRotationID As Object, ByVal objRotationDate As Object, ByVal objAttendanceDate As Object, ByVal intCurrentShift As Object)
@@ -137,7 +137,7 @@ Partial Public Class frmAttendanceRegister
             Dim dtDay As Date = CDate(objAttendanceDate)
             Dim dtRotation As Date = IIf(IsDate(objRotationDate), objRotationDate, dtDay)
             Dim dtShifts As New DataTable
-            Dim adShifts As New SqlDataAdapter("Select D.ShiftID,D.Branch,D.SrNo,M.NoOfShift,M.RotationType,M.RotationPeriod From RotationDetails D Left Join RotationMaster M On D.RotationID=M.RotationID And D.DeductorAssesseeNo=M.DeductorAssesseeNo Where D.DeductorAssesseeNo=@DeductorAssesseeNo And D.RotationID=@RotationID Order By D.SrNo", cnTpForms)
+            Dim adShifts As New SqlDataAdapter("Select D.ShiftID,D.Branch,D.SrNo,D.FomDate,D.Todate,M.NoOfShift,M.RotationType,M.RotationPeriod From RotationDetails D Left Join RotationMaster M On D.RotationID=M.RotationID And D.DeductorAssesseeNo=M.DeductorAssesseeNo Where D.DeductorAssesseeNo=@DeductorAssesseeNo And D.RotationID=@RotationID Order By D.SrNo", cnTpForms)
             adShifts.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
             adShifts.SelectCommand.Parameters.AddWithValue("@RotationID", Val(lnRotationID & ""))
             CheckDatabaseConnection()
@@ -146,7 +146,16 @@ Partial Public Class frmAttendanceRegister
 
             Dim intShiftRow As Integer = 0
             Dim intShifts As Integer = Math.Min(Val(dtShifts.Rows(0)("NoOfShift").ToString), dtShifts.Rows.Count)
-            If intShifts > 1 Then
+            If Val(dtShifts.Rows(0)("RotationType").ToString) = 2 Then
+                ' Shifts given by date ranges: the row whose range holds the day (an open end runs on).
+                For intIndex As Integer = 0 To dtShifts.Rows.Count - 1
+                    If IsDate(dtShifts.Rows(intIndex)("FomDate")) AndAlso CDate(dtShifts.Rows(intIndex)("FomDate")).Date <= dtDay.Date _
+                       AndAlso (Not IsDate(dtShifts.Rows(intIndex)("Todate")) OrElse CDate(dtShifts.Rows(intIndex)("Todate")).Date >= dtDay.Date) Then
+                        intShiftRow = intIndex
+                        Exit For
+                    End If
+                Next
+            ElseIf intShifts > 1 Then
                 Dim intSteps As Long
                 Select Case Val(dtShifts.Rows(0)("RotationPeriod").ToString)
                     Case 0 : intSteps = DateDiff(DateInterval.Day, dtRotation, dtDay) \ 7
