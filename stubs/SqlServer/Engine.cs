@@ -525,6 +525,16 @@ static class Engine
         return (name ?? (pk ? "PK_" : "UQ_") + table, cols);
     }
 
+    // a column's "[CONSTRAINT name] PRIMARY KEY|UNIQUE [CLUSTERED] (cols)" is the table's key on those
+    // columns (as SQL Server takes it, also without a comma before it): where it starts, else b
+    static int ColumnListKey(List<Tok> s, int a, int b)
+    {
+        int k = Lex.Find(s, a + 1, b, "PRIMARY", "UNIQUE"); if (k < 0) return b;
+        int q = k + 1; while (q < b && (s[q].Is("KEY") || s[q].Is("CLUSTERED") || s[q].Is("NONCLUSTERED"))) q++;
+        if (q >= b || s[q].K != K.LP) return b;
+        return k >= 2 && s[k - 2].Is("CONSTRAINT") ? k - 2 : k;
+    }
+
     static void KeyIndex(Ctx ctx, string table, string name, List<string> cols)
     {
         if (Scalar(ctx.C, "SELECT name FROM sqlite_master WHERE name = @n COLLATE NOCASE", ("@n", name)) != null) throw new SqlError(2714, $"There is already an object named '{name}' in the database.");
@@ -542,7 +552,9 @@ static class Engine
         {
             if (s[a].Is("CONSTRAINT") || s[a].Is("PRIMARY") || s[a].Is("UNIQUE") || s[a].Is("FOREIGN") || s[a].Is("CHECK"))
             { var k = KeyDef(s, a, b, name); if (k.name != null) keys.Add(k); continue; }
-            var d = ColumnDef(s, a, b, tx); cols.Add(d.col);
+            int kc = ColumnListKey(s, a, b);
+            if (kc < b) keys.Add(KeyDef(s, kc, b, name));
+            var d = ColumnDef(s, a, kc, tx); cols.Add(d.col);
             if (d.identity) ident = d.col;
             if (d.key) keys.Add(("PK_" + name, new List<string> { d.col.Name }));
         }
