@@ -137,7 +137,9 @@ static class Engine
                 {
                     var c = Conn(ctx.S.Database); ctx.C = c;
                     var tx = NewTx(ctx, s);
-                    bool cond = Convert.ToInt64(Query(ctx, $"SELECT CASE WHEN {tx.Seq(1, s.Count)} THEN 1 ELSE 0 END", tx).Rows[0][0]) == 1;
+                    string test = tx.Seq(1, s.Count);
+                    if (tx.UsesDbList) FillDbList(c);
+                    bool cond = Convert.ToInt64(Query(ctx, $"SELECT CASE WHEN {test} THEN 1 ELSE 0 END", tx).Rows[0][0]) == 1;
                     int e1 = BlockEnd(st, j + 1), e2 = e1;
                     if (e1 < b && st[e1][0].Is("ELSE")) e2 = BlockEnd(st, e1 + 1);
                     bool ok = cond ? Run(ctx, st, j + 1, e1, results) : e2 > e1 ? Run(ctx, st, e1 + 1, e2, results) : true;
