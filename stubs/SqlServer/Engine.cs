@@ -299,7 +299,8 @@ static class Engine
         {
             var sql = tx.Select(0, s.Count);
             if (tx.UsesDbList) FillDbList(ctx.C);
-            return Query(ctx, sql, tx, sess.FmtOnly, sess.BrowseMode);
+            var res = Query(ctx, sql, tx, sess.FmtOnly, sess.BrowseMode);
+            return sess.BrowseMode ? HiddenKeys(ctx, s, res) ?? res : res;
         }
         if (sess.FmtOnly) return null;
         switch (w0)
@@ -358,6 +359,31 @@ static class Engine
         }
         res.Count = res.Rows.Count;
         return res;
+    }
+
+    // Browse mode (key info): key columns of a table the SELECT leaves out come after its own columns as
+    // hidden columns, as SQL Server adds them; a result without them would pass part of a key for the key.
+    static Result HiddenKeys(Ctx ctx, List<Tok> s, Result res)
+    {
+        int from = Lex.Find(s, 1, s.Count, "FROM");
+        if (from < 0 || s[1].Is("DISTINCT") || Lex.Find(s, 1, s.Count, "GROUP", "UNION", "EXCEPT", "INTERSECT") >= 0) return null;
+        var more = new List<Tok>(); int n = 0;
+        foreach (var t in res.Cols.Where(c => c.Table != null).Select(c => c.Table).Distinct(StringComparer.OrdinalIgnoreCase))
+        {
+            int at = from + 1;
+            while (at < s.Count && !(s[at].K is K.Name or K.Word && s[at].S.Equals(t, StringComparison.OrdinalIgnoreCase) && (at + 1 == s.Count || s[at + 1].K != K.Dot))) at++;
+            if (at == s.Count) continue;
+            int q = at + 1; if (q < s.Count && s[q].Is("AS")) q++;
+            string alias = q < s.Count && (s[q].K == K.Name || s[q].K == K.Word && !Regex.IsMatch(s[q].S, @"^(WHERE|INNER|LEFT|RIGHT|FULL|OUTER|CROSS|JOIN|ON|ORDER|GROUP|HAVING|WITH|UNION)$", RegexOptions.IgnoreCase)) ? s[q].S : t;
+            foreach (var k in Table(ctx.C, t).Keys.Where(k => !res.Cols.Any(c => t.Equals(c.Table, StringComparison.OrdinalIgnoreCase) && k.Equals(c.BaseName, StringComparison.OrdinalIgnoreCase))))
+            { more.AddRange(new[] { new Tok(K.Comma, ","), new Tok(K.Name, alias), new Tok(K.Dot, "."), new Tok(K.Name, k) }); n++; }
+        }
+        if (n == 0) return null;
+        var s2 = s.Take(from).Concat(more).Concat(s.Skip(from)).ToList(); var tx = NewTx(ctx, s2);
+        Result r;
+        try { r = Query(ctx, tx.Select(0, s2.Count), tx, ctx.S.FmtOnly, true); } catch (SqliteException) { return null; }
+        foreach (var c in r.Cols.Skip(r.Cols.Count - n)) c.Hidden = true;
+        return r;
     }
 
     static Col Infer(IEnumerable<object> vals)

@@ -10,7 +10,7 @@ enum ColType { Int, BigInt, SmallInt, TinyInt, Bit, Float, Decimal, Money, DateT
 class Col
 {
     public string Name; public ColType Type; public int Size = 4000; public byte Prec = 18, Scale = 0;
-    public bool Nullable = true, Identity, Key; public string Table, BaseName;
+    public bool Nullable = true, Identity, Key, Hidden; public string Table, BaseName;
 }
 
 class Result
@@ -326,7 +326,7 @@ class Session
             ci.WriteByte((byte)++i);
             int tn = c.Table == null ? 0 : tables.FindIndex(x => x.Equals(c.Table, StringComparison.OrdinalIgnoreCase)) + 1;
             bool diff = c.BaseName != null && c.BaseName != c.Name;
-            ci.WriteByte((byte)tn); ci.WriteByte((byte)((tn == 0 ? 4 : 0) | (c.Key ? 8 : 0) | (diff ? 0x20 : 0)));
+            ci.WriteByte((byte)tn); ci.WriteByte((byte)((tn == 0 ? 4 : 0) | (c.Key ? 8 : 0) | (c.Hidden ? 0x10 : 0) | (diff ? 0x20 : 0)));
             if (diff) BVar(ci, c.BaseName);
         }
         Token(w, 0xA5, ci.ToArray());
