@@ -62,6 +62,8 @@ static class Values
         }
         catch (FormatException) { return null; }
         catch (OverflowException) { return null; }
+        catch (InvalidCastException) { return null; }
+        catch (ArgumentOutOfRangeException) { return null; }
         return v;
     }
 
