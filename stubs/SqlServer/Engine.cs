@@ -137,9 +137,9 @@ static class Engine
                 {
                     var c = Conn(ctx.S.Database); ctx.C = c;
                     var tx = NewTx(ctx, s);
-                    string test = $"SELECT CASE WHEN {tx.Seq(1, s.Count)} THEN 1 ELSE 0 END";
+                    string test = tx.Seq(1, s.Count);
                     if (tx.UsesDbList) FillDbList(c);
-                    bool cond = Convert.ToInt64(Query(ctx, test, tx).Rows[0][0]) == 1;
+                    bool cond = Convert.ToInt64(Query(ctx, $"SELECT CASE WHEN {test} THEN 1 ELSE 0 END", tx).Rows[0][0]) == 1;
                     int e1 = BlockEnd(st, j + 1), e2 = e1;
                     if (e1 < b && st[e1][0].Is("ELSE")) e2 = BlockEnd(st, e1 + 1);
                     bool ok = cond ? Run(ctx, st, j + 1, e1, results) : e2 > e1 ? Run(ctx, st, e1 + 1, e2, results) : true;
@@ -299,7 +299,8 @@ static class Engine
         {
             var sql = tx.Select(0, s.Count);
             if (tx.UsesDbList) FillDbList(ctx.C);
-            return Query(ctx, sql, tx, sess.FmtOnly, sess.BrowseMode);
+            var res = Query(ctx, sql, tx, sess.FmtOnly, sess.BrowseMode);
+            return sess.BrowseMode ? HiddenKeys(ctx, s, res) ?? res : res;
         }
         if (sess.FmtOnly) return null;
         switch (w0)
@@ -358,6 +359,31 @@ static class Engine
         }
         res.Count = res.Rows.Count;
         return res;
+    }
+
+    // Browse mode (key info): key columns of a table the SELECT leaves out come after its own columns as
+    // hidden columns, as SQL Server adds them; a result without them would pass part of a key for the key.
+    static Result HiddenKeys(Ctx ctx, List<Tok> s, Result res)
+    {
+        int from = Lex.Find(s, 1, s.Count, "FROM");
+        if (from < 0 || s[1].Is("DISTINCT") || Lex.Find(s, 1, s.Count, "GROUP", "UNION", "EXCEPT", "INTERSECT") >= 0) return null;
+        var more = new List<Tok>(); int n = 0;
+        foreach (var t in res.Cols.Where(c => c.Table != null).Select(c => c.Table).Distinct(StringComparer.OrdinalIgnoreCase))
+        {
+            int at = from + 1;
+            while (at < s.Count && !(s[at].K is K.Name or K.Word && s[at].S.Equals(t, StringComparison.OrdinalIgnoreCase) && (at + 1 == s.Count || s[at + 1].K != K.Dot))) at++;
+            if (at == s.Count) continue;
+            int q = at + 1; if (q < s.Count && s[q].Is("AS")) q++;
+            string alias = q < s.Count && (s[q].K == K.Name || s[q].K == K.Word && !Regex.IsMatch(s[q].S, @"^(WHERE|INNER|LEFT|RIGHT|FULL|OUTER|CROSS|JOIN|ON|ORDER|GROUP|HAVING|WITH|UNION)$", RegexOptions.IgnoreCase)) ? s[q].S : t;
+            foreach (var k in Table(ctx.C, t).Keys.Where(k => !res.Cols.Any(c => t.Equals(c.Table, StringComparison.OrdinalIgnoreCase) && k.Equals(c.BaseName, StringComparison.OrdinalIgnoreCase))))
+            { more.AddRange(new[] { new Tok(K.Comma, ","), new Tok(K.Name, alias), new Tok(K.Dot, "."), new Tok(K.Name, k) }); n++; }
+        }
+        if (n == 0) return null;
+        var s2 = s.Take(from).Concat(more).Concat(s.Skip(from)).ToList(); var tx = NewTx(ctx, s2);
+        Result r;
+        try { r = Query(ctx, tx.Select(0, s2.Count), tx, ctx.S.FmtOnly, true); } catch (SqliteException) { return null; }
+        foreach (var c in r.Cols.Skip(r.Cols.Count - n)) c.Hidden = true;
+        return r;
     }
 
     static Col Infer(IEnumerable<object> vals)
@@ -527,6 +553,16 @@ static class Engine
         return (name ?? (pk ? "PK_" : "UQ_") + table, cols);
     }
 
+    // a column's "[CONSTRAINT name] PRIMARY KEY|UNIQUE [CLUSTERED] (cols)" is the table's key on those
+    // columns (as SQL Server takes it, also without a comma before it): where it starts, else b
+    static int ColumnListKey(List<Tok> s, int a, int b)
+    {
+        int k = Lex.Find(s, a + 1, b, "PRIMARY", "UNIQUE"); if (k < 0) return b;
+        int q = k + 1; while (q < b && (s[q].Is("KEY") || s[q].Is("CLUSTERED") || s[q].Is("NONCLUSTERED"))) q++;
+        if (q >= b || s[q].K != K.LP) return b;
+        return k >= 2 && s[k - 2].Is("CONSTRAINT") ? k - 2 : k;
+    }
+
     static void KeyIndex(Ctx ctx, string table, string name, List<string> cols)
     {
         if (Scalar(ctx.C, "SELECT name FROM sqlite_master WHERE name = @n COLLATE NOCASE", ("@n", name)) != null) throw new SqlError(2714, $"There is already an object named '{name}' in the database.");
@@ -544,7 +580,9 @@ static class Engine
         {
             if (s[a].Is("CONSTRAINT") || s[a].Is("PRIMARY") || s[a].Is("UNIQUE") || s[a].Is("FOREIGN") || s[a].Is("CHECK"))
             { var k = KeyDef(s, a, b, name); if (k.name != null) keys.Add(k); continue; }
-            var d = ColumnDef(s, a, b, tx); cols.Add(d.col);
+            int kc = ColumnListKey(s, a, b);
+            if (kc < b) keys.Add(KeyDef(s, kc, b, name));
+            var d = ColumnDef(s, a, kc, tx); cols.Add(d.col);
             if (d.identity) ident = d.col;
             if (d.key) keys.Add(("PK_" + name, new List<string> { d.col.Name }));
         }
