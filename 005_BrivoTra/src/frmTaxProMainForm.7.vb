@@ -232,7 +232,7 @@ Partial Public Class frmTaxProMainForm
             frmFormK.BringToFront()
         End If
     End Sub
-    Private Sub FormLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormLToolStripMenuItem.Click
         If frmFormL.Visible Then
             frmFormL.BringToFront()
         Else
@@ -240,7 +240,7 @@ Partial Public Class frmTaxProMainForm
             frmFormL.BringToFront()
         End If
     End Sub
-    Private Sub FormMToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormMToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormMToolStripMenuItem.Click
         If frmFormM.Visible Then
             frmFormM.BringToFront()
         Else
@@ -248,7 +248,7 @@ Partial Public Class frmTaxProMainForm
             frmFormM.BringToFront()
         End If
     End Sub
-    Private Sub FormNToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormNToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormNToolStripMenuItem.Click
         If frmFormN.Visible Then
             frmFormN.BringToFront()
         Else
@@ -256,7 +256,7 @@ Partial Public Class frmTaxProMainForm
             frmFormN.BringToFront()
         End If
     End Sub
-    Private Sub FormOToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormOToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormOToolStripMenuItem.Click
         If frmFormO.Visible Then
             frmFormO.BringToFront()
         Else
@@ -264,7 +264,7 @@ Partial Public Class frmTaxProMainForm
             frmFormO.BringToFront()
         End If
     End Sub
-    Private Sub FormPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormPToolStripMenuItem.Click
         If frmFormP.Visible Then
             frmFormP.BringToFront()
         Else
@@ -272,7 +272,7 @@ Partial Public Class frmTaxProMainForm
             frmFormP.BringToFront()
         End If
     End Sub
-    Private Sub FormQToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormQToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormQToolStripMenuItem.Click
         If frmFormQ.Visible Then
             frmFormQ.BringToFront()
         Else
@@ -280,7 +280,7 @@ Partial Public Class frmTaxProMainForm
             frmFormQ.BringToFront()
         End If
     End Sub
-    Private Sub FormRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormRToolStripMenuItem.Click
         If frmFormR.Visible Then
             frmFormR.BringToFront()
         Else
@@ -288,7 +288,7 @@ Partial Public Class frmTaxProMainForm
             frmFormR.BringToFront()
         End If
     End Sub
-    Private Sub FormSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormSToolStripMenuItem.Click
         If frmFormS.Visible Then
             frmFormS.BringToFront()
         Else
@@ -296,7 +296,7 @@ Partial Public Class frmTaxProMainForm
             frmFormS.BringToFront()
         End If
     End Sub
-    Private Sub FormTToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormTToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormTToolStripMenuItem.Click
         If frmFormT.Visible Then
             frmFormT.BringToFront()
         Else
@@ -304,7 +304,7 @@ Partial Public Class frmTaxProMainForm
             frmFormT.BringToFront()
         End If
     End Sub
-    Private Sub PFEReturnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PFEReturnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PFEReturnToolStripMenuItem.Click
         If frmPFeReturn.Visible Then
             frmPFeReturn.BringToFront()
         Else
@@ -312,7 +312,7 @@ Partial Public Class frmTaxProMainForm
             frmPFeReturn.BringToFront()
         End If
     End Sub
-    Private Sub QuickLinksToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub QuickLinksToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuickLinksToolStripMenuItem.Click
         If frmCommonlinks.Visible Then
             frmCommonlinks.BringToFront()
         Else
@@ -325,7 +325,7 @@ Partial Public Class frmTaxProMainForm
     ''' The MIS report form uses the same two checks as the other reports, then adds a per-user
     ''' permission check before opening.
     ''' </summary>
-    Private Sub MISReportsNewToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MISReportsNewToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MISReportsNewToolStripMenuItem6.Click
         If frmOrganisationIndex.blnWorkInitialised Then
             MsgBox("Please Update the Details.", MsgBoxStyle.Information)
             Exit Sub
@@ -381,7 +381,7 @@ Partial Public Class frmTaxProMainForm
     ''' The tax challan form needs the two common checks. It does not need the per-user permission
     ''' check that the MIS report form uses.
     ''' </summary>
-    Private Sub Challan280ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Challan280ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Challan280ToolStripMenuItem6.Click
         If frmOrganisationIndex.blnWorkInitialised Then
             MsgBox("Please Update the Details.", MsgBoxStyle.Information)
             Exit Sub
@@ -400,7 +400,7 @@ Partial Public Class frmTaxProMainForm
             frmChallan280.BringToFront()
         End If
     End Sub
-    Private Sub PFKYCDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PFKYCDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PFKYCDetails.Click
         If frmPFUAN.Visible Then
             frmPFUAN.BringToFront()
         Else
@@ -412,7 +412,7 @@ Partial Public Class frmTaxProMainForm
     ''' The state return form needs the two common checks. It does not need the per-user permission
     ''' check.
     ''' </summary>
-    Private Sub MAHARASHTRANewReturnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MAHARASHTRANewReturnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MAHARASHTRANewReturnToolStripMenuItem.Click
         If frmOrganisationIndex.blnWorkInitialised Then
             MsgBox("Please Update the Details.", MsgBoxStyle.Information)
             Exit Sub
@@ -435,7 +435,7 @@ Partial Public Class frmTaxProMainForm
     ''' Only the work-initialised check applies here, because the template is not tied to a selected
     ''' organisation.
     ''' </summary>
-    Private Sub EmployeeWiseLeaveStructureTemplateToolStripMenuItem5_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub EmployeeWiseLeaveStructureTemplateToolStripMenuItem5_Click(sender As System.Object, e As System.EventArgs) Handles EmployeeWiseLeaveStructureTemplateToolStripMenuItem5.Click
         Try
             If frmOrganisationIndex.blnWorkInitialised Then
                 MsgBox("Please Update the Details.", MsgBoxStyle.Information)
@@ -451,7 +451,7 @@ Partial Public Class frmTaxProMainForm
         End Try
     End Sub
 
-    Private Sub PFEReturnNew_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub PFEReturnNew_Click(sender As System.Object, e As System.EventArgs) Handles PFEReturnNew.Click
         If frmPFEReturnNew.Visible Then
             frmPFEReturnNew.BringToFront()
         Else
@@ -463,7 +463,7 @@ Partial Public Class frmTaxProMainForm
     Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
     End Sub
 
-    Private Sub PFBulkFileCreation_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub PFBulkFileCreation_Click(sender As System.Object, e As System.EventArgs) Handles PFBulkFileCreation.Click
         If frmPFFileCreation.Visible Then
             frmPFFileCreation.BringToFront()
         Else
