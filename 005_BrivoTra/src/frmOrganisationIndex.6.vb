@@ -1,12 +1,12 @@
 Partial Public Class frmOrganisationIndex
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmOrganisationIndex_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmOrganisationIndex_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Me.Dock = DockStyle.Fill
         Me.WindowState = FormWindowState.Maximized
     End Sub
 
-    Private Sub frmOrganisationIndex_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmOrganisationIndex_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             ' F12 is checked before the modifiers, so it opens About whatever other keys are held.
             Case Keys.F12
@@ -38,7 +38,7 @@ Partial Public Class frmOrganisationIndex
 
 #End Region
 
-    Private Sub frmOrganisationIndex_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmOrganisationIndex_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Any failure logs the error and resumes at ErrHandler. The rest of the load is skipped,
         ' but the cursor and load flag are still reset.

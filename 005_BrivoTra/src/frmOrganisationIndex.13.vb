@@ -1,0 +1,199 @@
+Partial Public Class frmOrganisationIndex
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Saves the organisation entered or changed, then shows it again as saved.
+    ''' </summary>
+    Private Sub cmdAddUpdateDeductor1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddUpdateDeductor1.Click
+        On Error GoTo L1
+        Me.Cursor = Cursors.WaitCursor
+        If blnDontChangeDeductorMasterInfo Then
+            MsgBox("Master Information is currently locked.", MsgBoxStyle.Information)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+        If Trim(txtFirstName.Text & txtMiddleName.Text & txtLastName.Text) = "" Then
+            MsgBox("Name filed can not keep blank.", MsgBoxStyle.Information)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+        SaveDeductorInfo()
+        timBlinkAddUpdateButton.Enabled = False
+        cmdAddUpdateDeductor1.Text = "Click to &Save Record"
+        LockOrganizationIndex(True)
+        blnWorkInitialised = False
+        If blnNewDeductor Then
+            blnNewDeductor = False
+            LoadCompanyList()
+        Else
+            lstAssesseeDisplay_SelectedIndexChanged(sender, e)
+        End If
+L0:     Me.Cursor = Cursors.Default
+        Exit Sub
+L1:     LogError(Err.Description, "frmAI - cmdAddUpdateDeductor1_Click", True)
+        Resume L0
+    End Sub
+
+    ''' <summary>
+    ''' Drops what was typed and shows the selected organisation as stored.
+    ''' </summary>
+    Private Sub cmdDeductorCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeductorCancel.Click
+        On Error GoTo L1
+        timBlinkAddUpdateButton.Enabled = False
+        cmdAddUpdateDeductor1.Text = "Click to &Save Record"
+        LockOrganizationIndex(True)
+        blnWorkInitialised = False
+        blnNewDeductor = False
+        lstAssesseeDisplay_SelectedIndexChanged(sender, e)
+L0:     Exit Sub
+L1:     LogError(Err.Description, "frmAI - cmdDeductorCancel_Click", True)
+        Resume L0
+    End Sub
+
+    Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
+        If blnWorkInitialised Then
+            MsgBox("Please Update the Details first.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        LoadCompanyList()
+    End Sub
+
+    Private Sub txtSearch_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSearch.KeyPress
+        If Asc(e.KeyChar) = Keys.Enter Then
+            e.Handled = True
+            cmdFind_Click(sender, e)
+        End If
+    End Sub
+
+    Private Sub cboSEarchGroup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSEarchGroup.SelectedIndexChanged, cboSearchOfficeType.SelectedIndexChanged
+        If Not blnFormLoadInprogress And Not blnWorkInitialised Then LoadCompanyList()
+    End Sub
+
+    Private Sub cboSearchBy_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSearchBy.SelectedIndexChanged
+        ' The field only matters together with a search text.
+        If Not blnFormLoadInprogress And Not blnWorkInitialised And Trim(txtSearch.Text) <> "" Then LoadCompanyList()
+    End Sub
+
+#Region "Organisation buttons: the menu commands of the main form"
+
+    Private Sub btnOrganisationSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrganisationSettings.Click
+        frmTaxProMainForm.OrganisationSettingsToolStripMenuItem_Click(sender, e)
+    End Sub
+
+    Private Sub btnDeductorSalaryStructure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeductorSalaryStructure.Click
+        frmTaxProMainForm.SalaryStructToolStripMenuItem_Click(sender, e)
+    End Sub
+
+    Private Sub btnDeductorPayStructure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeductorPayStructure.Click
+        frmTaxProMainForm.ToolStripMenuItem8_Click(sender, e)
+    End Sub
+
+    Private Sub btnAttPayDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttPayDetails.Click
+        frmTaxProMainForm.mnuMonthlyPaymentDetails_Click(sender, e)
+    End Sub
+
+    Private Sub btnSalaryTDS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalaryTDS.Click
+        frmTaxProMainForm.ToolStripMenuItem12_Click(sender, e)
+    End Sub
+
+    Private Sub btnOrganisation_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOrganisationSettings.MouseHover, btnDeductorSalaryStructure.MouseHover, _
+            btnTDSAuthorityDetails.MouseHover, btnDeductorPFESICDetails.MouseHover, btnDeductorPayStructure.MouseHover, btnAttPayDetails.MouseHover, btnSalaryTDS.MouseHover
+        If blnApplyColorTheme Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(sender)
+        End If
+    End Sub
+
+    Private Sub btnOrganisation_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOrganisationSettings.MouseLeave, btnDeductorSalaryStructure.MouseLeave, _
+            btnTDSAuthorityDetails.MouseLeave, btnDeductorPFESICDetails.MouseLeave, btnDeductorPayStructure.MouseLeave, btnAttPayDetails.MouseLeave, btnSalaryTDS.MouseLeave
+        If blnApplyColorTheme Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(sender)
+        End If
+    End Sub
+
+#End Region
+
+#Region "Organisation fields"
+
+    Private Sub txtOrganisation_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAddress2.GotFocus, txtCellNo.GotFocus, txtDesignation.GotFocus, _
+            txtEmail.GotFocus, txtOrganisationCode.GotFocus, txtPAN.GotFocus, txtPIN.GotFocus, txtPhone.GotFocus, txtSTDCode.GotFocus, txtTAN.GotFocus, mskDOB.GotFocus, _
+            txtESICLogin.GotFocus, txtESICPassword.GotFocus, txtPFLogin.GotFocus, txtPFPassword.GotFocus
+        SetBackSetting(CType(sender, Control))
+    End Sub
+
+    Private Sub txtOrganisation_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAddress2.LostFocus, txtCellNo.LostFocus, txtDesignation.LostFocus, _
+            txtEmail.LostFocus, txtOrganisationCode.LostFocus, txtPAN.LostFocus, txtPIN.LostFocus, txtPhone.LostFocus, txtSTDCode.LostFocus, txtTAN.LostFocus, mskDOB.LostFocus, _
+            txtESICLogin.LostFocus, txtESICPassword.LostFocus, txtPFLogin.LostFocus, txtPFPassword.LostFocus
+        RestoreBackSetting(CType(sender, Control))
+    End Sub
+
+    Private Sub txtOrganisation_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAddress2.TextChanged, txtCellNo.TextChanged, txtDesignation.TextChanged, _
+            txtEmail.TextChanged, txtOrganisationCode.TextChanged, txtPAN.TextChanged, txtPIN.TextChanged, txtPhone.TextChanged, txtSTDCode.TextChanged, txtTAN.TextChanged, mskDOB.TextChanged
+        blnDeductorDetailChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' Enter goes to the next field; PAN and TAN take capitals; PIN, STD code, phone and cell
+    ''' numbers take digits only; the date takes the shortcuts of GetCustomDate.
+    ''' </summary>
+    Private Sub txtOrganisation_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAddress2.KeyPress, txtCellNo.KeyPress, txtDesignation.KeyPress, _
+            txtEmail.KeyPress, txtOrganisationCode.KeyPress, txtPAN.KeyPress, txtPIN.KeyPress, txtPhone.KeyPress, txtSTDCode.KeyPress, txtTAN.KeyPress, mskDOB.KeyPress
+        If Asc(e.KeyChar) = Keys.Enter Then
+            e.Handled = True
+            Me.SelectNextControl(sender, True, True, True, True)
+            Exit Sub
+        End If
+        If Char.IsControl(e.KeyChar) Then Exit Sub
+        If sender Is txtPAN Or sender Is txtTAN Then
+            e.KeyChar = Char.ToUpper(e.KeyChar)
+        ElseIf sender Is txtPIN Or sender Is txtSTDCode Or sender Is txtPhone Or sender Is txtCellNo Then
+            If Not Char.IsDigit(e.KeyChar) Then e.KeyChar = Chr(0)
+        ElseIf sender Is mskDOB Then
+            GetCustomDate(mskDOB, e.KeyChar)
+        End If
+    End Sub
+
+#End Region
+
+#Region "Branch, sub-branch and bank sheets"
+
+    Private Sub sprBranchInfo_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprBranchInfo.EditChange, sprBranchInfo.ComboCloseUp, _
+            sprSubBranchDetails.EditChange, sprSubBranchDetails.ComboCloseUp
+        blnBranchDetailsChanged = True
+    End Sub
+
+    Private Sub sprBank_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprBank.EditChange, sprBank.ComboCloseUp
+        blnBankDetailsChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' Enter moves one column right and wraps to the next row, as on the working-location sheet.
+    ''' </summary>
+    Private Sub sprBranchInfo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles sprBranchInfo.KeyDown, sprSubBranchDetails.KeyDown, sprBank.KeyDown
+        On Error Resume Next
+        Dim shtGrid As FarPoint.Win.Spread.SheetView = CType(sender, FarPoint.Win.Spread.FpSpread).ActiveSheet
+        Dim intRow As Integer = shtGrid.ActiveRowIndex
+        Dim intCol As Integer = shtGrid.ActiveColumnIndex
+        If e.KeyCode = Keys.Enter Then
+            If intCol >= shtGrid.ColumnCount - 1 Then
+                shtGrid.SetActiveCell(intRow + 1, 0)
+            Else
+                shtGrid.SetActiveCell(intRow, intCol + 1)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The tip over a cell names its column.
+    ''' </summary>
+    Private Sub sprBranchInfo_TextTipFetch(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.TextTipFetchEventArgs) Handles sprBranchInfo.TextTipFetch, sprSubBranchDetails.TextTipFetch, sprBank.TextTipFetch
+        On Error Resume Next
+        e.ShowTip = True
+        e.View.TextTipAppearance.Font = New Font("Microsoft Sans Serif", 9, FontStyle.Regular)
+        e.View.TextTipAppearance.BackColor = Color.Honeydew
+        e.View.TextTipAppearance.ForeColor = Color.BlueViolet
+        e.TipText = CType(sender, FarPoint.Win.Spread.FpSpread).ActiveSheet.Columns(e.Column).Label
+    End Sub
+
+#End Region
+
+End Class
