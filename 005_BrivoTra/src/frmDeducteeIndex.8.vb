@@ -14,6 +14,7 @@ Partial Public Class frmDeducteeIndex
         If Me.MdiParent Is Nothing Then Me.MdiParent = frmTaxProMainForm
         Me.WindowState = FormWindowState.Maximized
         blnFormLoadInProgress = True
+        strFY = frmOrganisationIndex.cboFinancialYear.Text
         Dim dtOrganisations As New DataTable
         dtOrganisations.Columns.Add("DeductorID", GetType(Long))
         dtOrganisations.Columns.Add("Name", GetType(String))
