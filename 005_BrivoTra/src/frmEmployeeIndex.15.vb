@@ -487,6 +487,65 @@ L1:     LogError(Err.Description, "cmdAddUpdateEmployee1_Click", True)
         End If
     End Sub
 
+    ''' <summary>
+    ''' Gives every employee of the organisation the payment date shown.
+    ''' </summary>
+    Private Sub lnlCopyPayDate_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnlCopyPayDate.LinkClicked
+        Try
+            If blnEmpReadOnly = True And blnAdminLevel = False Then Exit Sub
+            If Trim(txtPaymentMadeOn.Text) = "" Or intOrganisationID = 0 Then Exit Sub
+            If MsgBox("Set the payment date " & txtPaymentMadeOn.Text & " for all employees of " & cboCompanyList.Text & "?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+            CheckDatabaseConnection()
+            sqlCmdTPForms = New SqlCommand("Update [EmployeeInfo] Set PaymentDate=@PaymentDate Where DeductorId=@DeductorId", cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@PaymentDate", Trim(txtPaymentMadeOn.Text))
+            sqlCmdTPForms.Parameters.AddWithValue("@DeductorId", intOrganisationID)
+            sqlCmdTPForms.ExecuteNonQuery()
+        Catch ex As Exception
+            LogError(ex.Message, "lnlCopyPayDate_LinkClicked", True)
+        Finally
+            sqlCmdTPForms = Nothing
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the selected employee's name with the name registered for the PAN (first word,
+    ''' middle words, last word).
+    ''' </summary>
+    Private Sub mnuUpdateNameAsperPAN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpdateNameAsperPAN.Click
+        Try
+            If blnWorkInitialised Then
+                MsgBox("Please Update the Details.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            If blnEmpReadOnly = True And blnAdminLevel = False Then Exit Sub
+            If intEmployeeId <= 0 Or Trim(txtEmpPAN.Text) = "" Then
+                MsgBox("Select an Employee with PAN.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            Dim strPANName As String = frmOrganisationIndex.GetNameFromPAN(UCase(Trim(txtEmpPAN.Text)))
+            If strPANName = "" Then Exit Sub
+            If MsgBox("Change the name of " & strEmployeeName & " to " & strPANName & "?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+            Dim strWords() As String = Split(Trim(System.Text.RegularExpressions.Regex.Replace(strPANName, "\s+", " ")), " ")
+            Dim strMiddle As String = ""
+            For intWord As Integer = 1 To strWords.Length - 2
+                strMiddle = Trim(strMiddle & " " & strWords(intWord))
+            Next
+            CheckDatabaseConnection()
+            sqlCmdTPForms = New SqlCommand("Update [EmployeeInfo] Set FirstName=@FirstName,MiddleName=@MiddleName,LastName=@LastName Where EmployeeId=@EmployeeId And DeductorId=@DeductorId", cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@FirstName", strWords(0))
+            sqlCmdTPForms.Parameters.AddWithValue("@MiddleName", strMiddle)
+            sqlCmdTPForms.Parameters.AddWithValue("@LastName", IIf(strWords.Length > 1, strWords(strWords.Length - 1), ""))
+            sqlCmdTPForms.Parameters.AddWithValue("@EmployeeId", intEmployeeId)
+            sqlCmdTPForms.Parameters.AddWithValue("@DeductorId", intOrganisationID)
+            sqlCmdTPForms.ExecuteNonQuery()
+            LoadEmployeeList()
+        Catch ex As Exception
+            LogError(ex.Message, "mnuUpdateNameAsperPAN_Click", True)
+        Finally
+            sqlCmdTPForms = Nothing
+        End Try
+    End Sub
+
     Private Sub lnkDeductions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lnkDeductions.Click
         grpDeductions.Visible = Not grpDeductions.Visible
         If grpDeductions.Visible Then grpDeductions.BringToFront()
