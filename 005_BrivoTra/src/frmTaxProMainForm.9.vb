@@ -8,6 +8,15 @@ Partial Public Class frmTaxProMainForm
     ''' selected organisation, then the user's right to the securable (1 full, 2 read only, 3 none).
     ''' </summary>
     Private Function MenuPermitted(ByVal intSecurable As Integer) As Boolean
+        Try
+            Return MenuAccess(intSecurable)
+        Catch ex As Exception
+            Errors.LogError(ex.Message, "MenuPermitted", True)
+            Return False
+        End Try
+    End Function
+
+    Private Function MenuAccess(ByVal intSecurable As Integer) As Boolean
         If frmOrganisationIndex.blnWorkInitialised Then
             MsgBox("Please Update the Details.", MsgBoxStyle.Information)
             Return False
@@ -102,6 +111,8 @@ Partial Public Class frmTaxProMainForm
         blnLogout = True
         intDeductorId = 0
         intDeductorAssesseeNo = 0
+        ' A fresh sign-in window, so that closing it without signing in ends the program.
+        frmLogin.DefInstance.Dispose()
         frmLogin.DefInstance.ShowDialog()
         blnLogout = False
         sllblUserName.Text = "Logged In : " & strLoginUserName
