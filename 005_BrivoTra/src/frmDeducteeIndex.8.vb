@@ -142,7 +142,7 @@ L1:     LogError(Err.Description, "cboCompanyList_SelectedIndexChanged", True)
         If sender Is txtDeducteePAN Then
             e.KeyChar = Char.ToUpper(e.KeyChar)
         ElseIf sender Is txtDeducteePIN Or sender Is txtDeducteeStd Or sender Is txtDeducteePhone Or sender Is txtDeducteeCellNo Then
-            If Not Char.IsDigit(e.KeyChar) Then e.KeyChar = Chr(0)
+            If Not Char.IsDigit(e.KeyChar) Then e.KeyChar = Chr(0) : e.Handled = True
         End If
     End Sub
 

@@ -98,6 +98,7 @@ Partial Public Class frmDeductorOptions
             e.KeyChar = Char.ToUpper(e.KeyChar)
         Else
             e.KeyChar = Chr(0)
+            e.Handled = True
         End If
     End Sub
 

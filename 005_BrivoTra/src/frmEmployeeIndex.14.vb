@@ -90,9 +90,10 @@ Partial Public Class frmEmployeeIndex
         If sender Is txtEmpPAN Then
             e.KeyChar = Char.ToUpper(e.KeyChar)
         ElseIf sender Is txtEmpPIN Or sender Is txtEmpSTDCode Or sender Is txtEmpPhone Or sender Is txtEmpCellNo Or sender Is txtEmployeeSrNo Or sender Is txtRetirementAge Or sender Is txtEmailMonths Then
-            If Not Char.IsDigit(e.KeyChar) Then e.KeyChar = Chr(0)
+            If Not Char.IsDigit(e.KeyChar) Then e.KeyChar = Chr(0) : e.Handled = True
         ElseIf sender Is mskEmpDOB Or sender Is mskPFApplicabledate Or sender Is mskShiftDate Or sender Is txtempJoinDate Or sender Is txtEmpLeavingDate Then
             GetCustomDate(sender, e.KeyChar)
+            If InStr("Tt+-", e.KeyChar) > 0 Then e.Handled = True
         End If
     End Sub
 

@@ -146,9 +146,10 @@ L1:     LogError(Err.Description, "frmAI - cmdDeductorCancel_Click", True)
         If sender Is txtPAN Or sender Is txtTAN Then
             e.KeyChar = Char.ToUpper(e.KeyChar)
         ElseIf sender Is txtPIN Or sender Is txtSTDCode Or sender Is txtPhone Or sender Is txtCellNo Then
-            If Not Char.IsDigit(e.KeyChar) Then e.KeyChar = Chr(0)
+            If Not Char.IsDigit(e.KeyChar) Then e.KeyChar = Chr(0) : e.Handled = True
         ElseIf sender Is mskDOB Then
             GetCustomDate(mskDOB, e.KeyChar)
+            If InStr("Tt+-", e.KeyChar) > 0 Then e.Handled = True
         End If
     End Sub
 
