@@ -324,4 +324,75 @@ Public Class frmForm5A
             SearchInSpreadSheet(SprAdvancePayment, 78)
         End If
     End Sub
+    ''' <summary>
+    ''' Builds crForm5AESIC from the statement on screen: the header fields as text objects and the
+    ''' grid rows, Opening Balance row included, as its data. Refused, as in the other ESIC forms,
+    ''' when the licence is not LIC_VER and the trial has expired.
+    ''' </summary>
+    Private Function PopulateForm5A() As Boolean
+        If LicenseType <> License_Type.LIC_VER And TrialVersionExpired = True Then
+            MsgBox("Trail Version Expired.Contact Contoso Softech Pvt. Ltd.", MsgBoxStyle.Information)
+            Return False
+        End If
+        crForm5AESIC = New Form5AESIC
+        SetCrText(crForm5AESIC, "txtFY", cboFY.Text)
+        SetCrText(crForm5AESIC, "txtMonth", cboMonth.Text)
+        SetCrText(crForm5AESIC, "txtPeriod", mskPeriod.Text)
+        SetCrText(crForm5AESIC, "txtTotContrAmt", txtTotContrAmt.Text)
+        SetCrText(crForm5AESIC, "txtEmployerShare", txtEmployerShare.Text)
+        SetCrText(crForm5AESIC, "txtComprising", txtComprising.Text)
+        SetCrText(crForm5AESIC, "txtTotal1", txtTotal1.Text)
+        SetCrText(crForm5AESIC, "txtTotal2", txtTotal2.Text)
+        SetCrText(crForm5AESIC, "txtRupees", txtRupees.Text)
+        SetCrText(crForm5AESIC, "txtTotContrPeriod", txtTotContrPeriod.Text)
+        SetCrText(crForm5AESIC, "txtTotAdvPaid", txtTotAdvPaid.Text)
+        SetCrText(crForm5AESIC, "txtBalance", txtBalance.Text)
+        SetCrText(crForm5AESIC, "txtPlace", txtPlace.Text)
+        SetCrText(crForm5AESIC, "txtDate", mskDate.Text)
+        SetCrText(crForm5AESIC, "txtSignature", txtSignature.Text)
+        SetCrText(crForm5AESIC, "txtDesignation", txtDesignation.Text)
+
+        ' The columns carry the names SaveForm5AInfo stores them under in Form5A_ESIC_Details.
+        Dim dtAdvance As New DataTable("Form5A_ESIC_Details")
+        dtAdvance.Columns.Add("AdvPayment") : dtAdvance.Columns.Add("Amt1") : dtAdvance.Columns.Add("ContrPaidDetails")
+        dtAdvance.Columns.Add("Amt2") : dtAdvance.Columns.Add("Balance")
+        For i As Integer = 0 To SprAdvancePayment_Sheet1.NonEmptyRowCount - 1
+            dtAdvance.Rows.Add(SprAdvancePayment_Sheet1.Cells(i, 0).Text, SprAdvancePayment_Sheet1.Cells(i, 1).Text, SprAdvancePayment_Sheet1.Cells(i, 2).Text, SprAdvancePayment_Sheet1.Cells(i, 3).Text, SprAdvancePayment_Sheet1.Cells(i, 4).Text)
+        Next
+        crForm5AESIC.SetDataSource(dtAdvance)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Joined in New. Shows the statement of the chosen FY and month in the report viewer.
+    ''' </summary>
+    Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            If Not PopulateForm5A() Then Exit Sub
+            Dim frmPreview As New frmRepPreview : frmPreview.Text = "Form No.5A Preview For - " & cboMonth.Text & " " & cboFY.Text
+            frmPreview.crsReportViewer.ReportSource = crForm5AESIC
+            frmPreview.Show()
+        Catch ex As Exception
+            LogError(ex.Message, "btnPreview_Click", True)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Joined in New. frmPrint prints crForm5AESIC with the margins it keeps for Form 5A.
+    ''' </summary>
+    Private Sub cmdbulkPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            If Not PopulateForm5A() Then Exit Sub
+            bytePrintForm = Print_Forms.Form_5AESIC
+            frmPrint.Show()
+        Catch ex As Exception
+            LogError(ex.Message, "cmdbulkPrint_Click", True)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
 End Class

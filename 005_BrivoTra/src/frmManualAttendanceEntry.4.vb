@@ -189,6 +189,107 @@ SaveError:
             GetCustomDate(mskToDate, e.KeyChar)
         End If
     End Sub
+
+    ''' <summary>
+    ''' Fills the employee grid with one row per day from the From date to the To date for the chosen
+    ''' employee: a day with saved punches shows its IN/OUT times and the shift saved with them; any
+    ''' other day shows the shift his rotation gives for it. Nothing loads until both dates parse.
+    ''' </summary>
+    Private Sub cboEmployeeName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEmployeeName.SelectedIndexChanged
+        On Error GoTo ShowError
+        If cboEmployeeName.SelectedIndex = -1 OrElse IsDate(mskFromDate.Text) = False Or IsDate(mskToDate.Text) = False Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        Dim strEmployeeID As String = cboEmployeeName.Items(cboEmployeeName.SelectedIndex)(0).ToString
+        Dim dtFromDate As Date = DateValue(mskFromDate.Text)
+        Dim dtToDate As Date = DateValue(mskToDate.Text)
+        Dim dsShift As New DataSet
+        Dim dsEmpAttendance As New DataSet
+        Dim drDay() As DataRow, drShift() As DataRow
+        Dim intRow As Integer, j As Integer
+
+        StrSql = "Select * From [ShiftMaster] Where DeductorAssesseeNo=@DeductorAssesseeNo And ShiftID Is Not Null And ShiftID <> 0"
+        CheckDatabaseConnection()
+        Dim daShift As New SqlDataAdapter(StrSql, cnTpForms)
+        daShift.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+        daShift.Fill(dsShift, "ShiftDetails")
+
+        ' The same rows btnSaveEmpAtt_Click replaces for this employee and range.
+        StrSql = "Select A.AttendanceDate As AttDate,A.AttendanceStatus,A.AttendanceTime,B.ShiftID,B.RotationID,B.Branch,B.Designation,B.Department,B.Category,B.ShiftName " & _
+                 "From [Daily Attendance] A Inner Join [Employee Daily Attendance Details] B On Convert(nvarchar(10),A.AttendanceDate,103)=Convert(nvarchar(10),B.AttendanceDate,103) And A.EmployeeID=B.EmployeeID And A.DeductorAssesseeNo=B.DeductorAssesseeNo " & _
+                 "Where A.DeductorAssesseeNo=@DeductorAssesseeNo And A.EmployeeID=@EmployeeID And Convert(datetime,A.AttendanceDate,103)>= Convert(datetime,@FromDate,103) And Convert(datetime,A.AttendanceDate,103)<= Convert(datetime,@ToDate,103) " & _
+                 "Order By A.AttendanceDate,A.AttendanceTime"
+        CheckDatabaseConnection()
+        Dim daEmpAttendance As New SqlDataAdapter(StrSql, cnTpForms)
+        daEmpAttendance.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+        daEmpAttendance.SelectCommand.Parameters.AddWithValue("@EmployeeID", strEmployeeID)
+        daEmpAttendance.SelectCommand.Parameters.AddWithValue("@FromDate", mskFromDate.Text)
+        daEmpAttendance.SelectCommand.Parameters.AddWithValue("@ToDate", mskToDate.Text)
+        daEmpAttendance.Fill(dsEmpAttendance, "EmpAttendance")
+
+        sprEmpAttendance_Sheet1.ClearRange(0, 0, sprEmpAttendance_Sheet1.RowCount, sprEmpAttendance_Sheet1.ColumnCount, True)
+        intRow = 0
+        Do While dtFromDate.AddDays(intRow) <= dtToDate
+            If intRow >= sprEmpAttendance_Sheet1.RowCount Then sprEmpAttendance_Sheet1.RowCount += 1
+            sprEmpAttendance_Sheet1.Cells(intRow, 0).Value = dtFromDate.AddDays(intRow)
+            drDay = dsEmpAttendance.Tables(0).Select("AttDate >= #" & dtFromDate.AddDays(intRow).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "# And AttDate < #" & dtFromDate.AddDays(intRow + 1).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
+            If drDay.Length > 0 Then
+                For j = 0 To drDay.Length - 1
+                    With drDay(j)
+                        ' As on the day grid: the first IN goes to Office IN and every later punch to
+                        ' Office OUT, so Office OUT ends with the last one.
+                        If .Item("AttendanceStatus") = "IN" And Trim(sprEmpAttendance_Sheet1.Cells(intRow, 10).Text) = "" Then
+                            sprEmpAttendance_Sheet1.Cells(intRow, 10).Value = .Item("AttendanceTime")
+                        Else
+                            sprEmpAttendance_Sheet1.Cells(intRow, 11).Value = .Item("AttendanceTime")
+                        End If
+                        sprEmpAttendance_Sheet1.Cells(intRow, 1).Text = .Item("ShiftName").ToString
+                        sprEmpAttendance_Sheet1.Cells(intRow, 2).Text = .Item("RotationID").ToString
+                        sprEmpAttendance_Sheet1.Cells(intRow, 3).Text = .Item("ShiftID").ToString
+                        sprEmpAttendance_Sheet1.Cells(intRow, 4).Text = .Item("Branch").ToString
+                        sprEmpAttendance_Sheet1.Cells(intRow, 5).Text = .Item("Designation").ToString
+                        sprEmpAttendance_Sheet1.Cells(intRow, 6).Text = .Item("Department").ToString
+                        sprEmpAttendance_Sheet1.Cells(intRow, 7).Text = .Item("Category").ToString
+                    End With
+                Next
+            Else
+                Call LoadEmployeeShiftDetails(intRow)
+                ' Without a punch record, designation, department and class come from the employee
+                ' list, as on the day grid.
+                If dsEmployeeeList.Tables.Count > 0 AndAlso dsEmployeeeList.Tables(0).Select("EmployeeId=" & Val(strEmployeeID).ToString).Length > 0 Then
+                    With dsEmployeeeList.Tables(0).Select("EmployeeId=" & Val(strEmployeeID).ToString)(0)
+                        sprEmpAttendance_Sheet1.Cells(intRow, 5).Text = .Item("Designation").ToString
+                        sprEmpAttendance_Sheet1.Cells(intRow, 6).Text = .Item("Department").ToString
+                        sprEmpAttendance_Sheet1.Cells(intRow, 7).Text = .Item("Class").ToString
+                    End With
+                End If
+            End If
+            ' Shift times, and the shift name where none was saved, come from the shift master by
+            ' shift ID and branch.
+            If Val(sprEmpAttendance_Sheet1.Cells(intRow, 3).Text) <> 0 Then
+                drShift = dsShift.Tables(0).Select("ShiftID=" & Val(sprEmpAttendance_Sheet1.Cells(intRow, 3).Text).ToString & " And BranchName='" & Replace(sprEmpAttendance_Sheet1.Cells(intRow, 4).Text, "'", "''") & "'")
+                If drShift.Length > 0 Then
+                    sprEmpAttendance_Sheet1.Cells(intRow, 8).Value = drShift(0).Item("InTime")
+                    sprEmpAttendance_Sheet1.Cells(intRow, 9).Value = drShift(0).Item("OutTime")
+                    If Trim(sprEmpAttendance_Sheet1.Cells(intRow, 1).Text) = "" Then sprEmpAttendance_Sheet1.Cells(intRow, 1).Text = drShift(0).Item("ShiftName").ToString
+                End If
+            End If
+            intRow += 1
+        Loop
+
+        ' The same access rule as the day grid: read-only or no access locks the time columns.
+        If intAttendanceAccessStatus = 3 Or blnAttendanceReadOnly = True Then
+            sprEmpAttendance_Sheet1.Columns(10).Locked = True
+            sprEmpAttendance_Sheet1.Columns(11).Locked = True
+        End If
+        blnEmpAttendanceChanged = False
+ExitLine:
+        StrSql = Nothing
+        Me.Cursor = Cursors.Default
+        Exit Sub
+ShowError:
+        LogError(Err.Description, "frmManualAttendanceEntry - cboEmployeeName_SelectedIndexChanged", True)
+        Resume ExitLine
+    End Sub
     Private Sub txtEmpCode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtEmpCode.KeyPress
         On Error GoTo ShowError
         If Asc(e.KeyChar) = 13 And Trim(txtEmpCode.Text) <> "" Then
