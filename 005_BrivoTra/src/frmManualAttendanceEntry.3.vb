@@ -275,17 +275,15 @@ Partial Public Class frmManualAttendanceEntry
                             ' only round-trips when the client date format is day-first.
                             currentdate = Format$(currentdate, "dd/MM/yyyy")
                             If (currentdate >= fromdate And currentdate <= todate) Then
-                                ' This case writes to columns 10 and 12, not 3 and 4.
-                                Me.sprEmpAttendance_Sheet1.Cells(introw, 10).Text = dataforstandardemp.Tables(0).Rows(intindex1)("ShiftID")
-                                Me.sprEmpAttendance_Sheet1.Cells(introw, 12).Text = dataforstandardemp.Tables(0).Rows(intindex1)("Branch")
+                                intindex = dataforstandardemp.Tables(0).Rows(intindex1)("ShiftID")
+                                strBranchName = dataforstandardemp.Tables(0).Rows(intindex1)("Branch")
                                 Exit For
                             End If
                         Next
                 End Select
 
 
-                ' Case 2 never sets intindex or strBranchName, so for that rotation type column 3
-                ' gets 0 and column 4 gets an empty string.
+                ' Every rotation type leaves its shift ID and branch in intindex and strBranchName.
                 Me.sprEmpAttendance_Sheet1.Cells(introw, 2).Text = dataforstandardemp.Tables(0).Rows(0)("RotationID").ToString
                 Me.sprEmpAttendance_Sheet1.Cells(introw, 3).Text = intindex
                 Me.sprEmpAttendance_Sheet1.Cells(introw, 4).Text = strBranchName
