@@ -116,8 +116,8 @@ Partial Public Class frmChallanForEmployeePF
         ' never used. Months 1 to 9 give "0" as the first digit and months 10 to 12 give their
         ' leading digit. For example, 3 gives "0" and "3", and 11 gives "1" and "1". DateValue
         ' throws if cboMonth.Text cannot be read as a month.
-        txtEmployeeShareMonth1.Text = IIf(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString.Length = 1, "0", Left(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString, 1))
-        txtEmployeeShareMonth2.Text = Right(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString, 1)
+        txtEmployeeShareMonth1.Text = IIf(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString.Length = 1, "0", Strings.Left(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString, 1))
+        txtEmployeeShareMonth2.Text = Strings.Right(Month(DateValue("01/" + cboMonth.Text + "/1999")).ToString, 1)
 
         txtEMployerShareMonth1.Text = txtEmployeeShareMonth1.Text
         txtEmployerShareMonth2.Text = txtEmployeeShareMonth2.Text
@@ -253,7 +253,7 @@ Partial Public Class frmChallanForEmployeePF
         lblDeductorname.Text = txtPart1Establishmentname.Text
     End Sub
 
-    Private Sub txtEmployeeContShare1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEmployeeContShare1.KeyPress, txtEmployeeContShare2.KeyPress, txtEmployeeContShare3.KeyPress
+    Private Sub txtEmployeeContShare1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEmployeeContShare1.KeyPress, txtEmployeeContShare2.KeyPress, txtEmployeeContShare3.KeyPress, txtEmployerContShare1.KeyPress, txtEmployerContShare2.KeyPress, txtEmployerContShare3.KeyPress, txtEmpoyerContShare4.KeyPress
         ' Asc(0) and Asc(9) turn the integers into the strings "0" and "9", giving 48 and 57, so
         ' only the digits 0 to 9 pass. Any other key, including Backspace and a decimal point,
         ' becomes a null character and is dropped, which keeps these amounts whole numbers. The
