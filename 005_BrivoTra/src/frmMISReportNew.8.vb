@@ -838,4 +838,16 @@ PC:
         If Val(cboReportFont.Text) <= 0 Then Exit Sub
         sprReport.Font = New Font(sprReport.Font.Name, CSng(Val(cboReportFont.Text)), sprReport.Font.Style, GraphicsUnit.Point, 0)
     End Sub
+
+    ''' <summary>Builds the report on screen again: through its month or employee when one is chosen.</summary>
+    Private Sub RefreshReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshReportToolStripMenuItem.Click
+        If Trim(ChildTag & "") = "" Then Exit Sub
+        If (cboMonth.Visible And cboMonth.SelectedIndex <> -1) Or (cboEmp_Ded_Purchaser.Visible And cboEmp_Ded_Purchaser.SelectedIndex <> -1) Then
+            RefreshFilteredReport(sender, e)
+        ElseIf CStr(ParentTag) = CStr(TransferDetailsToolStripMenuItem.Tag) Then
+            LoadTransferLogs()
+        ElseIf CStr(ParentTag) = CStr(ToolStripDropDownButton1.Tag) Then
+            FilterEmployee()
+        End If
+    End Sub
 End Class

@@ -308,4 +308,51 @@ Partial Public Class frmTDSComputation
     End Sub
 
 #End Region
+
+#Region "Actual TDS: linking the salary details for the income tax computation"
+    ''' <summary>
+    ''' Links the salary, exemption and deduction details of the employees on actual basis (or of
+    ''' the active row when one employee is asked for) into the income tax computation tables of the
+    ''' assessment year: year-to-date basis (column 5) through LinkInfoForTDSComputation, gross
+    ''' salary basis (column 6) through LinkInfoForTDSComputationOnGrossSalary.
+    ''' </summary>
+    Private Sub btnAutocalculateTDSForAllEmployees_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAutocalculateTDSForAllEmployees.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If cboFinancialYear.SelectedIndex = -1 Then Exit Sub
+        Dim intFirstRow As Integer = 0
+        Dim intLastRow As Integer = sprEmployeeTDSSheet_Sheet1.NonEmptyRowCount - 1
+        Dim intLinked, intFailed As Integer
+        If blnSingleEmployeeCalculation Then
+            intFirstRow = sprEmployeeTDSSheet_Sheet1.ActiveRowIndex
+            intLastRow = intFirstRow
+        End If
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            For intTDSRow As Integer = Math.Max(intFirstRow, 0) To intLastRow
+                Dim lnEmployeeID As Long = Val(sprEmployeeTDSSheet_Sheet1.Cells(intTDSRow, 8).Text)
+                If lnEmployeeID > 0 Then
+                    Dim lnEmployeeAssesseeNo As Long = Val(sprEmployeeTDSSheet_Sheet1.Cells(intTDSRow, 26).Text)
+                    Dim blnHandicapped As Boolean = (sprEmployeeTDSSheet_Sheet1.Cells(intTDSRow, 29).Value = True)
+                    Dim intNewSlab As Integer = IIf(sprEmployeeTDSSheet_Sheet1.Cells(intTDSRow, 1).Value = True, 1, 0)
+                    blnTDSComputaedproperly = False
+                    If sprEmployeeTDSSheet_Sheet1.Cells(intTDSRow, 5).Value = True Then
+                        LinkInfoForTDSComputation(lnEmployeeID, lnEmployeeAssesseeNo, cboFinancialYear.Text, strAssessementYear, blnHandicapped, intNewSlab)
+                    ElseIf sprEmployeeTDSSheet_Sheet1.Cells(intTDSRow, 6).Value = True Then
+                        LinkInfoForTDSComputationOnGrossSalary(lnEmployeeID, lnEmployeeAssesseeNo, cboFinancialYear.Text, strAssessementYear, blnHandicapped, CStr(sprEmployeeTDSSheet_Sheet1.Cells(intTDSRow, 29).Tag & ""), intNewSlab)
+                    Else
+                        Continue For
+                    End If
+                    If blnTDSComputaedproperly Then intLinked = intLinked + 1 Else intFailed = intFailed + 1
+                End If
+            Next
+            MsgBox("Salary details linked for income tax computation of " & intLinked.ToString & " employee(s)." & _
+                   IIf(intFailed > 0, vbCrLf & intFailed.ToString & " employee(s) could not be linked.", ""), MsgBoxStyle.Information)
+        Catch ex As Exception
+            LogError(ex.Message, "btnAutocalculateTDSForAllEmployees_Click", True)
+        Finally
+            blnSingleEmployeeCalculation = False
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+#End Region
 End Class
