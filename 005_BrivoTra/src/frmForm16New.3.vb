@@ -283,14 +283,11 @@ Partial Public Class frmForm16New
             Exit Sub
         End If
         Dim cmdForm16 As SqlCommand
-        Dim lngFormSrNo As Long = Val(txtFormSrNo.Text)
         Dim intRow As Integer
         Try
             Me.Cursor = Cursors.WaitCursor
-            If lngFormSrNo = 0 Then
-                cmdForm16 = NewForm16Command("Select IsNull(Max(FormSrNo),0) From [FormNo16NewCorp] Where AssesseeNo=@AssesseeNo And AY=@AY", 0)
-                lngFormSrNo = CLng(cmdForm16.ExecuteScalar()) + 1
-            End If
+            If Val(txtFormSrNo.Text) = 0 Then GenerateFormSrNo()
+            Dim lngFormSrNo As Long = Val(txtFormSrNo.Text)
             For Each strTable As String In strForm16Tables
                 NewForm16Command("Delete From " & strTable & " Where AssesseeNo=@AssesseeNo And AY=@AY And FormSrNo=@FormSrNo", lngFormSrNo).ExecuteNonQuery()
             Next
