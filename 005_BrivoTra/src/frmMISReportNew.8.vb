@@ -850,4 +850,20 @@ PC:
             FilterEmployee()
         End If
     End Sub
+
+
+    ''' <summary>
+    ''' Choosing another organisation makes it the current deductor while the form is open (the
+    ''' form's closing puts the one it opened with back), shows its name in the heading and
+    ''' reloads the report on screen for it.
+    ''' </summary>
+    Private Sub cboOrganizationName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboOrganizationName.TextChanged
+        Dim intOrganisation As Integer = cboOrganizationName.SelectedIndex
+        If intOrganisation = -1 OrElse DeductorId Is Nothing OrElse intOrganisation > UBound(DeductorId) Then Exit Sub
+        If DeductorId(intOrganisation) = intDeductorId Then Exit Sub
+        intDeductorId = DeductorId(intOrganisation)
+        intDeductorAssesseeNo = DeductorAssesseeNo(intOrganisation)
+        lblDeductorName.Text = Trim(Replace(Replace(cboOrganizationName.Text, vbTab, " "), "  ", " "))
+        RefreshReportToolStripMenuItem_Click(sender, e)
+    End Sub
 End Class

@@ -802,5 +802,21 @@ Partial Public Class frmPrepareChallan
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' Opens the government's tax payment page inside frmWebBrowser for the selected challan, as
+    ''' the challan 281 form's e-payment does; the payment itself is made on that page.
+    ''' </summary>
+    Private Sub mnuEPayment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEPayment.Click
+        Dim intChallanRow As Integer = sprEChallan_Sheet1.ActiveRowIndex
+        If intChallanRow = -1 Or intChallanRow >= sprEChallan_Sheet1.NonEmptyRowCount Then Exit Sub
+        Try
+            frmWebBrowser.Show()
+            frmWebBrowser.BringToFront()
+            frmWebBrowser.WebBrowser1.Navigate("https://eportal.incometax.gov.in/iec/foservices/#/e-pay-tax-prelogin/user-details")
+        Catch ex As Exception
+            LogError(ex.Message, "mnuEPayment_Click", True)
+        End Try
+    End Sub
 #End Region
 End Class

@@ -307,6 +307,27 @@ Partial Public Class frmTDSComputation
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' Ticked, the amounts typed in the adjustment panel's tax column are taken as including the
+    ''' education cess: each open month is split into tax and cess (4% from 2018-2019, 3% before)
+    ''' and its TDS recomputed, as the payroll TDS entry does. Unticking changes nothing back.
+    ''' </summary>
+    Private Sub chkTDSContainingEC_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTDSContainingEC.CheckedChanged
+        If chkTDSContainingEC.Checked = False Then Exit Sub
+        Dim dblCessPercent As Double = IIf(cboFinancialYear.Text >= "2018-2019", 4, 3)
+        For intAdjRow As Integer = 0 To sprTDSAdjustment_Sheet1.NonEmptyRowCount - 1
+            blnTDSAdjustmentChanged = True
+            ' Months already paid are locked and keep their figures.
+            If sprTDSAdjustment_Sheet1.Rows(intAdjRow).Locked = False Then
+                Dim dblTotalTDS As Double = Val(sprTDSAdjustment_Sheet1.Cells(intAdjRow, 1).Text)
+                sprTDSAdjustment_Sheet1.Cells(intAdjRow, 1).Text = Math.Round(dblTotalTDS * 100 / (100 + dblCessPercent), 0)
+                sprTDSAdjustment_Sheet1.Cells(intAdjRow, 3).Text = Math.Round((Val(sprTDSAdjustment_Sheet1.Cells(intAdjRow, 1).Text) + Val(sprTDSAdjustment_Sheet1.Cells(intAdjRow, 2).Text)) * dblCessPercent / 100, 0)
+                sprTDSAdjustment_Sheet1.Cells(intAdjRow, 4).Text = Math.Round(Val(sprTDSAdjustment_Sheet1.Cells(intAdjRow, 1).Text) + Val(sprTDSAdjustment_Sheet1.Cells(intAdjRow, 2).Text) + Val(sprTDSAdjustment_Sheet1.Cells(intAdjRow, 3).Text), 0)
+            End If
+        Next
+        TotalTDSAdjustment()
+    End Sub
 #End Region
 
 #Region "Actual TDS: linking the salary details for the income tax computation"
