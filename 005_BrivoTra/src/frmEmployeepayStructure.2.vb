@@ -369,6 +369,45 @@ Partial Public Class frmEmployeepayStructure
             sprIncrementLetter_Sheet1.Rows(intLetterRow).Visible = True
         Next
     End Sub
+
+    ''' <summary>
+    ''' Puts a picture chosen by the user into the first cell of the increment letter as its logo,
+    ''' as the payslip design does; cancelling leaves the letter as it is.
+    ''' </summary>
+    Private Sub mnuBrowseLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBrowseLogo.Click
+        Try
+            Dim ofdLogo As New OpenFileDialog
+            ofdLogo.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+            ofdLogo.Filter = "All Picture File (*.JPG)|*.JPG;*.JPEG;*.JPE;*.JFIF|All Files (*.*)|*.*"
+            If ofdLogo.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+            Dim imgCellType As New FarPoint.Win.Spread.CellType.ImageCellType()
+            imgCellType.Style = FarPoint.Win.RenderStyle.Normal
+            imgCellType.TransparencyColor = System.Drawing.Color.Empty
+            imgCellType.TransparencyTolerance = 0
+            sprIncrementLetter_Sheet1.Cells(0, 0).CellType = imgCellType
+            sprIncrementLetter_Sheet1.Cells(0, 0).Value = System.Drawing.Image.FromFile(ofdLogo.FileName)
+        Catch ex As Exception
+            LogError(ex.Message, "mnuBrowseLogo_Click", True)
+        End Try
+    End Sub
+
+    ''' <summary>Prints the increment letter on screen, with a preview and the print dialog, without the grid.</summary>
+    Private Sub btnPrintLetter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintLetter.Click
+        If sprIncrementLetter_Sheet1.NonEmptyRowCount = 0 Then Exit Sub
+        Try
+            With sprIncrementLetter_Sheet1.PrintInfo
+                .ShowRowHeaders = False
+                .ShowColumnHeaders = False
+                .ShowGrid = False
+                .Orientation = FarPoint.Win.Spread.PrintOrientation.Portrait
+                .Preview = True
+                .ShowPrintDialog = True
+            End With
+            sprIncrementLetter.PrintSheet(sprIncrementLetter.ActiveSheetIndex)
+        Catch ex As Exception
+            LogError(ex.Message, "btnPrintLetter_Click", True)
+        End Try
+    End Sub
 #End Region
 
 #Region "Event handlers of the formula menu"
