@@ -394,6 +394,77 @@ Err_Handler:
         Resume L0
     End Sub
 
+    ''' <summary>
+    ''' Prepare Salary Sheet (F5): saves the month's attendance, loads the month again so the
+    ''' payment rows are worked out from it, and saves the payment details of every listed employee
+    ''' whose salary of the month is not saved yet. The attendance of a prepared row is locked, as
+    ''' a locked column 5 marks a prepared salary elsewhere on the form; the payment details sheet
+    ''' gets the focus.
+    ''' </summary>
+    Private Sub btnPaymentDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        On Error GoTo L1
+        Dim intLoopRow As Integer
+        Dim intLoopColumn As Integer
+        Dim intPrepared As Integer
+        Dim lstSavedEmployees As New List(Of String)
+
+        If blnReadOnly And blnAdminLevel = False Then Exit Sub
+        If cboFinancialYear.Text = "" Or cboMonth.SelectedIndex = -1 Or sprAttaindenceReg_Sheet1.NonEmptyRowCount = 0 Then
+            MsgBox("Select the Month First to Load the Employee for that Month in Salary Processing", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+
+        SaveAttendanceDetails()
+        cboMonth_SelectedIndexChanged(sender, e)
+        ' The month loader enables this button only after a complete load; a month it refuses
+        ' (renewal due) or could not load has nothing to prepare.
+        If butSaveAttendanceDetails.Enabled = False Or sprpaymentSummary_Sheet1.NonEmptyRowCount <= 1 Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+
+        StrSql = "Select EmployeeID From [Monthly Salary Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And FY=@FY And Upper(SalMonth)=@SalMonth"
+        CheckDatabaseConnection()
+        sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+        sqlCmdTPForms.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
+        sqlCmdTPForms.Parameters.AddWithValue("@SalMonth", UCase(cboMonth.Text))
+        sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+        While sqlReaderTPForms.Read
+            lstSavedEmployees.Add(Trim(sqlReaderTPForms.Item(0).ToString))
+        End While
+        sqlReaderTPForms.Close()
+
+        ' The last non-empty row of the payment details is the totals row.
+        For intLoopRow = 0 To sprpaymentSummary_Sheet1.NonEmptyRowCount - 2
+            If Trim(sprpaymentSummary_Sheet1.Cells(intLoopRow, 0).Text) <> "" Then
+                If lstSavedEmployees.Contains(Trim(sprpaymentSummary_Sheet1.Cells(intLoopRow, 0).Text)) = False Then
+                    ModifyDetails(intLoopRow)
+                    intPrepared = intPrepared + 1
+                End If
+                ' The arrears button stays usable; it shows the arrears read-only once column 5 is locked.
+                For intLoopColumn = 5 To sprAttaindenceReg_Sheet1.ColumnCount - 1
+                    If intLoopColumn <> intAttArearsColumn Then sprAttaindenceReg_Sheet1.Cells(intLoopRow, intLoopColumn).Locked = True
+                Next
+            End If
+        Next
+        Me.Cursor = Cursors.Default
+        If intPrepared = 0 Then
+            MsgBox("Payment Details for " & cboMonth.Text & " of F.Y." & cboFinancialYear.Text & " are already prepared.", MsgBoxStyle.Information)
+        Else
+            MsgBox("Payment Details prepared for " & intPrepared.ToString & " Employee(s) for " & cboMonth.Text & " of F.Y." & cboFinancialYear.Text & ".", MsgBoxStyle.Information)
+        End If
+        sprpaymentSummary.Focus()
+        sprpaymentSummary_Sheet1.SetActiveCell(0, 0)
+L0:
+        StrSql = Nothing
+        sqlCmdTPForms = Nothing
+        sqlReaderTPForms?.Close()
+        Me.Cursor = Cursors.Default
+        Exit Sub
+L1:
+        LogError(Err.Description, "frmDeductorWiseEmployeePaymentStructure - btnPaymentDetails_Click", True)
+        Resume L0
+    End Sub
+
 
     Private Sub mnuExportPayslips_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportPayslips.Click
         On Error GoTo L1
