@@ -327,4 +327,154 @@ Partial Public Class frmEmployeepayStructure
         frmAbout.ShowDialog()
     End Sub
 #End Region
+
+#Region "Event handlers of the pay scale log and increment letter panels"
+    ''' <summary>Shows the saved changes of the pay structure of the active employee in the year.</summary>
+    Private Sub btnViewPayscaleLogHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewPayscaleLogHistory.Click
+        Dim intLogRow As Integer = sprPaymentStructure_Sheet1.ActiveRowIndex
+        If intLogRow = -1 OrElse Val(sprPaymentStructure_Sheet1.Cells(intLogRow, 0).Text) = 0 Then
+            MsgBox("Please select the Employee.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Try
+            StrSql = "Select * From [PayscaleModifiedLog] Where DeductorId=@DeductorId And FY=@FY And EmpId=@EmployeeID"
+            Dim adLog As New SqlDataAdapter(StrSql, cnTpForms)
+            adLog.SelectCommand.Parameters.AddWithValue("@DeductorId", intDeductorId)
+            adLog.SelectCommand.Parameters.AddWithValue("@FY", cboFinancialYear.Text)
+            adLog.SelectCommand.Parameters.AddWithValue("@EmployeeID", Val(sprPaymentStructure_Sheet1.Cells(intLogRow, 0).Text))
+            Dim dtLog As New DataTable
+            adLog.Fill(dtLog)
+            sprLog.DataSource = dtLog
+            grpLogHistory.Visible = True
+            grpLogHistory.BringToFront()
+        Catch ex As Exception
+            Call Errors.LogError(ex.Message, "btnViewPayscaleLogHistory_Click", True)
+        Finally
+            StrSql = Nothing
+        End Try
+    End Sub
+
+    Private Sub OpenIncrementLetterSettingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenIncrementLetterSettingToolStripMenuItem.Click
+        grpIncrementLetter.Visible = True
+        grpIncrementLetter.BringToFront()
+    End Sub
+
+    Private Sub mnuHideRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHideRow.Click
+        Dim intLetterRow As Integer = sprIncrementLetter_Sheet1.ActiveRowIndex
+        If intLetterRow <> -1 Then sprIncrementLetter_Sheet1.Rows(intLetterRow).Visible = False
+    End Sub
+
+    Private Sub mnuShowHiddenRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuShowHiddenRow.Click
+        For intLetterRow As Integer = 0 To sprIncrementLetter_Sheet1.RowCount - 1
+            sprIncrementLetter_Sheet1.Rows(intLetterRow).Visible = True
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Puts a picture chosen by the user into the first cell of the increment letter as its logo,
+    ''' as the payslip design does; cancelling leaves the letter as it is.
+    ''' </summary>
+    Private Sub mnuBrowseLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBrowseLogo.Click
+        Try
+            Dim ofdLogo As New OpenFileDialog
+            ofdLogo.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+            ofdLogo.Filter = "All Picture File (*.JPG)|*.JPG;*.JPEG;*.JPE;*.JFIF|All Files (*.*)|*.*"
+            If ofdLogo.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+            Dim imgCellType As New FarPoint.Win.Spread.CellType.ImageCellType()
+            imgCellType.Style = FarPoint.Win.RenderStyle.Normal
+            imgCellType.TransparencyColor = System.Drawing.Color.Empty
+            imgCellType.TransparencyTolerance = 0
+            sprIncrementLetter_Sheet1.Cells(0, 0).CellType = imgCellType
+            sprIncrementLetter_Sheet1.Cells(0, 0).Value = System.Drawing.Image.FromFile(ofdLogo.FileName)
+        Catch ex As Exception
+            LogError(ex.Message, "mnuBrowseLogo_Click", True)
+        End Try
+    End Sub
+
+    ''' <summary>Prints the increment letter on screen, with a preview and the print dialog, without the grid.</summary>
+    Private Sub btnPrintLetter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintLetter.Click
+        If sprIncrementLetter_Sheet1.NonEmptyRowCount = 0 Then Exit Sub
+        Try
+            With sprIncrementLetter_Sheet1.PrintInfo
+                .ShowRowHeaders = False
+                .ShowColumnHeaders = False
+                .ShowGrid = False
+                .Orientation = FarPoint.Win.Spread.PrintOrientation.Portrait
+                .Preview = True
+                .ShowPrintDialog = True
+            End With
+            sprIncrementLetter.PrintSheet(sprIncrementLetter.ActiveSheetIndex)
+        Catch ex As Exception
+            LogError(ex.Message, "btnPrintLetter_Click", True)
+        End Try
+    End Sub
+#End Region
+
+#Region "Event handlers of the formula menu"
+    ''' <summary>The selected allowance cells (columns 6 up to the salary column) of rows with an employee.</summary>
+    Private Function SelectedAllowanceCells() As List(Of Point)
+        Dim lstCells As New List(Of Point)
+        For Each crSelected As FarPoint.Win.Spread.CellRange In sprPaymentStructure_Sheet1.GetSelections()
+            Dim intFirstRow As Integer = Math.Max(crSelected.Row, 0)
+            Dim intLastRow As Integer = IIf(crSelected.Row < 0, sprPaymentStructure_Sheet1.NonEmptyRowCount, crSelected.Row + Math.Max(1, crSelected.RowCount)) - 1
+            Dim intFirstCol As Integer = Math.Max(crSelected.Column, 6)
+            Dim intLastCol As Integer = Math.Min(IIf(crSelected.Column < 0, intSalaryColumn, crSelected.Column + Math.Max(1, crSelected.ColumnCount)), intSalaryColumn) - 1
+            For intSelRow As Integer = intFirstRow To intLastRow
+                If Val(sprPaymentStructure_Sheet1.Cells(intSelRow, 0).Text) > 0 Then
+                    For intSelCol As Integer = intFirstCol To intLastCol
+                        lstCells.Add(New Point(intSelCol, intSelRow))
+                    Next
+                End If
+            Next
+        Next
+        Return lstCells
+    End Function
+
+    ''' <summary>
+    ''' The selected allowances follow their formula again (a cell tagged 1 keeps the amount typed
+    ''' in it), and their rows are worked out anew.
+    ''' </summary>
+    Private Sub ApplyFormulaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyFormulaToolStripMenuItem.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        Dim lstRows As New List(Of Integer)
+        For Each ptCell As Point In SelectedAllowanceCells()
+            sprPaymentStructure_Sheet1.Cells(ptCell.Y, ptCell.X).Tag = Nothing
+            sprPaymentStructure_Sheet1.Cells(ptCell.Y, ptCell.X).ForeColor = Color.Black
+            If Not lstRows.Contains(ptCell.Y) Then lstRows.Add(ptCell.Y)
+        Next
+        For Each intFormulaRow As Integer In lstRows
+            CaculateAllowance(intFormulaRow, 0, 0)
+            MarkPayStructureRowModified(intFormulaRow)
+        Next
+    End Sub
+
+    ''' <summary>The selected allowances keep the amounts in them instead of their formula (shown in red).</summary>
+    Private Sub RemoveFormulaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveFormulaToolStripMenuItem.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        For Each ptCell As Point In SelectedAllowanceCells()
+            sprPaymentStructure_Sheet1.Cells(ptCell.Y, ptCell.X).Tag = 1
+            sprPaymentStructure_Sheet1.Cells(ptCell.Y, ptCell.X).ForeColor = Color.Red
+            MarkPayStructureRowModified(ptCell.Y)
+        Next
+    End Sub
+
+    ''' <summary>Works out the allowances of every listed employee by the formulae defined.</summary>
+    Private Sub mnuUpdatePayStructureAsperFormula_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpdatePayStructureAsperFormula.Click
+        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If cboMonth.SelectedIndex <= 0 Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        For intFormulaRow As Integer = 0 To sprPaymentStructure_Sheet1.NonEmptyRowCount - 1
+            If Val(sprPaymentStructure_Sheet1.Cells(intFormulaRow, 0).Text) > 0 Then
+                CaculateAllowance(intFormulaRow, 0, 0)
+                MarkPayStructureRowModified(intFormulaRow)
+            End If
+        Next
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>The pay structure sheet, with its column headings, goes to Excel as the template to fill.</summary>
+    Private Sub mnuPrepareExcelTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrepareExcelTemplate.Click
+        ExportoExcel(sprPaymentStructure)
+    End Sub
+#End Region
 End Class

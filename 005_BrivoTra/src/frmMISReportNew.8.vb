@@ -363,5 +363,507 @@ PC:
 
     End Sub
 
+#Region "Event handlers of the report menu items, filters and dialogs"
+    ''' <summary>An employee list of the employee group, built by FilterEmployee without filters.</summary>
+    Private Sub ShowEmployeeListReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(objItemTag)
+        filterPanel.Visible = False
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        ReportHeaderPanelSetting(strHeading)
+        FilterEmployee()
+        Me.Cursor = Cursors.Default
+    End Sub
 
+    ''' <summary>
+    ''' A report of a month: the month list is shown and the report runs when a month is picked
+    ''' (cboMonth_SelectedIndexChanged), as the staff position report does.
+    ''' </summary>
+    Private Sub ShowMonthReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(objItemTag)
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        ReportHeaderPanelSetting(strHeading)
+        filterPanel.Visible = True
+        lblEmployee_Deductee.Visible = False
+        cboEmp_Ded_Purchaser.Visible = False
+        lblMonth.Visible = True
+        cboMonth.Visible = True
+        lblMonth.Location = New Point(10, 5)
+        cboMonth.Location = New Point(100, 3)
+        LoadMonthCombo()
+        chkIncludeLeftEmployee.Visible = False
+        cboMonth.SelectedIndex = -1
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' A report of one employee: the employee list is shown and the report runs when an employee
+    ''' is picked (cboEmp_Ded_Purchaser_SelectedIndexChanged).
+    ''' </summary>
+    Private Sub ShowEmployeeReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(objItemTag)
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        ReportHeaderPanelSetting(strHeading)
+        chkIncludeLeftEmployee.Visible = False
+        filterPanel.Visible = True
+        lblMonth.Visible = False
+        cboMonth.Visible = False
+        lblEmployee_Deductee.Visible = True
+        cboEmp_Ded_Purchaser.Visible = True
+        lblEmployee_Deductee.Text = "Select Employee"
+        lblEmployee_Deductee.Location = New System.Drawing.Point(20, 5)
+        cboEmp_Ded_Purchaser.Location = New System.Drawing.Point(140, 3)
+        LoadEmployeeList()
+        cboEmp_Ded_Purchaser.SelectedIndex = -1
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>A transfer report, as the branch transfer report is run.</summary>
+    Private Sub ShowTransferReport(ByVal objItemTag As Object)
+        Me.Cursor = Cursors.WaitCursor
+        ParentTag = CStr(TransferDetailsToolStripMenuItem.Tag)
+        ChildTag = CStr(objItemTag)
+        filterPanel.Visible = False
+        FormDisplaySetting()
+        LoadTransferLogs()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub BranchWiseToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BranchWiseToolStripMenuItem1.Click
+        ShowEmployeeListReport(BranchWiseToolStripMenuItem1.Tag, "BranchWise Employee Report")
+    End Sub
+
+    Private Sub CityWiseToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CityWiseToolStripMenuItem3.Click
+        ShowEmployeeListReport(CityWiseToolStripMenuItem3.Tag, "CityWise Employee Report")
+    End Sub
+
+    Private Sub StateWiseToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StateWiseToolStripMenuItem1.Click
+        ShowEmployeeListReport(StateWiseToolStripMenuItem1.Tag, "StateWise Employee Report")
+    End Sub
+
+    Private Sub ClassLevelWiseToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClassLevelWiseToolStripMenuItem1.Click
+        ShowEmployeeListReport(ClassLevelWiseToolStripMenuItem1.Tag, "Class / LevelWise Employee Report")
+    End Sub
+
+    Private Sub ResidentialAreaWiseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResidentialAreaWiseToolStripMenuItem.Click
+        ShowEmployeeListReport(ResidentialAreaWiseToolStripMenuItem.Tag, "Residential AreaWise Employee Report")
+    End Sub
+
+    Private Sub QualificationWiseToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QualificationWiseToolStripMenuItem1.Click
+        ShowEmployeeListReport(QualificationWiseToolStripMenuItem1.Tag, "QualificationWise Employee Report")
+    End Sub
+
+    ''' <summary>Employees joined (or left) in a period: the period boxes are offered above the list.</summary>
+    Private Sub ShowJoinedLeftReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ShowEmployeeListReport(objItemTag, strHeading)
+        filterPanel.Visible = True
+        lblMonth.Visible = False
+        cboMonth.Visible = False
+        lblEmployee_Deductee.Visible = False
+        cboEmp_Ded_Purchaser.Visible = False
+        chkEmployeeJoinedRange.Visible = True
+        mskFromDate.Visible = True
+        mskToDate.Visible = True
+        mskFromDate.Enabled = chkEmployeeJoinedRange.Checked
+        mskToDate.Enabled = chkEmployeeJoinedRange.Checked
+    End Sub
+
+    Private Sub EmployeesJoinedBetweenThePeriodToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeesJoinedBetweenThePeriodToolStripMenuItem1.Click
+        ShowJoinedLeftReport(EmployeesJoinedBetweenThePeriodToolStripMenuItem1.Tag, "Employees Joined between the Period")
+    End Sub
+
+    Private Sub EmployeesLeftBetweenThePeriodToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeesLeftBetweenThePeriodToolStripMenuItem1.Click
+        ShowJoinedLeftReport(EmployeesLeftBetweenThePeriodToolStripMenuItem1.Tag, "Employees Left between the Period")
+    End Sub
+
+    ''' <summary>The period boxes apply while the box is ticked; the list is built again.</summary>
+    Private Sub chkEmployeeJoinedRange_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEmployeeJoinedRange.CheckedChanged
+        mskFromDate.Enabled = chkEmployeeJoinedRange.Checked
+        mskToDate.Enabled = chkEmployeeJoinedRange.Checked
+        If filterPanel.Visible And (CStr(ChildTag) = CStr(EmployeesJoinedBetweenThePeriodToolStripMenuItem1.Tag) Or CStr(ChildTag) = CStr(EmployeesLeftBetweenThePeriodToolStripMenuItem1.Tag)) Then
+            If Not chkEmployeeJoinedRange.Checked Or (IsDate(mskFromDate.Text) And IsDate(mskToDate.Text)) Then FilterEmployee()
+        End If
+    End Sub
+
+    Private Sub ClassLevelTransferReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClassLevelTransferReportToolStripMenuItem1.Click
+        ShowTransferReport(ClassLevelTransferReportToolStripMenuItem1.Tag)
+    End Sub
+
+    Private Sub DepartmentTransferReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DepartmentTransferReportToolStripMenuItem1.Click
+        ShowTransferReport(DepartmentTransferReportToolStripMenuItem1.Tag)
+    End Sub
+
+    Private Sub DesignationTransferReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DesignationTransferReportToolStripMenuItem1.Click
+        ShowTransferReport(DesignationTransferReportToolStripMenuItem1.Tag)
+    End Sub
+
+    Private Sub StaffPositionClassDeptWiseWithTotalPayToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StaffPositionClassDeptWiseWithTotalPayToolStripMenuItem.Click
+        ShowMonthReport(StaffPositionClassDeptWiseWithTotalPayToolStripMenuItem.Tag, "Staff Position Class / DepartmentWise with Total Pay")
+        OrganizationWiseEmployeeReport()
+    End Sub
+
+    Private Sub StaffPositionLevelClassWithTotalPayToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StaffPositionLevelClassWithTotalPayToolStripMenuItem.Click
+        ShowMonthReport(StaffPositionLevelClassWithTotalPayToolStripMenuItem.Tag, "Staff Position Level / ClassWise with Total Pay")
+        OrganizationWiseEmployeeReport()
+    End Sub
+
+    Private Sub PFSummaryReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PFSummaryReportToolStripMenuItem1.Click
+        ShowMonthReport(PFSummaryReportToolStripMenuItem1.Tag, "PF Summary Report")
+    End Sub
+
+    Private Sub ESICSummaryReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ESICSummaryReportToolStripMenuItem1.Click
+        ShowMonthReport(ESICSummaryReportToolStripMenuItem1.Tag, "ESIC Summary Report")
+    End Sub
+
+    Private Sub MonthlyPFPTDeductionDetailsToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonthlyPFPTDeductionDetailsToolStripMenuItem1.Click
+        ShowMonthReport(MonthlyPFPTDeductionDetailsToolStripMenuItem1.Tag, "Monthly PF / PT Deduction Details")
+    End Sub
+
+    Private Sub BonusPaymentSheetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BonusPaymentSheetToolStripMenuItem.Click
+        ShowMonthReport(BonusPaymentSheetToolStripMenuItem.Tag, "Bonus Payment Sheet")
+    End Sub
+
+    Private Sub MonthlyLeaveReportForAllEmployeeToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonthlyLeaveReportForAllEmployeeToolStripMenuItem1.Click
+        ShowMonthReport(MonthlyLeaveReportForAllEmployeeToolStripMenuItem1.Tag, "Monthly Leave Report for all Employees")
+    End Sub
+
+    Private Sub EmployeeESICReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeeESICReportToolStripMenuItem1.Click
+        ShowEmployeeReport(EmployeeESICReportToolStripMenuItem1.Tag, "Employee ESIC Report")
+    End Sub
+
+    Private Sub PFBalanceReportOfAnEmployeeToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PFBalanceReportOfAnEmployeeToolStripMenuItem2.Click
+        ShowEmployeeReport(PFBalanceReportOfAnEmployeeToolStripMenuItem2.Tag, "PF Balance Report of an Employee")
+    End Sub
+
+    Private Sub EmployeeWiseLeaveSummaryReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeeWiseLeaveSummaryReportToolStripMenuItem1.Click
+        ShowEmployeeReport(EmployeeWiseLeaveSummaryReportToolStripMenuItem1.Tag, "Employeewise Leave Summary Report")
+    End Sub
+
+    ''' <summary>The yearly leave summary covers every employee, so it runs at once.</summary>
+    Private Sub YearlyLeaveSummaryReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YearlyLeaveSummaryReportToolStripMenuItem1.Click
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(YearlyLeaveSummaryReportToolStripMenuItem1.Tag)
+        filterPanel.Visible = False
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        ReportHeaderPanelSetting("Yearly Leave Summary Report")
+        LeaveDetails()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>A changed branch or period builds the report on screen again for it.</summary>
+    Private Sub RefreshFilteredReport(ByVal sender As Object, ByVal e As System.EventArgs)
+        If cboMonth.Visible And cboMonth.SelectedIndex <> -1 Then
+            cboMonth_SelectedIndexChanged(sender, e)
+        ElseIf cboEmp_Ded_Purchaser.Visible And cboEmp_Ded_Purchaser.SelectedIndex <> -1 Then
+            cboEmp_Ded_Purchaser_SelectedIndexChanged(sender, e)
+        End If
+    End Sub
+
+    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBranch.SelectedIndexChanged
+        RefreshFilteredReport(sender, e)
+    End Sub
+
+    Private Sub cboPeriod_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPeriod.SelectedIndexChanged
+        RefreshFilteredReport(sender, e)
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>The organisation names are tab-separated and may be cut off; the tip shows the whole name.</summary>
+    Private Sub cboOrganizationName_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboOrganizationName.MouseHover
+        ToolTip1.SetToolTip(cboOrganizationName, Replace(cboOrganizationName.Text, vbTab, " "))
+    End Sub
+
+    Private Sub lblDeductorName_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblDeductorName.MouseHover, lblDeductorName.MouseEnter
+        ToolTip1.SetToolTip(lblDeductorName, lblDeductorName.Text)
+    End Sub
+
+    Private Sub btbApplyReportSettings_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btbApplyReportSettings.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btbApplyReportSettings)
+        End If
+    End Sub
+
+    Private Sub btbApplyReportSettings_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btbApplyReportSettings.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btbApplyReportSettings)
+        End If
+    End Sub
+
+    Private Sub btnCLoseGruping_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCLoseGruping.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnCLoseGruping)
+        End If
+    End Sub
+
+    Private Sub btnCLoseGruping_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCLoseGruping.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnCLoseGruping)
+        End If
+    End Sub
+
+    Private Sub btnExitReportSettings_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExitReportSettings.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnExitReportSettings)
+        End If
+    End Sub
+
+    Private Sub btnExitReportSettings_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExitReportSettings.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnExitReportSettings)
+        End If
+    End Sub
+
+    Private Sub btnFormatClose_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFormatClose.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnFormatClose)
+        End If
+    End Sub
+
+    Private Sub btnFormatClose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFormatClose.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnFormatClose)
+        End If
+    End Sub
+
+    Private Sub btnFormatOK_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFormatOK.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnFormatOK)
+        End If
+    End Sub
+
+    Private Sub btnFormatOK_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFormatOK.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnFormatOK)
+        End If
+    End Sub
+
+    Private Sub btnPrintCancel_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrintCancel.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnPrintCancel)
+        End If
+    End Sub
+
+    Private Sub btnPrintCancel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrintCancel.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnPrintCancel)
+        End If
+    End Sub
+
+    Private Sub btnSaveG_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveG.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(btnSaveG)
+        End If
+    End Sub
+
+    Private Sub btnSaveG_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveG.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(btnSaveG)
+        End If
+    End Sub
+
+    Private Sub cmdOk_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.MouseHover
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.BtnMouseoverEffect(cmdOk)
+        End If
+    End Sub
+
+    Private Sub cmdOk_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.MouseLeave
+        If blnApplyColorTheme = True Then
+            frmAttaindenceRegForm.btmMouseLeaveEffect(cmdOk)
+        End If
+    End Sub
+
+#End Region
+
+#Region "Event handlers of the report grouping settings"
+    ''' <summary>The grouping boxes in ReportGrouping order (department-wise first).</summary>
+    Private Function GroupingBoxes() As CheckBox()
+        Return New CheckBox() {chkDepartment, chkDesignation, chkClass, chkEmployementType, chkWorkingAT, chkGroup}
+    End Function
+
+    ''' <summary>Shows the grouping of the report on screen, as saved (department-wise when none is).</summary>
+    Private Sub CustomizeReportGroupingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomizeReportGroupingToolStripMenuItem.Click
+        If Trim(ParentTag & "") = "" Or Trim(ChildTag & "") = "" Then
+            MsgBox("Select the report first.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Dim intOrder As Integer = ReportGrouping.DeprtmentWise
+        Dim drSaved() As DataRow = dsReportGrouping.Tables(0).Select("ReportParentID=" & Val(ParentTag).ToString & " And ReportID=" & Val(ChildTag).ToString)
+        If drSaved.Length > 0 AndAlso Not IsDBNull(drSaved(0)("intGroupingOrder")) Then intOrder = drSaved(0)("intGroupingOrder")
+        Dim chkBoxes() As CheckBox = GroupingBoxes()
+        For intBox As Integer = 0 To chkBoxes.Length - 1
+            chkBoxes(intBox).Checked = (intBox + 1 = intOrder)
+        Next
+        pnlReportGroupingCriteria.Visible = True
+        pnlReportGroupingCriteria.BringToFront()
+    End Sub
+
+    ''' <summary>Saves the ticked grouping for the report and builds it again.</summary>
+    Private Sub btnSaveG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveG.Click
+        Dim intOrder As Integer = 0
+        Dim chkBoxes() As CheckBox = GroupingBoxes()
+        For intBox As Integer = 0 To chkBoxes.Length - 1
+            If chkBoxes(intBox).Checked And intOrder = 0 Then intOrder = intBox + 1
+        Next
+        If intOrder = 0 Then
+            MsgBox("Select the grouping for the report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Try
+            StrSql = "Delete From [Report Grouping Conditions] Where DeductorAssesseeNo=@DeductorAssesseeNo And ReportParentID=@ReportParentID And ReportID=@ReportID" & vbCrLf & _
+                     "Insert Into [Report Grouping Conditions] (DeductorAssesseeNo,ReportParentID,ReportID,intGroupingOrder) Values (@DeductorAssesseeNo,@ReportParentID,@ReportID,@intGroupingOrder)"
+            Dim cmdGrouping As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmdGrouping.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            cmdGrouping.Parameters.AddWithValue("@ReportParentID", CInt(Val(ParentTag)))
+            cmdGrouping.Parameters.AddWithValue("@ReportID", CInt(Val(ChildTag)))
+            cmdGrouping.Parameters.AddWithValue("@intGroupingOrder", intOrder)
+            cmdGrouping.ExecuteNonQuery()
+            dsReportGrouping.Clear()
+            adReportGrouping.Fill(dsReportGrouping, "ReportGrouping")
+        Catch ex As Exception
+            LogError(ex.Message, "btnSaveG_Click", True)
+            Exit Sub
+        Finally
+            StrSql = Nothing
+        End Try
+        pnlReportGroupingCriteria.Visible = False
+        RefreshFilteredReport(sender, e)
+    End Sub
+
+    Private Sub btnCLoseGruping_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCLoseGruping.Click
+        pnlReportGroupingCriteria.Visible = False
+    End Sub
+
+    Private Sub btnFormatClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFormatClose.Click
+        pnlFormatCells.Visible = False
+    End Sub
+#End Region
+
+#Region "Event handlers of the cell format settings"
+    ''' <summary>
+    ''' Formats the selected cells of the report: font family, size and style, alignment, text
+    ''' colour (the cell colour button), fill colour and a border of the chosen sides, width and
+    ''' colour. Values not chosen are left as they are.
+    ''' </summary>
+    Private Sub ApplyCellFormat()
+        Dim shtReport As FarPoint.Win.Spread.SheetView = sprReport.ActiveSheet
+        For Each crSelected As FarPoint.Win.Spread.CellRange In shtReport.GetSelections()
+            Dim intRow As Integer = Math.Max(crSelected.Row, 0)
+            Dim intCol As Integer = Math.Max(crSelected.Column, 0)
+            Dim intRows As Integer = IIf(crSelected.Row < 0, shtReport.RowCount, Math.Max(1, crSelected.RowCount))
+            Dim intCols As Integer = IIf(crSelected.Column < 0, shtReport.ColumnCount, Math.Max(1, crSelected.ColumnCount))
+            If intRows <= 0 Or intCols <= 0 Then Continue For
+            Dim objCells As FarPoint.Win.Spread.Cell = shtReport.Cells(intRow, intCol, intRow + intRows - 1, intCol + intCols - 1)
+            Dim fntCell As Font = objCells.Font
+            Dim strFamily As String = IIf(Trim(cboCellFont.Text) = "", fntCell.FontFamily.Name, Trim(cboCellFont.Text))
+            Dim sngSize As Single = IIf(Val(cboCellFontSize.Text) > 0, CSng(Val(cboCellFontSize.Text)), fntCell.Size)
+            Dim styCell As FontStyle = fntCell.Style
+            If Trim(cboCellStyle.Text) <> "" Then
+                styCell = FontStyle.Regular
+                If UCase(cboCellStyle.Text).Contains("BOLD") Then styCell = styCell Or FontStyle.Bold
+                If UCase(cboCellStyle.Text).Contains("ITALIC") Then styCell = styCell Or FontStyle.Italic
+                If UCase(cboCellStyle.Text).Contains("UNDERLINE") Then styCell = styCell Or FontStyle.Underline
+            End If
+            objCells.Font = New Font(strFamily, sngSize, styCell)
+            Select Case UCase(Trim(cboCellHorizontalAlighment.Text))
+                Case "LEFT" : objCells.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
+                Case "CENTER", "CENTRE" : objCells.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+                Case "RIGHT" : objCells.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Right
+            End Select
+            Select Case UCase(Trim(cboCellVerticalAlignment.Text))
+                Case "TOP" : objCells.VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Top
+                Case "CENTER", "CENTRE" : objCells.VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+                Case "BOTTOM" : objCells.VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Bottom
+            End Select
+            If btnCellColor.Tag IsNot Nothing Then objCells.ForeColor = CType(btnCellColor.Tag, Color)
+            If btnFillColor.Tag IsNot Nothing Then objCells.BackColor = CType(btnFillColor.Tag, Color)
+            If UCase(Trim(cboCellBorderStyle.Text)) = "NONE" Then
+                objCells.Border = Nothing
+            ElseIf Trim(cboCellBorderStyle.Text) <> "" Then
+                Dim clrBorder As Color = IIf(btnBorderColor.Tag Is Nothing, Color.Black, btnBorderColor.Tag)
+                objCells.Border = New FarPoint.Win.LineBorder(clrBorder, Math.Max(1, CInt(Val(txtBorderWidth.Text))), chkLeft.Checked, chkTop.Checked, chkRight.Checked, chkBottom.Checked)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Asks for a colour, shows it on the button and keeps it in the button's Tag.</summary>
+    Private Sub PickFormatColor(ByVal btnColor As Button)
+        Dim dlgColor As New ColorDialog
+        If dlgColor.ShowDialog() <> DialogResult.OK Then Exit Sub
+        btnColor.BackColor = dlgColor.Color
+        btnColor.Tag = dlgColor.Color
+        ApplyCellFormat()
+    End Sub
+
+    Private Sub btnCellColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCellColor.Click
+        PickFormatColor(btnCellColor)
+    End Sub
+
+    Private Sub btnFillColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFillColor.Click
+        PickFormatColor(btnFillColor)
+    End Sub
+
+    Private Sub btnBorderColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorderColor.Click
+        PickFormatColor(btnBorderColor)
+    End Sub
+
+    Private Sub CellFormat_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCellFont.SelectedIndexChanged, cboCellStyle.SelectedIndexChanged, cboCellHorizontalAlighment.SelectedIndexChanged, cboCellVerticalAlignment.SelectedIndexChanged, cboCellBorderStyle.SelectedIndexChanged, txtBorderWidth.TextChanged, cboCellFontSize.SelectedIndexChanged
+        ApplyCellFormat()
+    End Sub
+#End Region
+
+    Private Sub btnFormatOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFormatOK.Click
+        ApplyCellFormat()
+        pnlFormatCells.Visible = False
+    End Sub
+
+    ''' <summary>A row height or font size typed for the report shows at once.</summary>
+    Private Sub txtRowHeight_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRowHeight.TextChanged
+        If Val(txtRowHeight.Text) <= 0 Then Exit Sub
+        For intRow As Integer = 0 To sprReport_Sheet1.NonEmptyRowCount - 1
+            sprReport_Sheet1.Rows(intRow).Height = Val(txtRowHeight.Text)
+        Next
+    End Sub
+
+    Private Sub cboReportFont_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboReportFont.SelectedIndexChanged
+        If Val(cboReportFont.Text) <= 0 Then Exit Sub
+        sprReport.Font = New Font(sprReport.Font.Name, CSng(Val(cboReportFont.Text)), sprReport.Font.Style, GraphicsUnit.Point, 0)
+    End Sub
+
+    ''' <summary>Builds the report on screen again: through its month or employee when one is chosen.</summary>
+    Private Sub RefreshReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshReportToolStripMenuItem.Click
+        If Trim(ChildTag & "") = "" Then Exit Sub
+        If (cboMonth.Visible And cboMonth.SelectedIndex <> -1) Or (cboEmp_Ded_Purchaser.Visible And cboEmp_Ded_Purchaser.SelectedIndex <> -1) Then
+            RefreshFilteredReport(sender, e)
+        ElseIf CStr(ParentTag) = CStr(TransferDetailsToolStripMenuItem.Tag) Then
+            LoadTransferLogs()
+        ElseIf CStr(ParentTag) = CStr(ToolStripDropDownButton1.Tag) Then
+            FilterEmployee()
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' Choosing another organisation makes it the current deductor while the form is open (the
+    ''' form's closing puts the one it opened with back), shows its name in the heading and
+    ''' reloads the report on screen for it.
+    ''' </summary>
+    Private Sub cboOrganizationName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboOrganizationName.TextChanged
+        Dim intOrganisation As Integer = cboOrganizationName.SelectedIndex
+        If intOrganisation = -1 OrElse DeductorId Is Nothing OrElse intOrganisation > UBound(DeductorId) Then Exit Sub
+        If DeductorId(intOrganisation) = intDeductorId Then Exit Sub
+        intDeductorId = DeductorId(intOrganisation)
+        intDeductorAssesseeNo = DeductorAssesseeNo(intOrganisation)
+        lblDeductorName.Text = Trim(Replace(Replace(cboOrganizationName.Text, vbTab, " "), "  ", " "))
+        RefreshReportToolStripMenuItem_Click(sender, e)
+    End Sub
 End Class
