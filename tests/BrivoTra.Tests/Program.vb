@@ -1,0 +1,103 @@
+Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' What every test of the main program starts from: the database as installed from the base schema and brought to
+''' the newest version by the patcher (004), on the database stand-in that .ci/run starts on 127.0.0.1:1433, with the
+''' program's own connection (TPFormMain.cnTpForms) open on it, as the start-up leaves it.
+''' </summary>
+Public Module Program
+
+    Public Const Server As String = "Data Source =127.0.0.1,1433 ; Integrated Security=False ; User Id=sa ; Password=sa ;"
+    Public Const ConnectionString As String = Server & " Initial Catalog =TaxPro EnterPrize ; timeout = 0 "
+    Public Const AppKey As String = "Software\Chartered Information System\TaxPro Enterprize"
+    Private Patched As Boolean
+
+    ''' <summary>A fresh, patched database, and the program's connection open on it.</summary>
+    Public Sub NewDatabase()
+        SqlConnection.ClearAllPools()
+        Using master As New SqlConnection(Server & " Initial Catalog = master")
+            master.Open()
+            Exec(master, "IF EXISTS (select * from sys.databases where name = N'TaxPro EnterPrize') DROP DATABASE [TaxPro EnterPrize]")
+            Exec(master, "CREATE DATABASE [TaxPro EnterPrize]")
+        End Using
+        Using db As SqlConnection = Open()
+            For Each batch In Regex.Split(File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "TaxPro EnterPrize.sql")), "^\s*GO\s*$", RegexOptions.Multiline)
+                If Regex.IsMatch(batch, "^\s*(CREATE|INSERT)", RegexOptions.Multiline) Then Exec(db, batch)
+            Next
+        End Using
+        ' Both programs read the connection string from the same key first; plain text is taken as it is.
+        BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQLConnectionString", ConnectionString)
+        LorsaVex.DBPatches.ConnectToBackDatabase = False
+        For i = 1 To 2 ' the first run stops at 10.0.0, the next goes on to the newest version
+            Answering(Sub()
+                          Using f As New LorsaVex.frmDatabsePatch()
+                              f.Show()
+                          End Using
+                      End Sub)
+        Next
+        If LorsaVex.DBPatches.cnTpForms.State <> ConnectionState.Closed Then LorsaVex.DBPatches.cnTpForms.Close()
+        BrivoTra.TPFormMain.cnTpForms = New SqlConnection(ConnectionString)
+        BrivoTra.TPFormMain.cnTpForms.Open()
+    End Sub
+
+    Public Function Open() As SqlConnection
+        Dim con As New SqlConnection(ConnectionString)
+        con.Open()
+        Return con
+    End Function
+
+    Public Sub Exec(con As SqlConnection, sql As String, ParamArray values() As Object)
+        Using cmd As New SqlCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Sub Exec(sql As String, ParamArray values() As Object)
+        Using con As SqlConnection = Open()
+            Exec(con, sql, values)
+        End Using
+    End Sub
+
+    Public Function Scalar(sql As String, ParamArray values() As Object) As Object
+        Using con As SqlConnection = Open(), cmd As New SqlCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Runs a step of the program as a user would: each message box it shows is answered with its default button,
+    ''' and its text is returned in order; each other dialog that opens is handed to <paramref name="onDialog"/>.
+    ''' </summary>
+    Public Function Answering(action As Action, Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
+        Dim messages As New List(Of String)
+        Dim seen As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.GetType().Name.Contains("MessageBox") Then
+                                           Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                           messages.Add(If(field IsNot Nothing, CStr(field.GetValue(f)), f.Text))
+                                           f.Close()
+                                       ElseIf f.Modal AndAlso onDialog IsNot Nothing AndAlso seen.Add(f) Then
+                                           ' Later, so that a dialog it opens in turn is answered too.
+                                           Dim dialog As Form = f
+                                           f.BeginInvoke(Sub() onDialog(dialog))
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Return messages
+    End Function
+End Module

@@ -1,0 +1,40 @@
+''' <summary>
+''' The program's start as My.Application runs it: the main form's Load reads the settings, opens the database, asks
+''' for the login, checks the trial and the licence (the licence servers can't be reached here, so it is left in demo),
+''' and opens the organisation list.
+''' </summary>
+<Collection("Program")>
+Public Class StartTests
+
+    ''' <summary>Answers the start-up dialogs as a user on a fresh install does.</summary>
+    Public Shared Sub SignIn(f As Form)
+        Select Case f.GetType().Name
+            Case "frmLogin"
+                Dim login = DirectCast(f, BrivoTra.frmLogin)
+                login.txtUserID.Text = "admin"
+                login.btnOK.PerformClick()
+            Case "frmRegisterFreeLicense"
+                DirectCast(f, BrivoTra.frmRegisterFreeLicense).btnExistingUser.PerformClick()
+            Case "frmRegistrationNew"
+                DirectCast(f, BrivoTra.frmRegistrationNew).btnClose.PerformClick()
+        End Select
+    End Sub
+
+    Public Shared Function StartProgram() As List(Of String)
+        NewDatabase()
+        BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQlServerName", "127.0.0.1,1433")
+        BrivoTra.RegistryAccess.SetKeyValue(AppKey, "ServerPCName", Environment.MachineName)
+        Return Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.Show(), AddressOf SignIn)
+    End Function
+
+    <Fact>
+    Public Sub StartSignsInAndOpensTheOrganisationListInDemo()
+        Dim messages = StartProgram()
+        Assert.Contains("Trial/Free Veriosn 365 day(s) remaining.", messages)
+        Assert.Equal("admin", BrivoTra.TPFormMain.strLoginUserName)
+        Assert.Equal(BrivoTra.License_Type.DEMO_ACTIVE, BrivoTra.TPFormMain.LicenseType)
+        Assert.True(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.Visible)
+        ' The first start records the trial's installation date.
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [EnterPrize Trial Version Details]")))
+    End Sub
+End Class
