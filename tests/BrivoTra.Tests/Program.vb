@@ -8,8 +8,9 @@ Imports System.Text.RegularExpressions
 ''' </summary>
 Public Module Program
 
-    Public Const Server As String = "Data Source =127.0.0.1,1433 ; Integrated Security=False ; User Id=sa ; Password=sa ;"
-    Public Const ConnectionString As String = Server & " Initial Catalog =TaxPro EnterPrize ; timeout = 0 "
+    ' The stand-in's port is 1433 unless SQLSTANDIN_PORT (as its run.sh takes it) says otherwise.
+    Public ReadOnly Server As String = "Data Source =127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "1433") & " ; Integrated Security=False ; User Id=sa ; Password=sa ;"
+    Public ReadOnly ConnectionString As String = Server & " Initial Catalog =TaxPro EnterPrize ; timeout = 0 "
     Public Const AppKey As String = "Software\Chartered Information System\TaxPro Enterprize"
     Private Patched As Boolean
 

@@ -22,7 +22,7 @@ Public Class StartTests
 
     Public Shared Function StartProgram() As List(Of String)
         NewDatabase()
-        BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQlServerName", "127.0.0.1,1433")
+        BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQlServerName", Server.Split("="c, ";"c)(1).Trim())
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "ServerPCName", Environment.MachineName)
         Return Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.Show(), AddressOf SignIn)
     End Function
