@@ -37,7 +37,7 @@ static class MakeMdf
         using (var cmd = new SqlCommand(sql, con)) { cmd.CommandTimeout = 0; cmd.ExecuteNonQuery(); }
     }
 
-    static void Attach(string connectionString, string mdfPath)
+    public static void Attach(string connectionString, string mdfPath)
     {
         string folder = Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(Path.GetDirectoryName(Path.GetFullPath(mdfPath)))), "SQL Database");
         Directory.CreateDirectory(folder);
