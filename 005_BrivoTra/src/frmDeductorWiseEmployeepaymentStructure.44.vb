@@ -296,7 +296,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanInterest).Value = SavedValue(drSaved, "HousingLoanInterest")
                 sprpaymentSummary_Sheet1.Cells(intRow, intPaymentPaidHolidayCol).Value = SavedValue(drSaved, "PaidHolidays")
                 sprpaymentSummary_Sheet1.Cells(intRow, intPaymentLayOffCol).Value = SavedValue(drSaved, "LayOff")
-                sprpaymentSummary_Sheet1.Cells(intRow, intPaymentMadeColumn).Value = (SavedValue(drSaved, "PaymentMade") <> 0)
+                sprpaymentSummary_Sheet1.Cells(intRow, intPaymentMadeColumn).Value = IsYes(drSaved("PaymentMade"))
                 If dtSalary.Columns.Contains("InstrumentDetails") Then sprpaymentSummary_Sheet1.Cells(intRow, intInstrumentDetailColumn).Text = drSaved("InstrumentDetails").ToString
             Else
                 sprpaymentSummary_Sheet1.Cells(intRow, intPaymentModeColumn).Text = drEmp("PaymentMode").ToString
@@ -394,7 +394,12 @@ Prorated:
                 End If
             End If
         Next
-        ''Arrears paid this month go into their heads, their PF and ESIC into PF and ESIC
+        For intCol = 6 To intGrossSalaryColumn - 1
+            dblAmount = Val(sprpaymentSummary_Sheet1.Cells(intRow, intCol).Value)
+            If sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, intCol).Tag & "" = "1" Then dblPFBase = dblPFBase + dblAmount
+            If sprpaymentSummary_Sheet1.ColumnHeader.Cells(2, intCol).Tag & "" = "1" Then dblESICBase = dblESICBase + dblAmount
+        Next
+        ''Arrears paid this month go into their heads; their PF and ESIC, worked out with the arrears, into PF and ESIC
         For Each drArrear As DataRow In dsArrears.Tables(0).Select("EmployeeID=" & strEmpID)
             For intCol = 6 To intGrossSalaryColumn - 1
                 sprpaymentSummary_Sheet1.Cells(intRow, intCol).Value = Val(sprpaymentSummary_Sheet1.Cells(intRow, intCol).Value) + SavedValue(drArrear, sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, intCol).Text)
@@ -405,8 +410,6 @@ Prorated:
         For intCol = 6 To intGrossSalaryColumn - 1
             dblAmount = Val(sprpaymentSummary_Sheet1.Cells(intRow, intCol).Value)
             dblGross = dblGross + dblAmount
-            If sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, intCol).Tag & "" = "1" Then dblPFBase = dblPFBase + dblAmount
-            If sprpaymentSummary_Sheet1.ColumnHeader.Cells(2, intCol).Tag & "" = "1" Then dblESICBase = dblESICBase + dblAmount
             If PTAllowances.Contains(sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, intCol).Text) Then dblPTBase = dblPTBase + dblAmount
         Next
         If SpecialCommissionApplicable = True Then
