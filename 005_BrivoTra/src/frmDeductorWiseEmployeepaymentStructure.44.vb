@@ -37,7 +37,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         dblMonthDays = DateDiff(DateInterval.Day, dtPeriodFrom, dtPeriodTo) + 1
 
         ''Employees of the filters, with their PF and ESIC details (the columns the other routines read from dsEmployee)
-        StrSql = "Select A.EmployeeID As MasterID,A.EmpID,A.NamePrefix,A.FirstName,A.MiddleName,A.LastName,A.FatherName,A.PAN,A.JoinDate,A.LeavingDate,A.Branch,A.Department,A.Class,A.[Group],A.Designation,A.EMail,A.ShiftApplicable,A.EmployementType,A.PaymentMode,A.DoNotComputePT," & _
+        StrSql = "Select A.EmployeeID As MasterID,A.EmpID,A.AssesseeNo,A.UAN,A.NamePrefix,A.FirstName,A.MiddleName,A.LastName,A.FatherName,A.PAN,A.JoinDate,A.LeavingDate,A.Branch,A.Department,A.Class,A.[Group],A.Designation,A.EMail,A.ShiftApplicable,A.EmployementType,A.PaymentMode,A.DoNotComputePT," & _
                  "P.PFApplicable,P.PFApplicableDate,P.PFAmountConsidered,P.FixPFTo15000,P.AlwaysClaculatePFOnBasicOnly,P.VPFApplicable,P.VPFRate,P.VPFAmount,P.VPFDate,S.ESICApplicable,S.ESICEffectiveDate" & _
                  " From [EmployeeInfo] A Left Join [Employee PFVPF Details] P On P.EmployeeID=A.EmployeeID And P.DeductorAssesseeNo=@DeductorAssesseeNo" & _
                  " Left Join [Employee ESIC Details] S On S.EmployeeID=A.EmployeeID And S.DeductorAssesseeNo=@DeductorAssesseeNo" & _
@@ -52,6 +52,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End Select
         If cboDepartment.SelectedIndex > 0 Then StrSql = StrSql & " And Upper(A.Department)=@Department"
         If cboClass.SelectedIndex > 0 Then StrSql = StrSql & " And Upper(A.[Group])=@Group"
+        If cboWorkingAT.SelectedIndex > 0 Then StrSql = StrSql & " And Upper(A.WorkingAT)=@WorkingAt"
+        ' An employee code typed in the box (Enter reloads the month) shows that employee only.
+        If Trim(txtEmpCode.Text) <> "" Then StrSql = StrSql & " And Upper(A.EmpID)=@EmpCode"
         Select Case cboPFStatus.SelectedIndex
             Case 1
                 StrSql = StrSql & " And A.EmployeeID In (Select Distinct EmployeeID From [Employee PFVPF Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And PFApplicable=1)"
@@ -71,6 +74,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         adEmployee.SelectCommand.Parameters.AddWithValue("@Branch", UCase(cboBranch.Text))
         adEmployee.SelectCommand.Parameters.AddWithValue("@Department", UCase(cboDepartment.Text))
         adEmployee.SelectCommand.Parameters.AddWithValue("@Group", UCase(cboClass.Text))
+        adEmployee.SelectCommand.Parameters.AddWithValue("@WorkingAt", UCase(cboWorkingAT.Text))
+        adEmployee.SelectCommand.Parameters.AddWithValue("@EmpCode", UCase(Trim(txtEmpCode.Text)))
         dsEmployee.Tables.Clear()
         adEmployee.Fill(dsEmployee, "Employee")
 
@@ -180,6 +185,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
             ''Attendance row
             sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text = strEmpID
+            ' The row header shows the employee code, which the imports match on; its Tag keeps the UAN for the payslip.
+            sprAttaindenceReg_Sheet1.RowHeader.Cells(intRow, 1).Text = drEmp("EmpID").ToString
+            sprAttaindenceReg_Sheet1.RowHeader.Cells(intRow, 1).Tag = drEmp("UAN").ToString
             sprAttaindenceReg_Sheet1.Cells(intRow, 1).Text = Trim(Replace(Trim(drEmp("NamePrefix").ToString & " " & drEmp("FirstName").ToString & " " & drEmp("MiddleName").ToString) & " " & drEmp("LastName").ToString, "  ", " "))
             sprAttaindenceReg_Sheet1.Cells(intRow, 2).Text = drEmp("Class").ToString
             ' Read by position elsewhere: 0 location, 1 department, 2 shift applicable, 4 designation, 5 email, 6 EmpID, 7 employment type.
@@ -252,6 +260,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
             ''Payment row
             sprpaymentSummary_Sheet1.Cells(intRow, 0).Text = strEmpID
+            ' The bank details of the payslip are found by the employee's assessee number.
+            sprpaymentSummary_Sheet1.Cells(intRow, 0).Tag = Val(drEmp("AssesseeNo").ToString)
+            sprpaymentSummary_Sheet1.RowHeader.Cells(intRow, 1).Text = drEmp("EmpID").ToString
             sprpaymentSummary_Sheet1.Cells(intRow, 1).Text = sprAttaindenceReg_Sheet1.Cells(intRow, 1).Text
             ' Element 2 is the branch key SaveAttendanceDetails reads.
             sprpaymentSummary_Sheet1.Cells(intRow, 1).Tag = Replace(drEmp("EmpID").ToString, ",", " ") & "," & Replace(drEmp("Designation").ToString, ",", " ") & "," & Replace(drEmp("Branch").ToString, ",", " ")
@@ -365,6 +376,8 @@ ErrHandler:
             strHeader = sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, intCol).Text
             dblAmount = 0
             If Not drPay Is Nothing Then dblAmount = SavedValue(drPay, strHeader)
+            ' The Tag keeps the month's full amount, which the overtime allowance formulas read.
+            sprpaymentSummary_Sheet1.Cells(intRow, intCol).Tag = dblAmount
             ' A variable head takes the amount entered in the attendance grid.
             For intAttCol As Integer = intAttVariableAllowanceColumnStart To IIf(intAttVariableAllowanceColumnStart > 0, intAttArearsColumn - 1, -1)
                 If sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, intAttCol).Text = strHeader Or sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, intAttCol).Tag & "" = strHeader Then
