@@ -583,7 +583,10 @@ L1:     LogError(Err.Description, "cmdAddUpdateEmployee1_Click", True)
 
     Private Sub picEmployeeDocuments_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picEmployeeDocuments.Click
         pnlDocumentAttatched.Visible = Not pnlDocumentAttatched.Visible
-        If pnlDocumentAttatched.Visible Then pnlDocumentAttatched.BringToFront()
+        If pnlDocumentAttatched.Visible Then
+            pnlDocumentAttatched.BringToFront()
+            LoadEmployeeDocuments()
+        End If
     End Sub
 
 #End Region
