@@ -355,8 +355,11 @@ Partial Public Class frmEmployeepayStructure
     End Sub
 
     Private Sub OpenIncrementLetterSettingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenIncrementLetterSettingToolStripMenuItem.Click
-        grpIncrementLetter.Visible = True
-        grpIncrementLetter.BringToFront()
+        Try
+            ShowIncrementLetter()
+        Catch ex As Exception
+            LogError(ex.Message, "OpenIncrementLetterSettingToolStripMenuItem_Click", True)
+        End Try
     End Sub
 
     Private Sub mnuHideRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHideRow.Click
