@@ -59,4 +59,37 @@ Public Class WeeklyOffAndLetterTests
         Assert.Equal("Organization Name", g.sprIncrementLetter_Sheet1.Cells(2, 0).Text)
         g.Dispose()
     End Sub
+    <Fact>
+    Public Sub IncrementLetterListsThePayHeadsAndTheCTCAnnexureAddsTheEmployerShareAndTheYear()
+        NewDatabase()
+        Dim f As New BrivoTra.frmEmployeepayStructure()
+        With f.sprPaymentStructure_Sheet1
+            .RowCount = 1
+            .ColumnCount = 10
+            .Columns(6).Label = "Basic Pay*"
+            .Columns(7).Label = "Employer PF Contribution"
+            .Columns(8).Label = "Total Salary"
+            .Cells(0, 0).Text = "7" : .Cells(0, 1).Text = "E7" : .Cells(0, 2).Text = "ASHA" : .Cells(0, 3).Text = "APR"
+            .Cells(0, 6).Text = "10000" : .Cells(0, 7).Text = "1200" : .Cells(0, 8).Text = "10000"
+            .SetActiveCell(0, 2)
+        End With
+        f.GetType().GetField("intSalaryColumn", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, 8)
+        Raise(f, "GenerateIncrementLetterForSelectedEmployeeToolStripMenuItem_Click", EventArgs.Empty)
+        With f.sprIncrementLetter_Sheet1
+            Assert.Equal("ASHA", .Cells(4, 2).Text)
+            Assert.Equal("E7", .Cells(5, 2).Text)
+            Assert.Equal("Basic Pay", .Cells(10, 1).Text)
+            Assert.Equal("10000.00", .Cells(10, 4).Text)
+            Assert.Equal("Total Salary", .Cells(11, 1).Text)
+        End With
+        Raise(f, "EmployeeCTCAnnexureToolStripMenuItem_Click", EventArgs.Empty)
+        With f.sprIncrementLetter_Sheet1
+            Assert.Equal("CTC ANNEXURE", .Cells(6, 1).Text)
+            Assert.Equal("Employer PF Contribution", .Cells(11, 1).Text)
+            Assert.Equal("11200.00", .Cells(12, 4).Text)
+            Assert.Equal("134400.00", .Cells(13, 4).Text)
+            Assert.Equal("Particulars", .Cells(9, 1).Text)
+        End With
+        f.Dispose()
+    End Sub
 End Class
