@@ -413,6 +413,7 @@ Partial Class frmOrganisationIndex
         '
         'cboSEarchGroup
         '
+        Me.cboSEarchGroup.Items.AddRange(New Object() {"(ALL)"})
         Me.cboSEarchGroup.Location = New System.Drawing.Point(94, 174)
         Me.cboSEarchGroup.Name = "cboSEarchGroup"
         Me.cboSEarchGroup.Size = New System.Drawing.Size(190, 21)

@@ -1,0 +1,148 @@
+''' <summary>The sign-in and the settings the main menu opens without an organisation.</summary>
+<Collection("Program")>
+Public Class StartUpFormTests
+    Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    ''' <summary>The start, then an organisation (DeductorId 8, AssesseeNo 801) found and picked in the organisation list.</summary>
+    Friend Shared Sub OpenOrganisation()
+        StartTests.StartProgram()
+        Exec("Insert Into [DeductorInfo](DeductorId,AssesseeNo,PAN,FirstName,City,State,TAN,OrgName) Values(8,801,'AAACB1234B','Bharat Mills','Pune','MAHARASHTRA','PNEB12345B','Bharat Mills')")
+        Dim orgs = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        ' The list as the start leaves it finds the new organisation (it has no group).
+        Answering(Sub()
+                      orgs.cmdFind.PerformClick()
+                      orgs.lstAssesseeDisplay.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = "Bharat Mills").Selected = True
+                  End Sub)
+        Assert.Equal(801, BrivoTra.TPFormMain.intDeductorAssesseeNo)
+    End Sub
+
+    ''' <summary>Log Out signs in afresh: a wrong password is refused and the window stays; the user ID is
+    ''' taken without regard to case and the user's permitted organisations and branches are read.</summary>
+    <Fact>
+    Public Sub SignInRefusesAWrongPasswordAndReadsThePermissionsOfTheUser()
+        StartTests.StartProgram()
+        Exec("Insert Into [Login Details](UserID,Password) Values('Clerk','pw1')")
+        Exec("Insert Into [User Permissions](DeductorAssesseeNo,AccessLevel,UserID) Values(501,'Clerk','CLERK')")
+        Exec("Insert Into [UserBranchPermission](UserName,DeductorAssesseeNo,Branchpermitted) Values('clerk',501,'Pune')")
+        Dim stayedOpen As Boolean
+        Dim messages = Answering(Sub() Main.ToolStripMenuItem15.PerformClick(),
+                                 Sub(f)
+                                     If TypeOf f IsNot BrivoTra.frmLogin Then Exit Sub
+                                     Dim login = DirectCast(f, BrivoTra.frmLogin)
+                                     login.txtUserID.Text = "clerk"
+                                     login.txtPassword.Text = "PW1"
+                                     login.btnOK.PerformClick()
+                                     stayedOpen = login.Visible
+                                     login.txtPassword.Text = "pw1"
+                                     login.btnOK.PerformClick()
+                                 End Sub)
+        Assert.Contains("Invalid User ID or Password.", messages)
+        Assert.True(stayedOpen)
+        Assert.Equal("clerk", BrivoTra.TPFormMain.strLoginUserName)
+        Assert.False(BrivoTra.TPFormMain.blnAdminLevel)
+        Dim permitted = BrivoTra.TPFormMain.PermittedOrganisations.Tables("PermittedOrganisations")
+        Assert.Equal(1, permitted.Rows.Count)
+        Assert.Equal("Clerk", permitted.Rows(0)("AccessLevel"))
+        Assert.Equal("Pune", BrivoTra.TPFormMain.PermittedBranch.Tables(0).Rows(0)("Branchpermitted"))
+        ' Back to the administrator, whom the other tests expect.
+        Answering(Sub() Main.ToolStripMenuItem15.PerformClick(), AddressOf StartTests.SignIn)
+        Assert.True(BrivoTra.TPFormMain.blnAdminLevel)
+    End Sub
+
+    ''' <summary>Settings > Master sets the deletion password, changes it only on the current one (any case)
+    ''' and removes it with a blank one.</summary>
+    <Fact>
+    Public Sub DeletionPasswordIsSetChangedAndRemoved()
+        StartTests.StartProgram()
+        Main.MasterToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmSetDeletionPassword
+        Assert.True(f.Visible)
+        Assert.False(f.txtCurrentPassword.Enabled)
+        Dim save = Function(current As String, newPassword As String, confirm As String)
+                       f.txtCurrentPassword.Text = current
+                       f.txtNewPassword.Text = newPassword
+                       f.txtConfirmPassword.Text = confirm
+                       Return Answering(Sub() f.btnSave.PerformClick())
+                   End Function
+        Assert.Contains("The new password and its confirmation differ.", save("", "abc", "abd"))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Password For Deletion]")))
+        Assert.Contains("Deletion password saved.", save("", "abc", "abc"))
+        Assert.Equal("abc", Scalar("Select Password From [Password For Deletion]"))
+        Assert.True(BrivoTra.TPFormMain.DeleteSecurity)
+
+        Assert.Contains("Incorrect Password.", save("abd", "xyz", "xyz"))
+        Assert.Equal("abc", Scalar("Select Password From [Password For Deletion]"))
+        Assert.Contains("Deletion password saved.", save("ABC", "xyz", "xyz"))
+        Assert.Equal("xyz", Scalar("Select Password From [Password For Deletion]"))
+
+        Assert.Contains("Deletion password removed.", save("xyz", "", ""))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Password For Deletion]")))
+        Assert.False(BrivoTra.TPFormMain.DeleteSecurity)
+        f.Close()
+    End Sub
+
+    ''' <summary>Settings > Mail Settings keeps the organisation's mail account and shows it again; an SMTP
+    ''' account needs its host.</summary>
+    <Fact>
+    Public Sub MailSettingsAreSavedAndShownAgain()
+        OpenOrganisation()
+        Main.MailSettingsToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmE_mailSetting
+        f.txtMailAddress.Text = "pay@bharat.example"
+        Assert.Contains("Enter the SMTP host name.", Answering(Sub() f.btnSave.PerformClick()))
+        f.txtHostName.Text = "127.0.0.1"
+        f.txtSmtpPort.Text = "2525"
+        f.txtUserName.Text = "pay"
+        f.txtMessage.Text = "Your payslip"
+        Assert.Contains("Mail settings saved.", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal("127.0.0.1", Scalar("Select HostName From [Deductor E-Mail Details] Where DeductorAssesseeNo=801 And DefaultAccount=1"))
+        Assert.Equal("Your payslip", Scalar("Select MalMessage From [Deductor Mail Message] Where DeductorAssesseeNo=801 And MailType='Pay Slip'"))
+        Assert.Equal("pay@bharat.example", Scalar("Select SenderEmail From MailSetting Where DeductorID=8"))
+        f.Close()
+        Main.MailSettingsToolStripMenuItem.PerformClick()
+        f = BrivoTra.My.MyProject.Forms.frmE_mailSetting
+        Assert.Equal("2525", f.txtSmtpPort.Text)
+        Assert.Equal("pay@bharat.example", f.txtMailAddress.Text)
+        f.Close()
+    End Sub
+
+    ''' <summary>Attendance > Attendance Codes starts from the default codes, saves them for the organisation,
+    ''' and refuses a code given to two types.</summary>
+    <Fact>
+    Public Sub AttendanceCodesAreSavedAndACodeIsNotSharedByTwoTypes()
+        OpenOrganisation()
+        Main.AttendanceCodesToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmCustomize
+        Dim row = Function(type As String) f.dgvCodes.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(f.colType.Index).Value) = type)
+        Assert.Equal("PL", row("Paid Leaves").Cells(f.colCode.Index).Value)
+        row("Paid Leaves").Cells(f.colCode.Index).Value = "A"
+        Assert.Contains("The code A is given to more than one type.", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [AttendanceCode] Where DeductorAssesseeNo=801")))
+        row("Paid Leaves").Cells(f.colCode.Index).Value = "PX"
+        Assert.Contains("Attendance codes saved.", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal(15, CInt(Scalar("Select Count(*) From [AttendanceCode] Where DeductorAssesseeNo=801")))
+        Assert.Equal("PX", Scalar("Select AttCode From [AttendanceCode] Where DeductorAssesseeNo=801 And AttCodeID=1"))
+        f.Close()
+    End Sub
+
+    ''' <summary>Tools > Employee Management moves an employee to another department and logs the move; a move to
+    ''' where the employee already is (any case) is refused.</summary>
+    <Fact>
+    Public Sub TransferMovesTheEmployeeAndLogsIt()
+        OpenOrganisation()
+        Exec("Insert Into [Employee Department Info](DeductorAssesseeNo,Departmentname) Values(801,'Accounts'),(801,'Stores')")
+        Exec("Insert Into [EmployeeInfo](DeductorId,EmployeeId,AssesseeNo,FirstName,LastName,JoinDate,Department,EmpID) Values(8,5,801,'Asha','K','01/04/2020','Accounts','E5')")
+        Main.EmployeeManagementToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmEmployeeTransferApplication
+        f.cboEmployee.SelectedIndex = 0
+        f.cboTransferType.SelectedIndex = 1
+        Assert.Equal("Accounts", f.txtCurrentValue.Text)
+        f.cboNewValue.Text = "ACCOUNTS"
+        Assert.Contains("The employee is already there.", Answering(Sub() f.btnApply.PerformClick()))
+        f.cboNewValue.SelectedItem = "Stores"
+        Assert.Contains("Transfer saved.", Answering(Sub() f.btnApply.PerformClick()))
+        Assert.Equal("Stores", Scalar("Select Department From [EmployeeInfo] Where DeductorId=8 And EmployeeId=5"))
+        Assert.Equal("Accounts>Stores", Scalar("Select OriginalEvent+'>'+ChangedEvent From [Employee Transfer Log] Where DeductorAssesseeNo=801 And EmployeeID=5 And TransferEvent=2"))
+        f.Close()
+    End Sub
+End Class
