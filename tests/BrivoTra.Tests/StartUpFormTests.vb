@@ -6,7 +6,7 @@ Public Class StartUpFormTests
     ''' <summary>The start, then an organisation (DeductorId 8, AssesseeNo 801) found and picked in the organisation list.</summary>
     Friend Shared Sub OpenOrganisation()
         StartTests.StartProgram()
-        Exec("Insert Into [DeductorInfo](DeductorId,AssesseeNo,PAN,FirstName,City,State,TAN,OrgName) Values(8,801,'AAACB1234B','Bharat Mills','Pune','MAHARASHTRA','PNEB12345B','Bharat Mills')")
+        Exec("Insert Into [DeductorInfo](DeductorId,AssesseeNo,PAN,FirstName,City,State,TAN,OrgName,OfficeStatus,DeductorType) Values(8,801,'AAACB1234B','Bharat Mills','Pune','MAHARASHTRA','PNEB12345B','Bharat Mills',0,1)")
         Dim orgs = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
         ' The list as the start leaves it finds the new organisation (it has no group).
         Answering(Sub()
