@@ -2,7 +2,12 @@
 ''' SMS control (its stand-in writes one outbox line per number).</summary>
 <Collection("Program")>
 Public Class SmsTests
+    Implements IDisposable
     Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        StartUpFormTests.CloseProgram()
+    End Sub
 
     <Fact>
     Public Sub SendingToMarkedEmployeesPutsOneMessageForEachInTheOutbox()

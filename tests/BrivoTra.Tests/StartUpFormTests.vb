@@ -1,7 +1,21 @@
 ''' <summary>The sign-in and the settings the main menu opens without an organisation.</summary>
 <Collection("Program")>
 Public Class StartUpFormTests
+    Implements IDisposable
     Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    ''' <summary>The main form is closed after each test, so that the next StartProgram starts the program again.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseProgram()
+    End Sub
+
+    Friend Shared Sub CloseProgram()
+        Answering(Sub()
+                      For Each f In Application.OpenForms.OfType(Of BrivoTra.frmTaxProMainForm)().ToList()
+                          f.Close()
+                      Next
+                  End Sub)
+    End Sub
 
     ''' <summary>The start, then an organisation (DeductorId 8, AssesseeNo 801) found and picked in the organisation list.</summary>
     Friend Shared Sub OpenOrganisation()
@@ -143,6 +157,28 @@ Public Class StartUpFormTests
         Assert.Contains("Transfer saved.", Answering(Sub() f.btnApply.PerformClick()))
         Assert.Equal("Stores", Scalar("Select Department From [EmployeeInfo] Where DeductorId=8 And EmployeeId=5"))
         Assert.Equal("Accounts>Stores", Scalar("Select OriginalEvent+'>'+ChangedEvent From [Employee Transfer Log] Where DeductorAssesseeNo=801 And EmployeeID=5 And TransferEvent=2"))
+        f.Close()
+    End Sub
+
+    ''' <summary>Tools > Employee Mapping Utility maps an employee to the same person in another organisation
+    ''' and unmaps it.</summary>
+    <Fact>
+    Public Sub MappingLinksAnEmployeeToOneOfAnotherOrganisationAndUnmapsIt()
+        OpenOrganisation()
+        Exec("Insert Into [DeductorInfo](DeductorId,AssesseeNo,FirstName,OfficeStatus) Values(9,901,'Coastal Mills',0)")
+        Exec("Insert Into [EmployeeInfo](DeductorId,EmployeeId,AssesseeNo,FirstName,LastName,EmpID) Values(8,5,801,'Asha','K','E5'),(9,6,901,'Asha','K','C6')")
+        Main.EmployeeMappingUtilityToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmMapEmployee
+        f.lstEmployees.SelectedIndex = 0
+        Assert.Contains("Select the employee and the employee of the other organisation to map to.", Answering(Sub() f.btnMap.PerformClick()))
+        f.cboOrganisation.SelectedIndex = 0
+        f.lstTargets.SelectedIndex = 0
+        f.btnMap.PerformClick()
+        Assert.Equal("6/1", Scalar("Select Cast(MappedTO As nvarchar(10))+'/'+Cast(MappedFlag As nvarchar(10)) From [EmployeeInfo] Where EmployeeId=5"))
+        Assert.Contains("-> Asha", CStr(f.lstEmployees.Items(0)))
+        f.lstEmployees.SelectedIndex = 0
+        f.btnUnmap.PerformClick()
+        Assert.IsType(Of DBNull)(Scalar("Select MappedTO From [EmployeeInfo] Where EmployeeId=5"))
         f.Close()
     End Sub
 End Class
