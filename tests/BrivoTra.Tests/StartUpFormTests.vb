@@ -181,4 +181,32 @@ Public Class StartUpFormTests
         Assert.IsType(Of DBNull)(Scalar("Select MappedTO From [EmployeeInfo] Where EmployeeId=5"))
         f.Close()
     End Sub
+
+    ''' <summary>HR > Employee Code Generation keeps the order and choice of the code parts and the number of digits
+    ''' for all organisations; more than 17 digits are refused.</summary>
+    <Fact>
+    Public Sub CodeGenerationSettingsAreSavedInTheirOrder()
+        StartTests.StartProgram()
+        Main.EmployeeCodeGenerationToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmEmployeeCodeGeneration
+        Assert.True(f.optCommon.Checked)
+        f.lstCodeParts.SelectedIndex = f.lstCodeParts.Items.IndexOf("Branch Code")
+        f.lstCodeParts.SetItemChecked(f.lstCodeParts.SelectedIndex, True)
+        f.btnMoveUp.PerformClick()
+        f.btnMoveUp.PerformClick()
+        f.txtNoOfDigits.Text = "18"
+        Assert.Contains("The number of digits must be from 0 to 17.", Answering(Sub() f.btnSave.PerformClick()))
+        f.txtNoOfDigits.Text = "4"
+        f.txtStartingCode.Text = "100"
+        Assert.Contains("Employee code generation settings saved.", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal(1, CInt(Scalar("Select CodeGenerationType From [Employee Code Generation Type]")))
+        Assert.Equal("Branch Code", Scalar("Select IdField From [Common Employee Code Generation Settings] Where SrNo=1 And IncludeField=1 And NoOfDigitsInCode=4 And StartingEmployeeCode=100"))
+        f.Close()
+        Main.EmployeeCodeGenerationToolStripMenuItem.PerformClick()
+        f = BrivoTra.My.MyProject.Forms.frmEmployeeCodeGeneration
+        Assert.Equal("Branch Code", f.lstCodeParts.Items(0))
+        Assert.True(f.lstCodeParts.GetItemChecked(0))
+        Assert.Equal("4", f.txtNoOfDigits.Text)
+        f.Close()
+    End Sub
 End Class
