@@ -209,4 +209,35 @@ Public Class StartUpFormTests
         Assert.Equal("4", f.txtNoOfDigits.Text)
         f.Close()
     End Sub
+
+    ''' <summary>Tools > Import Master Data From Excel Sheet reads the employees of a workbook and adds the ticked ones
+    ''' to the organisation; with none ticked nothing is added.</summary>
+    <Fact>
+    Public Sub ImportAddsTheTickedEmployeesOfTheWorkbook()
+        OpenOrganisation()
+        Dim book = Path.Combine(Path.GetTempPath(), "tst-import-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook(), fs As New FileStream(book, FileMode.Create)
+            Dim sh = wb.CreateSheet("Employees")
+            For r = 0 To 2
+                Dim row = sh.CreateRow(r)
+                Dim values = {New String() {"Employee Code", "First Name", "Middle Name", "Last Name"}, New String() {"E1", "Asha", "", "Rao"}, New String() {"E2", "Ravi", "", "Shah"}}(r)
+                For c = 0 To values.Length - 1
+                    row.CreateCell(c).SetCellValue(values(c))
+                Next
+                row.CreateCell(16).SetCellValue(If(r = 0, "Mobile No", "98000000" & r))
+            Next
+            wb.Write(fs)
+        End Using
+        Main.ImportMasterDataFromExcelSheetToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmImportFromExcell
+        f.txtFilePath.Text = book
+        f.btnRead.PerformClick()
+        Assert.Equal(2, f.dgvEmployees.Rows.Count)
+        Assert.Contains("Select the employee(s) to import.", Answering(Sub() f.butImportSelectedRecord.PerformClick()))
+        f.dgvEmployees.Rows(1).Cells(0).Value = True
+        Assert.Contains("1 of 1 employee(s) imported.", Answering(Sub() f.butImportSelectedRecord.PerformClick()))
+        Assert.Equal("E2 Ravi Shah 980000002", Scalar("Select EmpID+' '+FirstName+' '+LastName+' '+CellNo From [EmployeeInfo] Where DeductorId=8"))
+        f.Close()
+        File.Delete(book)
+    End Sub
 End Class
