@@ -240,4 +240,28 @@ Public Class StartUpFormTests
         f.Close()
         File.Delete(book)
     End Sub
+
+    ''' <summary>Attendance > Attendance Manager keeps the company heading and the dated events, shown again when it
+    ''' opens; an event needs a heading.</summary>
+    <Fact>
+    Public Sub AttendanceManagerKeepsTheHeadingAndTheEvents()
+        OpenOrganisation()
+        Main.AttendanceManagerToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmConfigureAttendanceManager
+        f.txtCompanyHeader.Text = "Bharat Mills, Pune"
+        Assert.Contains("Enter the event heading.", Answering(Sub() f.btnAddEvent.PerformClick()))
+        f.dtpEventDate.Value = New Date(2026, 8, 15)
+        f.txtEventHeading.Text = "Independence Day"
+        f.btnAddEvent.PerformClick()
+        Assert.Contains("Attendance manager settings saved.", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal("Bharat Mills, Pune", Scalar("Select CompanyHeader From [Configure Attendance Manager] Where DeductorAssesseeNo=801"))
+        Assert.Equal("Independence Day", Scalar("Select EventHeading From [Company Event Details] Where DeductorAssesseeNo=801 And EventID=1"))
+        f.Close()
+        Main.AttendanceManagerToolStripMenuItem1.PerformClick()
+        f = BrivoTra.My.MyProject.Forms.frmConfigureAttendanceManager
+        Assert.Equal("Bharat Mills, Pune", f.txtCompanyHeader.Text)
+        Assert.Equal(1, f.lstEvents.Items.Count)
+        Assert.Contains("Independence Day", CStr(f.lstEvents.Items(0)))
+        f.Close()
+    End Sub
 End Class
