@@ -1,4 +1,4 @@
-''' <summary>The sign-in and the settings the main menu opens without an organisation.</summary>
+''' <summary>The sign-in, and the settings, tools and HR screens that the main menu opens.</summary>
 <Collection("Program")>
 Public Class StartUpFormTests
     Implements IDisposable
