@@ -14,8 +14,6 @@ Public Class SmsTests
         Dim outbox = Path.Combine(Path.GetTempPath(), "tst-sms-outbox-" & Guid.NewGuid().ToString("N") & ".txt")
         Environment.SetEnvironmentVariable("SENDSMS_OUTBOX", outbox)
         StartUpFormTests.OpenOrganisation()
-        ' The employee list reads [Work Status Info].Fy, which neither the base schema nor the patches create.
-        Exec("Alter Table [Work Status Info] Add [Fy] [nvarchar] (10) Null")
         For Each e In {New Object() {1, "Asha", "9800000001"}, New Object() {2, "Ravi", "9800000002"}, New Object() {3, "Uma", "9800000003"}}
             Exec("Insert Into [EmployeeInfo](DeductorId,EmployeeId,AssesseeNo,FirstName,LastName,JoinDate,CellNo,EntryDate) Values(8,@p0,801,@p1,'K','01/04/2020',@p2,@p3)", e(0), e(1), e(2), Date.Today)
         Next

@@ -1114,6 +1114,12 @@ CREATE TABLE [dbo].[ESICCoverageSlab] (
 )
 GO
 
+CREATE TABLE [dbo].[Establishment ESIC Details] (
+	[DeductorAssesseeNo] [bigint] NULL,
+	[ESICRegDate] [nvarchar] (25) NULL
+)
+GO
+
 CREATE TABLE [dbo].[Form 16A TDS] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
@@ -2153,7 +2159,8 @@ CREATE TABLE [dbo].[Work Status Info] (
 	[EmployeeID] [bigint] NULL,
 	[WorkStatus] [nvarchar] (100) NULL,
 	[DeducteeID] [bigint] NULL,
-	[PurchaserID] [bigint] NULL
+	[PurchaserID] [bigint] NULL,
+	[Fy] [nvarchar] (10) NULL
 )
 GO
 
