@@ -15,7 +15,6 @@ Partial Public Class frmTDSComputation
             Exit Sub
         End If
 
-        blnSalaryTDSModule = True
         Dim txtType As New FarPoint.Win.Spread.CellType.TextCellType
         Dim intMonths As Integer = 0
         Dim dtMonthlyDate As DateTime

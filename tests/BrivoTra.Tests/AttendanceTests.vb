@@ -1,0 +1,42 @@
+Imports BrivoTra
+
+''' <summary>Holidays, attendance, leave structure and shifts of the test organisation (see Org).</summary>
+<Collection("Program")>
+Public Class AttendanceTests
+
+    Public Sub New()
+        Org.Ready()
+    End Sub
+
+    Private Function Holidays() As frmHolidayList
+        RunMenu("HolidayControlToolStripMenuItem_Click")
+        Return Global.BrivoTra.My.MyProject.Forms.frmHolidayList
+    End Function
+
+    <Fact>
+    Public Sub HolidayListSavesTheYearsHolidays()
+        Dim f = Holidays()
+        f.sprHolidayList_Sheet1.Cells(0, 0).Text = "Republic Day"
+        f.sprHolidayList_Sheet1.Cells(0, 1).Text = "26/01/" & (CInt(FY()) + 1)
+        f.sprHolidayList_Sheet1.Cells(0, 3).Value = True
+        Dim said = Press(f.btnSave)
+        Assert.Contains("Holiday list saved.", said)
+        Assert.Equal(New Date(CInt(FY()) + 1, 1, 26), CDate(Scalar("Select HDate From [HoliDayMaster] Where DeductorAssesseeNo=@p0 And FY=@p1 And HName='Republic Day'", AssesseeNo, FY())))
+        Assert.True(CBool(Scalar("Select HApplicable From [HoliDayPattern] Where DeductorAssesseeNo=@p0 And HDay='Republic Day'", AssesseeNo)))
+        Assert.Equal("Republic Day", f.sprHolidayList_Sheet1.Cells(0, 0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub HolidayListRefusesANameTwiceAndADateOutsideTheYear()
+        Dim f = Holidays()
+        f.sprHolidayList_Sheet1.Cells(5, 0).Text = "Holi"
+        f.sprHolidayList_Sheet1.Cells(5, 1).Text = "14/03/" & (CInt(FY()) + 1)
+        f.sprHolidayList_Sheet1.Cells(6, 0).Text = "holi"
+        f.sprHolidayList_Sheet1.Cells(6, 1).Text = "15/03/" & (CInt(FY()) + 1)
+        Assert.Contains("holi is entered more than once.", Press(f.btnSave))
+        f.sprHolidayList_Sheet1.Cells(6, 0).Text = "Diwali"
+        f.sprHolidayList_Sheet1.Cells(6, 1).Text = "01/11/" & (CInt(FY()) + 1)
+        Assert.Contains("The date of Diwali is not in F.Y. " & f.cboFinancialYear.Text & ".", Press(f.btnSave))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [HoliDayMaster] Where DeductorAssesseeNo=@p0 And HName In ('Holi','Diwali')", AssesseeNo)))
+    End Sub
+End Class
