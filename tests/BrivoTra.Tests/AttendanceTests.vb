@@ -39,4 +39,18 @@ Public Class AttendanceTests
         Assert.Contains("The date of Diwali is not in F.Y. " & f.cboFinancialYear.Text & ".", Press(f.btnSave))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [HoliDayMaster] Where DeductorAssesseeNo=@p0 And HName In ('Holi','Diwali')", AssesseeNo)))
     End Sub
+
+    <Fact>
+    Public Sub LeaveStructureSavesTheOrganisationsLeaveTypes()
+        RunMenu("EmployeewiseLeaveStructureToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmEmployeeWiseLeaveStructure
+        Raise(f, "LinkLabel1_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing)) ' opens the organisation's leave list
+        f.sprOrgLeaves_Sheet1.Cells(0, 1).Text = "Casual Leave" ' typed
+        f.sprOrgLeaves_Sheet1.Cells(0, 2).Text = "CL"
+        Raise(f, "sprOrgLeaves_EditChange", New FarPoint.Win.Spread.EditorNotifyEventArgs(0, 1))
+        Press(f.btnSaveLeave)
+        Assert.Equal("CL", Scalar("Select Remark From [OrgEmpleaveMaster] Where DeductorAssesseeNo=@p0 And PaidLeave='Casual Leave'", AssesseeNo))
+        ' Each leave type gets its column in the monthly attendance register.
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From INFORMATION_SCHEMA.COLUMNS Where Table_name='Employee Attaindence Register' And Column_name='Casual Leave'")))
+    End Sub
 End Class

@@ -117,4 +117,17 @@ Public Class PayrollTests
         Assert.Contains("Targets for MAY saved.", said)
         Assert.Equal(250.0, CDbl(Scalar("Select Target From [Employee Target Sheet] Where DeductorAssesseeNo=@p0 And FY=@p1 And TargetMonth='MAY' And EmployeeID=602", AssesseeNo, FY())))
     End Sub
+
+    <Fact>
+    Public Sub SalaryControlStatementTotalsTheMonthsSalaries()
+        For Each row In {New Object() {601, 20000.0, 1800.0, 18200.0}, New Object() {602, 30000.0, 1800.0, 28200.0}}
+            Exec("Insert Into [Monthly Salary Details] (DeductorAssesseeNo,EmployeeID,FY,SalMonth,MonthID,GrossSalary,PF,NetSalary) Values (@p0,@p1,@p2,'May',2,@p3,@p4,@p5)", AssesseeNo, row(0), FY(), row(1), row(2), row(3))
+        Next
+        RunMenu("SalaryControlStatementToolStripMenuItem_Click")
+        Dim sheet = Global.BrivoTra.My.MyProject.Forms.frmReportSalaryControl.sprSalaryControl_Sheet1
+        Assert.Equal("MAY", sheet.Cells(1, 0).Text)
+        Assert.Equal({2.0, 50000.0, 3600.0}, {CDbl(sheet.Cells(1, 1).Value), CDbl(sheet.Cells(1, 2).Value), CDbl(sheet.Cells(1, 3).Value)})
+        Assert.Equal("Total", sheet.Cells(12, 0).Text)
+        Assert.Equal(46400.0, CDbl(sheet.Cells(12, 9).Value))
+    End Sub
 End Class
