@@ -53,4 +53,21 @@ Public Class AttendanceTests
         ' Each leave type gets its column in the monthly attendance register.
         Assert.Equal(1, CInt(Scalar("Select Count(*) From INFORMATION_SCHEMA.COLUMNS Where Table_name='Employee Attaindence Register' And Column_name='Casual Leave'")))
     End Sub
+
+    <Fact>
+    Public Sub ManualAttendanceRegisterSavesTheMonthAndReadsItBack()
+        RunMenu("ToolStripMenuItem18_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmManualAttendanceRegister
+        Dim sheet = f.sprMonthlyRegister_Sheet1
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Assert.Equal("601", sheet.Cells(0, 0).Text)
+        Assert.Equal("03/05/" & FY(), CStr(sheet.ColumnHeader.Cells(1, 7).Tag))
+        sheet.Cells(0, 7).Text = "A"
+        Answering(Sub() f.cmdSave.PerformClick())
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Manual Daily Attendance] Where DeductorAssesseeNo=@p0 And EmployeeID=601 And AttCode='A'", AssesseeNo)))
+        Assert.Equal(31, CInt(Scalar("Select Count(*) From [Manual Daily Attendance] Where DeductorAssesseeNo=@p0 And EmployeeID=601", AssesseeNo)))
+        Answering(Sub() f.cboMonth.Text = "JUN")
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Assert.Equal({"P", "A"}, {sheet.Cells(0, 6).Text, sheet.Cells(0, 7).Text})
+    End Sub
 End Class
