@@ -70,4 +70,19 @@ Public Class AttendanceTests
         Answering(Sub() f.cboMonth.Text = "MAY")
         Assert.Equal({"P", "A"}, {sheet.Cells(0, 6).Text, sheet.Cells(0, 7).Text})
     End Sub
+
+    <Fact>
+    Public Sub ShiftManagementSavesAShiftAndRefusesOneWithoutTimings()
+        RunMenu("ShiftControlToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmShiftManagement
+        Dim sheet = f.sprShiftDetails_Sheet1
+        sheet.Cells(0, 0).Text = "General"
+        sheet.Cells(0, 1).Text = "G"
+        sheet.Cells(0, 4).Text = "09:00"
+        Dim said = Press(f.btnSave)
+        Assert.Contains(said, Function(m) m.StartsWith("Improper shift details in Row No.1"))
+        sheet.Cells(0, 5).Text = "18:00"
+        said = Press(f.btnSave)
+        Assert.Equal("G", Scalar("Select ShiftCode From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftName='General'", AssesseeNo))
+    End Sub
 End Class

@@ -130,4 +130,23 @@ Public Class PayrollTests
         Assert.Equal("Total", sheet.Cells(12, 0).Text)
         Assert.Equal(46400.0, CDbl(sheet.Cells(12, 9).Value))
     End Sub
+
+    <Fact>
+    Public Sub WeeklyPaymentDetailsSavesTheWeeksWages()
+        If CInt(Scalar("Select Count(*) From [Deductor Salary Structure] Where AssesseeNo=@p0", AssesseeNo)) = 0 Then
+            Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf,WeekStartFrom,WeekEndAt) Values (@p0,@p1,'APR','01','Month End','1','Monday','Sunday')", AssesseeNo, FY())
+            Exec("Insert Into [Deductor Salary Structure] (AssesseeNo,DeductorId,FinancialYear,SalaryDetails,DeductionDetails) Values (@p0,@p1,@p2,'Basic','Canteen')", AssesseeNo, DeductorId, FY())
+            Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,JoinDate,PaymentType,EmployementType) Values (@p0,612,@p1,'12','Wage','Earner','01/04/2020',1,'On DailyWages')", DeductorId, AssesseeNo)
+        End If
+        RunMenu("mnuWeeklyPaymentDetails_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmWeeklyPaymentDetails
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Dim sheet = f.sprAttaindenceReg_Sheet1
+        Assert.Equal({"Week 1", "612", "7"}, {f.cboWeek.Text, sheet.Cells(0, 0).Text, CStr(Val(sheet.Cells(0, 3).Text))})
+        Raise(f, "sprAttaindenceReg_Enter", EventArgs.Empty)
+        sheet.Cells(0, 4).Text = "6" ' days worked, typed: the editor puts the text in and raises EditChange
+        Raise(f, "sprAttaindenceReg_EditChange", New FarPoint.Win.Spread.EditorNotifyEventArgs(0, 4))
+        Press(f.btnSave)
+        Assert.Equal(6.0, CDbl(Scalar("Select ActualWorkingDays From [Weekly Payment Details] Where DeductorAssesseeNo=@p0 And EmployeeID=612 And FY=@p1 And SalMonth='MAY' And WeekNo=0", AssesseeNo, FY())))
+    End Sub
 End Class

@@ -203,8 +203,7 @@ CREATE TABLE [dbo].[Deductor FY Range Info] (
 	[DeductorAssesseeNo] [bigint] NULL,
 	[MonthStartFrom] [nvarchar] (100) NULL,
 	[MonthOf] [nvarchar] (100) NULL,
-	[StartingYear] [nvarchar] (100) NULL,
-	[WeekStartFrom] [nvarchar] (100) NULL
+	[StartingYear] [nvarchar] (100) NULL
 )
 GO
 
