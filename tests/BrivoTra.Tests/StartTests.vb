@@ -20,7 +20,9 @@ Public Class StartTests
         End Select
     End Sub
 
+    ''' <summary>The program started afresh: one left running by an earlier test is closed first.</summary>
     Public Shared Function StartProgram() As List(Of String)
+        StartUpFormTests.CloseProgram()
         NewDatabase()
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQlServerName", Server.Split("="c, ";"c)(1).Trim())
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "ServerPCName", Environment.MachineName)
