@@ -1,0 +1,88 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>An organisation with two employees, picked as the organisation list picks one.</summary>
+Public Module Org
+    Public Const DeductorId As Integer = 7, AssesseeNo As Integer = 701
+
+    Public Sub Open()
+        StartTests.StartProgram() ' the main form is shown once; its MDI children show only then
+        Exec("Insert Into [DeductorInfo](DeductorId,AssesseeNo,PAN,FirstName,Address1,Address2,City,State,TAN,OrgName) Values(@p0,@p1,'AAACA1234A','Acme Works','1 Mill Road','Bhosari','Pune','MAHARASHTRA','PNEA12345A','Acme Works')", DeductorId, AssesseeNo)
+        Employee(1, "Asha", "Rao", "01/04/2015", "")
+        Employee(2, "Ravi", "Shah", "01/06/2018", "")
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not TypeOf f Is BrivoTra.frmTaxProMainForm AndAlso Not TypeOf f Is BrivoTra.frmOrganisationIndex Then f.Close()
+        Next
+        ' As the list's selection does: the organisation's row into the index's fields and the globals.
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        Try
+            index.GetType().GetMethod("LoadDeductorInfo", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(index, New Object() {CLng(DeductorId)})
+        Catch ex As Reflection.TargetInvocationException When ex.InnerException.Message.Contains("Establishment ESIC Details")
+            ' The schema has no such table (a known gap); the fields and globals are set before it is read.
+        End Try
+        index.blnWorkInitialised = False
+        BrivoTra.TPFormMain.AccessStatus = 1
+        BrivoTra.TPFormMain.blnAdminLevel = True
+    End Sub
+
+    Public Sub Employee(id As Integer, first As String, last As String, joined As String, left As String, Optional uan As String = "")
+        Exec("Insert Into [EmployeeInfo](DeductorId,EmployeeId,AssesseeNo,FirstName,LastName,Address1,Address2,Address3,City,JoinDate,LeavingDate,DOB,Sex,FatherName,UAN,EmpID) Values(@p0,@p1,@p2,@p3,@p4,'2 Lane','Wakad','West','Pune',@p5,@p6,'01/01/1990','Male','Father',@p7,@p8)",
+             DeductorId, id, AssesseeNo, first, last, joined, left, uan, "E" & id)
+    End Sub
+
+    ''' <summary>The report the newest preview window shows.</summary>
+    Public Function Previewed() As ReportDocument
+        Dim preview = Application.OpenForms.OfType(Of BrivoTra.frmRepPreview)().Last()
+        Return DirectCast(preview.crsReportViewer.ReportSource, ReportDocument)
+    End Function
+
+    Public Function Text(report As ReportDocument, name As String) As String
+        Return DirectCast(report.ReportDefinition.ReportObjects(name), TextObject).Text
+    End Function
+End Module
+
+<Collection("Program")>
+Public Class GratuityTests
+    Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    <Fact>
+    Public Sub FormOSavesReloadsAndDeletesTheEmployeesNotice()
+        Org.Open()
+        Main.FormOToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormO
+        Assert.True(f.Visible)
+        f.cboEmployeeName.SelectedIndex = 1
+        Assert.Equal("Pune", f.txtAppearingPlace.Text)
+        f.txtAppearingDay.Text = "12"
+        f.cboApplicantIs.Text = "Employee"
+        Assert.Contains("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal("12", Trim(CStr(Scalar("Select AppearingDay From dbo.[FormO] Where DeductorID=@p0 And EmployeeID=2", Org.DeductorId))))
+
+        f.cboEmployeeName.SelectedIndex = 0
+        Assert.Equal("", f.txtAppearingDay.Text)
+        f.cboEmployeeName.SelectedIndex = 1
+        Assert.Equal("12", f.txtAppearingDay.Text)
+        Assert.True(f.lblFiilFromSave.Visible)
+
+        Answering(Sub() f.btnDelete.PerformClick())
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From dbo.[FormO]")))
+        Assert.Equal("", f.txtAppearingDay.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FormAPreviewPutsTheEstablishmentIntoTheReport()
+        Org.Open()
+        Main.FormAToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormA
+        f.txtEstablishmentName.Text = "Acme Works"
+        f.txtNoOfPersonsEmployed.Text = "45"
+        f.txtMaxNoOfPersons.Text = "50"
+        f.txtEmpPresentDate.Text = "01/04/2024"
+        f.btnPreview.PerformClick()
+        Dim report = Org.Previewed()
+        Assert.Equal("Acme Works", Org.Text(report, "txtEstablishmentName"))
+        Assert.Equal("45", Org.Text(report, "txtNoOfPersonsEmployed"))
+        Assert.Equal("50 ,  01/04/2024", Org.Text(report, "txtMaxNoOfPersons"))
+        f.Close()
+    End Sub
+End Class
