@@ -87,7 +87,7 @@ Partial Public Class frmChallanForEmployeePF
         mskDateOfPayment.Text = "__/__/____"
         mskPart1Presentationdate.Text = "__/__/____"
         mskPart1RealisationDate.Text = "__/__/____"
-        mskpart2ChqDate.Text = Nothing
+        mskpart2ChqDate.Text = ""
         mskPArt2PresentaionDate.Text = "__/__/____"
         mskPart2RealisationDate.Text = "__/__/____"
         txtPenalDamages1.Text = Nothing

@@ -119,5 +119,5 @@ Partial Public Class frmChallanForEmployeePF
     ''' can be off in the last digits. Round derived amounts to two decimals before showing, storing
     ''' or comparing them.
     ''' </summary>
-    Private dblBranchPFContributionRate As Double
+    Private dblBranchPFContributionRate As Double = 12
 End Class
