@@ -30,4 +30,40 @@ Public Class PfTests
         Assert.Equal(22000.0, CDbl(Scalar("Select AC1Wages From [Employee Provident Fund Challan Details] Where AssesseeNo=@p0 And AY=@p1 And Month='APR'", Org.AssesseeNo, fy)))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub Form10ListsTheMonthsLeaversAndSavesThem()
+        Org.Open()
+        Dim fy = CInt(Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4))
+        Exec("Update [EmployeeInfo] Set LeavingDate=@p0 Where EmployeeId=2", "20/05/" & fy)
+        Main.FormNo10ToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmForm10
+        f.cboMonth.SelectedIndex = 1 ' MAY
+        Assert.Equal("Ravi  Shah", f.sprEmpInfo_Sheet1.Cells(0, 1).Text)
+        Assert.Equal("", f.sprEmpInfo_Sheet1.Cells(1, 1).Text)
+        Assert.Contains("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal("20/05/" & fy, Scalar("Select LeavingDate From [Form No 10 Info] Where AssesseeNo=@p0 And Month='MAY'", Org.AssesseeNo))
+        f.cboMonth.SelectedIndex = 0
+        Assert.Equal("", f.sprEmpInfo_Sheet1.Cells(0, 1).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub KycDetailsSaveOnlyWellFormedNumbers()
+        Org.Open()
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1)", Org.AssesseeNo)
+        Main.PFKYCDetails.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFUAN
+        Dim row = f.sprKYC_Sheet1
+        Assert.Equal(1, row.RowCount)
+        For Each bad In {({"10012345678", "", ""}), ({"", "12345678901A", ""}), ({"", "", "ABCDE1234"})}
+            row.Cells(0, 2).Text = bad(0) : row.Cells(0, 3).Text = bad(1) : row.Cells(0, 5).Text = bad(2)
+            Assert.DoesNotContain("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
+        Next
+        row.Cells(0, 2).Text = "100123456789" : row.Cells(0, 3).Text = "123456789012" : row.Cells(0, 5).Text = "abcde1234f"
+        Assert.Contains("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal("100123456789", Scalar("Select UAN From [EmployeeInfo] Where EmployeeId=1"))
+        Assert.Equal("ABCDE1234F", Scalar("Select PAN From [EmployeeInfo] Where EmployeeId=1"))
+        f.Close()
+    End Sub
 End Class
