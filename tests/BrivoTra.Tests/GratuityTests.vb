@@ -20,6 +20,7 @@ Public Module Org
             ' The schema has no such table (a known gap); the fields and globals are set before it is read.
         End Try
         index.blnWorkInitialised = False
+        index.strAccessUserLevel = "Admin"
         BrivoTra.TPFormMain.AccessStatus = 1
         BrivoTra.TPFormMain.blnAdminLevel = True
     End Sub
