@@ -105,10 +105,10 @@ Partial Public Class frmOrganisationIndex
     'Global Array variables
     Public FinancialYearRange() As String = FinancialYearList()
     ''' <summary>
-    ''' Both arrays are declared without bounds, so they stay Nothing until one is assigned. Reading
-    ''' Length or an element before then throws NullReferenceException.
+    ''' The assessment year at an index follows the financial year at that index, so both lists are
+    ''' positioned by the same index.
     ''' </summary>
-    Public AssesseeMentYearRange() As String
+    Public AssesseeMentYearRange() As String = Array.ConvertAll(FinancialYearRange, Function(fy) (Val(fy) + 1) & "-" & (Val(fy) + 2))
 
     'String List variable
     Private cboStateList As New FarPoint.Win.Spread.CellType.ComboBoxCellType

@@ -34,4 +34,21 @@ Public Class EsicTests
         Assert.Equal("31000123450001001", f.txtEmployerCode.Text)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub Form6RegisterIsComputedFromTheSalaries()
+        Org.Open()
+        Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        For Each row In {({1, "APR", 30, 15000, 113}), ({1, "MAY", 31, 16000, 120}), ({2, "APR", 30, 30000, 0})}
+            Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,ActualWorkingDays,GrossSalary,ESIC) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p6)", Org.AssesseeNo, row(0), fy, row(1), row(2), row(3), row(4))
+        Next
+        Main.mnuESICEmployeeRegister.PerformClick()
+        Dim sheet = BrivoTra.My.MyProject.Forms.frmForm6_ESIC.SprRegister_Sheet1
+        ' Only the employee with ESIC deducted; per month days, wages, contribution, then the totals.
+        Assert.Equal("Asha  Rao", sheet.Cells(0, 1).Text)
+        Assert.Equal("", sheet.Cells(1, 1).Text)
+        Assert.Equal({"30", "15000", "113", "31", "16000", "120"}, Enumerable.Range(6, 6).Select(Function(c) sheet.Cells(0, c).Text))
+        Assert.Equal({"61", "31000", "233", "508"}, Enumerable.Range(42, 4).Select(Function(c) sheet.Cells(0, c).Text))
+        BrivoTra.My.MyProject.Forms.frmForm6_ESIC.Close()
+    End Sub
 End Class

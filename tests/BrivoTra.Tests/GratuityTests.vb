@@ -22,6 +22,10 @@ Public Module Org
         index.blnWorkInitialised = False
         index.strAccessUserLevel = "Admin"
         BrivoTra.TPFormMain.AccessStatus = 1
+        ' The start gives its own thread day-first dates; a test may run on another thread.
+        Dim culture As New Globalization.CultureInfo(Globalization.CultureInfo.CurrentCulture.Name)
+        culture.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy" : culture.DateTimeFormat.DateSeparator = "/"
+        Threading.Thread.CurrentThread.CurrentCulture = culture
         BrivoTra.TPFormMain.blnAdminLevel = True
     End Sub
 

@@ -66,4 +66,30 @@ Public Class PfTests
         Assert.Equal("ABCDE1234F", Scalar("Select PAN From [EmployeeInfo] Where EmployeeId=1"))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub EcrFileHasALinePerMemberWithAUan()
+        Org.Open()
+        Exec("Update [EmployeeInfo] Set UAN='100123456789' Where EmployeeId=1")
+        ' The organisation's year settings give the month list.
+        Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,MonthStartFrom,MonthEndAT,MonthOf,StartingYear,WeekStartFrom) Values(@p0,'2007','01','Month End',1,'APR','MON')", Org.AssesseeNo)
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1),(2,@p0,1)", Org.AssesseeNo)
+        Main.PFEReturnNew.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFEReturnNew
+        Dim fy = Left(f.cboFinancialYear.Text, 4)
+        Salary(1, fy, "APR", 10000, 1200)
+        Salary(2, fy, "APR", 12000, 1440)
+        f.cboMonth.Text = "APR"
+        Answering(Sub() f.btnFillFromSalaryDetails.PerformClick())
+        File.Delete(Path.Combine(AppContext.BaseDirectory, "ECR APR " & f.cboFinancialYear.Text & ".txt")) ' where the dialog saves; no overwrite question
+        Dim messages = Answering(Sub() f.btnGenerateECRFile.PerformClick(), Sub(d) DirectCast(d.AcceptButton, Button).PerformClick())
+        Dim created = messages.Single(Function(m) m.StartsWith("ECR file created at "))
+        Dim lines = File.ReadAllLines(created.Substring("ECR file created at ".Length))
+        File.Delete(created.Substring("ECR file created at ".Length))
+        Assert.Single(lines)
+        Dim fields = lines(0).Split({"#~#"}, StringSplitOptions.None)
+        Assert.Equal("100123456789", fields(0))
+        Assert.Contains("10000", fields)
+        f.Close()
+    End Sub
 End Class

@@ -56,4 +56,47 @@ Public Class ProfessionTaxTests
         Assert.Equal(48.0, CDbl(Scalar("Select TotalRs From [MLWBEmpDetails] Where AssesseeNo=@p0 And FY=@p1", Org.AssesseeNo, Year())))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub Challan280IsSavedReloadedAndRefusedAfterTheTrial()
+        Org.Open()
+        Main.Challan280ToolStripMenuItem6.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmChallan280
+        Assert.Contains("Press 'New' Button to prepare new challan then save.", Answering(Sub() f.butSave.PerformClick()))
+        f.btnNew.PerformClick()
+        f.optadvetax.Checked = True
+        f.mskChallanDate.Text = "15/06/" & Year()
+        f.txtTax.Text = "5000"
+        Answering(Sub() f.butSave.PerformClick())
+        Assert.Equal(5000.0, CDbl(Scalar("Select IncomeTax From [Challan] Where AssesseeNo=@p0 And TypeOfPayment='100'", Org.AssesseeNo)))
+        Answering(Sub() f.Close())
+        Main.Challan280ToolStripMenuItem6.PerformClick()
+        f = BrivoTra.My.MyProject.Forms.frmChallan280
+        Assert.Equal(1, f.cboChallanList1.Items.Count)
+        Assert.Equal("5000", f.txtTax.Text)
+        ' An expired trial without a tax module gives no challan print.
+        BrivoTra.TPFormMain.TrialVersionExpired = True
+        Try
+            Assert.Contains("Trail Version Expired.Contact Lakeview Softworks Pvt. Ltd.", Answering(Sub() f.butPreview.PerformClick()))
+        Finally
+            BrivoTra.TPFormMain.TrialVersionExpired = False
+        End Try
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub FormIIIBNetPayableFollowsTheComputation()
+        Org.Open()
+        Main.MAHARASHTRANewReturnToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormIIIB
+        ' The 200 slab row charges 300 in the twelfth month.
+        f.sprComputation_Sheet1.Cells(5, 2).Text = "3"
+        f.sprComputation_Sheet1.Cells(5, 13).Text = "2"
+        Assert.Equal("1200", f.txtTotalTaxPayable.Text)
+        f.txtInterestAmount.Text = "50" : f.txtLateFee.Text = "100" : f.txtExcessPaid.Text = "150"
+        Assert.Equal("1200", f.txtNetPayable.Text)
+        f.txtAmtAlreadyPaid.Text = "1500"
+        Assert.Equal("-300", f.txtBalanceOrRefund.Text)
+        Answering(Sub() f.Close())
+    End Sub
 End Class
