@@ -203,8 +203,7 @@ CREATE TABLE [dbo].[Deductor FY Range Info] (
 	[DeductorAssesseeNo] [bigint] NULL,
 	[MonthStartFrom] [nvarchar] (100) NULL,
 	[MonthOf] [nvarchar] (100) NULL,
-	[StartingYear] [nvarchar] (100) NULL,
-	[WeekStartFrom] [nvarchar] (100) NULL
+	[StartingYear] [nvarchar] (100) NULL
 )
 GO
 
@@ -1111,6 +1110,12 @@ CREATE TABLE [dbo].[ESICCoverageSlab] (
 	[WefMonth] [nvarchar] (100) NULL,
 	[DeductorID] [bigint] NULL,
 	[CoverageAmt] [float] NULL
+)
+GO
+
+CREATE TABLE [dbo].[Establishment ESIC Details] (
+	[DeductorAssesseeNo] [bigint] NULL,
+	[ESICRegDate] [nvarchar] (25) NULL
 )
 GO
 
@@ -2153,7 +2158,8 @@ CREATE TABLE [dbo].[Work Status Info] (
 	[EmployeeID] [bigint] NULL,
 	[WorkStatus] [nvarchar] (100) NULL,
 	[DeducteeID] [bigint] NULL,
-	[PurchaserID] [bigint] NULL
+	[PurchaserID] [bigint] NULL,
+	[Fy] [nvarchar] (10) NULL
 )
 GO
 

@@ -1,0 +1,88 @@
+Imports BrivoTra
+
+''' <summary>Holidays, attendance, leave structure and shifts of the test organisation (see Org).</summary>
+<Collection("Program")>
+Public Class AttendanceTests
+
+    Public Sub New()
+        Org.Ready()
+    End Sub
+
+    Private Function Holidays() As frmHolidayList
+        RunMenu("HolidayControlToolStripMenuItem_Click")
+        Return Global.BrivoTra.My.MyProject.Forms.frmHolidayList
+    End Function
+
+    <Fact>
+    Public Sub HolidayListSavesTheYearsHolidays()
+        Dim f = Holidays()
+        f.sprHolidayList_Sheet1.Cells(0, 0).Text = "Republic Day"
+        f.sprHolidayList_Sheet1.Cells(0, 1).Text = "26/01/" & (CInt(FY()) + 1)
+        f.sprHolidayList_Sheet1.Cells(0, 3).Value = True
+        Dim said = Press(f.btnSave)
+        Assert.Contains("Holiday list saved.", said)
+        Assert.Equal(New Date(CInt(FY()) + 1, 1, 26), CDate(Scalar("Select HDate From [HoliDayMaster] Where DeductorAssesseeNo=@p0 And FY=@p1 And HName='Republic Day'", AssesseeNo, FY())))
+        Assert.True(CBool(Scalar("Select HApplicable From [HoliDayPattern] Where DeductorAssesseeNo=@p0 And HDay='Republic Day'", AssesseeNo)))
+        Assert.Equal("Republic Day", f.sprHolidayList_Sheet1.Cells(0, 0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub HolidayListRefusesANameTwiceAndADateOutsideTheYear()
+        Dim f = Holidays()
+        f.sprHolidayList_Sheet1.Cells(5, 0).Text = "Holi"
+        f.sprHolidayList_Sheet1.Cells(5, 1).Text = "14/03/" & (CInt(FY()) + 1)
+        f.sprHolidayList_Sheet1.Cells(6, 0).Text = "holi"
+        f.sprHolidayList_Sheet1.Cells(6, 1).Text = "15/03/" & (CInt(FY()) + 1)
+        Assert.Contains("holi is entered more than once.", Press(f.btnSave))
+        f.sprHolidayList_Sheet1.Cells(6, 0).Text = "Diwali"
+        f.sprHolidayList_Sheet1.Cells(6, 1).Text = "01/11/" & (CInt(FY()) + 1)
+        Assert.Contains("The date of Diwali is not in F.Y. " & f.cboFinancialYear.Text & ".", Press(f.btnSave))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [HoliDayMaster] Where DeductorAssesseeNo=@p0 And HName In ('Holi','Diwali')", AssesseeNo)))
+    End Sub
+
+    <Fact>
+    Public Sub LeaveStructureSavesTheOrganisationsLeaveTypes()
+        RunMenu("EmployeewiseLeaveStructureToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmEmployeeWiseLeaveStructure
+        Raise(f, "LinkLabel1_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing)) ' opens the organisation's leave list
+        f.sprOrgLeaves_Sheet1.Cells(0, 1).Text = "Casual Leave" ' typed
+        f.sprOrgLeaves_Sheet1.Cells(0, 2).Text = "CL"
+        Raise(f, "sprOrgLeaves_EditChange", New FarPoint.Win.Spread.EditorNotifyEventArgs(0, 1))
+        Press(f.btnSaveLeave)
+        Assert.Equal("CL", Scalar("Select Remark From [OrgEmpleaveMaster] Where DeductorAssesseeNo=@p0 And PaidLeave='Casual Leave'", AssesseeNo))
+        ' Each leave type gets its column in the monthly attendance register.
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From INFORMATION_SCHEMA.COLUMNS Where Table_name='Employee Attaindence Register' And Column_name='Casual Leave'")))
+    End Sub
+
+    <Fact>
+    Public Sub ManualAttendanceRegisterSavesTheMonthAndReadsItBack()
+        RunMenu("ToolStripMenuItem18_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmManualAttendanceRegister
+        Dim sheet = f.sprMonthlyRegister_Sheet1
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Assert.Equal("601", sheet.Cells(0, 0).Text)
+        Assert.Equal("03/05/" & FY(), CStr(sheet.ColumnHeader.Cells(1, 7).Tag))
+        sheet.Cells(0, 7).Text = "A"
+        Answering(Sub() f.cmdSave.PerformClick())
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Manual Daily Attendance] Where DeductorAssesseeNo=@p0 And EmployeeID=601 And AttCode='A'", AssesseeNo)))
+        Assert.Equal(31, CInt(Scalar("Select Count(*) From [Manual Daily Attendance] Where DeductorAssesseeNo=@p0 And EmployeeID=601", AssesseeNo)))
+        Answering(Sub() f.cboMonth.Text = "JUN")
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Assert.Equal({"P", "A"}, {sheet.Cells(0, 6).Text, sheet.Cells(0, 7).Text})
+    End Sub
+
+    <Fact>
+    Public Sub ShiftManagementSavesAShiftAndRefusesOneWithoutTimings()
+        RunMenu("ShiftControlToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmShiftManagement
+        Dim sheet = f.sprShiftDetails_Sheet1
+        sheet.Cells(0, 0).Text = "General"
+        sheet.Cells(0, 1).Text = "G"
+        sheet.Cells(0, 4).Text = "09:00"
+        Dim said = Press(f.btnSave)
+        Assert.Contains(said, Function(m) m.StartsWith("Improper shift details in Row No.1"))
+        sheet.Cells(0, 5).Text = "18:00"
+        said = Press(f.btnSave)
+        Assert.Equal("G", Scalar("Select ShiftCode From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftName='General'", AssesseeNo))
+    End Sub
+End Class
