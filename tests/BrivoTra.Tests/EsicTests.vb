@@ -5,29 +5,29 @@ Public Class EsicTests
 
     <Fact>
     Public Sub Form5APreviewShowsTheStatementOnScreen()
-        Org.Open()
+        FormsOrg.Open()
         Main.mnuAdvanceOfPayment.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmForm5A
         f.txtTotContrAmt.Text = "5400"
         f.txtPlace.Text = "Pune"
         f.btnPreview.PerformClick()
-        Dim report = Org.Previewed()
+        Dim report = FormsOrg.Previewed()
         Assert.IsType(Of BrivoTra.Form5AESIC)(report)
-        Assert.Equal("5400", Org.Text(report, "txtTotContrAmt"))
-        Assert.Equal("Pune", Org.Text(report, "txtPlace"))
-        Assert.Equal(f.cboMonth.Text, Org.Text(report, "txtMonth"))
+        Assert.Equal("5400", FormsOrg.Text(report, "txtTotContrAmt"))
+        Assert.Equal("Pune", FormsOrg.Text(report, "txtPlace"))
+        Assert.Equal(f.cboMonth.Text, FormsOrg.Text(report, "txtMonth"))
         f.Close()
     End Sub
 
     <Fact(Skip:="The schema's [Employer ESIC Registration Form] lacks most columns the form saves and loads (e.g. CommercialIssuningAuthority)")>
     Public Sub EmployerRegistrationIsSavedAndReloaded()
-        Org.Open()
+        FormsOrg.Open()
         Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
         f.txtEmployerCode.Text = "31000123450001001"
         f.txtFactoryName.Text = "Acme Works"
         f.btnSave.PerformClick()
-        Assert.Equal("Acme Works", Scalar("Select FactoryName From [Employer ESIC Registration Form] Where DeductorAssesseeNo=@p0", Org.AssesseeNo))
+        Assert.Equal("Acme Works", Scalar("Select FactoryName From [Employer ESIC Registration Form] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo))
         f.Close()
         Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
         f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
@@ -37,10 +37,10 @@ Public Class EsicTests
 
     <Fact>
     Public Sub Form6RegisterIsComputedFromTheSalaries()
-        Org.Open()
+        FormsOrg.Open()
         Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
         For Each row In {({1, "APR", 30, 15000, 113}), ({1, "MAY", 31, 16000, 120}), ({2, "APR", 30, 30000, 0})}
-            Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,ActualWorkingDays,GrossSalary,ESIC) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p6)", Org.AssesseeNo, row(0), fy, row(1), row(2), row(3), row(4))
+            Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,ActualWorkingDays,GrossSalary,ESIC) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p6)", FormsOrg.AssesseeNo, row(0), fy, row(1), row(2), row(3), row(4))
         Next
         Main.mnuESICEmployeeRegister.PerformClick()
         Dim sheet = BrivoTra.My.MyProject.Forms.frmForm6_ESIC.SprRegister_Sheet1

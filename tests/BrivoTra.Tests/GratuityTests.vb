@@ -1,10 +1,10 @@
 Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>An organisation with two employees, picked as the organisation list picks one.</summary>
-Public Module Org
+Public NotInheritable Class FormsOrg
     Public Const DeductorId As Integer = 7, AssesseeNo As Integer = 701
 
-    Public Sub Open()
+    Public Shared Sub Open()
         StartTests.StartProgram() ' the main form is shown once; its MDI children show only then
         Exec("Insert Into [DeductorInfo](DeductorId,AssesseeNo,PAN,FirstName,Address1,Address2,City,State,TAN,OrgName) Values(@p0,@p1,'AAACA1234A','Acme Works','1 Mill Road','Bhosari','Pune','MAHARASHTRA','PNEA12345A','Acme Works')", DeductorId, AssesseeNo)
         Employee(1, "Asha", "Rao", "01/04/2015", "")
@@ -29,21 +29,21 @@ Public Module Org
         BrivoTra.TPFormMain.blnAdminLevel = True
     End Sub
 
-    Public Sub Employee(id As Integer, first As String, last As String, joined As String, left As String, Optional uan As String = "")
+    Public Shared Sub Employee(id As Integer, first As String, last As String, joined As String, left As String, Optional uan As String = "")
         Exec("Insert Into [EmployeeInfo](DeductorId,EmployeeId,AssesseeNo,FirstName,LastName,Address1,Address2,Address3,City,JoinDate,LeavingDate,DOB,Sex,FatherName,UAN,EmpID) Values(@p0,@p1,@p2,@p3,@p4,'2 Lane','Wakad','West','Pune',@p5,@p6,'01/01/1990','Male','Father',@p7,@p8)",
              DeductorId, id, AssesseeNo, first, last, joined, left, uan, "E" & id)
     End Sub
 
     ''' <summary>The report the newest preview window shows.</summary>
-    Public Function Previewed() As ReportDocument
+    Public Shared Function Previewed() As ReportDocument
         Dim preview = Application.OpenForms.OfType(Of BrivoTra.frmRepPreview)().Last()
         Return DirectCast(preview.crsReportViewer.ReportSource, ReportDocument)
     End Function
 
-    Public Function Text(report As ReportDocument, name As String) As String
+    Public Shared Function Text(report As ReportDocument, name As String) As String
         Return DirectCast(report.ReportDefinition.ReportObjects(name), TextObject).Text
     End Function
-End Module
+End Class
 
 <Collection("Program")>
 Public Class GratuityTests
@@ -51,7 +51,7 @@ Public Class GratuityTests
 
     <Fact>
     Public Sub FormOSavesReloadsAndDeletesTheEmployeesNotice()
-        Org.Open()
+        FormsOrg.Open()
         Main.FormOToolStripMenuItem.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmFormO
         Assert.True(f.Visible)
@@ -60,7 +60,7 @@ Public Class GratuityTests
         f.txtAppearingDay.Text = "12"
         f.cboApplicantIs.Text = "Employee"
         Assert.Contains("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
-        Assert.Equal("12", Trim(CStr(Scalar("Select AppearingDay From dbo.[FormO] Where DeductorID=@p0 And EmployeeID=2", Org.DeductorId))))
+        Assert.Equal("12", Trim(CStr(Scalar("Select AppearingDay From dbo.[FormO] Where DeductorID=@p0 And EmployeeID=2", FormsOrg.DeductorId))))
 
         f.cboEmployeeName.SelectedIndex = 0
         Assert.Equal("", f.txtAppearingDay.Text)
@@ -76,7 +76,7 @@ Public Class GratuityTests
 
     <Fact>
     Public Sub FormAPreviewPutsTheEstablishmentIntoTheReport()
-        Org.Open()
+        FormsOrg.Open()
         Main.FormAToolStripMenuItem.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmFormA
         f.txtEstablishmentName.Text = "Acme Works"
@@ -84,10 +84,10 @@ Public Class GratuityTests
         f.txtMaxNoOfPersons.Text = "50"
         f.txtEmpPresentDate.Text = "01/04/2024"
         f.btnPreview.PerformClick()
-        Dim report = Org.Previewed()
-        Assert.Equal("Acme Works", Org.Text(report, "txtEstablishmentName"))
-        Assert.Equal("45", Org.Text(report, "txtNoOfPersonsEmployed"))
-        Assert.Equal("50 ,  01/04/2024", Org.Text(report, "txtMaxNoOfPersons"))
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("Acme Works", FormsOrg.Text(report, "txtEstablishmentName"))
+        Assert.Equal("45", FormsOrg.Text(report, "txtNoOfPersonsEmployed"))
+        Assert.Equal("50 ,  01/04/2024", FormsOrg.Text(report, "txtMaxNoOfPersons"))
         f.Close()
     End Sub
 End Class

@@ -4,12 +4,12 @@ Public Class PfTests
     Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
 
     Private Shared Sub Salary(employeeId As Integer, fy As String, month As String, wages As Double, pf As Double)
-        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,Wages,PF,GrossSalary) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p4)", Org.AssesseeNo, employeeId, fy, month, wages, pf)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,Wages,PF,GrossSalary) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p4)", FormsOrg.AssesseeNo, employeeId, fy, month, wages, pf)
     End Sub
 
     <Fact>
     Public Sub MonthlyChallanIsComputedFromTheSalariesAndSaved()
-        Org.Open()
+        FormsOrg.Open()
         Main.MonthlyChallanToolStripMenuItem1.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmChallanForEmployeePF
         Dim fy = Left(f.cboAY.Text, 4)
@@ -27,13 +27,13 @@ Public Class PfTests
         Assert.Equal(CStr(833 + 1000), f.txtEmployerContShare2.Text)
         Assert.Equal(CStr(2640 - 1833), f.txtEmployerContShare1.Text)
         Answering(Sub() f.cmdSave1.PerformClick())
-        Assert.Equal(22000.0, CDbl(Scalar("Select AC1Wages From [Employee Provident Fund Challan Details] Where AssesseeNo=@p0 And AY=@p1 And Month='APR'", Org.AssesseeNo, fy)))
+        Assert.Equal(22000.0, CDbl(Scalar("Select AC1Wages From [Employee Provident Fund Challan Details] Where AssesseeNo=@p0 And AY=@p1 And Month='APR'", FormsOrg.AssesseeNo, fy)))
         f.Close()
     End Sub
 
     <Fact>
     Public Sub Form10ListsTheMonthsLeaversAndSavesThem()
-        Org.Open()
+        FormsOrg.Open()
         Dim fy = CInt(Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4))
         Exec("Update [EmployeeInfo] Set LeavingDate=@p0 Where EmployeeId=2", "20/05/" & fy)
         Main.FormNo10ToolStripMenuItem1.PerformClick()
@@ -42,7 +42,7 @@ Public Class PfTests
         Assert.Equal("Ravi  Shah", f.sprEmpInfo_Sheet1.Cells(0, 1).Text)
         Assert.Equal("", f.sprEmpInfo_Sheet1.Cells(1, 1).Text)
         Assert.Contains("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
-        Assert.Equal("20/05/" & fy, Scalar("Select LeavingDate From [Form No 10 Info] Where AssesseeNo=@p0 And Month='MAY'", Org.AssesseeNo))
+        Assert.Equal("20/05/" & fy, Scalar("Select LeavingDate From [Form No 10 Info] Where AssesseeNo=@p0 And Month='MAY'", FormsOrg.AssesseeNo))
         f.cboMonth.SelectedIndex = 0
         Assert.Equal("", f.sprEmpInfo_Sheet1.Cells(0, 1).Text)
         f.Close()
@@ -50,8 +50,8 @@ Public Class PfTests
 
     <Fact>
     Public Sub KycDetailsSaveOnlyWellFormedNumbers()
-        Org.Open()
-        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1)", Org.AssesseeNo)
+        FormsOrg.Open()
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1)", FormsOrg.AssesseeNo)
         Main.PFKYCDetails.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmPFUAN
         Dim row = f.sprKYC_Sheet1
@@ -69,11 +69,11 @@ Public Class PfTests
 
     <Fact>
     Public Sub EcrFileHasALinePerMemberWithAUan()
-        Org.Open()
+        FormsOrg.Open()
         Exec("Update [EmployeeInfo] Set UAN='100123456789' Where EmployeeId=1")
         ' The organisation's year settings give the month list.
-        Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,MonthStartFrom,MonthEndAT,MonthOf,StartingYear,WeekStartFrom) Values(@p0,'2007','01','Month End',1,'APR','MON')", Org.AssesseeNo)
-        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1),(2,@p0,1)", Org.AssesseeNo)
+        Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,MonthStartFrom,MonthEndAT,MonthOf,StartingYear,WeekStartFrom) Values(@p0,'2007','01','Month End',1,'APR','MON')", FormsOrg.AssesseeNo)
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1),(2,@p0,1)", FormsOrg.AssesseeNo)
         Main.PFEReturnNew.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmPFEReturnNew
         Dim fy = Left(f.cboFinancialYear.Text, 4)

@@ -8,12 +8,12 @@ Public Class ProfessionTaxTests
     End Function
 
     Private Shared Sub Salary(employeeId As Integer, month As String, pt As Double)
-        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,PT,GrossSalary) Values(@p0,@p1,@p2,@p3,@p4,20000)", Org.AssesseeNo, employeeId, Year(), month, pt)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,PT,GrossSalary) Values(@p0,@p1,@p2,@p3,@p4,20000)", FormsOrg.AssesseeNo, employeeId, Year(), month, pt)
     End Sub
 
     <Fact>
     Public Sub Challan8SumsTheTaxOfTheMonthsAndPreviewsIt()
-        Org.Open()
+        FormsOrg.Open()
         Salary(1, "APR", 200) : Salary(2, "APR", 200) : Salary(1, "MAY", 200) : Salary(1, "JUN", 300)
         Main.Challan8ToolStripMenuItem.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmFormChallan8
@@ -22,10 +22,10 @@ Public Class ProfessionTaxTests
         f.txtInterest.Text = "25"
         Assert.Equal("625", f.txtTotal.Text)
         f.btnPreview.PerformClick()
-        Dim report = Org.Previewed()
-        Assert.Equal("625", Org.Text(report, "txtTotal"))
-        Assert.Equal("01/04/" & Year(), Org.Text(report, "txtPeriodFrom"))
-        Assert.Equal("31/05/" & Year(), Org.Text(report, "txtPeriodTo"))
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("625", FormsOrg.Text(report, "txtTotal"))
+        Assert.Equal("01/04/" & Year(), FormsOrg.Text(report, "txtPeriodFrom"))
+        Assert.Equal("31/05/" & Year(), FormsOrg.Text(report, "txtPeriodTo"))
         ' A period that ends before it starts is moved to end where it starts.
         f.cboPeriodFrom.SelectedIndex = 2
         Assert.Equal(2, f.cboPeriodTo.SelectedIndex)
@@ -44,7 +44,7 @@ Public Class ProfessionTaxTests
 
     <Fact>
     Public Sub WelfareFundReturnCountsTheJuneEmployeesAndIsSaved()
-        Org.Open()
+        FormsOrg.Open()
         Salary(1, "JUN", 200) : Salary(2, "JUN", 200) : Salary(2, "JUL", 200)
         Main.WelfareFundToolStripMenuItem.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmMahLabourWelfare
@@ -53,13 +53,13 @@ Public Class ProfessionTaxTests
         f.txtEmployerRate.Text = "18"
         Assert.Equal("48", f.txtTotal.Text)
         Assert.Contains("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
-        Assert.Equal(48.0, CDbl(Scalar("Select TotalRs From [MLWBEmpDetails] Where AssesseeNo=@p0 And FY=@p1", Org.AssesseeNo, Year())))
+        Assert.Equal(48.0, CDbl(Scalar("Select TotalRs From [MLWBEmpDetails] Where AssesseeNo=@p0 And FY=@p1", FormsOrg.AssesseeNo, Year())))
         f.Close()
     End Sub
 
     <Fact>
     Public Sub Challan280IsSavedReloadedAndRefusedAfterTheTrial()
-        Org.Open()
+        FormsOrg.Open()
         Main.Challan280ToolStripMenuItem6.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmChallan280
         Assert.Contains("Press 'New' Button to prepare new challan then save.", Answering(Sub() f.butSave.PerformClick()))
@@ -68,7 +68,7 @@ Public Class ProfessionTaxTests
         f.mskChallanDate.Text = "15/06/" & Year()
         f.txtTax.Text = "5000"
         Answering(Sub() f.butSave.PerformClick())
-        Assert.Equal(5000.0, CDbl(Scalar("Select IncomeTax From [Challan] Where AssesseeNo=@p0 And TypeOfPayment='100'", Org.AssesseeNo)))
+        Assert.Equal(5000.0, CDbl(Scalar("Select IncomeTax From [Challan] Where AssesseeNo=@p0 And TypeOfPayment='100'", FormsOrg.AssesseeNo)))
         Answering(Sub() f.Close())
         Main.Challan280ToolStripMenuItem6.PerformClick()
         f = BrivoTra.My.MyProject.Forms.frmChallan280
@@ -86,7 +86,7 @@ Public Class ProfessionTaxTests
 
     <Fact>
     Public Sub FormIIIBNetPayableFollowsTheComputation()
-        Org.Open()
+        FormsOrg.Open()
         Main.MAHARASHTRANewReturnToolStripMenuItem.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmFormIIIB
         ' The 200 slab row charges 300 in the twelfth month.
