@@ -19,7 +19,7 @@ Public Class EsicTests
         f.Close()
     End Sub
 
-    <Fact(Skip:="The schema's [Employer ESIC Registration Form] lacks most columns the form saves and loads (e.g. CommercialIssuningAuthority)")>
+    <Fact>
     Public Sub EmployerRegistrationIsSavedAndReloaded()
         FormsOrg.Open()
         Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
