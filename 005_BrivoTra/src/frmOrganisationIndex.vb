@@ -111,7 +111,7 @@ Partial Public Class frmOrganisationIndex
     Public AssesseeMentYearRange() As String
 
     'String List variable
-    Private cboStateList As FarPoint.Win.Spread.CellType.ComboBoxCellType
+    Private cboStateList As New FarPoint.Win.Spread.CellType.ComboBoxCellType
     Public blnDeducteeStatus As Boolean
 
     ''' <summary>
