@@ -1114,6 +1114,12 @@ CREATE TABLE [dbo].[ESICCoverageSlab] (
 )
 GO
 
+CREATE TABLE [dbo].[Establishment ESIC Details] (
+	[DeductorAssesseeNo] [bigint] NULL,
+	[ESICRegDate] [nvarchar] (25) NULL
+)
+GO
+
 CREATE TABLE [dbo].[Form 16A TDS] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
