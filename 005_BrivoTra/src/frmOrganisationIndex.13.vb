@@ -50,6 +50,55 @@ L1:     LogError(Err.Description, "frmAI - cmdDeductorCancel_Click", True)
         Resume L0
     End Sub
 
+    ''' <summary>
+    ''' Starts a new organisation: empty fields under the next deductor ID and assessee number, open for Add / Update.
+    ''' </summary>
+    Private Sub cmdNewDeductor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNewDeductor.Click
+        On Error GoTo L1
+        If Not CanStartDeductorWork() Then Exit Sub
+        ClearDeductorDetails()
+        CheckDatabaseConnection()
+        intDeductorId = New SqlClient.SqlCommand("Select IsNull(Max(DeductorId),0)+1 From [DeductorInfo]", cnTpForms).ExecuteScalar
+        intDeductorAssesseeNo = frmDeducteeIndex.GenerateAssesseeNo()
+        lblOrganisationName.Text = "Organisation Details"
+        blnNewDeductor = True
+        StartDeductorWork()
+L0:     Exit Sub
+L1:     LogError(Err.Description, "frmAI - cmdNewDeductor_Click", True)
+        Resume L0
+    End Sub
+
+    ''' <summary>
+    ''' Opens the selected organisation's details for changes, saved by Add / Update.
+    ''' </summary>
+    Private Sub cmdUpdateDeductor1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUpdateDeductor1.Click
+        If Not CanStartDeductorWork() Then Exit Sub
+        If intDeductorAssesseeNo = 0 Then
+            MsgBox("Please select the Organisation / Company.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        StartDeductorWork()
+    End Sub
+
+    Private Function CanStartDeductorWork() As Boolean
+        If blnWorkInitialised Then
+            MsgBox("Please Update the Details first.", MsgBoxStyle.Information)
+        ElseIf blnReadOnlyOrgDetails And Not blnAdminLevel Then
+            MsgBox("Organisation Details are Read Only for " & strLoginUserName & ". Contact your administrator.", MsgBoxStyle.Information)
+        Else
+            Return True
+        End If
+        Return False
+    End Function
+
+    Private Sub StartDeductorWork()
+        blnWorkInitialised = True
+        blnDontChangeDeductorMasterInfo = False
+        LockOrganizationIndex(False)
+        timBlinkAddUpdateButton.Enabled = True
+        txtFirstName.Focus()
+    End Sub
+
     Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
         If blnWorkInitialised Then
             MsgBox("Please Update the Details first.", MsgBoxStyle.Information)
