@@ -2157,6 +2157,7 @@ GO
 CREATE TABLE [dbo].[Work Status Info] (
 	[DeductorAssesseeNo] [bigint] NULL,
 	[EmployeeID] [bigint] NULL,
+	[Fy] [nvarchar] (100) NULL,
 	[WorkStatus] [nvarchar] (100) NULL,
 	[DeducteeID] [bigint] NULL,
 	[PurchaserID] [bigint] NULL
