@@ -78,9 +78,9 @@ L1:     LogError(Err.Description, "frmAI - GenerateEmpId", True)
         txtEmpDistrict.Text = Nothing
         txtEmpEmail.Text = Nothing
         txtEmpFirstName.Text = Nothing
-        txtempJoinDate.Text = Nothing
+        txtempJoinDate.Text = ""
         txtEmpLastName.Text = Nothing
-        txtEmpLeavingDate.Text = Nothing
+        txtEmpLeavingDate.Text = ""
         txtEmpMiddleName.Text = Nothing
         txtEmpPAN.Text = Nothing
         txtEmppassword.Text = Nothing
@@ -94,10 +94,10 @@ L1:     LogError(Err.Description, "frmAI - GenerateEmpId", True)
         txtAadhaarName.Text = ""
         txtCostCenterName.Text = ""
         txtCostCenterNo.Text = ""
-        mskProbationDate.Text = Nothing
-        mskConfirmationDate.Text = Nothing
+        mskProbationDate.Text = ""
+        mskConfirmationDate.Text = ""
 
-        mskEmpDOB.Text = Nothing
+        mskEmpDOB.Text = ""
         txtNameOnCheck.Text = Nothing
         cboEmpGroup.SelectedIndex = -1
         cboEmpResStatus.SelectedIndex = -1
@@ -139,9 +139,9 @@ L1:     LogError(Err.Description, "frmAI - GenerateEmpId", True)
         txtEmpResPin.Text = Nothing
         txtEAttPassword.Text = Nothing
         txtAttendanceID.Text = Nothing
-        mskShiftDate.Text = Nothing
+        mskShiftDate.Text = ""
         txtDisbilityPercent.Text = Nothing
-        mskPFApplicabledate.Text = Nothing
+        mskPFApplicabledate.Text = ""
         txtEAttPassword.PasswordChar = ""
         ' Only admin-level users may edit the attendance password.
         If blnAdminLevel = False Then
