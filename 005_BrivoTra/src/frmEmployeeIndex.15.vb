@@ -38,6 +38,8 @@ Partial Public Class frmEmployeeIndex
             If IsDate(strText) Then Return CDate(strText)
             Return DBNull.Value
         ElseIf colEmployee.DataType Is GetType(String) Then
+            ' An empty date mask ("  /  /") is saved as no date, as the lists and the head count read it.
+            If Trim(Replace(strText, "/", "")) = "" Then Return ""
             Return Trim(strText)
         ElseIf colEmployee.DataType Is GetType(Boolean) Then
             Return (strText = "1" Or UCase(strText) = "TRUE")
