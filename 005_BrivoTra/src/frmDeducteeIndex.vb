@@ -48,7 +48,7 @@ Partial Public Class frmDeducteeIndex
     ''' access.
     ''' </summary>
     Dim adTransactionDetails As SqlClient.SqlDataAdapter
-    Dim dsTransactionDetails As DataSet
+    Dim dsTransactionDetails As New DataSet
 
     ''' <summary>
     ''' A Date field starts at Date.MinValue, not the current date, until assigned.
