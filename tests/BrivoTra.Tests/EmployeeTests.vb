@@ -87,4 +87,22 @@ Public Class EmployeeTests
         ' The one just added counts: the demo is full again.
         Assert.Single(Answering(Sub() Emp.cmdAddEmployee1.PerformClick()))
     End Sub
+
+    ''' <summary>The full edition shows Deductee Details; a deductee added there is saved for the organisation.</summary>
+    <Fact>
+    Public Sub ADeducteeAddedOnItsScreenIsSavedForTheOrganisation()
+        OpenEmployees()
+        Emp.Close()
+        Assert.True(OrganisationTests.Org.picDeductee.Visible)
+        Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.DeducteeDetailsToolStripMenuItem_Click(Nothing, EventArgs.Empty)))
+        Dim ded = BrivoTra.My.MyProject.Forms.frmDeducteeIndex
+        Assert.Empty(Answering(Sub()
+                                   ded.cmdAddnew.PerformClick()
+                                   ded.txtDeducteeName.Text = "Ravi Traders"
+                                   ded.txtDeducteePAN.Text = "AAAFR1234R"
+                                   ded.cmdAddupdateDeductee.PerformClick()
+                               End Sub))
+        ded.Close()
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [DeducteeInfo] Where DeductorId=@p0 And PAN='AAAFR1234R'", BrivoTra.TPFormMain.intDeductorId)))
+    End Sub
 End Class
