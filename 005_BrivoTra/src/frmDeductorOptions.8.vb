@@ -306,7 +306,7 @@ Partial Public Class frmDeductorOptions
                 strItems = strItems & vbCrLf & "Insert Into [EnterPrize Customised Items](DeductorAssesseeNo,CustomiseStatus,CustomiseItemType,CustomiseItem,SeqNo,ItemCode) " & _
                            "Values (@DeductorAssesseeNo,@CustomiseStatus,@CustomiseItemType,@Item" & i & "," & (i + 1).ToString & ",@Code" & i & ")"
                 cmdParams.Add(New SqlParameter("@Item" & i, Trim(shtList.Cells(i, intItemCol).Text)))
-                cmdParams.Add(New SqlParameter("@Code" & i, IIf(intCodeCol = -1, "", Trim(shtList.Cells(i, intCodeCol).Text))))
+                cmdParams.Add(New SqlParameter("@Code" & i, If(intCodeCol = -1, "", Trim(shtList.Cells(i, intCodeCol).Text))))
             End If
         Next
         CheckDatabaseConnection()
