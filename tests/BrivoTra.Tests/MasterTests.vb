@@ -49,4 +49,57 @@ Public Class MasterTests
         Assert.Equal({"North Zone", "South Zone", ""}, {0, 1, 2}.Select(Function(r) opts.sprCustomiseList_Sheet1.Cells(r, 0).Text))
         opts.Close()
     End Sub
+
+    ''' <summary>
+    ''' A level with read-write organisation details and a user given it for Acme Works, saved on the user management
+    ''' screen; the user then signs in through the sign-in window, sees the organisation with the level's rights, and
+    ''' may not manage users.
+    ''' </summary>
+    <Fact>
+    Public Sub AUserGivenALevelSignsInWithItsPermissions()
+        OrganisationTests.Restart()
+        OrganisationTests.AddOrganisation("Acme Works")
+        Dim main = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+        main.UserManagementToolStripMenuItem_Click(Nothing, EventArgs.Empty)
+        Dim perm = BrivoTra.My.MyProject.Forms.frmEnterPrizePermissionSettings
+        Answering(Sub() perm.btnAddNewLevel.PerformClick(),
+                  Sub(box)
+                      box.Controls.OfType(Of TextBox)().Single().Text = "Clerks"
+                      box.AcceptButton.PerformClick()
+                  End Sub)
+        Assert.Equal("Clerks", perm.cboPermissionLevels.Text)
+        ClickCell(perm.sprLevelPermissions, 1, 2)
+        perm.btnSavePermissions.PerformClick()
+        TypeInto(perm.sprUserList, 0, 0, "clerk")
+        TypeInto(perm.sprUserList, 0, 1, "pw1")
+        perm.btnSaveUser.PerformClick()
+        ClickCell(perm.sprUserList, 0, 2)
+        Assert.Equal("Acme Works", perm.sprUserpermissions_Sheet1.Cells(0, 1).Text.Trim())
+        ClickCell(perm.sprUserpermissions, 0, 2)
+        perm.sprUserpermissions_Sheet1.Cells(0, 3).Text = "Clerks"
+        perm.btnApply.PerformClick()
+        perm.Close()
+        Assert.Equal("pw1", Scalar("Select Password From [Login Details] Where UserID='clerk'"))
+
+        Try
+            Answering(Sub() main.ToolStripMenuItem15.PerformClick(),
+                      Sub(f)
+                          Dim login = DirectCast(f, BrivoTra.frmLogin)
+                          login.txtUserID.Text = "clerk"
+                          login.txtPassword.Text = "pw1"
+                          login.btnOK.PerformClick()
+                      End Sub)
+            Assert.Equal("clerk", BrivoTra.TPFormMain.strLoginUserName)
+            Dim org = OrganisationTests.Org
+            Answering(Sub() org.cmdFind.PerformClick())
+            Assert.Equal("Acme Works", org.lstAssesseeDisplay.Items(0).SubItems(1).Text)
+            Assert.Equal("Clerks", org.strAccessUserLevel)
+            Assert.False(org.blnReadOnlyOrgDetails)
+            Assert.True(CBool(org.UserPermissions.Tables(0).Select("Securables=" & CInt(BrivoTra.TPFormMain.SECURED_FORM.Organisation_Details))(0)("ReadWrite")))
+            Assert.Equal({"You are not authorised user. Contact your administrator."}, Answering(Sub() main.UserManagementToolStripMenuItem_Click(Nothing, EventArgs.Empty)))
+        Finally
+            Answering(Sub() main.ToolStripMenuItem15.PerformClick(), AddressOf StartTests.SignIn)
+        End Try
+        Assert.Equal("admin", BrivoTra.TPFormMain.strLoginUserName)
+    End Sub
 End Class
