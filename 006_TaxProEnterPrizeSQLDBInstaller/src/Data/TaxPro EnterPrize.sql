@@ -973,7 +973,7 @@ CREATE TABLE [dbo].[EmployeeInfo] (
 	[EmployementType] [nvarchar] (100) NULL,
 	[AttendancePassword] [nvarchar] (100) NULL,
 	[WorkingAT] [nvarchar] (100) NULL,
-	[RetirementAge] [int] NULL,
+	[RetirementAge] [nvarchar] (2) NULL,
 	[EntryDate] [nvarchar] (25) NULL,
 	[ERUA] [nvarchar] (100) NULL,
 	[SrNo] [bigint] NULL,
