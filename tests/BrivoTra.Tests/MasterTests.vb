@@ -102,4 +102,27 @@ Public Class MasterTests
         End Try
         Assert.Equal("admin", BrivoTra.TPFormMain.strLoginUserName)
     End Sub
+
+    ''' <summary>The employees of the organisation changed together on the employee update sheet and saved.</summary>
+    <Fact>
+    Public Sub AnEmployeeBulkUpdateIsSaved()
+        OrganisationTests.Restart()
+        OrganisationTests.AddOrganisation("Acme Works")
+        For i = 1 To 2
+            Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,Designation,City,JoinDate,EntryDate) Values (@p0,@p1,@p2,@p3,@p4,'Rao','Clerk','Mumbai','01/04/2024','01/04/2024')",
+                 BrivoTra.TPFormMain.intDeductorId, i, 100 + i, "E-" & i, "Emp" & i)
+        Next
+        ' The year settings of the organisation, from which the sheet takes its months.
+        Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear) Values (@p0,@p1,'APR')",
+             BrivoTra.TPFormMain.intDeductorAssesseeNo, OrganisationTests.Org.cboFinancialYear.Text.Substring(0, 4))
+        Dim upd = BrivoTra.My.MyProject.Forms.frmEmployeeInfoUpdate
+        upd.Show()
+        Assert.Equal({"Emp1", "Emp2"}, {0, 1}.Select(Function(r) upd.sprEmployeeInfo_Sheet1.Cells(r, 9).Text))
+        TypeInto(upd.sprEmployeeInfo, 0, 6, "Manager")
+        TypeInto(upd.sprEmployeeInfo, 1, 24, "Pune")
+        Assert.Equal({"Employeee Details saved succesfully"}, Answering(Sub() upd.btnSaveEmpDet.PerformClick()))
+        upd.Close()
+        Assert.Equal("Manager|Mumbai", Scalar("Select Designation+'|'+City From [EmployeeInfo] Where EmployeeId=1"))
+        Assert.Equal("Clerk|Pune", Scalar("Select Designation+'|'+City From [EmployeeInfo] Where EmployeeId=2"))
+    End Sub
 End Class
