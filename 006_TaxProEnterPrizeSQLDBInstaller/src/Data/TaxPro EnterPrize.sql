@@ -972,7 +972,7 @@ CREATE TABLE [dbo].[EmployeeInfo] (
 	[EmployementType] [nvarchar] (100) NULL,
 	[AttendancePassword] [nvarchar] (100) NULL,
 	[WorkingAT] [nvarchar] (100) NULL,
-	[RetirementAge] [int] NULL,
+	[RetirementAge] [nvarchar] (2) NULL,
 	[EntryDate] [nvarchar] (25) NULL,
 	[ERUA] [nvarchar] (100) NULL,
 	[SrNo] [bigint] NULL,
@@ -2202,6 +2202,7 @@ GO
 CREATE TABLE [dbo].[Work Status Info] (
 	[DeductorAssesseeNo] [bigint] NULL,
 	[EmployeeID] [bigint] NULL,
+	[Fy] [nvarchar] (100) NULL,
 	[WorkStatus] [nvarchar] (100) NULL,
 	[DeducteeID] [bigint] NULL,
 	[PurchaserID] [bigint] NULL,
