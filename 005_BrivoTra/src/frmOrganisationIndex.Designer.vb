@@ -418,7 +418,6 @@ Partial Class frmOrganisationIndex
         Me.cboSEarchGroup.Name = "cboSEarchGroup"
         Me.cboSEarchGroup.Size = New System.Drawing.Size(190, 21)
         Me.cboSEarchGroup.TabIndex = 24
-        Me.cboSEarchGroup.Items.AddRange(New Object() {"(ALL)"})
         '
         'Label6
         '

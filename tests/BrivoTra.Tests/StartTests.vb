@@ -23,6 +23,10 @@ Public Class StartTests
     ''' <summary>The program started afresh: one left running by an earlier test is closed first.</summary>
     Public Shared Function StartProgram() As List(Of String)
         StartUpFormTests.CloseProgram()
+        ' A main form that a child kept from closing is let go, so that the next start runs Load again.
+        For Each f In Application.OpenForms.OfType(Of BrivoTra.frmTaxProMainForm)().ToList()
+            f.Dispose()
+        Next
         NewDatabase()
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQlServerName", Server.Split("="c, ";"c)(1).Trim())
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "ServerPCName", Environment.MachineName)

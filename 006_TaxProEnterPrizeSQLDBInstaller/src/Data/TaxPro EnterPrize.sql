@@ -2205,8 +2205,7 @@ CREATE TABLE [dbo].[Work Status Info] (
 	[Fy] [nvarchar] (100) NULL,
 	[WorkStatus] [nvarchar] (100) NULL,
 	[DeducteeID] [bigint] NULL,
-	[PurchaserID] [bigint] NULL,
-	[Fy] [nvarchar] (10) NULL
+	[PurchaserID] [bigint] NULL
 )
 GO
 
