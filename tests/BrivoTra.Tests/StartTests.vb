@@ -27,6 +27,11 @@ Public Class StartTests
         For Each f In Application.OpenForms.OfType(Of BrivoTra.frmTaxProMainForm)().ToList()
             f.Dispose()
         Next
+        ' As a new process starts: the settings the last start read and wrote are not carried over.
+        BrivoTra.TPFormMain.dsApplicationSetting = New DataSet
+        BrivoTra.TPFormMain.dsDBChangeInfo = New DataSet
+        File.Delete(Path.Combine(Application.StartupPath, "ApplicationSetting.xml"))
+        File.Delete(Path.Combine(Application.StartupPath, "DBChangesInfo.xml"))
         NewDatabase()
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQlServerName", Server.Split("="c, ";"c)(1).Trim())
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "ServerPCName", Environment.MachineName)
