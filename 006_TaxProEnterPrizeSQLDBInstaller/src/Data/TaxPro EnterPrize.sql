@@ -77,7 +77,9 @@ CREATE TABLE [dbo].[Attendance Allowance Slab] (
 	[Slab2PerDayAllowance] [float] NULL,
 	[Slab2AddMonthlyFixAmt] [float] NULL,
 	[Slab3PerDayAllowance] [float] NULL,
-	[Slab3AddMonthlyFixAmt] [float] NULL
+	[Slab3AddMonthlyFixAmt] [float] NULL,
+	[FY] [nvarchar] (100) NULL,
+	[MonthNo] [int] NULL
 )
 GO
 
