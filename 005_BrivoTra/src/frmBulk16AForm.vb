@@ -49,6 +49,8 @@ Public Class frmBulk16AForm
             ' and Items.Count - 1. Case 0 is tested first, so this selection takes the full
             ' financial year, not the custom branch.
             cboPeriod.Items.Add("Annual")
+        ElseIf intCertificateRegister = CERTIFICATEREGISTER.Form16Anew Then
+            strFY = frmOrganisationIndex.cboFinancialYear.Text
         End If
     End Sub
 

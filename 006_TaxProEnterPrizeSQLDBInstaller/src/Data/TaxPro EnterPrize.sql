@@ -1714,8 +1714,28 @@ CREATE TABLE [dbo].[FormNo16 Corporate] (
 GO
 
 CREATE TABLE [dbo].[FormNo16New] (
+	[DeductorName] [nvarchar] (100) NULL,
+	[DeductorAddr] [nvarchar] (100) NULL,
+	[DeductorPAN] [nvarchar] (100) NULL,
+	[DeductorTAN] [nvarchar] (100) NULL,
+	[DeducteeName] [nvarchar] (100) NULL,
+	[DeducteeAddr] [nvarchar] (100) NULL,
+	[DeducteePAN] [nvarchar] (100) NULL,
+	[CITAddr] [nvarchar] (100) NULL,
+	[CITCity] [nvarchar] (100) NULL,
+	[CITPin] [nvarchar] (100) NULL,
+	[AssessmentYear] [nvarchar] (100) NULL,
+	[PeriodFrom] [nvarchar] (100) NULL,
+	[PeriodTo] [nvarchar] (100) NULL,
+	[Place] [nvarchar] (100) NULL,
+	[Designation] [nvarchar] (100) NULL,
+	[DateVer] [nvarchar] (100) NULL,
+	[FullName] [nvarchar] (100) NULL,
 	[DeductorId] [bigint] NULL,
-	[ALL] [nvarchar] (100) NULL
+	[AmountInWords] [nvarchar] (100) NULL,
+	[SrNo] [bigint] NULL,
+	[ALL] [nvarchar] (100) NULL,
+	[DeducteeId] [bigint] NULL
 )
 GO
 
@@ -2100,7 +2120,10 @@ CREATE TABLE [dbo].[ReportFormNo16New] (
 	[Place] [nvarchar] (100) NULL,
 	[Designation] [nvarchar] (100) NULL,
 	[DateVer] [nvarchar] (100) NULL,
-	[FullName] [nvarchar] (100) NULL
+	[FullName] [nvarchar] (100) NULL,
+	[DeductorId] [bigint] NULL,
+	[AmountInWords] [nvarchar] (100) NULL,
+	[DeducteeId] [bigint] NULL
 )
 GO
 
