@@ -33,9 +33,13 @@ Public Class SettlementAndOvertimeTests
                                  DirectCast(field("openSaveButton"), Button).PerformClick()
                              End Sub)
         Assert.Contains("Sheet Successfully exported on " & Path.GetFileName(file), said)
-        Using fs As New FileStream(file, FileMode.Open)
-            Return New HSSFWorkbook(fs)
-        End Using
+        Try
+            Using fs As New FileStream(file, FileMode.Open)
+                Return New HSSFWorkbook(fs)
+            End Using
+        Finally
+            System.IO.File.Delete(file)
+        End Try
     End Function
 
     Public Shared Function Cell(book As HSSFWorkbook, row As Integer, col As Integer) As String
@@ -151,6 +155,24 @@ Public Class SettlementAndOvertimeTests
     End Sub
 
     <Fact>
+    Public Sub ChartUpToTheYearTotalsEachYearsSalaries()
+        Dim before = CStr(CInt(LastYear()) - 1)
+        Exec("Delete From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And FY In (@p1,@p2)", AssesseeNo, before, LastYear())
+        For Each row In {New Object() {before, "APR", 1000}, New Object() {before, "MAY", 2000}, New Object() {LastYear(), "APR", 5000}}
+            Exec("Insert Into [Monthly Salary Details] (DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,NetSalary) Values (@p0,601,@p1,@p2,@p3,@p3)", AssesseeNo, row(0), row(1), row(2))
+        Next
+        RunMenu("GraphsChartsToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmCharts
+        PickYear(f.cboFinancialYear, LastYear())
+        Answering(Sub() f.cboChart.SelectedIndex = 1)
+        Dim sheet = f.sprChartData_Sheet1
+        Assert.False(f.cboMonth.Enabled)
+        Assert.Equal({before, "3000", LastYear(), "5000"}, {sheet.Cells(0, 0).Text, CStr(sheet.Cells(0, 1).Value), sheet.Cells(1, 0).Text, CStr(sheet.Cells(1, 1).Value)})
+        Press(f.btnShowChart)
+        Assert.IsType(Of SalaryChartTillFY)(FormsOrg.Previewed())
+    End Sub
+
+    <Fact>
     Public Sub ChartOfAMonthWithoutSalariesIsNotShown()
         RunMenu("GraphsChartsToolStripMenuItem_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmCharts
@@ -164,6 +186,8 @@ Public Class SettlementAndOvertimeTests
     Public Shared Function CrystalText(report As CrystalDecisions.CrystalReports.Engine.ReportDocument) As String
         Dim file = Path.Combine(Path.GetTempPath(), "h11-" & Guid.NewGuid().ToString("N") & ".txt")
         report.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.Text, file)
-        Return System.IO.File.ReadAllText(file)
+        Dim text = System.IO.File.ReadAllText(file)
+        System.IO.File.Delete(file)
+        Return text
     End Function
 End Class
