@@ -95,6 +95,8 @@ Public Class frmSendMail
         Dim strHost As String = "", strPort As String = "", strConnectionType As String = ""
         Dim strUser As String = "", strPassword As String = "", strSender As String = "", strCC As String = ""
         CheckDatabaseConnection()
+        ' The SMTP columns exist only once Mail Settings (or the payment details screen) made them.
+        CreateMailSettingTable()
         sqlCmdTPForms = New SqlCommand("Select HostName,UserName,Password,MailAddress,SmtpPort,ConnectionType,SMTPCC From [Deductor E-Mail Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And DefaultAccount=1", cnTpForms)
         sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
         Using rdrMail As SqlDataReader = sqlCmdTPForms.ExecuteReader

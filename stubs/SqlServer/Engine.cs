@@ -22,6 +22,10 @@ static class Engine
         master = Open(Path.Combine(dir, "master.mdf"), "master", true);
         Exec(master, "CREATE TABLE IF NOT EXISTS sysdb(name TEXT PRIMARY KEY COLLATE NOCASE, file TEXT)");
         Exec(master, "INSERT OR IGNORE INTO sysdb VALUES ('master', @f)", ("@f", Path.Combine(dir, "master.mdf")));
+        // server logins and the users they have in each database (sp_addlogin and its kin, below)
+        Exec(master, "CREATE TABLE IF NOT EXISTS syslogins(name TEXT PRIMARY KEY COLLATE NOCASE, password TEXT, defdb TEXT)");
+        Exec(master, "INSERT OR IGNORE INTO syslogins VALUES ('sa', NULL, 'master')");
+        Exec(master, "CREATE TABLE IF NOT EXISTS sysusers(db TEXT COLLATE NOCASE, name TEXT COLLATE NOCASE, login TEXT COLLATE NOCASE, roles TEXT, PRIMARY KEY(db, name))");
         conns["master"] = master;
     }
 
@@ -47,6 +51,8 @@ static class Engine
         Exec(c, $"CREATE TEMP VIEW information_schema_tables AS SELECT {Lex.Lit(db)} AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE NOCASE AS TABLE_NAME, 'BASE TABLE' AS TABLE_TYPE {tbl}");
         Exec(c, "CREATE TEMP TABLE sys_databases(name TEXT COLLATE NOCASE, database_id INTEGER, dbid INTEGER, filename TEXT, physical_name TEXT, state_desc TEXT, is_trustworthy_on INTEGER, is_broker_enabled INTEGER)");
         Exec(c, "CREATE TEMP TABLE sys_master_files(database_id INTEGER, file_id INTEGER, name TEXT COLLATE NOCASE, physical_name TEXT, type INTEGER, type_desc TEXT)");
+        Exec(c, "CREATE TEMP TABLE sys_sql_logins(name TEXT COLLATE NOCASE, principal_id INTEGER, type TEXT, type_desc TEXT, default_database_name TEXT)");
+        Exec(c, "CREATE TEMP TABLE sys_database_principals(name TEXT COLLATE NOCASE, principal_id INTEGER, type TEXT, type_desc TEXT)");
         return c;
     }
 
@@ -138,7 +144,7 @@ static class Engine
                     var c = Conn(ctx.S.Database); ctx.C = c;
                     var tx = NewTx(ctx, s);
                     string test = tx.Seq(1, s.Count);
-                    if (tx.UsesDbList) FillDbList(c);
+                    if (tx.UsesDbList) FillDbList(c, ctx.S.Database);
                     bool cond = Convert.ToInt64(Query(ctx, $"SELECT CASE WHEN {test} THEN 1 ELSE 0 END", tx).Rows[0][0]) == 1;
                     int e1 = BlockEnd(st, j + 1), e2 = e1;
                     if (e1 < b && st[e1][0].Is("ELSE")) e2 = BlockEnd(st, e1 + 1);
@@ -298,7 +304,7 @@ static class Engine
         if (w0 == "SELECT")
         {
             var sql = tx.Select(0, s.Count);
-            if (tx.UsesDbList) FillDbList(ctx.C);
+            if (tx.UsesDbList) FillDbList(ctx.C, sess.Database);
             var res = Query(ctx, sql, tx, sess.FmtOnly, sess.BrowseMode);
             return sess.BrowseMode ? HiddenKeys(ctx, s, res) ?? res : res;
         }
@@ -314,6 +320,7 @@ static class Engine
             case "CREATE" when s.Any(t => t.Is("INDEX")): return CreateIndex(ctx, s);
             case "ALTER" when w1 == "TABLE": return AlterTable(ctx, s, tx);
             case "DROP": return Drop(ctx, s);
+            case "EXEC" or "EXECUTE": return Proc(ctx, s);
         }
         throw new SqlError(102, $"Incorrect syntax near '{s[0].S}'.", 15);
     }
@@ -751,9 +758,19 @@ static class Engine
         return cur;
     }
 
-    static void FillDbList(SqliteConnection c)
+    static void FillDbList(SqliteConnection c, string db)
     {
         Exec(c, "DELETE FROM sys_databases"); Exec(c, "DELETE FROM sys_master_files");
+        Exec(c, "DELETE FROM sys_sql_logins"); Exec(c, "DELETE FROM sys_database_principals");
+        using (var cmd = master.CreateCommand())
+        {
+            cmd.CommandText = "SELECT rowid, name, defdb, NULL FROM syslogins UNION ALL SELECT rowid, name, NULL, 1 FROM sysusers WHERE db = @d";
+            cmd.Parameters.AddWithValue("@d", db);
+            using var r = cmd.ExecuteReader();
+            while (r.Read())
+                if (r.IsDBNull(3)) Exec(c, "INSERT INTO sys_sql_logins VALUES (@n, @i, 'S', 'SQL_LOGIN', @d)", ("@n", r.GetString(1)), ("@i", r.GetInt64(0)), ("@d", r.GetString(2)));
+                else Exec(c, "INSERT INTO sys_database_principals VALUES (@n, @i, 'S', 'SQL_USER')", ("@n", r.GetString(1)), ("@i", r.GetInt64(0) + 4));
+        }
         int id = 0;
         foreach (var (n, f) in Databases())
         {
@@ -762,6 +779,69 @@ static class Engine
             Exec(c, "INSERT INTO sys_master_files VALUES (@i, 1, @n, @f, 0, 'ROWS')", ("@n", n), ("@i", id), ("@f", f));
             Exec(c, "INSERT INTO sys_master_files VALUES (@i, 2, @n, @f, 1, 'LOG')", ("@n", n + "_log"), ("@i", id), ("@f", Path.ChangeExtension(f, null) + "_log.ldf"));
         }
+    }
+
+    // ---------- logins and database users ----------
+
+    // The system procedures the programs call, with their parameters in order. Logins are rows of master's
+    // syslogins, users rows of its sysusers for their database; sys.sql_logins and sys.database_principals
+    // show them. They are kept, not checked when a client signs in.
+    static readonly Dictionary<string, string[]> Procs = new(StringComparer.OrdinalIgnoreCase)
+    {
+        ["sp_addlogin"] = new[] { "loginame", "passwd", "defdb", "deflanguage", "sid", "encryptopt" },
+        ["sp_password"] = new[] { "old", "new", "loginame" },
+        ["sp_droplogin"] = new[] { "loginame" },
+        ["sp_grantdbaccess"] = new[] { "loginame", "name_in_db" },
+        ["sp_revokedbaccess"] = new[] { "name_in_db" },
+        ["sp_addrolemember"] = new[] { "rolename", "membername" },
+    };
+
+    static Result Proc(Ctx ctx, List<Tok> s)
+    {
+        string proc = TableName(s, 1, out int p);
+        if (!Procs.TryGetValue(proc, out var names)) throw new SqlError(2812, $"Could not find stored procedure '{proc}'.");
+        var args = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+        var items = Lex.Items(s, p, s.Count);
+        for (int k = 0; k < items.Count; k++)
+        {
+            var (a, _) = items[k];
+            string key = k < names.Length ? names[k] : null;
+            if (s[a].K == K.Param && a + 1 < s.Count && s[a + 1].IsOp("=")) { key = s[a].S.TrimStart('@'); a += 2; }
+            if (key == null || !names.Contains(key, StringComparer.OrdinalIgnoreCase)) throw new SqlError(8145, $"{(key == null ? "Too many arguments were" : "@" + key + " is not a parameter")} for procedure {proc}.");
+            args[key] = s[a].Is("NULL") ? null : s[a].K == K.Param ? (ctx.ByName.TryGetValue(s[a].S.TrimStart('@').ToLowerInvariant(), out var v) ? v.Value == null ? null : Values.Text(v.Value) : Str(ctx, s[a])) : s[a].S;
+        }
+        string Arg(string n) => args.TryGetValue(n, out var v) ? v : null;
+        bool IsLogin(string n) => n != null && Scalar(master, "SELECT name FROM syslogins WHERE name = @n", ("@n", n)) != null;
+        bool IsUser(string n) => n != null && Scalar(master, "SELECT name FROM sysusers WHERE db = @d AND name = @n", ("@d", ctx.S.Database), ("@n", n)) != null;
+        string login = Arg("loginame");
+        switch (proc.ToLowerInvariant())
+        {
+            case "sp_addlogin":
+                if (IsLogin(login)) throw new SqlError(15025, $"The server principal '{login}' already exists.");
+                Exec(master, "INSERT INTO syslogins VALUES (@n, @p, @d)", ("@n", login), ("@p", Arg("passwd")), ("@d", Arg("defdb") ?? "master"));
+                break;
+            case "sp_password":
+            case "sp_droplogin":
+                if (!IsLogin(login)) throw new SqlError(15151, $"Cannot {(proc.EndsWith("password", StringComparison.OrdinalIgnoreCase) ? "alter" : "drop")} the login '{login}', because it does not exist or you do not have permission.");
+                if (proc.EndsWith("password", StringComparison.OrdinalIgnoreCase)) Exec(master, "UPDATE syslogins SET password = @p WHERE name = @n", ("@n", login), ("@p", Arg("new")));
+                else Exec(master, "DELETE FROM syslogins WHERE name = @n", ("@n", login));
+                break;
+            case "sp_grantdbaccess":
+                string user = Arg("name_in_db") ?? login;
+                if (!IsLogin(login)) throw new SqlError(15007, $"'{login}' is not a valid login or you do not have permission.");
+                if (IsUser(user)) throw new SqlError(15023, $"User, group, or role '{user}' already exists in the current database.");
+                Exec(master, "INSERT INTO sysusers VALUES (@d, @n, @l, '')", ("@d", ctx.S.Database), ("@n", user), ("@l", login));
+                break;
+            case "sp_revokedbaccess":
+                if (!IsUser(Arg("name_in_db"))) throw new SqlError(15008, $"User '{Arg("name_in_db")}' does not exist in the current database.");
+                Exec(master, "DELETE FROM sysusers WHERE db = @d AND name = @n", ("@d", ctx.S.Database), ("@n", Arg("name_in_db")));
+                break;
+            case "sp_addrolemember":
+                if (!IsUser(Arg("membername"))) throw new SqlError(15410, $"User or role '{Arg("membername")}' does not exist in this database.");
+                Exec(master, "UPDATE sysusers SET roles = roles || @r || ';' WHERE db = @d AND name = @n", ("@d", ctx.S.Database), ("@n", Arg("membername")), ("@r", Arg("rolename")));
+                break;
+        }
+        return new Result();
     }
 
     static string Str(Ctx ctx, Tok t) => t.K == K.Param ? (ctx.ByName.TryGetValue(t.S.TrimStart('@').ToLowerInvariant(), out var p) ? Values.Text(p.Value) : throw new SqlError(137, $"Must declare the scalar variable \"{t.S}\".", 15)) : t.S;
@@ -808,7 +888,7 @@ static class Engine
                 {
                     if (known == null) throw new SqlError(3701, $"Cannot drop the database '{db}', because it does not exist or you do not have permission.", 11);
                     var file = Scalar(master, "SELECT file FROM sysdb WHERE name = @n", ("@n", known)) as string;
-                    Close(known); Exec(master, "DELETE FROM sysdb WHERE name = @n", ("@n", known));
+                    Close(known); Exec(master, "DELETE FROM sysdb WHERE name = @n", ("@n", known)); Exec(master, "DELETE FROM sysusers WHERE db = @n", ("@n", known));
                     if (file != null && file.StartsWith(DataDir)) File.Delete(file);
                     return new Result();
                 }

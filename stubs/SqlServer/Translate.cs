@@ -318,7 +318,7 @@ class Tx
         if (!star && parts.Count == 2 && (parts[0].Equals("sys", StringComparison.OrdinalIgnoreCase) || parts[0].Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase)) || (parts.Count == 1 && last.Equals("sysdatabases", StringComparison.OrdinalIgnoreCase)))
         {
             string v = (parts.Count == 1 ? "sys_databases" : parts[0].ToLowerInvariant() + "_" + last.ToLowerInvariant());
-            if (v is "sys_databases" or "sys_master_files") UsesDbList = true;
+            if (v is "sys_databases" or "sys_master_files" or "sys_sql_logins" or "sys_database_principals") UsesDbList = true;
             return new(v, Kind.Unknown, false);
         }
         var text = string.Join(".", parts.Select(Lex.Q)) + (star ? ".*" : "");
