@@ -758,6 +758,7 @@ static class Engine
         return cur;
     }
 
+    // the server-wide views a statement names (databases, files, logins, the users of database db) are filled from master
     static void FillDbList(SqliteConnection c, string db)
     {
         Exec(c, "DELETE FROM sys_databases"); Exec(c, "DELETE FROM sys_master_files");

@@ -9,6 +9,9 @@
 // Each database is one SQLite file in the data folder (master.mdf keeps the list of databases).
 // An ".mdf" that CREATE DATABASE ... FOR ATTACH names is simply this stand-in's own database file
 // format (a SQLite file), and BACKUP/RESTORE copy that file to and from the named path.
+// Server logins and database users are kept as the system procedures that make them leave them
+// (sp_addlogin, sp_grantdbaccess, ...; Engine.Proc) and shown by sys.sql_logins and
+// sys.database_principals; they are not checked when a client signs in.
 // Usage: dotnet SqlServerStandIn.dll [port] [datafolder]   (or env SQLSTANDIN_PORT, SQLSTANDIN_DATA)
 using System.Net;
 using System.Net.NetworkInformation;

@@ -247,6 +247,28 @@ Public Class SharedFormTests
         Assert.False(BrivoTra.TPFormMain.blnCancelprinting)
     End Sub
 
+    ''' <summary>Code generation message: closed without OK it records nothing, even ticked, and it shows again
+    ''' with the box unticked.</summary>
+    <Fact>
+    Public Sub CodeGenerationMessageClosedWithoutOKShowsAgainUnticked()
+        StartUpFormTests.OpenOrganisation()
+        BrivoTra.My.MyProject.Forms.frmOrganisationIndex.EmployeeCodeGenerationType = 1
+        Dim employees As New BrivoTra.frmEmployeeIndex()
+        Dim ticked As New List(Of Boolean)
+        For i = 1 To 2
+            Answering(Sub() Raise(employees, "GenerateEmployeeCodeDynamically", New Object() {}),
+                      Sub(f)
+                          Dim message = DirectCast(f, BrivoTra.dlgEnterPrizeMessage)
+                          ticked.Add(message.chkDoNotShowAgain.Checked)
+                          message.chkDoNotShowAgain.Checked = True
+                          message.Close()
+                      End Sub)
+        Next
+        Assert.Equal(New Boolean() {False, False}, ticked.ToArray())
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [MessageDisplayStatus]")))
+        employees.Dispose()
+    End Sub
+
     ''' <summary>Send Mail: it needs ticked employees, a subject, an attachment that exists and the organisation's
     ''' account; an address the server refuses is left out and the others are still sent.</summary>
     <Fact>
