@@ -23,8 +23,7 @@ Public Class frmAppointmentLetterFormat
         mMargins.leftMargin = CInt(Val(txtLeft.Text) * 56.7)
         mMargins.topMargin = CInt(Val(txtTop.Text) * 56.7)
         ReportToView.PrintOptions.ApplyPageMargins(mMargins)
-        Dim frmPreview As New frmRepPreview
-        frmPreview.crsReportViewer.ReportSource = ReportToView
+        frmPreview.CrystalReportViewer1.ReportSource = ReportToView
         frmPreview.Show()
     End Sub
     Private Sub PopulateAppointment()

@@ -113,7 +113,7 @@ Public Class SharedFormTests
         f.btnClose.PerformClick()
     End Sub
 
-    ''' <summary>Tools > Letter Formats lists the appointment letter and opens its form in the main window.</summary>
+    ''' <summary>Tools > Letter Formats lists the appointment letter, opens its form in the main window, and its preview shows the letter.</summary>
     <Fact>
     Public Sub LetterFormatsOpenTheAppointmentLetter()
         StartUpFormTests.OpenOrganisation()
@@ -124,6 +124,13 @@ Public Class SharedFormTests
         Dim letter = BrivoTra.My.MyProject.Forms.frmAppointmentLetterFormat
         Assert.True(letter.Visible)
         Assert.Same(Main, letter.MdiParent)
+        letter.txtCompanyName.Text = "Asha Textiles"
+        letter.btnPreview.PerformClick()
+        Dim preview = BrivoTra.My.MyProject.Forms.frmPreview
+        Assert.True(preview.Visible)
+        Assert.Same(letter.ReportToView, preview.CrystalReportViewer1.ReportSource)
+        Assert.Equal("Asha Textiles", FormsOrg.Text(letter.ReportToView, "txtCompanyName"))
+        preview.Close()
         letter.Close()
         f.Close()
     End Sub
