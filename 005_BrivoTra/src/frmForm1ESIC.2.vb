@@ -231,9 +231,8 @@ Partial Public Class frmForm1ESIC
             StrSql = StrSql & vbCrLf & "DELETE FROM dbo.[FormNo1_ESIC_FamilyDetails] WHERE AssesseeNo=@AssesseeNo"
             StrSql = StrSql & vbCrLf & "DELETE FROM dbo.[FormNo1_ESIC_NomineeDetails] WHERE AssesseeNo=@AssesseeNo"
             Dim cmd As New Data.SqlClient.SqlCommand(StrSql, cnTpForms)
-            ' The key comes from intDeductorAssesseeNo, not from the employee selected in
-            ' cboempName.
-            cmd.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo.ToString)
+            ' The key is the selected employee's AssesseeNo, as SaveForm1ESICInfo writes it.
+            cmd.Parameters.AddWithValue("@AssesseeNo", cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString)
             ' ExecuteScalar is used only to run the batch; its return value is ignored.
             cmd.ExecuteScalar()
             MsgBox("Form Delete Successfully.")

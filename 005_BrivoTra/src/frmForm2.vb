@@ -2,8 +2,9 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' ESIC Form 2: declaration of additions to (or deletions from) an insured person's family. The
-''' header goes to [FormNo 2] and the family rows to [FormNo 2 Details], both keyed by the employee's
-''' AssesseeNo as frmForm1ESIC keys [FormNo1_ESIC]. Preview and print use the FormNo2ESIC report.
+''' family rows go to [FormNo 2 Details] keyed by EmployeeID, as frmForm1A keys its rows: the
+''' patches drop [FormNo 2] and the AssesseeNo column, so the header is taken from the screen only.
+''' Preview and print use the FormNo2ESIC report.
 ''' </summary>
 Public Class frmForm2
 
@@ -55,11 +56,11 @@ Public Class frmForm2
     End Sub
 
     ''' <summary>
-    ''' The employee's AssesseeNo, the key of both tables; 0 when no employee is selected.
+    ''' The employee's EmployeeID, the key of the family rows; 0 when no employee is selected.
     ''' </summary>
-    Private Function SelectedAssesseeNo() As Long
+    Private Function SelectedEmployeeId() As Long
         If cboEmpname.SelectedIndex = -1 Then Return 0
-        Return cboEmpname.Items(cboEmpname.SelectedIndex)("AssesseeNo")
+        Return cboEmpname.Items(cboEmpname.SelectedIndex)("EmployeeId")
     End Function
 
     Private Sub cboEmpname_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEmpname.SelectedIndexChanged
@@ -74,24 +75,11 @@ Public Class frmForm2
             txtPlace.Text = frmOrganisationIndex.cboCity.Text
             mskDate.Text = Format(Today, "dd/MM/yyyy")
 
-            StrSql = "SELECT * FROM dbo.[FormNo 2] WHERE AssesseeNo=@AssesseeNo"
-            sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
-            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", SelectedAssesseeNo())
-            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader()
-            If sqlReaderTPForms.Read Then
-                txtInsuranceNo.Text = sqlReaderTPForms("InsuranceNo").ToString
-                txtDesignation.Text = sqlReaderTPForms("Designation").ToString
-                mskDate.Text = sqlReaderTPForms("Date").ToString
-                txtPlace.Text = sqlReaderTPForms("Place").ToString
-                txtBlockName.Text = sqlReaderTPForms("BlockName").ToString
-                lblFiilFromSave.Visible = True
-            End If
-            sqlReaderTPForms.Close()
-
             Dim dtDetails As New DataTable
-            Dim sqlDADetails As New SqlDataAdapter("SELECT * FROM dbo.[FormNo 2 Details] WHERE AssesseeNo=@AssesseeNo", cnTpForms)
-            sqlDADetails.SelectCommand.Parameters.AddWithValue("@AssesseeNo", SelectedAssesseeNo())
+            Dim sqlDADetails As New SqlDataAdapter("SELECT * FROM dbo.[FormNo 2 Details] WHERE EmployeeID=@EmployeeID", cnTpForms)
+            sqlDADetails.SelectCommand.Parameters.AddWithValue("@EmployeeID", SelectedEmployeeId())
             sqlDADetails.Fill(dtDetails)
+            lblFiilFromSave.Visible = (dtDetails.Rows.Count > 0)
             ' One blank row always stays free for entry.
             If dtDetails.Rows.Count >= SprFamily_Sheet1.RowCount Then SprFamily_Sheet1.RowCount = dtDetails.Rows.Count + 1
             For i As Integer = 0 To dtDetails.Rows.Count - 1
@@ -116,30 +104,19 @@ Public Class frmForm2
     End Sub
 
     ''' <summary>
-    ''' Replaces the employee's header and family rows in one batch. Rows whose name is blank are
-    ''' not saved.
+    ''' Replaces the employee's family rows in one batch. Rows whose name is blank are not saved.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
             If cboEmpname.SelectedIndex = -1 Then Exit Sub
             Me.Cursor = Cursors.WaitCursor
             sqlCmdTPForms = New SqlCommand
-            StrSql = "Delete From [FormNo 2] Where AssesseeNo=@AssesseeNo" & vbCrLf & _
-                     "Delete From [FormNo 2 Details] Where AssesseeNo=@AssesseeNo" & vbCrLf & _
-                     "Insert Into [FormNo 2] (AssesseeNo,PersonName,InsuranceNo,Designation,Date,Place,BlockName) Values (@AssesseeNo,@PersonName,@InsuranceNo,@Designation,@Date,@Place,@BlockName)"
-            With sqlCmdTPForms.Parameters
-                .AddWithValue("@AssesseeNo", SelectedAssesseeNo())
-                .AddWithValue("@PersonName", cboEmpname.Text)
-                .AddWithValue("@InsuranceNo", txtInsuranceNo.Text)
-                .AddWithValue("@Designation", txtDesignation.Text)
-                .AddWithValue("@Date", mskDate.Text)
-                .AddWithValue("@Place", txtPlace.Text)
-                .AddWithValue("@BlockName", txtBlockName.Text)
-            End With
+            StrSql = "Delete From [FormNo 2 Details] Where EmployeeID=@EmployeeID"
+            sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", SelectedEmployeeId())
             For i As Integer = 0 To SprFamily_Sheet1.RowCount - 1
                 If Trim(SprFamily_Sheet1.Cells(i, 0).Text) <> "" Then
-                    StrSql = StrSql & vbCrLf & "Insert Into [FormNo 2 Details] (Name,DOB,DateChangeReason,Relationship,ResidingWith,ResidingWith1,ResidingDistt,ResidingState,IMPName,AssesseeNo) " & _
-                        "Values (@Name" & i & ",@DOB" & i & ",@Reason" & i & ",@Relationship" & i & ",@Residing" & i & ",@NotResiding" & i & ",@Distt" & i & ",@State" & i & ",@IMP" & i & ",@AssesseeNo)"
+                    StrSql = StrSql & vbCrLf & "Insert Into [FormNo 2 Details] (Name,DOB,DateChangeReason,Relationship,ResidingWith,ResidingWith1,ResidingDistt,ResidingState,IMPName,EmployeeID) " & _
+                        "Values (@Name" & i & ",@DOB" & i & ",@Reason" & i & ",@Relationship" & i & ",@Residing" & i & ",@NotResiding" & i & ",@Distt" & i & ",@State" & i & ",@IMP" & i & ",@EmployeeID)"
                     With sqlCmdTPForms.Parameters
                         .AddWithValue("@Name" & i, SprFamily_Sheet1.Cells(i, 0).Text)
                         .AddWithValue("@DOB" & i, If(SprFamily_Sheet1.Cells(i, 1).Text, ""))
@@ -169,9 +146,9 @@ Public Class frmForm2
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Try
             If cboEmpname.SelectedIndex = -1 Then Exit Sub
-            StrSql = "Delete From [FormNo 2] Where AssesseeNo=@AssesseeNo" & vbCrLf & "Delete From [FormNo 2 Details] Where AssesseeNo=@AssesseeNo"
+            StrSql = "Delete From [FormNo 2 Details] Where EmployeeID=@EmployeeID"
             sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
-            sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", SelectedAssesseeNo())
+            sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", SelectedEmployeeId())
             sqlCmdTPForms.ExecuteNonQuery()
             cboEmpname_SelectedIndexChanged(sender, e)
         Catch ex As Exception
@@ -207,7 +184,7 @@ Public Class frmForm2
             If Trim(SprFamily_Sheet1.Cells(i, 0).Text) <> "" Then
                 Dim dr As DataRow = dtFamily.NewRow
                 For c As Integer = 0 To SprFamily_Sheet1.ColumnCount - 1
-                    dr(c) = IIf(c = 4 Or c = 5, IIf(CBool(IIf(SprFamily_Sheet1.Cells(i, c).Value Is Nothing, False, SprFamily_Sheet1.Cells(i, c).Value)), "Yes", ""), SprFamily_Sheet1.Cells(i, c).Text)
+                    dr(c) = If(c = 4 Or c = 5, IIf(CBool(IIf(SprFamily_Sheet1.Cells(i, c).Value Is Nothing, False, SprFamily_Sheet1.Cells(i, c).Value)), "Yes", ""), SprFamily_Sheet1.Cells(i, c).Text)
                 Next
                 dtFamily.Rows.Add(dr)
             End If
