@@ -7,8 +7,16 @@ Public Class ProfessionTaxFormTests
         Return Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
     End Function
 
-    Private Shared Sub Salary(employeeId As Integer, month As String, gross As Double, Optional days As Integer = 30)
-        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,ActualWorkingDays,WorkingDays) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p5)", FormsOrg.AssesseeNo, employeeId, Year(), month, gross, days)
+    Private Shared Sub Salary(employeeId As Integer, month As String, gross As Double, Optional days As Integer = 30, Optional pt As Double = 0)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,ActualWorkingDays,WorkingDays,PT) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p5,@p6)", FormsOrg.AssesseeNo, employeeId, Year(), month, gross, days, pt)
+    End Sub
+
+    ''' <summary>Employees 1 and 2 work in a branch of the state; April's salaries carry 200 and 175 of tax, May's 200.</summary>
+    Private Shared Sub MaharashtraSalaries()
+        Slabs("MAHARASHTRA")
+        Exec("Insert Into [Employee Branch Info](DeductorAssesseeNo,BranchName,State) Values(@p0,'Pune','MAHARASHTRA')", FormsOrg.AssesseeNo)
+        Exec("Update [EmployeeInfo] Set Branch='Pune' Where DeductorId=@p0", FormsOrg.DeductorId)
+        Salary(1, "APR", 20000, pt:=200) : Salary(2, "APR", 9000, pt:=175) : Salary(1, "MAY", 20000, pt:=200)
     End Sub
 
     ''' <summary>The state's slabs in force from 2000 and the gross salary as the head the tax is charged on.</summary>
@@ -50,6 +58,58 @@ Public Class ProfessionTaxFormTests
         ' May: the one salary falls in the open top slab.
         f.cboMonths.SelectedIndex = 1
         Assert.Equal("200", f.txtTotAmt.Text)
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub MaharashtraReturnIsComputedSavedReloadedAndPreviewed()
+        FormsOrg.Open()
+        MaharashtraSalaries()
+        Main.MAHARASHTRAToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormProfessionTax
+        Dim t = f.sprTaxesOnEmployments_Sheet1
+        ' April: the employees by the tax on their salaries, and the tax of each slab.
+        Assert.Equal({"1", "175", "1", "200"}, {t.Cells(3, 2).Text, t.Cells(3, 3).Text, t.Cells(4, 2).Text, t.Cells(4, 3).Text})
+        Assert.Equal("375", f.txtTaxAmount.Text)
+        Assert.True(f.labReadOnly.Visible)
+        f.txtInterestAmount.Text = "25"
+        Assert.Equal("400", f.txtNetAmountPayable.Text)
+        f.butSave1.PerformClick()
+        Assert.Equal(400.0, CDbl(Scalar("Select NetAmountPayable From [ProfessionTax] Where AssesseeNo=@p0 And ReturnPeriod='APR'", FormsOrg.AssesseeNo)))
+        f.cboMonths.SelectedIndex = 1
+        Assert.Equal("200", f.txtTaxAmount.Text)
+        f.cboMonths.SelectedIndex = 0
+        Assert.False(f.labReadOnly.Visible)
+        Assert.Equal("25", f.txtInterestAmount.Text)
+        Assert.Equal("175", t.Cells(3, 3).Text)
+        f.butPreview1.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.IsType(Of BrivoTra.FormProfessionTax)(report)
+        Assert.Equal("400", FormsOrg.Text(report, "txtNetAmountPayble"))
+        Assert.Equal("1", FormsOrg.Text(report, "txtNoOfEmployees4"))
+        Answering(Sub() f.butDelete1.PerformClick())
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [TaxesFromEmployements] Where AssesseeNo=@p0", FormsOrg.AssesseeNo)))
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub NewerMaharashtraReturnIsComputedSavedAndReloaded()
+        FormsOrg.Open()
+        MaharashtraSalaries()
+        ' No menu item opens this form; it opens as its sibling does, as an MDI child of the main form.
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormProfessionTaxNew
+        f.Show()
+        Assert.Equal("375", f.txtTaxAmount.Text)
+        Assert.Equal("1", f.sprTaxesOnEmployments_Sheet1.Cells(3, 2).Text)
+        f.txtInterestAmount.Text = "25"
+        f.butSave1.PerformClick()
+        Assert.Equal(400.0, CDbl(Scalar("Select NetAmountPayable From [ProfessionTax] Where AssesseeNo=@p0 And ReturnPeriod='APR'", FormsOrg.AssesseeNo)))
+        f.cboMonths.SelectedIndex = 1
+        f.cboMonths.SelectedIndex = 0
+        Assert.False(f.labReadOnly.Visible)
+        Assert.Equal("400", f.txtNetAmountPayable.Text)
+        f.butPreview1.PerformClick()
+        Assert.Equal("400", FormsOrg.Text(FormsOrg.Previewed(), "txtNetAmountPayble"))
         Answering(Sub() f.Close())
     End Sub
 
