@@ -1594,9 +1594,7 @@ CREATE TABLE [dbo].[Form No 5 Basic Info] (
 	[CodeNo] [nvarchar] (100) NULL,
 	[GroupCode] [nvarchar] (100) NULL,
 	[VerificationDate] [nvarchar] (25) NULL,
-	[Branch] [nvarchar] (100) NULL,
-	[RegionCode] [nvarchar] (100) NULL,
-	[FormSrNo] [nvarchar] (100) NULL
+	[RegionCode] [nvarchar] (100) NULL
 )
 GO
 
