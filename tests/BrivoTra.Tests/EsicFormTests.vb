@@ -76,6 +76,11 @@ Public Class EsicFormTests
         Dim report = FormsOrg.Previewed()
         Assert.Equal("31000123450001001", FormsOrg.Text(report, "txtEmployarCode"))
         Assert.Contains("R. Mehta", Content(report))
+        ' Delete drops the information and its rows; the organisation's details come back.
+        f.btnDelete.PerformClick()
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [FormNo1A_ESIC_Proprietor] Where AssesseeNo=@p0", FormsOrg.AssesseeNo)))
+        Assert.Equal("", f.txtEmployarCode.Text)
+        Assert.False(f.lblFiilFromSave.Visible)
         f.Close()
     End Sub
 
@@ -98,6 +103,10 @@ Public Class EsicFormTests
         Dim report = FormsOrg.Previewed()
         Assert.Equal("Pimpri", FormsOrg.Text(report, "txtLocalOffice"))
         Assert.Contains("3100999999", Content(report))
+        ' Deleted, the return is listed from the Form 1 declarations again.
+        f.btnDelete.PerformClick()
+        Assert.Equal("3100456789", f.SprEmployees_Sheet1.Cells(0, 4).Text)
+        Assert.Equal("", f.txtLocalOffice.Text)
         f.Close()
     End Sub
 

@@ -87,6 +87,13 @@ Public Class ProfessionTaxFormTests
         Assert.IsType(Of BrivoTra.FormProfessionTax)(report)
         Assert.Equal("400", FormsOrg.Text(report, "txtNetAmountPayble"))
         Assert.Equal("1", FormsOrg.Text(report, "txtNoOfEmployees4"))
+        ' An expired trial without the payroll module gives no return.
+        BrivoTra.TPFormMain.TrialVersionExpired = True
+        Try
+            Assert.Contains("Trail Version of Payroll Module is Expired.Contact Northwind Software Pvt. Ltd.", Answering(Sub() f.butPreview1.PerformClick()))
+        Finally
+            BrivoTra.TPFormMain.TrialVersionExpired = False
+        End Try
         Answering(Sub() f.butDelete1.PerformClick())
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [TaxesFromEmployements] Where AssesseeNo=@p0", FormsOrg.AssesseeNo)))
         Answering(Sub() f.Close())
