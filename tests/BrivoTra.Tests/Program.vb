@@ -73,8 +73,8 @@ Public Module Program
     End Function
 
     ''' <summary>
-    ''' Runs a step of the program as a user would: each message box it shows is answered with its default button,
-    ''' and its text is returned in order; each other dialog that opens is handed to <paramref name="onDialog"/>.
+    ''' Runs a step of the program as a user would: each message box it shows is closed as by its close box (so a
+    ''' Yes/No question is not answered Yes), and its text is returned in order; each other dialog that opens is handed to <paramref name="onDialog"/>.
     ''' </summary>
     Public Function Answering(action As Action, Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
         Dim messages As New List(Of String)
