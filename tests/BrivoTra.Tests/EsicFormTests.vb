@@ -175,6 +175,23 @@ Public Class EsicFormTests
     End Sub
 
     <Fact>
+    Public Sub FamilyDeclarationIsSavedReloadedAndDeleted()
+        OpenOrg()
+        Main.mnuESICFamilyDeclaration.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmForm1A
+        f.cboEmpname.SelectedIndex = f.cboEmpname.FindStringExact(Meera)
+        f.SprDeclaration_Sheet1.Cells(0, 1).Text = "Kavya" : f.SprDeclaration_Sheet1.Cells(0, 3).Text = "Daughter"
+        Assert.Contains("Form Saved.", Answering(Sub() f.btnSave.PerformClick()))
+        f.cboEmpname.SelectedIndex = f.cboEmpname.FindStringExact("Asha  Rao")
+        Assert.Equal("", f.SprDeclaration_Sheet1.Cells(0, 1).Text)
+        f.cboEmpname.SelectedIndex = f.cboEmpname.FindStringExact(Meera)
+        Assert.Equal("Daughter", f.SprDeclaration_Sheet1.Cells(0, 3).Text)
+        f.btnDelete.PerformClick()
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [FormFamilyDeclaration_ESIC_Details] Where EmployeeID=3")))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub EsicFormsRefuseTheReportAfterTheTrial()
         OpenOrg()
         Main.mnuReturnOfDeclaration.PerformClick()
