@@ -633,6 +633,70 @@ Partial Public Class frmForm16New
         btnFillFrom24Q_Click(sender, e)
     End Sub
 
+    ''' <summary>
+    ''' Prints the certificates of the year from the certificate register, as Form 16A does; the
+    ''' register is set before that form is shown.
+    ''' </summary>
+    Private Sub btnprint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnprint.Click
+        If cboAssessmentYear.SelectedIndex = -1 Then Exit Sub
+        intCertificateRegister = CERTIFICATEREGISTER.Form16new
+        If frmBulk16AForm.Visible Then
+            frmBulk16AForm.BringToFront()
+        Else
+            frmBulk16AForm.Show()
+            frmBulk16AForm.BringToFront()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills the employee's salary and tax from the TDS computation saved for the financial year
+    ''' that ends in the assessment year; the totals follow from the boxes filled.
+    ''' </summary>
+    Private Sub btnFillFromComputation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFillFromComputation.Click
+        If cboAssessmentYear.SelectedIndex = -1 Or cboEmpName.SelectedIndex = -1 Then Exit Sub
+        Try
+            Dim adComputation As New SqlDataAdapter("Select * From [Employee TDS Computation Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And EmployeeID=@EmployeeID And FY=@FY", cnTpForms)
+            adComputation.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+            adComputation.SelectCommand.Parameters.AddWithValue("@EmployeeID", cboEmpName.Items(cboEmpName.SelectedIndex)(3))
+            adComputation.SelectCommand.Parameters.AddWithValue("@FY", (Val(Microsoft.VisualBasic.Left(cboAssessmentYear.Text, 4)) - 1).ToString)
+            Dim dtComputation As New DataTable
+            CheckDatabaseConnection()
+            adComputation.Fill(dtComputation)
+            If dtComputation.Rows.Count = 0 Then
+                MsgBox("The TDS computation of " & cboEmpName.Text & " is not saved for the year.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            Dim drComputation As DataRow = dtComputation.Rows(0)
+            Dim Amount = Function(strColumn As String) If(dtComputation.Columns.Contains(strColumn), Val(drComputation(strColumn).ToString), 0)
+            txtSalaryA.Text = Amount("GrossSalary")
+            txtSalaryB.Text = Amount("Valueofperquisites")
+            txtSalaryC.Text = Amount("ProfitinLieu")
+            txtLessAllowance.Text = Amount("ExempUs10")
+            txtEntertainmentAllowance.Text = Amount("EntAll")
+            txtTaxOnEmployement.Text = Amount("Dedus16iii")
+            txtAnyOtherIncomeOfEmp.Text = Amount("LossFromHPandOtherIncome")
+            txt80CCEDeductibleAmt.Text = Amount("Investment80CCE")
+            txttotOtherDeduAmt.Text = Amount("OtherDeduction")
+            txtTaxOntotalIncome.Text = Amount("TAX") + Amount("Surcharge")
+            txtEC.Text = Amount("EC")
+            txtRelief.Text = Amount("ReliefUs89")
+        Catch ex As Exception
+            LogError(ex.Message, "btnFillFromComputation_Click", True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Each button stands by the receipt number of its quarter (Button1 by Q1 to Button4 by Q4) and
+    ''' fills it again from the acknowledgement saved for that quarter's statement.
+    ''' </summary>
+    Private Sub ButtonReceiptNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click, Button2.Click, Button3.Click, Button4.Click
+        Dim intQuarter As Integer = Array.IndexOf(New Button() {Button1, Button2, Button3, Button4}, sender)
+        If intQuarter = -1 Then Exit Sub
+        Dim arrReceipts() As TextBox = {txtReceiptNo1, txtReceiptNo2, txtReceiptNo3, txtReceiptNo4}
+        arrReceipts(intQuarter).Text = ""
+        PopulateAcknowledgement()
+    End Sub
+
     Private Sub butCloseProcedure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCloseProcedure.Click
         grpForm16Procedure.Visible = False
     End Sub

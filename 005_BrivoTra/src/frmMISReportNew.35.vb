@@ -7,7 +7,7 @@ Partial Public Class frmMISReportNew
 #Region "Menu index"
     ''' <summary>
     ''' Gives the report menus the Tags the handlers copy into ParentTag and ChildTag, which also
-    ''' key the saved report structures. Each drop-down button of ToolStrip1 is numbered from 0 in
+    ''' key the saved report structures. The drop-down buttons 1 to 5 are numbered from 0 in
     ''' order; the employee lists take the ReportChild numbers FilterEmployee selects on; every
     ''' other item under a button is numbered in menu order after them. A Tag the layout already
     ''' gives is kept.
@@ -19,15 +19,17 @@ Partial Public Class frmMISReportNew
         For intIndex As Integer = 0 To arrEmployeeLists.Length - 1
             If arrEmployeeLists(intIndex) IsNot Nothing AndAlso arrEmployeeLists(intIndex).Tag Is Nothing Then arrEmployeeLists(intIndex).Tag = intIndex.ToString
         Next
-        Dim intButton As Integer = 0
-        For Each tsItem As ToolStripItem In ToolStrip1.Items
-            If TypeOf tsItem Is ToolStripDropDownButton Then
-                If tsItem.Tag Is Nothing Then tsItem.Tag = intButton.ToString
-                Dim intNext As Integer = IIf(intButton = 0, arrEmployeeLists.Length, 0)
-                NumberMenuItems(CType(tsItem, ToolStripDropDownButton).DropDownItems, intNext)
-                intButton = intButton + 1
-            End If
+        Dim arrButtons() As ToolStripDropDownButton = {ToolStripDropDownButton1, ToolStripDropDownButton2, ToolStripDropDownButton3, ToolStripDropDownButton4, ToolStripDropDownButton5}
+        For intButton As Integer = 0 To arrButtons.Length - 1
+            If arrButtons(intButton).Tag Is Nothing Then arrButtons(intButton).Tag = intButton.ToString
+            Dim intNext As Integer = IIf(intButton = 0, arrEmployeeLists.Length, 0)
+            NumberMenuItems(arrButtons(intButton).DropDownItems, intNext)
         Next
+        ' Items the layout puts on the strip itself or on the report's menu are numbered from 110, clear of the
+        ' numbers the handlers name.
+        Dim intFlat As Integer = arrEmployeeLists.Length + 100
+        NumberMenuItems(ToolStrip1.Items, intFlat)
+        NumberMenuItems(ContextMenuStrip1.Items, intFlat)
     End Sub
 
     Private Sub NumberMenuItems(ByVal tsItems As ToolStripItemCollection, ByRef intNext As Integer)
@@ -273,6 +275,7 @@ Partial Public Class frmMISReportNew
                 Case CStr(MonthlyPaymentDetailsDepartmentGrossToolStripMenuItem1.Tag) : strTitle = "Department wise Gross Salary"
                 Case CStr(BonusPaymentSheetToolStripMenuItem.Tag) : strTitle = "Bonus Payment Sheet"
                 Case CStr(MonthlySalaryControlStatementToolStripMenuItem1.Tag) : strTitle = "Monthly Salary Control Statement"
+                Case CStr(SummaryToolStripMenuItem.Tag) : strTitle = "Monthly Payment Summary"
                 Case Else : strTitle = "Monthly Payment Details"
             End Select
             ReportHeaderPanelSetting(strTitle & IIf(cboMonth.SelectedIndex = -1, "", " for " & cboMonth.Text) & " of F.Y." & frmOrganisationIndex.cboFinancialYear.Text)
@@ -291,7 +294,7 @@ Partial Public Class frmMISReportNew
             Select Case ChildTag
                 Case CStr(MonthlyPaymentDetailsDepartmentGrossToolStripMenuItem1.Tag)
                     ShowDepartmentGross(dtSalary, lstDeductions)
-                Case CStr(MonthlySalaryControlStatementToolStripMenuItem1.Tag)
+                Case CStr(MonthlySalaryControlStatementToolStripMenuItem1.Tag), CStr(SummaryToolStripMenuItem.Tag)
                     ShowSalaryControlStatement(dtSalary, lstEarnings, lstDeductions)
                 Case CStr(BonusPaymentSheetToolStripMenuItem.Tag)
                     ShowBonusSheet(dtSalary)
@@ -454,6 +457,47 @@ Partial Public Class frmMISReportNew
     End Function
 #End Region
 
+#Region "Employee wise TDS"
+    ''' <summary>
+    ''' Each employee's salary and tax deducted over the year, from the monthly salaries: gross,
+    ''' TDS, surcharge, education cess and their total, with a total row.
+    ''' </summary>
+    Private Sub EmployeeWiseTDSReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeeWiseTDSReportToolStripMenuItem.Click
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(EmployeeWiseTDSReportToolStripMenuItem.Tag)
+        Me.Cursor = Cursors.WaitCursor
+        FormDisplaySetting()
+        chkIncludeLeftEmployee.Visible = False
+        ReportHeaderPanelSetting("Employee wise TDS Report of F.Y." & frmOrganisationIndex.cboFinancialYear.Text)
+        DesignReport(New String() {"Emp.ID", "Employee Name", "Gross Salary", "TDS", "Surcharge", "Edu.Cess", "Total Tax"})
+        sprReport_Sheet1.Columns(1).Width = 180
+        Try
+            Dim intRow As Integer = -1
+            Dim strEmployee As String = ""
+            For Each drSalary As DataRow In LoadSalaryRows("", "").Rows
+                If drSalary("EmployeeID").ToString <> strEmployee Then
+                    strEmployee = drSalary("EmployeeID").ToString
+                    intRow = intRow + 1
+                    If intRow >= sprReport_Sheet1.RowCount - 1 Then sprReport_Sheet1.RowCount = intRow + 2
+                    sprReport_Sheet1.Cells(intRow, 0).Text = drSalary("EmpID").ToString
+                    sprReport_Sheet1.Cells(intRow, 1).Text = StanderdizeCapitalisation(drSalary("EmployeeName").ToString)
+                End If
+                Dim arrAmounts() As Double = {Val(drSalary("GrossSalary").ToString), Val(drSalary("TDS").ToString), Val(drSalary("Surcharge").ToString), Val(drSalary("EduCess").ToString)}
+                For intCol As Integer = 0 To 3
+                    sprReport_Sheet1.Cells(intRow, intCol + 2).Text = (Val(sprReport_Sheet1.Cells(intRow, intCol + 2).Text) + arrAmounts(intCol)).ToString
+                Next
+                sprReport_Sheet1.Cells(intRow, 6).Text = (Val(sprReport_Sheet1.Cells(intRow, 6).Text) + arrAmounts(1) + arrAmounts(2) + arrAmounts(3)).ToString
+            Next
+            If intRow >= 0 Then WriteTotalRow(intRow + 1, 0, "Total", 2)
+            ApplySavedColumnSettings()
+        Catch ex As Exception
+            LogError(ex.Message, "EmployeeWiseTDSReportToolStripMenuItem_Click", True)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+#End Region
+
 #Region "PF and ESIC"
     ''' <summary>
     ''' The PF and ESIC reports. For the chosen month: the PF summary (PF wages, employee PF and
@@ -465,7 +509,7 @@ Partial Public Class frmMISReportNew
     ''' </summary>
     Private Sub PFAndESICDetails()
         Try
-            Dim blnEmployeeReport As Boolean = (ChildTag = CStr(EmployeeESICReportToolStripMenuItem1.Tag) Or ChildTag = CStr(PFBalanceReportOfAnEmployeeToolStripMenuItem2.Tag))
+            Dim blnEmployeeReport As Boolean = (ChildTag = CStr(EmployeeESICReportToolStripMenuItem1.Tag) Or ChildTag = CStr(PFBalanceReportOfAnEmployeeToolStripMenuItem2.Tag) Or ChildTag = CStr(EmployeePFReportToolStripMenuItem.Tag))
             Dim dtSalary As DataTable
             Dim dblEmployerESICRate As Double = 0
             If Not frmOrganisationIndex.dsESICMaster Is Nothing AndAlso frmOrganisationIndex.dsESICMaster.Tables.Count > 0 AndAlso frmOrganisationIndex.dsESICMaster.Tables(0).Rows.Count > 0 Then
@@ -482,7 +526,7 @@ Partial Public Class frmMISReportNew
                     ReportHeaderPanelSetting("ESIC Report of " & strName & " for F.Y." & frmOrganisationIndex.cboFinancialYear.Text)
                     DesignReport(New String() {"Month", "Gross Salary", "Employee ESIC", "Employer ESIC", "Total"})
                 Else
-                    ReportHeaderPanelSetting("PF Balance of " & strName & " for F.Y." & frmOrganisationIndex.cboFinancialYear.Text)
+                    ReportHeaderPanelSetting(IIf(ChildTag = CStr(EmployeePFReportToolStripMenuItem.Tag), "PF Report of ", "PF Balance of ") & strName & " for F.Y." & frmOrganisationIndex.cboFinancialYear.Text)
                     DesignReport(New String() {"Month", "PF Wages", "Employee PF", "VPF", "Employer PF", "Total", "Balance"})
                 End If
                 If dtSalary.Rows.Count >= sprReport_Sheet1.RowCount Then sprReport_Sheet1.RowCount = dtSalary.Rows.Count + 1

@@ -288,7 +288,7 @@ PC:
                         Case MonthlyPFPTDeductionDetailsToolStripMenuItem1.Tag
                             PFAndESICDetails()
 
-                        Case MonthlySalaryControlStatementToolStripMenuItem1.Tag
+                        Case MonthlySalaryControlStatementToolStripMenuItem1.Tag, SummaryToolStripMenuItem.Tag
                             SalaryAndPaymentDetails()
                         Case ForSelectedEmployeeToolStripMenuItem1.Tag
                             FlexiblePlanDetails()
@@ -318,7 +318,7 @@ PC:
                             LeaveDetails()
                         Case EmployeeESICReportToolStripMenuItem1.Tag
                             PFAndESICDetails()
-                        Case PFBalanceReportOfAnEmployeeToolStripMenuItem2.Tag
+                        Case PFBalanceReportOfAnEmployeeToolStripMenuItem2.Tag, EmployeePFReportToolStripMenuItem.Tag
                             PFAndESICDetails()
                         Case EmployeeWiseSalaryIncrementDetailsToolStripMenuItem.Tag
                             IncrementDetails()
@@ -534,6 +534,16 @@ PC:
 
     Private Sub EmployeeESICReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeeESICReportToolStripMenuItem1.Click
         ShowEmployeeReport(EmployeeESICReportToolStripMenuItem1.Tag, "Employee ESIC Report")
+    End Sub
+
+    ''' <summary>The chosen employee's PF month by month, as the PF balance report lists it.</summary>
+    Private Sub EmployeePFReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployeePFReportToolStripMenuItem.Click
+        ShowEmployeeReport(EmployeePFReportToolStripMenuItem.Tag, "Employee PF Report")
+    End Sub
+
+    ''' <summary>The month's payments summed head by head, as the control statement shows them.</summary>
+    Private Sub SummaryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SummaryToolStripMenuItem.Click
+        ShowMonthReport(SummaryToolStripMenuItem.Tag, "Monthly Payment Summary")
     End Sub
 
     Private Sub PFBalanceReportOfAnEmployeeToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PFBalanceReportOfAnEmployeeToolStripMenuItem2.Click

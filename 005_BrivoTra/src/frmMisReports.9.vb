@@ -932,4 +932,9 @@ Err_Handler:
         grpFormatCells.Visible = True
         grpFormatCells.BringToFront()
     End Sub
+
+    ''' <summary>The format is applied as each setting changes, so either button only closes the settings.</summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click, Button3.Click
+        grpFormatCells.Visible = False
+    End Sub
 End Class

@@ -818,5 +818,19 @@ Partial Public Class frmPrepareChallan
             LogError(ex.Message, "mnuEPayment_Click", True)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The challan file (.csi) that the statement's validation asks for is downloaded from the
+    ''' income tax portal, which opens inside frmWebBrowser as it does for the e-payment.
+    ''' </summary>
+    Private Sub lnkDownLoadChallanFile_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDownLoadChallanFile.LinkClicked
+        Try
+            frmWebBrowser.Show()
+            frmWebBrowser.BringToFront()
+            frmWebBrowser.WebBrowser1.Navigate("https://eportal.incometax.gov.in/iec/foservices/")
+        Catch ex As Exception
+            LogError(ex.Message, "lnkDownLoadChallanFile_LinkClicked", True)
+        End Try
+    End Sub
 #End Region
 End Class
