@@ -1,0 +1,150 @@
+Imports BrivoTra
+
+''' <summary>The MIS reports, Form 16 and the salary challans of the test organisation (see Org).</summary>
+<Collection("Program")>
+Public Class ReportsAndChallanTests
+
+    Public Sub New()
+        Org.Ready()
+    End Sub
+
+    Private Shared Sub Salary(employeeId As Integer, month As String, monthId As Integer, gross As Double, pf As Double, tds As Double)
+        Exec("Delete From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=@p1 And FY=@p2 And SalMonth=@p3", AssesseeNo, employeeId, FY(), month)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,MonthID,Wages,PF,VPF,GrossSalary,TDS,Surcharge,EduCess,SalaryPayable) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p6,0,@p5,@p7,0,@p8,@p5-@p6-@p7)",
+             AssesseeNo, employeeId, FY(), month, monthId, gross, pf, tds, tds * 0.04)
+    End Sub
+
+    ''' <summary>The MIS report screen as its menu opens it, with the months of the year from April.</summary>
+    Private Shared Function Mis() As frmMISReportNew
+        If CInt(Scalar("Select Count(*) From [Deductor FY Range Info] Where DeductorAssesseeNo=@p0", AssesseeNo)) = 0 Then
+            Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf) Values(@p0,@p1,'APR','01','Month End','1')", AssesseeNo, FY())
+        End If
+        RunMenu("MISReportsNewToolStripMenuItem6_Click")
+        Return Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
+    End Function
+
+    Private Shared Function Cells(f As frmMISReportNew, row As Integer) As String
+        Return String.Join("|", Enumerable.Range(0, f.sprReport_Sheet1.ColumnCount).Select(Function(c) f.sprReport_Sheet1.Cells(row, c).Text))
+    End Function
+
+    <Fact>
+    Public Sub PfSummaryListsTheMonthsContributions()
+        Salary(601, "APR", 1, 20000, 1800, 0)
+        Dim f = Mis()
+        f.PFSummaryReportToolStripMenuItem1.PerformClick()
+        f.cboMonth.SelectedIndex = f.cboMonth.Items.IndexOf("APR")
+        ' PF wages, employee PF, VPF, pension (8.33% of 15000), employer PF, total
+        Assert.Equal("1|Emp1 Rao||20000|1800|0|1250|550|3600", Cells(f, 0))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeePfReportListsTheChosenEmployeesMonths()
+        Salary(602, "APR", 1, 10000, 1200, 0)
+        Salary(602, "MAY", 2, 10000, 1200, 0)
+        Dim f = Mis()
+        f.EmployeePFReportToolStripMenuItem.PerformClick()
+        f.cboEmp_Ded_Purchaser.SelectedIndex = f.cboEmp_Ded_Purchaser.FindStringExact("Emp2  Rao")
+        Assert.Equal("APR|10000|1200|0|1200|2400|2400", Cells(f, 0))
+        Assert.Equal("MAY|10000|1200|0|1200|2400|4800", Cells(f, 1))
+        Assert.StartsWith("PF Report of Emp2", f.lblHeading.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentSummaryTotalsTheMonthsHeads()
+        Salary(603, "JUN", 3, 30000, 0, 2000)
+        Salary(604, "JUN", 3, 20000, 0, 0)
+        Dim f = Mis()
+        f.SummaryToolStripMenuItem.PerformClick()
+        f.cboMonth.SelectedIndex = f.cboMonth.Items.IndexOf("JUN")
+        Dim lines = Enumerable.Range(0, f.sprReport_Sheet1.RowCount).Select(Function(r) f.sprReport_Sheet1.Cells(r, 0).Text & "=" & f.sprReport_Sheet1.Cells(r, 1).Text).ToList()
+        Assert.Contains("No. of Employees=2", lines)
+        Assert.Contains("Gross Salary=50000", lines)
+        Assert.Contains("TDS=2000", lines)
+        Assert.StartsWith("Monthly Payment Summary for JUN", f.lblHeading.Text)
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeWiseTdsReportTotalsTheYearsTax()
+        Salary(605, "JUL", 4, 40000, 0, 3000)
+        Salary(605, "AUG", 5, 40000, 0, 3000)
+        Dim f = Mis()
+        f.EmployeeWiseTDSReportToolStripMenuItem.PerformClick()
+        Dim rows = Enumerable.Range(0, f.sprReport_Sheet1.RowCount).Select(Function(r) Cells(f, r)).ToList()
+        Assert.Contains("5|Emp5 Rao|80000|6000|0|240|6240", rows)
+        Assert.Contains(rows, Function(r) r.StartsWith("Total|"))
+    End Sub
+    Private Shared Function Form16() As frmForm16New
+        RunMenu("Form16FY1112ToolStripMenuItem_Click")
+        Return Global.BrivoTra.My.MyProject.Forms.frmForm16New
+    End Function
+
+    <Fact>
+    Public Sub Form16IsFilledFromTheTdsComputationAndSaved()
+        Exec("Delete From [Employee TDS Computation Details] Where DeductorAssesseeNo=@p0 And EmployeeID=606", AssesseeNo)
+        Exec("Insert Into [Employee TDS Computation Details](DeductorAssesseeNo,EmployeeID,FY,GrossSalary,ExempUs10,EntAll,Dedus16iii,LossFromHPandOtherIncome,OtherDeduction,TAX,Surcharge,EC,ReliefUs89)" &
+             " Values(@p0,606,@p1,600000,50000,0,2500,0,25000,30000,0,1200,0)", AssesseeNo, FY())
+        Dim f = Form16()
+        Press(f.btnNew)
+        f.cboEmpName.SelectedIndex = f.cboEmpName.FindStringExact("Emp6  Rao")
+        Press(f.btnFillFromComputation)
+        Assert.Equal("550000", f.txtBalance.Text) ' salary less the allowances exempt under section 10
+        Assert.Equal("31200", f.txtTaxPayable.Text) ' tax and education cess
+        Assert.Contains("Form 16 saved.", Press(f.btnSave))
+        Assert.Equal(550000.0, CDbl(Scalar("Select Balance From [FormNo16NewCorp] Where AssesseeNo=@p0 And PAN='ABCPR1236K' And FormSrNo=@p1", AssesseeNo, f.txtFormSrNo.Text)))
+    End Sub
+
+    <Fact>
+    Public Sub Form16QuarterButtonRefillsItsReceiptNumber()
+        Exec("Delete From [TDS Computation Acknowledgment Nos] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [TDS Computation Acknowledgment Nos](DeductorAssesseeNo,Quarter,FY,AckNo,FormSRNO) Values(@p0,'Q2',@p1,'123456789012345','Form24Q')", AssesseeNo, FY())
+        Dim f = Form16()
+        f.txtReceiptNo2.Text = "typed"
+        Press(f.Button2)
+        Assert.Equal("123456789012345", f.txtReceiptNo2.Text)
+        Assert.Equal("", f.txtReceiptNo1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Form16PrintOpensTheCertificateRegisterOfTheYear()
+        Dim f = Form16()
+        Exec("Insert Into [FormNo16NewCorp](AssesseeNo,AY,FormSrNo,EmployeeName,PAN) Values(@p0,@p1,99,'Emp7 Rao','ABCPR1237K')", AssesseeNo, Left(f.cboAssessmentYear.Text, 4))
+        Press(f.btnprint)
+        Dim register = Global.BrivoTra.My.MyProject.Forms.frmBulk16AForm
+        Assert.True(register.Visible)
+        register.cboPeriod.SelectedIndex = 0 ' Annual, the only period of this register
+        Assert.Contains("Emp7 Rao", Enumerable.Range(0, register.sprPartname_Sheet1.RowCount).Select(Function(r) register.sprPartname_Sheet1.Cells(r, 0).Text))
+        register.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form16NeedsAnEmployeeToSaveAndASavedComputationToFill()
+        Dim f = Form16()
+        Press(f.btnNew)
+        f.cboEmpName.SelectedIndex = -1
+        f.cboEmpName.Text = ""
+        Assert.Contains("Select the Employee.", Press(f.btnSave))
+        f.cboEmpName.SelectedIndex = f.cboEmpName.FindStringExact("Emp8  Rao")
+        Assert.Contains("The TDS computation of Emp8  Rao is not saved for the year.", Press(f.btnFillFromComputation))
+    End Sub
+
+    <Fact>
+    Public Sub ChallanIsPreparedFromTheQuartersTdsAndSavedWithItsBankDetails()
+        Exec("Delete From [Employee TDS Details] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [Employee TDS Details](DeductorAssesseeNo,EmployeeID,FY,MonthName,DateOfPayment,TDSDeducted,Surcharge,EducationCess,TaxableAmount) Values(@p0,607,@p1,'APR',@p2,'1000',0,40,50000)", AssesseeNo, FY(), "30/04/" & FY())
+        RunMenu("ToolStripMenuItem12_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+        f.cboQuarter.SelectedIndex = 0
+        f.chkFillFromMonth.Checked = True
+        Press(f.butSaveTransaction)
+        Assert.Equal(1040.0, CDbl(Scalar("Select TotalTDS From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And EmployeeID=607 And Quarter='Q1'", AssesseeNo)))
+        Answering(Sub() f.mnuPrepareChallanForAll.PerformClick(), Sub(d) DirectCast(d.AcceptButton, Button).PerformClick()) ' the payment date asked: today
+        Dim challanId = Scalar("Select ChallanID From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And EmployeeID=607 And Quarter='Q1'", AssesseeNo)
+        Assert.Equal(1000.0, CDbl(Scalar("Select IncomeTax From Challan Where AssesseeNo=@p0 And ChallanID=@p1", AssesseeNo, challanId)))
+        f.sprEChallan_Sheet1.Cells(0, 17).Text = "0510308"
+        f.sprEChallan_Sheet1.Cells(0, 18).Text = "07/05/" & FY()
+        f.sprEChallan_Sheet1.Cells(0, 19).Text = "12345"
+        Press(f.btnF6)
+        Assert.Equal("0510308", Scalar("Select BSRCode From Challan Where AssesseeNo=@p0 And ChallanID=@p1", AssesseeNo, challanId))
+        Assert.Equal(2, CInt(Scalar("Select ChallanFlag From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And EmployeeID=607", AssesseeNo)))
+    End Sub
+End Class
