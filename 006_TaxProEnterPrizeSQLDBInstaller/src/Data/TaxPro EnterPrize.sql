@@ -841,7 +841,10 @@ CREATE TABLE [dbo].[Employee Quarterly TDS Details] (
 	[TotalSurcharge] [float] NULL,
 	[EducationCess] [float] NULL,
 	[TotalEC] [nvarchar] (100) NULL,
-	[Transaction] [nvarchar] (100) NULL
+	[Transaction] [nvarchar] (100) NULL,
+	[SrNo] [bigint] NULL,
+	[TDS] [float] NULL,
+	[ReasonForNonDeduction] [nvarchar] (100) NULL
 )
 GO
 
