@@ -147,4 +147,39 @@ Public Class ReportsAndChallanTests
         Assert.Equal("0510308", Scalar("Select BSRCode From Challan Where AssesseeNo=@p0 And ChallanID=@p1", AssesseeNo, challanId))
         Assert.Equal(2, CInt(Scalar("Select ChallanFlag From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And EmployeeID=607", AssesseeNo)))
     End Sub
+    <Fact>
+    Public Sub CertificatesFrom24QListTheQ4EmployeesOfTheYearsStatements()
+        Dim f = Form16()
+        Dim ay = Left(f.cboAssessmentYear.Text, 4)
+        Exec("Delete From [Form 24Q Challan Details] Where AssesseeNo=@p0", AssesseeNo)
+        Exec("Delete From [Form 24Q Sal DetailNew] Where AssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [Form 24Q Challan Details](AssesseeNo,AY,Quarter,ReturnType,SrNo) Values(@p0,@p1,'Q4','Original',1)", AssesseeNo, ay)
+        Exec("Insert Into [Form 24Q Sal DetailNew](AssesseeNo,AY,Quarter,ReturnType,SrNo,Mode,EmployeePAN,EmployeeName) Values(@p0,@p1,'Q4','Original',1,'Add','ABCPR1239K','Emp9 Rao')", AssesseeNo, ay)
+        Press(f.btnFillFrom24Q)
+        Dim g = Global.BrivoTra.My.MyProject.Forms.frmBulkFormGeneration
+        Assert.True(CBool(g.sprPartyList_Sheet1.Cells(3, 1).Value)) ' Q4 has a statement
+        Assert.Equal("Original", g.sprPartyList_Sheet1.Cells(3, 2).Text)
+        Assert.False(CBool(g.sprPartyList_Sheet1.Cells(0, 1).Value))
+        Assert.Equal("Emp9 Rao|ABCPR1239K", g.sprCertificateList_Sheet1.Cells(0, 0).Text & "|" & g.sprCertificateList_Sheet1.Cells(0, 1).Text)
+        g.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form27AAndTheReturnFileNeedWhatTheyRestOn()
+        RunMenu("ToolStripMenuItem12_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+        f.cboQuarter.SelectedIndex = 1
+        ' 27A is the PDF the validation utility leaves; none is there before the return file is made.
+        Assert.Contains(Press(f.btnF10), Function(m) m.StartsWith("Form 27A PDF file not present at ") AndAlso m.EndsWith("First generate the e-TDS FVU File then click this button"))
+        ' The return file names the person responsible for deduction first.
+        Dim org = Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        Dim authority = org.TDSAuthority
+        org.TDSAuthority = New DataSet()
+        org.TDSAuthority.Tables.Add()
+        Try
+            Assert.Contains("Give the details of Person Responsible.", Press(f.btnF9))
+        Finally
+            org.TDSAuthority = authority
+        End Try
+    End Sub
 End Class
