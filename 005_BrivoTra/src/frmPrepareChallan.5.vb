@@ -172,9 +172,14 @@ Partial Public Class frmPrepareChallan
             sqlCmdTPForms.Parameters.AddWithValue("@Quarter", cboQuarter.Text)
             sqlCmdTPForms.Parameters.AddWithValue("@Branch", UCase(cboBranch.Text))
             sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            ' The challans listed are the ones the quarter's return file is made of.
+            strChallanIDCollection = ""
+            lnChallanCount = 0
             If sqlReaderTPForms.HasRows Then
                 i = 0
                 Do While sqlReaderTPForms.Read
+                    strChallanIDCollection = strChallanIDCollection & IIf(lnChallanCount = 0, "", ",") & sqlReaderTPForms("ChallanID").ToString
+                    lnChallanCount = lnChallanCount + 1
                     ' Keeps at least one spare row beyond the last filled row.
                     If i >= (sprEChallan_Sheet1.RowCount - 1) Then
                         sprEChallan_Sheet1.RowCount = sprEChallan_Sheet1.RowCount + 1

@@ -182,4 +182,56 @@ Public Class ReportsAndChallanTests
             org.TDSAuthority = authority
         End Try
     End Sub
+    Private Shared Iterator Function AllControls(parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each child In AllControls(c)
+                Yield child
+            Next
+        Next
+    End Function
+
+    ''' <summary>Types a path into a file dialog's file name box and presses its Open or Save button.</summary>
+    Private Shared Sub ChooseFile(d As Form, file As String)
+        AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        DirectCast(d.AcceptButton, Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub ReturnFileOfTheQuarterIsWrittenFromItsChallansAndDeductions()
+        Dim ay = CStr(CInt(FY()) + 1)
+        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1 And ChallanID=50", AssesseeNo, ay)
+        Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And Quarter='Q3'", AssesseeNo)
+        Exec("Insert Into Challan(ChallanID,AssesseeNo,AY,ChallanNo,Quarter,IncomeTax,Surcharge,EducationCess,Interest,Fees,Penalty,Other,Total,TaxApplicable,ChallanDate,DateOfPayment,BSRCode,ChallanSrNo,ChqNo,ChqDate,DrawnOnBank,BankBranchName,TransferVoucherNo,BookEntry)" &
+             " Values(50,@p0,@p1,'ITNS281','Q3',2000,0,80,0,0,0,0,2080,9,@p2,@p2,'0510308','00042','','','','','','')", AssesseeNo, ay, "07/11/" & FY())
+        Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
+             " Values(@p0,@p1,'Q3',608,50,2,'ABCPR1238K','Emp8 Rao',80,'OCT',2080,2000,0,80,@p2,@p2,@p2,60000,0,'')", AssesseeNo, FY(), "31/10/" & FY())
+        Dim org = Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        Dim authority = org.TDSAuthority
+        org.TDSAuthority = New DataSet()
+        Dim person = org.TDSAuthority.Tables.Add()
+        For Each column In {"PersonResponsibleName", "PersonResponsibleDesignation", "PRFlatNo", "PRBuilding", "PRRoad", "PRArea", "PRCity", "PRState", "PRPIN", "PRSTD", "PRTelephoneNo", "PREmail", "PRMobileNo", "PRPAN", "DeductorType", "Ministry", "MinistryOtherName", "PAOCode", "PAORegistrationNo", "DDONo", "DDoRegistrationNo"}
+            person.Columns.Add(column)
+        Next
+        person.Rows.Add("Asha Rao", "Manager", "1", "Acme House", "MG Road", "Camp", "Pune", "MAHARASHTRA", "411001", "020", "5550100", "asha@example.com", "9999999999", "ABCPR1111K", "Company", "0", "", "", "", "", "")
+        Dim dir = Path.Combine(Path.GetTempPath(), "fvu-test")
+        Directory.CreateDirectory(dir)
+        Dim csi = Path.Combine(dir, "challans.csi"), returnFile = Path.Combine(dir, "return.txt")
+        File.WriteAllText(csi, "")
+        File.Delete(returnFile)
+        Try
+            RunMenu("ToolStripMenuItem12_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+            f.cboQuarter.SelectedIndex = 2
+            ' The challan file the portal gives, then where the return goes; the validation utility is not installed here.
+            Answering(Sub() f.mnuGenerateFVU.PerformClick(), Sub(d) ChooseFile(d, If(d.Text.Contains("Challan"), csi, returnFile)))
+        Finally
+            org.TDSAuthority = authority
+        End Try
+        Dim lines = File.ReadAllLines(returnFile)
+        Assert.StartsWith("1^FH^SL1^R^", lines(0))
+        Assert.StartsWith("2^BH^1^1^24Q^", lines(1)) ' one challan
+        Assert.Contains(lines, Function(l) l.Contains("^CD^") AndAlso l.Contains("0510308"))
+        Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("ABCPR1238K"))
+    End Sub
 End Class

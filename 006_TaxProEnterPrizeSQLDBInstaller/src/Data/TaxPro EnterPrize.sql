@@ -109,7 +109,7 @@ CREATE TABLE [dbo].[Challan] (
 	[DateOfPayment] [nvarchar] (100) NULL,
 	[BankBranchName] [nvarchar] (100) NULL,
 	[BSRCode] [nvarchar] (100) NULL,
-	[ChallanSrNo] [bigint] NULL,
+	[ChallanSrNo] [nvarchar] (100) NULL,
 	[EducationCess] [float] NULL,
 	[TypeofTDS] [float] NULL,
 	[Quarter] [nvarchar] (100) NULL,
