@@ -53,11 +53,11 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF1", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPFDiff1", Val(sprContribution_Sheet1.Cells(Year, 3).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund1", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
-        ' Column 5 is passed as raw cell text, not through Val, so whatever was typed prints
+        ' Columns 5 and 7 (the remarks) are passed as raw cell text, not through Val, so whatever was typed prints
         ' unchanged.
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv1", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday1", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark1", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark1", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 1
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage2", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF2", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -65,7 +65,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund2", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv2", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday2", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark2", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark2", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 2
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage3", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF3", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -73,7 +73,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund3", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv3", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday3", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark3", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark3", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 3
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage4", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF4", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -81,7 +81,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund4", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv4", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday4", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark4", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark4", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 4
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage5", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF5", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -89,7 +89,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund5", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv5", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday5", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark5", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark5", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 5
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage6", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF6", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -97,7 +97,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund6", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv6", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday6", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark6", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark6", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 6
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage7", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF7", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -105,7 +105,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund7", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv7", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday7", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark7", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark7", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 7
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage8", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF8", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -113,7 +113,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund8", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv8", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday8", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark8", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark8", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 8
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage9", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF9", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -121,7 +121,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund9", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv9", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday9", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark9", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark9", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 9
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage10", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF10", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -129,7 +129,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund10", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv10", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday10", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark10", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark10", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 10
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage11", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF11", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -137,7 +137,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund11", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv11", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday11", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark11", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark11", sprContribution_Sheet1.Cells(Year, 7).Text)
         Year = 11
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtWage12", Val(sprContribution_Sheet1.Cells(Year, 1).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtEPF12", Val(sprContribution_Sheet1.Cells(Year, 2).Text))
@@ -145,7 +145,7 @@ Partial Public Class frmPfWithdrawalForm
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtPensionFund12", Val(sprContribution_Sheet1.Cells(Year, 4).Text))
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtRefAdv12", sprContribution_Sheet1.Cells(Year, 5).Text)
         TPFormMain.SetCrText(crFormPFWithdrawal, "txtNoOfday12", Val(sprContribution_Sheet1.Cells(Year, 6).Text))
-        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark12", Val(sprContribution_Sheet1.Cells(Year, 7).Text))
+        TPFormMain.SetCrText(crFormPFWithdrawal, "txtRemark12", sprContribution_Sheet1.Cells(Year, 7).Text)
         ' The thirteenth row feeds only five fields. Its columns 5 and 7 are not read, and the
         ' report has no txtRefAdv13 or txtRemark13 set here.
         Year = 12
