@@ -246,6 +246,15 @@ Err_Handler:
         blnEMPPensionMemberChange = True
     End Sub
 
+    Private Sub sprEPFNominee_EditChange(sender As Object, e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprEPFNominee.EditChange, sprEPSFamilyMember.EditChange
+        MarkGridChanged(sender)
+    End Sub
+
+    Private Sub txtFatherName_TextChanged(sender As Object, e As EventArgs) Handles txtFatherName.TextChanged, txtDOB.TextChanged, cboSex.TextChanged, cboMarritalStatus.TextChanged, txtAccountNo.TextChanged, txtPAddr1.TextChanged, txtPAddr2.TextChanged, txtTAddr1.TextChanged, txtTAddr2.TextChanged, txtJoiningDate.TextChanged, mskEPSDate.TextChanged, txtVerificationEmployerName.TextChanged, mskVerificationDate.TextChanged, txtVerificationPlace.TextChanged, txtEmployerDesignation.TextChanged, txtFactoryName.TextChanged, txtEstTAddr1.TextChanged, txtEsttAddr2.TextChanged
+        ' Any edit of the basic details is written on the next save.
+        blnFormChange = True
+    End Sub
+
     ''' <summary>
     ''' Marks the grid the menu acted on as changed, so that save rewrites it.
     ''' </summary>
