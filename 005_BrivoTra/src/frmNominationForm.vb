@@ -112,7 +112,7 @@ Partial Public Class frmNominationForm
                 If StrSql = "" Then
                     StrSql = "Delete From [Employee EPS Details] Where EmployeeID=" & intEmpIDNo.ToString & " And EmployeeAssesseeNo=" & intEmpAssesseeNo.ToString & ""
                 Else
-                    StrSql = StrSql & vbCrLf & "Delete From [Employee EPS Details] Where EmployeeID=" & intEmployeeId.ToString & " And EmployeeAssesseeNo=" & intEmployeeAssesseeNo.ToString & ""
+                    StrSql = StrSql & vbCrLf & "Delete From [Employee EPS Details] Where EmployeeID=" & intEmpIDNo.ToString & " And EmployeeAssesseeNo=" & intEmpAssesseeNo.ToString & ""
                 End If
 
                 For i As Integer = 0 To sprEPSFamilyMember_Sheet1.NonEmptyRowCount - 1
