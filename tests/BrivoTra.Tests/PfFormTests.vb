@@ -147,4 +147,56 @@ Public Class PfFormTests
         Assert.False(f.chkMO.Checked)
         f.Close()
     End Sub
+
+    ' ---- Nomination form (EPF/EPS) ----
+
+    <Fact>
+    Public Sub NominationSavesTheEditedDetailsAndNomineesAndPreviewsThem()
+        OpenOrg()
+        PfMember(2, "MH/PUN/123/45")
+        Main.ToolStripMenuItem4.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmNominationForm
+        f.cboEmpName.SelectedIndex = 1
+        Assert.Equal("MH/PUN/123/45", f.txtAccountNo.Text) ' the member's own record
+        f.cboMarritalStatus.Text = "Married"
+        TypeInto(f.sprEPFNominee, 0, 0, "Meera Shah")
+        TypeInto(f.sprEPFNominee, 0, 2, "Wife")
+        TypeInto(f.sprEPFNominee, 0, 4, "100")
+        f.btnSave.PerformClick()
+        Assert.Equal("Married", Scalar("Select EmpmarritalStatus From [Employee Nominee Basic Details] Where EmployeeId=2 And EmployeeAssesseeNo=9002"))
+        Assert.Equal("Wife", Scalar("Select NomineeRelationShip From [Employee EPF Details] Where EmployeeID=2 And EmployeeAssesseeNo=9002"))
+
+        f.cboEmpName.SelectedIndex = 0
+        Assert.Equal("", f.sprEPFNominee_Sheet1.Cells(0, 0).Text)
+        f.cboEmpName.SelectedIndex = 1
+        Assert.Equal("Married", f.cboMarritalStatus.Text)
+        Assert.Equal("Meera Shah", f.sprEPFNominee_Sheet1.Cells(0, 0).Text)
+
+        f.btnPreview.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("RAVI  SHAH", FormsOrg.Text(report, "txtName"))
+        Assert.Equal("MEERA SHAH", FormsOrg.Text(report, "txtNomineeName1"))
+        Assert.Equal("MARRIED", FormsOrg.Text(report, "txtMaritalStatus"))
+        f.Close()
+    End Sub
+
+    ''' <summary>Only what was edited is written, and a second save replaces the rows of the first.</summary>
+    <Fact>
+    Public Sub NominationSavesOnlyEditedPartsAndReplacesThem()
+        OpenOrg()
+        Main.ToolStripMenuItem4.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmNominationForm
+        f.cboEmpName.SelectedIndex = 0
+        f.btnSave.PerformClick()
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Employee Nominee Basic Details]")))
+        For Each name In {"Meera", "Meera Rao"}
+            f.txtTAddr1.Text = "Flat " & name.Length
+            TypeInto(f.sprEPSFamilyMember, 0, 0, name)
+            f.btnSave.PerformClick()
+        Next
+        Assert.Equal("Meera Rao", Scalar("Select FamilyMemberName From [Employee EPS Details] Where EmployeeID=1 And EmployeeAssesseeNo=9001"))
+        Assert.Equal("Flat 9", Scalar("Select Taddr1 From [Employee Nominee Basic Details] Where EmployeeID=1 And EmployeeAssesseeNo=9001"))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Employee EPF Details]")))
+        f.Close()
+    End Sub
 End Class
