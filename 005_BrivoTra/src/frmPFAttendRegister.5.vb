@@ -40,6 +40,7 @@ Partial Public Class frmPFAttendRegister
             Dim decTotalPaidLeave As Double = 0
 
             lblStatus.Visible = False
+            MsgStatus = False
             ' Skips the load while the form is still initialising, so combo-box events raised
             ' during setup do not trigger it.
             If blnFormLoad = True Then Exit Sub
