@@ -42,6 +42,26 @@ Public Class PfFormTests
         GetType(CheckBox).GetMethod("OnClick", Flags).Invoke(box, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>As Answering, but a box with OK and Cancel is answered OK, its default button (closing it cancels).</summary>
+    Private Shared Function AnsweringOk(action As Action) As List(Of String)
+        Dim messages As New List(Of String)
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                       messages.Add(CStr(box.GetType().GetField("msgbox_text", Flags).GetValue(box)))
+                                       Dim ok = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "OK")
+                                       If ok IsNot Nothing Then ok.PerformClick() Else box.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Return messages
+    End Function
+
     ' ---- PF bulk registration file ----
 
     <Fact>
@@ -197,6 +217,94 @@ Public Class PfFormTests
         Assert.Equal("Meera Rao", Scalar("Select FamilyMemberName From [Employee EPS Details] Where EmployeeID=1 And EmployeeAssesseeNo=9001"))
         Assert.Equal("Flat 9", Scalar("Select Taddr1 From [Employee Nominee Basic Details] Where EmployeeID=1 And EmployeeAssesseeNo=9001"))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [Employee EPF Details]")))
+        f.Close()
+    End Sub
+
+    ' ---- PF attendance register ----
+
+    ''' <summary>The organisation's year settings (April first), an April salary for Asha and her attendance of 2 April; the register opened.</summary>
+    Private Function OpenRegister() As BrivoTra.frmPFAttendRegister
+        OpenOrg()
+        Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,MonthStartFrom,MonthEndAT,MonthOf,StartingYear,WeekStartFrom) Values(@p0,'2007','01','Month End',1,'APR','MON')", FormsOrg.AssesseeNo)
+        ' Its PF wage is the salary head Wages, a column of the salaries.
+        Exec("Insert Into [Deductor Salary Structure](FinancialYear,SalaryDetails,AssesseeNo,DeductorId,PFApplicable) Values(@p0,'Wages',@p1,@p2,'1')", Fy, FormsOrg.AssesseeNo, FormsOrg.DeductorId)
+        Salary(1, "APR", 10000, 1200)
+        Exec("Update [Monthly Salary Details] Set ActualWorkingDays=26, PT=200")
+        Exec("Insert Into [Daily Attendance Register](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,TotalWorkinhHr,ExtraWorkingHr) Values(@p0,1,@p1,'P',8,0)", FormsOrg.AssesseeNo, New Date(CInt(Fy), 4, 2))
+        Main.PFAttendanceRegisterToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFAttendRegister
+        Assert.Equal("APR", f.cboMonth.Text)
+        Assert.Equal({"01/04/" & Fy, "30/04/" & Fy}, {f.mskDateFrom.Text, f.mskDateTo.Text})
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub PfRegisterIsComputedSavedReadBackAndDeleted()
+        Dim f = OpenRegister()
+        Dim sheet = f.sprPFAttendRegister_Sheet1
+        Assert.Contains("Data Computed Succesfully", Answering(Sub() f.btnFillFromComputaion.PerformClick()))
+        Assert.Equal("Asha  Rao", sheet.Cells(0, 2).Text)
+        Assert.Equal({"A", "P", "A"}, {sheet.Cells(0, 8).Text, sheet.Cells(0, 9).Text, sheet.Cells(0, 10).Text}) ' 1 to 3 April
+        Assert.Equal("26", sheet.Cells(0, 39).Text)
+        Assert.Equal({"10000.00", "1200.00"}, {sheet.Cells(0, 44).Text, sheet.Cells(0, 50).Text}) ' PF wage, PF
+        Assert.Equal("", sheet.Cells(1, 2).Text) ' Ravi has no April salary
+
+        Assert.Contains("Data saved succesfully!", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal("P", Scalar("Select Day2 From [EmpPFAttendanceDetails] Where EmployeeID=1 And Month='APR' And Branch='ALL' And FinancialYear=@p0", Fy))
+        Assert.Equal(200.0, CDbl(Scalar("Select EmpPT From [EmpPFAttendanceDetails] Where EmployeeID=1")))
+        Assert.Equal("Filled from saved data", f.lblStatus.Text)
+        Assert.Equal("P", sheet.Cells(0, 9).Text)
+
+        Assert.Contains("Saved date deleted succesfully!", AnsweringOk(Sub() f.btnDelete.PerformClick()))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [EmpPFAttendanceDetails]")))
+        Assert.Equal("", sheet.Cells(0, 2).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PfRegisterPrintsTheComputedSheet()
+        Dim f = OpenRegister()
+        Answering(Sub() f.btnFillFromComputaion.PerformClick())
+        Dim printed = Path.Combine(Path.GetTempPath(), "TaxPro EnterPrize.html") ' no printer here: the pages go to a file
+        File.Delete(printed)
+        Answering(Sub() f.PrintStripMenuItem.PerformClick(), Sub(d) DirectCast(d, BrivoTra.frmSheetPrintSettings).btnOK.PerformClick())
+        Dim html = File.ReadAllText(printed)
+        Assert.Contains("Asha", html)
+        Assert.Contains(">26<", html)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PfRegisterExportsTheSheetToExcel()
+        Dim f = OpenRegister()
+        Answering(Sub() f.btnFillFromComputaion.PerformClick())
+        Dim target = Path.Combine(Path.GetTempPath(), "PFRegister.xls")
+        File.Delete(target)
+        Dim messages = Answering(Sub() f.ExptoExlStripMenuItem.PerformClick(),
+                                 Sub(d)
+                                     Dim boxes = New List(Of Control)({d}) : Dim i = 0
+                                     Do While i < boxes.Count : boxes.AddRange(boxes(i).Controls.Cast(Of Control)()) : i += 1 : Loop
+                                     boxes.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = target
+                                     DirectCast(d.AcceptButton, Button).PerformClick()
+                                 End Sub)
+        Assert.Contains("Sheet Successfully exported on PFRegister.xls", messages)
+        Using book As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(target))
+            Dim sheet = book.GetSheetAt(0)
+            Dim names = Enumerable.Range(0, sheet.LastRowNum + 1).Select(Function(r) sheet.GetRow(r)?.Cells.Select(Function(c) c.ToString())).Where(Function(r) r IsNot Nothing).SelectMany(Function(r) r)
+            Assert.Contains("Asha  Rao", names)
+        End Using
+        File.Delete(target)
+        f.Close()
+    End Sub
+
+    ''' <summary>A month with no salary says so, even after a month that had some.</summary>
+    <Fact>
+    Public Sub PfRegisterSaysWhenAMonthHasNoData()
+        Dim f = OpenRegister()
+        Answering(Sub() f.btnFillFromComputaion.PerformClick())
+        f.cboMonth.Text = "MAY"
+        Assert.Equal({"No Data found for selected Criteria"}, Answering(Sub() f.btnFillFromComputaion.PerformClick()))
+        Assert.Equal("", f.sprPFAttendRegister_Sheet1.Cells(0, 2).Text)
         f.Close()
     End Sub
 End Class
