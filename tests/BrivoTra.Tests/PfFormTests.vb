@@ -307,4 +307,70 @@ Public Class PfFormTests
         Assert.Equal("", f.sprPFAttendRegister_Sheet1.Cells(0, 2).Text)
         f.Close()
     End Sub
+
+    ' ---- Form 3A (annual return of contributions) ----
+
+    ''' <summary>Two PF members, Ravi (account MH/PUN/123/45) with April and May salaries; Form 3A opened.</summary>
+    Private Function OpenForm3A() As BrivoTra.frmAnnualReturn2
+        OpenOrg()
+        PfMember(1, "MH/PUN/123/44") : PfMember(2, "MH/PUN/123/45")
+        Salary(2, "APR", 10000, 1200)
+        Salary(2, "MAY", 12000, 1440)
+        Main.FormNo3AToolStripMenuItem1.PerformClick()
+        Return BrivoTra.My.MyProject.Forms.frmAnnualReturn2
+    End Function
+
+    <Fact>
+    Public Sub Form3ABulkFillTakesEachContributionFromTheMonthBeforesSalaryAndPreviews()
+        Dim f = OpenForm3A()
+        Assert.Contains("Completed Sucessfully", Answering(Sub() f.btnBulkMonPayDet.PerformClick()))
+        ' April's salary is paid into the May contribution: 12% of it, 8.33% to the pension fund.
+        Dim may = "From [Annual Return Contribution Info] Where AssesseeNo=@p0 And FY=@p1 And EmployeeID=2 And ContributionMonth='MAY'"
+        Assert.Equal({10000.0, 367.0, 833.0}, {CDbl(Scalar("Select AmountOfWages " & may, FormsOrg.AssesseeNo, Fy)), CDbl(Scalar("Select EPFDiff " & may, FormsOrg.AssesseeNo, Fy)), CDbl(Scalar("Select PensionFund " & may, FormsOrg.AssesseeNo, Fy))})
+        Assert.Equal("MH/PUN/123/45", Scalar("Select AccountNo From [AnnualReturn2BasicInfo] Where AssesseeNo=@p0 And EmployeeID=2", FormsOrg.AssesseeNo))
+
+        f.cboEmployeeList.SelectedIndex = 1
+        Assert.Equal({10000.0, 12000.0}, {Val(f.sprContribution_Sheet1.Cells(1, 1).Text), Val(f.sprContribution_Sheet1.Cells(2, 1).Text)})
+        f.btnPreview.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("RAVI  SHAH", FormsOrg.Text(report, "txtNameSurname"))
+        Assert.Equal("MH/PUN/123/45", FormsOrg.Text(report, "txtAccountNo"))
+        Assert.Equal("12000", FormsOrg.Text(report, "txtWages3"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form3ASavesTypedContributionsReloadsAndDeletesThem()
+        Dim f = OpenForm3A()
+        Dim sheet = f.sprContribution_Sheet1
+        f.cboEmployeeList.SelectedIndex = 1
+        Assert.Equal("MH/PUN/123/45", f.txtAccountNo.Text)
+        TypeInto(f.sprContribution, 0, 1, "15000")
+        TypeInto(f.sprContribution, 0, 2, "1800")
+        f.txtVoluntaryRate.Text = "2%"
+        Assert.Contains("Saved Sucessfully", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal(15000.0, CDbl(Scalar("Select AmountOfWages From [Annual Return Contribution Info] Where AssesseeNo=@p0 And FY=@p1 And EmployeeID=2 And ContributionMonth='APR'", FormsOrg.AssesseeNo, Fy)))
+        Assert.Equal("2%", Scalar("Select VoluntaryRate From [AnnualReturn2BasicInfo] Where AssesseeNo=@p0 And EmployeeID=2", FormsOrg.AssesseeNo))
+
+        f.cboEmployeeList.SelectedIndex = 0
+        Assert.Equal("", sheet.Cells(0, 1).Text)
+        f.cboEmployeeList.SelectedIndex = 1
+        Assert.Equal(15000.0, Val(sheet.Cells(0, 1).Text))
+        Assert.Equal("2%", f.txtVoluntaryRate.Text)
+
+        Answering(Sub() f.btnDelete.PerformClick())
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Annual Return Contribution Info]")) + CInt(Scalar("Select Count(*) From [AnnualReturn2BasicInfo]")))
+        Assert.Equal("", sheet.Cells(0, 1).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form3ASaveNeedsAMember()
+        OpenOrg()
+        Main.FormNo3AToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmAnnualReturn2
+        Assert.Equal(-1, f.cboEmployeeList.SelectedIndex) ' no PF member
+        Assert.Equal({"Please Select Employee."}, Answering(Sub() f.btnSave.PerformClick()))
+        f.Close()
+    End Sub
 End Class
