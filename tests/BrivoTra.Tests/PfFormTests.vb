@@ -37,6 +37,12 @@ Public Class PfFormTests
         spread.GetType().GetMethod("EndEdit", Flags).Invoke(spread, {True})
     End Sub
 
+    ''' <summary>A left click on a cell, which makes it the active and selected cell.</summary>
+    Private Shared Sub ClickCell(spread As FarPoint.Win.Spread.FpSpread, row As Integer, col As Integer)
+        Dim rect = DirectCast(spread.GetType().GetMethod("CellRect", Flags).Invoke(spread, {row, col}), Drawing.Rectangle)
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(spread, {New MouseEventArgs(MouseButtons.Left, 1, rect.X + 2, rect.Y + 2, 0)})
+    End Sub
+
     ''' <summary>A click on a check box, as the mouse gives it (it toggles, then Click is raised).</summary>
     Private Shared Sub Click(box As CheckBox)
         GetType(CheckBox).GetMethod("OnClick", Flags).Invoke(box, {EventArgs.Empty})
@@ -168,6 +174,22 @@ Public Class PfFormTests
         f.Close()
     End Sub
 
+    ''' <summary>The Delete key clears a contribution, and the next save keeps it cleared.</summary>
+    <Fact>
+    Public Sub Form19DeleteKeyClearsAContribution()
+        OpenOrg()
+        Main.FormNo19ToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPfWithdrawalForm
+        TypeInto(f.sprContribution, 0, 1, "10000")
+        f.btnSave.PerformClick()
+        ClickCell(f.sprContribution, 0, 1)
+        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(f.sprContribution, {New KeyEventArgs(Keys.Delete)})
+        Assert.Equal("", f.sprContribution_Sheet1.Cells(0, 1).Text)
+        f.btnSave.PerformClick()
+        Assert.Equal(0.0, CDbl(Scalar("Select WagesAmt From [Form 19 Contribution Details] Where AssesseeNo=9001 And MonthName='Apr'")))
+        f.Close()
+    End Sub
+
     ' ---- Nomination form (EPF/EPS) ----
 
     <Fact>
@@ -217,6 +239,26 @@ Public Class PfFormTests
         Assert.Equal("Meera Rao", Scalar("Select FamilyMemberName From [Employee EPS Details] Where EmployeeID=1 And EmployeeAssesseeNo=9001"))
         Assert.Equal("Flat 9", Scalar("Select Taddr1 From [Employee Nominee Basic Details] Where EmployeeID=1 And EmployeeAssesseeNo=9001"))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [Employee EPF Details]")))
+        f.Close()
+    End Sub
+
+    ''' <summary>A nominee row deleted through the grid's menu is gone from the saved form.</summary>
+    <Fact>
+    Public Sub NominationGridMenuDeletesANominee()
+        OpenOrg()
+        Main.ToolStripMenuItem4.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmNominationForm
+        TypeInto(f.sprEPFNominee, 0, 0, "Meera")
+        TypeInto(f.sprEPFNominee, 1, 0, "Kiran")
+        f.btnSave.PerformClick()
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee EPF Details] Where EmployeeID=1")))
+        f.sprEPFNominee_Sheet1.SetActiveCell(0, 0)
+        Dim m = Message.Create(f.sprEPFNominee.Handle, &H7B, f.sprEPFNominee.Handle, New IntPtr(-1)) ' a right click: WM_CONTEXTMENU
+        GetType(Control).GetMethod("WmContextMenu", Flags).Invoke(f.sprEPFNominee, {m})
+        Assert.Contains("Do you want to delete the selected row. ?", Answering(Sub() f.mnuDeleteRows.PerformClick())) ' answered Yes
+        f.btnSave.PerformClick()
+        Assert.Equal("Kiran", Scalar("Select NomineeName From [Employee EPF Details] Where EmployeeID=1"))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Employee EPF Details] Where EmployeeID=1")))
         f.Close()
     End Sub
 
