@@ -74,7 +74,8 @@ Public Class PfFormTests
     Public Sub BulkFileHasALinePerPfMemberWhoJoinedInTheMonth()
         OpenOrg()
         FormsOrg.Employee(3, "Kiran", "Joshi", "15/04/" & Fy, "", "100987654321")
-        Exec("Update [EmployeeInfo] Set MiddleName='', CellNo='9876543210', PAN='ABCPJ1234K' Where EmployeeId=3")
+        Exec("Update [EmployeeInfo] Set AssesseeNo=9003, MiddleName='', CellNo='9876543210', PAN='ABCPJ1234K' Where EmployeeId=3")
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo,IFSCCode) Values(9003,'State Bank','30012345678','SBIN0001234')") ' his salary account
         PfMember(1) : PfMember(3) ' Asha joined long ago; Ravi, who joins in April too, is no PF member
         Exec("Update [EmployeeInfo] Set JoinDate=@p0 Where EmployeeId=2", "02/04/" & Fy)
         Salary(3, "APR", 15000, 1800)
@@ -94,7 +95,9 @@ Public Class PfFormTests
         Assert.Equal("Kiran Joshi", fields(2))
         Assert.Equal("15/04/" & Fy, fields(4))
         Assert.Equal("M", fields(5))
+        Assert.Equal("9876543210", fields(8))
         Assert.Equal("15000", fields(11))
+        Assert.Equal({"30012345678", "SBIN0001234", "Kiran Joshi"}, {fields(23), fields(24), fields(25)})
         Assert.Equal({"ABCPJ1234K", "Kiran Joshi"}, {fields(26), fields(27)})
         f.Close()
     End Sub
