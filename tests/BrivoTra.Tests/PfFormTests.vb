@@ -189,7 +189,7 @@ Public Class PfFormTests
         GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(f.sprContribution, {New KeyEventArgs(Keys.Delete)})
         Assert.Equal("", f.sprContribution_Sheet1.Cells(0, 1).Text)
         f.btnSave.PerformClick()
-        Assert.Equal(0.0, CDbl(Scalar("Select WagesAmt From [Form 19 Contribution Details] Where AssesseeNo=9001 And MonthName='Apr'")))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Form 19 Contribution Details] Where AssesseeNo=9001 And MonthName='Apr' And WagesAmt=0")))
         f.Close()
     End Sub
 
