@@ -367,6 +367,17 @@ L1:     LogError(Err.Description, "cmdAddUpdateEmployee1_Click", True)
                     sprEmpBankDetails_Sheet1.Cells(intRow, 11).Text = .Item("IFSCCode").ToString
                 End With
             Next
+            ' The bank is picked from the organisation's bank list (Organisation Settings); the pick
+            ' fills its branch and codes.
+            Dim dtBankList As New DataTable
+            Dim adBankList As New SqlDataAdapter("Select BankName,BranchName,BSRCode,MICRCode,IFSC From [BankMaster] Where DeductorAssesseeNo=@DeductorAssesseeNo Order By BankName", cnTpForms)
+            adBankList.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intOrganisationAssesseeNo)
+            adBankList.Fill(dtBankList)
+            Dim cboBank As New FarPoint.Win.Spread.CellType.MultiColumnComboBoxCellType
+            cboBank.DataSourceList = dtBankList
+            cboBank.ColumnEdit = 0
+            cboBank.ListWidth = 500
+            sprEmpBankDetails_Sheet1.Columns(0).CellType = cboBank
             blnEmpBankDetailsChanged = False
             grpPaymentModeandBankDetails.Visible = True
             grpPaymentModeandBankDetails.BringToFront()
@@ -419,6 +430,52 @@ L1:     LogError(Err.Description, "cmdAddUpdateEmployee1_Click", True)
             StrSql = Nothing
             sqlCmdTPForms = Nothing
         End Try
+    End Sub
+
+    Private Sub sprEmpBankDetails_SubEditorOpening(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SubEditorOpeningEventArgs) Handles sprEmpBankDetails.SubEditorOpening
+        If e.Column <> 0 Then Exit Sub
+        ' No row starts active, so the check on closing sees a real pick.
+        CType(e.SubEditor, FpSpread).ActiveSheet.ActiveRowIndex = -1
+    End Sub
+
+    ''' <summary>
+    ''' The picked bank's branch, BSR, MICR and IFSC codes go into the row.
+    ''' </summary>
+    Private Sub sprEmpBankDetails_SubEditorClosed(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SubEditorClosedEventArgs) Handles sprEmpBankDetails.SubEditorClosed
+        If e.Column <> 0 Then Exit Sub
+        Dim shtList As SheetView = CType(e.SubEditor, FpSpread).ActiveSheet
+        Dim intPick As Integer = shtList.ActiveRowIndex
+        If intPick = -1 Or shtList.RowCount = 0 Then Exit Sub
+        sprEmpBankDetails_Sheet1.Cells(e.Row, 1).Text = shtList.Cells(intPick, 1).Text
+        sprEmpBankDetails_Sheet1.Cells(e.Row, 3).Text = shtList.Cells(intPick, 2).Text
+        sprEmpBankDetails_Sheet1.Cells(e.Row, 4).Text = shtList.Cells(intPick, 3).Text
+        sprEmpBankDetails_Sheet1.Cells(e.Row, 11).Text = shtList.Cells(intPick, 4).Text
+        blnEmpBankDetailsChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' The employees of the organisation on one sheet, to be changed together.
+    ''' </summary>
+    Private Sub butUpdateAllEmployeeInformation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butUpdateAllEmployeeInformation.Click
+        If blnWorkInitialised Then
+            MsgBox("Please Update the Details.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        frmEmployeeInfoUpdate.Show()
+        frmEmployeeInfoUpdate.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' The employee's PF / VPF or ESIC registration details: the panel the employee's row opens on
+    ''' the employee update sheet.
+    ''' </summary>
+    Private Sub btnEmployeePFDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmployeePFDetails.Click, btnEmployeeESICDetails.Click
+        If intEmployeeId <= 0 Then
+            MsgBox("Select Employee.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        butUpdateAllEmployeeInformation_Click(sender, e)
+        frmEmployeeInfoUpdate.ShowEmployeePanel(intEmployeeId, IIf(sender Is btnEmployeePFDetails, 45, 46))
     End Sub
 
     Private Sub btnCancelEmpBankDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelEmpBankDetails.Click

@@ -203,7 +203,10 @@ Err_Handler1:
 
         cboMonth.ForeColor = Color.BlueViolet
         cboMonth.Font = New Drawing.Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
-        ' Defaults apply when no range row exists or a column is NULL.
+        ' Defaults apply when no range row exists or a column is NULL; the year starts in April.
+        intMonthRange = 2
+        cboMonth.Items.Clear()
+        cboMonth.Items.AddRange(strCalenderYear1)
         strMonthStart = "01"
         strMonthEnd = "Month End"
         MonthStartStatuas = MonthStart.From_Cureent_Month
@@ -231,8 +234,8 @@ Err_Handler1:
 
                 If IsDBNull(sqlReaderTPForms("StartingYear")) = False Then
 
-                    ' With NULL StartingYear, intMonthRange and the month list are left as they
-                    ' were. An unknown value sets intMonthRange to 1 but does not refill the list.
+                    ' With NULL StartingYear, intMonthRange and the month list keep the April
+                    ' default. An unknown value sets intMonthRange to 1 but does not refill the list.
                     Select Case sqlReaderTPForms("StartingYear")
                         Case "MAR"
                             intMonthRange = 1

@@ -40,6 +40,23 @@ Partial Public Class frmEmployeeInfoUpdate
 
 #Region "PF / VPF and ESIC panels"
 
+    ''' <summary>
+    ''' The bank (44), PF / VPF (45) or ESIC (46) panel of one employee, as the button of the
+    ''' employee's row opens it. An employee the filters leave off the sheet opens none.
+    ''' </summary>
+    Friend Sub ShowEmployeePanel(ByVal lnEmployeeID As Long, ByVal intColumn As Integer)
+        For intRow As Integer = 0 To sprEmployeeInfo_Sheet1.RowCount - 1
+            If Val(sprEmployeeInfo_Sheet1.Cells(intRow, 2).Text) = lnEmployeeID Then
+                pnlBankdet.Visible = False
+                pnlPFVPF.Visible = False
+                pnlESIC.Visible = False
+                sprEmployeeInfo_Sheet1.SetActiveCell(intRow, intColumn)
+                sprEmployeeInfo_ButtonClicked(sprEmployeeInfo, New FarPoint.Win.Spread.EditorNotifyEventArgs(intRow, intColumn))
+                Exit Sub
+            End If
+        Next
+    End Sub
+
     Private Sub chkEmpPFApplicable_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEmpPFApplicable.Click, chkEmpVPFApplicable.Click
         txtEmployeePFAccountNo.Enabled = chkEmpPFApplicable.Checked
         mskPFRegistrationDate.Enabled = chkEmpPFApplicable.Checked
@@ -68,7 +85,7 @@ Partial Public Class frmEmployeeInfoUpdate
         On Error GoTo L1
         Dim strEmployeeID As String = sprEmployeeInfo_Sheet1.Cells(sprEmployeeInfo_Sheet1.ActiveRowIndex, 2).Text
         If Trim(strEmployeeID) = "" Then Exit Sub
-        If chkEmpPFApplicable.Checked And Trim(mskPFRegistrationDate.Text) <> "" And Not IsDate(mskPFRegistrationDate.Text) Then
+        If chkEmpPFApplicable.Checked And Trim(Replace(mskPFRegistrationDate.Text, "/", "")) <> "" And Not IsDate(mskPFRegistrationDate.Text) Then
             MsgBox("Invalid PF registration date.", MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -115,7 +132,7 @@ L1:     LogError(Err.Description, "frmEmployeeInfoUpdate - btnSavePFVPFDet_Click
         On Error GoTo L1
         Dim strEmployeeID As String = sprEmployeeInfo_Sheet1.Cells(sprEmployeeInfo_Sheet1.ActiveRowIndex, 2).Text
         If Trim(strEmployeeID) = "" Then Exit Sub
-        If chkESICApplicable.Checked And Trim(mskESICDate.Text) <> "" And Not IsDate(mskESICDate.Text) Then
+        If chkESICApplicable.Checked And Trim(Replace(mskESICDate.Text, "/", "")) <> "" And Not IsDate(mskESICDate.Text) Then
             MsgBox("Invalid ESIC date.", MsgBoxStyle.Information)
             Exit Sub
         End If

@@ -84,6 +84,14 @@ Partial Public Class frmTaxProMainForm
         If MenuPermitted(TPESecurables.TDS_Reports) Then ShowMenuForm(frmTDSReport)
     End Sub
 
+    ''' <summary>
+    ''' Arrears are entered and worked out per employee on the monthly payment details (its arrears
+    ''' column and panel).
+    ''' </summary>
+    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
+        mnuMonthlyPaymentDetails_Click(sender, e)
+    End Sub
+
     Private Sub EmployersRegistrationFormToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmployersRegistrationFormToolStripMenuItem1.Click
         If MenuPermitted(TPESecurables.OrgPFESICReg) Then ShowMenuForm(frmESICEmployerRegistration)
     End Sub
