@@ -11,7 +11,6 @@ Partial Public Class frmDeducteeIndex
     Private Sub frmDeducteeIndex_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         On Error GoTo L1
         Me.Cursor = Cursors.WaitCursor
-        If Me.MdiParent Is Nothing Then Me.MdiParent = frmTaxProMainForm
         Me.WindowState = FormWindowState.Maximized
         blnFormLoadInProgress = True
         strFY = frmOrganisationIndex.cboFinancialYear.Text

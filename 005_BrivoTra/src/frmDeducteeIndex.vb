@@ -55,6 +55,15 @@ Partial Public Class frmDeducteeIndex
     ''' </summary>
     Dim dtEntryDate As Date
 
+    ''' <summary>
+    ''' The screen is a child of the main window from the start, as the employee screen is, and not
+    ''' moved into it while its own window is being shown.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        Me.MdiParent = frmTaxProMainForm
+    End Sub
+
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
