@@ -139,4 +139,15 @@ Public Class MainMenuAndIndexTests
         Assert.True(KeyPress(org.txtCellNo, "-"c).Handled)
         Assert.False(KeyPress(org.txtPhone, "7"c).Handled)
     End Sub
+
+    ''' <summary>The organisation screens of the menu and of the list's buttons wait for the organisation being entered.</summary>
+    <Fact>
+    Public Sub OrganisationScreensWaitForTheOrganisationBeingEntered()
+        OrganisationTests.Restart()
+        Dim org = OrganisationTests.Org
+        Answering(Sub() org.cmdNewDeductor.PerformClick())
+        Assert.Equal({"Please Update the Details."}, Answering(Sub() org.btnOrganisationSettings.PerformClick()))
+        Assert.False(BrivoTra.My.MyProject.Forms.frmDeductorOptions.Visible)
+        Answering(Sub() org.cmdDeductorCancel.PerformClick())
+    End Sub
 End Class
