@@ -411,7 +411,7 @@ namespace FarPoint.Win.Spread
         protected override void OnDoubleClick(EventArgs e)
         {
             base.OnDoubleClick(e);
-            if (Sheets.Count == 0) return;
+            if (IsDisposed || Sheets.Count == 0) return; // a pick in a sub-editor list closes it in the handler above
             var p = PointToClient(MousePosition);
             if (HitTest(p, out int r, out int c) != Hit.Cell) return;
             var ct = S.DataArea.CellTypeAt(r, c);
