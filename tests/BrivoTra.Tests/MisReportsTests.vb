@@ -1,0 +1,23 @@
+Imports BrivoTra
+
+''' <summary>The MIS reports screen of the main menu (frmMISReports) in the test organisation (see Org).</summary>
+<Collection("Program")>
+Public Class MisReportsTests
+
+    Public Sub New()
+        Org.Ready()
+    End Sub
+
+    <Fact>
+    Public Sub DesignationWiseListGroupsTheEmployeesUnderTheirDesignation()
+        ' The menu opens the screen; its Load logs and shows any error it meets.
+        Assert.Empty(RunMenu("MISReportsToolStripMenuItem_Click"))
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReports
+        Assert.Empty(Answering(Sub() f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(2)))
+        Dim sh = f.sprResult_Sheet1
+        Assert.Equal("Designationwise Employee List", f.lblReportHeading.Text)
+        Assert.Equal("Clerk", sh.Cells(0, 0).Text)
+        Assert.Equal("1|Emp1 Rao|Male|Clerk|601", String.Join("|", {0, 2, 4, 8, 23}.Select(Function(c) sh.Cells(1, c).Text)))
+        Assert.Equal("Total Employees :|11", sh.Cells(12, 0).Text & "|" & sh.Cells(12, 2).Text)
+    End Sub
+End Class
