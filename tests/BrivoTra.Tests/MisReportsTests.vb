@@ -10,9 +10,10 @@ Public Class MisReportsTests
 
     <Fact>
     Public Sub DesignationWiseListGroupsTheEmployeesUnderTheirDesignation()
-        ' The menu opens the screen; its Load logs and shows any error it meets.
         Assert.Empty(RunMenu("MISReportsToolStripMenuItem_Click"))
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReports
+        ' A failing Load only logs its error and stops; the branch list is filled near its end.
+        Assert.Equal("All Branches", f.cboBranch.Text)
         Assert.Empty(Answering(Sub() f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(2)))
         Dim sh = f.sprResult_Sheet1
         Assert.Equal("Designationwise Employee List", f.lblReportHeading.Text)
