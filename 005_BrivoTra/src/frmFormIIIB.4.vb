@@ -377,6 +377,43 @@ Line1:
         cboMonths_SelectedIndexChanged(sender, e)
     End Sub
 
+    ''' <summary>
+    ''' Counts the employees of each slab in every salary month of the year whose return falls in
+    ''' the period shown (a month's return is for the month after it, as cboMonths sets the period),
+    ''' by the PT-applicable heads that cboFY gathers, as frmFormProfessionTax fills its return.
+    ''' Each count written totals the tax through sprComputation_Sheet1_CellChanged.
+    ''' </summary>
+    Private Sub btnFillFromSalary_Click(sender As System.Object, e As System.EventArgs) Handles btnFillFromSalary.Click
+        If cboFY.SelectedIndex = -1 Then Exit Sub
+        If Not IsDate(mskPeriodFrom.Text) Or Not IsDate(mskPeriodTo.Text) Then
+            MsgBox("Give the period of the return.", MsgBoxStyle.Information) : Exit Sub
+        End If
+        If Trim(strPTApplicableAllowance) = "" Then
+            MsgBox("No salary head of " & cboFY.Text & " is marked PT applicable in the salary structure.", MsgBoxStyle.Information) : Exit Sub
+        End If
+        Try
+            Dim dblSlabs() As Double = {0, 2500, 3500, 5000, 7500, 10000}
+            For intMonth As Integer = 0 To 11
+                Dim dtReturnMonth As Date = New Date(CInt(Microsoft.VisualBasic.Left(cboFY.Text, 4)), 4, 1).AddMonths(intMonth + 1)
+                If dtReturnMonth < CDate(mskPeriodFrom.Text) Or dtReturnMonth > CDate(mskPeriodTo.Text) Then Continue For
+                Dim dt As New DataTable
+                Dim da As New SqlClient.SqlDataAdapter("Select " & strPTApplicableAllowance & " As PTSalary From [Monthly Salary Details] Where DeductorAssesseeNo=@AssesseeNo And FY=@FY And Upper(SalMonth)=@SalMonth And EmployeeID In (Select EmployeeID From [EmployeeInfo] Where DeductorId=@DeductorId And (DoNotComputePT Is Null Or DoNotComputePT=0)" & IIf(cboBranch.SelectedIndex > 0, " And Upper(Branch)=@Branch", "") & ")", cnTpForms)
+                da.SelectCommand.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
+                da.SelectCommand.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFY.Text, 4))
+                da.SelectCommand.Parameters.AddWithValue("@SalMonth", cboMonths.Items(intMonth).ToString)
+                da.SelectCommand.Parameters.AddWithValue("@DeductorId", intDeductorId)
+                da.SelectCommand.Parameters.AddWithValue("@Branch", UCase(cboBranch.Text))
+                da.Fill(dt)
+                For intRow As Integer = 0 To 5
+                    ' Column 2 is March, the year's last salary month; April is column 3.
+                    sprComputation_Sheet1.Cells(intRow, 2 + (intMonth + 1) Mod 12).Value = dt.Select("PTSalary > " & dblSlabs(intRow) & IIf(intRow < 5, " And PTSalary <= " & dblSlabs(Math.Min(intRow + 1, 5)), "")).Length
+                Next
+            Next
+        Catch ex As Exception
+            LogError(ex.Message, "frmFormIIIB - btnFillFromSalary_Click", True)
+        End Try
+    End Sub
+
     Private Sub sprComputation_Sheet1_CellChanged(sender As Object, e As FarPoint.Win.Spread.SheetViewEventArgs) Handles sprComputation_Sheet1.CellChanged
         ' Only the month columns, 2 (March) to 13 (February), hold employee counts; the totals
         ' written below are in columns 14 and 15, so writing them does not come back here.
