@@ -38,4 +38,32 @@ Public Class AttendanceJobTests
         Assert.Equal(1, Leaves(611))
         Assert.False(f.pnlCopyLeaveStructure.Visible)
     End Sub
+
+    <Fact>
+    Public Sub ApprovedLeaveRequestIsGrantedAndTheEmployeeIsToldAndAMessageNeedsAText()
+        Dim may = CInt(FY())
+        Exec("Delete From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Delete From [LeaveManagement] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [Employee Request](DeductorAssesseeNo,EmployeeID,RequestTypeID,LeaveType,NoOfDay,DateFrom,DateTo,RequestDate) Values(@p0,602,1,'Sick Leave',2,@p1,@p2,@p3)",
+             AssesseeNo, New Date(may, 5, 11), New Date(may, 5, 12), New Date(may, 5, 10))
+        RunMenu("RequestApprovalToolStripMenuItem1_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Dim sheet = f.sprApprovalList_Sheet1
+        Assert.Equal({"602", "Sick Leave"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 6).Text})
+        sheet.SetActiveCell(0, 4)
+        Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
+        Assert.Equal(1, CInt(Scalar("Select ApproveStatus From [Employee Request] Where DeductorAssesseeNo=@p0 And EmployeeID=602", AssesseeNo)))
+        Assert.Equal(2.0, CDbl(Scalar("Select LeaveDays From [LeaveManagement] Where DeductorAssesseeNo=@p0 And EmployeeID=602 And LeaveType='Sick Leave'", AssesseeNo)))
+        Assert.Contains("has been approved.", CStr(Scalar("Select MessageText From [Employee Message Management] Where DeductorAssesseeNo=@p0 And ToEmployeeID=602", AssesseeNo)))
+        ' An approved request stays: it is locked against deletion.
+        Raise(f, "mnuDeleteRows_Click", EventArgs.Empty)
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)))
+        ' A message to the employee is sent only with a text.
+        Raise(f, "SendMessageToolStripMenuItem_Click", EventArgs.Empty)
+        Assert.Contains("Please write the message.", Press(f.btnSandMessage))
+        f.txtMessageText.Text = "Get well soon"
+        Assert.Contains("Message sent.", Press(f.btnSandMessage))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee Message Management] Where DeductorAssesseeNo=@p0 And ToEmployeeID=602", AssesseeNo)))
+    End Sub
 End Class
