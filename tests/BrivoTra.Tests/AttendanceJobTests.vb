@@ -67,3 +67,34 @@ Public Class AttendanceJobTests
         Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee Message Management] Where DeductorAssesseeNo=@p0 And ToEmployeeID=602", AssesseeNo)))
     End Sub
 End Class
+
+''' <summary>The muster roll cum wages register of an organisation with its year settings and salary structure.</summary>
+<Collection("Program")>
+Public Class MusterRollTests
+
+    <Fact>
+    Public Sub MusterRollKeepsTheHiddenColumnsSavedUntilTheDefaultIsRestoredAndDeletesTheMonth()
+        FormsOrg.Open() ' with the year's months and a salary structure, as the register reads them
+        Dim year = Left(Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf,WeekStartFrom,WeekEndAt) Values (@p0,@p1,'APR','01','Month End','1','Monday','Sunday')", FormsOrg.AssesseeNo, year)
+        Exec("Insert Into [Deductor Salary Structure](AssesseeNo,DeductorId,FinancialYear,SalaryDetails,PFApplicable) Values(@p0,@p1,@p2,'Wages','1')", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        RunMenu("MusterRollCumWagesRegisterToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMasterRollCumWagesRegister
+        Dim sheet = f.sprMasterCumWagReg_Sheet1
+        sheet.Columns(2).Visible = False ' hidden by the user
+        Assert.Contains("Settings saved successfully.", Press(f.btnSaveSetting))
+        Answering(Sub() f.Close())
+        RunMenu("MusterRollCumWagesRegisterToolStripMenuItem_Click")
+        f = Global.BrivoTra.My.MyProject.Forms.frmMasterRollCumWagesRegister
+        Assert.False(f.sprMasterCumWagReg_Sheet1.Columns(2).Visible)
+        Assert.True(f.sprMasterCumWagReg_Sheet1.Columns(1).Visible)
+        Raise(f, "RestoreDefaultSettingToolStripMenuItem_Click", EventArgs.Empty)
+        Assert.True(f.sprMasterCumWagReg_Sheet1.Columns(2).Visible)
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Spread Settings] Where DeductorAssesseeNo=@p0 And SpreadName='sprMasterCumWagReg'", FormsOrg.AssesseeNo)))
+        ' The month's saved register is deleted once the question is answered yes.
+        Exec("Insert Into [MRCWREmlpoyeeDetails](EmployeeID,DeductorAssesseeNo,Month,FY,FullNameOfEmp) Values(1,@p0,@p1,@p2,'Emp1 Rao')", FormsOrg.AssesseeNo, f.cboMonth.Text, year)
+        Dim said = Press(f.btnDelete)
+        Assert.Contains(said, Function(m) m.StartsWith("Are you sure you want to delete the saved Muster Roll cum Wages Register of "))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [MRCWREmlpoyeeDetails] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo)))
+    End Sub
+End Class
