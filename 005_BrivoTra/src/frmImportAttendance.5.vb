@@ -176,6 +176,10 @@ Partial Public Class frmImportAttendance
                     ' ID at index 1.
                     intOrganisationAssesseeNo = cboOrganisationList.Items.Item(cboOrganisationList.SelectedIndex)(0)
                     intOrganisationID = cboOrganisationList.Items.Item(cboOrganisationList.SelectedIndex)(1)
+                    ' The organisation's employees, whose attendance codes the machine lines carry.
+                    Dim adEmployee As New SqlClient.SqlDataAdapter("Select * From [EmployeeInfo] Where DeductorId=@DeductorId", cnTpForms)
+                    adEmployee.SelectCommand.Parameters.AddWithValue("@DeductorId", intOrganisationID)
+                    dtEmployeeInfo = New System.Data.DataTable : adEmployee.Fill(dtEmployeeInfo)
 
                     'Employee Daily Attendance
                     StrSql = "Select DeductorAssesseeNo, EmployeeID," _

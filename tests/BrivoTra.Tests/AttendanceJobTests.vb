@@ -66,6 +66,26 @@ Public Class AttendanceJobTests
         Assert.Contains("Message sent.", Press(f.btnSandMessage))
         Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee Message Management] Where DeductorAssesseeNo=@p0 And ToEmployeeID=602", AssesseeNo)))
     End Sub
+
+    <Fact>
+    Public Sub ImportedMachinePunchesOfAKnownEmployeeAreTakenInAndABadLineIsMarked()
+        Exec("Update [EmployeeInfo] Set EmployeeAttendanceID='A1' Where EmployeeId=601")
+        Dim day = "05/05/" & FY()
+        RunMenu("ImportAttendanceToolStripMenuItem1_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmImportAttendance
+        f.mskFromDate.Text = "" ' the period is asked for first
+        Assert.Contains("Please enter the period to import.", Press(f.butImportAttendanceData))
+        f.mskFromDate.Text = day : f.mskToDate.Text = day
+        Assert.Contains("Please Browse the Text File that you want to Import", Press(f.butImportAttendanceData))
+        For Each punch In {({day, "A1", "0915"}), ({day, "A1", "18:05"}), ({"31/02/" & FY(), "A1", "09:00"})} ' as the text file's lines are loaded
+            Dim row = f.sprLoadTextFile_Sheet1.NonEmptyRowCount
+            For c = 0 To 2 : f.sprLoadTextFile_Sheet1.Cells(row, c).Text = punch(c) : Next
+        Next
+        Dim said = Press(f.butImportAttendanceData) ' the organisation's employee with code A1 is found
+        Assert.Contains(said, Function(m) m.StartsWith("Attendance Details for the Period from " & day & " to " & day & " imported successfully."))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Temp Attendance Machine Data] Where EmployeeCode='A1'")))
+        Assert.Equal(System.Drawing.Color.Red, f.sprLoadTextFile_Sheet1.Rows(2).BackColor)
+    End Sub
 End Class
 
 ''' <summary>The muster roll cum wages register of an organisation with its year settings and salary structure.</summary>
