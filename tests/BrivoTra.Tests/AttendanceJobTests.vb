@@ -86,6 +86,27 @@ Public Class AttendanceJobTests
         Assert.Equal(2, CInt(Scalar("Select Count(*) From [Temp Attendance Machine Data] Where EmployeeCode='A1'")))
         Assert.Equal(System.Drawing.Color.Red, f.sprLoadTextFile_Sheet1.Rows(2).BackColor)
     End Sub
+
+    <Fact>
+    Public Sub MultipleInstanceRegisterOpensOnTodayAndShowsTheDaysInAndOutOnEnter()
+        Dim day = New Date(CInt(FY()), 5, 6)
+        Exec("Insert Into [Daily Attendance Register](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus) Values(@p0,601,@p1,'P')", AssesseeNo, day)
+        Exec("Insert Into [Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,AttendanceTime) Values(@p0,601,@p1,'IN',@p2),(@p0,601,@p1,'OUT',@p3)", AssesseeNo, day, day.AddHours(9), day.AddHours(18))
+        TPFormMain.blnUseMultipleInstanceAttendanceRegister = True ' the organisation's option, as its selection reads it
+        Try
+            RunMenu("AttendanceRegisterToolStripMenuItem1_Click")
+        Finally
+            TPFormMain.blnUseMultipleInstanceAttendanceRegister = False
+        End Try
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMultipleInstancesAttendanceCalculation
+        Assert.Equal(Today.ToString("dd/MM/yyyy"), f.mskAttenDate.Text)
+        Assert.Equal("ALL", f.cboBranch.Text)
+        f.mskAttenDate.Text = day.ToString("dd/MM/yyyy")
+        Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Dim sheet = f.sprDatewise_Sheet1
+        Assert.Equal({"601", "1"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 1).Text})
+        Assert.Equal({day.AddHours(9), day.AddHours(18)}, {CDate(sheet.Cells(0, 6).Value), CDate(sheet.Cells(0, 7).Value)})
+    End Sub
 End Class
 
 ''' <summary>The muster roll cum wages register of an organisation with its year settings and salary structure.</summary>
