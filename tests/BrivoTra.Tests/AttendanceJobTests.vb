@@ -107,6 +107,23 @@ Public Class AttendanceJobTests
         Assert.Equal({"601", "1"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 1).Text})
         Assert.Equal({day.AddHours(9), day.AddHours(18)}, {CDate(sheet.Cells(0, 6).Value), CDate(sheet.Cells(0, 7).Value)})
     End Sub
+
+    <Fact>
+    Public Sub TimeTrackShowsTheLastDownloadedLogsAndClearsThemAndTransfersOnlyWithDates()
+        Dim punch = New Date(CInt(FY()), 5, 7, 9, 5, 0)
+        Exec("Delete From [Temp Attendance Machine Data]")
+        Exec("Insert Into [Temp Attendance Machine Data](AttendanceDate,EmployeeCode,AttendanceTime) Values(@p0,'A7',@p1)", punch.ToString("dd/MM/yyyy"), punch)
+        File.Delete(Path.Combine(Application.StartupPath, "AttDevices.txt"))
+        RunMenu("ToolStripMenuItem5_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmTimeTrackInterface
+        Raise(f, "btnLastDownlogs_Click", EventArgs.Empty)
+        Assert.Equal({punch.ToString("dd/MM/yyyy HH:mm:ss"), "A7"}, {f.sprLog_Sheet1.Cells(0, 0).Text, f.sprLog_Sheet1.Cells(0, 1).Text})
+        Raise(f, "btnClearLog_Click", EventArgs.Empty)
+        Assert.Equal(0, f.sprLog_Sheet1.NonEmptyRowCount)
+        f.mskDateFrom.Text = ""
+        Assert.Contains("Please enter the proper dates.", Raise(f, "butTransferData_Click", EventArgs.Empty))
+        Assert.Contains("No device list is saved yet.", Raise(f, "Button1_Click", EventArgs.Empty))
+    End Sub
 End Class
 
 ''' <summary>The muster roll cum wages register of an organisation with its year settings and salary structure.</summary>
