@@ -84,6 +84,13 @@ Partial Public Class frmEmployeepayStructure
                 cboPayScaleRange.Items.Add(dtList.Rows(intRow)(0).ToString)
             Next
 
+            ' The pay formulae tell which pay rows are worked out by formula; the increment update
+            ' loads them only when an increment is due, and the pay structure reads them for every row.
+            If PayFormula.Tables.Count = 0 Then
+                Dim adFormula As New SqlDataAdapter("Select * From [Allowance Formulae List] Where DeductorAssesseeNo=@DeductorAssesseeNo And Allowance Is Not Null And Allowance <> '' Order BY FormulaDate,Branch,Allowance", cnTpForms)
+                adFormula.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
+                adFormula.Fill(PayFormula, "FormulaList")
+            End If
             cboStatus.SelectedIndex = 0
             cboFinancialYear.Items.Clear()
             cboFinancialYear.Items.AddRange(frmOrganisationIndex.FinancialYearRange)

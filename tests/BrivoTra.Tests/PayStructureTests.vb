@@ -1,11 +1,24 @@
 Imports System.Reflection
 
-''' <summary>
-''' The pay structure's pay scale panel. (Saving a month's pay from the menu's form needs the pay formulae and features
-''' the organisation's selection loads; not reached here.)
-''' </summary>
+''' <summary>The employees' pay structure: a month's pay saved from the menu's form, and the pay scale panel.</summary>
 <Collection("Program")>
 Public Class PayStructureTests
+
+    <Fact>
+    Public Sub MonthsPayStructureListsTheEmployeesWithTheirPayHeads()
+        FormsOrg.Open()
+        Dim year = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf,WeekStartFrom,WeekEndAt) Values (@p0,@p1,'APR','01','Month End','1','Monday','Sunday')", FormsOrg.AssesseeNo, year)
+        Exec("Insert Into [Deductor Salary Structure](AssesseeNo,DeductorId,FinancialYear,SalaryDetails) Values(@p0,@p1,@p2,'Basic Pay*'),(@p0,@p1,@p2,'HRA')", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        Dim said = Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.SalaryStructToolStripMenuItem.PerformClick())
+        Assert.Empty(said)
+        Dim f = BrivoTra.My.MyProject.Forms.frmEmployeepayStructure
+        Dim sheet = f.sprPaymentStructure_Sheet1
+        Assert.Equal("APR", f.cboMonth.Text)
+        Assert.Equal({"1", "APR", "2"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 3).Text, sheet.Cells(1, 0).Text})
+        Assert.Equal({"Basic Pay*", "HRA"}, {sheet.Columns(6).Label, sheet.Columns(7).Label})
+        Answering(Sub() f.Close())
+    End Sub
 
     <Fact>
     Public Sub PayScaleIsAppliedToEveryListedEmployeeOnlyOnceARangeIsDefinedAndPicked()
