@@ -158,7 +158,7 @@ Partial Public Class frmAnnualReturn2
         lblYearRange.Text = Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4) & " - " & Microsoft.VisualBasic.Right(cboFinancialYear.Text, 4)
         txtVoluntaryRate.Text = Nothing
         mskVerificationDate.Text = Format(Today, "dd/MM/yyyy")
-        mskLeavingDate.Text = Nothing
+        mskLeavingDate.Text = ""
         mskReasonForLeaving.Text = Nothing
         txtCertifiedRs.Text = Nothing
 

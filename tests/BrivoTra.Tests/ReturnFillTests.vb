@@ -24,4 +24,19 @@ Public Class ReturnFillTests
         Assert.Contains("Give the period of the return.", Answering(Sub() f.btnFillFromSalary.PerformClick()))
         Answering(Sub() f.Close())
     End Sub
+
+    <Fact>
+    Public Sub Form3AShowsThePickedMembersSavedReturnOrTheirAccount()
+        FormsOrg.Open()
+        Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable,PFAccountNo) Values(1,@p0,1,'MH/1/11'),(2,@p0,1,'MH/1/22')", FormsOrg.AssesseeNo)
+        Exec("Insert Into [AnnualReturn2BasicInfo](AssesseeNo,FinancialYear,EmployeeID,ReasonForLeaving) Values(@p0,@p1,2,'Retired')", FormsOrg.AssesseeNo, fy)
+        Answering(Sub() Main.FormNo3AToolStripMenuItem1.PerformClick())
+        Dim f = BrivoTra.My.MyProject.Forms.frmAnnualReturn2
+        Answering(Sub() f.cboEmployeeList.SelectedIndex = 1) ' Ravi, picked: the list's value change loads his saved return
+        Assert.Equal("Retired", f.mskReasonForLeaving.Text)
+        Answering(Sub() f.cboEmployeeList.SelectedIndex = 0) ' Asha, with none saved: her PF account and the statutory rate
+        Assert.Equal({"MH/1/11", "12%", ""}, {f.txtAccountNo.Text, f.txtStatutoryRate.Text, f.mskReasonForLeaving.Text})
+        Answering(Sub() f.Close())
+    End Sub
 End Class
