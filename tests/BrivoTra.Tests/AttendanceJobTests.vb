@@ -1,0 +1,158 @@
+Imports BrivoTra
+
+''' <summary>Jobs of the leave, attendance and approval forms of the test organisation (see Org).</summary>
+<Collection("Program")>
+Public Class AttendanceJobTests
+
+    Public Sub New()
+        Org.Ready()
+    End Sub
+
+    Private Shared Function Leaves(employeeId As Integer) As Integer
+        Return CInt(Scalar("Select Count(*) From [EmployeeWiseLeaveStructure] Where DeductorAssesseeNo=@p0 And EmployeeID=@p1", AssesseeNo, employeeId))
+    End Function
+
+    <Fact>
+    Public Sub LeaveStructureIsSavedForTheEmployeeAndCopiedToTheTickedOnes()
+        If CInt(Scalar("Select Count(*) From [OrgEmpleaveMaster] Where DeductorAssesseeNo=@p0 And PaidLeave='Sick Leave'", AssesseeNo)) = 0 Then
+            Exec("Insert Into [OrgEmpleaveMaster](DeductorAssesseeNo,PaidLeave,Remark) Values(@p0,'Sick Leave','SL')", AssesseeNo)
+        End If
+        Exec("Delete From [EmployeeWiseLeaveStructure] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        RunMenu("EmployeewiseLeaveStructureToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmEmployeeWiseLeaveStructure
+        Dim sheet = f.sprLeaveStructure_Sheet1
+        Dim year = FY() & "-" & (CInt(FY()) + 1)
+        sheet.Cells(0, 0).Text = year : sheet.Cells(0, 1).Text = "Sick Leave" : sheet.Cells(0, 5).Text = "12"
+        sheet.Cells(1, 0).Text = FY() : sheet.Cells(1, 1).Text = "Sick Leave" ' a year not written yyyy-yyyy is not saved
+        sheet.SetActiveCell(0, 1)
+        Raise(f, "mnuSetMonthlyLeaveMinMax_Click", EventArgs.Empty)
+        Assert.Contains("Leave Structure saved successfully.", Press(f.btnSave))
+        Assert.Equal(1, Leaves(601))
+        Assert.Equal(12.0, CDbl(Scalar("Select AnnuallyAllowedLeaves From [EmployeeWiseLeaveStructure] Where EmployeeID=601 And StructureEffectiveFY=@p0", year)))
+        Assert.True(CBool(Scalar("Select SetMnthlyLeaveMinMax From [EmployeeWiseLeaveStructure] Where EmployeeID=601")))
+        ' Copied: the panel lists the other ten employees; all are ticked at once.
+        Raise(f, "btnCopy_Click", EventArgs.Empty)
+        Assert.Equal(10, f.sprEmpList_Sheet1.RowCount)
+        f.CheckBox1.Checked = True
+        Assert.Contains("Leave Structure copied to 10 employee(s).", Press(f.btnApply))
+        Assert.Equal(1, Leaves(611))
+        Assert.False(f.pnlCopyLeaveStructure.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ApprovedLeaveRequestIsGrantedAndTheEmployeeIsToldAndAMessageNeedsAText()
+        Dim may = CInt(FY())
+        Exec("Delete From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Delete From [LeaveManagement] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [Employee Request](DeductorAssesseeNo,EmployeeID,RequestTypeID,LeaveType,NoOfDay,DateFrom,DateTo,RequestDate) Values(@p0,602,1,'Sick Leave',2,@p1,@p2,@p3)",
+             AssesseeNo, New Date(may, 5, 11), New Date(may, 5, 12), New Date(may, 5, 10))
+        RunMenu("RequestApprovalToolStripMenuItem1_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Dim sheet = f.sprApprovalList_Sheet1
+        Assert.Equal({"602", "Sick Leave"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 6).Text})
+        sheet.SetActiveCell(0, 4)
+        Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
+        Assert.Equal(1, CInt(Scalar("Select ApproveStatus From [Employee Request] Where DeductorAssesseeNo=@p0 And EmployeeID=602", AssesseeNo)))
+        Assert.Equal(2.0, CDbl(Scalar("Select LeaveDays From [LeaveManagement] Where DeductorAssesseeNo=@p0 And EmployeeID=602 And LeaveType='Sick Leave'", AssesseeNo)))
+        Assert.Contains("has been approved.", CStr(Scalar("Select MessageText From [Employee Message Management] Where DeductorAssesseeNo=@p0 And ToEmployeeID=602", AssesseeNo)))
+        ' An approved request stays: it is locked against deletion.
+        Raise(f, "mnuDeleteRows_Click", EventArgs.Empty)
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)))
+        ' A message to the employee is sent only with a text.
+        Raise(f, "SendMessageToolStripMenuItem_Click", EventArgs.Empty)
+        Assert.Contains("Please write the message.", Press(f.btnSandMessage))
+        f.txtMessageText.Text = "Get well soon"
+        Assert.Contains("Message sent.", Press(f.btnSandMessage))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee Message Management] Where DeductorAssesseeNo=@p0 And ToEmployeeID=602", AssesseeNo)))
+    End Sub
+
+    <Fact>
+    Public Sub ImportedMachinePunchesOfAKnownEmployeeAreTakenInAndABadLineIsMarked()
+        Exec("Update [EmployeeInfo] Set EmployeeAttendanceID='A1' Where EmployeeId=601")
+        Dim day = "05/05/" & FY()
+        RunMenu("ImportAttendanceToolStripMenuItem1_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmImportAttendance
+        f.mskFromDate.Text = "" ' the period is asked for first
+        Assert.Contains("Please enter the period to import.", Press(f.butImportAttendanceData))
+        f.mskFromDate.Text = day : f.mskToDate.Text = day
+        Assert.Contains("Please Browse the Text File that you want to Import", Press(f.butImportAttendanceData))
+        For Each punch In {({day, "A1", "0915"}), ({day, "A1", "18:05"}), ({"31/02/" & FY(), "A1", "09:00"})} ' as the text file's lines are loaded
+            Dim row = f.sprLoadTextFile_Sheet1.NonEmptyRowCount
+            For c = 0 To 2 : f.sprLoadTextFile_Sheet1.Cells(row, c).Text = punch(c) : Next
+        Next
+        Dim said = Press(f.butImportAttendanceData) ' the organisation's employee with code A1 is found
+        Assert.Contains(said, Function(m) m.StartsWith("Attendance Details for the Period from " & day & " to " & day & " imported successfully."))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Temp Attendance Machine Data] Where EmployeeCode='A1'")))
+        Assert.Equal(System.Drawing.Color.Red, f.sprLoadTextFile_Sheet1.Rows(2).BackColor)
+    End Sub
+
+    <Fact>
+    Public Sub MultipleInstanceRegisterOpensOnTodayAndShowsTheDaysInAndOutOnEnter()
+        Dim day = New Date(CInt(FY()), 5, 6)
+        Exec("Insert Into [Daily Attendance Register](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus) Values(@p0,601,@p1,'P')", AssesseeNo, day)
+        Exec("Insert Into [Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,AttendanceTime) Values(@p0,601,@p1,'IN',@p2),(@p0,601,@p1,'OUT',@p3)", AssesseeNo, day, day.AddHours(9), day.AddHours(18))
+        TPFormMain.blnUseMultipleInstanceAttendanceRegister = True ' the organisation's option, as its selection reads it
+        Try
+            RunMenu("AttendanceRegisterToolStripMenuItem1_Click")
+        Finally
+            TPFormMain.blnUseMultipleInstanceAttendanceRegister = False
+        End Try
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMultipleInstancesAttendanceCalculation
+        Assert.Equal(Today.ToString("dd/MM/yyyy"), f.mskAttenDate.Text)
+        Assert.Equal("ALL", f.cboBranch.Text)
+        f.mskAttenDate.Text = day.ToString("dd/MM/yyyy")
+        Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Dim sheet = f.sprDatewise_Sheet1
+        Assert.Equal({"601", "1"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 1).Text})
+        Assert.Equal({day.AddHours(9), day.AddHours(18)}, {CDate(sheet.Cells(0, 6).Value), CDate(sheet.Cells(0, 7).Value)})
+    End Sub
+
+    <Fact>
+    Public Sub TimeTrackShowsTheLastDownloadedLogsAndClearsThemAndTransfersOnlyWithDates()
+        Dim punch = New Date(CInt(FY()), 5, 7, 9, 5, 0)
+        Exec("Delete From [Temp Attendance Machine Data]")
+        Exec("Insert Into [Temp Attendance Machine Data](AttendanceDate,EmployeeCode,AttendanceTime) Values(@p0,'A7',@p1)", punch.ToString("dd/MM/yyyy"), punch)
+        File.Delete(Path.Combine(Application.StartupPath, "AttDevices.txt"))
+        RunMenu("ToolStripMenuItem5_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmTimeTrackInterface
+        Raise(f, "btnLastDownlogs_Click", EventArgs.Empty)
+        Assert.Equal({punch.ToString("dd/MM/yyyy HH:mm:ss"), "A7"}, {f.sprLog_Sheet1.Cells(0, 0).Text, f.sprLog_Sheet1.Cells(0, 1).Text})
+        Raise(f, "btnClearLog_Click", EventArgs.Empty)
+        Assert.Equal(0, f.sprLog_Sheet1.NonEmptyRowCount)
+        f.mskDateFrom.Text = ""
+        Assert.Contains("Please enter the proper dates.", Raise(f, "butTransferData_Click", EventArgs.Empty))
+        Assert.Contains("No device list is saved yet.", Raise(f, "Button1_Click", EventArgs.Empty))
+    End Sub
+End Class
+
+''' <summary>The muster roll cum wages register of an organisation with its year settings and salary structure.</summary>
+<Collection("Program")>
+Public Class MusterRollTests
+
+    <Fact>
+    Public Sub MusterRollKeepsTheHiddenColumnsSavedUntilTheDefaultIsRestoredAndDeletesTheMonth()
+        FormsOrg.Open() ' with the year's months and a salary structure, as the register reads them
+        Dim year = Left(Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf,WeekStartFrom,WeekEndAt) Values (@p0,@p1,'APR','01','Month End','1','Monday','Sunday')", FormsOrg.AssesseeNo, year)
+        Exec("Insert Into [Deductor Salary Structure](AssesseeNo,DeductorId,FinancialYear,SalaryDetails,PFApplicable) Values(@p0,@p1,@p2,'Wages','1')", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        RunMenu("MusterRollCumWagesRegisterToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMasterRollCumWagesRegister
+        Dim sheet = f.sprMasterCumWagReg_Sheet1
+        sheet.Columns(2).Visible = False ' hidden by the user
+        Assert.Contains("Settings saved successfully.", Press(f.btnSaveSetting))
+        Answering(Sub() f.Close())
+        RunMenu("MusterRollCumWagesRegisterToolStripMenuItem_Click")
+        f = Global.BrivoTra.My.MyProject.Forms.frmMasterRollCumWagesRegister
+        Assert.False(f.sprMasterCumWagReg_Sheet1.Columns(2).Visible)
+        Assert.True(f.sprMasterCumWagReg_Sheet1.Columns(1).Visible)
+        Raise(f, "RestoreDefaultSettingToolStripMenuItem_Click", EventArgs.Empty)
+        Assert.True(f.sprMasterCumWagReg_Sheet1.Columns(2).Visible)
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Spread Settings] Where DeductorAssesseeNo=@p0 And SpreadName='sprMasterCumWagReg'", FormsOrg.AssesseeNo)))
+        ' The month's saved register is deleted once the question is answered yes.
+        Exec("Insert Into [MRCWREmlpoyeeDetails](EmployeeID,DeductorAssesseeNo,Month,FY,FullNameOfEmp) Values(1,@p0,@p1,@p2,'Emp1 Rao')", FormsOrg.AssesseeNo, f.cboMonth.Text, year)
+        Dim said = Press(f.btnDelete)
+        Assert.Contains(said, Function(m) m.StartsWith("Are you sure you want to delete the saved Muster Roll cum Wages Register of "))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [MRCWREmlpoyeeDetails] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo)))
+    End Sub
+End Class

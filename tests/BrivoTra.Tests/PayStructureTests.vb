@@ -1,0 +1,46 @@
+Imports System.Reflection
+
+''' <summary>The employees' pay structure: a month's pay saved from the menu's form, and the pay scale panel.</summary>
+<Collection("Program")>
+Public Class PayStructureTests
+
+    <Fact>
+    Public Sub MonthsPayStructureListsTheEmployeesWithTheirPayHeads()
+        FormsOrg.Open()
+        Dim year = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf,WeekStartFrom,WeekEndAt) Values (@p0,@p1,'APR','01','Month End','1','Monday','Sunday')", FormsOrg.AssesseeNo, year)
+        Exec("Insert Into [Deductor Salary Structure](AssesseeNo,DeductorId,FinancialYear,SalaryDetails) Values(@p0,@p1,@p2,'Basic Pay*'),(@p0,@p1,@p2,'HRA')", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        Dim said = Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.SalaryStructToolStripMenuItem.PerformClick())
+        Assert.Empty(said)
+        Dim f = BrivoTra.My.MyProject.Forms.frmEmployeepayStructure
+        Dim sheet = f.sprPaymentStructure_Sheet1
+        Assert.Equal("APR", f.cboMonth.Text)
+        Assert.Equal({"1", "APR", "2"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 3).Text, sheet.Cells(1, 0).Text})
+        Assert.Equal({"Basic Pay*", "HRA"}, {sheet.Columns(6).Label, sheet.Columns(7).Label})
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub PayScaleIsAppliedToEveryListedEmployeeOnlyOnceARangeIsDefinedAndPicked()
+        NewDatabase()
+        Dim f As New BrivoTra.frmEmployeepayStructure()
+        Assert.Contains("Pay Scale Ranges are not defined.", Org.Raise(f, "AppyPayScaleToAllToolStripMenuItem_Click", EventArgs.Empty))
+        f.cboPayScaleRange.Items.Add("Grade A:10000-20000") ' as the form's load lists the organisation's scales
+        With f.sprPaymentStructure_Sheet1
+            .RowCount = 3 : .ColumnCount = 14
+            .Cells(0, 0).Text = "7" : .Cells(0, 1).Text = "E7"
+            .Cells(1, 0).Text = "8" : .Cells(1, 1).Text = "E8"
+        End With
+        f.GetType().GetField("intSalaryModifiedByColumn", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, 10)
+        Org.Raise(f, "AppyPayScaleToAllToolStripMenuItem_Click", EventArgs.Empty)
+        Assert.Contains("Please select the Pay Scale Range.", Org.Raise(f, "btnScaleOK_Click", EventArgs.Empty))
+        f.cboPayScaleRange.SelectedIndex = 0
+        Org.Raise(f, "btnScaleOK_Click", EventArgs.Empty)
+        With f.sprPaymentStructure_Sheet1
+            Assert.Equal({"Grade A:10000-20000", "Grade A:10000-20000"}, {CStr(.RowHeader.Cells(0, 1).Tag), CStr(.RowHeader.Cells(1, 1).Tag)})
+            Assert.Equal({"Modified / Changed", "Modified / Changed"}, {.Cells(0, 12).Text, .Cells(1, 12).Text})
+            Assert.Equal(BrivoTra.TPFormMain.strLoginUserName, .Cells(1, 10).Text)
+        End With
+        f.Dispose()
+    End Sub
+End Class
