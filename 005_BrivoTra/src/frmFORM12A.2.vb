@@ -3,7 +3,7 @@ Partial Public Class frmForm12A
 
     Friend WithEvents cboAY As System.Windows.Forms.ComboBox
 
-    Dim dblBranchPFContributionRate As Double
+    Dim dblBranchPFContributionRate As Double = 12
 
     Private Sub LoadEmployerWages()
         Dim i As Integer, intOver58 As Integer

@@ -368,6 +368,113 @@ ErrHandler1:
             sqlCmdTPForms = Nothing
         End Try
     End Sub
+
+    Private Sub frmForm12A_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Try
+            ' The return belongs to the organisation picked in the organisation list.
+            intForm12AAssesseeno = intDeductorAssesseeNo
+            AddFieldTo12A()
+            txtEsttname1.Text = Trim(Replace(frmOrganisationIndex.txtFirstName.Text & " " & frmOrganisationIndex.txtMiddleName.Text & " " & frmOrganisationIndex.txtLastName.Text, "  ", " "))
+            txtEsttName2.Text = Trim(frmOrganisationIndex.txtAddress1.Text & " " & frmOrganisationIndex.txtAddress2.Text)
+            If blnUseStatewisePFandESICDetails = True Then
+                For i As Integer = 0 To frmOrganisationIndex.sprBranchInfo_Sheet1.NonEmptyRowCount - 1
+                    If Trim(frmOrganisationIndex.sprBranchInfo_Sheet1.Cells(i, 3).Text) <> "" Then cboState.Items.Add(frmOrganisationIndex.sprBranchInfo_Sheet1.Cells(i, 3).Text)
+                Next
+            End If
+            If cboState.Items.Count > 0 Then
+                cboState.SelectedIndex = 0
+            Else
+                cboState_SelectedIndexChanged(sender, e)
+            End If
+            ' The year list is the organisation form's own range, so the same index selects the
+            ' same financial year; the month then lists its saved returns.
+            cboAY.Items.Clear()
+            cboAY.Items.AddRange(frmOrganisationIndex.FinancialYearRange)
+            cboAY.SelectedIndex = frmOrganisationIndex.cboFinancialYear.SelectedIndex
+            cboMonth.SelectedIndex = 0
+        Catch ex As Exception
+            LogError(ex.Message, "frmForm12A_Load", True)
+        End Try
+    End Sub
+
+    Private Sub cboAY_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboAY.SelectedIndexChanged
+        ' Returns are kept under the first year of the financial year, "2024" for "2024-2025".
+        strAY = Microsoft.VisualBasic.Left(cboAY.Text, 4)
+        cboMonth_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub cmdSave1_Click(sender As Object, e As EventArgs) Handles cmdSave1.Click
+        If cboAY.SelectedIndex = -1 Or cboMonth.SelectedIndex = -1 Then Exit Sub
+        ' Blank figures are saved as 0.
+        FillBeforeSave()
+        SaveForm()
+    End Sub
+
+    Private Sub cmdPreview1_Click(sender As Object, e As EventArgs) Handles cmdPreview1.Click
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            If blnPayRollModule = False And TrialVersionExpired = True Then
+                MsgBox("Trail Version of Payroll Module is Expired.Contact Example Software Co.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            Dim frmPreview As New frmRepPreview
+            frmPreview.Text = "Form No. 12A - " & cboMonth.Text & " " & cboAY.Text
+            crForm12A = New Form_12A
+            PopulateForm12A()
+            frmPreview.crsReportViewer.ReportSource = crForm12A
+            frmPreview.Show()
+        Catch ex As Exception
+            LogError(ex.Message, "frmForm12A - cmdPreview1_Click", True)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub cmdPrint1_Click(sender As Object, e As EventArgs) Handles cmdPrint1.Click
+        Try
+            If blnPayRollModule = False And TrialVersionExpired = True Then
+                MsgBox("Trail Version of Payroll Module is Expired.Contact Example Software Co.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            crForm12A = New Form_12A
+            PopulateForm12A()
+            ' Tells frmPrint which report to print before it is shown.
+            bytePrintForm = Print_Forms.Form12A
+            frmPrint.Show()
+        Catch ex As Exception
+            LogError(ex.Message, "frmForm12A - cmdPrint1_Click", True)
+        End Try
+    End Sub
+
+    Private Sub cmdClose1_Click(sender As Object, e As EventArgs) Handles cmdClose1.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The report's text objects take the names of the form's boxes, and the grid cells the names
+    ''' of the columns SaveForm writes them to, with "txt" before them ("txtWages01").
+    ''' </summary>
+    Private Sub PopulateForm12A()
+        For Each ctl As Control In New Control() {txtEsttname1, txtEsttName2, txtCodeNo, txtGroupCode, txtEstablishmentStatus, txtContributionrate, txtContributionMonth, mskCurrencyPeriodFrom, mskCurrencyPeriodTo, txtChallanBranch, cboRegionOffice, txtTotalNoOfEmployees, txtContract, txtRest, txtTotal, txtBankName1, txtBankname2}
+            SetCrText(crForm12A, ctl.Name, ctl.Text)
+        Next
+        Dim strParticulars(,) As String = {{"Wages01", "WorkerSharePayable1", "EmployerSharePayable1", "WorkerShareRemiteed", "EmployerShareRemitted1", "AdministrativeCharge1", "RemittedAdminCharge1", "Remittancedate1"},
+                                           {"Wages10", "WorkerEPSShare1", "EmployerSharePayable2", "WorkerEPSShare2", "EmployerShareRemitted2", "", "", "RemittenceDate2"},
+                                           {"Wages21", "", "EmployerSharePayable3", "", "EmployerShareRemiteed3", "AdministrativeCharge2", "RemittedAdminCharge2", "RemittenceDate3"}}
+        For intRow As Integer = 0 To 2
+            For intCol As Integer = 1 To 8
+                If strParticulars(intRow, intCol - 1) <> "" Then SetCrText(crForm12A, "txt" & strParticulars(intRow, intCol - 1), sprPartcularDetails_Sheet1.Cells(intRow, intCol).Text)
+            Next
+        Next
+        Dim strSubscribers(,) As String = {{"EPFLastMonthSubscriber", "EPFNewSubscriber", "EPFLeftSubscriber", "EPFTotalSubscriber"},
+                                           {"PSLastSubscriber", "PSNewSubscriber", "PSLeftSubscriber", "PSTotalSubscriber"},
+                                           {"EDLILastSubscriber", "EDLINewSubscriber", "EDLILeftSubscriber", "EDLITotalSubscriber"}}
+        For intCol As Integer = 1 To 3
+            For intRow As Integer = 0 To 3
+                SetCrText(crForm12A, "txt" & strSubscribers(intCol - 1, intRow), sprSubscribersDetails_Sheet1.Cells(intRow, intCol).Text)
+            Next
+        Next
+    End Sub
 #End Region
 
     Private Sub cboMonth_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboMonth.SelectedIndexChanged

@@ -1473,15 +1473,15 @@ CREATE TABLE [dbo].[Form No 12A] (
 	[AdministrativeCharge2] [float] NULL,
 	[RemittedAdminCharge1] [float] NULL,
 	[RemittedAdminCharge2] [float] NULL,
-	[Remittancedate1] [float] NULL,
-	[RemittenceDate2] [float] NULL,
-	[RemittenceDate3] [float] NULL,
+	[Remittancedate1] [nvarchar] (25) NULL,
+	[RemittenceDate2] [nvarchar] (25) NULL,
+	[RemittenceDate3] [nvarchar] (25) NULL,
 	[TotalEmployees] [nvarchar] (100) NULL,
 	[Contract] [nvarchar] (100) NULL,
 	[Rest] [nvarchar] (100) NULL,
 	[total] [float] NULL,
-	[BankName1] [float] NULL,
-	[BankName2] [float] NULL,
+	[BankName1] [nvarchar] (150) NULL,
+	[BankName2] [nvarchar] (150) NULL,
 	[EPFLastMonthSubscriber] [nvarchar] (100) NULL,
 	[EPFNewSubscriber] [nvarchar] (100) NULL,
 	[EPFLeftSubscriber] [nvarchar] (100) NULL,
@@ -1494,13 +1494,11 @@ CREATE TABLE [dbo].[Form No 12A] (
 	[EDLINewSubscriber] [nvarchar] (100) NULL,
 	[EDLILeftSubscriber] [nvarchar] (100) NULL,
 	[EDLITotalSubscriber] [nvarchar] (100) NULL,
-	[EsttName1] [float] NULL,
-	[EsttName2] [float] NULL,
-	[Branch] [nvarchar] (100) NULL,
+	[EsttName1] [nvarchar] (150) NULL,
+	[EsttName2] [nvarchar] (150) NULL,
 	[RegionOffice] [nvarchar] (100) NULL,
 	[WorkerEPSShare1] [float] NULL,
-	[WorkerEPSShare2] [float] NULL,
-	[ReturnSeqID] [nvarchar] (100) NULL
+	[WorkerEPSShare2] [float] NULL
 )
 GO
 

@@ -1,0 +1,62 @@
+''' <summary>PF Form 12A, the monthly return, opened by its menu item with an organisation picked.</summary>
+<Collection("Program")>
+Public Class Form12ATests
+    Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    Private Function OpenForm() As BrivoTra.frmForm12A
+        FormsOrg.Open()
+        Main.FormNo12AToolStripMenuItem1.PerformClick()
+        Return BrivoTra.My.MyProject.Forms.frmForm12A
+    End Function
+
+    <Fact>
+    Public Sub ReturnIsFilledFromTheSalariesSavedReloadedPreviewedAndDeleted()
+        Dim f = OpenForm()
+        Dim fy = Left(f.cboAY.Text, 4)
+        For Each s In {({1, 10000}), ({2, 20000})}
+            Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,Wages,PF,GrossSalary) Values(@p0,@p1,@p2,'APR',@p3,@p4,@p3)", FormsOrg.AssesseeNo, s(0), fy, s(1), s(1) * 0.12)
+        Next
+        f.cboMonth.Text = "APR"
+        f.btnNew.PerformClick()
+        f.txtChallanBranch.Text = "ALL"
+        f.txtCodeNo.Text = "MH/12345"
+        Answering(Sub() f.btnFromComputation.PerformClick())
+        f.cmdSave1.PerformClick()
+        Assert.Equal(30000.0, CDbl(Scalar("Select Wages01 From [Form No 12A] Where AssesseeNo=@p0 And AY=@p1 And MonthOfStatement='APR'", FormsOrg.AssesseeNo, fy)))
+
+        ' Listed for its month and shown again from the saved row.
+        f.cboMonth.Text = "MAY"
+        Assert.Equal(0, f.cboChallanList1.Items.Count)
+        f.cboMonth.Text = "APR"
+        Assert.Equal(1, f.cboChallanList1.Items.Count)
+        Dim p = f.sprPartcularDetails_Sheet1
+        ' Wages over 15000 count 15000 towards pension; 12% of all wages, less 1.16% of the excess.
+        Assert.Equal({30000.0, 25000, 3542}, {Val(p.Cells(0, 1).Text), Val(p.Cells(1, 1).Text), Val(p.Cells(0, 2).Text)})
+        Assert.Equal({"MH/12345", "2"}, {f.txtCodeNo.Text, f.txtTotalNoOfEmployees.Text})
+
+        f.cmdPreview1.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.IsType(Of BrivoTra.Form_12A)(report)
+        Assert.Equal(30000.0, Val(FormsOrg.Text(report, "txtWages01")))
+        Assert.Equal(3542.0, Val(FormsOrg.Text(report, "txtWorkerSharePayable1")))
+        Assert.Equal("Acme Works", FormsOrg.Text(report, "txtEsttname1"))
+
+        Answering(Sub() f.btndelete.PerformClick())
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Form No 12A]")))
+        Assert.Equal(0, f.cboChallanList1.Items.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SaveNeedsNewAndACodeNumber()
+        Dim f = OpenForm()
+        f.cboMonth.Text = "APR"
+        f.txtCodeNo.Text = "MH/12345"
+        Assert.Contains("Please click the 'New' button to prepare new return", Answering(Sub() f.cmdSave1.PerformClick()))
+        f.btnNew.PerformClick()
+        f.txtCodeNo.Text = ""
+        Assert.Contains("Please Fill the Code No. ", Answering(Sub() f.cmdSave1.PerformClick()))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Form No 12A]")))
+        f.Close()
+    End Sub
+End Class
