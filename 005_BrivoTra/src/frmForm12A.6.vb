@@ -377,8 +377,10 @@ ErrHandler1:
             txtEsttname1.Text = Trim(Replace(frmOrganisationIndex.txtFirstName.Text & " " & frmOrganisationIndex.txtMiddleName.Text & " " & frmOrganisationIndex.txtLastName.Text, "  ", " "))
             txtEsttName2.Text = Trim(frmOrganisationIndex.txtAddress1.Text & " " & frmOrganisationIndex.txtAddress2.Text)
             If blnUseStatewisePFandESICDetails = True Then
-                For i As Integer = 0 To frmOrganisationIndex.sprBranchInfo_Sheet1.NonEmptyRowCount - 1
-                    If Trim(frmOrganisationIndex.sprBranchInfo_Sheet1.Cells(i, 3).Text) <> "" Then cboState.Items.Add(frmOrganisationIndex.sprBranchInfo_Sheet1.Cells(i, 3).Text)
+                ' States come from column 3 of whichever branch grid the organisation form shows.
+                Dim sprBranches As FarPoint.Win.Spread.SheetView = IIf(frmOrganisationIndex.sprBranchInfo.Visible, frmOrganisationIndex.sprBranchInfo_Sheet1, frmOrganisationIndex.sprSubBranchDetails_Sheet1)
+                For i As Integer = 0 To sprBranches.NonEmptyRowCount - 1
+                    If Trim(sprBranches.Cells(i, 3).Text) <> "" Then cboState.Items.Add(sprBranches.Cells(i, 3).Text)
                 Next
             End If
             If cboState.Items.Count > 0 Then
