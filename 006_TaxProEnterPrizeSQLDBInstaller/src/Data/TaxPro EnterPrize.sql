@@ -48,8 +48,8 @@ CREATE TABLE [dbo].[AnnualReturn2BasicInfo] (
 	[EstablishmentName] [nvarchar] (100) NULL,
 	[EsttAddr1] [nvarchar] (100) NULL,
 	[EsttAddr2] [nvarchar] (100) NULL,
-	[StatutoryRate] [float] NULL,
-	[VoluntaryRate] [float] NULL,
+	[StatutoryRate] [nvarchar] (100) NULL,
+	[VoluntaryRate] [nvarchar] (100) NULL,
 	[AccNo] [nvarchar] (100) NULL,
 	[TotalContribution] [float] NULL,
 	[LeavingDate] [nvarchar] (25) NULL,
@@ -111,7 +111,7 @@ CREATE TABLE [dbo].[Challan] (
 	[DateOfPayment] [nvarchar] (100) NULL,
 	[BankBranchName] [nvarchar] (100) NULL,
 	[BSRCode] [nvarchar] (100) NULL,
-	[ChallanSrNo] [bigint] NULL,
+	[ChallanSrNo] [nvarchar] (100) NULL,
 	[EducationCess] [float] NULL,
 	[TypeofTDS] [float] NULL,
 	[Quarter] [nvarchar] (100) NULL,
@@ -843,7 +843,10 @@ CREATE TABLE [dbo].[Employee Quarterly TDS Details] (
 	[TotalSurcharge] [float] NULL,
 	[EducationCess] [float] NULL,
 	[TotalEC] [nvarchar] (100) NULL,
-	[Transaction] [nvarchar] (100) NULL
+	[Transaction] [nvarchar] (100) NULL,
+	[SrNo] [bigint] NULL,
+	[TDS] [float] NULL,
+	[ReasonForNonDeduction] [nvarchar] (100) NULL
 )
 GO
 

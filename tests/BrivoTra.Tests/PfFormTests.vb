@@ -1,0 +1,421 @@
+Imports System.Reflection
+
+''' <summary>
+''' The PF forms joined to the main menu: the bulk registration file, Form 19 (withdrawal), the nomination form, the
+''' PF attendance register and Form 3A, each opened by its menu item with an organisation picked.
+''' </summary>
+<Collection("Program")>
+Public Class PfFormTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    Private Shared ReadOnly Property Fy As String
+        Get
+            Return Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        End Get
+    End Property
+
+    ''' <summary>The organisation of FormsOrg; each employee his own assessee number and an empty middle name, as the employee form saves them.</summary>
+    Private Shared Sub OpenOrg()
+        FormsOrg.Open()
+        Exec("Update [EmployeeInfo] Set AssesseeNo=9000+EmployeeId, MiddleName=''")
+    End Sub
+
+    Private Shared Sub PfMember(employeeId As Integer, Optional account As String = "")
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable,PFAccountNo) Values(@p0,@p1,1,@p2)", employeeId, FormsOrg.AssesseeNo, account)
+    End Sub
+
+    Private Shared Sub Salary(employeeId As Integer, month As String, wages As Double, pf As Double)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,Wages,PF,GrossSalary) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p4)", FormsOrg.AssesseeNo, employeeId, Fy, month, wages, pf)
+    End Sub
+
+    ''' <summary>Types a text into a cell as a user does: the cell made active, a key, the rest, Enter.</summary>
+    Private Shared Sub TypeInto(spread As FarPoint.Win.Spread.FpSpread, row As Integer, col As Integer, text As String)
+        spread.ActiveSheet.SetActiveCell(row, col)
+        GetType(Control).GetMethod("OnKeyPress", Flags).Invoke(spread, {New KeyPressEventArgs(text(0))})
+        spread.Controls.OfType(Of TextBox)().Single().Text = text
+        spread.GetType().GetMethod("EndEdit", Flags).Invoke(spread, {True})
+    End Sub
+
+    ''' <summary>A left click on a cell, which makes it the active and selected cell.</summary>
+    Private Shared Sub ClickCell(spread As FarPoint.Win.Spread.FpSpread, row As Integer, col As Integer)
+        Dim rect = DirectCast(spread.GetType().GetMethod("CellRect", Flags).Invoke(spread, {row, col}), Drawing.Rectangle)
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(spread, {New MouseEventArgs(MouseButtons.Left, 1, rect.X + 2, rect.Y + 2, 0)})
+    End Sub
+
+    ''' <summary>A click on a check box, as the mouse gives it (it toggles, then Click is raised).</summary>
+    Private Shared Sub Click(box As CheckBox)
+        GetType(CheckBox).GetMethod("OnClick", Flags).Invoke(box, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>As Answering, but a box with OK and Cancel is answered OK, its default button (closing it cancels).</summary>
+    Private Shared Function AnsweringOk(action As Action) As List(Of String)
+        Dim messages As New List(Of String)
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                       messages.Add(CStr(box.GetType().GetField("msgbox_text", Flags).GetValue(box)))
+                                       Dim ok = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "OK")
+                                       If ok IsNot Nothing Then ok.PerformClick() Else box.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Return messages
+    End Function
+
+    ' ---- PF bulk registration file ----
+
+    <Fact>
+    Public Sub BulkFileHasALinePerPfMemberWhoJoinedInTheMonth()
+        OpenOrg()
+        FormsOrg.Employee(3, "Kiran", "Joshi", "15/04/" & Fy, "", "100987654321")
+        Exec("Update [EmployeeInfo] Set AssesseeNo=9003, MiddleName='', CellNo='9876543210', PAN='ABCPJ1234K' Where EmployeeId=3")
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo,IFSCCode) Values(9003,'State Bank','30012345678','SBIN0001234')") ' his salary account
+        PfMember(1) : PfMember(3) ' Asha joined long ago; Ravi, who joins in April too, is no PF member
+        Exec("Update [EmployeeInfo] Set JoinDate=@p0 Where EmployeeId=2", "02/04/" & Fy)
+        Salary(3, "APR", 15000, 1800)
+        Main.PFBulkFileCreation.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFFileCreation
+        Assert.Equal("APR", f.cboMonth.Text)
+        For Each old In {AppContext.BaseDirectory, Environment.CurrentDirectory}
+            File.Delete(Path.Combine(old, "BulkMembers_APR_" & Fy & ".txt"))
+        Next
+        Dim messages = Answering(Sub() f.btnCreateFile.PerformClick(), Sub(d) DirectCast(d.AcceptButton, Button).PerformClick())
+        Assert.Contains("File Generated Succesfully", messages)
+        Dim lines = File.ReadAllLines(f.SaveFileDialog1.FileName)
+        File.Delete(f.SaveFileDialog1.FileName)
+        Dim fields = Assert.Single(lines).Split({"#~#"}, StringSplitOptions.None)
+        Assert.Equal(30, fields.Length)
+        Assert.Equal("100987654321", fields(0))
+        Assert.Equal("Kiran Joshi", fields(2))
+        Assert.Equal("15/04/" & Fy, fields(4))
+        Assert.Equal("M", fields(5))
+        Assert.Equal("9876543210", fields(8))
+        Assert.Equal("15000", fields(11))
+        Assert.Equal({"30012345678", "SBIN0001234", "Kiran Joshi"}, {fields(23), fields(24), fields(25)})
+        Assert.Equal({"ABCPJ1234K", "Kiran Joshi"}, {fields(26), fields(27)})
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BulkFileIsNotAskedForAMonthWithNoJoiner()
+        OpenOrg()
+        PfMember(1) : PfMember(2)
+        Main.PFBulkFileCreation.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFFileCreation
+        f.cboMonth.Text = "MAY"
+        Dim asked = False
+        Dim messages = Answering(Sub() f.btnCreateFile.PerformClick(), Sub(d) asked = True)
+        Assert.Equal({"No member joined in MAY."}, messages)
+        Assert.False(asked)
+        f.Close()
+    End Sub
+
+    ' ---- Form 19 (PF withdrawal) ----
+
+    <Fact>
+    Public Sub Form19SavesReloadsPreviewsAndDeletesTheClaim()
+        OpenOrg()
+        PfMember(2, "MH/PUN/123/45")
+        Main.FormNo19ToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPfWithdrawalForm
+        f.cboMemberList.SelectedIndex = 1
+        Assert.Equal("MH/PUN/123/45", f.txtPfAccountNo.Text) ' the member's own record
+        Assert.Equal("Father", f.txtFathername.Text)
+        f.txtReasonForLeaving.Text = "Retired"
+        TypeInto(f.sprContribution, 0, 1, "10000")
+        TypeInto(f.sprContribution, 1, 1, "12000")
+        TypeInto(f.sprContribution, 0, 7, "Arrears")
+        Assert.Equal(22000.0, Val(f.sprContribution_Sheet1.Cells(12, 1).Text)) ' the total row
+        f.btnSave.PerformClick()
+        Assert.Equal("Retired", Scalar("Select ReasonForLeavingService From [Form No 19 Details] Where AssesseeNo=9002"))
+        Assert.Equal(12000.0, CDbl(Scalar("Select WagesAmt From [Form 19 Contribution Details] Where AssesseeNo=9002 And MonthName='May' And FY=@p0", BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text)))
+
+        f.cboMemberList.SelectedIndex = 0
+        Assert.Equal("", f.txtReasonForLeaving.Text)
+        Assert.Equal("", f.sprContribution_Sheet1.Cells(0, 1).Text)
+        f.cboMemberList.SelectedIndex = 1
+        Assert.Equal("Retired", f.txtReasonForLeaving.Text)
+        Assert.Equal(10000.0, Val(f.sprContribution_Sheet1.Cells(0, 1).Text))
+
+        f.btnPreview.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("RAVI  SHAH", FormsOrg.Text(report, "txtMemberName"))
+        Assert.Equal("12000", FormsOrg.Text(report, "txtWage2"))
+        Assert.Equal("Arrears", FormsOrg.Text(report, "txtRemark1"))
+
+        Assert.Contains("Form deleted successfully.", Answering(Sub() f.btnDelete.PerformClick()))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Form No 19 Details]")) + CInt(Scalar("Select Count(*) From [Form 19 Contribution Details]")))
+        Assert.Equal("", f.txtReasonForLeaving.Text)
+        f.Close()
+    End Sub
+
+    ''' <summary>The amount goes by money order or by account payee cheque, not both; the last ticked is saved.</summary>
+    <Fact>
+    Public Sub Form19TakesOnePaymentModeAndSavesOnlyWhatWasEdited()
+        OpenOrg()
+        Main.FormNo19ToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPfWithdrawalForm
+        f.cboMemberList.SelectedIndex = 0
+        f.btnSave.PerformClick() ' nothing edited: nothing written
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Form No 19 Details]")))
+        Click(f.chkMO)
+        Click(f.chkAccountPayee)
+        Assert.False(f.chkMO.Checked)
+        f.btnSave.PerformClick()
+        Assert.Equal(2, CInt(Scalar("Select RemittanceMode From [Form No 19 Details] Where AssesseeNo=9001")))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Form 19 Contribution Details]"))) ' the grid was not edited
+        f.cboMemberList.SelectedIndex = 1
+        f.cboMemberList.SelectedIndex = 0
+        Assert.True(f.chkAccountPayee.Checked)
+        Assert.False(f.chkMO.Checked)
+        f.Close()
+    End Sub
+
+    ''' <summary>The Delete key clears a contribution, and the next save keeps it cleared.</summary>
+    <Fact>
+    Public Sub Form19DeleteKeyClearsAContribution()
+        OpenOrg()
+        Main.FormNo19ToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPfWithdrawalForm
+        TypeInto(f.sprContribution, 0, 1, "10000")
+        f.btnSave.PerformClick()
+        ClickCell(f.sprContribution, 0, 1)
+        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(f.sprContribution, {New KeyEventArgs(Keys.Delete)})
+        Assert.Equal("", f.sprContribution_Sheet1.Cells(0, 1).Text)
+        f.btnSave.PerformClick()
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Form 19 Contribution Details] Where AssesseeNo=9001 And MonthName='Apr' And WagesAmt=0")))
+        f.Close()
+    End Sub
+
+    ' ---- Nomination form (EPF/EPS) ----
+
+    <Fact>
+    Public Sub NominationSavesTheEditedDetailsAndNomineesAndPreviewsThem()
+        OpenOrg()
+        PfMember(2, "MH/PUN/123/45")
+        Main.ToolStripMenuItem4.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmNominationForm
+        f.cboEmpName.SelectedIndex = 1
+        Assert.Equal("MH/PUN/123/45", f.txtAccountNo.Text) ' the member's own record
+        f.cboMarritalStatus.Text = "Married"
+        TypeInto(f.sprEPFNominee, 0, 0, "Meera Shah")
+        TypeInto(f.sprEPFNominee, 0, 2, "Wife")
+        TypeInto(f.sprEPFNominee, 0, 4, "100")
+        f.btnSave.PerformClick()
+        Assert.Equal("Married", Scalar("Select EmpmarritalStatus From [Employee Nominee Basic Details] Where EmployeeId=2 And EmployeeAssesseeNo=9002"))
+        Assert.Equal("Wife", Scalar("Select NomineeRelationShip From [Employee EPF Details] Where EmployeeID=2 And EmployeeAssesseeNo=9002"))
+
+        f.cboEmpName.SelectedIndex = 0
+        Assert.Equal("", f.sprEPFNominee_Sheet1.Cells(0, 0).Text)
+        f.cboEmpName.SelectedIndex = 1
+        Assert.Equal("Married", f.cboMarritalStatus.Text)
+        Assert.Equal("Meera Shah", f.sprEPFNominee_Sheet1.Cells(0, 0).Text)
+
+        f.btnPreview.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("RAVI  SHAH", FormsOrg.Text(report, "txtName"))
+        Assert.Equal("MEERA SHAH", FormsOrg.Text(report, "txtNomineeName1"))
+        Assert.Equal("MARRIED", FormsOrg.Text(report, "txtMaritalStatus"))
+        f.Close()
+    End Sub
+
+    ''' <summary>Only what was edited is written, and a second save replaces the rows of the first.</summary>
+    <Fact>
+    Public Sub NominationSavesOnlyEditedPartsAndReplacesThem()
+        OpenOrg()
+        Main.ToolStripMenuItem4.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmNominationForm
+        f.cboEmpName.SelectedIndex = 0
+        f.btnSave.PerformClick()
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Employee Nominee Basic Details]")))
+        For Each name In {"Meera", "Meera Rao"}
+            f.txtTAddr1.Text = "Flat " & name.Length
+            TypeInto(f.sprEPSFamilyMember, 0, 0, name)
+            f.btnSave.PerformClick()
+        Next
+        Assert.Equal("Meera Rao", Scalar("Select FamilyMemberName From [Employee EPS Details] Where EmployeeID=1 And EmployeeAssesseeNo=9001"))
+        Assert.Equal("Flat 9", Scalar("Select Taddr1 From [Employee Nominee Basic Details] Where EmployeeID=1 And EmployeeAssesseeNo=9001"))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Employee EPF Details]")))
+        f.Close()
+    End Sub
+
+    ''' <summary>A nominee row deleted through the grid's menu is gone from the saved form.</summary>
+    <Fact>
+    Public Sub NominationGridMenuDeletesANominee()
+        OpenOrg()
+        Main.ToolStripMenuItem4.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmNominationForm
+        TypeInto(f.sprEPFNominee, 0, 0, "Meera")
+        TypeInto(f.sprEPFNominee, 1, 0, "Kiran")
+        f.btnSave.PerformClick()
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee EPF Details] Where EmployeeID=1")))
+        f.sprEPFNominee_Sheet1.SetActiveCell(0, 0)
+        Dim m = Message.Create(f.sprEPFNominee.Handle, &H7B, f.sprEPFNominee.Handle, New IntPtr(-1)) ' a right click: WM_CONTEXTMENU
+        GetType(Control).GetMethod("WmContextMenu", Flags).Invoke(f.sprEPFNominee, {m})
+        Assert.Contains("Do you want to delete the selected row. ?", Answering(Sub() f.mnuDeleteRows.PerformClick())) ' answered Yes
+        f.btnSave.PerformClick()
+        Assert.Equal("Kiran", Scalar("Select NomineeName From [Employee EPF Details] Where EmployeeID=1"))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Employee EPF Details] Where EmployeeID=1")))
+        f.Close()
+    End Sub
+
+    ' ---- PF attendance register ----
+
+    ''' <summary>The organisation's year settings (April first), an April salary for Asha and her attendance of 2 April; the register opened.</summary>
+    Private Function OpenRegister() As BrivoTra.frmPFAttendRegister
+        OpenOrg()
+        Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,MonthStartFrom,MonthEndAT,MonthOf,StartingYear,WeekStartFrom) Values(@p0,'2007','01','Month End',1,'APR','MON')", FormsOrg.AssesseeNo)
+        ' Its PF wage is the salary head Wages, a column of the salaries.
+        Exec("Insert Into [Deductor Salary Structure](FinancialYear,SalaryDetails,AssesseeNo,DeductorId,PFApplicable) Values(@p0,'Wages',@p1,@p2,'1')", Fy, FormsOrg.AssesseeNo, FormsOrg.DeductorId)
+        Salary(1, "APR", 10000, 1200)
+        Exec("Update [Monthly Salary Details] Set ActualWorkingDays=26, PT=200")
+        Exec("Insert Into [Daily Attendance Register](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,TotalWorkinhHr,ExtraWorkingHr) Values(@p0,1,@p1,'P',8,0)", FormsOrg.AssesseeNo, New Date(CInt(Fy), 4, 2))
+        Main.PFAttendanceRegisterToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFAttendRegister
+        Assert.Equal("APR", f.cboMonth.Text)
+        Assert.Equal({"01/04/" & Fy, "30/04/" & Fy}, {f.mskDateFrom.Text, f.mskDateTo.Text})
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub PfRegisterIsComputedSavedReadBackAndDeleted()
+        Dim f = OpenRegister()
+        Dim sheet = f.sprPFAttendRegister_Sheet1
+        Assert.Contains("Data Computed Succesfully", Answering(Sub() f.btnFillFromComputaion.PerformClick()))
+        Assert.Equal("Asha  Rao", sheet.Cells(0, 2).Text)
+        Assert.Equal({"A", "P", "A"}, {sheet.Cells(0, 8).Text, sheet.Cells(0, 9).Text, sheet.Cells(0, 10).Text}) ' 1 to 3 April
+        Assert.Equal("26", sheet.Cells(0, 39).Text)
+        Assert.Equal({"10000.00", "1200.00"}, {sheet.Cells(0, 44).Text, sheet.Cells(0, 50).Text}) ' PF wage, PF
+        Assert.Equal("", sheet.Cells(1, 2).Text) ' Ravi has no April salary
+
+        Assert.Contains("Data saved succesfully!", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal("P", Scalar("Select Day2 From [EmpPFAttendanceDetails] Where EmployeeID=1 And Month='APR' And Branch='ALL' And FinancialYear=@p0", Fy))
+        Assert.Equal(200.0, CDbl(Scalar("Select EmpPT From [EmpPFAttendanceDetails] Where EmployeeID=1")))
+        Assert.Equal("Filled from saved data", f.lblStatus.Text)
+        Assert.Equal("P", sheet.Cells(0, 9).Text)
+
+        Assert.Contains("Saved date deleted succesfully!", AnsweringOk(Sub() f.btnDelete.PerformClick()))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [EmpPFAttendanceDetails]")))
+        Assert.Equal("", sheet.Cells(0, 2).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PfRegisterPrintsTheComputedSheet()
+        Dim f = OpenRegister()
+        Answering(Sub() f.btnFillFromComputaion.PerformClick())
+        Dim printed = Path.Combine(Path.GetTempPath(), "TaxPro EnterPrize.html") ' no printer here: the pages go to a file
+        File.Delete(printed)
+        Answering(Sub() f.PrintStripMenuItem.PerformClick(), Sub(d) DirectCast(d, BrivoTra.frmSheetPrintSettings).btnOK.PerformClick())
+        Dim html = File.ReadAllText(printed)
+        Assert.Contains("Asha", html)
+        Assert.Contains(">26<", html)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PfRegisterExportsTheSheetToExcel()
+        Dim f = OpenRegister()
+        Answering(Sub() f.btnFillFromComputaion.PerformClick())
+        Dim target = Path.Combine(Path.GetTempPath(), "PFRegister.xls")
+        File.Delete(target)
+        Dim messages = Answering(Sub() f.ExptoExlStripMenuItem.PerformClick(),
+                                 Sub(d)
+                                     Dim boxes = New List(Of Control)({d}) : Dim i = 0
+                                     Do While i < boxes.Count : boxes.AddRange(boxes(i).Controls.Cast(Of Control)()) : i += 1 : Loop
+                                     boxes.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = target
+                                     DirectCast(d.AcceptButton, Button).PerformClick()
+                                 End Sub)
+        Assert.Contains("Sheet Successfully exported on PFRegister.xls", messages)
+        Using book As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(target))
+            Dim sheet = book.GetSheetAt(0)
+            Dim names = Enumerable.Range(0, sheet.LastRowNum + 1).Select(Function(r) sheet.GetRow(r)?.Cells.Select(Function(c) c.ToString())).Where(Function(r) r IsNot Nothing).SelectMany(Function(r) r)
+            Assert.Contains("Asha  Rao", names)
+        End Using
+        File.Delete(target)
+        f.Close()
+    End Sub
+
+    ''' <summary>A month with no salary says so, even after a month that had some.</summary>
+    <Fact>
+    Public Sub PfRegisterSaysWhenAMonthHasNoData()
+        Dim f = OpenRegister()
+        Answering(Sub() f.btnFillFromComputaion.PerformClick())
+        f.cboMonth.Text = "MAY"
+        Assert.Equal({"No Data found for selected Criteria"}, Answering(Sub() f.btnFillFromComputaion.PerformClick()))
+        Assert.Equal("", f.sprPFAttendRegister_Sheet1.Cells(0, 2).Text)
+        f.Close()
+    End Sub
+
+    ' ---- Form 3A (annual return of contributions) ----
+
+    ''' <summary>Two PF members, Ravi (account MH/PUN/123/45) with April and May salaries; Form 3A opened.</summary>
+    Private Function OpenForm3A() As BrivoTra.frmAnnualReturn2
+        OpenOrg()
+        PfMember(1, "MH/PUN/123/44") : PfMember(2, "MH/PUN/123/45")
+        Salary(2, "APR", 10000, 1200)
+        Salary(2, "MAY", 12000, 1440)
+        Main.FormNo3AToolStripMenuItem1.PerformClick()
+        Return BrivoTra.My.MyProject.Forms.frmAnnualReturn2
+    End Function
+
+    <Fact>
+    Public Sub Form3ABulkFillTakesEachContributionFromTheMonthBeforesSalaryAndPreviews()
+        Dim f = OpenForm3A()
+        Assert.Contains("Completed Sucessfully", Answering(Sub() f.btnBulkMonPayDet.PerformClick()))
+        ' April's salary is paid into the May contribution: 12% of it, 8.33% to the pension fund.
+        Dim may = "From [Annual Return Contribution Info] Where AssesseeNo=@p0 And FY=@p1 And EmployeeID=2 And ContributionMonth='MAY'"
+        Assert.Equal({10000.0, 367.0, 833.0}, {CDbl(Scalar("Select AmountOfWages " & may, FormsOrg.AssesseeNo, Fy)), CDbl(Scalar("Select EPFDiff " & may, FormsOrg.AssesseeNo, Fy)), CDbl(Scalar("Select PensionFund " & may, FormsOrg.AssesseeNo, Fy))})
+        Assert.Equal("MH/PUN/123/45", Scalar("Select AccountNo From [AnnualReturn2BasicInfo] Where AssesseeNo=@p0 And EmployeeID=2", FormsOrg.AssesseeNo))
+
+        f.cboEmployeeList.SelectedIndex = 1
+        Assert.Equal({10000.0, 12000.0}, {Val(f.sprContribution_Sheet1.Cells(1, 1).Text), Val(f.sprContribution_Sheet1.Cells(2, 1).Text)})
+        f.btnPreview.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("RAVI  SHAH", FormsOrg.Text(report, "txtNameSurname"))
+        Assert.Equal("MH/PUN/123/45", FormsOrg.Text(report, "txtAccountNo"))
+        Assert.Equal("12000", FormsOrg.Text(report, "txtWages3"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form3ASavesTypedContributionsReloadsAndDeletesThem()
+        Dim f = OpenForm3A()
+        Dim sheet = f.sprContribution_Sheet1
+        f.cboEmployeeList.SelectedIndex = 1
+        Assert.Equal("MH/PUN/123/45", f.txtAccountNo.Text)
+        TypeInto(f.sprContribution, 0, 1, "15000")
+        TypeInto(f.sprContribution, 0, 2, "1800")
+        f.txtVoluntaryRate.Text = "2%"
+        Assert.Contains("Saved Sucessfully", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal(15000.0, CDbl(Scalar("Select AmountOfWages From [Annual Return Contribution Info] Where AssesseeNo=@p0 And FY=@p1 And EmployeeID=2 And ContributionMonth='APR'", FormsOrg.AssesseeNo, Fy)))
+        Assert.Equal("2%", Scalar("Select VoluntaryRate From [AnnualReturn2BasicInfo] Where AssesseeNo=@p0 And EmployeeID=2", FormsOrg.AssesseeNo))
+
+        f.cboEmployeeList.SelectedIndex = 0
+        Assert.Equal("", sheet.Cells(0, 1).Text)
+        f.cboEmployeeList.SelectedIndex = 1
+        Assert.Equal(15000.0, Val(sheet.Cells(0, 1).Text))
+        Assert.Equal("2%", f.txtVoluntaryRate.Text)
+
+        Answering(Sub() f.btnDelete.PerformClick())
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Annual Return Contribution Info]")) + CInt(Scalar("Select Count(*) From [AnnualReturn2BasicInfo]")))
+        Assert.Equal("", sheet.Cells(0, 1).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form3ASaveNeedsAMember()
+        OpenOrg()
+        Main.FormNo3AToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmAnnualReturn2
+        Assert.Equal(-1, f.cboEmployeeList.SelectedIndex) ' no PF member
+        Assert.Equal({"Please Select Employee."}, Answering(Sub() f.btnSave.PerformClick()))
+        f.Close()
+    End Sub
+End Class
