@@ -39,7 +39,7 @@ Partial Public Class frmAnnualReturn2
         ' by the period end. Anyone whose leaving date is before the month preceding the period
         ' start is dropped. Rows come out in first-name order, and that order carries into the
         ' file.
-        StrSql = "Select Replace(A.FirstName + ' ' + IsNull(A.MiddleName,'') + ' ' + A.LastName,'  ','') as Name,A.EmployeeID,A.FatherName, B.PFAccountNo,B.PFApplicable" & _
+        StrSql = "Select Replace(A.FirstName + ' ' + IsNull(A.MiddleName,'') + ' ' + A.LastName,'  ',' ') as Name,A.EmployeeID,A.FatherName, B.PFAccountNo,B.PFApplicable" & _
             " From [EmployeeInfo] A" & _
             " Right Join " & _
             "(Select Distinct PFAccountNo,EmployeeID As EmpID,PFApplicable From [Employee PFVPF Details] Where DeductorAssesseeNo = '" & intDeductorAssesseeNo.ToString & "' And PFApplicable = 1 ) B On A.EmployeeID=B.EmpID " & _

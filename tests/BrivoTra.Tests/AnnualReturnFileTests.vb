@@ -1,0 +1,65 @@
+Imports System.Reflection
+
+''' <summary>Form 3A's return file: its rows carry the codes of the PF office picked from the shipped list.</summary>
+<Collection("Program")>
+Public Class AnnualReturnFileTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>As Answering, but a message box is answered Yes and the save dialog is given a file name.</summary>
+    Private Shared Function AnsweringYes(action As Action, target As String) As List(Of String)
+        Dim messages As New List(Of String)
+        Dim seen As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   For Each box In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If box.GetType().Name.Contains("MessageBox") Then
+                                           messages.Add(CStr(box.GetType().GetField("msgbox_text", Flags).GetValue(box)))
+                                           Dim yes = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
+                                           If yes IsNot Nothing Then yes.PerformClick() Else box.Close()
+                                       ElseIf box.Modal AndAlso seen.Add(box) Then
+                                           Dim d = box
+                                           d.BeginInvoke(Sub()
+                                                             Dim all = New List(Of Control)({d}) : Dim i = 0
+                                                             Do While i < all.Count : all.AddRange(all(i).Controls.Cast(Of Control)()) : i += 1 : Loop
+                                                             all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = target
+                                                             DirectCast(d.AcceptButton, Button).PerformClick()
+                                                         End Sub)
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Return messages
+    End Function
+
+    <Fact>
+    Public Sub ReturnFileRowsStartWithThePickedOfficesCodes()
+        FormsOrg.Open()
+        Exec("Update [EmployeeInfo] Set AssesseeNo=9000+EmployeeId, MiddleName=''")
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable,PFAccountNo) Values(2,@p0,1,'123')", FormsOrg.AssesseeNo)
+        Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,Wages,PF,GrossSalary) Values(@p0,2,@p1,'APR',10000,1200,10000)", FormsOrg.AssesseeNo, fy)
+        ' The list ships beside the program; here the program's folder is the test runner's.
+        File.Copy(Path.Combine(AppContext.BaseDirectory, "RegionCode.xml"), Path.Combine(Application.StartupPath, "RegionCode.xml"), True)
+        BrivoTra.My.MyProject.Forms.frmTaxProMainForm.FormNo3AToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmAnnualReturn2
+        Answering(Sub() f.btnBulkMonPayDet.PerformClick()) ' Ravi's May contribution from his April salary
+        f.cboRegionOffice.SelectedIndex = f.cboRegionOffice.FindStringExact("Bandra (Mumbai)")
+        f.txtCodeNo.Text = "MH/BAN/12345"
+        Dim target = Path.Combine(Path.GetTempPath(), "Form3A.txt")
+        File.Delete(target)
+        Dim messages = AnsweringYes(Sub() f.btnCreateReturnFile.PerformClick(), target)
+        Assert.Single(messages) ' only the question
+        Dim lines = File.ReadAllLines(target)
+        File.Delete(target)
+        Assert.StartsWith("MHBAN0012345000#~#", lines(0))
+        Dim member = Assert.Single(lines.Skip(1)).Split({"#~#"}, StringSplitOptions.None)
+        Assert.Equal("MHBAN00123450000000123", member(0)) ' the office, the establishment and his account
+        Assert.Equal({"10000", "Ravi Shah"}, {member(5), member(21)}) ' his wages; his name, with no middle name
+        f.Close()
+    End Sub
+End Class
