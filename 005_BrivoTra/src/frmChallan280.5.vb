@@ -363,6 +363,28 @@ Partial Public Class frmChallan280
         End Try
     End Sub
 
+    ''' <summary>
+    ''' As challan 281's e-payment: past the trial gate, the tax payment page opens inside
+    ''' frmWebBrowser for the challan on screen, which needs a PAN and an amount.
+    ''' </summary>
+    Private Sub btnEPayment_Click(sender As Object, e As EventArgs) Handles btnEPayment.Click
+        Try
+            If blnIncomeTaxModule = False And blnTDSCorporateModule = False And blnSalaryTDSModule = False And TrialVersionExpired = True Then
+                MsgBox("Trail Version Expired.Contact Lakeview Softworks Pvt. Ltd.", vbInformation)
+                Exit Sub
+            End If
+            If Trim(txtPan.Text) = "" Or Val(txtTotalPayment.Text) <= 0 Then
+                MsgBox("Give the PAN and the amount of this challan to pay it online.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            frmWebBrowser.Show()
+            frmWebBrowser.BringToFront()
+            frmWebBrowser.WebBrowser1.Navigate("https://eportal.incometax.gov.in/iec/foservices/#/e-pay-tax-prelogin/user-details")
+        Catch ex As Exception
+            LogError(ex.Message, "btnEPayment_Click", True)
+        End Try
+    End Sub
+
     Private Sub butDelete_Click(sender As Object, e As EventArgs) Handles butDelete.Click
         Try
             If cboChallanList1.SelectedIndex = -1 Then Exit Sub

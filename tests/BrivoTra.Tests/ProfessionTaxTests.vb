@@ -74,6 +74,10 @@ Public Class ProfessionTaxTests
         f = BrivoTra.My.MyProject.Forms.frmChallan280
         Assert.Equal(1, f.cboChallanList1.Items.Count)
         Assert.Equal("5000", f.txtTax.Text)
+        ' E-payment opens the payment page in the program's browser window.
+        f.btnEPayment.PerformClick()
+        Assert.True(BrivoTra.My.MyProject.Forms.frmWebBrowser.Visible)
+        BrivoTra.My.MyProject.Forms.frmWebBrowser.Close()
         ' An expired trial without a tax module gives no challan print.
         BrivoTra.TPFormMain.TrialVersionExpired = True
         Try
