@@ -430,14 +430,14 @@ Partial Class frmOrganisationIndex
         '
         Me.sprSubBranchDetails.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprSubBranchDetails_Sheet1})
         Me.sprSubBranchDetails.ContextMenuStrip = Me.cnxtMain
-        Me.sprSubBranchDetails.Location = New System.Drawing.Point(8, 136)
+        Me.sprSubBranchDetails.Location = New System.Drawing.Point(8, 94)
         Me.sprSubBranchDetails.Name = "sprSubBranchDetails"
-        Me.sprSubBranchDetails.Size = New System.Drawing.Size(880, 110)
+        Me.sprSubBranchDetails.Size = New System.Drawing.Size(666, 70)
         Me.sprSubBranchDetails.TabIndex = 26
         '
         'lstState
         '
-        Me.lstState.Location = New System.Drawing.Point(718, 320)
+        Me.lstState.Location = New System.Drawing.Point(718, 510)
         Me.lstState.Name = "lstState"
         Me.lstState.Size = New System.Drawing.Size(160, 60)
         Me.lstState.TabIndex = 27
@@ -656,7 +656,7 @@ Partial Class frmOrganisationIndex
         Me.sprBranchInfo.ContextMenuStrip = Me.cnxtMain
         Me.sprBranchInfo.Location = New System.Drawing.Point(8, 20)
         Me.sprBranchInfo.Name = "sprBranchInfo"
-        Me.sprBranchInfo.Size = New System.Drawing.Size(880, 110)
+        Me.sprBranchInfo.Size = New System.Drawing.Size(666, 70)
         Me.sprBranchInfo.TabIndex = 47
         '
         'lblOrgCode
@@ -710,14 +710,14 @@ Partial Class frmOrganisationIndex
         '
         'lblPhNo
         '
-        Me.lblPhNo.Location = New System.Drawing.Point(592, 293)
+        Me.lblPhNo.Location = New System.Drawing.Point(592, 483)
         Me.lblPhNo.Name = "lblPhNo"
         Me.lblPhNo.Size = New System.Drawing.Size(120, 20)
         Me.lblPhNo.Text = "Phone (STD / No.)"
         '
         'lblAddr4
         '
-        Me.lblAddr4.Location = New System.Drawing.Point(8, 266)
+        Me.lblAddr4.Location = New System.Drawing.Point(8, 456)
         Me.lblAddr4.Name = "lblAddr4"
         Me.lblAddr4.Size = New System.Drawing.Size(120, 20)
         Me.lblAddr4.Text = "Address 4"
@@ -738,7 +738,7 @@ Partial Class frmOrganisationIndex
         '
         'cmdDeductorCancel
         '
-        Me.cmdDeductorCancel.Location = New System.Drawing.Point(356, 412)
+        Me.cmdDeductorCancel.Location = New System.Drawing.Point(356, 602)
         Me.cmdDeductorCancel.Name = "cmdDeductorCancel"
         Me.cmdDeductorCancel.Size = New System.Drawing.Size(110, 27)
         Me.cmdDeductorCancel.TabIndex = 59
@@ -746,7 +746,7 @@ Partial Class frmOrganisationIndex
         '
         'cmdAddUpdateDeductor1
         '
-        Me.cmdAddUpdateDeductor1.Location = New System.Drawing.Point(124, 412)
+        Me.cmdAddUpdateDeductor1.Location = New System.Drawing.Point(124, 602)
         Me.cmdAddUpdateDeductor1.Name = "cmdAddUpdateDeductor1"
         Me.cmdAddUpdateDeductor1.Size = New System.Drawing.Size(110, 27)
         Me.cmdAddUpdateDeductor1.TabIndex = 60
@@ -780,7 +780,7 @@ Partial Class frmOrganisationIndex
         Me.sprBank.ContextMenuStrip = Me.cnxtMain
         Me.sprBank.Location = New System.Drawing.Point(8, 20)
         Me.sprBank.Name = "sprBank"
-        Me.sprBank.Size = New System.Drawing.Size(880, 110)
+        Me.sprBank.Size = New System.Drawing.Size(666, 144)
         Me.sprBank.TabIndex = 64
         '
         'lblGroup
@@ -827,14 +827,14 @@ Partial Class frmOrganisationIndex
         '
         'txtEmail
         '
-        Me.txtEmail.Location = New System.Drawing.Point(426, 320)
+        Me.txtEmail.Location = New System.Drawing.Point(426, 510)
         Me.txtEmail.Name = "txtEmail"
         Me.txtEmail.Size = New System.Drawing.Size(160, 21)
         Me.txtEmail.TabIndex = 71
         '
         'lblEmail
         '
-        Me.lblEmail.Location = New System.Drawing.Point(300, 320)
+        Me.lblEmail.Location = New System.Drawing.Point(300, 510)
         Me.lblEmail.Name = "lblEmail"
         Me.lblEmail.Size = New System.Drawing.Size(120, 20)
         Me.lblEmail.Text = "E-mail"
@@ -855,49 +855,49 @@ Partial Class frmOrganisationIndex
         '
         'txtCellNo
         '
-        Me.txtCellNo.Location = New System.Drawing.Point(134, 320)
+        Me.txtCellNo.Location = New System.Drawing.Point(134, 510)
         Me.txtCellNo.Name = "txtCellNo"
         Me.txtCellNo.Size = New System.Drawing.Size(160, 21)
         Me.txtCellNo.TabIndex = 75
         '
         'lblcellNo
         '
-        Me.lblcellNo.Location = New System.Drawing.Point(8, 320)
+        Me.lblcellNo.Location = New System.Drawing.Point(8, 510)
         Me.lblcellNo.Name = "lblcellNo"
         Me.lblcellNo.Size = New System.Drawing.Size(120, 20)
         Me.lblcellNo.Text = "Cell No."
         '
         'txtPhone
         '
-        Me.txtPhone.Location = New System.Drawing.Point(774, 293)
+        Me.txtPhone.Location = New System.Drawing.Point(774, 483)
         Me.txtPhone.Name = "txtPhone"
         Me.txtPhone.Size = New System.Drawing.Size(104, 21)
         Me.txtPhone.TabIndex = 77
         '
         'txtSTDCode
         '
-        Me.txtSTDCode.Location = New System.Drawing.Point(718, 293)
+        Me.txtSTDCode.Location = New System.Drawing.Point(718, 483)
         Me.txtSTDCode.Name = "txtSTDCode"
         Me.txtSTDCode.Size = New System.Drawing.Size(50, 21)
         Me.txtSTDCode.TabIndex = 78
         '
         'txtPIN
         '
-        Me.txtPIN.Location = New System.Drawing.Point(426, 293)
+        Me.txtPIN.Location = New System.Drawing.Point(426, 483)
         Me.txtPIN.Name = "txtPIN"
         Me.txtPIN.Size = New System.Drawing.Size(160, 21)
         Me.txtPIN.TabIndex = 79
         '
         'lblPIN
         '
-        Me.lblPIN.Location = New System.Drawing.Point(300, 293)
+        Me.lblPIN.Location = New System.Drawing.Point(300, 483)
         Me.lblPIN.Name = "lblPIN"
         Me.lblPIN.Size = New System.Drawing.Size(120, 20)
         Me.lblPIN.Text = "PIN"
         '
         'lblState
         '
-        Me.lblState.Location = New System.Drawing.Point(8, 293)
+        Me.lblState.Location = New System.Drawing.Point(8, 483)
         Me.lblState.Name = "lblState"
         Me.lblState.Size = New System.Drawing.Size(120, 20)
         Me.lblState.Text = "State"
@@ -939,28 +939,28 @@ Partial Class frmOrganisationIndex
         '
         'txtDistrict
         '
-        Me.txtDistrict.Location = New System.Drawing.Point(718, 266)
+        Me.txtDistrict.Location = New System.Drawing.Point(718, 456)
         Me.txtDistrict.Name = "txtDistrict"
         Me.txtDistrict.Size = New System.Drawing.Size(160, 21)
         Me.txtDistrict.TabIndex = 84
         '
         'lblDistrict
         '
-        Me.lblDistrict.Location = New System.Drawing.Point(592, 266)
+        Me.lblDistrict.Location = New System.Drawing.Point(592, 456)
         Me.lblDistrict.Name = "lblDistrict"
         Me.lblDistrict.Size = New System.Drawing.Size(120, 20)
         Me.lblDistrict.Text = "District"
         '
         'lblCity
         '
-        Me.lblCity.Location = New System.Drawing.Point(300, 266)
+        Me.lblCity.Location = New System.Drawing.Point(300, 456)
         Me.lblCity.Name = "lblCity"
         Me.lblCity.Size = New System.Drawing.Size(120, 20)
         Me.lblCity.Text = "City"
         '
         'txtAddress4
         '
-        Me.txtAddress4.Location = New System.Drawing.Point(134, 266)
+        Me.txtAddress4.Location = New System.Drawing.Point(134, 456)
         Me.txtAddress4.Name = "txtAddress4"
         Me.txtAddress4.Size = New System.Drawing.Size(160, 21)
         Me.txtAddress4.TabIndex = 87
@@ -1105,7 +1105,7 @@ Partial Class frmOrganisationIndex
         '
         'cboState
         '
-        Me.cboState.Location = New System.Drawing.Point(134, 293)
+        Me.cboState.Location = New System.Drawing.Point(134, 483)
         Me.cboState.Name = "cboState"
         Me.cboState.Size = New System.Drawing.Size(160, 21)
         Me.cboState.TabIndex = 107
@@ -1129,7 +1129,7 @@ Partial Class frmOrganisationIndex
         '
         'cboCity
         '
-        Me.cboCity.Location = New System.Drawing.Point(426, 266)
+        Me.cboCity.Location = New System.Drawing.Point(426, 456)
         Me.cboCity.Name = "cboCity"
         Me.cboCity.Size = New System.Drawing.Size(160, 21)
         Me.cboCity.TabIndex = 110
@@ -1143,13 +1143,13 @@ Partial Class frmOrganisationIndex
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(592, 320)
+        Me.Label1.Location = New System.Drawing.Point(592, 510)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'cmdUpdateDeductor1
         '
-        Me.cmdUpdateDeductor1.Location = New System.Drawing.Point(240, 412)
+        Me.cmdUpdateDeductor1.Location = New System.Drawing.Point(240, 602)
         Me.cmdUpdateDeductor1.Name = "cmdUpdateDeductor1"
         Me.cmdUpdateDeductor1.Size = New System.Drawing.Size(110, 27)
         Me.cmdUpdateDeductor1.TabIndex = 113
@@ -1157,7 +1157,7 @@ Partial Class frmOrganisationIndex
         '
         'cmdNewDeductor
         '
-        Me.cmdNewDeductor.Location = New System.Drawing.Point(8, 412)
+        Me.cmdNewDeductor.Location = New System.Drawing.Point(8, 602)
         Me.cmdNewDeductor.Name = "cmdNewDeductor"
         Me.cmdNewDeductor.Size = New System.Drawing.Size(110, 27)
         Me.cmdNewDeductor.TabIndex = 114
@@ -1217,7 +1217,7 @@ Partial Class frmOrganisationIndex
         Me.sprWorkingLocation.ContextMenuStrip = Me.cnxtMain
         Me.sprWorkingLocation.Location = New System.Drawing.Point(8, 20)
         Me.sprWorkingLocation.Name = "sprWorkingLocation"
-        Me.sprWorkingLocation.Size = New System.Drawing.Size(880, 110)
+        Me.sprWorkingLocation.Size = New System.Drawing.Size(666, 144)
         Me.sprWorkingLocation.TabIndex = 120
         '
         'sprWorkingLocation_Sheet1
@@ -1342,32 +1342,32 @@ Partial Class frmOrganisationIndex
         '
         Me.grpCorporateOfficeAndBranchDetails.Controls.Add(Me.sprBranchInfo)
         Me.grpCorporateOfficeAndBranchDetails.Controls.Add(Me.sprSubBranchDetails)
-        Me.grpCorporateOfficeAndBranchDetails.Location = New System.Drawing.Point(8, 471)
+        Me.grpCorporateOfficeAndBranchDetails.Location = New System.Drawing.Point(0, 280)
         Me.grpCorporateOfficeAndBranchDetails.Name = "grpCorporateOfficeAndBranchDetails"
-        Me.grpCorporateOfficeAndBranchDetails.Size = New System.Drawing.Size(896, 254)
+        Me.grpCorporateOfficeAndBranchDetails.Size = New System.Drawing.Size(682, 172)
         Me.grpCorporateOfficeAndBranchDetails.Text = "Corporate Office and Branch Details"
         '
         'grpWorkingLocation
         '
         Me.grpWorkingLocation.Controls.Add(Me.sprWorkingLocation)
-        Me.grpWorkingLocation.Location = New System.Drawing.Point(8, 471)
+        Me.grpWorkingLocation.Location = New System.Drawing.Point(0, 280)
         Me.grpWorkingLocation.Name = "grpWorkingLocation"
-        Me.grpWorkingLocation.Size = New System.Drawing.Size(896, 138)
+        Me.grpWorkingLocation.Size = New System.Drawing.Size(682, 172)
         Me.grpWorkingLocation.Text = "Working Locations"
         Me.grpWorkingLocation.Visible = False
         '
         'grpBank
         '
         Me.grpBank.Controls.Add(Me.sprBank)
-        Me.grpBank.Location = New System.Drawing.Point(8, 471)
+        Me.grpBank.Location = New System.Drawing.Point(0, 280)
         Me.grpBank.Name = "grpBank"
-        Me.grpBank.Size = New System.Drawing.Size(896, 138)
+        Me.grpBank.Size = New System.Drawing.Size(682, 172)
         Me.grpBank.Text = "Bank Details"
         Me.grpBank.Visible = False
         '
         'radBankDetails
         '
-        Me.radBankDetails.Location = New System.Drawing.Point(184, 445)
+        Me.radBankDetails.Location = New System.Drawing.Point(184, 635)
         Me.radBankDetails.Name = "radBankDetails"
         Me.radBankDetails.Size = New System.Drawing.Size(170, 20)
         Me.radBankDetails.TabIndex = 137
@@ -1375,7 +1375,7 @@ Partial Class frmOrganisationIndex
         '
         'radCorpOfficeAndBranchDetails
         '
-        Me.radCorpOfficeAndBranchDetails.Location = New System.Drawing.Point(8, 445)
+        Me.radCorpOfficeAndBranchDetails.Location = New System.Drawing.Point(8, 635)
         Me.radCorpOfficeAndBranchDetails.Name = "radCorpOfficeAndBranchDetails"
         Me.radCorpOfficeAndBranchDetails.Size = New System.Drawing.Size(170, 20)
         Me.radCorpOfficeAndBranchDetails.TabIndex = 138
@@ -1384,7 +1384,7 @@ Partial Class frmOrganisationIndex
         '
         'radLoginDetails
         '
-        Me.radLoginDetails.Location = New System.Drawing.Point(536, 445)
+        Me.radLoginDetails.Location = New System.Drawing.Point(536, 635)
         Me.radLoginDetails.Name = "radLoginDetails"
         Me.radLoginDetails.Size = New System.Drawing.Size(170, 20)
         Me.radLoginDetails.TabIndex = 139
@@ -1392,7 +1392,7 @@ Partial Class frmOrganisationIndex
         '
         'radWorkingLocation
         '
-        Me.radWorkingLocation.Location = New System.Drawing.Point(360, 445)
+        Me.radWorkingLocation.Location = New System.Drawing.Point(360, 635)
         Me.radWorkingLocation.Name = "radWorkingLocation"
         Me.radWorkingLocation.Size = New System.Drawing.Size(170, 20)
         Me.radWorkingLocation.TabIndex = 140
@@ -1408,7 +1408,7 @@ Partial Class frmOrganisationIndex
         Me.grpLoginDetails.Controls.Add(Me.txtESICLogin)
         Me.grpLoginDetails.Controls.Add(Me.Label9)
         Me.grpLoginDetails.Controls.Add(Me.txtESICPassword)
-        Me.grpLoginDetails.Location = New System.Drawing.Point(8, 471)
+        Me.grpLoginDetails.Location = New System.Drawing.Point(0, 280)
         Me.grpLoginDetails.Name = "grpLoginDetails"
         Me.grpLoginDetails.Size = New System.Drawing.Size(594, 76)
         Me.grpLoginDetails.Text = "PF / ESIC Login Details"
@@ -1474,7 +1474,7 @@ Partial Class frmOrganisationIndex
         '
         'lnkEPFQuickLink
         '
-        Me.lnkEPFQuickLink.Location = New System.Drawing.Point(516, 386)
+        Me.lnkEPFQuickLink.Location = New System.Drawing.Point(516, 576)
         Me.lnkEPFQuickLink.Name = "lnkEPFQuickLink"
         Me.lnkEPFQuickLink.Size = New System.Drawing.Size(160, 20)
         Me.lnkEPFQuickLink.TabIndex = 150
@@ -1491,7 +1491,7 @@ Partial Class frmOrganisationIndex
         '
         'lnkNotesOnPMGKY
         '
-        Me.lnkNotesOnPMGKY.Location = New System.Drawing.Point(184, 386)
+        Me.lnkNotesOnPMGKY.Location = New System.Drawing.Point(184, 576)
         Me.lnkNotesOnPMGKY.Name = "lnkNotesOnPMGKY"
         Me.lnkNotesOnPMGKY.Size = New System.Drawing.Size(160, 20)
         Me.lnkNotesOnPMGKY.TabIndex = 152
@@ -1499,7 +1499,7 @@ Partial Class frmOrganisationIndex
         '
         'chkEligibleForPMGKY
         '
-        Me.chkEligibleForPMGKY.Location = New System.Drawing.Point(8, 386)
+        Me.chkEligibleForPMGKY.Location = New System.Drawing.Point(8, 576)
         Me.chkEligibleForPMGKY.Name = "chkEligibleForPMGKY"
         Me.chkEligibleForPMGKY.Size = New System.Drawing.Size(170, 20)
         Me.chkEligibleForPMGKY.TabIndex = 153
@@ -1507,7 +1507,7 @@ Partial Class frmOrganisationIndex
         '
         'LinkLabel1
         '
-        Me.LinkLabel1.Location = New System.Drawing.Point(350, 386)
+        Me.LinkLabel1.Location = New System.Drawing.Point(350, 576)
         Me.LinkLabel1.Name = "LinkLabel1"
         Me.LinkLabel1.Size = New System.Drawing.Size(160, 20)
         Me.LinkLabel1.TabIndex = 154
