@@ -204,4 +204,45 @@ Partial Module TPFormMain
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A PF form's state box: the branch list (when the form has one) gets the branches of the
+    ''' chosen state (all branches with no state), from the organisation's branch grid while it is
+    ''' shown and from the sub-branch grid otherwise, with "ALL" first; the PF master row of the
+    ''' state, or the row with no state, gives the code and group code. With no match the boxes keep
+    ''' their text.
+    ''' </summary>
+    Public Sub FillPFStateBranchesAndCodes(ByVal cboState As ComboBox, ByVal chklstBranchList As CheckedListBox, ByVal txtCodeNo As TextBox, ByVal txtGroupCode As TextBox, ByVal strForm As String)
+        If chklstBranchList IsNot Nothing Then
+            chklstBranchList.Items.Clear()
+            Dim sprBranches As SheetView
+            If frmOrganisationIndex.sprBranchInfo.Visible = True Then
+                sprBranches = frmOrganisationIndex.sprBranchInfo_Sheet1
+            Else
+                sprBranches = frmOrganisationIndex.sprSubBranchDetails_Sheet1
+            End If
+            For i As Integer = 0 To sprBranches.NonEmptyRowCount - 1
+                If Trim(sprBranches.Cells(i, 0).Text) <> "" Then
+                    If cboState.SelectedIndex = -1 OrElse UCase(sprBranches.Cells(i, 3).Text) = UCase(cboState.Text) Then
+                        chklstBranchList.Items.Add(sprBranches.Cells(i, 0).Text)
+                    End If
+                End If
+            Next
+            chklstBranchList.Items.Insert(0, "ALL")
+        End If
+        Try
+            Dim drPFMaster() As DataRow
+            If cboState.SelectedIndex = -1 Then
+                drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("Isnull(PFState,'Null Column')='Null Column'")
+            Else
+                drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & Replace(cboState.Text, "'", "''") & "'")
+            End If
+            If drPFMaster.Length > 0 Then
+                txtCodeNo.Text = IIf(IsDBNull(drPFMaster(0).Item("CodeNo")) = True, "", drPFMaster(0).Item("CodeNo"))
+                txtGroupCode.Text = IIf(IsDBNull(drPFMaster(0).Item("GroupCode")) = True, "", drPFMaster(0).Item("GroupCode"))
+            End If
+        Catch ex As Exception
+            LogError(ex.Message, strForm & " - cboState_SelectedIndexChanged", True)
+        End Try
+    End Sub
+
 End Module

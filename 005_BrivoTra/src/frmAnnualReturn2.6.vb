@@ -531,22 +531,8 @@ Partial Public Class frmAnnualReturn2
 
 #Region "State and Region Office"
     Private Sub cboState_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboState.SelectedIndexChanged
-        ' The PF master row of the chosen state gives the establishment code and group code; with
-        ' no state chosen, the row with no state gives them. With no match the boxes keep their text.
-        Try
-            Dim drPFMaster() As DataRow
-            If cboState.SelectedIndex = -1 Then
-                drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("Isnull(PFState,'Null Column')='Null Column'")
-            Else
-                drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & Replace(cboState.Text, "'", "''") & "'")
-            End If
-            If drPFMaster.Length > 0 Then
-                txtCodeNo.Text = IIf(IsDBNull(drPFMaster(0).Item("CodeNo")) = True, "", drPFMaster(0).Item("CodeNo"))
-                txtGroupCode.Text = IIf(IsDBNull(drPFMaster(0).Item("GroupCode")) = True, "", drPFMaster(0).Item("GroupCode"))
-            End If
-        Catch ex As Exception
-            LogError(ex.Message, "frmAnnualReturn2 - cboState_SelectedIndexChanged", True)
-        End Try
+        ' The state's branches and PF codes, as the other PF forms fill them.
+        FillPFStateBranchesAndCodes(cboState, Nothing, txtCodeNo, txtGroupCode, "frmAnnualReturn2")
     End Sub
 
     Private Sub cboRegionOffice_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboRegionOffice.SelectedIndexChanged

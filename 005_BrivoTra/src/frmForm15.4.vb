@@ -352,40 +352,8 @@ Partial Public Class frmForm15
     End Sub
 
     Private Sub cboState_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboState.SelectedIndexChanged
-        ' The branch list holds the branches of the chosen state (all branches with no state),
-        ' from the branch grid while it is shown and from the sub-branch grid otherwise.
-        chklstBranchList.Items.Clear()
-        Dim sprBranches As FarPoint.Win.Spread.SheetView
-        If frmOrganisationIndex.sprBranchInfo.Visible = True Then
-            sprBranches = frmOrganisationIndex.sprBranchInfo_Sheet1
-        Else
-            sprBranches = frmOrganisationIndex.sprSubBranchDetails_Sheet1
-        End If
-        For i As Integer = 0 To sprBranches.NonEmptyRowCount - 1
-            If Trim(sprBranches.Cells(i, 0).Text) <> "" Then
-                If cboState.SelectedIndex = -1 OrElse UCase(sprBranches.Cells(i, 3).Text) = UCase(cboState.Text) Then
-                    chklstBranchList.Items.Add(sprBranches.Cells(i, 0).Text)
-                End If
-            End If
-        Next
-        chklstBranchList.Items.Insert(0, "ALL")
-
-        ' The PF master row of the state, or the row with no state, gives the code and group
-        ' code. With no match the boxes keep their text.
-        Try
-            Dim drPFMaster() As DataRow
-            If cboState.SelectedIndex = -1 Then
-                drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("Isnull(PFState,'Null Column')='Null Column'")
-            Else
-                drPFMaster = frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & Replace(cboState.Text, "'", "''") & "'")
-            End If
-            If drPFMaster.Length > 0 Then
-                txtCodeNo.Text = IIf(IsDBNull(drPFMaster(0).Item("CodeNo")) = True, "", drPFMaster(0).Item("CodeNo"))
-                txtGroupCode.Text = IIf(IsDBNull(drPFMaster(0).Item("GroupCode")) = True, "", drPFMaster(0).Item("GroupCode"))
-            End If
-        Catch ex As Exception
-            LogError(ex.Message, "frmForm15 - cboState_SelectedIndexChanged", True)
-        End Try
+        ' The state's branches and PF codes, as the other PF forms fill them.
+        FillPFStateBranchesAndCodes(cboState, chklstBranchList, txtCodeNo, txtGroupCode, "frmForm15")
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
