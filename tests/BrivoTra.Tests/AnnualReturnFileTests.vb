@@ -1,41 +1,6 @@
-Imports System.Reflection
-
 ''' <summary>Form 3A's return file: its rows carry the codes of the PF office picked from the shipped list.</summary>
 <Collection("Program")>
 Public Class AnnualReturnFileTests
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    ''' <summary>As Answering, but a message box is answered Yes and the save dialog is given a file name.</summary>
-    Private Shared Function AnsweringYes(action As Action, target As String) As List(Of String)
-        Dim messages As New List(Of String)
-        Dim seen As New HashSet(Of Form)
-        Dim timer As New Timer With {.Interval = 150}
-        AddHandler timer.Tick, Sub()
-                                   For Each box In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If box.GetType().Name.Contains("MessageBox") Then
-                                           messages.Add(CStr(box.GetType().GetField("msgbox_text", Flags).GetValue(box)))
-                                           Dim yes = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
-                                           If yes IsNot Nothing Then yes.PerformClick() Else box.Close()
-                                       ElseIf box.Modal AndAlso seen.Add(box) Then
-                                           Dim d = box
-                                           d.BeginInvoke(Sub()
-                                                             Dim all = New List(Of Control)({d}) : Dim i = 0
-                                                             Do While i < all.Count : all.AddRange(all(i).Controls.Cast(Of Control)()) : i += 1 : Loop
-                                                             all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = target
-                                                             DirectCast(d.AcceptButton, Button).PerformClick()
-                                                         End Sub)
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-        End Try
-        Return messages
-    End Function
-
     <Fact>
     Public Sub ReturnFileRowsStartWithThePickedOfficesCodes()
         FormsOrg.Open()
@@ -52,7 +17,7 @@ Public Class AnnualReturnFileTests
         f.txtCodeNo.Text = "MH/BAN/12345"
         Dim target = Path.Combine(Path.GetTempPath(), "Form3A.txt")
         File.Delete(target)
-        Dim messages = AnsweringYes(Sub() f.btnCreateReturnFile.PerformClick(), target)
+        Dim messages = Answering(Sub() f.btnCreateReturnFile.PerformClick(), Sub(d) ChooseFile(d, target), answer:="Yes")
         Assert.Single(messages) ' only the question
         Dim lines = File.ReadAllLines(target)
         File.Delete(target)

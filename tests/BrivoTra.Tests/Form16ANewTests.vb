@@ -43,22 +43,6 @@ Public Class Form16ANewTests
         Assert.IsType(Of Form16AA)(FormsOrg.Previewed())
     End Sub
 
-    ''' <summary>Runs a step whose question a user answers Yes to (Answering closes it, which is not Yes).</summary>
-    Public Shared Sub AnsweringYes(action As Action)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each m As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
-                                       m.DialogResult = DialogResult.Yes
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-        End Try
-    End Sub
-
     <Fact>
     Public Sub CertificateClickedInTheListIsChangedInPlaceAndDeleted()
         Dim f = Entered("01/07/2025", "30/09/2025")
@@ -69,7 +53,7 @@ Public Class Form16ANewTests
         f.mskPeriodTo.Text = "31/12/2025"
         Assert.Contains("Certificate No. 1 saved.", Press(f.btnSave))
         Assert.Equal("31/12/2025", Scalar("Select PeriodTo From [FormNo16New] Where DeductorId=@p0", DeductorId)) ' one row, changed
-        AnsweringYes(Sub() f.btnDelete.PerformClick())
+        Answering(Sub() f.btnDelete.PerformClick(), answer:="Yes")
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [FormNo16New] Where DeductorId=@p0", DeductorId)))
     End Sub
 

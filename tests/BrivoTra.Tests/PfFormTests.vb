@@ -48,26 +48,6 @@ Public Class PfFormTests
         GetType(CheckBox).GetMethod("OnClick", Flags).Invoke(box, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>As Answering, but a box with OK and Cancel is answered OK, its default button (closing it cancels).</summary>
-    Private Shared Function AnsweringOk(action As Action) As List(Of String)
-        Dim messages As New List(Of String)
-        Dim timer As New Timer With {.Interval = 150}
-        AddHandler timer.Tick, Sub()
-                                   For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
-                                       messages.Add(CStr(box.GetType().GetField("msgbox_text", Flags).GetValue(box)))
-                                       Dim ok = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "OK")
-                                       If ok IsNot Nothing Then ok.PerformClick() Else box.Close()
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-        End Try
-        Return messages
-    End Function
-
     ' ---- PF bulk registration file ----
 
     <Fact>
@@ -300,7 +280,7 @@ Public Class PfFormTests
         Assert.Equal("Filled from saved data", f.lblStatus.Text)
         Assert.Equal("P", sheet.Cells(0, 9).Text)
 
-        Assert.Contains("Saved date deleted succesfully!", AnsweringOk(Sub() f.btnDelete.PerformClick()))
+        Assert.Contains("Saved date deleted succesfully!", Answering(Sub() f.btnDelete.PerformClick(), answer:="OK"))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [EmpPFAttendanceDetails]")))
         Assert.Equal("", sheet.Cells(0, 2).Text)
         f.Close()
@@ -325,13 +305,7 @@ Public Class PfFormTests
         Answering(Sub() f.btnFillFromComputaion.PerformClick())
         Dim target = Path.Combine(Path.GetTempPath(), "PFRegister.xls")
         File.Delete(target)
-        Dim messages = Answering(Sub() f.ExptoExlStripMenuItem.PerformClick(),
-                                 Sub(d)
-                                     Dim boxes = New List(Of Control)({d}) : Dim i = 0
-                                     Do While i < boxes.Count : boxes.AddRange(boxes(i).Controls.Cast(Of Control)()) : i += 1 : Loop
-                                     boxes.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = target
-                                     DirectCast(d.AcceptButton, Button).PerformClick()
-                                 End Sub)
+        Dim messages = Answering(Sub() f.ExptoExlStripMenuItem.PerformClick(), Sub(d) ChooseFile(d, target))
         Assert.Contains("Sheet Successfully exported on PFRegister.xls", messages)
         Using book As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(target))
             Dim sheet = book.GetSheetAt(0)

@@ -75,8 +75,9 @@ Public Module Program
     ''' <summary>
     ''' Runs a step of the program as a user would: each message box it shows is closed as by its close box (so a
     ''' Yes/No question is not answered Yes), and its text is returned in order; each other dialog that opens is handed to <paramref name="onDialog"/>.
+    ''' With <paramref name="answer"/> ("Yes", "OK"), a message box that has that button is answered with it instead.
     ''' </summary>
-    Public Function Answering(action As Action, Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
+    Public Function Answering(action As Action, Optional onDialog As Action(Of Form) = Nothing, Optional answer As String = Nothing) As List(Of String)
         Dim messages As New List(Of String)
         Dim seen As New HashSet(Of Form)
         Dim timer As New Timer With {.Interval = 150}
@@ -85,7 +86,8 @@ Public Module Program
                                        If f.GetType().Name.Contains("MessageBox") Then
                                            Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                                            messages.Add(If(field IsNot Nothing, CStr(field.GetValue(f)), f.Text))
-                                           f.Close()
+                                           Dim button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) answer IsNot Nothing AndAlso b.Text = answer)
+                                           If button IsNot Nothing Then button.PerformClick() Else f.Close()
                                        ElseIf f.Modal AndAlso onDialog IsNot Nothing AndAlso seen.Add(f) Then
                                            ' Later, so that a dialog it opens in turn is answered too.
                                            Dim dialog As Form = f
@@ -101,4 +103,19 @@ Public Module Program
         End Try
         Return messages
     End Function
+
+    Private Iterator Function AllControls(parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each child In AllControls(c)
+                Yield child
+            Next
+        Next
+    End Function
+
+    ''' <summary>Types a path into a file dialog's file name box and presses its Open or Save button.</summary>
+    Public Sub ChooseFile(d As Form, file As String)
+        AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        DirectCast(d.AcceptButton, Button).PerformClick()
+    End Sub
 End Module

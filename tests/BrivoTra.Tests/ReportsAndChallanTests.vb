@@ -182,21 +182,6 @@ Public Class ReportsAndChallanTests
             org.TDSAuthority = authority
         End Try
     End Sub
-    Private Shared Iterator Function AllControls(parent As Control) As IEnumerable(Of Control)
-        For Each c As Control In parent.Controls
-            Yield c
-            For Each child In AllControls(c)
-                Yield child
-            Next
-        Next
-    End Function
-
-    ''' <summary>Types a path into a file dialog's file name box and presses its Open or Save button.</summary>
-    Private Shared Sub ChooseFile(d As Form, file As String)
-        AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        DirectCast(d.AcceptButton, Button).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub ReturnFileOfTheQuarterIsWrittenFromItsChallansAndDeductions()
         Dim ay = CStr(CInt(FY()) + 1)
