@@ -13,31 +13,43 @@ Public Module Program
     Public ReadOnly ConnectionString As String = Server & " Initial Catalog =TaxPro EnterPrize ; timeout = 0 "
     Public Const AppKey As String = "Software\Chartered Information System\TaxPro Enterprize"
     Private Patched As Boolean
+    Private ReadOnly PatchedBackup As String = Path.Combine(AppContext.BaseDirectory, "patched.bak")
 
-    ''' <summary>A fresh, patched database, and the program's connection open on it.</summary>
+    ''' <summary>
+    ''' A fresh, patched database, and the program's connection open on it. The first is installed and patched, then
+    ''' backed up; the later ones are restored from that backup, as the patcher writes nothing but the database.
+    ''' </summary>
     Public Sub NewDatabase()
         SqlConnection.ClearAllPools()
-        Using master As New SqlConnection(Server & " Initial Catalog = master")
-            master.Open()
-            Exec(master, "IF EXISTS (select * from sys.databases where name = N'TaxPro EnterPrize') DROP DATABASE [TaxPro EnterPrize]")
-            Exec(master, "CREATE DATABASE [TaxPro EnterPrize]")
-        End Using
-        Using db As SqlConnection = Open()
-            For Each batch In Regex.Split(File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "TaxPro EnterPrize.sql")), "^\s*GO\s*$", RegexOptions.Multiline)
-                If Regex.IsMatch(batch, "^\s*(CREATE|INSERT)", RegexOptions.Multiline) Then Exec(db, batch)
-            Next
-        End Using
         ' Both programs read the connection string from the same key first; plain text is taken as it is.
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQLConnectionString", ConnectionString)
-        LorsaVex.DBPatches.ConnectToBackDatabase = False
-        For i = 1 To 2 ' the first run stops at 10.0.0, the next goes on to the newest version
-            Answering(Sub()
-                          Using f As New LorsaVex.frmDatabsePatch()
-                              f.Show()
-                          End Using
-                      End Sub)
-        Next
-        If LorsaVex.DBPatches.cnTpForms.State <> ConnectionState.Closed Then LorsaVex.DBPatches.cnTpForms.Close()
+        Using master As New SqlConnection(Server & " Initial Catalog = master")
+            master.Open()
+            If Patched Then
+                Exec(master, "RESTORE DATABASE [TaxPro EnterPrize] FROM DISK = @p0 WITH REPLACE", PatchedBackup)
+            Else
+                Exec(master, "IF EXISTS (select * from sys.databases where name = N'TaxPro EnterPrize') DROP DATABASE [TaxPro EnterPrize]")
+                Exec(master, "CREATE DATABASE [TaxPro EnterPrize]")
+            End If
+        End Using
+        If Not Patched Then
+            Using db As SqlConnection = Open()
+                For Each batch In Regex.Split(File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "TaxPro EnterPrize.sql")), "^\s*GO\s*$", RegexOptions.Multiline)
+                    If Regex.IsMatch(batch, "^\s*(CREATE|INSERT)", RegexOptions.Multiline) Then Exec(db, batch)
+                Next
+            End Using
+            LorsaVex.DBPatches.ConnectToBackDatabase = False
+            For i = 1 To 2 ' the first run stops at 10.0.0, the next goes on to the newest version
+                Answering(Sub()
+                              Using f As New LorsaVex.frmDatabsePatch()
+                                  f.Show()
+                              End Using
+                          End Sub)
+            Next
+            If LorsaVex.DBPatches.cnTpForms.State <> ConnectionState.Closed Then LorsaVex.DBPatches.cnTpForms.Close()
+            Exec("BACKUP DATABASE [TaxPro EnterPrize] TO DISK = @p0", PatchedBackup)
+            Patched = True
+        End If
         BrivoTra.TPFormMain.cnTpForms = New SqlConnection(ConnectionString)
         BrivoTra.TPFormMain.cnTpForms.Open()
     End Sub
