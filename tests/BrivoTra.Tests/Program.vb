@@ -9,11 +9,12 @@ Imports System.Text.RegularExpressions
 Public Module Program
 
     ' The stand-in's port is 1433 unless SQLSTANDIN_PORT (as its run.sh takes it) says otherwise.
-    Public ReadOnly Server As String = "Data Source =127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "1433") & " ; Integrated Security=False ; User Id=sa ; Password=sa ;"
+    Private ReadOnly Port As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "1433")
+    Public ReadOnly Server As String = "Data Source =127.0.0.1," & Port & " ; Integrated Security=False ; User Id=sa ; Password=sa ;"
     Public ReadOnly ConnectionString As String = Server & " Initial Catalog =TaxPro EnterPrize ; timeout = 0 "
     Public Const AppKey As String = "Software\Chartered Information System\TaxPro Enterprize"
     Private Patched As Boolean
-    Private ReadOnly PatchedBackup As String = Path.Combine(AppContext.BaseDirectory, "patched.bak")
+    Private ReadOnly PatchedBackup As String = Path.Combine(AppContext.BaseDirectory, "patched " & Port & ".bak")
 
     ''' <summary>
     ''' A fresh, patched database, and the program's connection open on it. The first is installed and patched, then
