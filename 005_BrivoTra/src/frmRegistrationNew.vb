@@ -49,7 +49,7 @@ Public Class frmRegistrationNew
         ' The form closes only for a full licence whose year is not older than the current one.
         ' Only the first four characters are compared as numbers, so a licence starting 2024
         ' against a current year starting 2023 closes the form.
-        If LicenseType = License_Type.LIC_VER And Val(LicenseFY.Substring(0, 4)) >= Val(GetCurrentFY().Substring(0, 4)) Then Me.Close()
+        If LicenseType = License_Type.LIC_VER AndAlso Val(LicenseFY.Substring(0, 4)) >= Val(GetCurrentFY().Substring(0, 4)) Then Me.Close()
     End Sub
 
     Private Sub ShowLicenseStatus()

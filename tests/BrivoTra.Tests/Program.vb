@@ -93,6 +93,7 @@ Public Module Program
     Public Function Answering(action As Action, Optional onDialog As Action(Of Form) = Nothing, Optional answer As String = Nothing) As List(Of String)
         Dim messages As New List(Of String)
         Dim seen As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Dim timer As New Timer With {.Interval = 150}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -104,7 +105,15 @@ Public Module Program
                                        ElseIf f.Modal AndAlso onDialog IsNot Nothing AndAlso seen.Add(f) Then
                                            ' Later, so that a dialog it opens in turn is answered too.
                                            Dim dialog As Form = f
-                                           f.BeginInvoke(Sub() onDialog(dialog))
+                                           f.BeginInvoke(Sub()
+                                                             Try
+                                                                 onDialog(dialog)
+                                                             Catch ex As Exception
+                                                                 ' The dialog is closed, so that the test fails instead of waiting on it.
+                                                                 failure = If(failure, ex)
+                                                                 dialog.Close()
+                                                             End Try
+                                                         End Sub)
                                        End If
                                    Next
                                End Sub
@@ -114,6 +123,7 @@ Public Module Program
         Finally
             timer.Stop()
         End Try
+        If failure IsNot Nothing Then Throw New InvalidOperationException("A step in a dialog failed: " & failure.Message, failure)
         Return messages
     End Function
 

@@ -21,7 +21,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>The program started afresh: one left running by an earlier test is closed first.</summary>
-    Public Shared Function StartProgram() As List(Of String)
+    Public Shared Function StartProgram(Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
         StartUpFormTests.CloseProgram()
         ' A main form that a child kept from closing is let go, so that the next start runs Load again.
         For Each f In Application.OpenForms.OfType(Of BrivoTra.frmTaxProMainForm)().ToList()
@@ -35,7 +35,7 @@ Public Class StartTests
         NewDatabase()
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "SQlServerName", Server.Split("="c, ";"c)(1).Trim())
         BrivoTra.RegistryAccess.SetKeyValue(AppKey, "ServerPCName", Environment.MachineName)
-        Return Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.Show(), AddressOf SignIn)
+        Return Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.Show(), If(onDialog, AddressOf SignIn))
     End Function
 
     <Fact>
@@ -47,5 +47,30 @@ Public Class StartTests
         Assert.True(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.Visible)
         ' The first start records the trial's installation date.
         Assert.Equal(1, CInt(Scalar("Select Count(*) From [EnterPrize Trial Version Details]")))
+    End Sub
+
+    <Fact>
+    Public Sub ALicenceTheServerRefusesLeavesTheProgramInDemo()
+        ' The licence server's address is a port of this machine where nothing listens.
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim address = PrideTor.RegistrationApi.ApiBaseUrl
+        PrideTor.RegistrationApi.ApiBaseUrl = "http://127.0.0.1:" & DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port & "/api"
+        listener.Stop()
+        Try
+            Dim messages = StartProgram(Sub(f)
+                                            Dim registration = TryCast(f, BrivoTra.frmRegistrationNew)
+                                            If registration IsNot Nothing Then
+                                                registration.txtRegisteredUserID.Text = "user1"
+                                                registration.btnActivateLicense.PerformClick()
+                                            End If
+                                            SignIn(f)
+                                        End Sub)
+            Assert.Contains(messages, Function(m) m.Contains("Failed to get Response."))
+            Assert.Equal(BrivoTra.License_Type.DEMO_ACTIVE, BrivoTra.TPFormMain.LicenseType)
+            Assert.True(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.Visible)
+        Finally
+            PrideTor.RegistrationApi.ApiBaseUrl = address
+        End Try
     End Sub
 End Class
