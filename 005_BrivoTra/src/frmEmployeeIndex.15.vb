@@ -26,7 +26,8 @@ Partial Public Class frmEmployeeIndex
             {"Password", txtEmppassword}, {"AttendancePassword", txtEAttPassword}, {"NameOnCheck", txtNameOnCheck}, {"Category", cboCategory}, _
             {"Remark", txtEmpRemark}, {"UAN", txtUAN}, {"Branch", cboBranch}, {"Department", cboDepartment}, {"Designation", cboDesignation}, _
             {"Class", cboClass}, {"WorkingAT", cboWorkingAt}, {"SrNo", txtEmployeeSrNo}, {"PaymentDate", txtPaymentMadeOn}, {"PreventEMmailFor", txtEmailMonths}, _
-            {"CostCenterName", txtCostCenterName}, {"CostCenterNo", txtCostCenterNo}, {"ProbationDate", mskProbationDate}, {"ConfirmationDate", mskConfirmationDate}}
+            {"CostCenterName", txtCostCenterName}, {"CostCenterNo", txtCostCenterNo}, {"ProbationDate", mskProbationDate}, {"ConfirmationDate", mskConfirmationDate}, _
+            {"EmployeeAttendanceID", txtAttendanceID}}
     End Function
 
     ''' <summary>
@@ -216,7 +217,8 @@ L1:     LogError(Err.Description, "lstAssesseeDisplay_SelectedIndexChanged", Tru
         sqlCmdEmployee.Parameters.AddWithValue("@KeyDeductorId", intOrganisationID)
         If blnInsert Then
             sqlCmdEmployee.Parameters.AddWithValue("@KeyAssesseeNo", intEmployeeAssesseeNo)
-            sqlCmdEmployee.CommandText = "Insert Into [EmployeeInfo](EmployeeId,DeductorId,AssesseeNo" & IIf(dtEmployee.Columns.Contains("EntryDate"), ",EntryDate", "") & strColumns & ") " & _
+            sqlCmdEmployee.CommandText = "Insert Into [AssesseeLinkTable] (AssesseeNo,DeductorId) Values (@KeyAssesseeNo,@KeyDeductorId)" & vbCrLf & _
+                                         "Insert Into [EmployeeInfo](EmployeeId,DeductorId,AssesseeNo" & IIf(dtEmployee.Columns.Contains("EntryDate"), ",EntryDate", "") & strColumns & ") " & _
                                          "Values (@KeyEmployeeId,@KeyDeductorId,@KeyAssesseeNo" & IIf(dtEmployee.Columns.Contains("EntryDate"), ",GetDate()", "") & strValues & ")"
         Else
             sqlCmdEmployee.CommandText = "Update [EmployeeInfo] Set " & Mid(strSet, 2) & " Where EmployeeId=@KeyEmployeeId And DeductorId=@KeyDeductorId"
@@ -363,7 +365,7 @@ L1:     LogError(Err.Description, "cmdAddUpdateEmployee1_Click", True)
                     sprEmpBankDetails_Sheet1.Cells(intRow, 4).Text = .Item("MICRCode").ToString
                     sprEmpBankDetails_Sheet1.Cells(intRow, 5).Text = .Item("ECS").ToString
                     sprEmpBankDetails_Sheet1.Cells(intRow, 6).Text = .Item("AccountNo").ToString
-                    sprEmpBankDetails_Sheet1.Cells(intRow, 7).Value = (.Item("UseForSalaryTransfer").ToString = "1")
+                    sprEmpBankDetails_Sheet1.Cells(intRow, 7).Value = (.Item("UseForSalaryTransfer").ToString = "True")
                     sprEmpBankDetails_Sheet1.Cells(intRow, 11).Text = .Item("IFSCCode").ToString
                 End With
             Next
@@ -672,6 +674,32 @@ L1:     LogError(Err.Description, "cmdAddUpdateEmployee1_Click", True)
         DeleteEmployee(True)
         ClearEmpInfo()
         LoadEmployeeList()
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the selected employee with all the employee's details, after the deletion password
+    ''' when one is set.
+    ''' </summary>
+    Private Sub PictureBox8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox8.Click
+        If blnWorkInitialised Then
+            MsgBox("Please Update the Details.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If blnEmpReadOnly = True And blnAdminLevel = False Then
+            MsgBox("Employee Master Information is Read Only for " & strLoginUserName & ". Contact your administrator.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If intEmployeeId <= 0 Then
+            MsgBox("Select Employee.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If MsgBox("Delete " & strEmployeeName & " with all the details?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+        If DeleteSecurity Then
+            dlgCheckWhileDeletion.ShowDialog()
+            If ExitWithoutDeletion Then Exit Sub
+        End If
+        DeleteEmployee(False)
+        ClearEmpInfo()
     End Sub
 
     ''' <summary>

@@ -450,6 +450,42 @@ Partial Public Class frmEmployeeIndex
             sqlCmdTPForms = Nothing
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Adds the chosen file to the employee's documents under its file name.
+    ''' </summary>
+    Private Sub btnAddDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddDoc.Click
+        Try
+            If blnEmpReadOnly = True And blnAdminLevel = False Then
+                MsgBox("Employee Master Information is Read Only for " & strLoginUserName & ". Contact your administrator.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            If intEmployeeId <= 0 Then
+                MsgBox("Select Employee.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            Dim dlgDoc As New OpenFileDialog
+            If dlgDoc.ShowDialog() <> DialogResult.OK Then Exit Sub
+            CheckDatabaseConnection()
+            sqlCmdTPForms = New SqlCommand("Insert Into [Employee Attached Documents] (DeductorAssesseeNo,EmployeeID,DocName,DocContent,DocAddedOn,DocAddedBy) " & _
+                                           "Values (@DeductorAssesseeNo,@EmployeeID,@DocName,@DocContent,GetDate(),@DocAddedBy)", cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intOrganisationAssesseeNo)
+            sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", intEmployeeId)
+            sqlCmdTPForms.Parameters.AddWithValue("@DocName", System.IO.Path.GetFileName(dlgDoc.FileName))
+            sqlCmdTPForms.Parameters.AddWithValue("@DocContent", System.IO.File.ReadAllBytes(dlgDoc.FileName))
+            sqlCmdTPForms.Parameters.AddWithValue("@DocAddedBy", strLoginUserName)
+            sqlCmdTPForms.ExecuteNonQuery()
+            LoadEmployeeDocuments()
+        Catch ex As Exception
+            LogError(ex.Message, "btnAddDoc_Click", True)
+        Finally
+            sqlCmdTPForms = Nothing
+        End Try
+    End Sub
+
+    Private Sub btnCloseDocument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCloseDocument.Click
+        pnlDocumentAttatched.Visible = False
+    End Sub
 #End Region
 
 End Class

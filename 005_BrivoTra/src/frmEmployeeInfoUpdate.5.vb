@@ -397,17 +397,17 @@ L1:
         ' Fields are cleared first so an employee with no PFVPF row, or with PFApplicable other
         ' than 1, shows blanks rather than the previous employee's values.
         txtEmployeePFAccountNo.Text = Nothing
-        mskPFRegistrationDate.Text = Nothing
+        mskPFRegistrationDate.Text = ""
         txtPFMaxAmount.Text = Nothing
         chkEmpPFApplicable.Checked = False
         chkEmpVPFApplicable.Checked = False
         chkFixPFTo15000.Checked = False
         txtEmployeePFAccountNo.Text = Nothing
-        mskPFRegistrationDate.Text = Nothing
-        mskPFSettlementDate.Text = Nothing
+        mskPFRegistrationDate.Text = ""
+        mskPFSettlementDate.Text = ""
         txtVPFRate.Text = Nothing
         txtVPFAmount.Text = Nothing
-        mskVPFDate.Text = Nothing
+        mskVPFDate.Text = ""
         StrSql = ""
 
         StrSql = "Select * From [Employee PFVPF Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And EmployeeID=@EmployeeID"

@@ -13,7 +13,7 @@ Partial Public Class frmEmployeeInfoUpdate
         Dim daESIC As SqlDataAdapter
         Dim dtESIC As New DataTable
         txtESICRegNo.Text = Nothing
-        mskESICDate.Text = Nothing
+        mskESICDate.Text = ""
         chkESICApplicable.Checked = False
 
         StrSql = "Select * From [Employee ESIC Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And EmployeeID=@EmployeeID"

@@ -187,7 +187,7 @@ L1:
                 ' Phone No goes to CellNo, Employee Code goes to EmpID and Display Name goes to
                 ' NameOnCheck. The loop below binds only columns 1 to 17, which matches the
                 ' highest placeholder.
-                StrSql = "Insert Into [EmployeeInfo] " & _
+                StrSql = "Insert Into [AssesseeLinkTable] (AssesseeNo,DeductorId) Values (@AssesseeNo,@DeductorId)" & vbCrLf & "Insert Into [EmployeeInfo] " & _
                         "(DeductorId,EmployeeId,AssesseeNo,PAN,EmpStatus,EmpResStatus,FatherName,Designation,FirstName,MiddleName,LastName," & _
                         "Address1,Address2,Address3,City,District,State,PINCode,STDCode,PhoneNo,CellNo,EMail,DOB,Sex,JoinDate," & _
                         "LeavingDate,[Group],EReturnUserId,Password,Remark,Department,Class," & _
@@ -202,6 +202,8 @@ L1:
                         "'','','','','','',@c1,@c5,'',0,'','',@c17,'','','" & Date.Now.ToString & "')"
 
                 Dim SQLIns As New SqlCommand(StrSql, cnTpForms)
+                SQLIns.Parameters.AddWithValue("@AssesseeNo", intAssesseeNo)
+                SQLIns.Parameters.AddWithValue("@DeductorId", intDeductorId)
                 For intCol As Integer = 1 To 17
                     ' Empty cells are sent as an empty string because a Nothing value would leave
                     ' the parameter unsent.
