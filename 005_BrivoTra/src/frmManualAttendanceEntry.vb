@@ -135,9 +135,8 @@ Partial Public Class frmManualAttendanceEntry
 560:    blnFormLoadInProgress = False
 565:    mskDate.Text = Format(Today, "dd/MM/yyyy")
 
-        ' The load flag is already False, but the combos were set to index 0 while it was still
-        ' True. So the grid stays empty until a filter changes, and by then the access status
-        ' below is set.
+        ' The combos were set to index 0 while the load flag was still True, so the employee list
+        ' is loaded below, once the access status is set.
         If blnAdminLevel = False Then
             If PermittedOrganisations.Tables("PermittedOrganisations").Select("DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & "").Length > 0 Then
                 ' A DBNull AccessLevel becomes an empty string, which then matches only securables
@@ -180,6 +179,7 @@ Partial Public Class frmManualAttendanceEntry
                 blnAttendanceReadOnly = True
             End If
         End If
+        cboGroup_SelectedIndexChanged(sender, e)
 
 ' The error path also resumes here, so the flag is always cleared and later filter changes are not
 ' blocked.
