@@ -6,7 +6,61 @@ Imports FarPoint.Win.Spread
 Partial Public Class frmPaySlip
     Inherits System.Windows.Forms.Form
 
-    Private Sub butSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmPaySlip_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        On Error GoTo L1
+        FillPaperCombo()
+        sprPayslipOther.Visible = TPFormMain.blnCustomizePayslipVeltetra
+        sprPayslip.Visible = Not TPFormMain.blnCustomizePayslipVeltetra
+        ' The organisation's saved setting replaces the designed layout, and the grid shown is
+        ' written to Payslip.xml, where the payslips read it.
+        Dim adSetting As New SqlDataAdapter("Select * From PayslipSetting Where DeductorAssesseeNo=@DeductorAssesseeNo", TPFormMain.cnTpForms)
+        adSetting.SelectCommand.Parameters.Add("@DeductorAssesseeNo", SqlDbType.BigInt).Value = TPFormMain.intDeductorAssesseeNo
+        Dim dtSetting As New DataTable
+        adSetting.Fill(dtSetting)
+        Dim objSpread As FpSpread = IIf(TPFormMain.blnCustomizePayslipVeltetra, sprPayslipOther, sprPayslip)
+        If dtSetting.Rows.Count <> 0 Then
+            Dim drSetting As DataRow = dtSetting.Rows(0)
+            For intRow As Integer = 0 To cboPaperSize.Items.Count - 1
+                If CStr(cboPaperSize.Items(intRow)(0)) = drSetting("PaperName").ToString Then cboPaperSize.SelectedIndex = intRow
+            Next
+            txtPageBreak.Text = drSetting("PageBreak").ToString
+            txtLeftMargin.Text = drSetting("MarginLeft").ToString
+            txtTopMargin.Text = drSetting("MarginTop").ToString
+            txtRowHeight.Text = drSetting("SpreadRowHeight").ToString
+            txtFontSize.Text = drSetting("SpreadFontSize").ToString
+            chkShowPaidLeaveDetails.Checked = (drSetting("ShowLeaveDetails").ToString = "True")
+            chkShowSignature.Checked = (drSetting("ShowSignature").ToString = "True")
+            chkShowLoanDetails.Checked = (drSetting("ShowLoanDetails").ToString = "True")
+            txtPaidLeavesHeading.Text = drSetting("PaidLeavesHeading").ToString
+            txtPaidLeavesLabel1.Text = drSetting("PaidLeavesLabel1").ToString
+            txtPaidLeavesLabel2.Text = drSetting("PaidLeavesLabel2").ToString
+            txtPaidLeavesLabel3.Text = drSetting("PaidLeavesLabel3").ToString
+            txtLoanHead.Text = drSetting("LoanHeading").ToString
+            txtLoanDate.Text = drSetting("LoanLabel1").ToString
+            txtLoanAmt.Text = drSetting("LoanLabel2").ToString
+            txtLoanBal.Text = drSetting("LoanLabel3").ToString
+            txtLoanPaid.Text = drSetting("LoanLabel4").ToString
+            txtLoanDescrp.Text = drSetting("LoanLabel5").ToString
+            txtLoanAcctNo.Text = drSetting("LoanLabel6").ToString
+            If Not IsDBNull(drSetting("AuthorisedSignature")) Then
+                picSignature.BackgroundImage = Image.FromStream(New System.IO.MemoryStream(CType(drSetting("AuthorisedSignature"), Byte())))
+            End If
+            If Not IsDBNull(drSetting("SpreadFile")) Then
+                Dim spdOpen As New FpSpread
+                FarPoint.Win.Spread.Model.SpreadSerializer.OpenXml(spdOpen, New System.IO.MemoryStream(CType(drSetting("SpreadFile"), Byte())))
+                objSpread.Sheets.Clear()
+                objSpread.Sheets.Add(spdOpen.ActiveSheet)
+            End If
+        End If
+        objSpread.Save(Application.StartupPath.ToString + "\Payslip.xml", False)
+L0:
+        Exit Sub
+L1:
+        LogError(Err.Description, "frmPaySlip - frmPaySlip_Load", True)
+        Resume L0
+    End Sub
+
+    Private Sub butSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSave.Click
         On Error GoTo L1
         'Save the Spread to XML file
         Dim bytAuthSig() As Byte
@@ -111,7 +165,7 @@ L1:
 
     End Sub
 
-    Public Sub butPrintPayslip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub butPrintPayslip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPrintPayslip.Click
         PrintPayslip()
     End Sub
     Public Sub PrintPayslip()
@@ -179,7 +233,7 @@ L1:
         LogError(Err.Description, "frmPaySlip - PrintPayslip", True)
         Resume L0
     End Sub
-    Private Sub mnuHideRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuHideRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHideRow.Click
         If TPFormMain.blnCustomizePayslipVeltetra Then
             ' Only the active row is hidden. Show Hidden Rows makes every row of the sheet visible
             ' again.
@@ -189,7 +243,7 @@ L1:
         End If
     End Sub
 
-    Private Sub mnuShowHiddenRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuShowHiddenRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuShowHiddenRow.Click
         Dim intTotalofFPRows As Integer
         Dim intRow As Integer
         If TPFormMain.blnCustomizePayslipVeltetra Then
@@ -206,7 +260,7 @@ L1:
         End If
     End Sub
     'Browse the picture and Display the in Logo cell
-    Private Sub mnuBrowseLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBrowseLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBrowseLogo.Click
         On Error GoTo L1
         Dim OFD As OpenFileDialog
         Dim imgCellType As New FarPoint.Win.Spread.CellType.ImageCellType()
