@@ -10,7 +10,7 @@ Imports Newtonsoft.Json
 Partial Public Class frmPFeReturn
     Inherits System.Windows.Forms.Form
 
-    Private Sub cboMonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboMonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMonth.SelectedIndexChanged
         Dim strDateFrom As String
         Dim strDateTo As String
 

@@ -11,7 +11,7 @@ Imports FarPoint.Excel
 Partial Public Class frmPFeReturn
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnPrepareFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPrepareFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrepareFile.Click
         Dim strContent As String
         Dim strFileName As String = Nothing
         Try
@@ -71,7 +71,7 @@ Partial Public Class frmPFeReturn
         End Try
     End Sub
 
-    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim SqlCom As New SqlClient.SqlCommand
         ' Removes only the saved return for the current deductor, the chosen month and the chosen
         ' year.
@@ -87,11 +87,11 @@ Partial Public Class frmPFeReturn
         MsgBox("Details Deleted Sucessfully!", MsgBoxStyle.Information)
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 
-    Private Sub ExportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click
         ExportoExcel(sprPF)
     End Sub
 

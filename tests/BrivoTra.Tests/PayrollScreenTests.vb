@@ -29,4 +29,29 @@ Public Class PayrollScreenTests
         Assert.True(f.chkShowSignature.Checked)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub OldPfReturnIsFilledFromTheSalariesSavedWrittenToAFileAndDeleted()
+        FormsOrg.Open()
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable,PFAccountNo) Values(1,@p0,1,'1234')", FormsOrg.AssesseeNo)
+        Main.PFEReturnToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFeReturn
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,Wages,PF,GrossSalary) Values(@p0,1,@p1,'APR',8000,960,8000)", FormsOrg.AssesseeNo, Left(f.cboFinancialYear.Text, 4))
+        f.cboMonth.Text = "APR"
+        Answering(Sub() f.btnFillfrmSalary.PerformClick())
+        ' Above the 6500 ceiling the pension share is fixed at 541 and the rest of the 12% goes to the fund.
+        Assert.Equal({"1234", "Asha Rao", "541", "419"}, {f.sprPF_Sheet1.Cells(0, 0).Text, f.sprPF_Sheet1.Cells(0, 1).Text, f.sprPF_Sheet1.Cells(0, 6).Text, f.sprPF_Sheet1.Cells(0, 8).Text})
+        Assert.Contains("Details Saved Sucessfully!", Answering(Sub() f.btnSave.PerformClick()))
+        Assert.Equal("Asha Rao", Scalar("Select MemberName From PFeReturn Where DeductorAssesseeNo=@p0 And PFMonth='APR'", FormsOrg.AssesseeNo))
+        Dim file = Path.Combine(Path.GetTempPath(), "pf-ereturn-test.txt")
+        Assert.Contains("File Generated Succesfully", Answering(Sub() f.btnPrepareFile.PerformClick(), Sub(d) ChooseFile(d, file), "Yes"))
+        Dim fields = IO.File.ReadAllLines(file).Single().Split({"#~#"}, StringSplitOptions.None)
+        IO.File.Delete(file)
+        Assert.Equal({"1234", "Asha Rao", "8000"}, fields.Take(3).ToArray())
+        Answering(Sub() f.btnDelete.PerformClick())
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From PFeReturn Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo)))
+        Assert.Equal("", f.sprPF_Sheet1.Cells(0, 1).Text)
+        f.btnClose.PerformClick()
+        Assert.False(f.Visible)
+    End Sub
 End Class
