@@ -11,7 +11,7 @@ Partial Public Class frmESalaryTransfer
     ''' IFSC and salary payable, and a grand-total row follows. Any runtime error is logged and
     ''' execution resumes at L4, so the reader is closed on both paths.
     ''' </summary>
-    Private Sub optFormat3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub optFormat3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optFormat3.CheckedChanged
         On Error GoTo L5
         Dim SqlCmdAdp As New SqlClient.SqlDataAdapter
         Dim strFilter, strSort As String
@@ -201,7 +201,7 @@ L5:
         Resume L4
     End Sub
 
-    Private Sub cboOperator_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboOperator_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboOperator.SelectedIndexChanged
 
     End Sub
 End Class

@@ -197,7 +197,7 @@ ErrHandler:
         LogError(Err.Description, "frmESalaryTransfer-GenerateAxisBankFile", True)
         Resume ExitSub
     End Sub
-    Private Sub sprEtransferFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sprEtransferFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sprEtransferFile.Click
 
     End Sub
 
@@ -206,14 +206,38 @@ ErrHandler:
     End Sub
 
     Private Sub frmESalaryTransfer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-
+        Try
+            ' The employees paid in the month the salary screen handed on (strMonth, strFinancialYear),
+            ' with the account each uses for salary transfer; the bank handlers add their own bank
+            ' filter and order. The month must be one of the list's, and the numbers are numbers.
+            strETransferQuery = ""
+            If Array.IndexOf(New String() {"JAN", "FEB", "MAR", "APR", "MAY", "JUN", "JUL", "AUG", "SEP", "OCT", "NOV", "DEC"}, UCase(strMonth)) = -1 Then Exit Sub
+            strETransferQuery = "Select D.EmployeeID,D.EmpID,D.SrNo,D.FirstName,D.MiddleName,D.LastName,C.BankName,C.BranchName,C.BranchName As Branch," & _
+                " C.AccountNo,C.IFSCCode,C.BSRCode,A.SalaryPayable From [Monthly Salary Details] A" & _
+                " Inner Join [EmployeeInfo] D On D.EmployeeId=A.EmployeeID" & _
+                " Inner Join [DeductorBankDetails] C On C.AssesseeNo=D.AssesseeNo" & _
+                " Where A.DeductorAssesseeNo=" & CLng(intDeductorAssesseeNo).ToString & " And D.DeductorId=" & CLng(intDeductorId).ToString & _
+                " And A.FY='" & CLng(Val(Microsoft.VisualBasic.Left(strFinancialYear, 4))).ToString & "' And Upper(A.SalMonth)='" & UCase(strMonth) & "'" & _
+                " And C.UseForSalaryTransfer=1"
+            ' The organisation's own accounts, as "bank | account number", which the handlers split.
+            cboBankList1.Items.Clear()
+            Dim dtBanks As New DataTable
+            Dim adBanks As New SqlDataAdapter("Select BankName,AccountNo From [DeductorBankDetails] Where AssesseeNo=@AssesseeNo And BankName Is Not Null Order By BankName", cnTpForms)
+            adBanks.SelectCommand.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
+            adBanks.Fill(dtBanks)
+            For Each drBank As DataRow In dtBanks.Rows
+                cboBankList1.Items.Add(drBank("BankName").ToString.Trim & " | " & drBank("AccountNo").ToString.Trim)
+            Next
+        Catch ex As Exception
+            LogError(ex.ToString, "frmESalaryTransfer - frmESalaryTransfer_Load", True)
+        End Try
     End Sub
     Sub New()
         InitializeComponent()
         MdiParent = My.Forms.frmTaxProMainForm
     End Sub
 
-    Private Sub PrintSheetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PrintSheetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintSheetToolStripMenuItem.Click
         If cboBankList1.SelectedIndex = -1 Then Exit Sub
         Dim strBankDetails(2) As String
         strBankDetails = Split(cboBankList1.Text, "|")
@@ -226,7 +250,7 @@ ErrHandler:
         End If
     End Sub
 
-    Private Sub ExportToExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportToExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToExcelToolStripMenuItem.Click
         Try
             ' Export runs only when a spread control has focus.
             If TypeOf ActiveControl Is FarPoint.Win.Spread.FpSpread Then
@@ -243,14 +267,14 @@ ErrHandler:
     ''' <summary>
     ''' Each format option shows exactly one of the four file spreads.
     ''' </summary>
-    Private Sub optFormat1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub optFormat1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optFormat1.CheckedChanged
         sprFile.Visible = True
         sprFile2.Visible = False
         sprFile3.Visible = False
         sprFile4.Visible = False
     End Sub
 
-    Private Sub optFormat2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub optFormat2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optFormat2.CheckedChanged
         sprFile.Visible = False
         sprFile2.Visible = True
         sprFile3.Visible = False

@@ -8,7 +8,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmESalaryTransfer
     Inherits System.Windows.Forms.Form
 
-    Private Sub cboBankList1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cboBankList1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboBankList1.SelectedIndexChanged
         On Error GoTo err_Renamed
         If cboBankList1.SelectedIndex = -1 Then Exit Sub
         Dim strTemp_ARRAY(2) As String
@@ -187,7 +187,7 @@ err_Renamed:
     ''' This only swaps the visible grid and does not rerun the query. sprFile4 shows the rows from
     ''' the last bank selection until a bank is picked again.
     ''' </summary>
-    Private Sub optFormat4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub optFormat4_CheckedChanged(sender As Object, e As EventArgs) Handles optFormat4.CheckedChanged
         sprFile.Visible = False
         sprFile2.Visible = False
         sprFile3.Visible = False

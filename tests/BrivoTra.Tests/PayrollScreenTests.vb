@@ -54,4 +54,29 @@ Public Class PayrollScreenTests
         f.btnClose.PerformClick()
         Assert.False(f.Visible)
     End Sub
+
+    <Fact>
+    Public Sub BankTransferFileListsTheMonthsSalariesPaidIntoTheBank()
+        FormsOrg.Open()
+        Dim fy = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo) Values(@p0,'AXIS BANK','910010012345678')", FormsOrg.AssesseeNo)
+        Exec("Update [EmployeeInfo] Set AssesseeNo=7011 Where EmployeeId=1")
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo,IFSCCode,UseForSalaryTransfer) Values(7011,'Axis Bank','920020034567','UTIB0000001',1)")
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,SalaryPayable) Values(@p0,1,@p1,'APR',16000,15000),(@p0,2,@p1,'APR',12000,11000)", FormsOrg.AssesseeNo, Left(fy, 4))
+        ' As the salary screen's e-transfer item hands the month on and opens the form.
+        BrivoTra.TPFormMain.strMonth = "APR"
+        BrivoTra.TPFormMain.strFinancialYear = fy
+        BrivoTra.TPFormMain.strSalPeriod = "Apr" & Right(Left(fy, 4), 2)
+        Dim f = BrivoTra.My.MyProject.Forms.frmESalaryTransfer
+        f.Show()
+        Assert.Equal({"AXIS BANK | 910010012345678"}, f.cboBankList1.Items.Cast(Of String)().ToArray())
+        Answering(Sub() f.cboBankList1.SelectedIndex = 0, Sub(d) DirectCast(d.AcceptButton, Button).PerformClick())
+        Dim file = f.lblFileName.Text.Substring("Your Text file is created on - ".Length)
+        Dim text = IO.File.ReadAllText(file)
+        IO.File.Delete(file)
+        Assert.Contains("920020034567", text)
+        Assert.Contains("15000", text)
+        Assert.DoesNotContain("11000", text) ' the other employee has no transfer account
+        f.Close()
+    End Sub
 End Class
