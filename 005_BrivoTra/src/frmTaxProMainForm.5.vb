@@ -498,6 +498,23 @@ L1:     LogError(Err.Description, "ShiftRotattionCOntrolToolStripMenuItem_Click"
         End If
     End Sub
 
+    Private Sub ChallanToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChallanToolStripMenuItem1.Click
+        If frmOrganisationIndex.blnWorkInitialised = True Then
+            MsgBox("Please Update the Details.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If intDeductorAssesseeNo = 0 Then
+            MsgBox("Please select the Organisation.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If frmESICChallan.Visible = True Then
+            frmESICChallan.BringToFront()
+        Else
+            frmESICChallan.Show()
+            frmESICChallan.BringToFront()
+        End If
+    End Sub
+
     Private Sub mnuEsicDeclaration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEsicDeclaration.Click
         If frmOrganisationIndex.blnWorkInitialised = True Then
             MsgBox("Please Update the Details.", MsgBoxStyle.Information)

@@ -79,4 +79,25 @@ Public Class PayrollScreenTests
         Assert.DoesNotContain("11000", text) ' the other employee has no transfer account
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub EsicChallanTotalsTheMonthsContributionsAndPreviewsThem()
+        FormsOrg.Open()
+        Exec("Insert Into [Employer ESIC Registration Form](DeductorAssesseeNo,ESICodeNo) Values(@p0,'31000123450000999')", FormsOrg.AssesseeNo)
+        Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,ESIC,EmployerESICCon) Values(@p0,1,@p1,'APR',15000,113,488),(@p0,2,@p1,'APR',20000,150,650),(@p0,1,@p1,'MAY',15000,113,488)", FormsOrg.AssesseeNo, fy)
+        Main.ChallanToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmESICChallan
+        Assert.Equal("31000123450000999", f.txtEmployerCode.Text)
+        f.cboMonth.Text = "APR"
+        Assert.Equal({"2", "35000", "263", "1138"}, {f.txtNoOfEmployees.Text, f.txtTotalWages.Text, f.txtEmployeeShare.Text, f.txtEmployerShare.Text})
+        f.txtInterest.Text = "9"
+        Assert.Equal("1410", f.txtTotal.Text)
+        f.btnPreview.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.IsType(Of BrivoTra.ESICCHallanNew)(report)
+        Assert.Equal("1410", FormsOrg.Text(report, "txtTotal"))
+        Assert.Equal("APR " & fy, FormsOrg.Text(report, "txtMonth"))
+        Answering(Sub() f.Close())
+    End Sub
 End Class
