@@ -109,6 +109,67 @@ Partial Class frmTDSComputation
         '
         Me.sprEmployeeTDSSheet_Sheet1.Reset()
         Me.sprEmployeeTDSSheet_Sheet1.SheetName = "Sheet1"
+        Me.sprEmployeeTDSSheet_Sheet1.ColumnCount = 30
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(0).Label = "Employee Name"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(1).Label = "New Regime u/s 115BAC"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(2).Label = "Estimated"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(3).Label = "No. of Months"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(4).Label = "Estimated TDS"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(5).Label = "Y to D"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(6).Label = "Gross Salary"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(7).Label = "Actual TDS"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(8).Label = "Employee ID"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(9).Label = "TDS Deducted"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(10).Label = "Balance TDS"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(11).Label = "Adjust"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(12).Label = "Gross Salary"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(13).Label = "Exempt u/s 10"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(14).Label = "Loss from HP / Other Income"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(15).Label = "Investment u/s 80CCE"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(16).Label = "Other Deductions"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(17).Label = "Deduction u/s 16(iii)"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(18).Label = "Entertainment Allowance"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(19).Label = "Value of Perquisites"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(20).Label = "Profit in Lieu of Salary"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(21).Label = "Relief u/s 89"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(22).Label = "PAN"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(23).Label = "Date of Birth"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(24).Label = "Sex"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(25).Label = "City"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(26).Label = "Assessee No"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(27).Label = "Leaving Date"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(28).Label = "Joining Date"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(29).Label = "Physically Handicapped"
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(1).CellType = New FarPoint.Win.Spread.CellType.CheckBoxCellType()
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(2).CellType = New FarPoint.Win.Spread.CellType.CheckBoxCellType()
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(5).CellType = New FarPoint.Win.Spread.CellType.CheckBoxCellType()
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(6).CellType = New FarPoint.Win.Spread.CellType.CheckBoxCellType()
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(29).CellType = New FarPoint.Win.Spread.CellType.CheckBoxCellType()
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(11).CellType = New FarPoint.Win.Spread.CellType.ButtonCellType() With {.Text = "Adjust", .ButtonColor = System.Drawing.Color.FromArgb(CType(CType(195, Byte), Integer), CType(CType(225, Byte), Integer), CType(CType(255, Byte), Integer))}
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(0).Locked = True
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(3).Locked = True
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(4).Locked = True
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(10).Locked = True
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(8).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(12).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(13).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(14).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(15).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(16).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(17).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(18).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(19).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(20).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(21).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(22).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(23).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(24).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(25).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(26).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(27).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(28).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(29).Visible = False
+        Me.sprEmployeeTDSSheet_Sheet1.Columns.Get(0).Width = 180!
         '
         'lblEmployeeName
         '
@@ -237,6 +298,22 @@ Partial Class frmTDSComputation
         '
         Me.sprTDSBifurcations_Sheet1.Reset()
         Me.sprTDSBifurcations_Sheet1.SheetName = "Sheet1"
+        Me.sprTDSBifurcations_Sheet1.ColumnCount = 7
+        Me.sprTDSBifurcations_Sheet1.RowCount = 13
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(0).Label = "Month"
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(1).Label = "TDS Basis"
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(2).Label = "TDS"
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(3).Label = "Surcharge"
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(4).Label = "Education Cess"
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(5).Label = "Total"
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(6).Label = "Date of Payment"
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(0).Locked = True
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(1).Locked = True
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(2).Locked = True
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(3).Locked = True
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(4).Locked = True
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(5).Locked = True
+        Me.sprTDSBifurcations_Sheet1.Columns.Get(6).Locked = True
         '
         'btnHideTDS
         '
@@ -424,6 +501,26 @@ Partial Class frmTDSComputation
         '
         Me.sprTaxRate_Sheet1.Reset()
         Me.sprTaxRate_Sheet1.SheetName = "Sheet1"
+        Me.sprTaxRate_Sheet1.ColumnCount = 19
+        Me.sprTaxRate_Sheet1.Columns.Get(0).Label = "Financial Year"
+        Me.sprTaxRate_Sheet1.Columns.Get(1).Label = "Upper Slab Limit"
+        Me.sprTaxRate_Sheet1.Columns.Get(2).Label = "Upper Slab Rate"
+        Me.sprTaxRate_Sheet1.Columns.Get(3).Label = "Middle Slab Limit"
+        Me.sprTaxRate_Sheet1.Columns.Get(4).Label = "Middle Slab Rate"
+        Me.sprTaxRate_Sheet1.Columns.Get(5).Label = "Exemption Limit"
+        Me.sprTaxRate_Sheet1.Columns.Get(6).Label = "Lower Slab Rate"
+        Me.sprTaxRate_Sheet1.Columns.Get(7).Label = ""
+        Me.sprTaxRate_Sheet1.Columns.Get(8).Label = ""
+        Me.sprTaxRate_Sheet1.Columns.Get(9).Label = ""
+        Me.sprTaxRate_Sheet1.Columns.Get(10).Label = ""
+        Me.sprTaxRate_Sheet1.Columns.Get(11).Label = ""
+        Me.sprTaxRate_Sheet1.Columns.Get(12).Label = ""
+        Me.sprTaxRate_Sheet1.Columns.Get(13).Label = ""
+        Me.sprTaxRate_Sheet1.Columns.Get(14).Label = ""
+        Me.sprTaxRate_Sheet1.Columns.Get(15).Label = "Surcharge Limit"
+        Me.sprTaxRate_Sheet1.Columns.Get(16).Label = "Surcharge Rate"
+        Me.sprTaxRate_Sheet1.Columns.Get(17).Label = "Surcharge Upper Limit"
+        Me.sprTaxRate_Sheet1.Columns.Get(18).Label = "Upper Surcharge Rate"
         '
         'lblTDSCOmputationMonth
         '
@@ -504,6 +601,21 @@ Partial Class frmTDSComputation
         '
         Me.sprTDSAdjustment_Sheet1.Reset()
         Me.sprTDSAdjustment_Sheet1.SheetName = "Sheet1"
+        Me.sprTDSAdjustment_Sheet1.ColumnCount = 8
+        Me.sprTDSAdjustment_Sheet1.RowCount = 12
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(0).Label = "Month"
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(1).Label = "Tax"
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(2).Label = "Surcharge"
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(3).Label = "Education Cess"
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(4).Label = "Total TDS"
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(5).Label = "Month ID"
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(6).Label = "TDS Type"
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(7).Label = "TDS Basis"
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(0).Locked = True
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(4).Locked = True
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(7).Locked = True
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(5).Visible = False
+        Me.sprTDSAdjustment_Sheet1.Columns.Get(6).Visible = False
         '
         'btnAutocalculateTDSForAllEmployees
         '

@@ -100,4 +100,26 @@ Public Class PayrollScreenTests
         Assert.Equal("APR " & fy, FormsOrg.Text(report, "txtMonth"))
         Answering(Sub() f.Close())
     End Sub
+
+    ''' <summary>A left click on a cell of a grid, as the mouse gives it.</summary>
+    Private Shared Sub ClickCell(spread As FarPoint.Win.Spread.FpSpread, row As Integer, col As Integer)
+        Const Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim rect = DirectCast(spread.GetType().GetMethod("CellRect", Flags).Invoke(spread, {row, col}), Drawing.Rectangle)
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(spread, {New MouseEventArgs(MouseButtons.Left, 1, rect.X + 2, rect.Y + 2, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub TdsComputationGridTicksItsBasesAndOpensTheAdjustmentOfAnEmployee()
+        Org.Ready()
+        RunMenu("DefineTDSDetailsToolStripMenuItem1_Click")
+        Dim f = BrivoTra.My.MyProject.Forms.frmTDSComputation
+        Dim sheet = f.sprEmployeeTDSSheet_Sheet1
+        Assert.Equal({"Employee Name", "Estimated", "Y to D", "Adjust"}, {sheet.Columns(0).Label, sheet.Columns(2).Label, sheet.Columns(5).Label, sheet.Columns(11).Label})
+        Answering(Sub() ClickCell(f.sprEmployeeTDSSheet, 0, 2))
+        Assert.True(CBool(sheet.Cells(0, 2).Value))
+        Answering(Sub() ClickCell(f.sprEmployeeTDSSheet, 0, 11))
+        Assert.True(f.grpTDSAdjustment.Visible)
+        Assert.Equal("Month", f.sprTDSAdjustment_Sheet1.Columns(0).Label)
+        Assert.Equal(12, f.sprTDSAdjustment_Sheet1.RowCount)
+    End Sub
 End Class
