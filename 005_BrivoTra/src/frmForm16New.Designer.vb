@@ -345,6 +345,17 @@ Partial Class frmForm16New
         '
         Me.sprDeductions_Sheet1.Reset()
         Me.sprDeductions_Sheet1.SheetName = "Sheet1"
+        Me.sprDeductions_Sheet1.ColumnCount = 5
+        Me.sprDeductions_Sheet1.Columns.Get(0).Label = "Description"
+        Me.sprDeductions_Sheet1.Columns.Get(1).Label = "Section"
+        Me.sprDeductions_Sheet1.Columns.Get(2).Label = "Gross Amount"
+        Me.sprDeductions_Sheet1.Columns.Get(3).Label = "Qualifying Amount"
+        Me.sprDeductions_Sheet1.Columns.Get(4).Label = "Deductible Amount"
+        Me.sprDeductions_Sheet1.Columns.Get(0).CellType = New FarPoint.Win.Spread.CellType.ComboBoxCellType() With {.Editable = True, .Items = New String() {"Mediclaim Insurance Premium", "Maintenance & Treatment of Handicapped Dependent", "Medical Treatment of Specified Disease", "Repayment of Loan for Higher Education", "Donations for Scientific Research or Rural Development", "Permanent Physical Disability", "Profits from industrial undertakings engaged in Infrastructure development, etc", "Profits from industrial undertakings other than Infrastructure development", "Royalty income of aurthors of books other than text books", "Royalty on patents", "Interest on Investments & Deposites", "Rent Paid for Residential Accomodtion", "Donations to Certain Funds, Charitable Institutions", "Other Deduction under Chapter VIA"}}
+        Me.sprDeductions_Sheet1.Columns.Get(2).CellType = New FarPoint.Win.Spread.CellType.NumberCellType()
+        Me.sprDeductions_Sheet1.Columns.Get(3).CellType = New FarPoint.Win.Spread.CellType.NumberCellType()
+        Me.sprDeductions_Sheet1.Columns.Get(4).CellType = New FarPoint.Win.Spread.CellType.NumberCellType()
+        Me.sprDeductions_Sheet1.Columns.Get(0).Width = 250!
         '
         'TextBox73
         '
@@ -1209,6 +1220,11 @@ Partial Class frmForm16New
         '
         Me.SprLessAllownace_Sheet1.Reset()
         Me.SprLessAllownace_Sheet1.SheetName = "Sheet1"
+        Me.SprLessAllownace_Sheet1.ColumnCount = 2
+        Me.SprLessAllownace_Sheet1.Columns.Get(0).Label = "Allowance Exempt u/s 10"
+        Me.SprLessAllownace_Sheet1.Columns.Get(1).Label = "Amount"
+        Me.SprLessAllownace_Sheet1.Columns.Get(1).CellType = New FarPoint.Win.Spread.CellType.NumberCellType()
+        Me.SprLessAllownace_Sheet1.Columns.Get(0).Width = 200!
         '
         'SprAnyOtherIncome
         '
@@ -1222,6 +1238,11 @@ Partial Class frmForm16New
         '
         Me.SprAnyOtherIncome_Sheet1.Reset()
         Me.SprAnyOtherIncome_Sheet1.SheetName = "Sheet1"
+        Me.SprAnyOtherIncome_Sheet1.ColumnCount = 2
+        Me.SprAnyOtherIncome_Sheet1.Columns.Get(0).Label = "Other Income"
+        Me.SprAnyOtherIncome_Sheet1.Columns.Get(1).Label = "Amount"
+        Me.SprAnyOtherIncome_Sheet1.Columns.Get(1).CellType = New FarPoint.Win.Spread.CellType.NumberCellType()
+        Me.SprAnyOtherIncome_Sheet1.Columns.Get(0).Width = 200!
         '
         'GroupBox5
         '
@@ -1282,6 +1303,12 @@ Partial Class frmForm16New
         '
         Me.SprTDSBIN_Sheet1.Reset()
         Me.SprTDSBIN_Sheet1.SheetName = "Sheet1"
+        Me.SprTDSBIN_Sheet1.ColumnCount = 4
+        Me.SprTDSBIN_Sheet1.Columns.Get(0).Label = "Tax Deposited"
+        Me.SprTDSBIN_Sheet1.Columns.Get(1).Label = "Receipt No. of Form 24G"
+        Me.SprTDSBIN_Sheet1.Columns.Get(2).Label = "DDO Sequence No."
+        Me.SprTDSBIN_Sheet1.Columns.Get(3).Label = "Date of Deposit"
+        Me.SprTDSBIN_Sheet1.Columns.Get(0).CellType = New FarPoint.Win.Spread.CellType.NumberCellType()
         '
         'Label41
         '
@@ -1301,6 +1328,12 @@ Partial Class frmForm16New
         '
         Me.SprTDSCIN_Sheet1.Reset()
         Me.SprTDSCIN_Sheet1.SheetName = "Sheet1"
+        Me.SprTDSCIN_Sheet1.ColumnCount = 4
+        Me.SprTDSCIN_Sheet1.Columns.Get(0).Label = "Tax Deposited"
+        Me.SprTDSCIN_Sheet1.Columns.Get(1).Label = "BSR Code"
+        Me.SprTDSCIN_Sheet1.Columns.Get(2).Label = "Date of Deposit"
+        Me.SprTDSCIN_Sheet1.Columns.Get(3).Label = "Challan Serial No."
+        Me.SprTDSCIN_Sheet1.Columns.Get(0).CellType = New FarPoint.Win.Spread.CellType.NumberCellType()
         '
         'Label43
         '
@@ -2008,6 +2041,13 @@ Partial Class frmForm16New
         '
         Me.SprInvestment_Sheet1.Reset()
         Me.SprInvestment_Sheet1.SheetName = "Sheet1"
+        Me.SprInvestment_Sheet1.ColumnCount = 3
+        Me.SprInvestment_Sheet1.Columns.Get(0).Label = "Description"
+        Me.SprInvestment_Sheet1.Columns.Get(1).Label = "Section"
+        Me.SprInvestment_Sheet1.Columns.Get(2).Label = "Deductible Amount"
+        Me.SprInvestment_Sheet1.Columns.Get(0).CellType = New FarPoint.Win.Spread.CellType.ComboBoxCellType() With {.Editable = True, .Items = New String() {"Life Insurance Premia", "Public Provident Fund", "Statutory Provident Fund", "Recognised Provident Fund", "National Saving Certificate", "Accrued Interest on NSC", "House Loan Repayment (HBA)", "Unit Linked Insurance Plan", "Group Insurance Scheme", "IDBI Bonds", "ICICI Bonds", "Deferred Annuity Scheme", "Approved Superannuation Fund", "Tuition Fees", "Post Office Saving Bank (CTD)", "Eligible Equity Shares or Debentures", "Units of Approved Mutual Fund", "Central Government Security", "Deposit Scheme by Central Government", "Infrastructure Bonds", "Contribution to Pension Funds u/s 80CCC", "Employees Contribution to Pension Scheme of Central Govt. u/s 80CCD", "Contribution by the Central Govt. to Pension Scheme u/s 80CCD", "Other(Specify)"}}
+        Me.SprInvestment_Sheet1.Columns.Get(2).CellType = New FarPoint.Win.Spread.CellType.NumberCellType()
+        Me.SprInvestment_Sheet1.Columns.Get(0).Width = 250!
         '
         'GroupBox3
         '

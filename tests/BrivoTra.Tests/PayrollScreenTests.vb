@@ -122,4 +122,20 @@ Public Class PayrollScreenTests
         Assert.Equal("Month", f.sprTDSAdjustment_Sheet1.Columns(0).Label)
         Assert.Equal(12, f.sprTDSAdjustment_Sheet1.RowCount)
     End Sub
+
+    <Fact>
+    Public Sub Form16DeductionPickedFromItsListTakesItsSection()
+        Org.Ready()
+        RunMenu("Form16FY1112ToolStripMenuItem_Click")
+        Dim f = BrivoTra.My.MyProject.Forms.frmForm16New
+        Assert.Equal({"Description", "Section", "Deductible Amount"}, {f.SprInvestment_Sheet1.Columns(0).Label, f.SprInvestment_Sheet1.Columns(1).Label, f.SprInvestment_Sheet1.Columns(2).Label})
+        ClickCell(f.sprDeductions, 0, 0)
+        Dim box = f.sprDeductions.Controls.OfType(Of ComboBox)().Single()
+        box.SelectedIndex = box.FindStringExact("Mediclaim Insurance Premium")
+        Const Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Flags).Invoke(box, {EventArgs.Empty})
+        GetType(ComboBox).GetMethod("OnDropDownClosed", Flags).Invoke(box, {EventArgs.Empty})
+        Assert.Equal("80D", f.sprDeductions_Sheet1.Cells(0, 1).Text)
+        f.Close()
+    End Sub
 End Class
