@@ -314,7 +314,7 @@ Partial Public Class frmPaySlip
         'lnkCopyData
         '
         Me.lnkCopyData.AutoSize = True
-        Me.lnkCopyData.Location = New System.Drawing.Point(700, 15)
+        Me.lnkCopyData.Location = New System.Drawing.Point(760, 42)
         Me.lnkCopyData.Name = "lnkCopyData"
         Me.lnkCopyData.Text = "Copy from another Organisation"
         '
