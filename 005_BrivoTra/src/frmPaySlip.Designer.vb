@@ -365,7 +365,6 @@ Partial Public Class frmPaySlip
         '
         Me.mnuLoadDefaultPayslip.Name = "mnuLoadDefaultPayslip"
         Me.mnuLoadDefaultPayslip.Text = "Load Default Payslip"
-        Me.mnuLoadDefaultPayslip.Visible = False
         '
         'ContextMenuStrip2
         '
