@@ -61,6 +61,7 @@ Partial Public Class frmESalaryTransfer
         decTotalPayable = 0
 
         sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        AddTransferParameters(sqlCmdTPForms)
         ' A timeout of 0 makes the command wait indefinitely instead of failing after the default
         ' period.
         sqlCmdTPForms.CommandTimeout = 0

@@ -31,6 +31,7 @@ Partial Public Class frmESalaryTransfer
         StrSql = strETransferQuery
         StrSql = StrSql & " And Upper(C.BankName) LIKE '%SARA%'"
         da = New SqlDataAdapter(StrSql, cnTpForms)
+        AddTransferParameters(da.SelectCommand)
         da.SelectCommand.CommandTimeout = 0
         da.Fill(ds, "EmployeeDetails")
         Dim strAcNoTemp As String
@@ -155,6 +156,7 @@ Err_Handler:
 
         ds.Clear()
         da = New SqlDataAdapter(StrSql, cnTpForms)
+        AddTransferParameters(da.SelectCommand)
         da.Fill(ds, "EmployeePaymentDetails")
         ' Clears data only; row count and cell formatting stay.
         sprFile_Sheet1.ClearRange(0, 0, sprFile_Sheet1.RowCount, sprFile_Sheet1.ColumnCount, True)

@@ -80,6 +80,7 @@ Partial Public Class frmESalaryTransfer
         StrSql = StrSql & " And Upper(C.BankName) LIKE '%AXIS%'"
 
         sqlAdapter = New SqlDataAdapter(StrSql, cnTpForms)
+        AddTransferParameters(sqlAdapter.SelectCommand)
         ' A timeout of 0 lets the query run without a time limit.
         sqlAdapter.SelectCommand.CommandTimeout = 0
         sqlAdapter.Fill(dsTable, "EmployeeDetails")
@@ -209,16 +210,13 @@ ErrHandler:
         Try
             ' The employees paid in the month the salary screen handed on (strMonth, strFinancialYear),
             ' with the account each uses for salary transfer; the bank handlers add their own bank
-            ' filter and order. The month must be one of the list's, and the numbers are numbers.
-            strETransferQuery = ""
-            If Array.IndexOf(New String() {"JAN", "FEB", "MAR", "APR", "MAY", "JUN", "JUL", "AUG", "SEP", "OCT", "NOV", "DEC"}, UCase(strMonth)) = -1 Then Exit Sub
+            ' filter and order, and its values through AddTransferParameters.
             strETransferQuery = "Select D.EmployeeID,D.EmpID,D.SrNo,D.FirstName,D.MiddleName,D.LastName,C.BankName,C.BranchName,C.BranchName As Branch," & _
                 " C.AccountNo,C.IFSCCode,C.BSRCode,A.SalaryPayable From [Monthly Salary Details] A" & _
                 " Inner Join [EmployeeInfo] D On D.EmployeeId=A.EmployeeID" & _
                 " Inner Join [DeductorBankDetails] C On C.AssesseeNo=D.AssesseeNo" & _
-                " Where A.DeductorAssesseeNo=" & CLng(intDeductorAssesseeNo).ToString & " And D.DeductorId=" & CLng(intDeductorId).ToString & _
-                " And A.FY='" & CLng(Val(Microsoft.VisualBasic.Left(strFinancialYear, 4))).ToString & "' And Upper(A.SalMonth)='" & UCase(strMonth) & "'" & _
-                " And C.UseForSalaryTransfer=1"
+                " Where A.DeductorAssesseeNo=@TransferAssesseeNo And D.DeductorId=@TransferDeductorId" & _
+                " And A.FY=@TransferFY And Upper(A.SalMonth)=@TransferMonth And C.UseForSalaryTransfer=1"
             ' The organisation's own accounts, as "bank | account number", which the handlers split.
             cboBankList1.Items.Clear()
             Dim dtBanks As New DataTable
@@ -232,6 +230,14 @@ ErrHandler:
             LogError(ex.ToString, "frmESalaryTransfer - frmESalaryTransfer_Load", True)
         End Try
     End Sub
+    ''' <summary>The values of strETransferQuery, as Load takes them from the salary screen.</summary>
+    Private Sub AddTransferParameters(ByVal cmd As SqlCommand)
+        cmd.Parameters.AddWithValue("@TransferAssesseeNo", intDeductorAssesseeNo)
+        cmd.Parameters.AddWithValue("@TransferDeductorId", intDeductorId)
+        cmd.Parameters.AddWithValue("@TransferFY", Val(Microsoft.VisualBasic.Left(strFinancialYear, 4)).ToString)
+        cmd.Parameters.AddWithValue("@TransferMonth", UCase(strMonth))
+    End Sub
+
     Sub New()
         InitializeComponent()
         MdiParent = My.Forms.frmTaxProMainForm

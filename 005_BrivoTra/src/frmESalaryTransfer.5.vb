@@ -108,6 +108,7 @@ Partial Public Class frmESalaryTransfer
                 Dim lngCount As Integer
                 Dim dblTotal As Double
                 sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                AddTransferParameters(sqlCmdTPForms)
                 ' This test must stay in step with the one that appends the LIKE clause, or the
                 ' query and its parameters won't match.
                 If optFormat4.Checked = False Then

@@ -25,6 +25,7 @@ Partial Public Class frmESalaryTransfer
         If sqlReaderTPForms IsNot Nothing AndAlso sqlReaderTPForms.IsClosed = False Then sqlReaderTPForms.Close()
         StrSql = strETransferQuery & " And (Upper(C.BankName) LIKE @BankName Or Upper(C.BankName) LIKE '%OBC%')"
         Dim sqlAdapter As New SqlDataAdapter(StrSql, cnTpForms)
+        AddTransferParameters(sqlAdapter.SelectCommand)
         sqlAdapter.SelectCommand.Parameters.AddWithValue("@BankName", "%" & UCase(strBankName) & "%")
         sqlAdapter.SelectCommand.CommandTimeout = 0
         sqlAdapter.Fill(dsTable, "EmployeeDetails")
