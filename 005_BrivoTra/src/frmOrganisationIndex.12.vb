@@ -99,6 +99,27 @@ Partial Public Class frmOrganisationIndex
     End Sub
 
     ''' <summary>
+    ''' The person responsible for the organisation's TDS again, as LoadDeductorInfo reads it, after
+    ''' its screen saved it.
+    ''' </summary>
+    Friend Sub LoadTDSAuthorityDetails()
+        adTDSAutority = OrganisationAdapter("Select * From [TDS Authority Details] Where DeductorAssesseeNo=@AssesseeNo")
+        TDSAuthority = New DataSet
+        adTDSAutority.Fill(TDSAuthority, "TDSAuthority")
+    End Sub
+
+    ''' <summary>
+    ''' The organisation's PF and ESIC registrations again, as LoadDeductorInfo reads them, after
+    ''' their screen saved them.
+    ''' </summary>
+    Friend Sub LoadPFESICMaster()
+        dsPFMaster = New DataSet
+        OrganisationAdapter("Select * From [Deductor PF Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsPFMaster, "PFMaster")
+        dsESICMaster = New DataSet
+        OrganisationAdapter("Select * From [Establishment ESIC Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsESICMaster, "ESICMaster")
+    End Sub
+
+    ''' <summary>
     ''' Empties the organisation fields and grids, as for a new organisation or an empty list.
     ''' </summary>
     Private Sub ClearDeductorDetails()

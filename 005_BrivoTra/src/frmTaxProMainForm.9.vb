@@ -60,6 +60,14 @@ Partial Public Class frmTaxProMainForm
         If MenuPermitted(TPESecurables.OrgPTRegDetails) Then ShowMenuForm(frmDeductorPTRegForm)
     End Sub
 
+    Public Sub PFToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PFToolStripMenuItem1.Click
+        If MenuPermitted(TPESecurables.OrgPFESICReg) Then ShowMenuForm(frmDeductorPFESICDetails)
+    End Sub
+
+    Public Sub TDSAuthorityDetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TDSAuthorityDetailsToolStripMenuItem.Click
+        If MenuPermitted(TPESecurables.TDSAuthority) Then ShowMenuForm(frmTDSAuthorityDetails)
+    End Sub
+
     Public Sub SalaryStructToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalaryStructToolStripMenuItem.Click
         If MenuPermitted(TPESecurables.SalaryStructure) Then ShowMenuForm(frmEmployeepayStructure)
     End Sub

@@ -296,7 +296,10 @@ CREATE TABLE [dbo].[Deductor PF Details] (
 	[PFRegistrationNo] [nvarchar] (100) NULL,
 	[PFState] [nvarchar] (100) NULL,
 	[EmployeeID] [bigint] NULL,
-	[CodeNo] [nvarchar] (100) NULL
+	[CodeNo] [nvarchar] (100) NULL,
+	[GroupCode] [nvarchar] (100) NULL,
+	[PFRegistrationDate] [nvarchar] (25) NULL,
+	[PFContributionRate] [float] NULL
 )
 GO
 
@@ -2185,8 +2188,20 @@ CREATE TABLE [dbo].[TCS Transaction Entry Table] (
 GO
 
 CREATE TABLE [dbo].[TDS Authority Details] (
-	[DeductorType] [nvarchar] (100) NULL,
-	[DeductorAssesseeNo] [bigint] NULL
+	[DeductorAssesseeNo] [bigint] NULL,
+	[PersonResponsibleName] [nvarchar] (100) NULL,
+	[PersonResponsibleDesignation] [nvarchar] (100) NULL,
+	[PRFlatNo] [nvarchar] (100) NULL,
+	[PRBuilding] [nvarchar] (100) NULL,
+	[PRRoad] [nvarchar] (100) NULL,
+	[PRArea] [nvarchar] (100) NULL,
+	[PRCity] [nvarchar] (100) NULL,
+	[PRState] [nvarchar] (100) NULL,
+	[PRPIN] [nvarchar] (100) NULL,
+	[PRSTD] [nvarchar] (100) NULL,
+	[PRTelephoneNo] [nvarchar] (100) NULL,
+	[PREmail] [nvarchar] (100) NULL,
+	[PRPAN] [nvarchar] (100) NULL
 )
 GO
 
