@@ -2,7 +2,7 @@ Partial Public Class frmOrganisationIndex
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Saves the organisation entered or changed, then shows it again as saved.
+    ''' Saves the organisation entered or changed, then lists and shows it again as saved.
     ''' </summary>
     Private Sub cmdAddUpdateDeductor1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddUpdateDeductor1.Click
         On Error GoTo L1
@@ -26,7 +26,13 @@ Partial Public Class frmOrganisationIndex
             blnNewDeductor = False
             LoadCompanyList()
         Else
-            lstAssesseeDisplay_SelectedIndexChanged(sender, e)
+            ' The list is built again, so that it shows the saved name, and the organisation is
+            ' picked again from it.
+            Dim lnDeductorId As Long = intDeductorId
+            LoadCompanyList()
+            For Each itmOrg As ListViewItem In lstAssesseeDisplay.Items
+                itmOrg.Selected = (Val(itmOrg.SubItems(0).Text) = lnDeductorId)
+            Next
         End If
 L0:     Me.Cursor = Cursors.Default
         Exit Sub
@@ -133,6 +139,14 @@ L1:     LogError(Err.Description, "frmAI - cmdNewDeductor_Click", True)
         frmTaxProMainForm.SalaryStructToolStripMenuItem_Click(sender, e)
     End Sub
 
+    Private Sub btnDeductorPFESICDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeductorPFESICDetails.Click
+        frmTaxProMainForm.PFToolStripMenuItem1_Click(sender, e)
+    End Sub
+
+    Private Sub btnTDSAuthorityDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTDSAuthorityDetails.Click
+        frmTaxProMainForm.TDSAuthorityDetailsToolStripMenuItem_Click(sender, e)
+    End Sub
+
     Private Sub btnDeductorPayStructure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeductorPayStructure.Click
         frmTaxProMainForm.ToolStripMenuItem8_Click(sender, e)
     End Sub
@@ -176,7 +190,11 @@ L1:     LogError(Err.Description, "frmAI - cmdNewDeductor_Click", True)
     End Sub
 
     Private Sub txtOrganisation_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAddress2.TextChanged, txtCellNo.TextChanged, txtDesignation.TextChanged, _
-            txtEmail.TextChanged, txtOrganisationCode.TextChanged, txtPAN.TextChanged, txtPIN.TextChanged, txtPhone.TextChanged, txtSTDCode.TextChanged, txtTAN.TextChanged, mskDOB.TextChanged
+            txtEmail.TextChanged, txtOrganisationCode.TextChanged, txtPAN.TextChanged, txtPIN.TextChanged, txtPhone.TextChanged, txtSTDCode.TextChanged, txtTAN.TextChanged, mskDOB.TextChanged, _
+            txtFirstName.TextChanged, txtMiddleName.TextChanged, txtLastName.TextChanged, txtAddress1.TextChanged, txtAddress3.TextChanged, txtAddress4.TextChanged, _
+            cboCity.TextChanged, txtDistrict.TextChanged, cboState.TextChanged, cboStatus.TextChanged, cboResStatus.TextChanged, txtFatherName.TextChanged, _
+            txtPRFatherName.TextChanged, txtFactoryNature.TextChanged, txtTANRegNo.TextChanged, cboSex.TextChanged, cboWard.TextChanged, cboAssesseeGroup.TextChanged, _
+            cboHeadOfficeList.TextChanged, cboOfficeType.SelectedIndexChanged, cbodeductorType.SelectedIndexChanged
         blnDeductorDetailChanged = True
     End Sub
 
@@ -242,6 +260,13 @@ L1:     LogError(Err.Description, "frmAI - cmdNewDeductor_Click", True)
         e.View.TextTipAppearance.BackColor = Color.Honeydew
         e.View.TextTipAppearance.ForeColor = Color.BlueViolet
         e.TipText = CType(sender, FarPoint.Win.Spread.FpSpread).ActiveSheet.Columns(e.Column).Label
+    End Sub
+
+    ''' <summary>
+    ''' Export on the grids' menu writes the grid it was opened on to a file, as the other lists do.
+    ''' </summary>
+    Private Sub mnuExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExport.Click
+        If TypeOf cnxtMain.SourceControl Is FarPoint.Win.Spread.FpSpread Then ExportoExcel(cnxtMain.SourceControl)
     End Sub
 
 #End Region
