@@ -218,6 +218,14 @@ Partial Public Class frmDeductorOptions
                 TPFormMain.sqlCmdTPForms = Nothing
             End If
 
+            ' The bonus column option, which the organisation list reads with the others: with it, bonus
+            ' is kept on the Bonus Sheet instead of a column of the payment details.
+            TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand("Update [Deductor Option Details] Set DoNotShowBonusColumn=@DoNotShowBonusColumn Where DeductorAssesseeNo=@DeductorAssesseeNo", TPFormMain.cnTpForms)
+            TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@DoNotShowBonusColumn", chkDoNotShowBonusColumn.Checked)
+            TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", TPFormMain.intDeductorAssesseeNo)
+            TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
+            TPFormMain.sqlCmdTPForms = Nothing
+
             SaveEmployeebasicInfo()
 
             ' The logo is replaced only when a new file was chosen. The old row is deleted first,

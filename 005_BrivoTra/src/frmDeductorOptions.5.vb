@@ -172,6 +172,7 @@ Partial Public Class frmDeductorOptions
                     chkAlwaysCalculateLWF.Checked = IIf(IsDBNull(sqlReaderTPForms("AlwaysCalculateLWF")), False, sqlReaderTPForms("AlwaysCalculateLWF"))
                     chkConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime.Checked = IIf(IsDBNull(sqlReaderTPForms("ConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime")), False, sqlReaderTPForms("ConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime"))
                     chkDoNotDeductTDSForAllEmployee.Checked = IIf(IsDBNull(sqlReaderTPForms("DoNotDeductTDSForAllEmployee")), False, sqlReaderTPForms("DoNotDeductTDSForAllEmployee"))
+                    chkDoNotShowBonusColumn.Checked = IIf(IsDBNull(sqlReaderTPForms("DoNotShowBonusColumn")), False, sqlReaderTPForms("DoNotShowBonusColumn"))
                 End While
             End If
             ' The reader must be closed before the next command on the same connection, or

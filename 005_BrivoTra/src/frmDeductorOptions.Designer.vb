@@ -30,6 +30,7 @@ Partial Class frmDeductorOptions
     Friend WithEvents GroupBox3 As GroupBox
     Friend WithEvents btnCustomize As Button
     Friend WithEvents cboRecruitementType As System.Windows.Forms.ComboBox
+    Friend WithEvents chkDoNotShowBonusColumn As System.Windows.Forms.CheckBox
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents lblOtherOption As System.Windows.Forms.Label
     Friend WithEvents lblCityPin As System.Windows.Forms.Label
@@ -204,6 +205,7 @@ Partial Class frmDeductorOptions
         Me.chkShowOvertimeColumn = New System.Windows.Forms.CheckBox()
         Me.chkConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime = New System.Windows.Forms.CheckBox()
         Me.chkDoNotDeductTDSForAllEmployee = New System.Windows.Forms.CheckBox()
+        Me.chkDoNotShowBonusColumn = New System.Windows.Forms.CheckBox()
         CType(Me.sprDefinedEmployeeLevels, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.sprDefinedEmployeeLevels_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -951,6 +953,8 @@ Partial Class frmDeductorOptions
         '
         'cboRecruitementType
         '
+        Me.cboRecruitementType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboRecruitementType.Items.AddRange(New Object() {"Agency", "Contractor"})
         Me.cboRecruitementType.Location = New System.Drawing.Point(124, 20)
         Me.cboRecruitementType.Name = "cboRecruitementType"
         Me.cboRecruitementType.Size = New System.Drawing.Size(160, 21)
@@ -1386,9 +1390,10 @@ Partial Class frmDeductorOptions
         Me.GroupBox5.Controls.Add(Me.chkShowOvertimeColumn)
         Me.GroupBox5.Controls.Add(Me.chkConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime)
         Me.GroupBox5.Controls.Add(Me.chkDoNotDeductTDSForAllEmployee)
+        Me.GroupBox5.Controls.Add(Me.chkDoNotShowBonusColumn)
         Me.GroupBox5.Location = New System.Drawing.Point(8, 3058)
         Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(408, 140)
+        Me.GroupBox5.Size = New System.Drawing.Size(408, 166)
         '
         'cboDefineWorkStatusList
         '
@@ -1462,6 +1467,14 @@ Partial Class frmDeductorOptions
         Me.chkDoNotDeductTDSForAllEmployee.Size = New System.Drawing.Size(170, 20)
         Me.chkDoNotDeductTDSForAllEmployee.TabIndex = 155
         Me.chkDoNotDeductTDSForAllEmployee.Text = "Do Not Deduct TDS For All Employee"
+        '
+        'chkDoNotShowBonusColumn
+        '
+        Me.chkDoNotShowBonusColumn.Location = New System.Drawing.Point(8, 138)
+        Me.chkDoNotShowBonusColumn.Name = "chkDoNotShowBonusColumn"
+        Me.chkDoNotShowBonusColumn.Size = New System.Drawing.Size(390, 20)
+        Me.chkDoNotShowBonusColumn.TabIndex = 156
+        Me.chkDoNotShowBonusColumn.Text = "Do Not Show Bonus Column in Payment Details (Bonus Sheet)"
         '
         'frmDeductorOptions
         '
