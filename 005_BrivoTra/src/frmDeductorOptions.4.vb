@@ -32,10 +32,10 @@ Partial Public Class frmDeductorOptions
                     sqlCmdTPForms.Parameters.AddWithValue("@Addr3", Strings.Left(sprContractorDetails_Sheet1.Cells(i, 3).Text, 50))
                     sqlCmdTPForms.Parameters.AddWithValue("@City", Strings.Left(sprContractorDetails_Sheet1.Cells(i, 4).Text, 50))
                     sqlCmdTPForms.Parameters.AddWithValue("@District", Strings.Left(sprContractorDetails_Sheet1.Cells(i, 5).Text, 50))
-                    sqlCmdTPForms.Parameters.AddWithValue("@State", Strings.Left(sprContractorDetails_Sheet1.Cells(i, 6).Text, 7))
-                    sqlCmdTPForms.Parameters.AddWithValue("@PinCode", Strings.Left(sprContractorDetails_Sheet1.Cells(i, 8).Text, 50))
-                    sqlCmdTPForms.Parameters.AddWithValue("@Email", "" & sprContractorDetails_Sheet1.Cells(i, 9).Text)
-                    sqlCmdTPForms.Parameters.AddWithValue("@CellNo", "" & sprContractorDetails_Sheet1.Cells(i, 10).Text)
+                    sqlCmdTPForms.Parameters.AddWithValue("@State", Strings.Left(sprContractorDetails_Sheet1.Cells(i, 6).Text, 50))
+                    sqlCmdTPForms.Parameters.AddWithValue("@PinCode", Strings.Left(sprContractorDetails_Sheet1.Cells(i, 7).Text, 7))
+                    sqlCmdTPForms.Parameters.AddWithValue("@Email", "" & sprContractorDetails_Sheet1.Cells(i, 8).Text)
+                    sqlCmdTPForms.Parameters.AddWithValue("@CellNo", "" & sprContractorDetails_Sheet1.Cells(i, 9).Text)
                     ' A timeout of zero lets the insert wait without limit.
                     sqlCmdTPForms.CommandTimeout = 0
                     sqlCmdTPForms.ExecuteNonQuery()
