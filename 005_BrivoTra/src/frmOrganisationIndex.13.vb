@@ -263,10 +263,11 @@ L1:     LogError(Err.Description, "frmAI - cmdNewDeductor_Click", True)
     End Sub
 
     ''' <summary>
-    ''' Export on the grids' menu writes the grid it was opened on to a file, as the other lists do.
+    ''' Export on the grids' menu writes the grid that has focus to a file, as the other lists do
+    ''' (Print Sheet works on the same grid).
     ''' </summary>
     Private Sub mnuExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExport.Click
-        If TypeOf cnxtMain.SourceControl Is FarPoint.Win.Spread.FpSpread Then ExportoExcel(cnxtMain.SourceControl)
+        If TypeOf Me.ActiveControl Is FarPoint.Win.Spread.FpSpread Then ExportoExcel(Me.ActiveControl)
     End Sub
 
 #End Region
