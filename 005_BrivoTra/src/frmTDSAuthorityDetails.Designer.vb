@@ -132,7 +132,7 @@ Partial Class frmTDSAuthorityDetails
         Me.grpPerson.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.grpPerson.Location = New System.Drawing.Point(149, 64)
         Me.grpPerson.Name = "grpPerson"
-        Me.grpPerson.Size = New System.Drawing.Size(716, 330)
+        Me.grpPerson.Size = New System.Drawing.Size(716, 285)
         Me.grpPerson.Text = "Person Responsible"
         '
         'lblPersonResponsibleName
@@ -292,14 +292,14 @@ Partial Class frmTDSAuthorityDetails
         '
         Me.lblPRPIN.AutoSize = True
         Me.lblPRPIN.ForeColor = System.Drawing.Color.Black
-        Me.lblPRPIN.Location = New System.Drawing.Point(12, 279)
+        Me.lblPRPIN.Location = New System.Drawing.Point(400, 223)
         Me.lblPRPIN.Name = "lblPRPIN"
         Me.lblPRPIN.Text = "PIN"
         '
         'txtPRPIN
         '
         Me.txtPRPIN.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtPRPIN.Location = New System.Drawing.Point(182, 276)
+        Me.txtPRPIN.Location = New System.Drawing.Point(570, 220)
         Me.txtPRPIN.MaxLength = 6
         Me.txtPRPIN.Name = "txtPRPIN"
         Me.txtPRPIN.Size = New System.Drawing.Size(80, 20)
@@ -390,9 +390,9 @@ Partial Class frmTDSAuthorityDetails
         Me.grpDeductor.Controls.Add(Me.lblMinistryOtherName)
         Me.grpDeductor.Controls.Add(Me.txtMinistryOtherName)
         Me.grpDeductor.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.grpDeductor.Location = New System.Drawing.Point(149, 404)
+        Me.grpDeductor.Location = New System.Drawing.Point(149, 359)
         Me.grpDeductor.Name = "grpDeductor"
-        Me.grpDeductor.Size = New System.Drawing.Size(716, 200)
+        Me.grpDeductor.Size = New System.Drawing.Size(716, 168)
         Me.grpDeductor.Text = "Deductor Category (Return)"
         '
         'lblDeductorType
@@ -518,7 +518,7 @@ Partial Class frmTDSAuthorityDetails
         Me.btnSave.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.btnSave.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSave.ForeColor = System.Drawing.Color.BlueViolet
-        Me.btnSave.Location = New System.Drawing.Point(640, 620)
+        Me.btnSave.Location = New System.Drawing.Point(640, 535)
         Me.btnSave.Name = "btnSave"
         Me.btnSave.Size = New System.Drawing.Size(67, 24)
         Me.btnSave.TabIndex = 22
@@ -531,7 +531,7 @@ Partial Class frmTDSAuthorityDetails
         Me.btnCancel.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.btnCancel.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnCancel.ForeColor = System.Drawing.Color.BlueViolet
-        Me.btnCancel.Location = New System.Drawing.Point(708, 620)
+        Me.btnCancel.Location = New System.Drawing.Point(708, 535)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(67, 24)
         Me.btnCancel.TabIndex = 23
