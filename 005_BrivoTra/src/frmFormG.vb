@@ -63,8 +63,8 @@ Public Class frmFormG
 
         TPFormMain.SetCrText(crFormG, "txtNominee2", sprNominee_Sheet1.Cells(1, 0).Text & " , " & sprNominee_Sheet1.Cells(1, 1).Text)
         TPFormMain.SetCrText(crFormG, "txtRelationship2", sprNominee_Sheet1.Cells(1, 2).Text)
-        TPFormMain.SetCrText(crFormG, "txtAgeOfNominee3", sprNominee_Sheet1.Cells(1, 3).Text)
-        TPFormMain.SetCrText(crFormG, "txtProportion4", sprNominee_Sheet1.Cells(1, 4).Text)
+        TPFormMain.SetCrText(crFormG, "txtAgeOfNominee2", sprNominee_Sheet1.Cells(1, 3).Text)
+        TPFormMain.SetCrText(crFormG, "txtProportion2", sprNominee_Sheet1.Cells(1, 4).Text)
 
         TPFormMain.SetCrText(crFormG, "txtNominee3", sprNominee_Sheet1.Cells(2, 0).Text & " , " & sprNominee_Sheet1.Cells(2, 1).Text)
         TPFormMain.SetCrText(crFormG, "txtRelationship3", sprNominee_Sheet1.Cells(2, 2).Text)
