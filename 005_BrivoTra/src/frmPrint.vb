@@ -86,6 +86,15 @@ Public Class frmPrint
                 ' Only the forms listed below print. Any other bytePrintForm value prints nothing,
                 ' and Finally still closes the dialog.
                 Select Case bytePrintForm
+                    Case Print_Forms.None
+                        ' The gratuity forms hand their report over in FormToPrint.
+                        objMargin = FormToPrint.PrintOptions.PageMargins
+                        objMargin.topMargin = lngTopMargin
+                        objMargin.leftMargin = lngLeftMargin
+                        FormToPrint.PrintOptions.ApplyPageMargins(objMargin)
+                        FormToPrint.PrintOptions.PrinterName = strPrinterName
+                        FormToPrint.PrintToPrinter(intCopies, chkCollate.Checked, intStartPage, intStopPage)
+
                     Case Print_Forms.Form_3ESIC
                         ' Every case keeps this order: read the report's current margins, replace
                         ' only top and left, apply them, set the printer, then print. Bottom and
