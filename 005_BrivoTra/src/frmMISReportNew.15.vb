@@ -10,7 +10,7 @@ Partial Public Class frmMISReportNew
     ''' Builds the print header from the report tags and the organisation form, applies the print
     ''' options, then opens preview and the print dialog for the active sheet.
     ''' </summary>
-    Private Sub btnPrint_Click(sender As Object, e As EventArgs)
+    Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         'Function for generating Header and Qulifier
         On Error GoTo L2
         Dim Header As String, Qualifier As String, strFooter As String
@@ -254,13 +254,13 @@ L2:
     ''' <summary>
     ''' Preview goes through the same path as Print, including the heading prompt.
     ''' </summary>
-    Private Sub PreviewSheetToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PreviewSheetToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewSheetToolStripMenuItem.Click
 
         btnPrint_Click(sender, e)
 
     End Sub
 
-    Private Sub CustomizeReportStructureToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CustomizeReportStructureToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CustomizeReportStructureToolStripMenuItem.Click
 
         btnCustomize_Click(sender, e)
 
@@ -307,6 +307,18 @@ L2:
 
     Private Sub btnPrintCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintCancel.Click
         pnlPrintSetting.Visible = False
+    End Sub
+
+    ''' <summary>Offers the installed printers and shows the print settings.</summary>
+    Private Sub butPrintSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPrintSetting.Click
+        cboPrinter.Items.Clear()
+        For Each strPrinter As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+            cboPrinter.Items.Add(strPrinter)
+        Next
+        If cboPrinter.Items.Count > 0 Then cboPrinter.SelectedIndex = 0
+        optAllPages_CheckedChanged(sender, e)
+        pnlPrintSetting.Visible = True
+        pnlPrintSetting.BringToFront()
     End Sub
 #End Region
 End Class

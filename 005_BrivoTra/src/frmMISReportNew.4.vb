@@ -19,7 +19,7 @@ Partial Public Class frmMISReportNew
     ''' </summary>
     Private Sub CustomizeReportStructure()
         For inti As Integer = 0 To sprReport_Sheet1.ColumnCount - 1
-            If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(inti).Label & "'").Length > 0 Then
+            If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(inti).Label, "'", "''") & "'").Length > 0 Then
                 For intj As Integer = 0 To sprReport.ActiveSheet.NonEmptyRowCount - 1
                     ' A null or zero saved height falls back to 20.
                     If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportRowHeight")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportRowHeight")) > 0 Then
@@ -36,9 +36,9 @@ Partial Public Class frmMISReportNew
                 End If
                 ' A null visibility value counts as hidden. A hidden column also gets width 0, and
                 ' a null saved width becomes 0.
-                If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(inti).Label & "'")(0)("ColumnVisibleValue")), False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(inti).Label & "'")(0)("ColumnVisibleValue")) = True Then
+                If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(inti).Label, "'", "''") & "'")(0)("ColumnVisibleValue")), False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(inti).Label, "'", "''") & "'")(0)("ColumnVisibleValue")) = True Then
                     sprReport_Sheet1.Columns(inti).Visible = True
-                    sprReport_Sheet1.Columns(inti).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(inti).Label & "'")(0)("ColumnWidth")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(inti).Label & "'")(0)("ColumnWidth"))
+                    sprReport_Sheet1.Columns(inti).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(inti).Label, "'", "''") & "'")(0)("ColumnWidth")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(inti).Label, "'", "''") & "'")(0)("ColumnWidth"))
                 Else
                     sprReport_Sheet1.Columns(inti).Visible = False
                     sprReport_Sheet1.Columns(inti).Width = 0
@@ -59,7 +59,7 @@ Partial Public Class frmMISReportNew
     End Sub
 
 
-    Private Sub btnCustomize_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCustomize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCustomize.Click
         'Allow user to change column visibility and width, change report font size into this spread...
         Try
             ' Under parent "0", reports 13, 14, 17 and 45 cannot be customised.

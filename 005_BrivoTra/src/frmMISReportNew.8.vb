@@ -836,6 +836,44 @@ PC:
         pnlFormatCells.Visible = False
     End Sub
 
+    ''' <summary>Shows the format settings for the selected cells of the report, with the installed fonts.</summary>
+    Private Sub btnFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFormat.Click, FormatCellsToolStripMenuItem.Click
+        If cboCellFont.Items.Count = 0 Then
+            For Each ffFamily As FontFamily In FontFamily.Families
+                cboCellFont.Items.Add(ffFamily.Name)
+            Next
+        End If
+        pnlFormatCells.Visible = True
+        pnlFormatCells.BringToFront()
+    End Sub
+
+    ''' <summary>Writes the report on screen to an Excel file at the place chosen.</summary>
+    Private Sub btnExport1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport1.Click
+        Dim dlgSave As New SaveFileDialog
+        dlgSave.Filter = "Microsoft Excel Files (*.xls)|*.xls"
+        If dlgSave.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Try
+            sprReport.SaveExcel(dlgSave.FileName, FarPoint.Excel.ExcelSaveFlags.NoFlagsSet)
+            MsgBox("Report Successfully exported on " & dlgSave.FileName, MsgBoxStyle.Information)
+        Catch ex As Exception
+            LogError(ex.Message, "btnExport1_Click", True)
+        End Try
+    End Sub
+
+    ''' <summary>Saves the report's columns as they are shown now (shown or hidden, width), through the customize list.</summary>
+    Private Sub btnSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSettings.Click
+        pnlCustomize.Visible = False
+        btnCustomize_Click(sender, e)
+        If Not pnlCustomize.Visible Then Exit Sub
+        blnReportStructureChange = True
+        btbApplyReportSettings_Click(sender, e)
+    End Sub
+
+    ''' <summary>A column, row height or font changed in the customize list is saved by Apply.</summary>
+    Private Sub ReportStructure_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles sprColumnList.Change, sprColumnList.ButtonClicked, txtRowHeight.TextChanged, cboReportFont.TextChanged
+        blnReportStructureChange = True
+    End Sub
+
     ''' <summary>A row height or font size typed for the report shows at once.</summary>
     Private Sub txtRowHeight_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRowHeight.TextChanged
         If Val(txtRowHeight.Text) <= 0 Then Exit Sub
