@@ -157,6 +157,8 @@ Public Class frmFormJ
                 While sqlReaderTPForms.Read
 
                     intFormJAssesseeNo = sqlReaderTPForms("EmployeeID")
+                    ' The applicant first: picking a listed nominee clears the application fields.
+                    cboApplicantNominee.Text = IIf(IsDBNull(sqlReaderTPForms("ApplicantName")), "", sqlReaderTPForms("ApplicantName"))
 
                     cboMaritalStatusOfApplicant.Text = IIf(IsDBNull(sqlReaderTPForms("ApplicantMaritalStatus")), "", sqlReaderTPForms("ApplicantMaritalStatus"))
                     txtTotalWages.Text = IIf(IsDBNull(sqlReaderTPForms("TotalWages")), "", sqlReaderTPForms("TotalWages"))
@@ -186,7 +188,6 @@ Public Class frmFormJ
                     cboYears.Text = IIf(IsDBNull(sqlReaderTPForms("TotalYearsofService")), "", sqlReaderTPForms("TotalYearsofService"))
                     cboMonths.Text = IIf(IsDBNull(sqlReaderTPForms("TotalMonthOfService")), "", sqlReaderTPForms("TotalMonthOfService"))
 
-                    cboApplicantNominee.Text = IIf(IsDBNull(sqlReaderTPForms("ApplicantName")), "", sqlReaderTPForms("ApplicantName"))
                     txtApplicantAddress.Text = IIf(IsDBNull(sqlReaderTPForms("ApplicantAddress")), "", sqlReaderTPForms("ApplicantAddress"))
                     cboRelationship.Text = IIf(IsDBNull(sqlReaderTPForms("Relationship")), "", sqlReaderTPForms("Relationship"))
                     txtEmployeeWorkingEstablishment.Text = IIf(IsDBNull(sqlReaderTPForms("EmployeeOf")), "", sqlReaderTPForms("EmployeeOf"))
@@ -241,12 +242,13 @@ Public Class frmFormJ
             intEmployeeId = cboEmployeeName.Items(cboEmployeeName.SelectedIndex)(6)
 
             ' Nominee fields are blanked so a nominee of the previous employee is not carried
-            ' over. The saved form and the nominee list are then loaded for the new employee.
+            ' over. The nominee list and then the saved form are loaded for the new employee, so
+            ' that binding the list (which picks its first nominee) does not clear the saved row.
             cboApplicantNominee.Text = ""
             txtApplicantAddress.Text = ""
             cboRelationship.Text = ""
-            LoadFormJ(intEmployeeId, intDeductorId)
             LoadNomineeList(intEmployeeId)
+            LoadFormJ(intEmployeeId, intDeductorId)
             txtEstablishmentName.Focus()
         End If
     End Sub
