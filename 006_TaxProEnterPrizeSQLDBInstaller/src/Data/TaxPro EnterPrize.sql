@@ -1958,6 +1958,7 @@ CREATE TABLE [dbo].[ProfessionTax] (
 	[PeriodTo_PARTB] [nvarchar] (100) NULL,
 	[Emp3500] [float] NULL,
 	[Emp5000] [float] NULL,
+	[Emp7500] [float] NULL,
 	[Emp10000] [float] NULL,
 	[EmpGrtThn10000] [float] NULL,
 	[Branch] [nvarchar] (100) NULL,
