@@ -154,12 +154,13 @@ Public Class frmFormsPBAct
 
     ''' <summary>
     ''' Form A: total sums deducted = 6(a) + 6(b) + 6(c) + 6(d); available surplus = gross profit -
-    ''' total sums deducted.
+    ''' total sums deducted; allocable surplus = 60 per cent of the available surplus (section 2(4)(b)).
     ''' </summary>
     Private Sub CalculateFormA()
         Dim dblTotal As Double = Val(SprFormA_Sheet1.Cells(2, 1).Text) + Val(SprFormA_Sheet1.Cells(3, 1).Text) + Val(SprFormA_Sheet1.Cells(4, 1).Text) + Val(SprFormA_Sheet1.Cells(5, 1).Text)
         SprFormA_Sheet1.Cells(6, 1).Text = dblTotal
         SprFormA_Sheet1.Cells(7, 1).Text = Val(SprFormA_Sheet1.Cells(1, 1).Text) - dblTotal
+        SprFormA_Sheet1.Cells(8, 1).Text = Math.Round((Val(SprFormA_Sheet1.Cells(1, 1).Text) - dblTotal) * 60 / 100, 2)
     End Sub
 
     ''' <summary>
