@@ -602,4 +602,13 @@ Partial Module TPFormMain
         strPredifinedIncomeList = "'Basic Pay*','HRA','Dearness Allowance','Conveyance Allowance','Bonus','Commission','City Compensatory Allowance','Children Education Allowance','Counter-insurgency Allowance','Entertainment Allowance','Fixed Medical Allowance','Highly Active Field Area Allowance','Island Duty Allowance','Lunch/Tiffin Allowance','Transport Duty (monthly) Allowance','Underground Allowance,Special Compensatory Allowance','Compensatory Modified Field Area Allowance','High altitude (uncongenial climate) Allowance','Arrears'"
     End Sub
 
+    ''' <summary>
+    ''' The week start the year range gives (SUN, MON ... SAT) as intWeekstartFrom counts it, Sunday = 0; a range
+    ''' with none starts on Monday, as its readers take it.
+    ''' </summary>
+    Public Function WeekDayNumber(ByVal strWeekStartFrom As String) As Integer
+        Dim intDay As Integer = Array.IndexOf(New String() {"SUN", "MON", "TUE", "WED", "THU", "FRI", "SAT"}, UCase(Strings.Left(Trim(strWeekStartFrom), 3)))
+        Return IIf(intDay = -1, 1, intDay)
+    End Function
+
 End Module

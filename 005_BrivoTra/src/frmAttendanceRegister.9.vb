@@ -445,6 +445,7 @@ Partial Public Class frmAttendanceRegister
                     strMonthEnd = IIf(IsDBNull(sqlReaderTPForms.Item("MonthEndAT")), "Month End", sqlReaderTPForms.Item("MonthEndAT"))
                     MonthStartStatuas = IIf(IsDBNull(sqlReaderTPForms.Item("MonthOF")), MonthStart.From_Cureent_Month, sqlReaderTPForms.Item("MonthOF"))
                     strWeekStartFrom = IIf(IsDBNull(sqlReaderTPForms.Item("WeekStartFrom")), "MON", sqlReaderTPForms.Item("WeekStartFrom"))
+                    intWeekstartFrom = WeekDayNumber(strWeekStartFrom)
 
                     If Not IsDBNull(sqlReaderTPForms.Item("StartingYear")) Then
                         ' MAR or APR sets both the month order and intMonthRange. Any other value

@@ -310,6 +310,7 @@ ERR1:
                 strMonthEnd = IIf(IsDBNull(sqlReaderTPForms.Item("MonthEndAT")), "Month End", sqlReaderTPForms.Item("MonthEndAT"))
                 MonthStartStatuas = IIf(IsDBNull(sqlReaderTPForms.Item("MonthOF")), MonthStart.From_Cureent_Month, sqlReaderTPForms.Item("MonthOF"))
                 strWeekStartFrom = IIf(IsDBNull(sqlReaderTPForms.Item("WeekStartFrom")), "MON", sqlReaderTPForms.Item("WeekStartFrom"))
+                intWeekstartFrom = WeekDayNumber(strWeekStartFrom)
                 If IsDBNull(sqlReaderTPForms.Item("StartingYear")) = False Then
                     Select Case sqlReaderTPForms.Item("StartingYear")
                         ' A March start gives MAR through FEB, and intMonthRange 1.

@@ -82,6 +82,9 @@ Partial Public Class frmOrganisationIndex
         adFYRange = OrganisationAdapter("Select * From [Deductor FY Range Info] Where DeductorAssesseeNo=@AssesseeNo")
         dsFYRange = New DataSet
         adFYRange.Fill(dsFYRange, "FYRange")
+        ' The week start the attendance and payroll screens count weeks from, as the year range in force gives it.
+        Dim drRange() As DataRow = dsFYRange.Tables(0).Select("FinancialYear<='" & Strings.Left(cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")
+        intWeekstartFrom = WeekDayNumber(If(drRange.Length = 0, "", drRange(0)("WeekStartFrom").ToString))
         dsPFMaster = New DataSet
         OrganisationAdapter("Select * From [Deductor PF Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsPFMaster, "PFMaster")
         dsESICMaster = New DataSet

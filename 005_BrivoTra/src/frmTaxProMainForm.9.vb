@@ -61,7 +61,14 @@ Partial Public Class frmTaxProMainForm
     End Sub
 
     Public Sub SalaryStructToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalaryStructToolStripMenuItem.Click
-        If MenuPermitted(TPESecurables.SalaryStructure) Then ShowMenuForm(frmEmployeepayStructure)
+        If MenuPermitted(TPESecurables.SalaryStructure) Then ShowMenuForm(frmDeductorSalaryStructure)
+    End Sub
+
+    ''' <summary>
+    ''' Reports: the changes made to the organisation's salary heads, as the salary structure records them.
+    ''' </summary>
+    Private Sub TransactionLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransactionLogToolStripMenuItem.Click
+        If MenuPermitted(TPESecurables.SalaryStructure) Then ShowMenuForm(frmSalaryStructureTransactionLog)
     End Sub
 
     Public Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click

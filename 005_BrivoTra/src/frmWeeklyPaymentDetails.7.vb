@@ -286,6 +286,7 @@ Partial Public Class frmWeeklyPaymentDetails
             MonthStartStatus = IIf(IsDBNull(dsMonthRange.Tables(0).Rows(0).Item("MonthOF")) = True, MonthStart.From_Cureent_Month, dsMonthRange.Tables(0).Rows(0).Item("MonthOF"))
 
             strWeekStartFrom = IIf(IsDBNull(dsMonthRange.Tables(0).Rows(0).Item("WeekStartFrom")) = True, "MON", dsMonthRange.Tables(0).Rows(0).Item("WeekStartFrom"))
+            intWeekstartFrom = WeekDayNumber(strWeekStartFrom)
             strWeekEndAt = IIf(IsDBNull(dsMonthRange.Tables(0).Rows(0).Item("WeekEndAt")) = True, "SUN", dsMonthRange.Tables(0).Rows(0).Item("WeekEndAt"))
 
             ' The ALTER runs only when at least one head is missing. It comes after the whole

@@ -321,16 +321,7 @@ CREATE TABLE [dbo].[Deductor Salary Structure] (
 	[AssesseeNo] [bigint] NULL,
 	[DeductorId] [bigint] NULL,
 	[DeductionDetails] [nvarchar] (100) NULL,
-	[PFApplicable] [nvarchar] (100) NULL,
-	[ComputeESICON] [nvarchar] (100) NULL,
-	[PTApplicable] [nvarchar] (100) NULL,
-	[AllType] [nvarchar] (100) NULL,
-	[DedType] [nvarchar] (100) NULL,
-	[ComputeLeaveEncashmentOn] [nvarchar] (100) NULL,
-	[DonotInCludeInTaxComputation] [nvarchar] (100) NULL,
-	[MaxFY] [nvarchar] (100) NULL,
-	[AllFormula] [nvarchar] (max) NULL,
-	[AllPer] [float] NULL
+	[MaxFY] [nvarchar] (100) NULL
 )
 GO
 
