@@ -30,7 +30,7 @@ Public Class frmDeductorSalaryStructure
                 btnSave.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
                 btnClose.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
             End If
-            lblDeductorName.Text = "Salary Structure - " & Replace(Trim(strDeductorName), "&", "&&")
+            lblDeductorName.Text = "Salary Structure - " & Replace(Trim(frmOrganisationIndex.lblOrganisationName.Text), "&", "&&")
             cboMonthStartFrom.Items.Clear()
             cboMonthEndAt.Items.Clear()
             cboMonthEndAt.Items.Add("Month End")

@@ -27,7 +27,7 @@ Public Class frmSalaryStructureTransactionLog
                 btnPrint.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
                 btnClose.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
             End If
-            lblHeading.Text = "Salary Structure Transaction Log - " & Replace(Trim(strDeductorName), "&", "&&")
+            lblHeading.Text = "Salary Structure Transaction Log - " & Replace(Trim(frmOrganisationIndex.lblOrganisationName.Text), "&", "&&")
             CheckDatabaseConnection()
             Dim adLog As New SqlDataAdapter("Select * From [Salary Structure Transaction Log] Where DeductorAssesseeNo=@DeductorAssesseeNo Order By TransactionDate", cnTpForms)
             adLog.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
@@ -57,7 +57,7 @@ Public Class frmSalaryStructureTransactionLog
         Dim strHeader As String
         ' /fz sets the font size, /fb1 and /fb0 turn bold on and off, /c centres, /n starts a new line.
         strHeader = "/fz""11""/c/fb1Salary Structure Transaction Log" & _
-                    "/n/fz""11""/n/c/fb1" & strDeductorName & "/fz""11""/n/c/fb0"
+                    "/n/fz""11""/n/c/fb1" & frmOrganisationIndex.lblOrganisationName.Text & "/fz""11""/n/c/fb0"
         PrintSpreadSheet(sprTransactionLog, strHeader, "Generated On:" & CStr(DateTime.Now))
     End Sub
 
