@@ -1836,7 +1836,15 @@ CREATE TABLE [dbo].[PayscaleModifiedLog] (
 	[IncrementSlab] [nvarchar] (100) NULL,
 	[PayScaleRange] [nvarchar] (100) NULL,
 	[GrossSalary] [float] NULL,
-	[PayGrade] [nvarchar] (100) NULL
+	[PayGrade] [nvarchar] (100) NULL,
+	[ForMonth] [nvarchar] (100) NULL,
+	[EmpId] [bigint] NULL,
+	[EmpCode] [nvarchar] (100) NULL,
+	[EmpName] [nvarchar] (100) NULL,
+	[TotalSalary] [float] NULL,
+	[LastModifiedBy] [nvarchar] (100) NULL,
+	[LastModifiedOn] [datetime] NULL,
+	[Remark] [nvarchar] (max) NULL
 )
 GO
 
