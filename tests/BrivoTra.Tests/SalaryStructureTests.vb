@@ -40,6 +40,21 @@ Public Class SalaryStructureTests
     End Sub
 
     <Fact>
+    Public Sub WeeklyWagesCountWeeksFromTheDayTheYearRangeStartsThem()
+        FormsOrg.Open()
+        Dim year = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOF,WeekStartFrom,WeekEndAt) Values (@p0,@p1,'APR','01','Month End',1,'WED','TUE')", FormsOrg.AssesseeNo, year)
+        Exec("Insert Into [Deductor Salary Structure] (AssesseeNo,DeductorId,FinancialYear,SalaryDetails,DeductionDetails) Values (@p0,@p1,@p2,'Basic Pay*','Canteen')", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        Main.mnuWeeklyPaymentDetails.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmWeeklyPaymentDetails
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Dim first As New Date(CInt(year), 5, 1)
+        Assert.Equal(Format(first.AddDays(-first.DayOfWeek + DayOfWeek.Wednesday), "ddd,dd-MMM-yyyy"), f.lblDateFrom.Text) ' the week of the 1st, from its Wednesday
+        Assert.Equal(3, BrivoTra.TPFormMain.intWeekstartFrom)
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub TransactionLogListsThePickedOrganisationsHeadChangesAndPrintsThem()
         FormsOrg.Open()
         Exec("Insert Into [Salary Structure Transaction Log] (DeductorAssesseeNo,FY,TransactionDate,UserName,SalaryHead,SalaryFlag,strDescription) Values (@p0,'2026','2026-05-02 10:00','admin','HRA',1,'Paid: Monthly')", FormsOrg.AssesseeNo)
