@@ -324,16 +324,7 @@ CREATE TABLE [dbo].[Deductor Salary Structure] (
 	[AssesseeNo] [bigint] NULL,
 	[DeductorId] [bigint] NULL,
 	[DeductionDetails] [nvarchar] (100) NULL,
-	[PFApplicable] [nvarchar] (100) NULL,
-	[ComputeESICON] [nvarchar] (100) NULL,
-	[PTApplicable] [nvarchar] (100) NULL,
-	[AllType] [nvarchar] (100) NULL,
-	[DedType] [nvarchar] (100) NULL,
-	[ComputeLeaveEncashmentOn] [nvarchar] (100) NULL,
-	[DonotInCludeInTaxComputation] [nvarchar] (100) NULL,
-	[MaxFY] [nvarchar] (100) NULL,
-	[AllFormula] [nvarchar] (max) NULL,
-	[AllPer] [float] NULL
+	[MaxFY] [nvarchar] (100) NULL
 )
 GO
 
@@ -1848,7 +1839,15 @@ CREATE TABLE [dbo].[PayscaleModifiedLog] (
 	[IncrementSlab] [nvarchar] (100) NULL,
 	[PayScaleRange] [nvarchar] (100) NULL,
 	[GrossSalary] [float] NULL,
-	[PayGrade] [nvarchar] (100) NULL
+	[PayGrade] [nvarchar] (100) NULL,
+	[ForMonth] [nvarchar] (100) NULL,
+	[EmpId] [bigint] NULL,
+	[EmpCode] [nvarchar] (100) NULL,
+	[EmpName] [nvarchar] (100) NULL,
+	[TotalSalary] [float] NULL,
+	[LastModifiedBy] [nvarchar] (100) NULL,
+	[LastModifiedOn] [datetime] NULL,
+	[Remark] [nvarchar] (max) NULL
 )
 GO
 
