@@ -136,6 +136,12 @@ Partial Module DBPatches
         DBUpdateCommand.CommandTimeout = 0
         DBUpdateCommand.ExecuteNonQuery()
 
+        ' The salary voucher sums these three heads.
+        DBUpdatestring = "Alter table [Monthly Salary Details] Add [Life Insurance Premia] [float] NULL,[Staff Benefit Fund] [float] NULL,[Festival Advance] [float] NULL"
+        DBUpdateCommand = New SqlClient.SqlCommand(DBUpdatestring, cnTpForms)
+        DBUpdateCommand.CommandTimeout = 0
+        DBUpdateCommand.ExecuteNonQuery()
+
         DBUpdatestring = "Alter table EmployeeInfo add [AttendanceBonus] [bit] NULL"
         DBUpdateCommand = New SqlClient.SqlCommand(DBUpdatestring, cnTpForms)
         DBUpdateCommand.CommandTimeout = 0

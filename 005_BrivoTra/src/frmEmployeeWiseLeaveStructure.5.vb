@@ -4,7 +4,8 @@ Partial Public Class frmEmployeeWiseLeaveStructure
     ''' <summary>
     ''' Adds to [EmployeeWiseLeaveStructure] the columns this screen reads beyond the table's first
     ''' layout (Remark and SetMnthlyLeaveMinMax), for a database the patcher has not brought up to
-    ''' date. A column that already exists makes its ALTER fail, which is ignored.
+    ''' date, and the key (organisation, employee, leave, year) that the template import's update
+    ''' needs. A column or key that already exists makes its ALTER fail, which is ignored.
     ''' </summary>
     Private Sub UpdateTable()
         On Error Resume Next
@@ -13,6 +14,12 @@ Partial Public Class frmEmployeeWiseLeaveStructure
         cmdAlter.ExecuteNonQuery()
         cmdAlter = New SqlClient.SqlCommand("Alter Table [EmployeeWiseLeaveStructure] Add [SetMnthlyLeaveMinMax] [bit] Null", cnTpForms)
         cmdAlter.ExecuteNonQuery()
+        For Each strAlter As String In {"Alter Column [DeductorAssesseeNo] [bigint] Not Null", "Alter Column [EmployeeID] [bigint] Not Null",
+                                        "Alter Column [PaidLeaveID] [bigint] Not Null", "Alter Column [StructureEffectiveFY] [nvarchar] (10) Not Null",
+                                        "Add Constraint [PK_EmployeeWiseLeaveStructure] Primary Key Clustered (DeductorAssesseeNo,EmployeeID,PaidLeaveID,StructureEffectiveFY)"}
+            cmdAlter = New SqlClient.SqlCommand("Alter Table [EmployeeWiseLeaveStructure] " & strAlter, cnTpForms)
+            cmdAlter.ExecuteNonQuery()
+        Next
     End Sub
 
 End Class

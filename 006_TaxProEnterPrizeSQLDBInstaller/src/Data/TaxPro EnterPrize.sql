@@ -185,7 +185,7 @@ CREATE TABLE [dbo].[DeducteeInfo] (
 	[ContactPerson] [nvarchar] (100) NULL,
 	[Branch] [nvarchar] (100) NULL,
 	[EntryDate] [nvarchar] (25) NULL,
-	[MarkForSMS] [bit] NULL,
+	[MarkForSMS] [int] NULL,
 	[DeducteeDetails] [nvarchar] (100) NULL
 )
 GO
@@ -224,7 +224,7 @@ CREATE TABLE [dbo].[Deductor Option Details] (
 	[EstablishmentNature] [nvarchar] (100) NULL,
 	[PrintOtherInfoDetailsInPayslip] [bit] NULL,
 	[EmployeeIDPrefix] [bigint] NULL,
-	[ShowLogo] [image] NULL,
+	[ShowLogo] [bit] NULL,
 	[OrganisationLogo] [image] NULL,
 	[PopulateHeadofficeName] [nvarchar] (100) NULL,
 	[HideTanBarcode] [bit] NULL,
@@ -276,7 +276,8 @@ CREATE TABLE [dbo].[Deductor Option Details] (
 	[AlwaysGiveFixedAllowance] [bit] NULL,
 	[ShowSpecialDeductionColumn] [bit] NULL,
 	[SpecialDeductionDescription] [nvarchar] (max) NULL,
-	[SpecialAllowanceDescription] [nvarchar] (max) NULL
+	[SpecialAllowanceDescription] [nvarchar] (max) NULL,
+	[AlwaysComputeESICOnDaysInaMonth] [bit] NULL
 )
 GO
 
@@ -345,7 +346,10 @@ CREATE TABLE [dbo].[Deductor Salray Detail] (
 	[RevisionWEFDate] [nvarchar] (25) NULL,
 	[PayStructure] [nvarchar] (100) NULL,
 	[MasterID] [nvarchar] (100) NULL,
-	[IncrementToDone] [nvarchar] (100) NULL
+	[IncrementToDone] [nvarchar] (100) NULL,
+	[LastModifiedBy] [nvarchar] (50) NULL,
+	[LastModifiedOn] [datetime] NULL,
+	[Remark] [nvarchar] (max) NULL
 )
 GO
 
@@ -547,13 +551,14 @@ CREATE TABLE [dbo].[Employee EPS Details] (
 GO
 
 CREATE TABLE [dbo].[Employee ESIC Details] (
-	[EmployeeID] [bigint] NULL,
-	[DeductorAssesseeNo] [bigint] NULL,
+	[EmployeeID] [bigint] NOT NULL,
+	[DeductorAssesseeNo] [bigint] NOT NULL,
 	[ESICID] [nvarchar] (100) NULL,
 	[ESICApplicable] [nvarchar] (100) NULL,
 	[EID] [nvarchar] (100) NULL,
 	[ESICEffectiveDate] [nvarchar] (25) NULL,
-	[MasterID] [nvarchar] (100) NULL
+	[MasterID] [nvarchar] (100) NULL,
+	CONSTRAINT [PK_Employee ESIC Details] PRIMARY KEY CLUSTERED ([DeductorAssesseeNo], [EmployeeID])
 )
 GO
 
@@ -673,8 +678,8 @@ CREATE TABLE [dbo].[Employee Overtime Details] (
 GO
 
 CREATE TABLE [dbo].[Employee PFVPF Details] (
-	[EmployeeID] [bigint] NULL,
-	[DeductorAssesseeNo] [bigint] NULL,
+	[EmployeeID] [bigint] NOT NULL,
+	[DeductorAssesseeNo] [bigint] NOT NULL,
 	[PFApplicable] [nvarchar] (100) NULL,
 	[PFAccountNo] [nvarchar] (100) NULL,
 	[DOB] [nvarchar] (25) NULL,
@@ -694,7 +699,8 @@ CREATE TABLE [dbo].[Employee PFVPF Details] (
 	[VPFDate] [nvarchar] (25) NULL,
 	[FixPFTo15000] [bit] NULL,
 	[AlwaysClaculatePFOnBasicOnly] [bit] NULL,
-	[VPFApplicable] [nvarchar] (100) NULL
+	[VPFApplicable] [nvarchar] (100) NULL,
+	CONSTRAINT [PK_Employee PFVPF Details] PRIMARY KEY CLUSTERED ([DeductorAssesseeNo], [EmployeeID])
 )
 GO
 
@@ -1001,7 +1007,7 @@ CREATE TABLE [dbo].[EmployeeInfo] (
 	[Left] [nvarchar] (100) NULL,
 	[NamePrefix] [nvarchar] (100) NULL,
 	[MasterID] [nvarchar] (100) NULL,
-	[MarkForSMS] [bit] NULL,
+	[MarkForSMS] [int] NULL,
 	[NoOfChild] [int] NULL,
 	[AadhaarName] [nvarchar] (100) NULL,
 	[AadhaarNo] [nvarchar] (100) NULL,
@@ -1659,11 +1665,16 @@ CREATE TABLE [dbo].[FormIIIB] (
 	[DifferAmtPaid] [float] NULL,
 	[InterestAmt] [float] NULL,
 	[Penalty] [float] NULL,
-	[LateFee] [nvarchar] (100) NULL,
+	[LateFee] [float] NULL,
 	[ExceesPaid] [float] NULL,
 	[NetAmtPayable] [float] NULL,
 	[AmtAlreadyPaid] [float] NULL,
-	[BallanceOrRefund] [float] NULL
+	[BallanceOrRefund] [float] NULL,
+	[VerName] [nvarchar] (100) NULL,
+	[Designation] [nvarchar] (50) NULL,
+	[Email] [nvarchar] (100) NULL,
+	[FormDate] [nvarchar] (10) NULL,
+	[FormPlace] [nvarchar] (50) NULL
 )
 GO
 
@@ -1761,7 +1772,10 @@ GO
 CREATE TABLE [dbo].[Investment80CCE] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[DataFlag] [int] NULL
+	[DataFlag] [int] NULL,
+	[Investment] [int] NULL,
+	[InvestmentDesc] [nvarchar] (80) NULL,
+	[InvestmentAmt] [float] NULL
 )
 GO
 
@@ -1845,7 +1859,15 @@ CREATE TABLE [dbo].[PayscaleModifiedLog] (
 	[IncrementSlab] [nvarchar] (100) NULL,
 	[PayScaleRange] [nvarchar] (100) NULL,
 	[GrossSalary] [float] NULL,
-	[PayGrade] [nvarchar] (100) NULL
+	[PayGrade] [nvarchar] (100) NULL,
+	[ForMonth] [nvarchar] (10) NULL,
+	[EmpId] [bigint] NULL,
+	[EmpCode] [nvarchar] (100) NULL,
+	[EmpName] [nvarchar] (100) NULL,
+	[TotalSalary] [float] NULL,
+	[LastModifiedBy] [nvarchar] (50) NULL,
+	[LastModifiedOn] [datetime] NULL,
+	[Remark] [nvarchar] (max) NULL
 )
 GO
 
@@ -1952,10 +1974,10 @@ CREATE TABLE [dbo].[ProfessionTax] (
 	[InterestAmount] [float] NULL,
 	[LessExcessTaxPaid] [float] NULL,
 	[NetAmountPayable] [float] NULL,
-	[PeriodFrom] [nvarchar] (100) NULL,
-	[PeriodTo] [nvarchar] (100) NULL,
-	[PeriodFrom_PARTB] [nvarchar] (100) NULL,
-	[PeriodTo_PARTB] [nvarchar] (100) NULL,
+	[PeriodFrom] [smalldatetime] NULL,
+	[PeriodTo] [smalldatetime] NULL,
+	[PeriodFrom_PARTB] [smalldatetime] NULL,
+	[PeriodTo_PARTB] [smalldatetime] NULL,
 	[Emp3500] [float] NULL,
 	[Emp5000] [float] NULL,
 	[Emp10000] [float] NULL,
@@ -1991,11 +2013,8 @@ CREATE TABLE [dbo].[ProfTaxNoOfEmployees] (
 GO
 
 CREATE TABLE [dbo].[PT Slabs Details] (
-	[PTWEF] [nvarchar] (100) NULL,
 	[ToRs] [nvarchar] (100) NULL,
 	[DeductorAssesseeNo] [bigint] NULL,
-	[SlabCount] [nvarchar] (100) NULL,
-	[SlabPeriod] [nvarchar] (100) NULL,
 	[FromRs] [nvarchar] (100) NULL,
 	[PtPayable] [float] NULL,
 	[intRowNO] [nvarchar] (100) NULL,
@@ -2013,7 +2032,7 @@ CREATE TABLE [dbo].[PurchaserInfo] (
 	[City] [nvarchar] (100) NULL,
 	[PAN] [nvarchar] (100) NULL,
 	[CellNo] [nvarchar] (100) NULL,
-	[MarkForSMS] [bit] NULL,
+	[MarkForSMS] [int] NULL,
 	[Branch] [nvarchar] (100) NULL,
 	[Ward] [nvarchar] (100) NULL,
 	[State] [nvarchar] (100) NULL,
