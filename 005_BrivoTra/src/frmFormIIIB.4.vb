@@ -74,7 +74,7 @@ Partial Public Class frmFormIIIB
             Me.txtDifferencePaid.Text = Val(IIf(IsDBNull(.Item("DifferAmtPaid")) = True, 0, .Item("DifferAmtPaid")))
             Me.txtInterestAmount.Text = Val(IIf(IsDBNull(.Item("InterestAmt")) = True, 0, .Item("InterestAmt")))
             Me.txtPenalty.Text = Val(IIf(IsDBNull(.Item("Penalty")) = True, 0, .Item("Penalty")))
-            Me.txtPenalty.Text = Val(IIf(IsDBNull(.Item("LateFee")) = True, 0, .Item("LateFee")))
+            Me.txtLateFee.Text = Val(IIf(IsDBNull(.Item("LateFee")) = True, 0, .Item("LateFee")))
             Me.txtExcessPaid.Text = Val(IIf(IsDBNull(.Item("ExceesPaid")) = True, 0, .Item("ExceesPaid")))
             Me.txtNetPayable.Text = Val(IIf(IsDBNull(.Item("NetAmtPayable")) = True, 0, .Item("NetAmtPayable")))
             Me.txtAmtAlreadyPaid.Text = Val(IIf(IsDBNull(.Item("AmtAlreadyPaid")) = True, 0, .Item("AmtAlreadyPaid")))
