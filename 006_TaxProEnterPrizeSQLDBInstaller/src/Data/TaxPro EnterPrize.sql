@@ -195,7 +195,10 @@ CREATE TABLE [dbo].[Deduction] (
 	[AY] [nvarchar] (100) NULL,
 	[DataFlag] [int] NULL,
 	[Deduction] [int] NULL,
-	[SalDeductions] [nvarchar] (100) NULL
+	[SalDeductions] [nvarchar] (100) NULL,
+	[strDeduction] [nvarchar] (30) NULL,
+	[DedGrossAmt] [float] NULL,
+	[DeductibleAmt] [float] NULL
 )
 GO
 
@@ -433,7 +436,11 @@ GO
 CREATE TABLE [dbo].[Donation] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[DataFlag] [int] NULL
+	[DataFlag] [int] NULL,
+	[Donation] [int] NULL,
+	[strDonation] [nvarchar] (30) NULL,
+	[DonationAmt] [float] NULL,
+	[DonationQulifyAmt] [float] NULL
 )
 GO
 
@@ -1751,14 +1758,41 @@ GO
 
 CREATE TABLE [dbo].[HouseProperty] (
 	[AssesseeNo] [bigint] NULL,
-	[AY] [nvarchar] (100) NULL
+	[AY] [nvarchar] (100) NULL,
+	[NoProperty] [int] NULL,
+	[NoUnits] [int] NULL,
+	[ArrearsRent] [float] NULL,
+	[UnrealisedRent] [float] NULL,
+	[HPShareFromAOP] [float] NULL,
+	[HPShareFromAOPDesc] [nvarchar] (100) NULL,
+	[HPTDS] [float] NULL
 )
 GO
 
 CREATE TABLE [dbo].[HPStandard] (
 	[Interest] [float] NULL,
 	[AssesseeNo] [bigint] NULL,
-	[AY] [nvarchar] (100) NULL
+	[AY] [nvarchar] (100) NULL,
+	[PropertyType] [int] NULL,
+	[strPropertyType] [nvarchar] (100) NULL,
+	[Address] [nvarchar] (100) NULL,
+	[City] [nvarchar] (100) NULL,
+	[State] [nvarchar] (100) NULL,
+	[PIN] [nvarchar] (100) NULL,
+	[PercentLetOut] [nvarchar] (10) NULL,
+	[PercentSO] [nvarchar] (10) NULL,
+	[PercentBuss] [nvarchar] (10) NULL,
+	[Rent] [float] NULL,
+	[ResonableRent] [float] NULL,
+	[MunicipalTax] [float] NULL,
+	[NetAnnualValue] [float] NULL,
+	[OtherDeduction] [float] NULL,
+	[OtherDeductionAmount] [float] NULL,
+	[PreConstInt] [float] NULL,
+	[TenantName] [nvarchar] (100) NULL,
+	[TenantPAN] [nvarchar] (100) NULL,
+	[IntRate] [nvarchar] (100) NULL,
+	[CapBorrowedDuring] [int] NULL
 )
 GO
 
@@ -2148,7 +2182,13 @@ GO
 CREATE TABLE [dbo].[SalAllowances] (
 	[DataFlag] [int] NULL,
 	[AssesseeNo] [bigint] NULL,
-	[AY] [nvarchar] (100) NULL
+	[AY] [nvarchar] (100) NULL,
+	[SalComponent] [int] NULL,
+	[strSalComponent] [nvarchar] (30) NULL,
+	[OtherInfo] [int] NULL,
+	[Months] [int] NULL,
+	[Amount] [float] NULL,
+	[Total] [float] NULL
 )
 GO
 
@@ -2165,7 +2205,19 @@ GO
 CREATE TABLE [dbo].[SalDetail] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[SalaryDetail] [nvarchar] (100) NULL
+	[SalaryDetail] [nvarchar] (100) NULL,
+	[HRA1] [float] NULL,
+	[HRA2] [float] NULL,
+	[HRAM1] [int] NULL,
+	[HRAM2] [int] NULL,
+	[ProfTax] [float] NULL,
+	[RentPaid1] [float] NULL,
+	[RentPaid2] [float] NULL,
+	[RentPaidM1] [int] NULL,
+	[RentPaidM2] [int] NULL,
+	[RentedHouse] [int] NULL,
+	[SalFromForm16] [float] NULL,
+	[SalTDS] [float] NULL
 )
 GO
 
