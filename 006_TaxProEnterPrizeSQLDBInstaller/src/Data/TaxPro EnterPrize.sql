@@ -145,13 +145,6 @@ CREATE TABLE [dbo].[ChequeBookDimensions] (
 )
 GO
 
-CREATE TABLE [dbo].[CustomizePaidLeaveManagement] (
-	[DeductorID] [bigint] NULL,
-	[FY] [nvarchar] (100) NULL,
-	[SalMonth] [nvarchar] (100) NULL
-)
-GO
-
 CREATE TABLE [dbo].[DatabaseVersion] (
 	[Version] [nvarchar] (10) NULL,
 	[Major] [int] NULL,
