@@ -1868,7 +1868,8 @@ CREATE TABLE [dbo].[OthIncome] (
 	[OtherDesc2] [float] NULL,
 	[OtherIncome2] [float] NULL,
 	[OtherDesc1] [float] NULL,
-	[OtherIncome1] [float] NULL
+	[OtherIncome1] [float] NULL,
+	[OthIncome] [float] NULL
 )
 GO
 
