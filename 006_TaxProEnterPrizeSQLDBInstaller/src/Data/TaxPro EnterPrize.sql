@@ -1193,8 +1193,10 @@ CREATE TABLE [dbo].[Form 16A TDS] (
 	[Other] [nvarchar] (100) NULL,
 	[TotalTaxDeposited] [nvarchar] (100) NULL,
 	[ChequeDDNo] [nvarchar] (100) NULL,
-	[DateOfDeduction] [float] NULL,
-	[Form16TDS] [float] NULL
+	[DateOfDeduction] [nvarchar] (25) NULL,
+	[Form16TDS] [float] NULL,
+	[SectionCode] [nvarchar] (100) NULL,
+	[Quarter] [nvarchar] (100) NULL
 )
 GO
 
@@ -1535,7 +1537,20 @@ CREATE TABLE [dbo].[Form No 16A] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
 	[FormSrNo] [nvarchar] (100) NULL,
-	[Form16] [float] NULL
+	[Form16] [float] NULL,
+	[SectionCode] [nvarchar] (100) NULL,
+	[Quarter] [nvarchar] (100) NULL,
+	[PayeeName] [nvarchar] (100) NULL,
+	[PayeeAdd1] [nvarchar] (100) NULL,
+	[PayeeAdd2] [nvarchar] (100) NULL,
+	[PayeeAdd3] [nvarchar] (100) NULL,
+	[PayeePAN] [nvarchar] (100) NULL,
+	[PeriodFrom] [nvarchar] (25) NULL,
+	[PeriodTo] [nvarchar] (25) NULL,
+	[Date] [nvarchar] (25) NULL,
+	[Place] [nvarchar] (100) NULL,
+	[FullName] [nvarchar] (75) NULL,
+	[Designation] [nvarchar] (100) NULL
 )
 GO
 
