@@ -62,7 +62,9 @@ CREATE TABLE [dbo].[AssesseeLinkTable] (
 	[AssesseeNo] [bigint] NULL,
 	[DeductorId] [bigint] NULL,
 	[DeducteeId] [bigint] NULL,
-	[LinkTable] [nvarchar] (100) NULL
+	[LinkTable] [nvarchar] (100) NULL,
+	[EmployeeId] [bigint] NULL,
+	[PurchaserId] [bigint] NULL
 )
 GO
 
@@ -2085,7 +2087,8 @@ CREATE TABLE [dbo].[PurchaserInfo] (
 	[PIN] [nvarchar] (100) NULL,
 	[Phone] [nvarchar] (100) NULL,
 	[Email] [nvarchar] (100) NULL,
-	[DeducteeDetails] [nvarchar] (100) NULL
+	[DeducteeDetails] [nvarchar] (100) NULL,
+	[AssesseeNo] [bigint] NULL
 )
 GO
 
@@ -2260,7 +2263,16 @@ CREATE TABLE [dbo].[TCS Transaction Entry Table] (
 	[PurchaserID] [bigint] NULL,
 	[ChallanFlag] [int] NULL,
 	[AmountAfterTDS] [float] NULL,
-	[Transaction] [nvarchar] (100) NULL
+	[Transaction] [nvarchar] (100) NULL,
+	[TransactionID] [bigint] NULL,
+	[FormType] [nvarchar] (100) NULL,
+	[PurchaserStatus] [nvarchar] (100) NULL,
+	[Section] [nvarchar] (100) NULL,
+	[SectionDetails] [nvarchar] (100) NULL,
+	[TotalValueOfPurchase] [float] NULL,
+	[AddSurcharge] [int] NULL,
+	[PaidByBookEntry] [nvarchar] (100) NULL,
+	[ReasonForLowerDeduction] [nvarchar] (100) NULL
 )
 GO
 
@@ -2299,7 +2311,15 @@ CREATE TABLE [dbo].[TDS Other Than Salary Computation Details] (
 	[ChallanFlag] [int] NULL,
 	[NatureOfPayment] [nvarchar] (100) NULL,
 	[AmtAfterTDS] [float] NULL,
-	[Transaction] [nvarchar] (100) NULL
+	[Transaction] [nvarchar] (100) NULL,
+	[TransactionID] [bigint] NULL,
+	[FormType] [nvarchar] (100) NULL,
+	[DeducteeStatus] [nvarchar] (100) NULL,
+	[PaymentDescription] [nvarchar] (100) NULL,
+	[SectionDetails] [nvarchar] (100) NULL,
+	[BookEntry] [nvarchar] (100) NULL,
+	[ReasonForNonDeduction] [nvarchar] (100) NULL,
+	[SurchargeApplicable] [int] NULL
 )
 GO
 
