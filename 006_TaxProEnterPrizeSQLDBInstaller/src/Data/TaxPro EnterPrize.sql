@@ -62,7 +62,9 @@ CREATE TABLE [dbo].[AssesseeLinkTable] (
 	[AssesseeNo] [bigint] NULL,
 	[DeductorId] [bigint] NULL,
 	[DeducteeId] [bigint] NULL,
-	[LinkTable] [nvarchar] (100) NULL
+	[LinkTable] [nvarchar] (100) NULL,
+	[EmployeeId] [bigint] NULL,
+	[PurchaserId] [bigint] NULL
 )
 GO
 
@@ -145,13 +147,6 @@ CREATE TABLE [dbo].[ChequeBookDimensions] (
 )
 GO
 
-CREATE TABLE [dbo].[CustomizePaidLeaveManagement] (
-	[DeductorID] [bigint] NULL,
-	[FY] [nvarchar] (100) NULL,
-	[SalMonth] [nvarchar] (100) NULL
-)
-GO
-
 CREATE TABLE [dbo].[DatabaseVersion] (
 	[Version] [nvarchar] (10) NULL,
 	[Major] [int] NULL,
@@ -185,7 +180,7 @@ CREATE TABLE [dbo].[DeducteeInfo] (
 	[ContactPerson] [nvarchar] (100) NULL,
 	[Branch] [nvarchar] (100) NULL,
 	[EntryDate] [nvarchar] (25) NULL,
-	[MarkForSMS] [bit] NULL,
+	[MarkForSMS] [int] NULL,
 	[DeducteeDetails] [nvarchar] (100) NULL
 )
 GO
@@ -195,7 +190,10 @@ CREATE TABLE [dbo].[Deduction] (
 	[AY] [nvarchar] (100) NULL,
 	[DataFlag] [int] NULL,
 	[Deduction] [int] NULL,
-	[SalDeductions] [nvarchar] (100) NULL
+	[SalDeductions] [nvarchar] (100) NULL,
+	[strDeduction] [nvarchar] (30) NULL,
+	[DedGrossAmt] [float] NULL,
+	[DeductibleAmt] [float] NULL
 )
 GO
 
@@ -216,21 +214,21 @@ CREATE TABLE [dbo].[Deductor Option Details] (
 	[EstablishmentAddr2] [nvarchar] (100) NULL,
 	[EstablishmentPhNo] [nvarchar] (100) NULL,
 	[EstablishmentFaxNo] [nvarchar] (100) NULL,
-	[GenerateEmployeeID] [bit] NULL,
-	[PopulateCommAddr] [bit] NULL,
+	[GenerateEmployeeID] [int] NULL,
+	[PopulateCommAddr] [int] NULL,
 	[PopulateEstablishmentAddr] [bit] NULL,
-	[ComputeEstimatedTDS] [bit] NULL,
-	[ComputeYtoDTDS] [bit] NULL,
+	[ComputeEstimatedTDS] [int] NULL,
+	[ComputeYtoDTDS] [int] NULL,
 	[EstablishmentNature] [nvarchar] (100) NULL,
-	[PrintOtherInfoDetailsInPayslip] [bit] NULL,
+	[PrintOtherInfoDetailsInPayslip] [int] NULL,
 	[EmployeeIDPrefix] [bigint] NULL,
-	[ShowLogo] [image] NULL,
+	[ShowLogo] [int] NULL,
 	[OrganisationLogo] [image] NULL,
 	[PopulateHeadofficeName] [nvarchar] (100) NULL,
-	[HideTanBarcode] [bit] NULL,
+	[HideTanBarcode] [int] NULL,
 	[City] [nvarchar] (100) NULL,
 	[State] [nvarchar] (100) NULL,
-	[PrintYtoDDetailsInPayslip] [bit] NULL,
+	[PrintYtoDDetailsInPayslip] [int] NULL,
 	[EmpAttendancePwd] [nvarchar] (100) NULL,
 	[RetiermentAge] [int] NULL,
 	[Use24hrsFormat] [nvarchar] (100) NULL,
@@ -276,7 +274,8 @@ CREATE TABLE [dbo].[Deductor Option Details] (
 	[AlwaysGiveFixedAllowance] [bit] NULL,
 	[ShowSpecialDeductionColumn] [bit] NULL,
 	[SpecialDeductionDescription] [nvarchar] (max) NULL,
-	[SpecialAllowanceDescription] [nvarchar] (max) NULL
+	[SpecialAllowanceDescription] [nvarchar] (max) NULL,
+	[AlwaysComputeESICOnDaysInaMonth] [bit] NULL
 )
 GO
 
@@ -339,7 +338,10 @@ CREATE TABLE [dbo].[Deductor Salray Detail] (
 	[RevisionWEFDate] [nvarchar] (25) NULL,
 	[PayStructure] [nvarchar] (100) NULL,
 	[MasterID] [nvarchar] (100) NULL,
-	[IncrementToDone] [nvarchar] (100) NULL
+	[IncrementToDone] [nvarchar] (100) NULL,
+	[LastModifiedBy] [nvarchar] (50) NULL,
+	[LastModifiedOn] [datetime] NULL,
+	[Remark] [nvarchar] (max) NULL
 )
 GO
 
@@ -423,7 +425,11 @@ GO
 CREATE TABLE [dbo].[Donation] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[DataFlag] [int] NULL
+	[DataFlag] [int] NULL,
+	[Donation] [int] NULL,
+	[strDonation] [nvarchar] (30) NULL,
+	[DonationAmt] [float] NULL,
+	[DonationQulifyAmt] [float] NULL
 )
 GO
 
@@ -541,13 +547,14 @@ CREATE TABLE [dbo].[Employee EPS Details] (
 GO
 
 CREATE TABLE [dbo].[Employee ESIC Details] (
-	[EmployeeID] [bigint] NULL,
-	[DeductorAssesseeNo] [bigint] NULL,
+	[EmployeeID] [bigint] NOT NULL,
+	[DeductorAssesseeNo] [bigint] NOT NULL,
 	[ESICID] [nvarchar] (100) NULL,
 	[ESICApplicable] [nvarchar] (100) NULL,
 	[EID] [nvarchar] (100) NULL,
 	[ESICEffectiveDate] [nvarchar] (25) NULL,
-	[MasterID] [nvarchar] (100) NULL
+	[MasterID] [nvarchar] (100) NULL,
+	CONSTRAINT [PK_Employee ESIC Details] PRIMARY KEY CLUSTERED ([DeductorAssesseeNo], [EmployeeID])
 )
 GO
 
@@ -667,8 +674,8 @@ CREATE TABLE [dbo].[Employee Overtime Details] (
 GO
 
 CREATE TABLE [dbo].[Employee PFVPF Details] (
-	[EmployeeID] [bigint] NULL,
-	[DeductorAssesseeNo] [bigint] NULL,
+	[EmployeeID] [bigint] NOT NULL,
+	[DeductorAssesseeNo] [bigint] NOT NULL,
 	[PFApplicable] [nvarchar] (100) NULL,
 	[PFAccountNo] [nvarchar] (100) NULL,
 	[DOB] [nvarchar] (25) NULL,
@@ -688,7 +695,8 @@ CREATE TABLE [dbo].[Employee PFVPF Details] (
 	[VPFDate] [nvarchar] (25) NULL,
 	[FixPFTo15000] [bit] NULL,
 	[AlwaysClaculatePFOnBasicOnly] [bit] NULL,
-	[VPFApplicable] [nvarchar] (100) NULL
+	[VPFApplicable] [nvarchar] (100) NULL,
+	CONSTRAINT [PK_Employee PFVPF Details] PRIMARY KEY CLUSTERED ([DeductorAssesseeNo], [EmployeeID])
 )
 GO
 
@@ -995,7 +1003,7 @@ CREATE TABLE [dbo].[EmployeeInfo] (
 	[Left] [nvarchar] (100) NULL,
 	[NamePrefix] [nvarchar] (100) NULL,
 	[MasterID] [nvarchar] (100) NULL,
-	[MarkForSMS] [bit] NULL,
+	[MarkForSMS] [int] NULL,
 	[NoOfChild] [int] NULL,
 	[AadhaarName] [nvarchar] (100) NULL,
 	[AadhaarNo] [nvarchar] (100) NULL,
@@ -1181,8 +1189,10 @@ CREATE TABLE [dbo].[Form 16A TDS] (
 	[Other] [nvarchar] (100) NULL,
 	[TotalTaxDeposited] [nvarchar] (100) NULL,
 	[ChequeDDNo] [nvarchar] (100) NULL,
-	[DateOfDeduction] [float] NULL,
-	[Form16TDS] [float] NULL
+	[DateOfDeduction] [nvarchar] (25) NULL,
+	[Form16TDS] [float] NULL,
+	[SectionCode] [nvarchar] (100) NULL,
+	[Quarter] [nvarchar] (100) NULL
 )
 GO
 
@@ -1523,7 +1533,20 @@ CREATE TABLE [dbo].[Form No 16A] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
 	[FormSrNo] [nvarchar] (100) NULL,
-	[Form16] [float] NULL
+	[Form16] [float] NULL,
+	[SectionCode] [nvarchar] (100) NULL,
+	[Quarter] [nvarchar] (100) NULL,
+	[PayeeName] [nvarchar] (100) NULL,
+	[PayeeAdd1] [nvarchar] (100) NULL,
+	[PayeeAdd2] [nvarchar] (100) NULL,
+	[PayeeAdd3] [nvarchar] (100) NULL,
+	[PayeePAN] [nvarchar] (100) NULL,
+	[PeriodFrom] [nvarchar] (25) NULL,
+	[PeriodTo] [nvarchar] (25) NULL,
+	[Date] [nvarchar] (25) NULL,
+	[Place] [nvarchar] (100) NULL,
+	[FullName] [nvarchar] (75) NULL,
+	[Designation] [nvarchar] (100) NULL
 )
 GO
 
@@ -1653,11 +1676,16 @@ CREATE TABLE [dbo].[FormIIIB] (
 	[DifferAmtPaid] [float] NULL,
 	[InterestAmt] [float] NULL,
 	[Penalty] [float] NULL,
-	[LateFee] [nvarchar] (100) NULL,
+	[LateFee] [float] NULL,
 	[ExceesPaid] [float] NULL,
 	[NetAmtPayable] [float] NULL,
 	[AmtAlreadyPaid] [float] NULL,
-	[BallanceOrRefund] [float] NULL
+	[BallanceOrRefund] [float] NULL,
+	[VerName] [nvarchar] (100) NULL,
+	[Designation] [nvarchar] (50) NULL,
+	[Email] [nvarchar] (100) NULL,
+	[FormDate] [nvarchar] (10) NULL,
+	[FormPlace] [nvarchar] (50) NULL
 )
 GO
 
@@ -1734,14 +1762,41 @@ GO
 
 CREATE TABLE [dbo].[HouseProperty] (
 	[AssesseeNo] [bigint] NULL,
-	[AY] [nvarchar] (100) NULL
+	[AY] [nvarchar] (100) NULL,
+	[NoProperty] [int] NULL,
+	[NoUnits] [int] NULL,
+	[ArrearsRent] [float] NULL,
+	[UnrealisedRent] [float] NULL,
+	[HPShareFromAOP] [float] NULL,
+	[HPShareFromAOPDesc] [nvarchar] (100) NULL,
+	[HPTDS] [float] NULL
 )
 GO
 
 CREATE TABLE [dbo].[HPStandard] (
 	[Interest] [float] NULL,
 	[AssesseeNo] [bigint] NULL,
-	[AY] [nvarchar] (100) NULL
+	[AY] [nvarchar] (100) NULL,
+	[PropertyType] [int] NULL,
+	[strPropertyType] [nvarchar] (100) NULL,
+	[Address] [nvarchar] (100) NULL,
+	[City] [nvarchar] (100) NULL,
+	[State] [nvarchar] (100) NULL,
+	[PIN] [nvarchar] (100) NULL,
+	[PercentLetOut] [nvarchar] (10) NULL,
+	[PercentSO] [nvarchar] (10) NULL,
+	[PercentBuss] [nvarchar] (10) NULL,
+	[Rent] [float] NULL,
+	[ResonableRent] [float] NULL,
+	[MunicipalTax] [float] NULL,
+	[NetAnnualValue] [float] NULL,
+	[OtherDeduction] [float] NULL,
+	[OtherDeductionAmount] [float] NULL,
+	[PreConstInt] [float] NULL,
+	[TenantName] [nvarchar] (100) NULL,
+	[TenantPAN] [nvarchar] (100) NULL,
+	[IntRate] [nvarchar] (100) NULL,
+	[CapBorrowedDuring] [int] NULL
 )
 GO
 
@@ -1755,7 +1810,10 @@ GO
 CREATE TABLE [dbo].[Investment80CCE] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[DataFlag] [int] NULL
+	[DataFlag] [int] NULL,
+	[Investment] [int] NULL,
+	[InvestmentDesc] [nvarchar] (80) NULL,
+	[InvestmentAmt] [float] NULL
 )
 GO
 
@@ -1821,7 +1879,8 @@ CREATE TABLE [dbo].[OthIncome] (
 	[OtherDesc2] [float] NULL,
 	[OtherIncome2] [float] NULL,
 	[OtherDesc1] [float] NULL,
-	[OtherIncome1] [float] NULL
+	[OtherIncome1] [float] NULL,
+	[OthIncome] [float] NULL
 )
 GO
 
@@ -1954,10 +2013,10 @@ CREATE TABLE [dbo].[ProfessionTax] (
 	[InterestAmount] [float] NULL,
 	[LessExcessTaxPaid] [float] NULL,
 	[NetAmountPayable] [float] NULL,
-	[PeriodFrom] [nvarchar] (100) NULL,
-	[PeriodTo] [nvarchar] (100) NULL,
-	[PeriodFrom_PARTB] [nvarchar] (100) NULL,
-	[PeriodTo_PARTB] [nvarchar] (100) NULL,
+	[PeriodFrom] [smalldatetime] NULL,
+	[PeriodTo] [smalldatetime] NULL,
+	[PeriodFrom_PARTB] [smalldatetime] NULL,
+	[PeriodTo_PARTB] [smalldatetime] NULL,
 	[Emp3500] [float] NULL,
 	[Emp5000] [float] NULL,
 	[Emp7500] [float] NULL,
@@ -1994,11 +2053,8 @@ CREATE TABLE [dbo].[ProfTaxNoOfEmployees] (
 GO
 
 CREATE TABLE [dbo].[PT Slabs Details] (
-	[PTWEF] [nvarchar] (100) NULL,
 	[ToRs] [nvarchar] (100) NULL,
 	[DeductorAssesseeNo] [bigint] NULL,
-	[SlabCount] [nvarchar] (100) NULL,
-	[SlabPeriod] [nvarchar] (100) NULL,
 	[FromRs] [nvarchar] (100) NULL,
 	[PtPayable] [float] NULL,
 	[intRowNO] [nvarchar] (100) NULL,
@@ -2016,7 +2072,7 @@ CREATE TABLE [dbo].[PurchaserInfo] (
 	[City] [nvarchar] (100) NULL,
 	[PAN] [nvarchar] (100) NULL,
 	[CellNo] [nvarchar] (100) NULL,
-	[MarkForSMS] [bit] NULL,
+	[MarkForSMS] [int] NULL,
 	[Branch] [nvarchar] (100) NULL,
 	[Ward] [nvarchar] (100) NULL,
 	[State] [nvarchar] (100) NULL,
@@ -2026,7 +2082,8 @@ CREATE TABLE [dbo].[PurchaserInfo] (
 	[PIN] [nvarchar] (100) NULL,
 	[Phone] [nvarchar] (100) NULL,
 	[Email] [nvarchar] (100) NULL,
-	[DeducteeDetails] [nvarchar] (100) NULL
+	[DeducteeDetails] [nvarchar] (100) NULL,
+	[AssesseeNo] [bigint] NULL
 )
 GO
 
@@ -2132,7 +2189,13 @@ GO
 CREATE TABLE [dbo].[SalAllowances] (
 	[DataFlag] [int] NULL,
 	[AssesseeNo] [bigint] NULL,
-	[AY] [nvarchar] (100) NULL
+	[AY] [nvarchar] (100) NULL,
+	[SalComponent] [int] NULL,
+	[strSalComponent] [nvarchar] (30) NULL,
+	[OtherInfo] [int] NULL,
+	[Months] [int] NULL,
+	[Amount] [float] NULL,
+	[Total] [float] NULL
 )
 GO
 
@@ -2149,7 +2212,19 @@ GO
 CREATE TABLE [dbo].[SalDetail] (
 	[AssesseeNo] [bigint] NULL,
 	[AY] [nvarchar] (100) NULL,
-	[SalaryDetail] [nvarchar] (100) NULL
+	[SalaryDetail] [nvarchar] (100) NULL,
+	[HRA1] [float] NULL,
+	[HRA2] [float] NULL,
+	[HRAM1] [int] NULL,
+	[HRAM2] [int] NULL,
+	[ProfTax] [float] NULL,
+	[RentPaid1] [float] NULL,
+	[RentPaid2] [float] NULL,
+	[RentPaidM1] [int] NULL,
+	[RentPaidM2] [int] NULL,
+	[RentedHouse] [int] NULL,
+	[SalFromForm16] [float] NULL,
+	[SalTDS] [float] NULL
 )
 GO
 
@@ -2183,7 +2258,16 @@ CREATE TABLE [dbo].[TCS Transaction Entry Table] (
 	[PurchaserID] [bigint] NULL,
 	[ChallanFlag] [int] NULL,
 	[AmountAfterTDS] [float] NULL,
-	[Transaction] [nvarchar] (100) NULL
+	[Transaction] [nvarchar] (100) NULL,
+	[TransactionID] [bigint] NULL,
+	[FormType] [nvarchar] (100) NULL,
+	[PurchaserStatus] [nvarchar] (100) NULL,
+	[Section] [nvarchar] (100) NULL,
+	[SectionDetails] [nvarchar] (100) NULL,
+	[TotalValueOfPurchase] [float] NULL,
+	[AddSurcharge] [int] NULL,
+	[PaidByBookEntry] [nvarchar] (100) NULL,
+	[ReasonForLowerDeduction] [nvarchar] (100) NULL
 )
 GO
 
@@ -2234,7 +2318,15 @@ CREATE TABLE [dbo].[TDS Other Than Salary Computation Details] (
 	[ChallanFlag] [int] NULL,
 	[NatureOfPayment] [nvarchar] (100) NULL,
 	[AmtAfterTDS] [float] NULL,
-	[Transaction] [nvarchar] (100) NULL
+	[Transaction] [nvarchar] (100) NULL,
+	[TransactionID] [bigint] NULL,
+	[FormType] [nvarchar] (100) NULL,
+	[DeducteeStatus] [nvarchar] (100) NULL,
+	[PaymentDescription] [nvarchar] (100) NULL,
+	[SectionDetails] [nvarchar] (100) NULL,
+	[BookEntry] [nvarchar] (100) NULL,
+	[ReasonForNonDeduction] [nvarchar] (100) NULL,
+	[SurchargeApplicable] [int] NULL
 )
 GO
 
