@@ -345,6 +345,7 @@ namespace TaxProEnterPrizeSQLDBInstaller
                             cmdAttachDB.ExecuteNonQuery();
                             ConMaster.Close();
 
+                            strMainConnectionString = strConnectionString + " Initial Catalog = TaxPro EnterPrize ; timeout=30 ";
                             bgInstaller.ReportProgress(95, "Console : " + "Database Attach Successfully.");
                         }
                         else
