@@ -9,13 +9,13 @@ namespace SQLDBInstaller.Tests
 {
     /// <summary>
     /// The installer run as installed: from its folder (Bin) beside Data\, under the virtual display, with the database
-    /// stand-in that .ci/run starts on 127.0.0.1:1433. Its server path looks for the instance <machine>\TaxPro with
-    /// Windows authentication, then asks SqlDataSourceEnumerator; Mono's SqlClient has neither named instances, nor
-    /// Windows authentication, nor the enumerator, so here the path ends at its error report and writes no settings.
+    /// stand-in that .ci/run starts (port SQLSTANDIN_PORT or 1433). Its server path looks for the instance <machine>\TaxPro
+    /// with Windows authentication, which fails with no Windows sign-in (NTLM_USER_FILE unset), then asks
+    /// SqlDataSourceEnumerator, which Mono's SqlClient lacks, so here the path ends at its error report and writes no settings.
     /// </summary>
     public class InstallerTests : IDisposable
     {
-        const string Server = "Data Source=127.0.0.1,1433;User Id=sa;Password=sa";
+        static readonly string Server = "Data Source=127.0.0.1," + (Environment.GetEnvironmentVariable("SQLSTANDIN_PORT") ?? "1433") + ";User Id=sa;Password=sa";
         readonly string App = Path.Combine(Path.GetTempPath(), "installer-" + Guid.NewGuid().ToString("N"));
         string Bin => Path.Combine(App, "Bin");
 
@@ -37,7 +37,10 @@ namespace SQLDBInstaller.Tests
         [Fact]
         public void InstallCopiesTheDatabaseFileAndStopsWhereNoInstanceIsFound()
         {
-            var p = Process.Start(new ProcessStartInfo("mono", "TaxProEnterPrizeSQLDBInstaller.exe") { WorkingDirectory = Bin, UseShellExecute = false });
+            var start = new ProcessStartInfo("mono", "TaxProEnterPrizeSQLDBInstaller.exe") { WorkingDirectory = Bin, UseShellExecute = false };
+            // With no Windows sign-in the instance isn't reached.
+            start.EnvironmentVariables.Remove("NTLM_USER_FILE");
+            var p = Process.Start(start);
             string copy = Path.Combine(App, "SQL Database", "TaxPro EnterPrize.mdf");
             for (int i = 0; i < 60 && !File.Exists(copy) && !p.HasExited; i++) Thread.Sleep(500);
             Thread.Sleep(10000);
