@@ -61,8 +61,11 @@ namespace SQLDBInstaller.Tests
             start.EnvironmentVariables["NTLM_USER_FILE"] = Path.Combine(AppContext.BaseDirectory, "ntlm-users");
             Installer = Process.Start(start);
             string settings = Path.Combine(Bin, "ApplicationSetting.xml");
-            for (int i = 0; i < 120 && MainPrograms().Length == 0; i++) Thread.Sleep(500);
+            // The main program's Load makes its folders beside it once its form is made and the settings are read.
+            string made = Path.Combine(Bin, "TempFolder");
+            for (int i = 0; i < 120 && !Directory.Exists(made); i++) Thread.Sleep(500);
 
+            Assert.True(Directory.Exists(made), "the main program did not come to its Load");
             Assert.Single(MainPrograms());
             var ds = new DataSet();
             ds.ReadXml(settings);
