@@ -2,14 +2,14 @@ Imports System.Data.SqlClient
 Imports System.Text.RegularExpressions
 
 ''' <summary>
-''' The patcher's jobs on the database stand-in (started by .ci/run on 127.0.0.1:1433): the patch run from the base
+''' The patcher's jobs on the database stand-in (started by .ci/run on 127.0.0.1, port SQLSTANDIN_PORT or 1433): the patch run from the base
 ''' schema, and backup and restore through frmBackUp. The connection string reaches 004 the way 006 and 005 leave it,
 ''' encoded by the installer's TPUtility, in the key that ConnectToDatabase reads first.
 ''' </summary>
 Public Class PatcherTests
     Implements IDisposable
 
-    Const Server As String = "Data Source =127.0.0.1,1433 ; Integrated Security=False ; User Id=sa ; Password=sa ;"
+    Shared ReadOnly Server As String = "Data Source =127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "1433") & " ; Integrated Security=False ; User Id=sa ; Password=sa ;"
     Const AppKey As String = "Software\Chartered Information System\TaxPro Enterprize"
     Private ReadOnly Messages As New List(Of String)
     Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "lorsavex-" & Guid.NewGuid().ToString("N"))

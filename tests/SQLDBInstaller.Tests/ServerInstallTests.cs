@@ -4,6 +4,10 @@ using System.Data.SqlClient;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
+using System.Net;
+using System.Net.Sockets;
+using System.Text;
+using System.Text.RegularExpressions;
 using System.Threading;
 using Microsoft.VisualBasic;
 using Xunit;
@@ -17,7 +21,8 @@ namespace SQLDBInstaller.Tests
     /// </summary>
     public class ServerInstallTests : IDisposable
     {
-        static readonly string Server = "Data Source=127.0.0.1," + (Environment.GetEnvironmentVariable("SQLSTANDIN_PORT") ?? "1433") + ";User Id=sa;Password=sa";
+        static readonly string Port = Environment.GetEnvironmentVariable("SQLSTANDIN_PORT") ?? "1433";
+        static readonly string Server = "Data Source=127.0.0.1," + Port + ";User Id=sa;Password=sa";
         readonly string App = Path.Combine(Path.GetTempPath(), "server-" + Guid.NewGuid().ToString("N"));
         string Bin => Path.Combine(App, "Bin");
         Process Installer;
@@ -34,7 +39,7 @@ namespace SQLDBInstaller.Tests
         public void Dispose()
         {
             foreach (var p in MainPrograms()) p.Kill();
-            if (!Installer.HasExited) Installer.Kill();
+            if (Installer != null && !Installer.HasExited) Installer.Kill();
             SqlConnection.ClearAllPools();
             DropDatabase();
             Directory.Delete(App, true);
@@ -54,9 +59,23 @@ namespace SQLDBInstaller.Tests
             .Where(d => { try { return File.ReadAllText("/proc/" + d + "/cmdline").Contains(Bin + "\\TaxPro EnterPrize.exe"); } catch { return false; } })
             .Select(d => Process.GetProcessById(int.Parse(d))).ToArray();
 
+        // The port that UDP 1434 gives for the instance TaxPro: one server on this machine answers it.
+        static string BrowserPort()
+        {
+            using (var udp = new UdpClient())
+            {
+                udp.Client.ReceiveTimeout = 5000;
+                var request = new byte[] { 4 }.Concat(Encoding.ASCII.GetBytes("TaxPro")).ToArray();
+                udp.Send(request, request.Length, "127.0.0.1", 1434);
+                var from = new IPEndPoint(IPAddress.Any, 0);
+                return Regex.Match(Encoding.ASCII.GetString(udp.Receive(ref from)), @"tcp;(\d+)").Groups[1].Value;
+            }
+        }
+
         [Fact]
         public void ServerInstallFindsTheInstanceAttachesTheDatabaseWritesTheSettingsAndStartsTheProgram()
         {
+            Assert.Equal(Port, BrowserPort());
             var start = new ProcessStartInfo("mono", "TaxProEnterPrizeSQLDBInstaller.exe") { WorkingDirectory = Bin, UseShellExecute = false };
             start.EnvironmentVariables["NTLM_USER_FILE"] = Path.Combine(AppContext.BaseDirectory, "ntlm-users");
             Installer = Process.Start(start);
