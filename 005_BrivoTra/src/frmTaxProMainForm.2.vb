@@ -270,7 +270,7 @@ Partial Public Class frmTaxProMainForm
                 TrialVersionExpired = False
             Else
                 InstallationDate = DecryptString(sqlReaderTPForms("InstallationDate"))
-                TrialVersionExpired = IIf(IIf(IsDBNull(sqlReaderTPForms("TrialFlag")) = True, 0, sqlReaderTPForms("TrialFlag")) = 1, True, False)
+                TrialVersionExpired = IIf(IIf(IsDBNull(sqlReaderTPForms("TrialFlag")) = True, 0, sqlReaderTPForms("TrialFlag")) <> 0, True, False)
                 dtInstallationDate = DateValue(InstallationDate)
                 If DecryptString(IIf(IsDBNull(sqlReaderTPForms("DemoExtensionFlag")) = True, "", sqlReaderTPForms("DemoExtensionFlag"))) = "1" Then
                     DemoExtendedPreviously = True

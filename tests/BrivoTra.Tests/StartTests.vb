@@ -73,4 +73,17 @@ Public Class StartTests
             PrideTor.RegistrationApi.ApiBaseUrl = address
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AnExpiryTheTrialRecordedStaysWhenTheClockIsBackInTheTrial()
+        ' The trial's row, as an earlier start left it on finding the clock before the installation date.
+        Dim messages = StartProgram(Sub(f)
+                                        If TypeOf f Is BrivoTra.frmLogin Then Exec("Insert Into [EnterPrize Trial Version Details] (InstallationDate,TrialDays,TrialFlag) Values (@p0,0,1)",
+                                                                                   BrivoTra.TPFormMain.EncryptString(Date.Today.ToString("dd/MM/yyyy")))
+                                        If TypeOf f Is BrivoTra.frmLogin OrElse TypeOf f Is BrivoTra.frmRegisterFreeLicense OrElse TypeOf f Is BrivoTra.frmRegistrationNew Then SignIn(f) Else f.Close()
+                                    End Sub)
+        Assert.True(BrivoTra.TPFormMain.TrialVersionExpired)
+        Assert.DoesNotContain("Trial/Free Veriosn 365 day(s) remaining.", messages)
+        StartProgram() ' the later tests start from the trial in force
+    End Sub
 End Class
