@@ -1322,9 +1322,10 @@ Partial Class frmMISReportNew
         '
         Me.Panel1.Controls.Add(Me.ToolStrip1)
         Me.Panel1.Controls.Add(Me.lblHeading)
-        Me.Panel1.Location = New System.Drawing.Point(492, 744)
+        Me.Panel1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Panel1.Location = New System.Drawing.Point(0, 222)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(136, 48)
+        Me.Panel1.Size = New System.Drawing.Size(1004, 40)
         '
         'ToolStrip1
         '
@@ -1573,6 +1574,7 @@ Partial Class frmMISReportNew
         '
         'lblHeading
         '
+        Me.lblHeading.AutoSize = True
         Me.lblHeading.Location = New System.Drawing.Point(8, 8)
         Me.lblHeading.Name = "lblHeading"
         Me.lblHeading.Size = New System.Drawing.Size(120, 20)
@@ -1587,7 +1589,7 @@ Partial Class frmMISReportNew
         Me.pnlHeader.Controls.Add(Me.btnFormat)
         Me.pnlHeader.Controls.Add(Me.btnExport1)
         Me.pnlHeader.Controls.Add(Me.btnPrint)
-        Me.pnlHeader.Location = New System.Drawing.Point(8, 847)
+        Me.pnlHeader.Location = New System.Drawing.Point(8, 262)
         Me.pnlHeader.Name = "pnlHeader"
         Me.pnlHeader.Size = New System.Drawing.Size(484, 76)
         '
@@ -1650,9 +1652,9 @@ Partial Class frmMISReportNew
         '
         Me.Panel2.Controls.Add(Me.chkIncludeLeftEmployee)
         Me.Panel2.Controls.Add(Me.sprReport)
-        Me.Panel2.Location = New System.Drawing.Point(8, 929)
+        Me.Panel2.Location = New System.Drawing.Point(8, 344)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(576, 212)
+        Me.Panel2.Size = New System.Drawing.Size(988, 196)
         '
         'chkIncludeLeftEmployee
         '
@@ -1667,7 +1669,7 @@ Partial Class frmMISReportNew
         Me.sprReport.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprReport_Sheet1})
         Me.sprReport.Location = New System.Drawing.Point(8, 34)
         Me.sprReport.Name = "sprReport"
-        Me.sprReport.Size = New System.Drawing.Size(560, 170)
+        Me.sprReport.Size = New System.Drawing.Size(972, 154)
         Me.sprReport.TabIndex = 208
         '
         'sprReport_Sheet1
@@ -1850,6 +1852,9 @@ Partial Class frmMISReportNew
         Me.Controls.Add(Me.lblPeriod)
         Me.Controls.Add(Me.cboMonth)
         Me.Controls.Add(Me.filterPanel)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.pnlHeader)
+        Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.pnlReportGroupingCriteria)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.cboCellHorizontalAlighment)
@@ -1864,9 +1869,6 @@ Partial Class frmMISReportNew
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.grpCustomSetting)
         Me.Controls.Add(Me.pnlPrintSetting)
-        Me.Controls.Add(Me.Panel1)
-        Me.Controls.Add(Me.pnlHeader)
-        Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.pnlCustomize)
         Me.Controls.Add(Me.Panel3)
         Me.Controls.Add(Me.Panel4)
