@@ -21,4 +21,18 @@ Public Class MisReportsTests
         Assert.Equal("1|Emp1 Rao|Male|Clerk|601", String.Join("|", {0, 2, 4, 8, 23}.Select(Function(c) sh.Cells(1, c).Text)))
         Assert.Equal("Total Employees :|11", sh.Cells(12, 0).Text & "|" & sh.Cells(12, 2).Text)
     End Sub
+
+    <Fact>
+    Public Sub NewDesignationWiseReportShowsItsHeadingAndGridInTheMainWindow()
+        RunMenu("MISReportsNewToolStripMenuItem6_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
+        f.DesignationWiseToolStripMenuItem1.PerformClick()
+        Assert.Equal("DesignationWise Employee Report", f.lblHeading.Text)
+        Assert.True(f.Panel1.ClientRectangle.Contains(f.lblHeading.Bounds))
+        ' The grid lies in the part of the main window that shows its screens, above the form's other panels.
+        Dim area = f.MdiParent.Controls.OfType(Of MdiClient)().First()
+        Dim grid = f.sprReport.RectangleToScreen(f.sprReport.ClientRectangle)
+        Assert.True(area.RectangleToScreen(area.ClientRectangle).Contains(grid), grid.ToString())
+        Assert.Same(f.Panel2, f.GetChildAtPoint(f.PointToClient(New System.Drawing.Point(grid.X + grid.Width \ 4, grid.Y + grid.Height \ 2))))
+    End Sub
 End Class
