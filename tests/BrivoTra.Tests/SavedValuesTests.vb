@@ -76,7 +76,7 @@ Public Class SavedValuesTests
         FormsOrg.Open()
         YearSettings(FormsOrg.AssesseeNo)
         For Each round In {1, 2}
-            Answering(Sub() Main.SalaryStructToolStripMenuItem.PerformClick())
+            Answering(Sub() Main.ToolStripMenuItem8.PerformClick())
             Dim f = BrivoTra.My.MyProject.Forms.frmEmployeepayStructure
             f.GetType().GetMethod("MarkPayStructureRowModified", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {0})
             Answering(Sub() f.cmdSave.PerformClick())
