@@ -466,6 +466,7 @@ PC:
         cboMonth.Visible = False
         lblEmployee_Deductee.Visible = False
         cboEmp_Ded_Purchaser.Visible = False
+        pnlLeftJoin.Visible = True
         chkEmployeeJoinedRange.Visible = True
         mskFromDate.Visible = True
         mskToDate.Visible = True

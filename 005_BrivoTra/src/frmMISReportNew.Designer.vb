@@ -490,33 +490,33 @@ Partial Class frmMISReportNew
         '
         'cboReportFont
         '
-        Me.cboReportFont.Location = New System.Drawing.Point(8, 8)
+        Me.cboReportFont.Location = New System.Drawing.Point(134, 210)
         Me.cboReportFont.Name = "cboReportFont"
         Me.cboReportFont.Size = New System.Drawing.Size(160, 21)
         Me.cboReportFont.TabIndex = 36
         '
         'Label19
         '
-        Me.Label19.Location = New System.Drawing.Point(174, 8)
+        Me.Label19.Location = New System.Drawing.Point(8, 210)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(120, 20)
         '
         'txtRowHeight
         '
-        Me.txtRowHeight.Location = New System.Drawing.Point(300, 8)
+        Me.txtRowHeight.Location = New System.Drawing.Point(134, 237)
         Me.txtRowHeight.Name = "txtRowHeight"
         Me.txtRowHeight.Size = New System.Drawing.Size(160, 21)
         Me.txtRowHeight.TabIndex = 38
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(466, 8)
+        Me.Label10.Location = New System.Drawing.Point(8, 237)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(120, 20)
         '
         'btnExitReportSettings
         '
-        Me.btnExitReportSettings.Location = New System.Drawing.Point(592, 8)
+        Me.btnExitReportSettings.Location = New System.Drawing.Point(288, 264)
         Me.btnExitReportSettings.Name = "btnExitReportSettings"
         Me.btnExitReportSettings.Size = New System.Drawing.Size(110, 27)
         Me.btnExitReportSettings.TabIndex = 40
@@ -524,7 +524,7 @@ Partial Class frmMISReportNew
         '
         'btbApplyReportSettings
         '
-        Me.btbApplyReportSettings.Location = New System.Drawing.Point(708, 8)
+        Me.btbApplyReportSettings.Location = New System.Drawing.Point(178, 264)
         Me.btbApplyReportSettings.Name = "btbApplyReportSettings"
         Me.btbApplyReportSettings.Size = New System.Drawing.Size(110, 27)
         Me.btbApplyReportSettings.TabIndex = 41
@@ -561,21 +561,21 @@ Partial Class frmMISReportNew
         '
         'lblMonth
         '
-        Me.lblMonth.Location = New System.Drawing.Point(824, 8)
+        Me.lblMonth.Location = New System.Drawing.Point(380, 5)
         Me.lblMonth.Name = "lblMonth"
         Me.lblMonth.Size = New System.Drawing.Size(120, 20)
         Me.lblMonth.Text = "Month"
         '
         'cboEmp_Ded_Purchaser
         '
-        Me.cboEmp_Ded_Purchaser.Location = New System.Drawing.Point(8, 41)
+        Me.cboEmp_Ded_Purchaser.Location = New System.Drawing.Point(140, 3)
         Me.cboEmp_Ded_Purchaser.Name = "cboEmp_Ded_Purchaser"
         Me.cboEmp_Ded_Purchaser.Size = New System.Drawing.Size(160, 21)
         Me.cboEmp_Ded_Purchaser.TabIndex = 49
         '
         'cboPeriod
         '
-        Me.cboPeriod.Location = New System.Drawing.Point(174, 41)
+        Me.cboPeriod.Location = New System.Drawing.Point(500, 3)
         Me.cboPeriod.Name = "cboPeriod"
         Me.cboPeriod.Size = New System.Drawing.Size(160, 21)
         Me.cboPeriod.TabIndex = 50
@@ -584,46 +584,45 @@ Partial Class frmMISReportNew
         '
         'lblPeriod
         '
-        Me.lblPeriod.Location = New System.Drawing.Point(340, 41)
+        Me.lblPeriod.Location = New System.Drawing.Point(450, 5)
         Me.lblPeriod.Name = "lblPeriod"
         Me.lblPeriod.Size = New System.Drawing.Size(120, 20)
         Me.lblPeriod.Text = "Period"
         '
         'cboMonth
         '
-        Me.cboMonth.Location = New System.Drawing.Point(466, 41)
+        Me.cboMonth.Location = New System.Drawing.Point(480, 3)
         Me.cboMonth.Name = "cboMonth"
         Me.cboMonth.Size = New System.Drawing.Size(160, 21)
         Me.cboMonth.TabIndex = 52
         '
         'filterPanel
         '
+        Me.filterPanel.Controls.Add(Me.lblEmployee_Deductee)
+        Me.filterPanel.Controls.Add(Me.cboEmp_Ded_Purchaser)
+        Me.filterPanel.Controls.Add(Me.lblBranch)
+        Me.filterPanel.Controls.Add(Me.cboBranch)
+        Me.filterPanel.Controls.Add(Me.lblMonth)
+        Me.filterPanel.Controls.Add(Me.cboMonth)
         Me.filterPanel.Controls.Add(Me.cboYear)
         Me.filterPanel.Controls.Add(Me.lblYear)
-        Me.filterPanel.Controls.Add(Me.chkPaymentModeAndBranch)
-        Me.filterPanel.Controls.Add(Me.chkPaymentMode)
-        Me.filterPanel.Controls.Add(Me.chkGroup)
-        Me.filterPanel.Controls.Add(Me.chkWorkingAT)
-        Me.filterPanel.Controls.Add(Me.btnSaveG)
-        Me.filterPanel.Controls.Add(Me.btnCLoseGruping)
-        Me.filterPanel.Controls.Add(Me.chkEmployementType)
-        Me.filterPanel.Controls.Add(Me.chkClass)
-        Me.filterPanel.Controls.Add(Me.chkDesignation)
-        Me.filterPanel.Controls.Add(Me.chkDepartment)
+        Me.filterPanel.Controls.Add(Me.lblPeriod)
+        Me.filterPanel.Controls.Add(Me.cboPeriod)
+        Me.filterPanel.Controls.Add(Me.pnlLeftJoin)
         Me.filterPanel.Location = New System.Drawing.Point(8, 68)
         Me.filterPanel.Name = "filterPanel"
-        Me.filterPanel.Size = New System.Drawing.Size(478, 148)
+        Me.filterPanel.Size = New System.Drawing.Size(668, 30)
         '
         'cboYear
         '
-        Me.cboYear.Location = New System.Drawing.Point(8, 8)
+        Me.cboYear.Location = New System.Drawing.Point(380, 3)
         Me.cboYear.Name = "cboYear"
         Me.cboYear.Size = New System.Drawing.Size(160, 21)
         Me.cboYear.TabIndex = 54
         '
         'lblYear
         '
-        Me.lblYear.Location = New System.Drawing.Point(174, 8)
+        Me.lblYear.Location = New System.Drawing.Point(350, 5)
         Me.lblYear.Name = "lblYear"
         Me.lblYear.Size = New System.Drawing.Size(120, 20)
         Me.lblYear.Text = "Year"
@@ -715,29 +714,36 @@ Partial Class frmMISReportNew
         '
         'pnlReportGroupingCriteria
         '
-        Me.pnlReportGroupingCriteria.Controls.Add(Me.Label1)
-        Me.pnlReportGroupingCriteria.Controls.Add(Me.Label31)
-        Me.pnlReportGroupingCriteria.Controls.Add(Me.btnFormatClose)
-        Me.pnlReportGroupingCriteria.Controls.Add(Me.btnFormatOK)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.chkPaymentModeAndBranch)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.chkPaymentMode)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.chkGroup)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.chkWorkingAT)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.btnSaveG)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.btnCLoseGruping)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.chkEmployementType)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.chkClass)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.chkDesignation)
+        Me.pnlReportGroupingCriteria.Controls.Add(Me.chkDepartment)
         Me.pnlReportGroupingCriteria.Location = New System.Drawing.Point(492, 68)
         Me.pnlReportGroupingCriteria.Name = "pnlReportGroupingCriteria"
-        Me.pnlReportGroupingCriteria.Size = New System.Drawing.Size(378, 76)
+        Me.pnlReportGroupingCriteria.Visible = False
+        Me.pnlReportGroupingCriteria.Size = New System.Drawing.Size(478, 148)
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(8, 8)
+        Me.Label1.Location = New System.Drawing.Point(8, 214)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(120, 20)
         '
         'Label31
         '
-        Me.Label31.Location = New System.Drawing.Point(134, 8)
+        Me.Label31.Location = New System.Drawing.Point(134, 214)
         Me.Label31.Name = "Label31"
         Me.Label31.Size = New System.Drawing.Size(120, 20)
         '
         'btnFormatClose
         '
-        Me.btnFormatClose.Location = New System.Drawing.Point(260, 8)
+        Me.btnFormatClose.Location = New System.Drawing.Point(376, 214)
         Me.btnFormatClose.Name = "btnFormatClose"
         Me.btnFormatClose.Size = New System.Drawing.Size(110, 27)
         Me.btnFormatClose.TabIndex = 70
@@ -745,7 +751,7 @@ Partial Class frmMISReportNew
         '
         'btnFormatOK
         '
-        Me.btnFormatOK.Location = New System.Drawing.Point(8, 41)
+        Me.btnFormatOK.Location = New System.Drawing.Point(260, 214)
         Me.btnFormatOK.Name = "btnFormatOK"
         Me.btnFormatOK.Size = New System.Drawing.Size(110, 27)
         Me.btnFormatOK.TabIndex = 71
@@ -757,54 +763,60 @@ Partial Class frmMISReportNew
         Me.TabControl1.Controls.Add(Me.TabPage3)
         Me.TabControl1.Controls.Add(Me.TabPage4)
         Me.TabControl1.Controls.Add(Me.TabPage2)
-        Me.TabControl1.Location = New System.Drawing.Point(876, 68)
+        Me.TabControl1.Location = New System.Drawing.Point(8, 8)
         Me.TabControl1.Name = "TabControl1"
-        Me.TabControl1.Size = New System.Drawing.Size(120, 78)
+        Me.TabControl1.Size = New System.Drawing.Size(490, 200)
         Me.TabControl1.TabIndex = 72
         '
         'TabPage1
         '
+        Me.TabPage1.Controls.Add(Me.cboCellHorizontalAlighment)
+        Me.TabPage1.Controls.Add(Me.cboCellVerticalAlignment)
+        Me.TabPage1.Controls.Add(Me.Label24)
+        Me.TabPage1.Controls.Add(Me.Label23)
+        Me.TabPage1.Controls.Add(Me.Label22)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Size = New System.Drawing.Size(112, 52)
+        Me.TabPage1.Size = New System.Drawing.Size(482, 174)
         '
         'cboCellHorizontalAlighment
         '
-        Me.cboCellHorizontalAlighment.Location = New System.Drawing.Point(8, 222)
+        Me.cboCellHorizontalAlighment.Location = New System.Drawing.Point(8, 8)
         Me.cboCellHorizontalAlighment.Name = "cboCellHorizontalAlighment"
         Me.cboCellHorizontalAlighment.Size = New System.Drawing.Size(160, 21)
         Me.cboCellHorizontalAlighment.TabIndex = 74
         '
         'cboCellVerticalAlignment
         '
-        Me.cboCellVerticalAlignment.Location = New System.Drawing.Point(174, 222)
+        Me.cboCellVerticalAlignment.Location = New System.Drawing.Point(174, 8)
         Me.cboCellVerticalAlignment.Name = "cboCellVerticalAlignment"
         Me.cboCellVerticalAlignment.Size = New System.Drawing.Size(160, 21)
         Me.cboCellVerticalAlignment.TabIndex = 75
         '
         'Label24
         '
-        Me.Label24.Location = New System.Drawing.Point(340, 222)
+        Me.Label24.Location = New System.Drawing.Point(340, 8)
         Me.Label24.Name = "Label24"
         Me.Label24.Size = New System.Drawing.Size(120, 20)
         '
         'Label23
         '
-        Me.Label23.Location = New System.Drawing.Point(466, 222)
+        Me.Label23.Location = New System.Drawing.Point(8, 35)
         Me.Label23.Name = "Label23"
         Me.Label23.Size = New System.Drawing.Size(120, 20)
         '
         'Label22
         '
-        Me.Label22.Location = New System.Drawing.Point(592, 222)
+        Me.Label22.Location = New System.Drawing.Point(134, 35)
         Me.Label22.Name = "Label22"
         Me.Label22.Size = New System.Drawing.Size(120, 20)
         '
         'TabPage3
         '
+        Me.TabPage3.Controls.Add(Me.GroupBox4)
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
-        Me.TabPage3.Size = New System.Drawing.Size(112, 52)
+        Me.TabPage3.Size = New System.Drawing.Size(482, 174)
         '
         'GroupBox4
         '
@@ -820,23 +832,9 @@ Partial Class frmMISReportNew
         Me.GroupBox4.Controls.Add(Me.Label32)
         Me.GroupBox4.Controls.Add(Me.Label30)
         Me.GroupBox4.Controls.Add(Me.btnBorderColor)
-        Me.GroupBox4.Controls.Add(Me.lblFillColor)
-        Me.GroupBox4.Controls.Add(Me.Label36)
-        Me.GroupBox4.Controls.Add(Me.Label37)
-        Me.GroupBox4.Controls.Add(Me.lblColor)
-        Me.GroupBox4.Controls.Add(Me.Label35)
-        Me.GroupBox4.Controls.Add(Me.cboCellFontSize)
-        Me.GroupBox4.Controls.Add(Me.cboCellStyle)
-        Me.GroupBox4.Controls.Add(Me.cboCellFont)
-        Me.GroupBox4.Controls.Add(Me.txtPreview)
-        Me.GroupBox4.Controls.Add(Me.Label29)
-        Me.GroupBox4.Controls.Add(Me.Label28)
-        Me.GroupBox4.Controls.Add(Me.Label27)
-        Me.GroupBox4.Controls.Add(Me.Label26)
-        Me.GroupBox4.Controls.Add(Me.Label25)
-        Me.GroupBox4.Location = New System.Drawing.Point(8, 249)
+        Me.GroupBox4.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(468, 293)
+        Me.GroupBox4.Size = New System.Drawing.Size(468, 160)
         '
         'chkTop
         '
@@ -925,123 +923,143 @@ Partial Class frmMISReportNew
         '
         'TabPage4
         '
+        Me.TabPage4.Controls.Add(Me.btnFillColor)
+        Me.TabPage4.Controls.Add(Me.lblFillColor)
+        Me.TabPage4.Controls.Add(Me.Label36)
+        Me.TabPage4.Controls.Add(Me.Label37)
         Me.TabPage4.Location = New System.Drawing.Point(4, 22)
         Me.TabPage4.Name = "TabPage4"
-        Me.TabPage4.Size = New System.Drawing.Size(112, 52)
+        Me.TabPage4.Size = New System.Drawing.Size(482, 174)
         '
         'lblFillColor
         '
-        Me.lblFillColor.Location = New System.Drawing.Point(250, 126)
+        Me.lblFillColor.Location = New System.Drawing.Point(124, 12)
         Me.lblFillColor.Name = "lblFillColor"
         Me.lblFillColor.Size = New System.Drawing.Size(120, 20)
         Me.lblFillColor.Text = "Fill Color"
         '
         'Label36
         '
-        Me.Label36.Location = New System.Drawing.Point(8, 159)
+        Me.Label36.Location = New System.Drawing.Point(8, 41)
         Me.Label36.Name = "Label36"
         Me.Label36.Size = New System.Drawing.Size(120, 20)
         '
         'Label37
         '
-        Me.Label37.Location = New System.Drawing.Point(134, 159)
+        Me.Label37.Location = New System.Drawing.Point(134, 41)
         Me.Label37.Name = "Label37"
         Me.Label37.Size = New System.Drawing.Size(120, 20)
         '
         'TabPage2
         '
+        Me.TabPage2.Controls.Add(Me.btnCellColor)
+        Me.TabPage2.Controls.Add(Me.lblColor)
+        Me.TabPage2.Controls.Add(Me.Label35)
+        Me.TabPage2.Controls.Add(Me.cboCellFontSize)
+        Me.TabPage2.Controls.Add(Me.cboCellStyle)
+        Me.TabPage2.Controls.Add(Me.cboCellFont)
+        Me.TabPage2.Controls.Add(Me.txtPreview)
+        Me.TabPage2.Controls.Add(Me.Label29)
+        Me.TabPage2.Controls.Add(Me.Label28)
+        Me.TabPage2.Controls.Add(Me.Label27)
+        Me.TabPage2.Controls.Add(Me.Label26)
+        Me.TabPage2.Controls.Add(Me.Label25)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.Size = New System.Drawing.Size(112, 52)
+        Me.TabPage2.Size = New System.Drawing.Size(482, 174)
         '
         'lblColor
         '
-        Me.lblColor.Location = New System.Drawing.Point(260, 159)
+        Me.lblColor.Location = New System.Drawing.Point(124, 12)
         Me.lblColor.Name = "lblColor"
         Me.lblColor.Size = New System.Drawing.Size(120, 20)
         Me.lblColor.Text = "Color"
         '
         'Label35
         '
-        Me.Label35.Location = New System.Drawing.Point(8, 185)
+        Me.Label35.Location = New System.Drawing.Point(8, 41)
         Me.Label35.Name = "Label35"
         Me.Label35.Size = New System.Drawing.Size(120, 20)
         '
         'cboCellFontSize
         '
-        Me.cboCellFontSize.Location = New System.Drawing.Point(134, 185)
+        Me.cboCellFontSize.Location = New System.Drawing.Point(134, 41)
         Me.cboCellFontSize.Name = "cboCellFontSize"
         Me.cboCellFontSize.Size = New System.Drawing.Size(160, 21)
         Me.cboCellFontSize.TabIndex = 100
         '
         'cboCellStyle
         '
-        Me.cboCellStyle.Location = New System.Drawing.Point(300, 185)
+        Me.cboCellStyle.Location = New System.Drawing.Point(300, 41)
         Me.cboCellStyle.Name = "cboCellStyle"
         Me.cboCellStyle.Size = New System.Drawing.Size(160, 21)
         Me.cboCellStyle.TabIndex = 101
         '
         'cboCellFont
         '
-        Me.cboCellFont.Location = New System.Drawing.Point(8, 212)
+        Me.cboCellFont.Location = New System.Drawing.Point(8, 68)
         Me.cboCellFont.Name = "cboCellFont"
         Me.cboCellFont.Size = New System.Drawing.Size(160, 21)
         Me.cboCellFont.TabIndex = 102
         '
         'txtPreview
         '
-        Me.txtPreview.Location = New System.Drawing.Point(174, 212)
+        Me.txtPreview.Location = New System.Drawing.Point(174, 68)
         Me.txtPreview.Name = "txtPreview"
         Me.txtPreview.Size = New System.Drawing.Size(160, 21)
         Me.txtPreview.TabIndex = 103
         '
         'Label29
         '
-        Me.Label29.Location = New System.Drawing.Point(340, 212)
+        Me.Label29.Location = New System.Drawing.Point(340, 68)
         Me.Label29.Name = "Label29"
         Me.Label29.Size = New System.Drawing.Size(120, 20)
         '
         'Label28
         '
-        Me.Label28.Location = New System.Drawing.Point(8, 239)
+        Me.Label28.Location = New System.Drawing.Point(8, 95)
         Me.Label28.Name = "Label28"
         Me.Label28.Size = New System.Drawing.Size(120, 20)
         '
         'Label27
         '
-        Me.Label27.Location = New System.Drawing.Point(134, 239)
+        Me.Label27.Location = New System.Drawing.Point(134, 95)
         Me.Label27.Name = "Label27"
         Me.Label27.Size = New System.Drawing.Size(120, 20)
         '
         'Label26
         '
-        Me.Label26.Location = New System.Drawing.Point(260, 239)
+        Me.Label26.Location = New System.Drawing.Point(260, 95)
         Me.Label26.Name = "Label26"
         Me.Label26.Size = New System.Drawing.Size(120, 20)
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(8, 265)
+        Me.Label25.Location = New System.Drawing.Point(8, 121)
         Me.Label25.Name = "Label25"
         Me.Label25.Size = New System.Drawing.Size(120, 20)
         '
         'pnlFormatCells
         '
-        Me.pnlFormatCells.Controls.Add(Me.Label2)
-        Me.pnlFormatCells.Controls.Add(Me.btnPrintCancel)
+        Me.pnlFormatCells.Controls.Add(Me.TabControl1)
+        Me.pnlFormatCells.Controls.Add(Me.Label1)
+        Me.pnlFormatCells.Controls.Add(Me.Label31)
+        Me.pnlFormatCells.Controls.Add(Me.btnFormatOK)
+        Me.pnlFormatCells.Controls.Add(Me.btnFormatClose)
         Me.pnlFormatCells.Location = New System.Drawing.Point(482, 249)
         Me.pnlFormatCells.Name = "pnlFormatCells"
-        Me.pnlFormatCells.Size = New System.Drawing.Size(252, 48)
+        Me.pnlFormatCells.Visible = False
+        Me.pnlFormatCells.Size = New System.Drawing.Size(506, 249)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(8, 8)
+        Me.Label2.Location = New System.Drawing.Point(442, 8)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(120, 20)
         '
         'btnPrintCancel
         '
-        Me.btnPrintCancel.Location = New System.Drawing.Point(134, 8)
+        Me.btnPrintCancel.Location = New System.Drawing.Point(442, 82)
         Me.btnPrintCancel.Name = "btnPrintCancel"
         Me.btnPrintCancel.Size = New System.Drawing.Size(110, 27)
         Me.btnPrintCancel.TabIndex = 111
@@ -1053,7 +1071,7 @@ Partial Class frmMISReportNew
         Me.GroupBox1.Controls.Add(Me.txtLeftMargin)
         Me.GroupBox1.Controls.Add(Me.txtTopMargin)
         Me.GroupBox1.Controls.Add(Me.Label4)
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 548)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 150)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(468, 75)
         '
@@ -1087,7 +1105,7 @@ Partial Class frmMISReportNew
         '
         Me.GroupBox3.Controls.Add(Me.optPotrate)
         Me.GroupBox3.Controls.Add(Me.optLandScape)
-        Me.GroupBox3.Location = New System.Drawing.Point(482, 548)
+        Me.GroupBox3.Location = New System.Drawing.Point(8, 339)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(362, 48)
         '
@@ -1117,9 +1135,10 @@ Partial Class frmMISReportNew
         Me.GroupBox2.Controls.Add(Me.Label8)
         Me.GroupBox2.Controls.Add(Me.txtPaperWidth)
         Me.GroupBox2.Controls.Add(Me.cmdOk)
-        Me.GroupBox2.Location = New System.Drawing.Point(8, 629)
+        Me.GroupBox2.Controls.Add(Me.cboPaperSize1)
+        Me.GroupBox2.Location = New System.Drawing.Point(8, 8)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(428, 109)
+        Me.GroupBox2.Size = New System.Drawing.Size(428, 136)
         '
         'Label18
         '
@@ -1183,7 +1202,7 @@ Partial Class frmMISReportNew
         Me.grpCustomSetting.Controls.Add(Me.txtPageFrom)
         Me.grpCustomSetting.Controls.Add(Me.Label5)
         Me.grpCustomSetting.Controls.Add(Me.chkUseAutoSetting)
-        Me.grpCustomSetting.Location = New System.Drawing.Point(442, 629)
+        Me.grpCustomSetting.Location = New System.Drawing.Point(8, 231)
         Me.grpCustomSetting.Name = "grpCustomSetting"
         Me.grpCustomSetting.Size = New System.Drawing.Size(478, 102)
         Me.grpCustomSetting.Text = "Custom Setting"
@@ -1240,29 +1259,27 @@ Partial Class frmMISReportNew
         '
         'pnlPrintSetting
         '
-        Me.pnlPrintSetting.Controls.Add(Me.lblDeductorName)
-        Me.pnlPrintSetting.Controls.Add(Me.btnFillColor)
-        Me.pnlPrintSetting.Controls.Add(Me.btnCellColor)
-        Me.pnlPrintSetting.Controls.Add(Me.lblBranch)
-        Me.pnlPrintSetting.Controls.Add(Me.cboBranch)
-        Me.pnlPrintSetting.Controls.Add(Me.chkEmployeeJoinedRange)
-        Me.pnlPrintSetting.Controls.Add(Me.mskFromDate)
-        Me.pnlPrintSetting.Controls.Add(Me.mskToDate)
-        Me.pnlPrintSetting.Controls.Add(Me.Label6)
-        Me.pnlPrintSetting.Location = New System.Drawing.Point(8, 744)
+        Me.pnlPrintSetting.Controls.Add(Me.GroupBox2)
+        Me.pnlPrintSetting.Controls.Add(Me.Label2)
+        Me.pnlPrintSetting.Controls.Add(Me.btnPrintCancel)
+        Me.pnlPrintSetting.Controls.Add(Me.GroupBox1)
+        Me.pnlPrintSetting.Controls.Add(Me.grpCustomSetting)
+        Me.pnlPrintSetting.Controls.Add(Me.GroupBox3)
+        Me.pnlPrintSetting.Location = New System.Drawing.Point(8, 68)
         Me.pnlPrintSetting.Name = "pnlPrintSetting"
-        Me.pnlPrintSetting.Size = New System.Drawing.Size(478, 97)
+        Me.pnlPrintSetting.Visible = False
+        Me.pnlPrintSetting.Size = New System.Drawing.Size(576, 395)
         '
         'lblDeductorName
         '
-        Me.lblDeductorName.Location = New System.Drawing.Point(8, 8)
+        Me.lblDeductorName.Location = New System.Drawing.Point(8, 27)
         Me.lblDeductorName.Name = "lblDeductorName"
         Me.lblDeductorName.Size = New System.Drawing.Size(120, 20)
         Me.lblDeductorName.Text = "Deductor Name"
         '
         'btnFillColor
         '
-        Me.btnFillColor.Location = New System.Drawing.Point(134, 8)
+        Me.btnFillColor.Location = New System.Drawing.Point(8, 8)
         Me.btnFillColor.Name = "btnFillColor"
         Me.btnFillColor.Size = New System.Drawing.Size(110, 27)
         Me.btnFillColor.TabIndex = 139
@@ -1270,7 +1287,7 @@ Partial Class frmMISReportNew
         '
         'btnCellColor
         '
-        Me.btnCellColor.Location = New System.Drawing.Point(250, 8)
+        Me.btnCellColor.Location = New System.Drawing.Point(8, 8)
         Me.btnCellColor.Name = "btnCellColor"
         Me.btnCellColor.Size = New System.Drawing.Size(110, 27)
         Me.btnCellColor.TabIndex = 140
@@ -1278,21 +1295,21 @@ Partial Class frmMISReportNew
         '
         'lblBranch
         '
-        Me.lblBranch.Location = New System.Drawing.Point(8, 41)
+        Me.lblBranch.Location = New System.Drawing.Point(20, 5)
         Me.lblBranch.Name = "lblBranch"
         Me.lblBranch.Size = New System.Drawing.Size(120, 20)
         Me.lblBranch.Text = "Branch"
         '
         'cboBranch
         '
-        Me.cboBranch.Location = New System.Drawing.Point(134, 41)
+        Me.cboBranch.Location = New System.Drawing.Point(140, 3)
         Me.cboBranch.Name = "cboBranch"
         Me.cboBranch.Size = New System.Drawing.Size(160, 21)
         Me.cboBranch.TabIndex = 142
         '
         'chkEmployeeJoinedRange
         '
-        Me.chkEmployeeJoinedRange.Location = New System.Drawing.Point(300, 41)
+        Me.chkEmployeeJoinedRange.Location = New System.Drawing.Point(20, 3)
         Me.chkEmployeeJoinedRange.Name = "chkEmployeeJoinedRange"
         Me.chkEmployeeJoinedRange.Size = New System.Drawing.Size(170, 20)
         Me.chkEmployeeJoinedRange.TabIndex = 143
@@ -1300,21 +1317,21 @@ Partial Class frmMISReportNew
         '
         'mskFromDate
         '
-        Me.mskFromDate.Location = New System.Drawing.Point(8, 68)
+        Me.mskFromDate.Location = New System.Drawing.Point(196, 3)
         Me.mskFromDate.Name = "mskFromDate"
         Me.mskFromDate.Size = New System.Drawing.Size(100, 21)
         Me.mskFromDate.TabIndex = 144
         '
         'mskToDate
         '
-        Me.mskToDate.Location = New System.Drawing.Point(114, 68)
+        Me.mskToDate.Location = New System.Drawing.Point(302, 3)
         Me.mskToDate.Name = "mskToDate"
         Me.mskToDate.Size = New System.Drawing.Size(100, 21)
         Me.mskToDate.TabIndex = 145
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(220, 68)
+        Me.Label6.Location = New System.Drawing.Point(408, 5)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(120, 20)
         '
@@ -1582,7 +1599,6 @@ Partial Class frmMISReportNew
         '
         'pnlHeader
         '
-        Me.pnlHeader.Controls.Add(Me.lblEmployee_Deductee)
         Me.pnlHeader.Controls.Add(Me.btnSaveSettings)
         Me.pnlHeader.Controls.Add(Me.butPrintSetting)
         Me.pnlHeader.Controls.Add(Me.btnCustomize)
@@ -1591,11 +1607,12 @@ Partial Class frmMISReportNew
         Me.pnlHeader.Controls.Add(Me.btnPrint)
         Me.pnlHeader.Location = New System.Drawing.Point(8, 262)
         Me.pnlHeader.Name = "pnlHeader"
+        Me.pnlHeader.Visible = False
         Me.pnlHeader.Size = New System.Drawing.Size(484, 76)
         '
         'lblEmployee_Deductee
         '
-        Me.lblEmployee_Deductee.Location = New System.Drawing.Point(8, 8)
+        Me.lblEmployee_Deductee.Location = New System.Drawing.Point(20, 5)
         Me.lblEmployee_Deductee.Name = "lblEmployee_Deductee"
         Me.lblEmployee_Deductee.Size = New System.Drawing.Size(120, 20)
         Me.lblEmployee_Deductee.Text = "Employee Deductee"
@@ -1729,14 +1746,21 @@ Partial Class frmMISReportNew
         '
         Me.pnlCustomize.Controls.Add(Me.sprColumnList)
         Me.pnlCustomize.Controls.Add(Me.lblCustomizeReportText)
-        Me.pnlCustomize.Location = New System.Drawing.Point(8, 1147)
+        Me.pnlCustomize.Controls.Add(Me.Label19)
+        Me.pnlCustomize.Controls.Add(Me.cboReportFont)
+        Me.pnlCustomize.Controls.Add(Me.Label10)
+        Me.pnlCustomize.Controls.Add(Me.txtRowHeight)
+        Me.pnlCustomize.Controls.Add(Me.btbApplyReportSettings)
+        Me.pnlCustomize.Controls.Add(Me.btnExitReportSettings)
+        Me.pnlCustomize.Location = New System.Drawing.Point(8, 68)
         Me.pnlCustomize.Name = "pnlCustomize"
-        Me.pnlCustomize.Size = New System.Drawing.Size(576, 212)
+        Me.pnlCustomize.Visible = False
+        Me.pnlCustomize.Size = New System.Drawing.Size(576, 299)
         '
         'sprColumnList
         '
         Me.sprColumnList.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprColumnList_Sheet1})
-        Me.sprColumnList.Location = New System.Drawing.Point(8, 8)
+        Me.sprColumnList.Location = New System.Drawing.Point(3, 8)
         Me.sprColumnList.Name = "sprColumnList"
         Me.sprColumnList.Size = New System.Drawing.Size(560, 170)
         Me.sprColumnList.TabIndex = 221
@@ -1748,7 +1772,7 @@ Partial Class frmMISReportNew
         '
         'lblCustomizeReportText
         '
-        Me.lblCustomizeReportText.Location = New System.Drawing.Point(8, 184)
+        Me.lblCustomizeReportText.Location = New System.Drawing.Point(0, 184)
         Me.lblCustomizeReportText.Name = "lblCustomizeReportText"
         Me.lblCustomizeReportText.Size = New System.Drawing.Size(120, 20)
         Me.lblCustomizeReportText.Text = "Customize Report Text"
@@ -1809,15 +1833,17 @@ Partial Class frmMISReportNew
         '
         'pnlLeftJoin
         '
-        Me.pnlLeftJoin.Controls.Add(Me.cboOrganizationName)
-        Me.pnlLeftJoin.Controls.Add(Me.cboPaperSize1)
-        Me.pnlLeftJoin.Location = New System.Drawing.Point(254, 1365)
+        Me.pnlLeftJoin.Controls.Add(Me.chkEmployeeJoinedRange)
+        Me.pnlLeftJoin.Controls.Add(Me.mskFromDate)
+        Me.pnlLeftJoin.Controls.Add(Me.mskToDate)
+        Me.pnlLeftJoin.Controls.Add(Me.Label6)
+        Me.pnlLeftJoin.Location = New System.Drawing.Point(0, 0)
         Me.pnlLeftJoin.Name = "pnlLeftJoin"
-        Me.pnlLeftJoin.Size = New System.Drawing.Size(342, 48)
+        Me.pnlLeftJoin.Size = New System.Drawing.Size(530, 30)
         '
         'cboOrganizationName
         '
-        Me.cboOrganizationName.Location = New System.Drawing.Point(8, 8)
+        Me.cboOrganizationName.Location = New System.Drawing.Point(8, 46)
         Me.cboOrganizationName.Name = "cboOrganizationName"
         Me.cboOrganizationName.Size = New System.Drawing.Size(160, 21)
         Me.cboOrganizationName.TabIndex = 234
@@ -1829,7 +1855,7 @@ Partial Class frmMISReportNew
         '
         'cboPaperSize1
         '
-        Me.cboPaperSize1.Location = New System.Drawing.Point(174, 8)
+        Me.cboPaperSize1.Location = New System.Drawing.Point(8, 101)
         Me.cboPaperSize1.Name = "cboPaperSize1"
         Me.cboPaperSize1.Size = New System.Drawing.Size(160, 21)
         Me.cboPaperSize1.TabIndex = 236
@@ -1840,34 +1866,14 @@ Partial Class frmMISReportNew
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1004, 1421)
         Me.Controls.Add(Me.ToolStrip1)
-        Me.Controls.Add(Me.cboReportFont)
-        Me.Controls.Add(Me.Label19)
-        Me.Controls.Add(Me.txtRowHeight)
-        Me.Controls.Add(Me.Label10)
-        Me.Controls.Add(Me.btnExitReportSettings)
-        Me.Controls.Add(Me.btbApplyReportSettings)
-        Me.Controls.Add(Me.lblMonth)
-        Me.Controls.Add(Me.cboEmp_Ded_Purchaser)
-        Me.Controls.Add(Me.cboPeriod)
-        Me.Controls.Add(Me.lblPeriod)
-        Me.Controls.Add(Me.cboMonth)
+        Me.Controls.Add(Me.lblDeductorName)
+        Me.Controls.Add(Me.cboOrganizationName)
         Me.Controls.Add(Me.filterPanel)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.pnlHeader)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.pnlReportGroupingCriteria)
-        Me.Controls.Add(Me.TabControl1)
-        Me.Controls.Add(Me.cboCellHorizontalAlighment)
-        Me.Controls.Add(Me.cboCellVerticalAlignment)
-        Me.Controls.Add(Me.Label24)
-        Me.Controls.Add(Me.Label23)
-        Me.Controls.Add(Me.Label22)
-        Me.Controls.Add(Me.GroupBox4)
         Me.Controls.Add(Me.pnlFormatCells)
-        Me.Controls.Add(Me.GroupBox1)
-        Me.Controls.Add(Me.GroupBox3)
-        Me.Controls.Add(Me.GroupBox2)
-        Me.Controls.Add(Me.grpCustomSetting)
         Me.Controls.Add(Me.pnlPrintSetting)
         Me.Controls.Add(Me.pnlCustomize)
         Me.Controls.Add(Me.Panel3)
@@ -1875,7 +1881,6 @@ Partial Class frmMISReportNew
         Me.Controls.Add(Me.Panel5)
         Me.Controls.Add(Me.Panel6)
         Me.Controls.Add(Me.Panel7)
-        Me.Controls.Add(Me.pnlLeftJoin)
         Me.AutoScroll = True
         Me.Name = "frmMISReportNew"
         Me.Text = "MIS Report New"
