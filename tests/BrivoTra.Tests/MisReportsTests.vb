@@ -34,5 +34,18 @@ Public Class MisReportsTests
         Dim grid = f.sprReport.RectangleToScreen(f.sprReport.ClientRectangle)
         Assert.True(area.RectangleToScreen(area.ClientRectangle).Contains(grid), grid.ToString())
         Assert.Same(f.Panel2, f.GetChildAtPoint(f.PointToClient(New System.Drawing.Point(grid.X + grid.Width \ 4, grid.Y + grid.Height \ 2))))
+        ' Print Setting, Format and Customize each show their own panel in that part, with their own buttons in it, and
+        ' nothing of the panel shows once its button closes it.
+        Dim screen = area.RectangleToScreen(area.ClientRectangle)
+        For Each c In {({f.butPrintSetting, f.pnlPrintSetting, f.cmdOk, f.btnPrintCancel}), ({f.btnFormat, f.pnlFormatCells, f.btnFormatOK, f.btnFormatClose}), ({f.btnCustomize, f.pnlCustomize, f.btbApplyReportSettings, f.btnExitReportSettings})}
+            Assert.Empty(Answering(Sub() DirectCast(c(0), Button).PerformClick()))
+            Dim panel = c(1)
+            Assert.True(panel.Visible AndAlso screen.Contains(panel.RectangleToScreen(panel.ClientRectangle)), panel.Name)
+            Assert.True(panel.Contains(c(2)) AndAlso panel.Contains(c(3)) AndAlso c(3).Visible, panel.Name)
+            DirectCast(c(3), Button).PerformClick()
+            Assert.False(c(2).Visible Or c(3).Visible, panel.Name)
+        Next
+        ' The month filter stands in the filter panel, where a monthly report places it.
+        Assert.True(f.filterPanel.Contains(f.lblMonth) AndAlso f.filterPanel.Contains(f.cboMonth))
     End Sub
 End Class
