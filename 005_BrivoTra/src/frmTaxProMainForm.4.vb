@@ -367,7 +367,7 @@ ErrorHandler:
         Else
             If UCase(frmOrganisationIndex.strAccessUserLevel) = "ADMIN" Then
                 AccessStatus = 1
-            ElseIf frmOrganisationIndex.UserPermissions.Tables(0).Select("Securables=" + System.Convert.ToInt64(Securables.Master).ToString() + "").Length = 0 Then
+            ElseIf frmOrganisationIndex.UserPermissions.Tables.Count = 0 OrElse frmOrganisationIndex.UserPermissions.Tables(0).Select("Securables=" + System.Convert.ToInt64(Securables.Master).ToString() + "").Length = 0 Then
                 AccessStatus = 3
             Else
                 If frmOrganisationIndex.UserPermissions.Tables(0).Select("Securables=" + System.Convert.ToInt64(Securables.Master).ToString() + "")(0)("ReadWrite") = True Then
