@@ -163,7 +163,7 @@ Public Class frmFormF
 
     ''' <summary>
     ''' Runs only while a list entry is selected. Order matters: ClearFields, then master values,
-    ''' then nominees, then LoadFormF, whose saved row overwrites the master values.
+    ''' then LoadFormF, whose saved row overwrites the master values, then nominees.
     ''' </summary>
     Private Sub cboEmployeeName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboEmployeeName.TextChanged
         If Not cboEmployeeName.SelectedIndex = -1 Then
@@ -207,9 +207,9 @@ Public Class frmFormF
             txtStamentPlace.Text = IIf(IsDBNull(cboEmployeeName.Items(cboEmployeeName.SelectedIndex).Item(9)), "", cboEmployeeName.Items(cboEmployeeName.SelectedIndex).Item(9))
             txtDecarationPlace.Text = IIf(IsDBNull(cboEmployeeName.Items(cboEmployeeName.SelectedIndex).Item(9)), "", cboEmployeeName.Items(cboEmployeeName.SelectedIndex).Item(9))
             txtAckPlace.Text = IIf(IsDBNull(cboEmployeeName.Items(cboEmployeeName.SelectedIndex).Item(9)), "", cboEmployeeName.Items(cboEmployeeName.SelectedIndex).Item(9))
-            ' Nominees load before the saved form row.
-            LoadNomineeDetails(intEmployeeId, intDeductorId)
+            ' Nominees load after the saved form row, whose absence clears the grid.
             LoadFormF(intEmployeeId, intDeductorId)
+            LoadNomineeDetails(intEmployeeId, intDeductorId)
             cboEmployeeName.Focus()
         End If
     End Sub
