@@ -585,7 +585,8 @@ namespace TaxProEnterPrizeSQLDBInstaller
                     // Runs after the application is started and blocks on each netsh call. 1433 is
                     // the default SQL Server TCP port.
                     AddPortToFireWall("TaxProMSSQL", "1433");
-                    Application.Exit();
+                    // This runs on the worker thread; the forms are closed on the UI thread.
+                    Invoke(new MethodInvoker(Application.Exit));
                 }
             }
             catch (Exception Ex)

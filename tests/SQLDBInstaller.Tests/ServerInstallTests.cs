@@ -60,7 +60,7 @@ namespace SQLDBInstaller.Tests
             .Select(d => Process.GetProcessById(int.Parse(d))).ToArray();
 
         // The port that UDP 1434 gives for the instance TaxPro: one server on this machine answers it.
-        static string BrowserPort()
+        internal static string BrowserPort()
         {
             using (var udp = new UdpClient())
             {
