@@ -392,7 +392,7 @@ Public Class frmEmpPaysheet
                         " RIGHT JOIN (Select Distinct M.PFAccountNo ,M.EmployeeID As PFID,R.* From [Employee PFVPF Details] M" & _
                         " RIGHT JOIN(Select A.EmployeeID,A.FirstName,A.MiddleName,A.LastName,A.Designation,A.FatherName,A.SrNo,A.JoinDate,A.EmpID,A.Department,S.* From [EmployeeInfo] A" & _
                         " INNER JOIN (Select EmployeeId As AttenID,DeductorAssesseeNo As AttDeductorAssesseeNo,WorhinkDays,Unpaidleaves,TotalLeaves,PaidHolidays,LayOff,NoOfWeekDays,PresentDays," & _
-                        strPaidLeaves & ",P.* From " & _
+                        IIf(strPaidLeaves = "", "", strPaidLeaves & ",") & "P.* From " & _
                         " [Employee Attaindence Register]" & _
                         " LEFT JOIN (Select EmployeeID As PayID,PF,NetSalary,ESIC,PT,TDS,SalaryPayable,Advance,LoanInstallment,ActualWorkingDays,LeaveEncashment,Overtime,SpecialCommission,GrossSalary,SalMonth,WorkingDays," & _
                          " " & IIf(StrAllowance = "", "HRA as HRAA", StrAllowance) & "," & IIf(StrDeduction = "", "PT as PTT", StrDeduction) & _
