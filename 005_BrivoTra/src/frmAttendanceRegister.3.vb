@@ -136,7 +136,7 @@ Partial Public Class frmAttendanceRegister
             sprDatewise_Sheet1.Cells(SrNo, 28).Value = Val(sqlReader.Item("GraceTimeIN").ToString)
             sprDatewise_Sheet1.Cells(SrNo, 29).Value = Val(sqlReader.Item("GraceTimeOut").ToString)
             If IsDBNull(sqlReader.Item("CombineGraceApplicable")) = False Then
-                sprDatewise_Sheet1.Cells(SrNo, 30).Value = IIf(sqlReader.Item("CombineGraceApplicable") = 1, True, False)
+                sprDatewise_Sheet1.Cells(SrNo, 30).Value = IIf(sqlReader.Item("CombineGraceApplicable") = True, True, False)
             End If
             sprDatewise_Sheet1.Cells(SrNo, 31).Value = Val(sqlReader.Item("CombineGracePeriod").ToString)
             If IsDBNull(sqlReader.Item("BreakStart")) = False Then
