@@ -85,14 +85,6 @@ CREATE TABLE [dbo].[Attendance Allowance Slab] (
 )
 GO
 
-CREATE TABLE [dbo].[AttendanceMachineLogs] (
-	[AttendanceDate] [nvarchar] (25) NULL,
-	[ImportFlag] [int] NULL,
-	[EmployeeCode] [nvarchar] (100) NULL,
-	[AttendanceTime] [nvarchar] (100) NULL
-)
-GO
-
 CREATE TABLE [dbo].[Challan] (
 	[ChallanID] [bigint] NULL,
 	[AssesseeNo] [bigint] NULL,
