@@ -40,6 +40,7 @@ Public Class PayrollFollowUpTests
         Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal({"Emp1 Rao", "15"}, {f.sprDatewise_Sheet1.Cells(0, 5).Text, f.sprDatewise_Sheet1.Cells(0, 31).Text})
         Assert.Equal(True, f.sprDatewise_Sheet1.Cells(0, 30).Value)
+        Answering(Sub() f.Close())
     End Sub
 
     <Fact>
