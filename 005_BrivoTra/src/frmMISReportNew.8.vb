@@ -848,17 +848,9 @@ PC:
         pnlFormatCells.BringToFront()
     End Sub
 
-    ''' <summary>Writes the report on screen to an Excel file at the place chosen.</summary>
+    ''' <summary>Writes the report on screen to an Excel file at the place chosen, as the other grids export.</summary>
     Private Sub btnExport1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport1.Click
-        Dim dlgSave As New SaveFileDialog
-        dlgSave.Filter = "Microsoft Excel Files (*.xls)|*.xls"
-        If dlgSave.ShowDialog() <> DialogResult.OK Then Exit Sub
-        Try
-            sprReport.SaveExcel(dlgSave.FileName, FarPoint.Excel.ExcelSaveFlags.NoFlagsSet)
-            MsgBox("Report Successfully exported on " & dlgSave.FileName, MsgBoxStyle.Information)
-        Catch ex As Exception
-            LogError(ex.Message, "btnExport1_Click", True)
-        End Try
+        ExportoExcel(sprReport)
     End Sub
 
     ''' <summary>Saves the report's columns as they are shown now (shown or hidden, width), through the customize list.</summary>

@@ -142,7 +142,7 @@ Public Class MisReportNewButtonTests
         Dim f = DesignationWise()
         Dim book = Path.Combine(Path.GetTempPath(), "designations.xls")
         File.Delete(book)
-        Assert.Contains("Report Successfully exported on " & book, Answering(Sub() f.btnExport1.PerformClick(), Sub(d) ChooseFile(d, book)))
+        Assert.Contains("Sheet Successfully exported on designations.xls", Answering(Sub() f.btnExport1.PerformClick(), Sub(d) ChooseFile(d, book), "Yes"))
         Assert.True(New FileInfo(book).Length > 0)
     End Sub
 
