@@ -73,9 +73,7 @@ Partial Public Class frmOrganisationIndex
         dtRows = OrganisationRows("Select * From [Organisation Working Units] Where DeductorAssesseeNo=@AssesseeNo")
         FillSheet(sprWorkingLocation_Sheet1, dtRows, New String() {"WorkingLocationOrUnit", "UnitDescrption"})
 
-        adTDSAutority = OrganisationAdapter("Select * From [TDS Authority Details] Where DeductorAssesseeNo=@AssesseeNo")
-        TDSAuthority = New DataSet
-        adTDSAutority.Fill(TDSAuthority, "TDSAuthority")
+        LoadTDSAuthorityDetails()
         adAlternativeName = OrganisationAdapter("Select * From [CustomizeEarningsandDeductions] Where DeductorAssesseeNo=@AssesseeNo")
         dsAlternativeName = New DataSet
         adAlternativeName.Fill(dsAlternativeName, "AlternativeName")
@@ -85,10 +83,7 @@ Partial Public Class frmOrganisationIndex
         ' The week start the attendance and payroll screens count weeks from, as the year range in force gives it.
         Dim drRange() As DataRow = dsFYRange.Tables(0).Select("FinancialYear<='" & Strings.Left(cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")
         intWeekstartFrom = WeekDayNumber(If(drRange.Length = 0, "", drRange(0)("WeekStartFrom").ToString))
-        dsPFMaster = New DataSet
-        OrganisationAdapter("Select * From [Deductor PF Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsPFMaster, "PFMaster")
-        dsESICMaster = New DataSet
-        OrganisationAdapter("Select * From [Establishment ESIC Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsESICMaster, "ESICMaster")
+        LoadPFESICMaster()
         dsGradePay = New DataSet
         OrganisationAdapter("Select * From [Organisation Grade Pay Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsGradePay, "GradePay")
 
@@ -102,7 +97,7 @@ Partial Public Class frmOrganisationIndex
     End Sub
 
     ''' <summary>
-    ''' The person responsible for the organisation's TDS again, as LoadDeductorInfo reads it, after
+    ''' The person responsible for the organisation's TDS, read by LoadDeductorInfo and again after
     ''' its screen saved it.
     ''' </summary>
     Friend Sub LoadTDSAuthorityDetails()
@@ -112,7 +107,7 @@ Partial Public Class frmOrganisationIndex
     End Sub
 
     ''' <summary>
-    ''' The organisation's PF and ESIC registrations again, as LoadDeductorInfo reads them, after
+    ''' The organisation's PF and ESIC registrations, read by LoadDeductorInfo and again after
     ''' their screen saved them.
     ''' </summary>
     Friend Sub LoadPFESICMaster()
