@@ -2,7 +2,7 @@
 # Writes "TaxPro EnterPrize.mdf" from "TaxPro EnterPrize.sql" through the database server (the stand-in, started by
 # stubs/SqlServer/run.sh), into the installer's Data folder beside its exe, where the installer looks for it.
 # With --attach it also attaches the database as the installer would (copy to ..\SQL Database, CREATE DATABASE
-# ... FOR ATTACH); the installer itself cannot reach a server under Mono (see README).
+# ... FOR ATTACH), for the installer's client mode or the programs without the installer (see README).
 # Usage: make-mdf.sh [--attach] [output folder] [server connection string]
 set -euo pipefail
 ATTACH=""; if [ "${1:-}" = "--attach" ]; then ATTACH=attach; shift; fi
