@@ -136,11 +136,13 @@ Partial Module DBPatches
         DBUpdateCommand.CommandTimeout = 0
         DBUpdateCommand.ExecuteNonQuery()
 
-        ' The salary voucher sums these three heads.
-        DBUpdatestring = "Alter table [Monthly Salary Details] Add [Life Insurance Premia] [float] NULL,[Staff Benefit Fund] [float] NULL,[Festival Advance] [float] NULL"
-        DBUpdateCommand = New SqlClient.SqlCommand(DBUpdatestring, cnTpForms)
-        DBUpdateCommand.CommandTimeout = 0
-        DBUpdateCommand.ExecuteNonQuery()
+        ' The salary voucher sums these three heads. Each is added on its own: a salary head of the same
+        ' name may already have its column, and one ALTER adding all three would then add none.
+        For Each strHead As String In {"Life Insurance Premia", "Staff Benefit Fund", "Festival Advance"}
+            DBUpdateCommand = New SqlClient.SqlCommand("Alter table [Monthly Salary Details] Add [" & strHead & "] [float] NULL", cnTpForms)
+            DBUpdateCommand.CommandTimeout = 0
+            DBUpdateCommand.ExecuteNonQuery()
+        Next
 
         DBUpdatestring = "Alter table EmployeeInfo add [AttendanceBonus] [bit] NULL"
         DBUpdateCommand = New SqlClient.SqlCommand(DBUpdatestring, cnTpForms)
