@@ -44,7 +44,7 @@ Public Class frmDeductorSalaryStructure
             LoanIncomeHeadList(lstPredefinedHeads)
             Dim dtOtherHeads As New DataTable
             CheckDatabaseConnection()
-            Dim adOtherHeads As New SqlDataAdapter("Select SalaryDetails As Head From [Deductor Salary Structure] Where SalaryDetails Not In (" & strPredifinedIncomeList & ") And SalaryDetails <> ''" & _
+            Dim adOtherHeads As New SqlDataAdapter("Select SalaryDetails As Head From [Deductor Salary Structure] Where SalaryDetails <> ''" & _
                                                    " Union Select DeductionDetails From [Deductor Salary Structure] Where DeductionDetails <> ''", cnTpForms)
             adOtherHeads.Fill(dtOtherHeads)
             For Each drHead As DataRow In dtOtherHeads.Rows
