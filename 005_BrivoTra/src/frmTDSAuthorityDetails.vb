@@ -45,10 +45,8 @@ Public Class frmTDSAuthorityDetails
             lbldeductorname.Text = Replace(frmOrganisationIndex.lblOrganisationName.Text, "&", "&&")
             cboDeductorType.Items.AddRange(arrDeductorTypes)
             cboMinistry.Items.AddRange(arrMinistries)
-            ' The states are the organisation's own list, the names the return codes.
-            For Each objState As Object In frmOrganisationIndex.cboState.Items
-                cboPRState.Items.Add(objState)
-            Next
+            ' The states by the names the return codes.
+            AddState(cboPRState)
 
             Dim dtAuthority As New DataTable
             Dim daAuthority As New SqlDataAdapter("Select * From [TDS Authority Details] Where DeductorAssesseeNo=@AssesseeNo", cnTpForms)
