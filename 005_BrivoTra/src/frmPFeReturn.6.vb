@@ -100,11 +100,11 @@ Partial Public Class frmPFeReturn
             Exit Sub
         End If
         Try
+            CheckDatabaseConnection()
             Dim cmdSave As New SqlCommand("Delete From PFeReturn Where DeductorAssesseeNo=@DeductorAssesseeNo And PFMonth=@PFMonth And FY=@FY", cnTpForms)
             cmdSave.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
             cmdSave.Parameters.AddWithValue("@PFMonth", cboMonth.Text)
             cmdSave.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
-            CheckDatabaseConnection()
             cmdSave.ExecuteNonQuery()
             cmdSave.CommandText = "Insert Into PFeReturn(DeductorAssesseeNo,PFMonth,FY," & String.Join(",", arrPFReturnColumns) & ") Values(@DeductorAssesseeNo,@PFMonth,@FY,@" & String.Join(",@", arrPFReturnColumns) & ")"
             For intCol As Integer = 0 To arrPFReturnColumns.Length - 1
