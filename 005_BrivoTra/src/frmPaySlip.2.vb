@@ -298,6 +298,25 @@ L1:
         Resume L0
     End Sub
 
+    ' Browse the authorised signature that Save stores and the payslips print
+    Private Sub picPhotoPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picPhotoPath.Click
+        On Error GoTo L1
+        Dim OFD As New OpenFileDialog
+        OFD.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+        OFD.Filter = "All Picture File (*.JPG)|*.JPG;*.JPEG;*.JPE;*.JFIF|All Files (*.*)|*.*"
+        If OFD.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+        picSignature.BackgroundImage = System.Drawing.Image.FromFile(OFD.FileName)
+L0:
+        Exit Sub
+L1:
+        LogError(Err.Description, "frmPaySlip - picPhotoPath_Click", True)
+        Resume L0
+    End Sub
+
+    Private Sub DeleteToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem1.Click
+        picSignature.BackgroundImage = Nothing
+    End Sub
+
     Private Sub FillPaperCombo()
         'Filling PaperType and Paper Size
         On Error GoTo L1
