@@ -30,9 +30,15 @@ Public Class frmTDSAuthorityDetails
         "Andaman and Nicobar Islands Administration", "Chandigarh Administration", "Dadra and Nagar Haveli", "Goa, Daman and Diu", "Lakshadweep", _
         "Pondicherry Administration", "Pay and Accounts Officers (Audit)", "Ministry of Non-conventional Energy Sources", "Government of NCT of Delhi", "Others"}
 
+    Public Sub New()
+        InitializeComponent()
+        ' The form always opens inside the main MDI window; set here, not in Load, where Mono loads the form again and
+        ' the lists filled there are listed twice.
+        MdiParent = frmTaxProMainForm
+    End Sub
+
     Private Sub frmTDSAuthorityDetails_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Me.MdiParent = frmTaxProMainForm
             Me.WindowState = FormWindowState.Maximized
             If blnApplyColorTheme Then
                 Me.BackgroundImage = frmAttaindenceRegForm.Button5.BackgroundImage
