@@ -8,9 +8,14 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmDeductorPFESICDetails
 
+    Public Sub New()
+        InitializeComponent()
+        ' The form always opens inside the main MDI window; set here, not in Load, where Mono loads the form again.
+        MdiParent = frmTaxProMainForm
+    End Sub
+
     Private Sub frmDeductorPFESICDetails_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Me.MdiParent = frmTaxProMainForm
             Me.WindowState = FormWindowState.Maximized
             If blnApplyColorTheme Then
                 Me.BackgroundImage = frmAttaindenceRegForm.Button5.BackgroundImage
