@@ -84,18 +84,11 @@ L1:
 
         'Authorised Signature Save
         If picSignature.BackgroundImage IsNot Nothing Then
-            ' The picture is written to a file in the program folder, replacing any earlier one,
-            ' and read back as bytes for the AuthorisedSignature column.
-            Dim strSignFileName As String = Application.StartupPath & "\AcSignature.rtf"
-            If My.Computer.FileSystem.FileExists(strSignFileName) Then
-                My.Computer.FileSystem.DeleteFile(strSignFileName)
-            End If
-            picSignature.BackgroundImage.Save(strSignFileName)
-            Dim strSignatFileStream As New System.IO.FileStream(strSignFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim strSignatFileReader As New System.IO.BinaryReader(strSignatFileStream)
-            bytAuthSig = strSignatFileReader.ReadBytes(Convert.ToInt32(strSignatFileStream.Length))
-            strSignatFileReader.Close()
-            strSignatFileStream.Close()
+            ' The picture's bytes for the AuthorisedSignature column, written to memory: saved to a
+            ' file in the program folder, the picture went where reading it back did not look here.
+            Dim msSignature As New System.IO.MemoryStream
+            picSignature.BackgroundImage.Save(msSignature, System.Drawing.Imaging.ImageFormat.Png)
+            bytAuthSig = msSignature.ToArray()
         End If
 
         ' Delete and insert run as one command, so each deductor keeps a single settings row. An
