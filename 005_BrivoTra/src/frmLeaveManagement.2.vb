@@ -10,6 +10,9 @@ Partial Public Class frmLeaveManagement
     Public Sub New()
         InitializeComponent()
         MdiParent = frmTaxProMainForm
+        ' The form sees F5 (Save) first wherever the focus stands, as the payment structure screen sees its F keys;
+        ' without this its KeyDown below never saw it.
+        KeyPreview = True
     End Sub
 
     Private Sub frmLeaveManagement_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
