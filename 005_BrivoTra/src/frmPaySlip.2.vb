@@ -84,18 +84,11 @@ L1:
 
         'Authorised Signature Save
         If picSignature.BackgroundImage IsNot Nothing Then
-            ' The picture is written to a file in the program folder, replacing any earlier one,
-            ' and read back as bytes for the AuthorisedSignature column.
-            Dim strSignFileName As String = Application.StartupPath & "\AcSignature.rtf"
-            If My.Computer.FileSystem.FileExists(strSignFileName) Then
-                My.Computer.FileSystem.DeleteFile(strSignFileName)
-            End If
-            picSignature.BackgroundImage.Save(strSignFileName)
-            Dim strSignatFileStream As New System.IO.FileStream(strSignFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim strSignatFileReader As New System.IO.BinaryReader(strSignatFileStream)
-            bytAuthSig = strSignatFileReader.ReadBytes(Convert.ToInt32(strSignatFileStream.Length))
-            strSignatFileReader.Close()
-            strSignatFileStream.Close()
+            ' The picture's bytes for the AuthorisedSignature column, written to memory: saved to a
+            ' file in the program folder, the picture went where reading it back did not look here.
+            Dim msSignature As New System.IO.MemoryStream
+            picSignature.BackgroundImage.Save(msSignature, System.Drawing.Imaging.ImageFormat.Png)
+            bytAuthSig = msSignature.ToArray()
         End If
 
         ' Delete and insert run as one command, so each deductor keeps a single settings row. An
@@ -296,6 +289,25 @@ L0:
 L1:
         LogError(Err.Description, "frmPaySlip - mnuBrowseLogo_Click", True)
         Resume L0
+    End Sub
+
+    ' Browse the authorised signature that Save stores and the payslips print
+    Private Sub picPhotoPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picPhotoPath.Click
+        On Error GoTo L1
+        Dim OFD As New OpenFileDialog
+        OFD.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+        OFD.Filter = "All Picture File (*.JPG)|*.JPG;*.JPEG;*.JPE;*.JFIF|All Files (*.*)|*.*"
+        If OFD.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+        picSignature.BackgroundImage = System.Drawing.Image.FromFile(OFD.FileName)
+L0:
+        Exit Sub
+L1:
+        LogError(Err.Description, "frmPaySlip - picPhotoPath_Click", True)
+        Resume L0
+    End Sub
+
+    Private Sub DeleteToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem1.Click
+        picSignature.BackgroundImage = Nothing
     End Sub
 
     Private Sub FillPaperCombo()

@@ -30,9 +30,15 @@ Public Class frmTDSAuthorityDetails
         "Andaman and Nicobar Islands Administration", "Chandigarh Administration", "Dadra and Nagar Haveli", "Goa, Daman and Diu", "Lakshadweep", _
         "Pondicherry Administration", "Pay and Accounts Officers (Audit)", "Ministry of Non-conventional Energy Sources", "Government of NCT of Delhi", "Others"}
 
+    Public Sub New()
+        InitializeComponent()
+        ' The form always opens inside the main MDI window; set here, not in Load, where Mono loads the form again and
+        ' the lists filled there are listed twice.
+        MdiParent = frmTaxProMainForm
+    End Sub
+
     Private Sub frmTDSAuthorityDetails_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Me.MdiParent = frmTaxProMainForm
             Me.WindowState = FormWindowState.Maximized
             If blnApplyColorTheme Then
                 Me.BackgroundImage = frmAttaindenceRegForm.Button5.BackgroundImage
@@ -45,10 +51,8 @@ Public Class frmTDSAuthorityDetails
             lbldeductorname.Text = Replace(frmOrganisationIndex.lblOrganisationName.Text, "&", "&&")
             cboDeductorType.Items.AddRange(arrDeductorTypes)
             cboMinistry.Items.AddRange(arrMinistries)
-            ' The states are the organisation's own list, the names the return codes.
-            For Each objState As Object In frmOrganisationIndex.cboState.Items
-                cboPRState.Items.Add(objState)
-            Next
+            ' The states by the names the return codes.
+            AddState(cboPRState)
 
             Dim dtAuthority As New DataTable
             Dim daAuthority As New SqlDataAdapter("Select * From [TDS Authority Details] Where DeductorAssesseeNo=@AssesseeNo", cnTpForms)
