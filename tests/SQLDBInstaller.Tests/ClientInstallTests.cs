@@ -46,7 +46,12 @@ namespace SQLDBInstaller.Tests
         public void Dispose()
         {
             Form.Dispose();
-            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Key).DeleteValue("InstallationMode", false);
+            // Written to Mono's registry file at once, which an installer started next reads.
+            using (var key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Key))
+            {
+                key.DeleteValue("InstallationMode", false);
+                key.Flush();
+            }
             File.Delete(Settings);
             File.Delete(Copy);
             foreach (var d in NewFolders.Where(Directory.Exists)) Directory.Delete(d, true);
