@@ -118,7 +118,7 @@ Partial Public Class frmChallanForEmployeePF
     Private Sub txtEmployerContShare1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEmployerContShare3.TextChanged, txtEmployerContShare1.TextChanged, txtEmployerContShare2.TextChanged
         blnUpdate = True
         txtEmpoyerContShare4.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployerContShare2.Text) + Val(txtEmployerContShare3.Text)
-        txtpart1Total1.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployeeShareYear1.Text) + Val(txtPenalDamages1.Text) + Val(txtMiscPaY1.Text) + Val(txtInterest1.Text)
+        txtpart1Total1.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployeeContShare1.Text) + Val(txtPenalDamages1.Text) + Val(txtMiscPaY1.Text) + Val(txtInterest1.Text)
         txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtMiscPay3.Text)
         txtPart1Total4.Text = Val(txtEmployerContShare3.Text) + Val(txtpenalDamages4.Text) + Val(txtMiscPay4.Text)
     End Sub
