@@ -64,7 +64,7 @@ Public Class frmForm10
             txtEstablishmentAddr.Text = frmOrganisationIndex.txtAddress1.Text & "," & frmOrganisationIndex.txtAddress2.Text
             txtEstablishmentAddr2.Text = frmOrganisationIndex.txtAddress3.Text & "," & frmOrganisationIndex.txtAddress4.Text
             txtEstablishmentAdrr3.Text = frmOrganisationIndex.cboCity.Text & "," & frmOrganisationIndex.cboState.Text
-            txtCodeNo.Text = "" : txtGroupCode.Text = ""
+            txtCodeNo.Text = "" : txtGroupCode.Text = "" : FillPFStateBranchesAndCodes(New ComboBox, Nothing, txtCodeNo, txtGroupCode, "frmForm10")
             mskVerificationDate.Text = Format(Today, "dd/MM/yyyy")
 
             StrSql = "Select * From [Form No 10] Where AssesseeNo=@AssesseeNo And AY=@AY And Month=@Month"
