@@ -34,7 +34,7 @@ Public Class frmESICChallan
             txtPlace.Text = frmOrganisationIndex.cboCity.Text
             mskDate.Text = Format(Today, "dd/MM/yyyy")
 
-            sqlCmdTPForms = New SqlCommand("Select ESICodeNo From [Employer ESIC Registration Form] Where DeductorAssesseeNo=@DedAssNo", cnTpForms)
+            sqlCmdTPForms = New SqlCommand("Select EmployerCode From [Employer ESIC Registration Form] Where DeductorAssesseeNo=@DedAssNo", cnTpForms)
             sqlCmdTPForms.Parameters.AddWithValue("@DedAssNo", intDeductorAssesseeNo)
             sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
             If sqlReaderTPForms.Read Then txtEmployerCode.Text = sqlReaderTPForms(0).ToString

@@ -83,7 +83,7 @@ Public Class PayrollScreenTests
     <Fact>
     Public Sub EsicChallanTotalsTheMonthsContributionsAndPreviewsThem()
         FormsOrg.Open()
-        Exec("Insert Into [Employer ESIC Registration Form](DeductorAssesseeNo,ESICodeNo) Values(@p0,'31000123450000999')", FormsOrg.AssesseeNo)
+        Exec("Insert Into [Employer ESIC Registration Form](DeductorAssesseeNo,EmployerCode) Values(@p0,'31000123450000999')", FormsOrg.AssesseeNo)
         Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
         Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,ESIC,EmployerESICCon) Values(@p0,1,@p1,'APR',15000,113,488),(@p0,2,@p1,'APR',20000,150,650),(@p0,1,@p1,'MAY',15000,113,488)", FormsOrg.AssesseeNo, fy)
         Main.ChallanToolStripMenuItem1.PerformClick()
