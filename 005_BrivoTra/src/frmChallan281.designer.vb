@@ -312,6 +312,7 @@ Partial Class frmChallan281
         '
         'cboQurter
         '
+        Me.cboQurter.Items.AddRange(New Object() {"Q1", "Q2", "Q3", "Q4"})
         Me.cboQurter.Location = New System.Drawing.Point(8, 46)
         Me.cboQurter.Name = "cboQurter"
         Me.cboQurter.Size = New System.Drawing.Size(160, 21)
