@@ -408,8 +408,8 @@ Partial Public Class frmChallan280
                 If IsDate(mskChallanDate.Text) = True Then
 
                     ' The day and month come from the typed date and drive every branch below.
-                    bytday = CByte(DateAndTime.Day(Format(mskChallanDate.Text, "dd/MM/yyyy")))
-                    bytMonth = CByte(Month(Format(mskChallanDate.Text, "dd/MM/yyyy")))
+                    bytday = CByte(DateAndTime.Day(mskChallanDate.Text))
+                    bytMonth = CByte(Month(mskChallanDate.Text))
 
                     ' The status text must match these strings exactly, including case and
                     ' spacing, or the assessee falls to the non-company schedule.
