@@ -460,6 +460,12 @@ PC:
 
     ''' <summary>Employees joined (or left) in a period: the period boxes are offered above the list.</summary>
     Private Sub ShowJoinedLeftReport(ByVal objItemTag As Object, ByVal strHeading As String)
+        ' Without the period the list is of the organisation's year: "ALL" (index 0) of the month list.
+        ParentTag = CStr(ToolStripDropDownButton1.Tag)
+        ChildTag = CStr(objItemTag)
+        LoadMonthCombo(True)
+        cboMonth.SelectedIndex = cboMonth.Items.IndexOf("ALL")
+        cboYear.Text = Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)
         ShowEmployeeListReport(objItemTag, strHeading)
         filterPanel.Visible = True
         lblMonth.Visible = False
