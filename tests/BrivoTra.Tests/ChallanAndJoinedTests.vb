@@ -1,0 +1,38 @@
+Imports BrivoTra
+
+''' <summary>The advance-tax challan and the employees-joined report of the test organisation (see Org).</summary>
+<Collection("Program")>
+Public Class ChallanAndJoinedTests
+
+    Public Sub New()
+        Org.Ready()
+    End Sub
+
+    <Fact>
+    Public Sub AdvanceTaxChallanNumbersItsInstallmentFromTheChallanDate()
+        RunMenu("Challan280ToolStripMenuItem6_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan280
+        Press(f.btnNew)
+        f.mskChallanDate.Text = "10/06/" & FY()
+        f.optadvetax.PerformClick()
+        Assert.Equal("1", f.txtInstallmentNo.Text)
+    End Sub
+
+    <Fact>
+    Public Sub EmployeesJoinedListsThoseWhoJoinedInTheOrganisationsYear()
+        Exec("Delete From [EmployeeInfo] Where DeductorId=@p0 And EmployeeId=620", DeductorId)
+        Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,JoinDate) Values (@p0,620,@p1,'20','Newly','Joined',@p2)", DeductorId, AssesseeNo, "01/07/" & FY())
+        If CInt(Scalar("Select Count(*) From [Deductor FY Range Info] Where DeductorAssesseeNo=@p0", AssesseeNo)) = 0 Then
+            Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf) Values(@p0,@p1,'APR','01','Month End','1')", AssesseeNo, FY())
+        End If
+        RunMenu("MISReportsNewToolStripMenuItem6_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
+        f.EmployeesJoinedBetweenThePeriodToolStripMenuItem1.PerformClick()
+        Assert.Equal("Employees Joined In F.Y. : " & FY() & "-" & (CInt(FY()) + 1), f.lblHeading.Text)
+        Dim sh = f.sprReport_Sheet1
+        Dim rows = Enumerable.Range(0, sh.RowCount).Select(Function(r) String.Join("|", Enumerable.Range(0, sh.ColumnCount).Select(Function(c) sh.Cells(r, c).Text))).Where(Function(r) r.Replace("|", "") <> "").ToList()
+        Assert.Equal(2, rows.Count)
+        Assert.StartsWith("20||Newly Joined|", rows(0))
+        Assert.StartsWith("Total Employees :||1|", rows(1))
+    End Sub
+End Class
