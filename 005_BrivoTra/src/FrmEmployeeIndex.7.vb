@@ -370,7 +370,7 @@ Partial Public Class frmEmployeeIndex
         ' Each summary column appends its source column here, so the select list follows the same
         ' order as the grid columns. Brackets are needed because item names contain spaces and
         ' symbols.
-        strSelectAllowance = "Select A.WorkingDays ,A.PaymentMode,A.PaymentDate,A.[Basic Pay*] "
+        strSelectAllowance = "Select A.WorkingDays ,A.PaymentMode,A.PaymentDate "
         sprDeductions_Sheet1.RowCount = 0
         ' Dropping to 0 first discards the previous organisation's rows. The 13 rows are April to
         ' March followed by Total.
@@ -412,7 +412,8 @@ Partial Public Class frmEmployeeIndex
 
         ' When no structure is configured, three default allowance columns are used. No deduction
         ' rows are listed, and the Overtime and Total Earnings columns are not added in this
-        ' branch.
+        ' branch. Nothing is selected for them: only a salary structure's heads have columns in
+        ' [Monthly Salary Details].
         If sqlReaderTPForms.HasRows = False Then
             intLoopIndex = 4
             ' This check keeps at least one spare column past the write position. With 4 columns
@@ -421,7 +422,6 @@ Partial Public Class frmEmployeeIndex
             If intLoopIndex >= sprYearlyPaymentSummary_Sheet1.ColumnCount - 1 Then sprYearlyPaymentSummary_Sheet1.ColumnCount = sprYearlyPaymentSummary_Sheet1.ColumnCount + 1
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Label = "Dearness Allowance"
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Width = sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).GetPreferredWidth
-            strSelectAllowance = strSelectAllowance & ",A.[Dearness Allowance]"
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Locked = True
             intLoopIndex = intLoopIndex + 1
 
@@ -430,13 +430,11 @@ Partial Public Class frmEmployeeIndex
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Label = "HRA"
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Width = sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).GetPreferredWidth
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Locked = True
-            strSelectAllowance = strSelectAllowance & ",A.[HRA]"
             intLoopIndex = intLoopIndex + 1
 
             If intLoopIndex >= sprYearlyPaymentSummary_Sheet1.ColumnCount - 1 Then sprYearlyPaymentSummary_Sheet1.ColumnCount = sprYearlyPaymentSummary_Sheet1.ColumnCount + 1
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Label = "Conveyance Allowance"
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Width = sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).GetPreferredWidth
-            strSelectAllowance = strSelectAllowance & ",A.[Conveyance Allowance]"
             sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Locked = True
             intLoopIndex = intLoopIndex + 1
 
@@ -451,8 +449,8 @@ Partial Public Class frmEmployeeIndex
                 If intLoopIndex >= sprYearlyPaymentSummary_Sheet1.ColumnCount - 1 Then sprYearlyPaymentSummary_Sheet1.ColumnCount = sprYearlyPaymentSummary_Sheet1.ColumnCount + 1
                 If m >= sprDeductions_Sheet1.NonEmptyRowCount - 1 Then sprDeductions_Sheet1.RowCount = sprDeductions_Sheet1.RowCount + 1
 
-                ' Basic Pay* is already in the opening select list, so it is skipped here to avoid
-                ' selecting that column twice.
+                ' Basic Pay* has the grid's fixed column 3, so it is selected but gets no column here.
+                If sqlReaderTPForms("SalaryDetails") = "Basic Pay*" Then strSelectAllowance = strSelectAllowance & ",A.[Basic Pay*]"
                 If Trim(sqlReaderTPForms("SalaryDetails")) <> "" And sqlReaderTPForms("SalaryDetails") <> "Basic Pay*" Then
                     sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Label = sqlReaderTPForms("SalaryDetails")
                     sprYearlyPaymentSummary_Sheet1.Columns(intLoopIndex).Locked = True
