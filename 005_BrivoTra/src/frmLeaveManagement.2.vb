@@ -185,7 +185,7 @@ Partial Public Class frmLeaveManagement
                 adLeaves.SelectCommand.Parameters.AddWithValue("@EmployeeID", intEID)
                 adLeaves.Fill(Leaves, "Leaves")
             End If
-            Dim intLeaves As Integer = IIf(Leaves.Tables.Count = 0, 0, Leaves.Tables(0).Rows.Count)
+            Dim intLeaves As Integer = If(Leaves.Tables.Count = 0, 0, Leaves.Tables(0).Rows.Count)
             sprLeaveHistory_Sheet1.RowCount = intLeaves + 30
             For intRow As Integer = 0 To intLeaves - 1
                 With Leaves.Tables(0).Rows(intRow)
