@@ -764,9 +764,9 @@ Partial Class frmDeductorOptions
         Me.grpCustomiseList.Controls.Add(Me.btnSaveCustomiseList)
         Me.grpCustomiseList.Controls.Add(Me.sprCityPinList)
         Me.grpCustomiseList.Controls.Add(Me.optOtherClient)
-        Me.grpCustomiseList.Controls.Add(Me.chkShowYtoDDetailsInPayslip)
+        Me.Controls.Add(Me.chkShowYtoDDetailsInPayslip)
         Me.grpCustomiseList.Controls.Add(Me.sprBankList)
-        Me.grpCustomiseList.Controls.Add(Me.sprContractorDetails)
+        Me.Controls.Add(Me.sprContractorDetails)
         Me.grpCustomiseList.Location = New System.Drawing.Point(8, 1230)
         Me.grpCustomiseList.Name = "grpCustomiseList"
         Me.grpCustomiseList.Size = New System.Drawing.Size(576, 1053)
@@ -888,7 +888,7 @@ Partial Class frmDeductorOptions
         '
         'chkShowYtoDDetailsInPayslip
         '
-        Me.chkShowYtoDDetailsInPayslip.Location = New System.Drawing.Point(184, 673)
+        Me.chkShowYtoDDetailsInPayslip.Location = New System.Drawing.Point(482, 324)
         Me.chkShowYtoDDetailsInPayslip.Name = "chkShowYtoDDetailsInPayslip"
         Me.chkShowYtoDDetailsInPayslip.Size = New System.Drawing.Size(170, 20)
         Me.chkShowYtoDDetailsInPayslip.TabIndex = 79
@@ -925,7 +925,7 @@ Partial Class frmDeductorOptions
         'sprContractorDetails
         '
         Me.sprContractorDetails.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprContractorDetails_Sheet1})
-        Me.sprContractorDetails.Location = New System.Drawing.Point(8, 875)
+        Me.sprContractorDetails.Location = New System.Drawing.Point(8, 1230)
         Me.sprContractorDetails.Name = "sprContractorDetails"
         Me.sprContractorDetails.Size = New System.Drawing.Size(560, 170)
         Me.sprContractorDetails.TabIndex = 85
