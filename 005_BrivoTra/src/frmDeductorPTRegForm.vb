@@ -9,9 +9,14 @@ Public Class frmDeductorPTRegForm
     Public PTRegistrationDetail As New DataSet
     Dim blnPTDetailsChanged As Boolean
 
+    Public Sub New()
+        InitializeComponent()
+        ' The form always opens inside the main MDI window; set here, not in Load, where Mono loads the form again.
+        MdiParent = frmTaxProMainForm
+    End Sub
+
     Private Sub frmDeductorPTRegForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Me.MdiParent = frmTaxProMainForm
             Me.WindowState = FormWindowState.Maximized
 
             If blnApplyColorTheme Then
