@@ -3,7 +3,7 @@ Imports System.Net.Mail
 ''' <summary>
 ''' Tools > Send Mail: writes one mail (subject, text, an optional attachment) to the chosen
 ''' employees of the selected organisation and sends it to each of them through the
-''' organisation's default SMTP account (Settings > Mail Settings), as the payslip mail does.
+''' organisation's default SMTP account or Outlook (Settings > Mail Settings), as the payslip mail does.
 ''' </summary>
 Public Class frmSendMail
 
@@ -110,10 +110,33 @@ Public Class frmSendMail
                 strCC = rdrMail("SMTPCC").ToString
             End If
         End Using
+        ' Mail Settings' Outlook option (SendMailOption 2) sends through Outlook, as the payslip mail does.
+        sqlCmdTPForms = New SqlCommand("Select SendMailOption From MailSetting Where DeductorID=@DeductorID", cnTpForms)
+        sqlCmdTPForms.Parameters.AddWithValue("@DeductorID", intDeductorId)
+        Dim blnOutlook As Boolean = (Val(Convert.ToString(sqlCmdTPForms.ExecuteScalar)) = 2)
         sqlCmdTPForms = Nothing
-        If strHost = "" Or strSender = "" Then
+        If (strHost = "" And Not blnOutlook) Or strSender = "" Then
             MsgBox("Define the mail account of the organisation in Settings > Mail Settings.", MsgBoxStyle.Information)
             Return -1
+        End If
+        Dim intSent As Integer = 0
+        If blnOutlook Then
+            Dim oApp As New Microsoft.Office.Interop.Outlook.Application
+            For Each strAddress As String In lstAddresses
+                Try
+                    Dim oMsg As Microsoft.Office.Interop.Outlook._MailItem = DirectCast(oApp.CreateItem(Microsoft.Office.Interop.Outlook.OlItemType.olMailItem), Microsoft.Office.Interop.Outlook._MailItem)
+                    oMsg.Subject = strSubject
+                    oMsg.Body = strBody
+                    oMsg.To = strAddress
+                    oMsg.CC = strCC
+                    If strAttachment <> "" Then oMsg.Attachments.Add(strAttachment)
+                    oMsg.Send()
+                    intSent += 1
+                Catch ex As Exception
+                    Errors.LogError(strAddress & " - " & ex.Message, "frmSendMail - SendToAll", True)
+                End Try
+            Next
+            Return intSent
         End If
         Dim smtpMail As SmtpClient
         If Val(strPort) > 0 Then
@@ -125,7 +148,6 @@ Public Class frmSendMail
         smtpMail.DeliveryMethod = SmtpDeliveryMethod.Network
         smtpMail.Credentials = New System.Net.NetworkCredential(strUser, strPassword)
         smtpMail.EnableSsl = (strConnectionType = "SSL" Or strConnectionType = "TLS")
-        Dim intSent As Integer = 0
         For Each strAddress As String In lstAddresses
             Try
                 Using msgMail As New MailMessage()
