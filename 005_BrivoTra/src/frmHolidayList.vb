@@ -28,7 +28,7 @@ Public Class frmHolidayList
                 btnPrint.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
                 btnClose.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
             End If
-            lblHeading.Text = "Holiday List - " & frmOrganisationIndex.lblOrganisationName.Text
+            lblHeading.Text = "Holiday List - " & Replace(Trim(strDeductorName), "&", "&&")
             cboFinancialYear.Items.Clear()
             cboFinancialYear.Items.AddRange(frmOrganisationIndex.FinancialYearRange)
             LoadPatternCombo()

@@ -104,6 +104,7 @@ Partial Public Class frmOrganisationIndex
             ' A Label treats a single "&" as a mnemonic prefix, so it is doubled to show names
             ' like "A & B" literally.
             lblOrganisationName.Text = Replace(Trim(strOrgName), "&", "&&")
+            strDeductorName = Trim(strOrgName)
             SetSpreadColumnWidth()
             blnDontChangeDeductorMasterInfo = True
         Else
