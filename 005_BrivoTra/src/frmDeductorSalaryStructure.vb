@@ -166,7 +166,7 @@ Public Class frmDeductorSalaryStructure
             Dim lstSaved As New List(Of String)
             For intHead As Integer = 0 To Math.Max(lstEarnings.Count, lstDeductions.Count) - 1
                 cmdSave = StructureCommand("Insert Into [Deductor Salary Structure] (AssesseeNo,DeductorId,FinancialYear,SalaryDetails,AllType,PFApplicable,ComputeESICON,PTApplicable,ComputeLeaveEncashmentOn,DonotInCludeInTaxComputation,DeductionDetails,DedType)" & _
-                                           " Values (@AssesseeNo,@DeductorId,@FinancialYear,@SalaryDetails,@AllType,@PFApplicable,@ComputeESICON,@PTApplicable,@ComputeLeaveEncashmentOn,@DonotInCludeInTaxComputation,@DeductionDetails,@DedType)", strFY)
+                                           " Values (@AssesseeNo,@DeductorId,@FinancialYear,@SalaryDetails,@AllType,@PFApplicable,@ComputeESICON,@PTApplicable,@ComputeLeaveEncashmentOn,NullIf(@DonotInCludeInTaxComputation,0),@DeductionDetails,@DedType)", strFY)
                 If intHead < lstEarnings.Count Then
                     intRow = lstEarnings(intHead)
                     cmdSave.Parameters.AddWithValue("@SalaryDetails", Trim(sprEarnings_Sheet1.Cells(intRow, 0).Text))
