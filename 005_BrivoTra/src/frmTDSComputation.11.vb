@@ -93,6 +93,7 @@ Partial Public Class frmTDSComputation
                         End If
                     End If
                 End If
+                If intUpdatedRow = -1 Or e.Row < intUpdatedRow Then intUpdatedRow = e.Row
             Case 5
 
                 ' The check is >= 0, so a zero actual figure still asks before unticking. Yes
