@@ -50,6 +50,8 @@ Partial Public Class frmTDSComputation
         ' must be set before the form is displayed. The target form must have IsMdiContainer set
         ' to True, or this assignment throws an ArgumentException.
         MdiParent = frmTaxProMainForm
+        ' The old-regime rates of each assessment year, shipped beside the program; frmTDSEntryForPayrollOnly reads them here too.
+        sprTaxRate_Sheet1.LoadTextFile(IO.Path.Combine(IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location), "TaxRates.txt"), True, Model.IncludeHeaders.None, ControlChars.Lf, ",", "")
 
     End Sub
 
