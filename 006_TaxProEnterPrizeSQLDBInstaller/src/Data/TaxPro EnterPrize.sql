@@ -848,7 +848,7 @@ CREATE TABLE [dbo].[Employee TDS Computation Details] (
 	[DeductorAssesseeNo] [bigint] NULL,
 	[EmployeeID] [bigint] NULL,
 	[EstimateTDSType] [nvarchar] (100) NULL,
-	[IsOptForNewTaxSlabUnderSec115BAC] [bit] NULL,
+	[IsOptForNewTaxSlabUnderSec115BAC] [int] NULL,
 	[EstimatesTDSMonth] [nvarchar] (100) NULL,
 	[EstimatedTDSValue] [float] NULL,
 	[YtoDTDSValue] [float] NULL,
