@@ -315,7 +315,8 @@ CREATE TABLE [dbo].[Deductor Salary Structure] (
 	[AssesseeNo] [bigint] NULL,
 	[DeductorId] [bigint] NULL,
 	[DeductionDetails] [nvarchar] (100) NULL,
-	[MaxFY] [nvarchar] (100) NULL
+	[MaxFY] [nvarchar] (100) NULL,
+	[DeductionSection] [nvarchar] (100) NULL
 )
 GO
 
