@@ -315,7 +315,8 @@ CREATE TABLE [dbo].[Deductor Salary Structure] (
 	[AssesseeNo] [bigint] NULL,
 	[DeductorId] [bigint] NULL,
 	[DeductionDetails] [nvarchar] (100) NULL,
-	[MaxFY] [nvarchar] (100) NULL
+	[MaxFY] [nvarchar] (100) NULL,
+	[DeductionSection] [nvarchar] (100) NULL
 )
 GO
 
@@ -848,7 +849,7 @@ CREATE TABLE [dbo].[Employee TDS Computation Details] (
 	[DeductorAssesseeNo] [bigint] NULL,
 	[EmployeeID] [bigint] NULL,
 	[EstimateTDSType] [nvarchar] (100) NULL,
-	[IsOptForNewTaxSlabUnderSec115BAC] [bit] NULL,
+	[IsOptForNewTaxSlabUnderSec115BAC] [int] NULL,
 	[EstimatesTDSMonth] [nvarchar] (100) NULL,
 	[EstimatedTDSValue] [float] NULL,
 	[YtoDTDSValue] [float] NULL,
