@@ -24,11 +24,11 @@ Partial Public Class frmTimeTrackInterface
         dsDailyAttendance.Clear()
         dsShiftMaster.Clear()
 
-        TPFormMain.StrSql = "Select DeductorAssesseeNo, EmployeeID, Convert(datetime,AttendanceDate,103) as AttendanceDate, ShiftID, RotationID, Branch, Designation, Department, Category, ShiftName,NightShift From [Employee Daily Attendance Details] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & ""
+        TPFormMain.StrSql = "Select DeductorAssesseeNo, EmployeeID, AttendanceDate, ShiftID, RotationID, Branch, Designation, Department, Category, ShiftName,NightShift From [Employee Daily Attendance Details] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & ""
         adEmpDailyAttendance = New SqlDataAdapter(TPFormMain.StrSql, TPFormMain.cnTpForms)
         adEmpDailyAttendance.Fill(dsEmpDailyAttendance, "EmpDailyAttendance")
 
-        TPFormMain.StrSql = "Select DeductorAssesseeNo,EmployeeID, Convert(datetime,AttendanceDate,103) as AttendanceDate , AttendanceStatus, AttendanceTime, ReasonIfAny From [Daily Attendance] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & ""
+        TPFormMain.StrSql = "Select DeductorAssesseeNo,EmployeeID, AttendanceDate , AttendanceStatus, AttendanceTime, ReasonIfAny From [Daily Attendance] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & ""
 
         adDailyAttendance = New SqlDataAdapter(TPFormMain.StrSql, TPFormMain.cnTpForms)
         adDailyAttendance.Fill(dsDailyAttendance, "DailyAttendance")
@@ -341,13 +341,13 @@ L1:
             dsEmpDailyAttendance.Clear()
             dsDailyAttendance.Clear()
             dsShiftMaster.Clear()
-            StrSql = "Select DeductorAssesseeNo, EmployeeID, Convert(datetime,AttendanceDate,103) as AttendanceDate, ShiftID, RotationID, Branch, Designation, Department, Category, ShiftName, NightShift" & _
+            StrSql = "Select DeductorAssesseeNo, EmployeeID, AttendanceDate, ShiftID, RotationID, Branch, Designation, Department, Category, ShiftName, NightShift" & _
                      " From [Employee Daily Attendance Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And EmployeeID=-1"
             adEmpDailyAttendance = New SqlDataAdapter(StrSql, cnTpForms)
             adEmpDailyAttendance.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intOrganisationAssesseeNo)
             adEmpDailyAttendance.Fill(dsEmpDailyAttendance, "EmpDailyAttendance")
 
-            StrSql = "Select DeductorAssesseeNo,EmployeeID, Convert(datetime,AttendanceDate,103) as AttendanceDate, AttendanceStatus, AttendanceTime, ReasonIfAny" & _
+            StrSql = "Select DeductorAssesseeNo,EmployeeID, AttendanceDate, AttendanceStatus, AttendanceTime, ReasonIfAny" & _
                      " From [Daily Attendance] Where DeductorAssesseeNo=@DeductorAssesseeNo And EmployeeID=-1"
             adDailyAttendance = New SqlDataAdapter(StrSql, cnTpForms)
             adDailyAttendance.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intOrganisationAssesseeNo)
