@@ -108,7 +108,7 @@ Partial Public Class frmEmployeeInfoUpdate
         drPFVPF("PFRegistrationDate") = mskPFRegistrationDate.Text
         drPFVPF("PFSettlementDate") = mskPFSettlementDate.Text
         drPFVPF("PFMaxAmount") = Val(txtPFMaxAmount.Text)
-        drPFVPF("VPFApplicable") = IIf(chkEmpVPFApplicable.Checked, VPFApplicable.VPF_Applicavle, VPFApplicable.VPF_NotApplicable)
+        drPFVPF("VPFApplicable") = CInt(IIf(chkEmpVPFApplicable.Checked, VPFApplicable.VPF_Applicavle, VPFApplicable.VPF_NotApplicable))
         drPFVPF("VPFRate") = Val(txtVPFRate.Text)
         drPFVPF("VPFAmount") = Val(txtVPFAmount.Text)
         drPFVPF("VPFDate") = mskVPFDate.Text
