@@ -56,7 +56,7 @@ Partial Public Class frmEmployeeIndex
                         strDeleteQry = strDeleteQry & vbCrLf & "Delete From [" & DTTable.Tables(0).Select("ColumnName='AssesseeNo'")(i)(1) & "] Where AssesseeNo=" & intEmployeeAssesseeNo.ToString & ""
                     End If
                 End If
-            Else
+            ElseIf DTTable.Tables(0).Select("ColumnName='AssesseeNo'")(i)("Table_name").ToString.Trim <> "EmployeeInfo" Then
                 If strDeleteQry = "" Then
                     strDeleteQry = "Delete From [" & DTTable.Tables(0).Select("ColumnName='AssesseeNo'")(i)(1) & "] Where AssesseeNo IN (Select Distinct AssesseeNo From EmployeeInfo Where DeductorId=" & intDeductorId.ToString & ")"
                 Else
@@ -119,7 +119,7 @@ Partial Public Class frmEmployeeIndex
                         strDeleteQry = strDeleteQry & vbCrLf & "Delete From [" & DTTable.Tables(0).Select("ColumnName='EmployeeID'")(i)(1) & "] Where EmployeeID=" & intEmployeeId.ToString & ""
                     End If
                 End If
-            Else
+            ElseIf DTTable.Tables(0).Select("ColumnName='EmployeeID'")(i)("Table_name").ToString.Trim <> "EmployeeInfo" Then
                 If strDeleteQry = "" Then
                     strDeleteQry = "Delete From [" & DTTable.Tables(0).Select("ColumnName='EmployeeID'")(i)(1) & "] Where EmployeeID IN (Select Distinct EmployeeId From EmployeeInfo Where DeductorId=" & intDeductorId.ToString & ")"
                 Else
@@ -136,9 +136,11 @@ Partial Public Class frmEmployeeIndex
                 strDeleteQry = strDeleteQry & vbCrLf & "Update [EmployeeInfo] Set MappedTO=Null, MappedFlag=Null Where MappedTO=" & intEmployeeId.ToString & ""
             Else
                 strDeleteQry = strDeleteQry & vbCrLf & "Update [EmployeeInfo] Set MappedTO=Null, MappedFlag=Null Where MappedTO IN (Select Distinct EmployeeId From EmployeeInfo Where DeductorId= '" & intDeductorId.ToString & "')"
+                strDeleteQry = strDeleteQry & vbCrLf & "Delete From [EmployeeInfo] Where DeductorId=@DeductorId"
             End If
             CheckDatabaseConnection()
             sqlCmdTPForms = New SqlClient.SqlCommand(strDeleteQry, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@DeductorId", intDeductorId)
             sqlCmdTPForms.CommandTimeout = 0
             sqlCmdTPForms.ExecuteNonQuery()
             sqlCmdTPForms = Nothing
