@@ -1,0 +1,72 @@
+Imports BrivoTra
+
+''' <summary>Two employees added on the employee screen: their device punches downloaded and transferred, and Delete All.</summary>
+<Collection("Program")>
+Public Class TransferAndDeleteTests
+
+    Private Shared ReadOnly Property Emp As frmEmployeeIndex
+        Get
+            Return Global.BrivoTra.My.MyProject.Forms.frmEmployeeIndex
+        End Get
+    End Property
+
+    ''' <summary>A fresh start, Acme Works picked, Asha and Ravi added with the device codes 101 and 102.</summary>
+    Private Shared Sub TwoEmployees()
+        EmployeeTests.OpenEmployees()
+        For Each e In {({"Asha", "101"}), ({"Ravi", "102"})}
+            Assert.Empty(Answering(Sub()
+                                       Emp.cmdAddEmployee1.PerformClick()
+                                       Emp.txtEmpFirstName.Text = e(0)
+                                       Emp.txtempJoinDate.Text = "01/04/2024"
+                                       Emp.txtAttendanceID.Text = e(1)
+                                       Emp.cmdAddUpdateEmployee1.PerformClick()
+                                   End Sub))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TransferredPunchesAreSavedWithTheirDatesAndASecondTransferReplacesThem()
+        TwoEmployees()
+        Dim org = TPFormMain.intDeductorAssesseeNo
+        ' One shift given to both from April 2024, as the shift and rotation screens save it.
+        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',1,'General','G',@p1,@p2)", org, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
+        Exec("Insert Into [RotationMaster](DeductorAssesseeNo,RotationID,PatternName,RotationType,RotationPeriod,NoOfShift) Values(@p0,1,'General',1,0,1)", org)
+        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,SrNo) Values(@p0,1,'',1,1)", org)
+        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,1,1,@p1,1),(@p0,2,1,@p1,1)", org, #4/1/2024#)
+        Dim device = Path.Combine(Path.GetTempPath(), "device-punches.txt")
+        File.WriteAllLines(device, {"101,2025-05-12 09:00", "102,2025-05-12 09:05", "101,2025-05-12 18:00", "102,2025-05-12 17:55",
+                                    "101,2025-05-13 09:02", "102,2025-05-13 08:58", "101,2025-05-13 18:01", "102,2025-05-13 18:03"})
+        Environment.SetEnvironmentVariable("ZKEM_LOG_FILE", device)
+        Global.BrivoTra.My.MyProject.Forms.frmTimeTrackInterface.Dispose() ' one an earlier test left open on its organisation
+        RunMenu("ToolStripMenuItem5_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmTimeTrackInterface
+        f.sprDevice_Sheet1.Cells(0, 0).Text = "1" : f.sprDevice_Sheet1.Cells(0, 2).Text = "127.0.0.1" : f.sprDevice_Sheet1.Cells(0, 4).Value = True
+        f.mskDateFrom.Text = "12/05/2025" : f.mskDateTo.Text = "13/05/2025"
+        Assert.Contains("Logs Downloaded Successfully", Press(f.btnDownLoadLogs))
+        Environment.SetEnvironmentVariable("ZKEM_LOG_FILE", Nothing)
+        For i = 1 To 2
+            Assert.Contains(Press(f.butTransferData), Function(m) m.StartsWith("Attendance Details for the Period from 12/05/2025 to 13/05/2025 imported successfully."))
+            For Each day In {#5/12/2025#, #5/13/2025#} ' an IN and an OUT of each employee, and each one's shift of the day
+                Assert.Equal(4, CInt(Scalar("Select Count(*) From [Daily Attendance] Where AttendanceDate=@p0", day)))
+                Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee Daily Attendance Details] Where AttendanceDate=@p0", day)))
+            Next
+            Assert.Equal(8, CInt(Scalar("Select Count(*) From [Daily Attendance]")))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAllEmployeesLeavesNoRowOfThem()
+        TwoEmployees()
+        Dim org = TPFormMain.intDeductorAssesseeNo
+        ' Rows of theirs in tables that each batch of the delete picks through [EmployeeInfo], named before and after it.
+        Exec("Insert Into [SalDetail](AssesseeNo,AY) Select AssesseeNo,'2025' From [EmployeeInfo]")
+        Exec("Insert Into [Employee TDS Computation Details](EmployeeAssesseeNo,FY) Select AssesseeNo,'2025' From [EmployeeInfo]")
+        Exec("Insert Into [Employee Attached Documents](DeductorAssesseeNo,EmployeeID,DocName) Select @p0,EmployeeID,'offer.txt' From [EmployeeInfo]", org)
+        Exec("Insert Into [LeaveManagement](DeductorAssesseeNo,EmployeeID,LeaveType,LeaveDays) Select @p0,EmployeeID,'Sick Leave',1 From [EmployeeInfo]", org)
+        Dim deleteAll = GetType(frmEmployeeIndex).GetMethod("DeleteAllEmployeesToolStripMenuItem_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Assert.Single(Answering(Sub() deleteAll.Invoke(Emp, {Emp, EventArgs.Empty}), answer:="Yes"))
+        For Each table In {"EmployeeInfo", "SalDetail", "Employee TDS Computation Details", "Employee Attached Documents", "LeaveManagement"}
+            Assert.Equal(table & ": 0", table & ": " & CStr(Scalar("Select Count(*) From [" & table & "]")))
+        Next
+    End Sub
+End Class
