@@ -324,6 +324,7 @@ Partial Public Class frmTDSComputation
         CalculateTax = dblTaxRate4 + dblSurcharge + dblEducationCess
         ' Math.Round rounds halves to the even number, so 172500.5 becomes 172500.
         CalculateTax = Math.Round(CalculateTax)
+        sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 12).Text = ES ' the gross salary, which Save stores
         'Mark employees who pay surcharge
         If dblSurcharge > 0 Then
             sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 3).Tag = 1

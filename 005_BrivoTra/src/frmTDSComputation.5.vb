@@ -298,6 +298,7 @@ Partial Public Class frmTDSComputation
 
         CalculateTaxUnderSec115BAC = TaxAmt + Surcharge + Cess
         CalculateTaxUnderSec115BAC = System.Math.Round(CalculateTaxUnderSec115BAC)
+        sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 12).Text = ActualEarning ' the gross salary, which Save stores
 
         If Surcharge > 0 Then
 
