@@ -189,9 +189,9 @@ Partial Public Class frmTDSComputation
                         ' A null type becomes -1, so it never matches a TDSType value.
                         If IIf(IsDBNull(sqlReaderTPForms("EstimateTDSType")) = True, -1, sqlReaderTPForms("EstimateTDSType")) = TDSType.Estimated_Basis Then
                             sprEmployeeTDSSheet_Sheet1.Cells(recCount, 2).Value = True
-                            sprEmployeeTDSSheet_Sheet1.Cells(recCount, 2).Text = IIf(IsDBNull(sqlReaderTPForms("EstimatesTDSMonth")) = True, 0, sqlReaderTPForms("EstimatesTDSMonth"))
+                            sprEmployeeTDSSheet_Sheet1.Cells(recCount, 3).Text = IIf(IsDBNull(sqlReaderTPForms("EstimatesTDSMonth")) = True, 0, sqlReaderTPForms("EstimatesTDSMonth"))
                             sprEmployeeTDSSheet_Sheet1.Cells(recCount, 4).Text = IIf(IsDBNull(sqlReaderTPForms("EstimatedTDSValue")) = True, 0, sqlReaderTPForms("EstimatedTDSValue"))
-                            sprEmployeeTDSSheet_Sheet1.Cells(recCount, 10).Text = Val(sprEmployeeTDSSheet_Sheet1.Cells(recCount, 3).Text) - dblTDSDeducted(recCount)
+                            sprEmployeeTDSSheet_Sheet1.Cells(recCount, 10).Text = Val(sprEmployeeTDSSheet_Sheet1.Cells(recCount, 4).Text) - dblTDSDeducted(recCount)
 
                             blnTaxDetailsDeleted = True
                         End If
