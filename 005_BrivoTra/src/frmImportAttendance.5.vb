@@ -183,7 +183,7 @@ Partial Public Class frmImportAttendance
 
                     'Employee Daily Attendance
                     StrSql = "Select DeductorAssesseeNo, EmployeeID," _
-                    & " Convert(datetime,AttendanceDate,103) as AttendanceDate," _
+                    & " AttendanceDate," _
                     & " ShiftID, RotationID, Branch, Designation, Department, Category, ShiftName , " _
                     & "NightShift From [Employee Daily Attendance Details]" _
                     & " Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString _
@@ -195,7 +195,7 @@ Partial Public Class frmImportAttendance
                     'Daily attendance 
 
                     StrSql = "Select DeductorAssesseeNo,EmployeeID," _
-                    & " Convert(datetime,AttendanceDate,103) as AttendanceDate ," _
+                    & " AttendanceDate ," _
                     & " AttendanceStatus, AttendanceTime, ReasonIfAny From [Daily Attendance]" _
                     & " Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString _
                     & " And EmployeeID=-1"
