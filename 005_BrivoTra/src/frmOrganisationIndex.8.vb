@@ -51,7 +51,7 @@ Partial Public Class frmOrganisationIndex
         da.Fill(ds, "Attendance")
         Dim dtAttendanceMachineLogs As New DataTable
         dtAttendanceMachineLogs = ds.Tables("Attendance")
-        TPFormMain.StrSql = "Select DeductorAssesseeNo, EmployeeID, Convert(datetime,AttendanceDate,103) as AttendanceDate, ShiftID, RotationID, Branch, Designation, Department, Category, ShiftName,NightShift From [Employee Daily Attendance Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And convert(datetime,AttendanceDate, 103) = Convert(datetime,@AttendanceDate,103)"
+        TPFormMain.StrSql = "Select DeductorAssesseeNo, EmployeeID, AttendanceDate, ShiftID, RotationID, Branch, Designation, Department, Category, ShiftName,NightShift From [Employee Daily Attendance Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And convert(datetime,AttendanceDate, 103) = Convert(datetime,@AttendanceDate,103)"
         Dim daEmpDailyAttendanceDetails As New SqlClient.SqlDataAdapter(TPFormMain.StrSql, TPFormMain.cnTpForms)
         daEmpDailyAttendanceDetails.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", TPFormMain.intDeductorAssesseeNo)
         daEmpDailyAttendanceDetails.SelectCommand.Parameters.AddWithValue("@AttendanceDate", Date.Now.ToString("dd/MM/yyyy"))
@@ -64,7 +64,7 @@ Partial Public Class frmOrganisationIndex
         ' this run alone.
         dtEmpDailyAttendance.Clear()
 
-        TPFormMain.StrSql = "Select DeductorAssesseeNo,EmployeeID, Convert(datetime,AttendanceDate,103) as AttendanceDate , AttendanceStatus, AttendanceTime, ReasonIfAny From [Daily Attendance] Where DeductorAssesseeNo=@DeductorAssesseeNo And convert(datetime,AttendanceDate, 103) = Convert(datetime,@AttendanceDate,103)"
+        TPFormMain.StrSql = "Select DeductorAssesseeNo,EmployeeID, AttendanceDate , AttendanceStatus, AttendanceTime, ReasonIfAny From [Daily Attendance] Where DeductorAssesseeNo=@DeductorAssesseeNo And convert(datetime,AttendanceDate, 103) = Convert(datetime,@AttendanceDate,103)"
         TPFormMain.CheckDatabaseConnection()
         Dim daDailyAttendance As New SqlClient.SqlDataAdapter(TPFormMain.StrSql, TPFormMain.cnTpForms)
         daDailyAttendance.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", TPFormMain.intDeductorAssesseeNo)
