@@ -69,7 +69,7 @@ Public Class AttendanceJobTests
 
     <Fact>
     Public Sub ImportedMachinePunchesOfAKnownEmployeeAreTakenInAndABadLineIsMarked()
-        Exec("Update [EmployeeInfo] Set EmployeeAttendanceID='A1' Where EmployeeId=601")
+        AttendanceDateTests.ShiftFor601()
         Dim day = "05/05/" & FY()
         RunMenu("ImportAttendanceToolStripMenuItem1_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmImportAttendance
@@ -84,6 +84,7 @@ Public Class AttendanceJobTests
         Dim said = Press(f.butImportAttendanceData) ' the organisation's employee with code A1 is found
         Assert.Contains(said, Function(m) m.StartsWith("Attendance Details for the Period from " & day & " to " & day & " imported successfully."))
         Assert.Equal(2, CInt(Scalar("Select Count(*) From [Temp Attendance Machine Data] Where EmployeeCode='A1'")))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Daily Attendance] Where EmployeeID=601 And AttendanceDate=@p0", CDate(day))))
         Assert.Equal(System.Drawing.Color.Red, f.sprLoadTextFile_Sheet1.Rows(2).BackColor)
     End Sub
 
