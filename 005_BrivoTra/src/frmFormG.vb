@@ -293,8 +293,9 @@ Public Class frmFormG
             sqlReaderTPForms.Close()
             sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
 
-            ' When nothing is saved, every grid row is blanked, so nominees from the previously
-            ' selected employee do not carry over.
+            ' The grid is blanked first, so nominees from the previously selected employee do not
+            ' carry over.
+            sprNominee_Sheet1.ClearRange(0, 0, sprNominee_Sheet1.RowCount, 5, True)
             If sqlReaderTPForms.HasRows = True Then
 
                 intLoop = 0
