@@ -212,7 +212,8 @@ Public Class frmFormN
             ' throw on DBNull.
             txtApplicantAddress.Text = IIf(IsDBNull(cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(1)), "", cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(1))
             txtApplicantAddress2.Text = IIf(IsDBNull(cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(2)), "", cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(2))
-
+            ' The picked employee is set before his saved form is loaded (column 8 is EmployeeId).
+            intEmployeeId = cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(8)
             LoadFormN(intEmployeeId, intDeductorId)
             txtApplication.Focus()
             ' Copying the applicant name into cboEmployeeName mirrors an employee applicant into
