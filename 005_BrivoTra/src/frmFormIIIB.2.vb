@@ -161,13 +161,12 @@ Err_Handler1:
         ' Months at index 9 and above take the year from the last four characters of the year
         ' text, and the rest from the first four.
         If cboMonths.SelectedIndex > 8 Then
-            ' The period starts on the first of the month after intMonth and ends on that month's
-            ' last day. With intMonth 3 and year 2024, it runs from 01/04/2024 to 30/04/2024.
-            mskPeriodFrom.Text = CDate("01/" & IIf(intMonth.ToString.Length = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Microsoft.VisualBasic.Right(cboFY.Text, 4)).AddMonths(1).ToString("dd/MM/yyyy")
-            mskPeriodTo.Text = CDate("01/" & IIf(intMonth.ToString.Length = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Microsoft.VisualBasic.Right(cboFY.Text, 4)).AddMonths(2).AddDays(-1).ToString("dd/MM/yyyy")
+            ' The period is month intMonth (APR = 4): with year 2024, 01/04/2024 to 30/04/2024.
+            mskPeriodFrom.Text = CDate("01/" & IIf(intMonth.ToString.Length = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Microsoft.VisualBasic.Right(cboFY.Text, 4)).ToString("dd/MM/yyyy")
+            mskPeriodTo.Text = CDate("01/" & IIf(intMonth.ToString.Length = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Microsoft.VisualBasic.Right(cboFY.Text, 4)).AddMonths(1).AddDays(-1).ToString("dd/MM/yyyy")
         Else
-            mskPeriodFrom.Text = CDate("01/" & IIf(intMonth.ToString.Length = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Microsoft.VisualBasic.Left(cboFY.Text, 4)).AddMonths(1).ToString("dd/MM/yyyy")
-            mskPeriodTo.Text = CDate("01/" & IIf(intMonth.ToString.Length = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Microsoft.VisualBasic.Left(cboFY.Text, 4)).AddMonths(2).AddDays(-1).ToString("dd/MM/yyyy")
+            mskPeriodFrom.Text = CDate("01/" & IIf(intMonth.ToString.Length = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Microsoft.VisualBasic.Left(cboFY.Text, 4)).ToString("dd/MM/yyyy")
+            mskPeriodTo.Text = CDate("01/" & IIf(intMonth.ToString.Length = 1, "0" & intMonth.ToString, intMonth.ToString) & "/" & Microsoft.VisualBasic.Left(cboFY.Text, 4)).AddMonths(1).AddDays(-1).ToString("dd/MM/yyyy")
         End If
         Call LoadForm()
 Err_Handler:

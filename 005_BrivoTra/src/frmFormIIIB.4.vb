@@ -378,9 +378,9 @@ Line1:
     End Sub
 
     ''' <summary>
-    ''' Counts the employees of each slab in every salary month of the year whose return falls in
-    ''' the period shown (a month's return is for the month after it, as cboMonths sets the period),
-    ''' by the PT-applicable heads that cboFY gathers, as frmFormProfessionTax fills its return.
+    ''' Counts the employees of each slab in every salary month of the year that falls in the
+    ''' period shown, by the PT-applicable heads that cboFY gathers, as frmFormProfessionTax fills
+    ''' its return.
     ''' Each count written totals the tax through sprComputation_Sheet1_CellChanged.
     ''' </summary>
     Private Sub btnFillFromSalary_Click(sender As System.Object, e As System.EventArgs) Handles btnFillFromSalary.Click
@@ -394,7 +394,7 @@ Line1:
         Try
             Dim dblSlabs() As Double = {0, 2500, 3500, 5000, 7500, 10000}
             For intMonth As Integer = 0 To 11
-                Dim dtReturnMonth As Date = New Date(CInt(Microsoft.VisualBasic.Left(cboFY.Text, 4)), 4, 1).AddMonths(intMonth + 1)
+                Dim dtReturnMonth As Date = New Date(CInt(Microsoft.VisualBasic.Left(cboFY.Text, 4)), 4, 1).AddMonths(intMonth)
                 If dtReturnMonth < CDate(mskPeriodFrom.Text) Or dtReturnMonth > CDate(mskPeriodTo.Text) Then Continue For
                 Dim dt As New DataTable
                 Dim da As New SqlClient.SqlDataAdapter("Select " & strPTApplicableAllowance & " As PTSalary From [Monthly Salary Details] Where DeductorAssesseeNo=@AssesseeNo And FY=@FY And Upper(SalMonth)=@SalMonth And EmployeeID In (Select EmployeeID From [EmployeeInfo] Where DeductorId=@DeductorId And (DoNotComputePT Is Null Or DoNotComputePT=0)" & IIf(cboBranch.SelectedIndex > 0, " And Upper(Branch)=@Branch", "") & ")", cnTpForms)

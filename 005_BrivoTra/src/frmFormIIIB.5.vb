@@ -43,16 +43,14 @@ Partial Public Class frmFormIIIB
         SetCrText(crChallanMTR6, "txtName1", txtTaxPayerName.Text)
         SetCrText(crChallanMTR6, "txtName2", txtTaxPayerName.Text)
 
-        ' The period printed is the month before the period-from date, e.g. 01/04/2023 gives
-        ' 01/03/2023 to 31/03/2023. AddMonths clamps to month end, so 31/03/2024 gives 29/02/2024.
-        ' CDate parses with the current culture.
-        SetCrText(crChallanMTR6, "txtFrom", CDate(mskPeriodFrom.Text).AddMonths(-1).ToString("dd/MM/yyyy"))
-        SetCrText(crChallanMTR6, "txtFrom1", CDate(mskPeriodFrom.Text).AddMonths(-1).ToString("dd/MM/yyyy"))
-        SetCrText(crChallanMTR6, "txtFrom2", CDate(mskPeriodFrom.Text).AddMonths(-1).ToString("dd/MM/yyyy"))
+        ' The period printed is the return's period. CDate parses with the current culture.
+        SetCrText(crChallanMTR6, "txtFrom", CDate(mskPeriodFrom.Text).ToString("dd/MM/yyyy"))
+        SetCrText(crChallanMTR6, "txtFrom1", CDate(mskPeriodFrom.Text).ToString("dd/MM/yyyy"))
+        SetCrText(crChallanMTR6, "txtFrom2", CDate(mskPeriodFrom.Text).ToString("dd/MM/yyyy"))
 
-        SetCrText(crChallanMTR6, "txtTo", CDate(mskPeriodFrom.Text).AddDays(-1).ToString("dd/MM/yyyy"))
-        SetCrText(crChallanMTR6, "txtTo1", CDate(mskPeriodFrom.Text).AddDays(-1).ToString("dd/MM/yyyy"))
-        SetCrText(crChallanMTR6, "txtTo2", CDate(mskPeriodFrom.Text).AddDays(-1).ToString("dd/MM/yyyy"))
+        SetCrText(crChallanMTR6, "txtTo", CDate(mskPeriodTo.Text).ToString("dd/MM/yyyy"))
+        SetCrText(crChallanMTR6, "txtTo1", CDate(mskPeriodTo.Text).ToString("dd/MM/yyyy"))
+        SetCrText(crChallanMTR6, "txtTo2", CDate(mskPeriodTo.Text).ToString("dd/MM/yyyy"))
 
         SetCrText(crChallanMTR6, "txtTax", txtTotalTaxPayable.Text)
         SetCrText(crChallanMTR6, "txtTax1", txtTotalTaxPayable.Text)

@@ -13,7 +13,7 @@ Public Class ReturnFillTests
         Next
         Main.MAHARASHTRANewReturnToolStripMenuItem.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmFormIIIB
-        Assert.Equal("01/05/" & fy, f.mskPeriodFrom.Text) ' the April return
+        Assert.Equal("01/04/" & fy, f.mskPeriodFrom.Text) ' the April return
         Answering(Sub() f.btnFillFromSalary.PerformClick())
         Dim sheet = f.sprComputation_Sheet1
         Assert.Equal({"0", "1", "1"}, {sheet.Cells(4, 3).Text, sheet.Cells(3, 3).Text, sheet.Cells(5, 3).Text})
