@@ -9,7 +9,7 @@ Partial Public Class frmOrganisationIndex
     ''' <summary>
     ''' Adds the three default Maharashtra PT slabs for the current deductor, but only when no slab
     ''' dated 01/04/2015 exists for it. If any such row is present, none are added, so a partial set
-    ''' is left as it is.
+    ''' is left as it is. Karnataka's two slabs are added when the deductor has none of that state.
     ''' </summary>
     Private Sub AddPTSlab()
         On Error Resume Next
@@ -52,6 +52,11 @@ Partial Public Class frmOrganisationIndex
             cmd = Nothing
         End If
 
+        'Karnataka, in force from Apr. 2023: below Rs.25000 a month nil, Rs.25000 and above Rs.200.
+        StrSql = "If Not Exists (Select * From [PT Slabs Details] Where DeductorAssesseeNo=@No And Upper(State)='KARNATAKA') INSERT [dbo].[PT Slabs Details] ([DeductorAssesseeNo], [FinancialYear], [FromRs], [ToRs], [PtPayable], [intRowNO], [State], [PTWEF], [SlabCount], [SlabPeriod]) VALUES (@No, N'2023', N'0', N'24999', 0, 1, N'KARNATAKA', CAST(0xAFD70000 AS SmallDateTime), 2, 0), (@No, N'2023', N'25000', N'Above', 200, 2, N'KARNATAKA', CAST(0xAFD70000 AS SmallDateTime), 2, 0)"
+        cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        cmd.Parameters.AddWithValue("@No", intDeductorAssesseeNo)
+        cmd.ExecuteNonQuery()
     End Sub
 
     ''' <summary>
