@@ -214,12 +214,12 @@ Public Class frmFormN
             txtApplicantAddress2.Text = IIf(IsDBNull(cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(2)), "", cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(2))
             ' The picked employee is set before his saved form is loaded (column 8 is EmployeeId).
             intEmployeeId = cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(8)
-            LoadFormN(intEmployeeId, intDeductorId)
-            txtApplication.Focus()
             ' Copying the applicant name into cboEmployeeName mirrors an employee applicant into
             ' the annexure. When the text matches a list item, that combo's handler fills the
-            ' employee fields.
+            ' employee fields and clears the claim fields, so this comes before the load.
             cboEmployeeName.Text = cboApplicantName.Text
+            LoadFormN(intEmployeeId, intDeductorId)
+            txtApplication.Focus()
         ElseIf cboApplicant.SelectedIndex = 1 Then
             txtApplicantAddress.Text = IIf(IsDBNull(cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(1)), "", cboApplicantName.Items(cboApplicantName.SelectedIndex).Item(1))
             txtApplicantAddress2.Text = ""

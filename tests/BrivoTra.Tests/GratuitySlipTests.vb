@@ -30,6 +30,8 @@ Public Class GratuitySlipTests
         f.txtApplication.Text = "Gratuity for Ravi"
         Answering(Sub() f.btnSave.PerformClick())
         Assert.Equal("Gratuity for Asha", Scalar("Select Application From [FormN] Where DeductorID=@p0 And EmployeeID=1", FormsOrg.DeductorId))
+        f.cboApplicantName.SelectedIndex = 0
+        Assert.Equal("Gratuity for Asha", f.txtApplication.Text)
         f.Close()
     End Sub
 End Class
