@@ -2049,7 +2049,7 @@ CREATE TABLE [dbo].[PT Slabs Details] (
 	[ToRs] [nvarchar] (100) NULL,
 	[DeductorAssesseeNo] [bigint] NULL,
 	[FromRs] [nvarchar] (100) NULL,
-	[PtPayable] [float] NULL,
+	[PtPayable] [nvarchar] (100) NULL,
 	[intRowNO] [nvarchar] (100) NULL,
 	[State] [nvarchar] (100) NULL,
 	[FinancialYear] [nvarchar] (100) NULL
