@@ -22,6 +22,8 @@ Public Class AttendanceDateTests
     Public Sub MachineLogsLoadedFromTheOrganisationListAreSavedWithTheirDate()
         ShiftFor601()
         Dim day = New Date(CInt(FY()), 5, 12)
+        ' The log table, as the organisation list's Load creates it (a test before may have made the database anew).
+        GetType(frmOrganisationIndex).GetMethod("UpdateTableInfo", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(OrganisationTests.Org, Nothing)
         Exec("Delete From [Daily Attendance] Where EmployeeID=601; Delete From [Employee Daily Attendance Details] Where EmployeeID=601; Delete From [AttendanceMachineLogs]")
         Exec("Insert Into [AttendanceMachineLogs](EmployeeCode,AttendanceDate,AttendanceTime) Values('A1',@p0,@p1),('A1',@p0,@p2)", day.ToString("dd/MM/yyyy"), day.AddHours(9), day.AddHours(18))
         ' The organisation list's button, shown to some licences only, runs this job.
