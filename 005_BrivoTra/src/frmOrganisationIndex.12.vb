@@ -84,6 +84,10 @@ Partial Public Class frmOrganisationIndex
         Dim drRange() As DataRow = dsFYRange.Tables(0).Select("FinancialYear<='" & Strings.Left(cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")
         intWeekstartFrom = WeekDayNumber(If(drRange.Length = 0, "", drRange(0)("WeekStartFrom").ToString))
         LoadPFESICMaster()
+        ' The departments whose employees work shifts; with none, the payment screens hide the shift column.
+        adShift = OrganisationAdapter("Select * From [Employee Department Info] Where DeductorAssesseeNo=@AssesseeNo And ShiftApplicable=1")
+        ShiftDepartment = New DataSet
+        adShift.Fill(ShiftDepartment, "ShiftDepartment")
         dsGradePay = New DataSet
         OrganisationAdapter("Select * From [Organisation Grade Pay Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsGradePay, "GradePay")
 
