@@ -119,6 +119,9 @@ Partial Public Class frmOrganisationIndex
         OrganisationAdapter("Select * From [Deductor PF Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsPFMaster, "PFMaster")
         dsESICMaster = New DataSet
         OrganisationAdapter("Select * From [Establishment ESIC Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsESICMaster, "ESICMaster")
+        ' PF and ESIC are computed in the payment screens only for an organisation registered for them.
+        blnPerformPFComputation = dsPFMaster.Tables(0).Rows.Count > 0
+        blnPerformESICComputation = dsESICMaster.Tables(0).Rows.Count > 0
     End Sub
 
     ''' <summary>
