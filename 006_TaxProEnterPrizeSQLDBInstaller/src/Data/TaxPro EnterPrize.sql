@@ -444,7 +444,9 @@ CREATE TABLE [dbo].[Employee Attaindence Register] (
 	[TotalUL] [nvarchar] (100) NULL,
 	[TotalPresent] [nvarchar] (100) NULL,
 	[OvertimrHrs] [float] NULL,
-	[Commission] [float] NULL
+	[Commission] [float] NULL,
+	[CL] [float] NULL,
+	[EncashCL] [float] NULL
 )
 GO
 
