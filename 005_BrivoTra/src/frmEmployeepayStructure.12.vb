@@ -2,12 +2,12 @@ Partial Public Class frmEmployeepayStructure
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Position of a month in the financial year, from its three-letter name: APR gives 1 and
-    ''' MAR 12. Any other text gives 0.
+    ''' Position of a month in the financial year, from its three-letter name: APR gives 0 and
+    ''' MAR 11, as the month lists' index the pay scale is read by. Any other text gives -1.
     ''' </summary>
     Private Function FindMonthIndex(ByVal strMonth As String) As Integer
         Dim intMonth As Integer = Array.IndexOf(New String() {"APR", "MAY", "JUN", "JUL", "AUG", "SEP", "OCT", "NOV", "DEC", "JAN", "FEB", "MAR"}, UCase(Strings.Left(Trim(strMonth), 3)))
-        Return intMonth + 1
+        Return intMonth
     End Function
 
     ''' <summary>
