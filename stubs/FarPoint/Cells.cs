@@ -108,7 +108,7 @@ namespace FarPoint.Win.Spread
             if (fromText)
             {
                 var s = value == null ? "" : Convert.ToString(value, System.Globalization.CultureInfo.CurrentCulture);
-                v = ct != null ? ct.Parse(s) : (s.Length == 0 ? null : s);
+                v = ct != null ? ct.Parse(s) : s.Length == 0 ? null : double.TryParse(s, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, out var n) ? n : (object)s;
             }
             else if (ct is NumberCellType && v is string s2 && s2.Length > 0)
             {
