@@ -37,8 +37,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         dblMonthDays = DateDiff(DateInterval.Day, dtPeriodFrom, dtPeriodTo) + 1
 
         ''Employees of the filters, with their PF and ESIC details (the columns the other routines read from dsEmployee)
-        StrSql = "Select A.EmployeeID As MasterID,A.EmpID,A.AssesseeNo,A.UAN,A.NamePrefix,A.FirstName,A.MiddleName,A.LastName,A.FatherName,A.PAN,A.JoinDate,A.LeavingDate,A.Branch,A.Department,A.Class,A.[Group],A.Designation,A.EMail,A.ShiftApplicable,A.EmployementType,A.PaymentMode,A.DoNotComputePT," & _
-                 "P.PFApplicable,P.PFApplicableDate,P.PFAmountConsidered,P.FixPFTo15000,P.AlwaysClaculatePFOnBasicOnly,P.VPFApplicable,P.VPFRate,P.VPFAmount,P.VPFDate,S.ESICApplicable,S.ESICEffectiveDate" & _
+        StrSql = "Select A.EmployeeID As MasterID,A.EmpID,A.AssesseeNo,A.UAN,A.NamePrefix,A.FirstName,A.MiddleName,A.LastName,A.FatherName,A.PAN,A.JoinDate,A.LeavingDate,A.Branch,A.Department,A.Class,A.[Group],A.Designation,A.EMail,A.ShiftApplicable,A.EmployementType,A.PaymentMode,A.DoNotComputePT,A.PreventFromEmail,A.PreventEMmailFor," & _
+                 "P.PFAccountNo,P.PFApplicable,P.PFApplicableDate,P.PFAmountConsidered,P.FixPFTo15000,P.AlwaysClaculatePFOnBasicOnly,P.VPFApplicable,P.VPFRate,P.VPFAmount,P.VPFDate,S.ESICApplicable,S.ESICEffectiveDate,S.ESICID As ESICNO" & _
                  " From [EmployeeInfo] A Left Join [Employee PFVPF Details] P On P.EmployeeID=A.EmployeeID And P.DeductorAssesseeNo=@DeductorAssesseeNo" & _
                  " Left Join [Employee ESIC Details] S On S.EmployeeID=A.EmployeeID And S.DeductorAssesseeNo=@DeductorAssesseeNo" & _
                  " Where A.DeductorId=@DeductorId"
