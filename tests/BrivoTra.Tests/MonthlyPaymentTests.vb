@@ -1,0 +1,76 @@
+Imports FarPoint.Win.Spread
+
+''' <summary>Monthly Payment Details: a month's salary prepared from the typed attendance and saved, and its payslips.</summary>
+<Collection("Program")>
+Public Class MonthlyPaymentTests
+    Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    ''' <summary>An organisation set up as a user sets it up (salary structure, PF / ESIC registration, both employees in
+    ''' PF, pay w.e.f. APR on Pay Structure), then the screen opened at APR as its menu item opens it once the demo's free
+    ''' registration is done.</summary>
+    Private Function OpenAtApril() As BrivoTra.frmDeductorWiseEmployeepaymentStructure
+        FormsOrg.Open()
+        Main.SalaryStructToolStripMenuItem.PerformClick()
+        Dim s = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
+        s.lstPredefinedHeads.SelectedItem = "HRA"
+        s.btnAddEarning.PerformClick()
+        Answering(Sub() s.btnSave.PerformClick())
+        s.Close()
+        BrivoTra.My.MyProject.Forms.frmOrganisationIndex.btnDeductorPFESICDetails.PerformClick()
+        Dim pf = BrivoTra.My.MyProject.Forms.frmDeductorPFESICDetails
+        pf.mskPFRegistrationDate.Text = "01/04/2020"
+        pf.mskESICRegDate.Text = "01/04/2020"
+        pf.txtESICEmployeeContributionRate.Text = "0.75"
+        Answering(Sub() pf.btnSave.PerformClick())
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable,PFAccountNo,FixPFTo15000) Values(1,@p0,1,'101',1),(2,@p0,1,'102',1)", FormsOrg.AssesseeNo)
+        Exec("Insert Into [Employee ESIC Details](EmployeeID,DeductorAssesseeNo,ESICApplicable,ESICID) Values(2,@p0,1,'3102')", FormsOrg.AssesseeNo)
+        Answering(Sub() Main.ToolStripMenuItem8.PerformClick())
+        Dim pay = BrivoTra.My.MyProject.Forms.frmEmployeepayStructure
+        For Each cell In {New Object() {0, 6, "20000"}, New Object() {0, 7, "8000"}, New Object() {1, 6, "12000"}, New Object() {1, 7, "4800"}}
+            pay.sprPaymentStructure_Sheet1.Cells(cell(0), cell(1)).Text = cell(2) ' Basic Pay*, HRA
+            Org.Raise(pay, "sprPaymentStructure_Change", New ChangeEventArgs(cell(0), cell(1)))
+        Next
+        Answering(Sub() pay.cmdSave.PerformClick())
+        pay.Close()
+        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
+        Answering(Sub()
+                      f = BrivoTra.My.MyProject.Forms.frmDeductorWiseEmployeepaymentStructure
+                      f.Show()
+                      f.cboMonth.Text = "APR"
+                  End Sub)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub SalaryPreparedFromTypedAttendanceIsSavedWithPFAndESIC()
+        Dim f = OpenAtApril()
+        f.sprAttaindenceReg_Sheet1.Cells(0, 5).Text = "28" ' present days, typed
+        Org.Raise(f, "sprAttaindenceReg_EditChange", New EditorNotifyEventArgs(0, 5))
+        Dim said = Org.Raise(f, "frmDeductorWiseEmployeepaymentStructure_KeyDown", New KeyEventArgs(Keys.F5))
+        Assert.Contains("Payment Details prepared for 2 Employee(s) for APR of F.Y." & f.cboFinancialYear.Text & ".", said)
+        Dim saved = From id In {1, 2}
+                    Select String.Join("|", From c In {"GrossSalary", "PF", "ESIC", "NetSalary"}
+                                            Select CStr(Scalar("Select " & c & " From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=@p1 And SalMonth='APR'", FormsOrg.AssesseeNo, id)))
+        Assert.Equal({"26133.34|1800|0|24333.34", "16800|1440|126|15234"}, saved) ' 28 of 30 days; PF on 15000 at most
+        Assert.Equal(28.0, CDbl(Scalar("Select PresentDays From [Employee Attaindence Register] Where DeductorAssesseeNo=@p0 And EmployeeId=1 And MonthName='APR'", FormsOrg.AssesseeNo)))
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesEachEmployeesPayslip()
+        Dim f = OpenAtApril()
+        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "payslips-test")).FullName
+        f.sprpaymentSummary.Focus()
+        Dim said = Answering(Sub() f.mnuExportPayslips.PerformClick(),
+                             Sub(d)
+                                 ' The folder dialog, answered with the folder.
+                                 Dim dialog = d.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d)
+                                 DirectCast(dialog, FolderBrowserDialog).SelectedPath = folder
+                                 d.DialogResult = DialogResult.OK
+                             End Sub)
+        Assert.Contains("Salary Slips for all Employees has been successfully exported on path " & folder, said)
+        Assert.True(IO.File.Exists(IO.Path.Combine(folder, "Ravi ShahAPR Payslip.pdf")))
+        IO.Directory.Delete(folder, True)
+        Answering(Sub() f.Close())
+    End Sub
+End Class
