@@ -97,7 +97,8 @@ namespace FarPoint.Win.Spread
             var ct = CellTypeAt(r, c);
             if (ct != null) return ct.Format(v);
             if (v == null || v is DBNull) return "";
-            if (v is double dd) return dd.ToString(System.Globalization.CultureInfo.CurrentCulture);
+            var typed = Store.Find(r, c)?.Typed; // a number shows as it was typed while it is still that number
+            if (v is double dd) return typed != null && double.TryParse(typed, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, out var t) && t == dd ? typed : dd.ToString(System.Globalization.CultureInfo.CurrentCulture);
             return Convert.ToString(v, System.Globalization.CultureInfo.CurrentCulture);
         }
 
@@ -105,10 +106,12 @@ namespace FarPoint.Win.Spread
         {
             var ct = CellTypeAt(r, c);
             object v = value;
+            string typed = null;
             if (fromText)
             {
                 var s = value == null ? "" : Convert.ToString(value, System.Globalization.CultureInfo.CurrentCulture);
                 v = ct != null ? ct.Parse(s) : s.Length == 0 ? null : double.TryParse(s, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, out var n) ? n : (object)s;
+                if (ct == null && v is double) typed = s;
             }
             else if (ct is NumberCellType && v is string s2 && s2.Length > 0)
             {
@@ -122,7 +125,7 @@ namespace FarPoint.Win.Spread
             var d = Store.Find(r, c);
             var old = d?.Value;
             if (d == null) { if (v == null) return; d = Store.Get(r, c); }
-            d.Value = v;
+            d.Value = v; d.Typed = typed;
             if (!Equals(old, v)) Sheet.OnCellDataChanged(this, r, c, v);
             else Sheet.Repaint();
         }

@@ -39,6 +39,7 @@ namespace FarPoint.Win.Spread
         public string Note;
         public Color NoteIndicatorColor = Color.Red;
         public string ParseFormatString;
+        public string Typed;
         public int RowSpan = 1, ColumnSpan = 1;
 
         public bool HasData => Formula != null || !(Value == null || Value is DBNull || (Value is string s && s.Length == 0));
