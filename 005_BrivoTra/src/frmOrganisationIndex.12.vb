@@ -84,6 +84,10 @@ Partial Public Class frmOrganisationIndex
         Dim drRange() As DataRow = dsFYRange.Tables(0).Select("FinancialYear<='" & Strings.Left(cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")
         intWeekstartFrom = WeekDayNumber(If(drRange.Length = 0, "", drRange(0)("WeekStartFrom").ToString))
         LoadPFESICMaster()
+        ' The departments whose employees work shifts; with none, the payment screens hide the shift column.
+        adShift = OrganisationAdapter("Select * From [Employee Department Info] Where DeductorAssesseeNo=@AssesseeNo And ShiftApplicable=1")
+        ShiftDepartment = New DataSet
+        adShift.Fill(ShiftDepartment, "ShiftDepartment")
         dsGradePay = New DataSet
         OrganisationAdapter("Select * From [Organisation Grade Pay Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsGradePay, "GradePay")
 
@@ -115,6 +119,9 @@ Partial Public Class frmOrganisationIndex
         OrganisationAdapter("Select * From [Deductor PF Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsPFMaster, "PFMaster")
         dsESICMaster = New DataSet
         OrganisationAdapter("Select * From [Establishment ESIC Details] Where DeductorAssesseeNo=@AssesseeNo").Fill(dsESICMaster, "ESICMaster")
+        ' PF and ESIC are computed in the payment screens only for an organisation registered for them.
+        blnPerformPFComputation = dsPFMaster.Tables(0).Rows.Count > 0
+        blnPerformESICComputation = dsESICMaster.Tables(0).Rows.Count > 0
     End Sub
 
     ''' <summary>
