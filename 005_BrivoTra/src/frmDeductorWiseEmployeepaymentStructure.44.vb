@@ -503,13 +503,13 @@ Prorated:
         End If
         sprpaymentSummary_Sheet1.Cells(intRow, intESICColumn).Value = dblESIC
 
-        ''PT from the slab of the employee's state, of the latest year up to this one
+        ''PT from the slab of the employee's state in force in the period (PTWEF), as the Form 5 returns read them
         If Not IsYes(drEmp("DoNotComputePT")) And dblPTBase > 0 And dsPTSLab.Tables.Count > 0 Then
             strState = EmployeeState(drEmp)
-            drRows = dsPTSLab.Tables(0).Select("State='" & Replace(strState, "'", "''") & "' And FinancialYear<='" & cboFinancialYear.Text & "'", "FinancialYear DESC")
+            drRows = dsPTSLab.Tables(0).Select("State='" & Replace(strState, "'", "''") & "' And PTWEF<=#" & dtPeriodTo.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#", "PTWEF DESC")
             If drRows.Length > 0 Then
                 For Each drSlab As DataRow In drRows
-                    If drSlab("FinancialYear").ToString <> drRows(0)("FinancialYear").ToString Then Exit For
+                    If drSlab("PTWEF").ToString <> drRows(0)("PTWEF").ToString Then Exit For
                     If dblPTBase >= Val(drSlab("FromRs").ToString) And (Val(drSlab("ToRs").ToString) = 0 Or dblPTBase <= Val(drSlab("ToRs").ToString)) Then
                         dblPT = Val(drSlab("PtPayable").ToString)
                         Exit For
