@@ -245,4 +245,11 @@ Partial Module TPFormMain
         End Try
     End Sub
 
+    ''' <summary>A numeric field of a saved row; 0 when the table has no such field or it is empty.</summary>
+    Friend Function SavedValue(ByVal drRow As DataRow, ByVal strField As String) As Double
+        If Not drRow.Table.Columns.Contains(strField) Then Return 0
+        If IsDBNull(drRow(strField)) Then Return 0
+        Return Val(drRow(strField).ToString)
+    End Function
+
 End Module

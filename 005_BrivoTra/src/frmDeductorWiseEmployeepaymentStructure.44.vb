@@ -595,13 +595,6 @@ ErrHandler:
         LogError(Err.Description, "frmDeductorWiseEmployeepaymentStructure - ComputeSalaryOfRow", True)
     End Sub
 
-    ''' <summary>A numeric field of a saved row; 0 when the table has no such field or it is empty.</summary>
-    Private Function SavedValue(ByVal drRow As DataRow, ByVal strField As String) As Double
-        If Not drRow.Table.Columns.Contains(strField) Then Return 0
-        If IsDBNull(drRow(strField)) Then Return 0
-        Return Val(drRow(strField).ToString)
-    End Function
-
     ''' <summary>Flags are kept as bit or as text ("1", "True").</summary>
     Private Function IsYes(ByVal objValue As Object) As Boolean
         If IsDBNull(objValue) Or objValue Is Nothing Then Return False

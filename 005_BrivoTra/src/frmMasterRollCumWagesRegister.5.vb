@@ -359,7 +359,7 @@ Partial Public Class frmMasterRollCumWagesRegister
                     fpSalarySheet_Sheet1.Cells(ExcelCtr, 2).Text = IIf(IsDBNull(dsPayScale.Tables(0).Select("EmployeeId = '" & fpSalarySheet_Sheet1.Cells(ExcelCtr, 0).Text & "'")(0)("Basic Pay*")), 0, dsPayScale.Tables(0).Select("EmployeeId = '" & fpSalarySheet_Sheet1.Cells(ExcelCtr, 0).Text & "'")(0)("Basic Pay*"))
                     fpSalarySheet_Sheet1.Cells(ExcelCtr, 3).Text = IIf(IsDBNull(dsPayScale.Tables(0).Select("EmployeeId = '" & fpSalarySheet_Sheet1.Cells(ExcelCtr, 0).Text & "'")(0)("Basic Pay*")), 0, dsPayScale.Tables(0).Select("EmployeeId = '" & fpSalarySheet_Sheet1.Cells(ExcelCtr, 0).Text & "'")(0)("Basic Pay*"))
                     BasicTotal = Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 3).Text) + BasicTotal
-                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 4).Text = HeadAmount(dsPayScale.Tables(0).Select("EmployeeId = '" & fpSalarySheet_Sheet1.Cells(ExcelCtr, 0).Text & "'")(0), "Allowance Payable")
+                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 4).Text = SavedValue(dsPayScale.Tables(0).Select("EmployeeId = '" & fpSalarySheet_Sheet1.Cells(ExcelCtr, 0).Text & "'")(0), "Allowance Payable")
                     SpecialAllowancePayableTotal = Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 4).Text) + SpecialAllowancePayableTotal
                     ' Columns 2 and 3 both show the pay-scale basic, and column 5 adds it to the
                     ' pay-scale allowance in column 4. Column 8 below shows the basic from this
@@ -368,15 +368,15 @@ Partial Public Class frmMasterRollCumWagesRegister
                     BasicTotalAllowanceTotal = BasicTotalAllowanceTotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 5).Text)
                     fpSalarySheet_Sheet1.Cells(ExcelCtr, 8).Text = IIf(IsDBNull(dtRowData.Item("Basic Pay*")), "0", dtRowData.Item("Basic Pay*"))
                     BasicPayTotal = BasicPayTotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 8).Text)
-                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 10).Text = HeadAmount(dtRowData, "HRA")
+                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 10).Text = SavedValue(dtRowData, "HRA")
                     HRATotal = HRATotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 10).Text)
-                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 11).Text = HeadAmount(dtRowData, "Conveyance Allowance")
+                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 11).Text = SavedValue(dtRowData, "Conveyance Allowance")
                     ConveyanceAllowPayableTotal = ConveyanceAllowPayableTotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 11).Text)
-                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 12).Text = HeadAmount(dtRowData, "Medical Allowance")
+                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 12).Text = SavedValue(dtRowData, "Medical Allowance")
                     MedicalAllowPayableTotal = MedicalAllowPayableTotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 12).Text)
-                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 13).Text = HeadAmount(dtRowData, "Education Allowance")
+                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 13).Text = SavedValue(dtRowData, "Education Allowance")
                     LTAPayableAllowTotal = LTAPayableAllowTotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 13).Text)
-                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 14).Text = HeadAmount(dtRowData, "Personal Allowance")
+                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 14).Text = SavedValue(dtRowData, "Personal Allowance")
                     PersonalPayAllowanceTotal = PersonalPayAllowanceTotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 14).Text)
                     fpSalarySheet_Sheet1.Cells(ExcelCtr, 15).Text = Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 10).Text) + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 11).Text) + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 12).Text) + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 13).Text) + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 14).Text)
                     TotalAllowancePayableTotal = TotalAllowancePayableTotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 15).Text)
@@ -616,10 +616,4 @@ Partial Public Class frmMasterRollCumWagesRegister
         End If
 
     End Sub
-
-    ''' <summary>A head's amount in a pay scale or salary row; 0 where it has none, as for a head no salary structure carries (its table then has no such column).</summary>
-    Private Function HeadAmount(ByVal drRow As DataRow, ByVal strHead As String) As Object
-        If Not drRow.Table.Columns.Contains(strHead) OrElse IsDBNull(drRow(strHead)) Then Return 0
-        Return drRow(strHead)
-    End Function
 End Class
