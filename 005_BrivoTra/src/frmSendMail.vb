@@ -121,20 +121,8 @@ Public Class frmSendMail
         End If
         Dim intSent As Integer = 0
         If blnOutlook Then
-            Dim oApp As New Microsoft.Office.Interop.Outlook.Application
             For Each strAddress As String In lstAddresses
-                Try
-                    Dim oMsg As Microsoft.Office.Interop.Outlook._MailItem = DirectCast(oApp.CreateItem(Microsoft.Office.Interop.Outlook.OlItemType.olMailItem), Microsoft.Office.Interop.Outlook._MailItem)
-                    oMsg.Subject = strSubject
-                    oMsg.Body = strBody
-                    oMsg.To = strAddress
-                    oMsg.CC = strCC
-                    If strAttachment <> "" Then oMsg.Attachments.Add(strAttachment)
-                    oMsg.Send()
-                    intSent += 1
-                Catch ex As Exception
-                    Errors.LogError(strAddress & " - " & ex.Message, "frmSendMail - SendToAll", True)
-                End Try
+                If frmDeductorWiseEmployeepaymentStructure.SendEmailFromOutlook(strSubject, strBody, strAddress, strCC, strAttachment, IO.Path.GetFileName(strAttachment), strSender, False) Then intSent += 1
             Next
             Return intSent
         End If
