@@ -87,7 +87,7 @@ Partial Public Class frmDeductorOptions
                                     " ShowLeaveSummaryInPayslip,ShowAllAllandDed,ShowAdvanceSummary,SortEmployeeBySrNo,AlwaysConsiderLeavesDeductionAsPerLastMonthPay,UseCalendarYearForLeaveStructure,AdjustLeaveInNextYear,OptionforFormulaDefinition," & _
                                     "DoNotComputeSalaryForWhomePaymentModeIsOnHold,AlwaysEmailCustomizPayslip,RoundAllowanceInPayscale," & _
                                     " AlwaysRoundESICFundToNextDigit,AutoDownloadAttendanceLog, " & _
-                                    " WorkingHourForOTRate,EmailPaySlipPassProtect,UseHourlyAttendenceRegister,DoNotShowTDSDetailsInDefaultPayslip,AlwaysCalculateLWF,ConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime,DoNotDeductTDSForAllEmployee) " & _
+                                    " WorkingHourForOTRate,EmailPaySlipPassProtect,UseHourlyAttendenceRegister,DoNotShowTDSDetailsInDefaultPayslip,AlwaysCalculateLWF,ConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime,DoNotDeductTDSForAllEmployee,ShowOvertimeColumn) " & _
                                     "Values (" & TPFormMain.intDeductorAssesseeNo.ToString & ",'" & _
                                     Replace(txtEstablishmentName.Text, "'", "''") & "','" & _
                                     Replace(txtEstablishmentAddr1.Text, "'", "''") & "','" & Replace(txtEstablishmentAddr2.Text, "'", "''") & "','" & _
@@ -142,7 +142,7 @@ Partial Public Class frmDeductorOptions
                                     IIf(chkDoNotShowTDSDetailsINPayslip.Checked = True, 1, 0).ToString & "," & _
                                     IIf(chkAlwaysCalculateLWF.Checked = True, 1, 0).ToString & "," & _
                                     IIf(chkConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime.Checked = True, 1, 0).ToString & "," & _
-                                    IIf(chkDoNotDeductTDSForAllEmployee.Checked = True, 1, 0).ToString & ")"
+                                    IIf(chkDoNotDeductTDSForAllEmployee.Checked = True, 1, 0).ToString & "," & intShowovertimeColumn.ToString & ")"
 
 
                 ' A failure here goes to the catch before the employee info, logo and 24-hour
@@ -210,7 +210,7 @@ Partial Public Class frmDeductorOptions
                                     ",RoundAllowanceInPayscale=" & IIf(chkRoundAllowanceInPayscale.Checked = True, 1, 0).ToString & " " & _
                                     ",AlwaysRoundESICFundToNextDigit=" & IIf(chkAlwaysRoundESICToNextDigit.Checked = True, 1, 0).ToString & " " & _
                                     ",AutoDownloadAttendanceLog=" & IIf(chkAutoDownloadLogs.Checked = True, 1, 0).ToString & ", " &
-                                    "WorkingHourForOTRate = " & Val(txtWorkingHour.Text).ToString & ",EmailPaySlipPassProtect = " & IIf(chkEmailDefaultPayPassProt.Checked = True, 1, 0).ToString & ",UseHourlyAttendenceRegister = " & IIf(chkHourlyAttendanceRegister.Checked = True, 1, 0).ToString & ",DoNotShowTDSDetailsInDefaultPayslip = " & IIf(chkDoNotShowTDSDetailsINPayslip.Checked = True, 1, 0).ToString & ",AlwaysCalculateLWF = " & IIf(chkAlwaysCalculateLWF.Checked = True, 1, 0).ToString & ",ConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime = " & IIf(chkConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime.Checked = True, 1, 0).ToString & ",DoNotDeductTDSForAllEmployee = " & IIf(chkDoNotDeductTDSForAllEmployee.Checked = True, 1, 0).ToString & " " &
+                                    "WorkingHourForOTRate = " & Val(txtWorkingHour.Text).ToString & ",EmailPaySlipPassProtect = " & IIf(chkEmailDefaultPayPassProt.Checked = True, 1, 0).ToString & ",UseHourlyAttendenceRegister = " & IIf(chkHourlyAttendanceRegister.Checked = True, 1, 0).ToString & ",DoNotShowTDSDetailsInDefaultPayslip = " & IIf(chkDoNotShowTDSDetailsINPayslip.Checked = True, 1, 0).ToString & ",AlwaysCalculateLWF = " & IIf(chkAlwaysCalculateLWF.Checked = True, 1, 0).ToString & ",ConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime = " & IIf(chkConsiderInTimeAsShiftINTimeForWorkingHourIfEmpoyeeComeBeforeShiftTime.Checked = True, 1, 0).ToString & ",DoNotDeductTDSForAllEmployee = " & IIf(chkDoNotDeductTDSForAllEmployee.Checked = True, 1, 0).ToString & ",ShowOvertimeColumn = " & IIf(chkShowOvertimeColumn.Checked = True, 1, 0).ToString & " " &
                                     "Where DeductorAssesseeNo=" & TPFormMain.intDeductorAssesseeNo.ToString
                 TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand(TPFormMain.StrSql, TPFormMain.cnTpForms)
                 TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
