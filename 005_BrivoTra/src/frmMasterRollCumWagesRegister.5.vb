@@ -412,9 +412,9 @@ Partial Public Class frmMasterRollCumWagesRegister
                     NetPayableTotal = NetPayableTotal + Val(fpSalarySheet_Sheet1.Cells(ExcelCtr, 25).Text)
                     fpSalarySheet_Sheet1.Cells(ExcelCtr, 26).Text = " "
                     fpSalarySheet_Sheet1.Cells(ExcelCtr, 27).Text = " "
-                    ' A NULL PaymentDate shows today's date, written as two-digit day, month and
-                    ' year.
-                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 28).Text = CDate(IIf(IsDBNull(dtRowData.Item("PaymentDate")), System.DateTime.Now, dtRowData.Item("PaymentDate"))).ToString("dd/MM/yy")
+                    ' A NULL or empty PaymentDate (a month saved with none typed) shows today's
+                    ' date, written as two-digit day, month and year.
+                    fpSalarySheet_Sheet1.Cells(ExcelCtr, 28).Text = CDate(IIf(dtRowData.Item("PaymentDate").ToString = "", System.DateTime.Now, dtRowData.Item("PaymentDate"))).ToString("dd/MM/yy")
                     fpSalarySheet_Sheet1.Cells(ExcelCtr, 29).Text = " "
 
 
