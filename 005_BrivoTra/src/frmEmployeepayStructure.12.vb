@@ -2,11 +2,12 @@ Partial Public Class frmEmployeepayStructure
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Position of a month in the financial year, from its three-letter name: APR gives 0 and
-    ''' MAR 11, as the month lists' index the pay scale is read by. Any other text gives -1.
+    ''' Position of a month in the organisation's year, from its three-letter name, as the month
+    ''' lists' index the pay scale is read by: in a year from APR, APR gives 0 and MAR 11; in one
+    ''' from MAR, MAR gives 0 and APR 1. cboMonth lists the year's months after "All".
     ''' </summary>
     Private Function FindMonthIndex(ByVal strMonth As String) As Integer
-        Dim intMonth As Integer = Array.IndexOf(New String() {"APR", "MAY", "JUN", "JUL", "AUG", "SEP", "OCT", "NOV", "DEC", "JAN", "FEB", "MAR"}, UCase(Strings.Left(Trim(strMonth), 3)))
+        Dim intMonth As Integer = cboMonth.Items.IndexOf(UCase(Strings.Left(Trim(strMonth), 3))) - 1
         Return intMonth
     End Function
 
