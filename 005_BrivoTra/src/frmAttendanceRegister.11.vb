@@ -27,8 +27,8 @@ Partial Public Class frmAttendanceRegister
                 If intShiftIn >= 0 And intShiftOut >= 0 And intShiftOut < intShiftIn Then intShiftOut = intShiftOut + 1440
                 If intIn >= 0 And intOut >= 0 And intOut < intIn Then intOut = intOut + 1440
 
-                Dim intLate, intEarly, intWorked As Integer
-                Dim blnLate, blnEarly As Boolean
+                Dim intLate As Integer = 0, intEarly As Integer = 0, intWorked As Integer = 0
+                Dim blnLate As Boolean = False, blnEarly As Boolean = False
                 If intIn >= 0 And intShiftIn >= 0 Then intLate = Math.Max(intIn - intShiftIn, 0)
                 If intOut >= 0 And intShiftOut >= 0 Then intEarly = Math.Max(intShiftOut - intOut, 0)
                 If .Cells(intRow, 25).Value <> True Then
