@@ -60,9 +60,8 @@ Partial Public Class frmAttendanceRegister
             cboDepartment.DisplayMember = "Departmentname"
 
             ' Column 1 must be the colour: the register reads it as ItemArray(1).
-            daAttendanceCode = New SqlDataAdapter("Select AttCodeID,AttCodeColor,AttCode,AttCodeType From [AttendanceCode] Where DeductorAssesseeNo=@DeductorAssesseeNo", cnTpForms)
-            daAttendanceCode.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
-            daAttendanceCode.Fill(dsAttendanceCode, "AttendanceCode")
+            dsAttendanceCode.Tables.Add(frmCustomize.LoadCodes(intDeductorAssesseeNo))
+            dsAttendanceCode.Tables(0).Columns("AttCodeColor").SetOrdinal(1)
 
             daShiftRule = New SqlDataAdapter("Select * From [ShiftRules] Where DeductorAssesseeNo=@DeductorAssesseeNo Order By BranchName,Department,Level", cnTpForms)
             daShiftRule.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)

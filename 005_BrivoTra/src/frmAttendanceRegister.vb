@@ -57,7 +57,6 @@ Partial Public Class frmAttendanceRegister
     Private Present, Absent, FirstHalfPresent, SecondHalfPresent, WeeklyOFF, Holiday, WeeklyOFFCumHoliday As String
     Private dsAttendanceCode As DataSet
     Private dsHolidays As DataSet
-    Private daAttendanceCode As SqlDataAdapter
     Private dsShiftRule As DataSet
     Private dsShiftDayHrsBifurcation As DataSet
     Private daShiftRule As SqlDataAdapter

@@ -65,7 +65,7 @@ Public Class frmCustomize
     ''' <summary>
     ''' The stored rows of the organisation, plus a default row for each type it lacks.
     ''' </summary>
-    Friend Function LoadCodes(ByVal lngAssesseeNo As Long) As DataTable
+    Friend Shared Function LoadCodes(ByVal lngAssesseeNo As Long) As DataTable
         Dim tblResult As DataTable = DefaultCodes()
         Dim tblStored As New DataTable
         CheckDatabaseConnection()
