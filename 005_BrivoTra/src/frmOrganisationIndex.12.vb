@@ -167,25 +167,25 @@ Partial Public Class frmOrganisationIndex
     End Sub
 
     ''' <summary>
-    ''' Deletes the selected organisation (the rows this screen saves for it, and the default shift
-    ''' and rotation made with it), then empties the form and reloads the list. The caller has
-    ''' already checked that no employee, deductee, purchaser or client belongs to it.
+    ''' Deletes the selected organisation: the rows of every table with a column keyed by its ID
+    ''' (DeductorId, OrganizationID) or its number (AssesseeNo, DeductorAssesseeNo and its misspelt
+    ''' forms), found as Delete All Employees finds the employees' tables; then empties the form and
+    ''' reloads the list. The caller has already checked that no employee, deductee,
+    ''' purchaser or client belongs to it.
     ''' </summary>
     Private Sub DeleteOrganisation()
-        Dim strDelete As String
-        strDelete = "Delete From [DeductorInfo] Where DeductorId=@DeductorId" & vbCrLf & _
-                    "Delete From [AssesseeLinkTable] Where AssesseeNo=@AssesseeNo" & vbCrLf & _
-                    "Delete From [Employee Branch Info] Where DeductorAssesseeNo=@AssesseeNo" & vbCrLf & _
-                    "Delete From [Deductor Sub Branch List] Where DeductorAssesseeNo=@AssesseeNo" & vbCrLf & _
-                    "Delete From [DeductorBankDetails] Where AssesseeNo=@AssesseeNo" & vbCrLf & _
-                    "Delete From [Organisation Working Units] Where DeductorAssesseeNo=@AssesseeNo" & vbCrLf & _
-                    "Delete From [ShiftMaster] Where DeductorAssesseeNo=@AssesseeNo" & vbCrLf & _
-                    "Delete From [RotationMaster] Where DeductorAssesseeNo=@AssesseeNo" & vbCrLf & _
-                    "Delete From [RotationDetails] Where DeductorAssesseeNo=@AssesseeNo"
+        Dim strDelete As String = ""
+        Dim dtColumns As New DataTable
         CheckDatabaseConnection()
+        Dim daColumns As New SqlDataAdapter("Select Table_Name,Column_Name From INFORMATION_SCHEMA.COLUMNS Where Upper(Column_Name) In ('DEDUCTORID','ORGANIZATIONID','ASSESSEENO','DEDUCTORASSESSEENO','DEDUCTORASSEESSEENO','DEDUCTORASSESSENO')", cnTpForms)
+        daColumns.Fill(dtColumns)
+        For Each drColumn As DataRow In dtColumns.Rows
+            strDelete = strDelete & "Delete From [" & drColumn(0) & "] Where [" & drColumn(1) & "]=" & IIf(UCase(drColumn(1)) Like "*ID", "@DeductorId", "@AssesseeNo") & vbCrLf
+        Next
         Dim cmdDelete As New SqlCommand(strDelete, cnTpForms)
         cmdDelete.Parameters.AddWithValue("@DeductorId", intDeductorId)
         cmdDelete.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
+        cmdDelete.CommandTimeout = 0
         cmdDelete.ExecuteNonQuery()
         intDeductorId = 0
         intDeductorAssesseeNo = 0
