@@ -650,6 +650,10 @@ L1:     LogError(Err.Description, "cmdAddUpdateEmployee1_Click", True)
         End If
     End Sub
 
+    Private Sub picDeleteEmployeePhoto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picDeleteEmployeePhoto.Click
+        picEmployeePhoto.BackgroundImage = Nothing
+    End Sub
+
 #End Region
 
 #Region "Menus and sheets"

@@ -898,6 +898,28 @@ PC:
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mails each employee of the Early / Late Count report on screen the employee's own totals row,
+    ''' to the address the report keeps in the Tag of the employee's Emp. ID cells, through Send Mail.
+    ''' </summary>
+    Private Sub EMailEalryLateReportToAllEmployeesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EMailEalryLateReportToAllEmployeesToolStripMenuItem.Click
+        Dim strAddress As String = "", strName As String = ""
+        Dim intSent As Integer = 0, intMails As Integer = 0, intResult As Integer
+        For intRow As Integer = 0 To sprReport_Sheet1.RowCount - 1
+            If sprReport_Sheet1.Cells(intRow, 3).Text.StartsWith("Total Late Count") And strAddress <> "" Then
+                intResult = frmSendMail.SendToAll(New List(Of String)(New String() {strAddress}), lblHeading.Text, strName & vbCrLf & sprReport_Sheet1.Cells(intRow, 3).Text, "")
+                If intResult < 0 Then Exit Sub
+                intSent = intSent + intResult
+                intMails = intMails + 1
+                strAddress = ""
+            ElseIf Trim(sprReport_Sheet1.Cells(intRow, 3).Tag & "") <> "" Then
+                strAddress = Trim(sprReport_Sheet1.Cells(intRow, 3).Tag)
+                strName = sprReport_Sheet1.Cells(intRow, 4).Text
+            End If
+        Next
+        MsgBox("Mail sent to " & intSent.ToString & " of " & intMails.ToString & " employee(s).", MsgBoxStyle.Information)
+    End Sub
+
 
     ''' <summary>
     ''' Choosing another organisation makes it the current deductor while the form is open (the

@@ -451,6 +451,31 @@ Partial Public Class frmTaxProMainForm
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Saves, where the user picks, an empty workbook headed with the columns that Import Master
+    ''' Data From Excel Sheet reads, in its order.
+    ''' </summary>
+    Private Sub MasterDataTemplatesToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles MasterDataTemplatesToolStripMenuItem1.Click
+        Try
+            If frmOrganisationIndex.blnWorkInitialised Then
+                MsgBox("Please Update the Details.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            Dim dlgSave As New SaveFileDialog With {.Filter = "Excel Workbook (*.xls)|*.xls", .FileName = "Master Data Template.xls"}
+            If dlgSave.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+            Dim wbkTemplate As New NPOI.HSSF.UserModel.HSSFWorkbook
+            Dim rowHeading As NPOI.SS.UserModel.IRow = wbkTemplate.CreateSheet("Employees").CreateRow(0)
+            For intCol As Integer = 0 To frmImportFromExcell.ExcelColumns.Length - 1
+                rowHeading.CreateCell(intCol).SetCellValue(frmImportFromExcell.ExcelColumns(intCol))
+            Next
+            Using stmFile As New IO.FileStream(dlgSave.FileName, IO.FileMode.Create)
+                wbkTemplate.Write(stmFile)
+            End Using
+        Catch ex As Exception
+            LogError(ex.Message, "MasterDataTemplatesToolStripMenuItem1_Click", True)
+        End Try
+    End Sub
+
     Private Sub PFEReturnNew_Click(sender As System.Object, e As System.EventArgs) Handles PFEReturnNew.Click
         If frmPFEReturnNew.Visible Then
             frmPFEReturnNew.BringToFront()
