@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 ''' <summary>
 ''' ESIC challan: the month's ESI contributions of the organisation's employees, for paying them.
 ''' The employees' share is the ESIC deducted in [Monthly Salary Details] for the month, the
-''' employer's share the EmployerESICCon of the same rows, and the wages their gross salary; the
+''' employer's share the organisation's ESIC rate on the gross of the same rows, and the wages their gross salary; the
 ''' employer's code comes from [Employer ESIC Registration Form]. Nothing is stored: the challan
 ''' is previewed and printed through the ESICCHallanNew report (crFormEsicChallan).
 ''' </summary>
@@ -57,12 +57,16 @@ Public Class frmESICChallan
     Private Sub Month_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFY.SelectedIndexChanged, cboMonth.SelectedIndexChanged
         If cboFY.SelectedIndex = -1 Or cboMonth.SelectedIndex = -1 Then Exit Sub
         Try
-            StrSql = "Select Count(*),IsNull(Sum(GrossSalary),0),IsNull(Sum(ESIC),0),IsNull(Sum(EmployerESICCon),0) From [Monthly Salary Details] " & _
+            ' The employer's share as the MIS ESIC report works it out: the organisation's rate on each gross, rounded up.
+            Dim dblEmployerESICRate As Double = 0
+            If frmOrganisationIndex.dsESICMaster.Tables(0).Rows.Count > 0 Then dblEmployerESICRate = Val(frmOrganisationIndex.dsESICMaster.Tables(0).Rows(0)("ESICEmployerContributionRate").ToString)
+            StrSql = "Select Count(*),IsNull(Sum(GrossSalary),0),IsNull(Sum(ESIC),0),IsNull(Sum(Ceiling(GrossSalary*@Rate/100)),0) From [Monthly Salary Details] " & _
                      "Where DeductorAssesseeNo=@DedAssNo And FY=@FY And Upper(Left(SalMonth,3))=@Month And IsNull(ESIC,0)>0"
             sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
             sqlCmdTPForms.Parameters.AddWithValue("@DedAssNo", intDeductorAssesseeNo)
             sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(cboFY.Text, 4))
             sqlCmdTPForms.Parameters.AddWithValue("@Month", cboMonth.Text)
+            sqlCmdTPForms.Parameters.AddWithValue("@Rate", dblEmployerESICRate)
             sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
             If sqlReaderTPForms.Read Then
                 txtNoOfEmployees.Text = sqlReaderTPForms(0).ToString

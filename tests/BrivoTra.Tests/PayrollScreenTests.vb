@@ -85,7 +85,11 @@ Public Class PayrollScreenTests
         FormsOrg.Open()
         Exec("Insert Into [Employer ESIC Registration Form](DeductorAssesseeNo,EmployerCode) Values(@p0,'31000123450000999')", FormsOrg.AssesseeNo)
         Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
-        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,ESIC,EmployerESICCon) Values(@p0,1,@p1,'APR',15000,113,488),(@p0,2,@p1,'APR',20000,150,650),(@p0,1,@p1,'MAY',15000,113,488)", FormsOrg.AssesseeNo, fy)
+        ' The employer's share comes from the organisation's ESIC rate: 3.25% of 15000 and 20000, rounded up, 488 and 650.
+        BrivoTra.My.MyProject.Forms.frmOrganisationIndex.btnDeductorPFESICDetails.PerformClick()
+        BrivoTra.My.MyProject.Forms.frmDeductorPFESICDetails.txtESICEmployerContributionRate.Text = "3.25"
+        Answering(Sub() BrivoTra.My.MyProject.Forms.frmDeductorPFESICDetails.btnSave.PerformClick())
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,ESIC) Values(@p0,1,@p1,'APR',15000,113),(@p0,2,@p1,'APR',20000,150),(@p0,1,@p1,'MAY',15000,113)", FormsOrg.AssesseeNo, fy)
         Main.ChallanToolStripMenuItem1.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmESICChallan
         Assert.Equal("31000123450000999", f.txtEmployerCode.Text)
