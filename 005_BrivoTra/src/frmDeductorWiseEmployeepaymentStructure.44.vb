@@ -232,6 +232,15 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     sprAttaindenceReg_Sheet1.Cells(intRow, intCol).Text = 0
                 End If
             Next
+            ' Leaves encashed in the month, as the attendance was saved with them (the balances above fill these columns otherwise).
+            For Each drEncash As DataRow In dtAttendance.Select("EmployeeId=" & strEmpID)
+                If intAttLeaveEncashmentColumn > 0 And IsYes(drEncash("EncashFlag")) Then
+                    sprAttaindenceReg_Sheet1.Cells(intRow, intAttLeaveEncashmentColumn).Value = True
+                    For intCol = intAttLeaveEncashmentColumn + 1 To sprAttaindenceReg_Sheet1.ColumnCount - 1
+                        sprAttaindenceReg_Sheet1.Cells(intRow, intCol).Value = SavedValue(drEncash, "Encash" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, intCol).Text)
+                    Next
+                End If
+            Next
             ' Variable allowances and deductions of the month, matched by the name they were saved under.
             If intAttVariableAllowanceColumnStart > 0 Or intVariableDeductionColumnStart > 0 Then
                 For intCol = IIf(intAttVariableAllowanceColumnStart > 0, intAttVariableAllowanceColumnStart, intVariableDeductionColumnStart) To intAttArearsColumn - 1
@@ -570,6 +579,20 @@ Prorated:
             sprpaymentSummary_Sheet1.Cells(intRow, intSpecialDeductionPayable).Value = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intSpecialDeduction).Value)
             dblPayable = dblPayable - Val(sprAttaindenceReg_Sheet1.Cells(intRow, intSpecialDeduction).Value)
         End If
+
+        ''Leaves encashed in the month (ticked in the attendance grid), at a day's pay (a month of 30 days) of the heads leave encashment is computed on
+        Dim dblEncashed, dblEncashment As Double
+        If intAttLeaveEncashmentColumn > 0 AndAlso sprAttaindenceReg_Sheet1.Cells(intRow, intAttLeaveEncashmentColumn).Value = True Then
+            For intCol = intAttLeaveEncashmentColumn + 1 To sprAttaindenceReg_Sheet1.ColumnCount - 1
+                dblEncashed = dblEncashed + Val(sprAttaindenceReg_Sheet1.Cells(intRow, intCol).Value)
+            Next
+            For intCol = 6 To intGrossSalaryColumn - 1
+                If LeaveEncashmentAllowances.Contains(sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, intCol).Text) Then dblEncashment = dblEncashment + Val(sprpaymentSummary_Sheet1.Cells(intRow, intCol).Tag) / 30 * dblEncashed
+            Next
+        End If
+        sprpaymentSummary_Sheet1.Cells(intRow, intLeaveEncashmentColumn - 1).Value = dblEncashed
+        sprpaymentSummary_Sheet1.Cells(intRow, intLeaveEncashmentColumn).Value = RoundPayment(dblEncashment)
+        dblPayable = dblPayable + RoundPayment(dblEncashment)
 
         ''Advances given in the period
         For Each drAdvance As DataRow In dsAdvance.Tables(0).Select("EmployeeID=" & strEmpID)
