@@ -1,0 +1,62 @@
+Imports FarPoint.Win.Spread
+
+''' <summary>Issue 38: the ESIC challan's employer share and the leave encashment paid with the month's salary.</summary>
+<Collection("Program")>
+Public Class StatutoryPayTests
+    Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    <Fact>
+    Public Sub EsicChallanWorksOutTheEmployersShareAtTheOrganisationsRate()
+        FormsOrg.Open()
+        BrivoTra.My.MyProject.Forms.frmOrganisationIndex.btnDeductorPFESICDetails.PerformClick()
+        Dim esic = BrivoTra.My.MyProject.Forms.frmDeductorPFESICDetails
+        esic.txtESICEmployeeContributionRate.Text = "0.75"
+        esic.txtESICEmployerContributionRate.Text = "3.25"
+        Answering(Sub() esic.btnSave.PerformClick())
+        Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,ESIC) Values(@p0,2,@p1,'APR',25300,189.75)", FormsOrg.AssesseeNo, fy)
+        Main.ChallanToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmESICChallan
+        f.cboMonth.Text = "APR"
+        ' 3.25% of 25300 is 822.25, rounded up to the rupee as the MIS ESIC report does.
+        Assert.Equal({"25300", "189.75", "823", "1012.75"}, {f.txtTotalWages.Text, f.txtEmployeeShare.Text, f.txtEmployerShare.Text, f.txtTotal.Text})
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub LeaveEncashedInTheMonthIsPaidAtADaysBasicAndListedInTheRegister()
+        FormsOrg.Open()
+        Main.SalaryStructToolStripMenuItem.PerformClick()
+        Dim s = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
+        Answering(Sub() s.btnSave.PerformClick()) ' Basic Pay*, on which leave encashment is computed
+        s.Close()
+        Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Update [EmployeeInfo] Set Class='Staff' Where EmployeeId=1")
+        Exec("Insert Into [Organisation Leave Structure](DeductorAssesseeNo,FY,PaidLeave,CategoryName,AnnualLeaves,EncashFlag) Values(@p0,@p1,'CL','Staff',12,1)", FormsOrg.AssesseeNo, fy)
+        Answering(Sub() Main.ToolStripMenuItem8.PerformClick())
+        Dim pay = BrivoTra.My.MyProject.Forms.frmEmployeepayStructure
+        pay.sprPaymentStructure_Sheet1.Cells(0, 6).Text = "20000"
+        Org.Raise(pay, "sprPaymentStructure_Change", New ChangeEventArgs(0, 6))
+        Answering(Sub() pay.cmdSave.PerformClick())
+        pay.Close()
+        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
+        Answering(Sub()
+                      f = BrivoTra.My.MyProject.Forms.frmDeductorWiseEmployeepaymentStructure
+                      f.Show()
+                      f.cboMonth.Text = "APR"
+                  End Sub)
+        Dim att = f.sprAttaindenceReg_Sheet1
+        Dim encash = Enumerable.Range(0, att.ColumnCount).First(Function(c) att.ColumnHeader.Cells(1, c).Text = "Encash Leaves")
+        att.Cells(0, encash).Value = True
+        att.Cells(0, encash + 1).Text = "2" ' CL
+        Org.Raise(f, "sprAttaindenceReg_EditChange", New EditorNotifyEventArgs(0, encash + 1))
+        Org.Raise(f, "frmDeductorWiseEmployeepaymentStructure_KeyDown", New KeyEventArgs(Keys.F5))
+        Assert.Equal({2.0, 1333.33}, {CDbl(Scalar("Select EncashedLeave From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=1 And SalMonth='APR'", FormsOrg.AssesseeNo)),
+                                      CDbl(Scalar("Select LeaveEncashment From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=1 And SalMonth='APR'", FormsOrg.AssesseeNo))})
+        Answering(Sub() f.Close())
+        Main.mnuLeaveEncashment.PerformClick()
+        Dim register = BrivoTra.My.MyProject.Forms.frmLeaveEncashment.sprLeaveEncashment_Sheet1
+        Assert.Equal({"E1", "APR", "2", "1333.33"}, {register.Cells(0, 0).Text, register.Cells(0, 2).Text, CStr(register.Cells(0, 4).Value), CStr(register.Cells(0, 5).Value)})
+        BrivoTra.My.MyProject.Forms.frmLeaveEncashment.Close()
+    End Sub
+End Class
