@@ -1,27 +1,9 @@
 Imports FarPoint.Win.Spread
 
-''' <summary>Issue 38: the ESIC challan's employer share and the leave encashment paid with the month's salary.</summary>
+''' <summary>The leave encashment paid with the month's salary.</summary>
 <Collection("Program")>
-Public Class StatutoryPayTests
+Public Class LeaveEncashmentPayTests
     Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
-
-    <Fact>
-    Public Sub EsicChallanWorksOutTheEmployersShareAtTheOrganisationsRate()
-        FormsOrg.Open()
-        BrivoTra.My.MyProject.Forms.frmOrganisationIndex.btnDeductorPFESICDetails.PerformClick()
-        Dim esic = BrivoTra.My.MyProject.Forms.frmDeductorPFESICDetails
-        esic.txtESICEmployeeContributionRate.Text = "0.75"
-        esic.txtESICEmployerContributionRate.Text = "3.25"
-        Answering(Sub() esic.btnSave.PerformClick())
-        Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
-        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,ESIC) Values(@p0,2,@p1,'APR',25300,189.75)", FormsOrg.AssesseeNo, fy)
-        Main.ChallanToolStripMenuItem1.PerformClick()
-        Dim f = BrivoTra.My.MyProject.Forms.frmESICChallan
-        f.cboMonth.Text = "APR"
-        ' 3.25% of 25300 is 822.25, rounded up to the rupee as the MIS ESIC report does.
-        Assert.Equal({"25300", "189.75", "823", "1012.75"}, {f.txtTotalWages.Text, f.txtEmployeeShare.Text, f.txtEmployerShare.Text, f.txtTotal.Text})
-        Answering(Sub() f.Close())
-    End Sub
 
     <Fact>
     Public Sub LeaveEncashedInTheMonthIsPaidAtADaysBasicAndListedInTheRegister()
