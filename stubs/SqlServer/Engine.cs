@@ -360,7 +360,7 @@ static class Engine
             }
             else c = Infer(res.Rows.Select(x => x[i]));
             string name = r.GetName(i);
-            if (decls[i] == null && (name.Contains('(') || name.Contains(' ') || name.Contains('\'') || Regex.IsMatch(name, @"^[-\d.]+$") || name == "NULL")) name = "";
+            if (decls[i] == null && !sql.Contains(Lex.Q(name)) && (name.Contains('(') || name.Contains(' ') || name.Contains('\'') || Regex.IsMatch(name, @"^[-\d.]+$") || name == "NULL")) name = "";
             c.Name = name;
             res.Cols.Add(c);
         }
