@@ -657,13 +657,13 @@ Public Class frmTDSReport
                             sprTDSReport_Sheet1.ColumnHeader.Columns(4).Visible = False
                             sprTDSReport_Sheet1.Columns(10).Visible = False
                             ' Quarterly TDS rows are joined to monthly salary rows for the same
-                            ' deductor, employee, year and month, keeping only the 'Salary
-                            ' Payable' income head. That row's Income becomes Amount Paid. There
-                            ' is no quarter filter; the challan ID limits the rows.
+                            ' deductor, employee, year and month. That row's Salary Payable
+                            ' becomes Amount Paid. There is no quarter filter; the challan ID
+                            ' limits the rows.
                             strSqlDeductee = "SELECT e1.EmployeeName,e1.EmployeePan, e1.DeductionDate,e1.TDS"
-                            strSqlDeductee = strSqlDeductee & ",e1.Surcharge,e1.EducationCess,e1.TotalTDS ,e2.Income FROM [Employee Quarterly TDS Details]e1,[Employee Monthly Salary Details] e2"
-                            strSqlDeductee = strSqlDeductee & " where (e2.DeductorAssesseeNo = e1.DeductorAssesseeNo) and (e2.employeeid= e1.employeeid) and (e2.FY = e1.FinancialYear) and (e2.Month = e1.MonthName)"
-                            strSqlDeductee = strSqlDeductee & " and  e1.DeductorAssesseeNo= " & intDeductorAssesseeNo.ToString() & " And e1.FinancialYear=@FinancialYear And e1.ChallanID =" & strChallanID & " and e2.IncomeHead = 'Salary Payable' Order By e1.EmployeeName"
+                            strSqlDeductee = strSqlDeductee & ",e1.Surcharge,e1.EducationCess,e1.TotalTDS ,e2.SalaryPayable As Income FROM [Employee Quarterly TDS Details]e1,[Monthly Salary Details] e2"
+                            strSqlDeductee = strSqlDeductee & " where (e2.DeductorAssesseeNo = e1.DeductorAssesseeNo) and (e2.employeeid= e1.employeeid) and (e2.FY = e1.FinancialYear) and (e2.SalMonth = e1.MonthName)"
+                            strSqlDeductee = strSqlDeductee & " and  e1.DeductorAssesseeNo= " & intDeductorAssesseeNo.ToString() & " And e1.FinancialYear=@FinancialYear And e1.ChallanID =" & strChallanID & " Order By e1.EmployeeName"
                             Dim sqlCmdDeductee As New SqlClient.SqlCommand(strSqlDeductee, cnTpForms)
                             sqlCmdDeductee.Parameters.AddWithValue("@FinancialYear", Microsoft.VisualBasic.Left(cboFY.Text, 4))
                             sqlReaderDeductee = sqlCmdDeductee.ExecuteReader
