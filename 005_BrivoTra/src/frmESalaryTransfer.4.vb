@@ -10,7 +10,7 @@ Partial Public Class frmESalaryTransfer
 
         Dim sqlAdapter As New SqlDataAdapter
         Dim dsTable As New DataSet
-        Dim lgTotalAmount As Long
+        Dim lgTotalAmount As Double
         Dim objFolder As New FolderBrowserDialog
         On Error GoTo ErrHandler
         '   Clear spread and assign rows,columns
