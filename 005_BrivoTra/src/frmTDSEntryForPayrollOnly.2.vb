@@ -36,6 +36,7 @@ Partial Public Class frmTDSEntryForPayrollOnly
             intRow = intRowStart
 
             For intRow = intRowStart To intRowsLimit
+                IsOptForNewTaxSlabUnderSec115BAC = 0
                 If Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 4).Value = True Then
                     IsOptForNewTaxSlabUnderSec115BAC = 1
                 End If
@@ -49,7 +50,7 @@ Partial Public Class frmTDSEntryForPayrollOnly
                 ' This is employee id
 
                 If Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 0).Tag = 1 Then ' Update
-                    StrSql = "Update  [Employee TDS Computation Details]" & " Set EstimateTDSType=" & (TDSType).ToString & " ,IsOptForNewTaxSlabUnderSec115BAC=" & (IsOptForNewTaxSlabUnderSec115BAC).ToString & ",EstimatesTDSMonth=" & Val(Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 3).Text).ToString & ",EstimatedTDSValue=" & Val(Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 4).Text).ToString & " ,YtoDTDSValue = 0,YtoDTDSType=" & (TotalTDSDeductedtillDate).ToString & ",TDSToPay = 0" & " Where DeductorAssesseeNo=" & (TPFormMain.intDeductorAssesseeNo).ToString & " And EmployeeID=@EmployeeID And FY=@FY"
+                    StrSql = "Update  [Employee TDS Computation Details]" & " Set EstimateTDSType=" & (TDSType).ToString & " ,IsOptForNewTaxSlabUnderSec115BAC=" & (IsOptForNewTaxSlabUnderSec115BAC).ToString & ",EstimatesTDSMonth=" & Val(Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 3).Text).ToString & ",EstimatedTDSValue=" & Val(Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 5).Text).ToString & " ,YtoDTDSValue = 0,YtoDTDSType=" & (TotalTDSDeductedtillDate).ToString & ",TDSToPay = 0" & " Where DeductorAssesseeNo=" & (TPFormMain.intDeductorAssesseeNo).ToString & " And EmployeeID=@EmployeeID And FY=@FY"
                     TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                     TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 0).Text.ToString)
                     ' FY is stored as the first four characters of the combo text, so "2019-2020"
@@ -58,7 +59,7 @@ Partial Public Class frmTDSEntryForPayrollOnly
                     TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
                 Else
                     'Entry for Employee Wages details for new Financial year, who have not paid advance earlier
-                    StrSql = "Insert Into [Employee TDS Computation Details]" & " (DeductorAssesseeNo,EmployeeID,EstimateTDSType,IsOptForNewTaxSlabUnderSec115BAC,EstimatesTDSMonth,EstimatedTDSValue,YtoDTDSValue,YtoDTDSType,FY,TDSToPay,EmployeeAssesseeNo)" & " Values (" & (TPFormMain.intDeductorAssesseeNo).ToString & ",@EmployeeID," & (TDSType).ToString & " ," & (IsOptForNewTaxSlabUnderSec115BAC).ToString & " ," & Val(Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 3).Text).ToString & "," & Val(Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 4).Text).ToString & ", 0 ," & (TotalTDSDeductedtillDate).ToString & ",@FY," & Val(0).ToString & ",@EmployeeAssesseeNo)"
+                    StrSql = "Insert Into [Employee TDS Computation Details]" & " (DeductorAssesseeNo,EmployeeID,EstimateTDSType,IsOptForNewTaxSlabUnderSec115BAC,EstimatesTDSMonth,EstimatedTDSValue,YtoDTDSValue,YtoDTDSType,FY,TDSToPay,EmployeeAssesseeNo)" & " Values (" & (TPFormMain.intDeductorAssesseeNo).ToString & ",@EmployeeID," & (TDSType).ToString & " ," & (IsOptForNewTaxSlabUnderSec115BAC).ToString & " ," & Val(Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 3).Text).ToString & "," & Val(Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 5).Text).ToString & ", 0 ," & (TotalTDSDeductedtillDate).ToString & ",@FY," & Val(0).ToString & ",@EmployeeAssesseeNo)"
                     TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                     TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", Me.sprEmployeeTDSSheet_Sheet1.Cells(intRow, 0).Text.ToString)
                     TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(cboFinancialYear.Text, 4))
