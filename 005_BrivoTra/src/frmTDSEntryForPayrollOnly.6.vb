@@ -221,9 +221,9 @@ Partial Public Class frmTDSEntryForPayrollOnly
                 ' otherwise column 5 is left as it was.
                 If dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text.ToString & "").Length > 0 Then
                     If intRebateOpted = 1 Then
-                        sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Text = CalculateTaxUnderSec115BAC(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 7).Text.ToString & "")(0), sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 9).Text, blnSeniorCitizen, e.Row, blnSuperSeeniorCitizen)
+                        sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Text = CalculateTaxUnderSec115BAC(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text.ToString & "")(0), sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 9).Text, blnSeniorCitizen, e.Row, blnSuperSeeniorCitizen)
                     Else
-                        sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Text = CalculateTax(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 7).Text.ToString & "")(0), sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 9).Text, blnSeniorCitizen, e.Row, blnSuperSeeniorCitizen)
+                        sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Text = CalculateTax(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text.ToString & "")(0), sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 9).Text, blnSeniorCitizen, e.Row, blnSuperSeeniorCitizen)
                     End If
                 End If
             End If
@@ -389,9 +389,9 @@ Partial Public Class frmTDSEntryForPayrollOnly
 
                     If dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text.ToString & "").Length > 0 Then
                         If intRebateOpted = 1 Then
-                            sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Text = CalculateTaxUnderSec115BAC(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 7).Text.ToString & "")(0), sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 9).Text, blnSeniorCitizen, e.Row, blnSuperSeeniorCitizen)
+                            sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Text = CalculateTaxUnderSec115BAC(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text.ToString & "")(0), sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 9).Text, blnSeniorCitizen, e.Row, blnSuperSeeniorCitizen)
                         Else
-                            sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Text = CalculateTax(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 7).Text.ToString & "")(0), sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 9).Text, blnSeniorCitizen, e.Row, blnSuperSeeniorCitizen)
+                            sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Text = CalculateTax(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text.ToString & "")(0), sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 9).Text, blnSeniorCitizen, e.Row, blnSuperSeeniorCitizen)
                         End If
                     End If
                 End If
