@@ -129,7 +129,7 @@ Partial Public Class frmTDSComputation
                 ' intUpdatedRow marks the row with an unsaved change; column 11 saves that row
                 ' before showing its adjustments.
                 sprEmployeeTDSSheet_Sheet1.SetActiveCell(e.Row, 7)
-                intUpdatedRow = e.Row
+                If intUpdatedRow = -1 Or e.Row < intUpdatedRow Then intUpdatedRow = e.Row
 
             Case 6
                 ' Mirror of column 5: ticking gross salary clears year-to-date and shows the
@@ -149,7 +149,7 @@ Partial Public Class frmTDSComputation
                     sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 7).CellType = btnCellType
                 End If
                 sprEmployeeTDSSheet_Sheet1.SetActiveCell(e.Row, 7)
-                intUpdatedRow = e.Row
+                If intUpdatedRow = -1 Or e.Row < intUpdatedRow Then intUpdatedRow = e.Row
             Case 7
 
                 ' Details does nothing unless one of the two actual bases is ticked.
