@@ -1,0 +1,58 @@
+Imports FarPoint.Win.Spread
+
+''' <summary>TDS details and the TDS computation's ticks, saved as the screens show them.</summary>
+<Collection("Program")>
+Public Class TdsDetailsTests
+    Private ReadOnly Main As BrivoTra.frmTaxProMainForm
+
+    ''' <summary>Asha and Ravi paid 60000 Basic and 24000 HRA from April.</summary>
+    Public Sub New()
+        FormsOrg.Open()
+        Main = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+        Main.SalaryStructToolStripMenuItem.PerformClick()
+        Dim heads = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
+        heads.lstPredefinedHeads.SelectedItem = "HRA"
+        heads.btnAddEarning.PerformClick()
+        Answering(Sub() heads.btnSave.PerformClick())
+        heads.Close()
+        For Each id In {1, 2}
+            Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],[HRA]) Values (@p0,@p1,@p2,@p3,'APR',0,60000,24000)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, id, FY())
+        Next
+    End Sub
+
+    Private Function Details() As BrivoTra.frmTDSEntryForPayrollOnly
+        Main.DefineTDSDetailsToolStripMenuItem.PerformClick()
+        Return BrivoTra.My.MyProject.Forms.frmTDSEntryForPayrollOnly
+    End Function
+
+    <Fact>
+    Public Sub TdsDetailsSavesTheEstimateAndThe115BACTickOfItsRowOnly()
+        Dim f = Details()
+        Dim oldRegime = f.sprEmployeeTDSSheet_Sheet1.Cells(1, 5).Text
+        Raise(f, "btnSave_Click", EventArgs.Empty) ' its Save, hidden on the form: both rows are new
+        f.Close()
+        f = Details()
+        f.sprEmployeeTDSSheet_Sheet1.Cells(0, 4).Value = True ' Asha opts for 115BAC
+        Raise(f, "sprEmployeeTDSSheet_ButtonClicked", New EditorNotifyEventArgs(0, 4))
+        Dim newRegime = f.sprEmployeeTDSSheet_Sheet1.Cells(0, 5).Text
+        Assert.NotEqual(oldRegime, newRegime)
+        Raise(f, "btnSave_Click", EventArgs.Empty) ' both rows saved before
+        f.Close()
+        Dim sheet = Details().sprEmployeeTDSSheet_Sheet1
+        Assert.Equal({newRegime, "True", oldRegime, "False"}, {sheet.Cells(0, 5).Text, CStr(sheet.Cells(0, 4).Value), sheet.Cells(1, 5).Text, CStr(sheet.Cells(1, 4).Value)})
+        Details().Close()
+    End Sub
+
+    <Fact>
+    Public Sub YToDTickedOnTwoRowsOfTheComputationSavesBoth()
+        Main.DefineTDSDetailsToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmTDSComputation
+        For Each row In {0, 1}
+            f.sprEmployeeTDSSheet_Sheet1.Cells(row, 5).Value = True
+            Raise(f, "sprEmployeeTDSSheet_ButtonClicked", New EditorNotifyEventArgs(row, 5))
+        Next
+        Press(f.btnSaveTDSDetails)
+        f.Close()
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee TDS Computation Details] Where DeductorAssesseeNo=@p0 And FY=@p1 And YtoDTDSType=2", FormsOrg.AssesseeNo, FY())))
+    End Sub
+End Class
