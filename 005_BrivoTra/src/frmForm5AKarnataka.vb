@@ -16,6 +16,10 @@ Public Class frmForm5AKarnataka
     ''' </summary>
     Dim strPTApplicableAllowance As String
     ''' <summary>
+    ''' The selected month's last day, set by cboMonths_SelectedIndexChanged; the print takes the slabs in force then.
+    ''' </summary>
+    Dim dtDueDate As String
+    ''' <summary>
     ''' Copies the on-screen fields into the report's text objects and binds the saved slab rows.
     ''' crKtkPTForm must already hold a new report; preview and print both create one before calling
     ''' this.
@@ -63,7 +67,7 @@ Public Class frmForm5AKarnataka
         StrSql = "Select A.* ,B.* From [PT Slabs Details] A Inner Join " & _
         "(Select EmpNo,Cess,TaxDeducted,SrNo from [Form5AKarnataka_Details] Where " & _
         "DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY=@FY And Upper(Branch)=@UBranch And PTMonth=@PTMonth) B  " & _
-        "On A.intRowNo=B.SrNo Where A.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And A.FinancialYear=@FY"
+        "On A.intRowNo=B.SrNo Where A.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Upper(A.State)='KARNATAKA' And A.PTWEF=(Select Max(PTWEF) From [PT Slabs Details] Where DeductorAssesseeNo=A.DeductorAssesseeNo And Upper(State)='KARNATAKA' And PTWEF<=@DueDate)"
         sqlDA_31_5 = New SqlDataAdapter(StrSql, cnTpForms)
         ' FY is matched on the first four characters of cboFY, which is the starting year.
         sqlDA_31_5.SelectCommand.Parameters.AddWithValue("@FY", Strings.Left(cboFY.Text, 4))
@@ -71,6 +75,7 @@ Public Class frmForm5AKarnataka
         ' found.
         sqlDA_31_5.SelectCommand.Parameters.AddWithValue("@UBranch", UCase(cboBranch.Text))
         sqlDA_31_5.SelectCommand.Parameters.AddWithValue("@PTMonth", cboMonths.Text)
+        sqlDA_31_5.SelectCommand.Parameters.AddWithValue("@DueDate", DateValue(dtDueDate))
         sqlDA_31_5.Fill(dsForm5A, "PTDetails")
         dtForm5A = dsForm5A.Tables("PTDetails")
         crKtkPTForm.SetDataSource(dtForm5A)
@@ -524,7 +529,6 @@ Public Class frmForm5AKarnataka
     ''' </summary>
     Private Sub cboMonths_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMonths.SelectedIndexChanged
         Dim iRow As Integer
-        Dim dtDueDate As String
         Try
             Cursor = Cursors.WaitCursor
             If cboMonths.SelectedIndex = -1 Then Exit Sub

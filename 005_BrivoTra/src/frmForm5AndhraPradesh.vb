@@ -14,6 +14,10 @@ Public Class frmForm5AndhraPradesh
     ''' When it is empty, the grid is never filled from payroll.
     ''' </summary>
     Dim strPTApplicableAllowance As String
+    ''' <summary>
+    ''' The selected month's last day, set by cboMonths_SelectedIndexChanged; the print takes the slabs in force then.
+    ''' </summary>
+    Dim dtDueDate As DateTime
 
     ''' <summary>
     ''' Copies the on-screen fields into the report's text objects and binds the saved slab rows.
@@ -55,9 +59,11 @@ Public Class frmForm5AndhraPradesh
         StrSql = "Select A.* ,B.* From [PT Slabs Details] A Inner Join " & _
         "(Select EmpNo,Cess,TaxDeducted,SrNo from [Form5AndhraPradesh_Details] Where " & _
         "DeductorAssesseeNo=@DedAssNo And FY=@FY And Upper(Branch)=@UBranch And PTMonth=@PTMonth) B  " & _
-        "On A.intRowNo=B.SrNo Where A.DeductorAssesseeNo=@DedAssNo And A.FinancialYear=@FY"
+        "On A.intRowNo=B.SrNo Where A.DeductorAssesseeNo=@DedAssNo And Upper(A.State)=@State And A.PTWEF=(Select Max(PTWEF) From [PT Slabs Details] Where DeductorAssesseeNo=@DedAssNo And Upper(State)=@State And PTWEF<=@DueDate)"
         Dim sqlDAForm5 As New SqlDataAdapter(StrSql, cnTpForms)
         AddKeyParameters(sqlDAForm5.SelectCommand)
+        sqlDAForm5.SelectCommand.Parameters.AddWithValue("@State", PT_STATE)
+        sqlDAForm5.SelectCommand.Parameters.AddWithValue("@DueDate", dtDueDate)
         sqlDAForm5.Fill(dsForm5, "PTDetails")
         crAndrPradForm.SetDataSource(dsForm5.Tables("PTDetails"))
     End Sub
@@ -418,7 +424,7 @@ Public Class frmForm5AndhraPradesh
 
             Dim intMonth As Integer = Month(DateValue("01/" & cboMonths.Text & "/1999"))
             Dim intYear As Integer = Val(IIf(cboMonths.SelectedIndex <= 8, Strings.Left(cboFY.Text, 4), Strings.Right(cboFY.Text, 4)))
-            Dim dtDueDate As New DateTime(intYear, intMonth, DateTime.DaysInMonth(intYear, intMonth))
+            dtDueDate = New DateTime(intYear, intMonth, DateTime.DaysInMonth(intYear, intMonth))
 
             Dim strDate As String = "-1"
             StrSql = "Select * From [PT Slabs Details] Where DeductorAssesseeNo=@DedAssNo And PTWEF <=@DueDate And Upper(State)=@State Order By PTWEF Desc, intRowNO"

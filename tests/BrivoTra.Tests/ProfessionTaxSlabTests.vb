@@ -1,0 +1,37 @@
+''' <summary>The Karnataka and Andhra Pradesh returns on the slabs the organisation list seeds, with the organisation of FormsOrg picked.</summary>
+<Collection("Program")>
+Public Class ProfessionTaxSlabTests
+    Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
+
+    ''' <summary>The slabs seeded as the organisation list's selection seeds them, both employees in a branch of the state
+    ''' and their April salaries, the gross being the head the tax is charged on.</summary>
+    Private Shared Sub SeededSlabsAndSalaries(state As String, gross1 As Double, gross2 As Double)
+        FormsOrg.Open()
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        index.GetType().GetMethod("AddPTSlab", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(index, Nothing)
+        Dim year = Left(index.cboFinancialYear.Text, 4)
+        Exec("Insert Into [Employee Branch Info](DeductorAssesseeNo,BranchName,State) Values(@p0,'B1',@p1)", FormsOrg.AssesseeNo, state)
+        Exec("Update [EmployeeInfo] Set Branch='B1' Where DeductorId=@p0", FormsOrg.DeductorId)
+        Exec("Insert Into [Deductor Salary Structure](AssesseeNo,DeductorId,FinancialYear,SalaryDetails,PTApplicable) Values(@p0,@p1,@p2,'GrossSalary','1')", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary) Values(@p0,1,@p1,'APR',@p2),(@p0,2,@p1,'APR',@p3)", FormsOrg.AssesseeNo, year, gross1, gross2)
+    End Sub
+
+    ''' <summary>The previewed report's slab rows (their second column is the organisation), each by its upper limit.</summary>
+    Private Shared Function PreviewedSlabs() As IEnumerable(Of String)
+        Dim file = IO.Path.GetTempFileName()
+        FormsOrg.Previewed().ExportToDisk(CrystalDecisions.Shared.ExportFormatType.Text, file)
+        Return IO.File.ReadAllLines(file).Select(Function(l) l.Split(vbTab)).Where(Function(c) c.Length > 2 AndAlso c(1) = CStr(FormsOrg.AssesseeNo)).Select(Function(c) c(0))
+    End Function
+
+    <Fact>
+    Public Sub KarnatakaPreviewListsTheSlabsTheReturnComputed()
+        SeededSlabsAndSalaries("KARNATAKA", 25000, 24999)
+        Main.KARNATAKAToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmForm5AKarnataka
+        Assert.Equal("200", f.txtTotAmt.Text)
+        f.btnSave.PerformClick()
+        f.btnPreview.PerformClick()
+        Assert.Equal({"24999", "Above"}, PreviewedSlabs())
+        Answering(Sub() f.Close())
+    End Sub
+End Class
