@@ -9,7 +9,8 @@ Partial Public Class frmOrganisationIndex
     ''' <summary>
     ''' Adds the three default Maharashtra PT slabs for the current deductor, but only when no slab
     ''' dated 01/04/2015 exists for it. If any such row is present, none are added, so a partial set
-    ''' is left as it is. Karnataka's two slabs are added when the deductor has none of that state.
+    ''' is left as it is. Karnataka's two slabs and Andhra Pradesh's three are added when the deductor
+    ''' has none of that state.
     ''' </summary>
     Private Sub AddPTSlab()
         On Error Resume Next
@@ -54,6 +55,8 @@ Partial Public Class frmOrganisationIndex
 
         'Karnataka, in force from Apr. 2023: below Rs.25000 a month nil, Rs.25000 and above Rs.200.
         StrSql = "If Not Exists (Select * From [PT Slabs Details] Where DeductorAssesseeNo=@No And Upper(State)='KARNATAKA') INSERT [dbo].[PT Slabs Details] ([DeductorAssesseeNo], [FinancialYear], [FromRs], [ToRs], [PtPayable], [intRowNO], [State], [PTWEF], [SlabCount], [SlabPeriod]) VALUES (@No, N'2023', N'0', N'24999', 0, 1, N'KARNATAKA', CAST(0xAFD70000 AS SmallDateTime), 2, 0), (@No, N'2023', N'25000', N'Above', 200, 2, N'KARNATAKA', CAST(0xAFD70000 AS SmallDateTime), 2, 0)"
+        'Andhra Pradesh, in force from Apr. 2013: up to Rs.15000 a month nil, Rs.15001 to Rs.20000 Rs.150, above Rs.20000 Rs.200.
+        StrSql = StrSql & vbCrLf & "If Not Exists (Select * From [PT Slabs Details] Where DeductorAssesseeNo=@No And Upper(State)='ANDHRA PRADESH') INSERT [dbo].[PT Slabs Details] ([DeductorAssesseeNo], [FinancialYear], [FromRs], [ToRs], [PtPayable], [intRowNO], [State], [PTWEF], [SlabCount], [SlabPeriod]) VALUES (@No, N'2013', N'0', N'15000', 0, 1, N'ANDHRA PRADESH', CAST(0xA1930000 AS SmallDateTime), 3, 0), (@No, N'2013', N'15001', N'20000', 150, 2, N'ANDHRA PRADESH', CAST(0xA1930000 AS SmallDateTime), 3, 0), (@No, N'2013', N'20001', N'Above', 200, 3, N'ANDHRA PRADESH', CAST(0xA1930000 AS SmallDateTime), 3, 0)"
         cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
         cmd.Parameters.AddWithValue("@No", intDeductorAssesseeNo)
         cmd.ExecuteNonQuery()

@@ -34,4 +34,17 @@ Public Class ProfessionTaxSlabTests
         Assert.Equal({"24999", "Above"}, PreviewedSlabs())
         Answering(Sub() f.Close())
     End Sub
+
+    <Fact>
+    Public Sub AndhraPradeshReturnChargesAndPrintsTheSeededSlabs()
+        SeededSlabsAndSalaries("ANDHRA PRADESH", 18000, 25000)
+        Main.AndhraPradeshToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmForm5AndhraPradesh
+        Assert.Equal({"", "1", "1"}, Enumerable.Range(0, 3).Select(Function(r) f.SprPFTax_Sheet1.Cells(r, 1).Text))
+        Assert.Equal("350", f.txtTotAmt.Text)
+        f.btnSave.PerformClick()
+        f.btnPreview.PerformClick()
+        Assert.Equal({"15000", "20000", "Above"}, PreviewedSlabs())
+        Answering(Sub() f.Close())
+    End Sub
 End Class
