@@ -141,10 +141,13 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         dsAdvance.Tables.Clear()
         adAdvance.Fill(dsAdvance, "Advance")
 
-        StrSql = "Select * From [Employee TDS Computation Details] Where DeductorAssesseeNo=@DeductorAssesseeNo And FY=@FY"
+        ' With the month's share the TDS screens keep by month (amounts only where bifurcated).
+        StrSql = "Select A.*,B.TotalTDS As MonthTDS From [Employee TDS Computation Details] A Left Join [Employee TDS Adjustment Details] B On B.DeductorAssesseeNo=A.DeductorAssesseeNo And B.EmployeeID=A.EmployeeID And B.FY=A.FY And Upper(B.MonthName)=@Month" & _
+                 " Where A.DeductorAssesseeNo=@DeductorAssesseeNo And A.FY=@FY"
         adTDSToDeduct = New SqlDataAdapter(StrSql, cnTpForms)
         adTDSToDeduct.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
         adTDSToDeduct.SelectCommand.Parameters.AddWithValue("@FY", strFY)
+        adTDSToDeduct.SelectCommand.Parameters.AddWithValue("@Month", UCase(cboMonth.Text))
         dsTDSToDeduct.Tables.Clear()
         adTDSToDeduct.Fill(dsTDSToDeduct, "TDS")
 
@@ -551,9 +554,14 @@ Prorated:
             dblPayable = dblPayable - dblLoan
         End If
 
-        ''TDS to deduct this month
+        ''TDS to deduct this month: the month's share of the TDS screens, else the estimate spread over its months
         If dsTDSToDeduct.Tables(0).Select("EmployeeID=" & strEmpID).Length > 0 Then
-            dblTDS = Val(dsTDSToDeduct.Tables(0).Select("EmployeeID=" & strEmpID)(0)("TDSToPay").ToString)
+            drRows = dsTDSToDeduct.Tables(0).Select("EmployeeID=" & strEmpID)
+            If Not IsDBNull(drRows(0)("MonthTDS")) Then
+                dblTDS = Val(drRows(0)("MonthTDS").ToString)
+            ElseIf Val(drRows(0)("EstimatesTDSMonth").ToString) > 0 Then
+                dblTDS = Math.Round(Val(drRows(0)("EstimatedTDSValue").ToString) / Val(drRows(0)("EstimatesTDSMonth").ToString), 2)
+            End If
         End If
         sprpaymentSummary_Sheet1.Cells(intRow, intTDSCalculated).Value = dblTDS
         If dblTDS > dblPayable Then dblTDS = 0
