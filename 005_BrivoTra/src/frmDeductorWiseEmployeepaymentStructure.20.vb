@@ -314,7 +314,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             drPay("TDSType") = TPFormMain.strTDSType(intCurrentRow)
             drPay("Surcharge") = Val(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intSurchargeColumn).Text)
             drPay("EducationCess") = Val(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intEducationCessColumn).Text)
-            drPay("DateOfPayment") = sprpaymentSummary_Sheet1.Cells(intCurrentRow, intPaymentDateColumn).Text
+            ' The column is a date: a row not paid yet has none.
+            drPay("DateOfPayment") = IIf(IsDate(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intPaymentDateColumn).Text), sprpaymentSummary_Sheet1.Cells(intCurrentRow, intPaymentDateColumn).Text, DBNull.Value)
             drPay("TaxableAmount") = Val(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intSalaryAfterDeduction).Text)
             dtTDS.Rows.Add(drPay)
         Else
@@ -323,7 +324,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             dtTDS.Select(strSearchCriteria)(0)("TDSType") = TPFormMain.strTDSType(intCurrentRow)
             dtTDS.Select(strSearchCriteria)(0)("Surcharge") = Val(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intSurchargeColumn).Text)
             dtTDS.Select(strSearchCriteria)(0)("EducationCess") = Val(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intEducationCessColumn).Text)
-            dtTDS.Select(strSearchCriteria)(0)("DateOfPayment") = sprpaymentSummary_Sheet1.Cells(intCurrentRow, intPaymentDateColumn).Text
+            dtTDS.Select(strSearchCriteria)(0)("DateOfPayment") = IIf(IsDate(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intPaymentDateColumn).Text), sprpaymentSummary_Sheet1.Cells(intCurrentRow, intPaymentDateColumn).Text, DBNull.Value)
             dtTDS.Select(strSearchCriteria)(0)("TaxableAmount") = Val(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intSalaryAfterDeduction).Text)
         End If
 

@@ -228,7 +228,8 @@ Partial Public Class frmPrepareChallan
                     dblTDSAmount = dblTDSAmount + (drTransaction("Surcharge"))
                     drTransaction("EducationCess") = IIf(IsDBNull(drQuarterTDSDetails(intLoopCount).Item("EducationCess")), 0, drQuarterTDSDetails(intLoopCount).Item("EducationCess"))
                     dblTDSAmount = dblTDSAmount + (drTransaction("EducationCess"))
-                    drTransaction("DateofPayment") = drQuarterTDSDetails(intLoopCount).Item("DateofPayment")
+                    ' The payment date is a date; the quarter's rows keep it as dd/MM/yyyy text, as the challan and the return read them.
+                    drTransaction("DateofPayment") = If(IsDBNull(drQuarterTDSDetails(intLoopCount).Item("DateofPayment")), DBNull.Value, Format(drQuarterTDSDetails(intLoopCount).Item("DateofPayment"), "dd/MM/yyyy"))
                     strName = IIf(IsDBNull(drQuarterTDSDetails(intLoopCount).Item("FirstName")), "", drQuarterTDSDetails(intLoopCount).Item("FirstName"))
                     strName = Trim(strName) + Space(1) + IIf(IsDBNull(drQuarterTDSDetails(intLoopCount).Item("MiddleName")), "", drQuarterTDSDetails(intLoopCount).Item("MiddleName"))
                     strName = Trim(strName) + Space(1) + IIf(IsDBNull(drQuarterTDSDetails(intLoopCount).Item("LastName")), "", drQuarterTDSDetails(intLoopCount).Item("LastName"))
@@ -237,7 +238,7 @@ Partial Public Class frmPrepareChallan
                     drTransaction("EmployeeID") = drQuarterTDSDetails(intLoopCount).Item("MasterID")
                     drTransaction("ChallanFlag") = 0
                     ' The deduction date is filled from the monthly payment date.
-                    drTransaction("DeductionDate") = drQuarterTDSDetails(intLoopCount).Item("DateofPayment")
+                    drTransaction("DeductionDate") = drTransaction("DateofPayment")
                     drTransaction("MonthName") = drQuarterTDSDetails(intLoopCount).Item("TDSMonth")
                     drTransaction("ReasonForNonDeduction") = ""
                     ' TotalTDS is TDS plus surcharge plus education cess, with missing parts

@@ -130,7 +130,7 @@ Public Class ReportsAndChallanTests
     <Fact>
     Public Sub ChallanIsPreparedFromTheQuartersTdsAndSavedWithItsBankDetails()
         Exec("Delete From [Employee TDS Details] Where DeductorAssesseeNo=@p0", AssesseeNo)
-        Exec("Insert Into [Employee TDS Details](DeductorAssesseeNo,EmployeeID,FY,MonthName,DateOfPayment,TDSDeducted,Surcharge,EducationCess,TaxableAmount) Values(@p0,607,@p1,'APR',@p2,'1000',0,40,50000)", AssesseeNo, FY(), "30/04/" & FY())
+        Exec("Insert Into [Employee TDS Details](DeductorAssesseeNo,EmployeeID,FY,MonthName,DateOfPayment,TDSDeducted,Surcharge,EducationCess,TaxableAmount) Values(@p0,607,@p1,'APR',@p2,'1000',0,40,50000)", AssesseeNo, FY(), New Date(CInt(FY()), 4, 30))
         RunMenu("ToolStripMenuItem12_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
         f.cboQuarter.SelectedIndex = 0

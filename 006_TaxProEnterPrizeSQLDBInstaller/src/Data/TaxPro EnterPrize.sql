@@ -881,7 +881,7 @@ CREATE TABLE [dbo].[Employee TDS Details] (
 	[MonthName] [nvarchar] (100) NULL,
 	[DeductorAssesseeNo] [bigint] NULL,
 	[TDSDeducted] [nvarchar] (100) NULL,
-	[DateOfPayment] [nvarchar] (100) NULL,
+	[DateOfPayment] [datetime] NULL,
 	[EmployeeID] [bigint] NULL,
 	[FY] [nvarchar] (100) NULL,
 	[Surcharge] [float] NULL,
