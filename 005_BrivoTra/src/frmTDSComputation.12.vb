@@ -61,8 +61,8 @@ Partial Public Class frmTDSComputation
             End If
         End If
         ' Any edit marks the row as changed. The combo handlers then offer to save before they
-        ' reload.
-        intUpdatedRow = e.Row
+        ' reload. Save starts at the first changed row.
+        If intUpdatedRow = -1 Or e.Row < intUpdatedRow Then intUpdatedRow = e.Row
     End Sub
 
     Private Sub sprEmployeeTDSSheet_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles sprEmployeeTDSSheet.KeyDown
