@@ -157,7 +157,8 @@ Partial Public Class frmDeductorOptions
                 ' value. OptionforFormulaDefinition stores the combo's list position, so
                 ' reordering its items changes what saved rows mean, and no selection stores -1.
                 ' WorkingHourForOTRate goes through Val, so "7.5" saves 7.5 and a blank box saves
-                ' 0.
+                ' 0. Its option fields come from CheckOptions, as the insert's do.
+                CheckOptions()
                 TPFormMain.StrSql = "Update [Deductor Option Details] " & _
                                     "Set EstablishmentName='" & Replace(txtEstablishmentName.Text, "'", "''") & "'," & _
                                     "EstablishmentAddr1='" & Replace(txtEstablishmentAddr1.Text, "'", "''") & "'," & _

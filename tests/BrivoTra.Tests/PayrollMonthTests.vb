@@ -64,8 +64,9 @@ Public Class PayrollMonthTests
         Settings(Sub(o)
                      Assert.True(o.chkShowOvertimeColumn.Checked)
                      o.chkShowOvertimeColumn.Checked = False ' a later save updates them
+                     o.chkComputeTDSOnEstimateBasis.Checked = True
                  End Sub)
-        Settings(Sub(o) Assert.False(o.chkShowOvertimeColumn.Checked))
+        Settings(Sub(o) Assert.Equal({False, True}, {o.chkShowOvertimeColumn.Checked, o.chkComputeTDSOnEstimateBasis.Checked}))
     End Sub
 
     <Fact>
