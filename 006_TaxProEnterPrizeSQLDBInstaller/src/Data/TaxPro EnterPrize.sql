@@ -559,7 +559,7 @@ CREATE TABLE [dbo].[Employee Leaves Opening Balance] (
 GO
 
 CREATE TABLE [dbo].[Employee LIC Details] (
-	[InstalmentDues] [float] NULL,
+	[InstalmentDues] [nvarchar] (100) NULL,
 	[StartingDate] [nvarchar] (25) NULL,
 	[EndingDate] [nvarchar] (25) NULL,
 	[LICPolicy] [nvarchar] (100) NULL,
@@ -575,7 +575,9 @@ CREATE TABLE [dbo].[Employee Loan Basic Details] (
 	[LoanName] [nvarchar] (100) NULL,
 	[LoanDate] [nvarchar] (25) NULL,
 	[LoanAmount] [float] NULL,
-	[LoanAccountNo] [nvarchar] (100) NULL
+	[LoanAccountNo] [nvarchar] (100) NULL,
+	[TotalPrinciple] [float] NULL,
+	[TotalInterest] [float] NULL
 )
 GO
 
@@ -584,10 +586,11 @@ CREATE TABLE [dbo].[Employee Loan Intstallment details] (
 	[EmployeeID] [bigint] NULL,
 	[LoanInstallment] [nvarchar] (100) NULL,
 	[LoanID] [bigint] NULL,
-	[InstallmentDues] [float] NULL,
+	[InstallmentDues] [nvarchar] (100) NULL,
 	[HousingLoan] [nvarchar] (100) NULL,
 	[EmpIDD] [nvarchar] (100) NULL,
-	[PrincipleSum] [nvarchar] (100) NULL,
+	[PrincipleSum] [float] NULL,
+	[Inerest] [float] NULL,
 	[LDate] [nvarchar] (25) NULL
 )
 GO
@@ -596,7 +599,7 @@ CREATE TABLE [dbo].[Employee Monthly Advance Details] (
 	[EmployeeID] [bigint] NULL,
 	[DeductorAssesseeNo] [bigint] NULL,
 	[MonAdvID] [bigint] NULL,
-	[AdvanceDate] [nvarchar] (25) NULL,
+	[AdvanceDate] [datetime] NULL,
 	[Advance] [float] NULL,
 	[MonthID] [int] NULL
 )
