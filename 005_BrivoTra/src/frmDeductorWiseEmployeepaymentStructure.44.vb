@@ -523,16 +523,13 @@ Prorated:
         sprpaymentSummary_Sheet1.Cells(intRow, intSalaryAfterDeduction).Value = RoundPayment(dblGross - dblDeductions)
         dblPayable = dblGross - dblDeductions
 
-        ''Loan installments falling due in the period
-        For Each drLoan As DataRow In dsLoanInstallment.Tables(0).Select("EmployeeID=" & strEmpID)
-            If IsDate(drLoan("LDate").ToString) Then
-                If DateValue(drLoan("LDate")) >= dtPeriodFrom And DateValue(drLoan("LDate")) <= dtPeriodTo Then
-                    dblLoan = dblLoan + Val(drLoan("InstallmentDues").ToString)
-                    If IsYes(drLoan("HousingLoan")) Then
-                        sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanPrinciple).Value = Val(sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanPrinciple).Value) + Val(drLoan("PrincipleSum").ToString)
-                        sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanInterest).Value = Val(sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanInterest).Value) + Val(drLoan("InstallmentDues").ToString) - Val(drLoan("PrincipleSum").ToString)
-                    End If
-                End If
+        ''Loan installments due in the month: InstallmentDues is the month ("APR-2026", as the salary row's AdvanceMonth),
+        ''the installment its principal and interest, a housing loan the one named 'Housing Loan', as the payslip and TDS computation read them
+        For Each drLoan As DataRow In dsLoanInstallment.Tables(0).Select("EmployeeID=" & strEmpID & " And InstallmentDues='" & strAdjustMonth & "'")
+            dblLoan = dblLoan + Val(drLoan("PrincipleSum").ToString) + Val(drLoan("Inerest").ToString)
+            If drLoan("LoanID").ToString = "Housing Loan" Then
+                sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanPrinciple).Value = Val(sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanPrinciple).Value) + Val(drLoan("PrincipleSum").ToString)
+                sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanInterest).Value = Val(sprpaymentSummary_Sheet1.Cells(intRow, intHousingLoanInterest).Value) + Val(drLoan("Inerest").ToString)
             End If
         Next
         If dblLoan > dblPayable Then
