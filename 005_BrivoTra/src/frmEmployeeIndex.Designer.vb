@@ -1002,6 +1002,7 @@ Partial Class frmEmployeeIndex
         Call Me.InitializeComponentPart4()
         Call Me.InitializeComponentPart5()
         Call Me.InitializeComponentPart6()
+        Call Me.InitializeComponentPart7()
     End Sub
     Private components As System.ComponentModel.IContainer
     Friend WithEvents CopySelectedEmployeeToToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

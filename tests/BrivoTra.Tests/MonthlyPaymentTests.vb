@@ -8,7 +8,7 @@ Public Class MonthlyPaymentTests
     ''' <summary>An organisation set up as a user sets it up (salary structure, PF / ESIC registration, both employees in
     ''' PF, pay w.e.f. APR on Pay Structure), then the screen opened at APR as its menu item opens it once the demo's free
     ''' registration is done.</summary>
-    Private Function OpenAtApril() As BrivoTra.frmDeductorWiseEmployeepaymentStructure
+    Friend Function OpenAtApril() As BrivoTra.frmDeductorWiseEmployeepaymentStructure
         FormsOrg.Open()
         Main.SalaryStructToolStripMenuItem.PerformClick()
         Dim s = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
