@@ -22,7 +22,7 @@ Public Class EmployeeLoanAdvanceLicOvertimeTests
     ''' </summary>
     Private Sub TypeRows(button As Func(Of BrivoTra.frmEmployeeIndex, Button), rows As String()(), Optional instalments As String()() = Nothing)
         If Emp.Visible Then Emp.Close()
-        BrivoTra.TPFormMain.intEmployeeId = 0
+        BrivoTra.TPFormMain.intEmployeeId = 0 ' no employee picked yet, as at the program's start
         ' The organisation list shows the organisation (the employee screen lists those it lists), a single office.
         Exec("Update [DeductorInfo] Set OfficeStatus=0 Where DeductorId=@p0", FormsOrg.DeductorId)
         Answering(Sub() BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cmdFind.PerformClick())
