@@ -48,12 +48,7 @@ Public Class EmployeeLoanAdvanceLicOvertimeTests
 
     ''' <summary>Monthly Payment Details at APR prepared and saved (F5); the saved column of Asha's salary row.</summary>
     Private Shared Function PreparedApril(column As String) As Double
-        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
-        Answering(Sub()
-                      f = BrivoTra.My.MyProject.Forms.frmDeductorWiseEmployeepaymentStructure
-                      f.Show()
-                      f.cboMonth.Text = "APR"
-                  End Sub)
+        Dim f = FormsOrg.PaymentScreen("APR")
         Org.Raise(f, "frmDeductorWiseEmployeepaymentStructure_KeyDown", New KeyEventArgs(Keys.F5))
         Answering(Sub() f.Close())
         Return CDbl(Scalar("Select " & column & " From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=1 And SalMonth='APR'", FormsOrg.AssesseeNo))

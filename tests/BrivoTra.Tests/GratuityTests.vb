@@ -34,6 +34,18 @@ Public NotInheritable Class FormsOrg
              DeductorId, id, AssesseeNo, first, last, joined, left, uan, "E" & id)
     End Sub
 
+    ''' <summary>Monthly Payment Details opened at <paramref name="month"/>, as its menu item opens it once the demo's free
+    ''' registration is done (its messages answered).</summary>
+    Public Shared Function PaymentScreen(month As String) As BrivoTra.frmDeductorWiseEmployeepaymentStructure
+        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
+        Answering(Sub()
+                      f = BrivoTra.My.MyProject.Forms.frmDeductorWiseEmployeepaymentStructure
+                      f.Show()
+                      f.cboMonth.Text = month
+                  End Sub)
+        Return f
+    End Function
+
     ''' <summary>The report the newest preview window shows.</summary>
     Public Shared Function Previewed() As ReportDocument
         Dim preview = Application.OpenForms.OfType(Of BrivoTra.frmRepPreview)().Last()

@@ -21,12 +21,7 @@ Public Class LeaveEncashmentPayTests
         Org.Raise(pay, "sprPaymentStructure_Change", New ChangeEventArgs(0, 6))
         Answering(Sub() pay.cmdSave.PerformClick())
         pay.Close()
-        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
-        Answering(Sub()
-                      f = BrivoTra.My.MyProject.Forms.frmDeductorWiseEmployeepaymentStructure
-                      f.Show()
-                      f.cboMonth.Text = "APR"
-                  End Sub)
+        Dim f = FormsOrg.PaymentScreen("APR")
         Dim att = f.sprAttaindenceReg_Sheet1
         Dim encash = Enumerable.Range(0, att.ColumnCount).First(Function(c) att.ColumnHeader.Cells(1, c).Text = "Encash Leaves")
         att.Cells(0, encash).Value = True

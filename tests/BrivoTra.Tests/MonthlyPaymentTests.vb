@@ -32,13 +32,7 @@ Public Class MonthlyPaymentTests
         Next
         Answering(Sub() pay.cmdSave.PerformClick())
         pay.Close()
-        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
-        Answering(Sub()
-                      f = BrivoTra.My.MyProject.Forms.frmDeductorWiseEmployeepaymentStructure
-                      f.Show()
-                      f.cboMonth.Text = "APR"
-                  End Sub)
-        Return f
+        Return FormsOrg.PaymentScreen("APR")
     End Function
 
     <Fact>

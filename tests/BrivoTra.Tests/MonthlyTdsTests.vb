@@ -19,12 +19,7 @@ Public Class MonthlyTdsTests
         tds.chkBifurcateTDS.Checked = True
         Raise(tds, "sprEmployeeTDSSheet_ButtonClicked", New FarPoint.Win.Spread.EditorNotifyEventArgs(0, 11)) ' Adjust: the row is saved, then its months shown
         tds.Close()
-        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
-        Answering(Sub()
-                      f = BrivoTra.My.MyProject.Forms.frmDeductorWiseEmployeepaymentStructure
-                      f.Show()
-                      f.cboMonth.Text = "APR"
-                  End Sub)
+        Dim f = FormsOrg.PaymentScreen("APR")
         Org.Raise(f, "frmDeductorWiseEmployeepaymentStructure_KeyDown", New KeyEventArgs(Keys.F5))
         Return f
     End Function

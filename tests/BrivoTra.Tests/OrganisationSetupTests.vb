@@ -78,10 +78,10 @@ Public Class OrganisationSetupTests
                                    org.cmdUpdateDeductor1.PerformClick()
                                    org.txtFirstName.Text = "Acme Engineering Works"
                                    org.txtAddress1.Text = "12 Mill Road"
-                                   org.cboCity.Text = "PUNE"
+                                   org.cboCity.Text = "NASHIK" ' a city that no earlier organisation in the list has
                                    org.cmdAddUpdateDeductor1.PerformClick()
                                End Sub))
-        Assert.Equal("Acme Engineering Works|12 Mill Road|PUNE", Scalar("Select FirstName + '|' + Address1 + '|' + City From [DeductorInfo]"))
+        Assert.Equal("Acme Engineering Works|12 Mill Road|NASHIK", Scalar("Select FirstName + '|' + Address1 + '|' + City From [DeductorInfo]"))
         Assert.Equal("Acme Engineering Works", org.lstAssesseeDisplay.Items(0).SubItems(1).Text)
         Assert.Equal("Acme Engineering Works", org.lblOrganisationName.Text)
     End Sub

@@ -35,12 +35,7 @@ Public Class PayrollMonthTests
 
     ''' <summary>Monthly Payment Details at <paramref name="month"/>, prepared (F5) and saved as typed.</summary>
     Private Function Prepare(month As String) As BrivoTra.frmDeductorWiseEmployeepaymentStructure
-        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
-        Answering(Sub()
-                      f = BrivoTra.My.MyProject.Forms.frmDeductorWiseEmployeepaymentStructure
-                      f.Show()
-                      f.cboMonth.Text = month
-                  End Sub)
+        Dim f = FormsOrg.PaymentScreen(month)
         Org.Raise(f, "frmDeductorWiseEmployeepaymentStructure_KeyDown", New KeyEventArgs(Keys.F5))
         Return f
     End Function

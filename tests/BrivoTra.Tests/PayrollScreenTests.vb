@@ -62,7 +62,7 @@ Public Class PayrollScreenTests
         Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo) Values(@p0,'AXIS BANK','910010012345678')", FormsOrg.AssesseeNo)
         Exec("Update [EmployeeInfo] Set AssesseeNo=7011 Where EmployeeId=1")
         Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo,IFSCCode,UseForSalaryTransfer) Values(7011,'Axis Bank','920020034567','UTIB0000001',1)")
-        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,SalaryPayable) Values(@p0,1,@p1,'APR',16000,15000),(@p0,2,@p1,'APR',12000,11000)", FormsOrg.AssesseeNo, Left(fy, 4))
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,SalaryPayable) Values(@p0,1,@p1,'APR',16000,15000.25),(@p0,2,@p1,'APR',12000,11000)", FormsOrg.AssesseeNo, Left(fy, 4))
         ' As the salary screen's e-transfer item hands the month on and opens the form.
         BrivoTra.TPFormMain.strMonth = "APR"
         BrivoTra.TPFormMain.strFinancialYear = fy
@@ -75,7 +75,7 @@ Public Class PayrollScreenTests
         Dim text = IO.File.ReadAllText(file)
         IO.File.Delete(file)
         Assert.Contains("920020034567", text)
-        Assert.Contains("15000", text)
+        Assert.Contains("INR DR 15000.25", text) ' the debit keeps the paise of its credits
         Assert.DoesNotContain("11000", text) ' the other employee has no transfer account
         f.Close()
     End Sub

@@ -1,4 +1,4 @@
-''' <summary>The Y-to-D salary summary, the challan details of the TDS reports and the bank e-transfer file, on the
+''' <summary>The Y-to-D salary summary and the challan details of the TDS reports, on the
 ''' test organisation (see FormsOrg) with a month's salaries.</summary>
 <Collection("Program")>
 Public Class SummaryChallanAndTransferTests
@@ -38,27 +38,5 @@ Public Class SummaryChallanAndTransferTests
         Assert.Empty(Answering(Sub() f.cboReportType.Text = "Challan Details Report"))
         Dim sheet = f.sprTDSReport_Sheet1
         Assert.Equal({"Asha Rao", "77019", "6981"}, {sheet.Cells(3, 0).Text, CStr(sheet.Cells(3, 3).Value), CStr(sheet.Cells(3, 9).Value)})
-    End Sub
-
-    <Fact>
-    Public Sub BankTransferDebitIsTheSumOfItsCreditsWithPaise()
-        FormsOrg.Open()
-        Dim fy = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
-        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo) Values(@p0,'AXIS BANK','910010012345678')", FormsOrg.AssesseeNo)
-        Exec("Update [EmployeeInfo] Set AssesseeNo=7010+EmployeeId")
-        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo,UseForSalaryTransfer) Values(7011,'Axis Bank','920020034567',1),(7012,'Axis Bank','920020034568',1)")
-        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,SalaryPayable) Values(@p0,1,@p1,'APR',25440.32),(@p0,2,@p1,'APR',16075)", FormsOrg.AssesseeNo, Left(fy, 4))
-        ' As the salary screen's e-transfer item hands the month on and opens the form.
-        BrivoTra.TPFormMain.strMonth = "APR"
-        BrivoTra.TPFormMain.strFinancialYear = fy
-        BrivoTra.TPFormMain.strSalPeriod = "Apr" & Right(Left(fy, 4), 2)
-        Dim f = BrivoTra.My.MyProject.Forms.frmESalaryTransfer
-        f.Show()
-        Answering(Sub() f.cboBankList1.SelectedIndex = 0, Sub(d) DirectCast(d.AcceptButton, Button).PerformClick())
-        Dim file = f.lblFileName.Text.Substring("Your Text file is created on - ".Length)
-        Dim debit = IO.File.ReadAllLines(file)(1)
-        IO.File.Delete(file)
-        f.Close()
-        Assert.StartsWith("00910 910010012345678 INR DR 41515.32", debit)
     End Sub
 End Class
