@@ -228,6 +228,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
             drPay("RentPaid") = dblRentPaid
             drPay("AdvanceMonth") = strAdjustMonth
+            drPay("LoanInstallmentMonth") = strAdjustMonth
             ' Paid holidays and lay-off are found by their offset from the end of the attendance
             ' sheet, 4 and 3 columns from the last. Appending columns there shifts which values
             ' are stored.
@@ -292,6 +293,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
             dtPay.Select(strSearchCriteria)(0)("RentPaid") = dblRentPaid
             dtPay.Select(strSearchCriteria)(0)("AdvanceMonth") = strAdjustMonth
+            dtPay.Select(strSearchCriteria)(0)("LoanInstallmentMonth") = strAdjustMonth
             dtPay.Select(strSearchCriteria)(0)("PaidHolidays") = Val(sprAttaindenceReg_Sheet1.Cells(intCurrentRow, sprAttaindenceReg_Sheet1.ColumnCount - 4).Text)
             dtPay.Select(strSearchCriteria)(0)("LayOff") = Val(sprAttaindenceReg_Sheet1.Cells(intCurrentRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Text)
             dtPay.Select(strSearchCriteria)(0)("EncashedLeave") = Val(sprpaymentSummary_Sheet1.Cells(intCurrentRow, intLeaveEncashmentColumn - 1).Text)

@@ -61,6 +61,12 @@ Public Class EmployeeLoanAdvanceLicOvertimeTests
         TypeRows(Function(e) e.btnEmployeeLoanDetails, {New String() {"Car Loan", "01/03/" & Year(), "60000", "CL-77"}},
                  {New String() {"Car Loan", "01/03/" & Year(), "APR-" & Year(), "2000", "500"}, New String() {"Car Loan", "01/03/" & Year(), "MAY-" & Year(), "2000", "450"}})
         Assert.Equal(2500.0, PreparedApril("LoanInstallment"))
+        Main.EmployeeSalaryVoucherToolStripMenuItem.PerformClick() ' the salary voucher lists the month's instalment
+        Dim v = BrivoTra.My.MyProject.Forms.frmEmpSalaryVoucher
+        v.cboMonth.SelectedIndex = 1
+        v.cboMonth.SelectedIndex = 0
+        Assert.Equal({"CL-77", "2000.00"}, {v.sprSalaryVoucher_Sheet1.Cells(7, 2).Text, v.sprSalaryVoucher_Sheet1.Cells(7, 4).Text})
+        Answering(Sub() v.Close())
     End Sub
 
     <Fact>
