@@ -168,8 +168,8 @@ Partial Public Class frmOrganisationIndex
 
     ''' <summary>
     ''' Deletes the selected organisation: the rows of every table with a column keyed by its ID
-    ''' (DeductorId, OrganizationID) or its number (AssesseeNo, DeductorAssesseeNo and its misspelt
-    ''' forms), found as Delete All Employees finds the employees' tables; then empties the form and
+    ''' (DeductorId, OrganizationID, OrganisationId) or its number (AssesseeNo, DeductorAssesseeNo and
+    ''' their misspelt forms), found as Delete All Employees finds the employees' tables; then empties the form and
     ''' reloads the list. The caller has already checked that no employee, deductee,
     ''' purchaser or client belongs to it.
     ''' </summary>
@@ -177,7 +177,7 @@ Partial Public Class frmOrganisationIndex
         Dim strDelete As String = ""
         Dim dtColumns As New DataTable
         CheckDatabaseConnection()
-        Dim daColumns As New SqlDataAdapter("Select Table_Name,Column_Name From INFORMATION_SCHEMA.COLUMNS Where Upper(Column_Name) In ('DEDUCTORID','ORGANIZATIONID','ASSESSEENO','DEDUCTORASSESSEENO','DEDUCTORASSEESSEENO','DEDUCTORASSESSENO')", cnTpForms)
+        Dim daColumns As New SqlDataAdapter("Select Table_Name,Column_Name From INFORMATION_SCHEMA.COLUMNS Where Upper(Column_Name) In ('DEDUCTORID','ORGANIZATIONID','ORGANISATIONID','ASSESSEENO','ASSESSENO','DEDUCTORASSESSEENO','DEDUCTORASSEESSEENO','DEDUCTORASSESSENO','DEDEDUCTORASSESSEENO')", cnTpForms)
         daColumns.Fill(dtColumns)
         For Each drColumn As DataRow In dtColumns.Rows
             strDelete = strDelete & "Delete From [" & drColumn(0) & "] Where [" & drColumn(1) & "]=" & IIf(UCase(drColumn(1)) Like "*ID", "@DeductorId", "@AssesseeNo") & vbCrLf
