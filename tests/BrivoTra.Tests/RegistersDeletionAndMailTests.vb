@@ -93,15 +93,28 @@ Public Class RegistersDeletionAndMailTests
     Public Sub ADeletedOrganisationLeavesNoRowsToTheNextOne()
         OrganisationTests.Restart()
         Dim org = OrganisationTests.Org
+        OrganisationTests.AddOrganisation("Alpha")
         OrganisationTests.AddOrganisation("Beta")
         Dim no = CInt(Scalar("Select AssesseeNo From [DeductorInfo] Where FirstName='Beta'"))
+        Dim kept = CInt(Scalar("Select AssesseeNo From [DeductorInfo] Where FirstName='Alpha'"))
         Exec("Insert Into [Deductor Option Details](DeductorAssesseeNo,City) Values(@p0,'Pune')", no)
         Exec("Insert Into [RecruitementAgencyDetails](DeductorAssesseeNo,RGroup,Name) Values(@p0,'Agency','Coastal Labour Co')", no)
+        ' The work statuses, PT challans and Form 24G spell their key columns otherwise; Alpha's rows stay.
+        For Each o In {no, kept}
+            Dim id = CInt(Scalar("Select DeductorId From [DeductorInfo] Where AssesseeNo=@p0", o))
+            Exec("Insert Into [Working Status](DedeductorAssesseeNo,DeducteeStatus,Status,Color) Values(@p0,0,'On Leave',0)", o)
+            Exec("Insert Into [PTChallanDetails](AssesseNo,FY,ChalanNo) Values(@p0,@p1,'C1')", o, FY())
+            Exec("Insert Into [Form24G](AssesseNo,OrganisationId,AY) Values(@p0,@p1,@p2)", o, id, FY())
+        Next
+        Answering(Sub() org.lstAssesseeDisplay.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = "Beta").Selected = True)
         Dim delete = GetType(frmOrganisationIndex).GetMethod("PictureBox8_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Answering(Sub() delete.Invoke(org, {org, EventArgs.Empty}), answer:="Yes")
         OrganisationTests.AddOrganisation("Epsilon Traders")
         Assert.Equal(no, CInt(Scalar("Select AssesseeNo From [DeductorInfo] Where FirstName='Epsilon Traders'")))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [Deductor Option Details] Where DeductorAssesseeNo=@p0", no)))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [RecruitementAgencyDetails] Where DeductorAssesseeNo=@p0", no)))
+        For Each t In {"[Working Status] Where DedeductorAssesseeNo", "[PTChallanDetails] Where AssesseNo", "[Form24G] Where AssesseNo"}
+            Assert.Equal({0, 1}, {no, kept}.Select(Function(o) CInt(Scalar("Select Count(*) From " & t & "=@p0", o))))
+        Next
     End Sub
 End Class
