@@ -121,8 +121,11 @@ Public Class frmEmployeeCodeGeneration
                 Exit Sub
             End If
             SaveSettings()
-            ' The home screen reads the type when it loads; the open one is told here.
-            frmOrganisationIndex.EmployeeCodeGenerationType = IIf(optCommon.Checked, 1, 2)
+            ' The home screen reads the type when it loads, only with feature 1; the open one is
+            ' told here on the same terms.
+            If FeaturesCollection.Tables(0).Select("FeatureID='" & EncryptString(Convert.ToInt16(1).ToString()) & "'").Length > 0 Then
+                frmOrganisationIndex.EmployeeCodeGenerationType = IIf(optCommon.Checked, 1, 2)
+            End If
             MsgBox("Employee code generation settings saved.", MsgBoxStyle.Information)
         Catch ex As Exception
             Errors.LogError(ex.Message, "frmEmployeeCodeGeneration - btnSave_Click", True)

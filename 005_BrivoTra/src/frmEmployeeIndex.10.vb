@@ -185,6 +185,11 @@ Partial Public Class frmEmployeeIndex
             cboBranch.Text = cboSearchBranch.Text
             cboWorkingAt.Text = cboBranch.Text
         End If
+        ' With a code generation type in force (feature 1), the code is built from its settings
+        ' in place of the prefix ID.
+        If frmOrganisationIndex.EmployeeCodeGenerationType = 1 Or frmOrganisationIndex.EmployeeCodeGenerationType = 2 Then
+            Call GenerateEmployeeCodeDynamically()
+        End If
         Me.timBlinkAddUpdateButton.Enabled = True
 Exit_Handler:
         StrSql = vbNullString

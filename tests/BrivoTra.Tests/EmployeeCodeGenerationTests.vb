@@ -1,0 +1,71 @@
+''' <summary>
+''' HR > Employee Code Generation as the employee screen's Add uses it: with licence feature 1 the settings saved on
+''' the settings screen build the new employee's code; without it the organisation's prefix ID stays.
+''' </summary>
+<Collection("Program")>
+Public Class EmployeeCodeGenerationTests
+
+    Private Shared ReadOnly Property Emp As BrivoTra.frmEmployeeIndex
+        Get
+            Return BrivoTra.My.MyProject.Forms.frmEmployeeIndex
+        End Get
+    End Property
+
+    ''' <summary>HR > Employee Code Generation: one setting for all organisations, the organisation code and 3
+    ''' digits, saved.</summary>
+    Private Shared Sub SaveSettings()
+        BrivoTra.My.MyProject.Forms.frmTaxProMainForm.EmployeeCodeGenerationToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmEmployeeCodeGeneration
+        f.optCommon.Checked = True
+        f.lstCodeParts.SetItemChecked(f.lstCodeParts.Items.IndexOf("Organisation Code"), True)
+        f.txtNoOfDigits.Text = "3"
+        Assert.Equal({"Employee code generation settings saved."}, Answering(Sub() f.btnSave.PerformClick()))
+        f.Close()
+    End Sub
+
+    ''' <summary>Add on the employee screen; returns the employee ID it fills in, and cancels.</summary>
+    Private Shared Function AddedEmployeeId() As String
+        Assert.Empty(Answering(Sub() Emp.cmdAddEmployee1.PerformClick()))
+        Dim id = Emp.txtEmployeeId.Text
+        Answering(Sub() Emp.cmdCancel1.PerformClick())
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub AddBuildsTheCodeFromTheSavedSettingsOnlyWithFeatureOne()
+        If Emp.Visible Then Emp.Close()
+        OrganisationTests.Restart()
+        Dim org = OrganisationTests.Org
+        Assert.Empty(Answering(Sub()
+                                   org.cmdNewDeductor.PerformClick()
+                                   org.txtFirstName.Text = "Acme Works"
+                                   org.txtOrganisationCode.Text = "AW"
+                                   org.txtPAN.Text = "AAACA1234A"
+                                   org.txtTAN.Text = "MUMA12345A"
+                                   org.cboState.Text = "MAHARASHTRA"
+                                   org.cmdAddUpdateDeductor1.PerformClick()
+                               End Sub))
+        org.btnOrganisationSettings.PerformClick()
+        Dim opts = BrivoTra.My.MyProject.Forms.frmDeductorOptions
+        opts.chkGenerateEmployeeID.Checked = True
+        opts.txtEmployeePrefix.Text = "E-"
+        Answering(Sub() opts.btnOk.PerformClick())
+        Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.EmployeeDetailsToolStripMenuItem_Click(Nothing, EventArgs.Empty)))
+
+        ' Without feature 1 the saved settings are not in force: the prefix ID stays.
+        SaveSettings()
+        Assert.Equal("E-1", AddedEmployeeId())
+
+        ' Feature 1 as the licence load puts it in the features read at the start.
+        Dim features = BrivoTra.TPFormMain.FeaturesCollection.Tables(0)
+        Dim feature = features.NewRow()
+        feature("FeatureID") = BrivoTra.TPFormMain.EncryptString("1")
+        features.Rows.Add(feature)
+        Try
+            SaveSettings()
+            Assert.Equal("AW001", AddedEmployeeId())
+        Finally
+            features.Rows.Remove(feature)
+        End Try
+    End Sub
+End Class
