@@ -11,21 +11,26 @@ Public Class EmployeeCodeGenerationTests
         End Get
     End Property
 
-    ''' <summary>HR > Employee Code Generation: one setting for all organisations, the organisation code and 3
-    ''' digits, saved.</summary>
+    ''' <summary>HR > Employee Code Generation: organisation-wise, the organisation code and 3 digits, saved.</summary>
     Private Shared Sub SaveSettings()
         BrivoTra.My.MyProject.Forms.frmTaxProMainForm.EmployeeCodeGenerationToolStripMenuItem.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmEmployeeCodeGeneration
-        f.optCommon.Checked = True
+        f.optOrganisationWise.Checked = True
         f.lstCodeParts.SetItemChecked(f.lstCodeParts.Items.IndexOf("Organisation Code"), True)
         f.txtNoOfDigits.Text = "3"
         Assert.Equal({"Employee code generation settings saved."}, Answering(Sub() f.btnSave.PerformClick()))
         f.Close()
     End Sub
 
-    ''' <summary>Add on the employee screen; returns the employee ID it fills in, and cancels.</summary>
-    Private Shared Function AddedEmployeeId() As String
-        Assert.Empty(Answering(Sub() Emp.cmdAddEmployee1.PerformClick()))
+    ''' <summary>Add on the employee screen; returns the employee ID it fills in, and cancels. The code generation
+    ''' messages it shows are added to <paramref name="shown"/> and closed with OK.</summary>
+    Private Shared Function AddedEmployeeId(shown As List(Of String)) As String
+        Assert.Empty(Answering(Sub() Emp.cmdAddEmployee1.PerformClick(),
+                               Sub(d)
+                                   Dim message = DirectCast(d, BrivoTra.dlgEnterPrizeMessage)
+                                   shown.Add(message.lblMessage.Text)
+                                   message.btnOK.PerformClick()
+                               End Sub))
         Dim id = Emp.txtEmployeeId.Text
         Answering(Sub() Emp.cmdCancel1.PerformClick())
         Return id
@@ -53,8 +58,10 @@ Public Class EmployeeCodeGenerationTests
         Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.EmployeeDetailsToolStripMenuItem_Click(Nothing, EventArgs.Empty)))
 
         ' Without feature 1 the saved settings are not in force: the prefix ID stays.
+        Dim shown As New List(Of String)
         SaveSettings()
-        Assert.Equal("E-1", AddedEmployeeId())
+        Assert.Equal("E-1", AddedEmployeeId(shown))
+        Assert.Empty(shown)
 
         ' Feature 1 as the licence load puts it in the features read at the start.
         Dim features = BrivoTra.TPFormMain.FeaturesCollection.Tables(0)
@@ -63,7 +70,9 @@ Public Class EmployeeCodeGenerationTests
         features.Rows.Add(feature)
         Try
             SaveSettings()
-            Assert.Equal("AW001", AddedEmployeeId())
+            Assert.Equal("AW001", AddedEmployeeId(shown))
+            ' The settings screen keeps no reset condition, which the generator tells as it numbers.
+            Assert.Equal({"No reset condition is defined in the organisation wise code generation settings. The employee code is numbered for the whole organisation."}, shown)
         Finally
             features.Rows.Remove(feature)
         End Try
