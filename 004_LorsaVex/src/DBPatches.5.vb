@@ -308,8 +308,8 @@ Partial Module DBPatches
         On Error Resume Next
         DBUpdatestring = "Create Table [Employee Code Generation Type] ([CodeGenerationType] [smallint] Null)"
         DBUpdatestring = DBUpdatestring + vbCrLf + "Create Table [Common Employee Code Generation Settings] ([StartingEmployeeCode] [bigint] Null, [NoOfDigitsInCode] [bigint] Null,[ResetFlag] [bit] Null,[IdField] [nvarchar] (50) Null,[IncludeField] [bit] Null,[SrNo] [int] Null)"
-        DBUpdatestring = DBUpdatestring + vbCrLf + "Create Table [Organisation Wise Code Generation Settings] ([DeductorAssesseeNo] [bigint] Null,[NoOfdigitInCode] [bigint] Null, [ResetCodition] [smallint] Null,[IDField] [nvarchar] (50) Null,[IncludeField] [bit] Null)"
-        DBUpdatestring = DBUpdatestring + vbCrLf + "Create Table [Organisation Wise Code Reset Criteria] ([DeductorAssesseeNo] [bigint] Null,[ResetType] [nvarchar] (50) Null, [StartFrom] [bigint] Null,[MaxRange] [bigint] Null)"
+        DBUpdatestring = DBUpdatestring + vbCrLf + "Create Table [Organisation Wise Code Generation Settings] ([DeductorAssesseeNo] [bigint] Null,[NoOfdigitInCode] [bigint] Null, [ResetCodition] [smallint] Null,[IDField] [nvarchar] (50) Null,[IncludeField] [bit] Null,[SrNo] [int] Null)"
+        DBUpdatestring = DBUpdatestring + vbCrLf + "Create Table [Organisation Wise Code Reset Criteria] ([DeductorAssesseeNo] [bigint] Null,[ResetType] [nvarchar] (50) Null, [StartFrom] [bigint] Null,[MaxRange] [bigint] Null,[SrNo] [int] Null)"
         DBUpdatestring = DBUpdatestring + vbCrLf + "Alter Table [Form 6A member Details] Add [EmployeeID] [bigint] Null"
         DBUpdatestring = DBUpdatestring + vbCrLf + "Alter Table [AnnualReturn2BasicInfo] Add [EmployeeID] [bigint] Null"
         DBUpdatestring = DBUpdatestring + vbCrLf + "Alter Table [Annual Return Contribution Info] Add [EmployeeID] [bigint] Null"

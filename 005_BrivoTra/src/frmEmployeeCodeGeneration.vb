@@ -153,12 +153,12 @@ Public Class frmEmployeeCodeGeneration
                                                " Values (@StartingEmployeeCode,@NoOfDigits,@ResetFlag,@IDField,@IncludeField,@SrNo)", cnTpForms)
                 sqlCmdTPForms.Parameters.AddWithValue("@StartingEmployeeCode", CLng(Val(txtStartingCode.Text)))
                 sqlCmdTPForms.Parameters.AddWithValue("@ResetFlag", chkResetFlag.Checked)
-                sqlCmdTPForms.Parameters.AddWithValue("@SrNo", intPart + 1)
             Else
-                sqlCmdTPForms = New SqlCommand("Insert Into [Organisation Wise Code Generation Settings] (DeductorAssesseeNo,NoOfdigitInCode,IDField,IncludeField)" & _
-                                               " Values (@DeductorAssesseeNo,@NoOfDigits,@IDField,@IncludeField)", cnTpForms)
+                sqlCmdTPForms = New SqlCommand("Insert Into [Organisation Wise Code Generation Settings] (DeductorAssesseeNo,NoOfdigitInCode,IDField,IncludeField,SrNo)" & _
+                                               " Values (@DeductorAssesseeNo,@NoOfDigits,@IDField,@IncludeField,@SrNo)", cnTpForms)
                 sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
             End If
+            sqlCmdTPForms.Parameters.AddWithValue("@SrNo", intPart + 1)
             sqlCmdTPForms.Parameters.AddWithValue("@NoOfDigits", CLng(Val(txtNoOfDigits.Text)))
             sqlCmdTPForms.Parameters.AddWithValue("@IDField", lstCodeParts.Items(intPart).ToString)
             sqlCmdTPForms.Parameters.AddWithValue("@IncludeField", lstCodeParts.GetItemChecked(intPart))

@@ -209,7 +209,7 @@ Partial Public Class frmEmployeeIndex
             ' The reset criteria are filtered to this organisation inside the joined subquery, so
             ' organisations without criteria still return their settings rows with null reset
             ' columns.
-            StrSql = "Select A.*,B.* From [Organisation Wise Code Generation Settings] A LEFT JOIN (Select DeductorAssesseeNo As ResetAssesseeNo,ResetType,StartFrom,MaxRange  From [Organisation Wise Code Reset Criteria] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & ") B On  A.DeductorAssesseeNo=B.ResetAssesseeNo Where A.DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString
+            StrSql = "Select A.*,B.* From [Organisation Wise Code Generation Settings] A LEFT JOIN (Select DeductorAssesseeNo As ResetAssesseeNo,ResetType,StartFrom,MaxRange ,SrNo AS ResetSrNo  From [Organisation Wise Code Reset Criteria] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & ") B On  A.DeductorAssesseeNo=B.ResetAssesseeNo Where A.DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & " Order By  A.SrNo,B.ResetSrNo"
             adCodeGeneration = Nothing : CodeGeneration.Clear()
             CheckDatabaseConnection()
             adCodeGeneration = New SqlDataAdapter(StrSql, cnTpForms)
@@ -219,8 +219,7 @@ Partial Public Class frmEmployeeIndex
                 ' The LEFT JOIN repeats every settings row once per reset criterion, so the fields
                 ' are taken as distinct IDField and IncludeField pairs; without this each prefix
                 ' would be appended once per criterion. The distinct rows keep their first-seen
-                ' order, as the table returns the rows; these tables have no SrNo column to sort
-                ' them by.
+                ' order, which follows A.SrNo.
                 dtEmployeeCodeGenerationFields = CodeGeneration.Tables(0).DefaultView.ToTable(True, "IDField", "IncludeField")
                 ' Only the first row's ResetCodition is read, since every joined row for the
                 ' organisation carries the same settings. A null value shows a message but does
