@@ -121,8 +121,11 @@ Public Class frmEmployeeCodeGeneration
                 Exit Sub
             End If
             SaveSettings()
-            ' The home screen reads the type when it loads; the open one is told here.
-            frmOrganisationIndex.EmployeeCodeGenerationType = IIf(optCommon.Checked, 1, 2)
+            ' The home screen reads the type when it loads, only with feature 1; the open one is
+            ' told here on the same terms.
+            If FeaturesCollection.Tables(0).Select("FeatureID='" & EncryptString(Convert.ToInt16(1).ToString()) & "'").Length > 0 Then
+                frmOrganisationIndex.EmployeeCodeGenerationType = IIf(optCommon.Checked, 1, 2)
+            End If
             MsgBox("Employee code generation settings saved.", MsgBoxStyle.Information)
         Catch ex As Exception
             Errors.LogError(ex.Message, "frmEmployeeCodeGeneration - btnSave_Click", True)
@@ -150,12 +153,12 @@ Public Class frmEmployeeCodeGeneration
                                                " Values (@StartingEmployeeCode,@NoOfDigits,@ResetFlag,@IDField,@IncludeField,@SrNo)", cnTpForms)
                 sqlCmdTPForms.Parameters.AddWithValue("@StartingEmployeeCode", CLng(Val(txtStartingCode.Text)))
                 sqlCmdTPForms.Parameters.AddWithValue("@ResetFlag", chkResetFlag.Checked)
-                sqlCmdTPForms.Parameters.AddWithValue("@SrNo", intPart + 1)
             Else
-                sqlCmdTPForms = New SqlCommand("Insert Into [Organisation Wise Code Generation Settings] (DeductorAssesseeNo,NoOfdigitInCode,IDField,IncludeField)" & _
-                                               " Values (@DeductorAssesseeNo,@NoOfDigits,@IDField,@IncludeField)", cnTpForms)
+                sqlCmdTPForms = New SqlCommand("Insert Into [Organisation Wise Code Generation Settings] (DeductorAssesseeNo,NoOfdigitInCode,IDField,IncludeField,SrNo)" & _
+                                               " Values (@DeductorAssesseeNo,@NoOfDigits,@IDField,@IncludeField,@SrNo)", cnTpForms)
                 sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
             End If
+            sqlCmdTPForms.Parameters.AddWithValue("@SrNo", intPart + 1)
             sqlCmdTPForms.Parameters.AddWithValue("@NoOfDigits", CLng(Val(txtNoOfDigits.Text)))
             sqlCmdTPForms.Parameters.AddWithValue("@IDField", lstCodeParts.Items(intPart).ToString)
             sqlCmdTPForms.Parameters.AddWithValue("@IncludeField", lstCodeParts.GetItemChecked(intPart))
