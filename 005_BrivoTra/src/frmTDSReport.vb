@@ -237,8 +237,9 @@ Public Class frmTDSReport
             ' Ordering by SectionCode is what makes the section totals correct. A total row is
             ' written only when the code differs from the previous row's, so unsorted rows would
             ' split one section into several groups.
-            StrSql = "Select * From Challan Where AssesseeNo = " & intDeductorAssesseeNo.ToString() & " And ChallanID IN ( " & strChallanID & ")  Order by SectionCode"
+            StrSql = "Select * From Challan Where AssesseeNo = " & intDeductorAssesseeNo.ToString() & " And AY = @AY and ChallanID IN ( " & strChallanID & ")  Order by SectionCode"
             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Parameters.AddWithValue("@AY", Microsoft.VisualBasic.Right(cboFY.Text, 4))
             sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
             If sqlReaderTPForms.HasRows = True Then
                 sprTDSReport.Visible = True
