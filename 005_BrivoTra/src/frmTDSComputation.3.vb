@@ -48,13 +48,13 @@ Partial Public Class frmTDSComputation
                 ' The LEFT OUTER JOIN keeps employees with no saved computation for this year.
                 ' Their B columns come back null and fall to the defaults below.
                 StrSql = "Select A.* ,B.* From [EmployeeInfo] A LEFT OUTER JOIN " & _
-                        " (Select EmployeeID AS TDSID,IsOptForNewTaxSlabUnderSec115BAC,EstimateTDSType,EstimatesTDSMonth,EstimatedTDSValue,YtoDTDSValue,YtoDTDSType, FY,TDSToPay,GrossSalary,ExempUs10,Investment80CCE,OtherDeduction,Dedus16iii,ReliefUs89,LossFromHPandOtherIncome, Valueofperquisites,ProfitinLieu,EntAll,TAX,Surcharge,EC" & _
+                        " (Select EmployeeID AS TDSID,IsOptForNewTaxSlabUnderSec115BAC,EstimateTDSType,EstimatesTDSMonth,EstimatedTDSValue,YtoDTDSValue,YtoDTDSType, FY,TDSToPay,GrossSalary,ExempUs10,Investment80CCE,OtherDeduction,Dedus16iii,ReliefUs89,LossFromHPandOtherIncome, Valueofperquisites,ProfitinLieu,EntAll,TAX,Surcharge,EC,StandardDeduction" & _
                         " From [Employee TDS Computation Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & "  And " & _
                         " FY=@FY) B On A.EmployeeID=B.TDSID" & _
                         " Where  A.JoinDate Is Not Null  And A.JoinDate <> '' And A.DeductorId=" & intDeductorId.ToString & " And convert(datetime,A.JoinDate,103)<=convert(datetime,'28/02/' + @ToYear,103) "
             Else
                 StrSql = "Select A.* ,B.* From [EmployeeInfo] A LEFT OUTER JOIN " & _
-                        " (Select EmployeeID AS TDSID,IsOptForNewTaxSlabUnderSec115BAC,EstimateTDSType,EstimatesTDSMonth,EstimatedTDSValue,YtoDTDSValue,YtoDTDSType, FY,TDSToPay,GrossSalary,ExempUs10,Investment80CCE,OtherDeduction,Dedus16iii,ReliefUs89,LossFromHPandOtherIncome, Valueofperquisites,ProfitinLieu,EntAll,TAX,Surcharge,EC" & _
+                        " (Select EmployeeID AS TDSID,IsOptForNewTaxSlabUnderSec115BAC,EstimateTDSType,EstimatesTDSMonth,EstimatedTDSValue,YtoDTDSValue,YtoDTDSType, FY,TDSToPay,GrossSalary,ExempUs10,Investment80CCE,OtherDeduction,Dedus16iii,ReliefUs89,LossFromHPandOtherIncome, Valueofperquisites,ProfitinLieu,EntAll,TAX,Surcharge,EC,StandardDeduction" & _
                         " From [Employee TDS Computation Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & "  And " & _
                         " FY=@FY) B On A.EmployeeID=B.TDSID" & _
                         " Where  A.JoinDate Is Not Null  And A.JoinDate <> '' And A.DeductorId=" & intDeductorId.ToString & " And convert(datetime,A.JoinDate,103)<=convert(datetime,'31/03/' + @ToYear,103) "
@@ -229,6 +229,7 @@ Partial Public Class frmTDSComputation
                         End If
 
                         sprEmployeeTDSSheet_Sheet1.Cells(recCount, 12).Text = IIf(IsDBNull(sqlReaderTPForms("GrossSalary")) = True, 0, sqlReaderTPForms("GrossSalary"))
+                        sprEmployeeTDSSheet_Sheet1.Cells(recCount, 12).Tag = IIf(IsDBNull(sqlReaderTPForms("StandardDeduction")) = True, 0, sqlReaderTPForms("StandardDeduction"))
                         sprEmployeeTDSSheet_Sheet1.Cells(recCount, 13).Text = IIf(IsDBNull(sqlReaderTPForms("ExempUs10")) = True, 0, sqlReaderTPForms("ExempUs10"))
                         sprEmployeeTDSSheet_Sheet1.Cells(recCount, 14).Text = IIf(IsDBNull(sqlReaderTPForms("LossFromHPandOtherIncome")) = True, 0, sqlReaderTPForms("LossFromHPandOtherIncome"))
                         sprEmployeeTDSSheet_Sheet1.Cells(recCount, 15).Text = IIf(IsDBNull(sqlReaderTPForms("Investment80CCE")) = True, 0, sqlReaderTPForms("Investment80CCE"))

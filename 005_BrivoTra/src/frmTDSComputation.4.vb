@@ -154,16 +154,22 @@ Partial Public Class frmTDSComputation
             NetIncome = IIf((NetIncome - IIf(IsDBNull(dsOtherDeduction.Tables(0).Compute("Sum(DeductibleAmount)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 8).Text.ToString)), 0, dsOtherDeduction.Tables(0).Compute("Sum(DeductibleAmount)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 8).Text.ToString))) < 0, 0, NetIncome - IIf(IsDBNull(dsOtherDeduction.Tables(0).Compute("Sum(DeductibleAmount)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 8).Text.ToString)), 0, dsOtherDeduction.Tables(0).Compute("Sum(DeductibleAmount)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 8).Text.ToString)))
 
             'Standard deduction
+            Dim dblStandardDeduction As Double = 0
             If Microsoft.VisualBasic.Left(TPFormMain.strAssessementYear, 4) >= "2020" Then
                 ' The standard deduction is never more than the income, so 30000 of income is
                 ' reduced to 0.
-                NetIncome = NetIncome - Val(IIf(NetIncome < 50000, NetIncome, 50000))
+                dblStandardDeduction = Val(IIf(NetIncome < 50000, NetIncome, 50000))
             ElseIf Microsoft.VisualBasic.Left(TPFormMain.strAssessementYear, 4) >= "2019" Then
-                NetIncome = NetIncome - Val(IIf(NetIncome < 40000, NetIncome, 40000))
+                dblStandardDeduction = Val(IIf(NetIncome < 40000, NetIncome, 40000))
             End If
+            NetIncome = NetIncome - dblStandardDeduction
             ' This amount is taken off for every year and after the zero clamps, so NetIncome can
             ' become negative. A negative income fails every slab test, and the tax stays 0.
             NetIncome = NetIncome - 2500
+            ' Save stores both as the computation took them: the standard deduction (the gross salary cell's tag)
+            ' and the 2500 of professional tax under section 16(iii).
+            sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 12).Tag = dblStandardDeduction
+            sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 17).Text = 2500
 
             'Tax by slabs
             If NetIncome > lngHigherRateTaxStlimit Then

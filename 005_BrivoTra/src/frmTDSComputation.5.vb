@@ -171,10 +171,12 @@ Partial Public Class frmTDSComputation
         ' DBNull when the employee has no rows, which is read as 0.
         Deduction = IIf(((Earning - IIf(IsDBNull(dsOtherDeduction.Tables(0).Compute("Sum(DeductibleAmount)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 8).Text.ToString & "")), 0, dsOtherDeduction.Tables(0).Compute("Sum(DeductibleAmount)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 8).Text.ToString & ""))) < 0), 0, (Earning - IIf(IsDBNull(dsOtherDeduction.Tables(0).Compute("Sum(DeductibleAmount)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 8).Text.ToString & "")), 0, dsOtherDeduction.Tables(0).Compute("Sum(DeductibleAmount)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 8).Text.ToString & ""))))
 
+        Dim dblStandardDeduction As Double = 0
         If Strings.Left(BrivoTra.TPFormMain.strAssessementYear, 4) >= "2024" Then
 
             ' Standard deduction of up to 50000, never taking income below zero.
-            Deduction -= Val(IIf(Deduction < 50000, Deduction, 50000))
+            dblStandardDeduction = Val(IIf(Deduction < 50000, Deduction, 50000))
+            Deduction -= dblStandardDeduction
 
         End If
 
@@ -299,6 +301,10 @@ Partial Public Class frmTDSComputation
         CalculateTaxUnderSec115BAC = TaxAmt + Surcharge + Cess
         CalculateTaxUnderSec115BAC = System.Math.Round(CalculateTaxUnderSec115BAC)
         sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 12).Text = ActualEarning ' the gross salary, which Save stores
+        ' Save stores the standard deduction as taken here (the gross salary cell's tag), and no professional tax
+        ' under section 16(iii), which these slabs do not take off.
+        sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 12).Tag = dblStandardDeduction
+        sprEmployeeTDSSheet_Sheet1.Cells(intSpreadRow, 17).Text = 0
 
         If Surcharge > 0 Then
 

@@ -94,15 +94,18 @@ Partial Public Class frmTDSComputation
 						AddEmployeeFYParameters(TPFormMain.sqlCmdTPForms, intRow)
 						TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
 					End If
-					' Form 16 and the challans read the computation's gross salary (column 12) and its tax (column 4),
+					' Form 16 and the challans read the computation's gross salary (column 12), the standard deduction (its tag),
+					' the deduction under section 16(iii) (column 17) and its tax (column 4),
 					' which holds the tax, with any surcharge, and the education cess on it (4% from 2018-2019, 3% before).
 					Dim dblTax As Double = Math.Round(Val(sprEmployeeTDSSheet_Sheet1.Cells(intRow, 4).Text) * 100 / If(cboFinancialYear.Text >= "2018-2019", 104, 103))
-					TPFormMain.sqlCmdTPForms = New SqlCommand("Update [Employee TDS Computation Details] Set GrossSalary=@GrossSalary,TAX=@TAX,EC=@EC Where DeductorAssesseeNo=@DeductorAssesseeNo And EmployeeID=@EmployeeID And FY=@FY", TPFormMain.cnTpForms)
+					TPFormMain.sqlCmdTPForms = New SqlCommand("Update [Employee TDS Computation Details] Set GrossSalary=@GrossSalary,TAX=@TAX,EC=@EC,StandardDeduction=@StandardDeduction,Dedus16iii=@Dedus16iii Where DeductorAssesseeNo=@DeductorAssesseeNo And EmployeeID=@EmployeeID And FY=@FY", TPFormMain.cnTpForms)
 					AddEmployeeFYParameters(TPFormMain.sqlCmdTPForms, intRow)
 					TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", TPFormMain.intDeductorAssesseeNo)
 					TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@GrossSalary", Val(sprEmployeeTDSSheet_Sheet1.Cells(intRow, 12).Text))
 					TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@TAX", dblTax)
 					TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@EC", Val(sprEmployeeTDSSheet_Sheet1.Cells(intRow, 4).Text) - dblTax)
+					TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@StandardDeduction", Val(CStr(sprEmployeeTDSSheet_Sheet1.Cells(intRow, 12).Tag)))
+					TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@Dedus16iii", Val(sprEmployeeTDSSheet_Sheet1.Cells(intRow, 17).Text))
 					TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
 					' The estimate path needs neither year-to-date option, the estimate flag set,
 					' a positive month value and a non-negative amount.
