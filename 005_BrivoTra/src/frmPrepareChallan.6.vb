@@ -385,6 +385,8 @@ Partial Public Class frmPrepareChallan
                         End If
 
                         lnStandardDeduction = IIf(IsDBNull(sqlReaderSalary("StandardDeduction")), 0, sqlReaderSalary("StandardDeduction"))
+                        ' As the SD record does, the computation's 16(iii) stands when no monthly PT was summed.
+                        If lnDed16iii = 0 Then lnDed16iii = IIf(IsDBNull(sqlReaderSalary("Dedus16iii")), 0, sqlReaderSalary("Dedus16iii"))
 
 
                         ' For example, gross 600000 minus exemption 50000, less EntAll 0, PT 2500
@@ -942,9 +944,9 @@ Partial Public Class frmPrepareChallan
 
 
                     'Duduction for Income
-                    lnTotalDeduction = Val(lnEmpDed16ii) + Val(lnDed16iii)
-                    ' The total deduction here is the EntAll value plus the summed monthly PT from
-                    ' 799.
+                    lnTotalDeduction = Val(lnEmpDed16ii) + Val(lnEmpDed16iii) + lnEmpStandardDeduction
+                    ' The total deduction here is the sum of the S16 records below: 16(ii), 16(iii)
+                    ' and the 16(ia) standard deduction.
                     strWriteline = strWriteline & FormatNumber(Val(lnTotalDeduction), 2, True, False, False) & "^"  'Total Deduction 
 
                     lnIncomeUnderHeadSalary = Val(lnEmpGrossSalary - lnEmpExemptions) - Val(lnTotalDeduction)
