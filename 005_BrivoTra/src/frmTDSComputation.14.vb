@@ -15,7 +15,7 @@ Partial Public Class frmTDSComputation
             Dim blnTotalTaxUnder16LI As Boolean
             Dim intChkSelected As Integer = 0
             For intRow As Integer = 0 To sprEmployeeTDSSheet_Sheet1.NonEmptyRowCount - 1
-                If sprEmployeeTDSSheet_Sheet1.Cells(intRow, 1).Value = True Then intChkSelected = 1
+                intChkSelected = IIf(sprEmployeeTDSSheet_Sheet1.Cells(intRow, 1).Value = True, 1, 0)
                 ' Rows with column 5 or 6 checked are skipped, matching the prompt's exclusion of
                 ' Y-to-D and Gross Computation rows.
                 If sprEmployeeTDSSheet_Sheet1.Cells(intRow, 5).Value = False And sprEmployeeTDSSheet_Sheet1.Cells(intRow, 6).Value = False Then

@@ -24,8 +24,9 @@ Public Class Form16FromComputationTests
         Press(form16.btnNew)
         form16.cboEmpName.SelectedIndex = form16.cboEmpName.FindStringExact("Asha  Rao")
         Press(form16.btnFillFromComputation)
-        ' 12 months of 84000; the tax with its 4% cess as the computation showed it.
-        Assert.Equal({"1008000", "107744", "4144"}, {form16.txtSalaryA.Text, form16.txtTaxPayable.Text, form16.txtEC.Text})
+        ' 12 months of 84000; the tax with its 4% cess as the computation showed it; the 2500 of professional tax it
+        ' took off.
+        Assert.Equal({"1008000", "107744", "4144", "2500"}, {form16.txtSalaryA.Text, form16.txtTaxPayable.Text, form16.txtEC.Text, form16.txtTaxOnEmployement.Text})
         Assert.Equal(tax, form16.txtTaxPayable.Text)
         form16.Close()
     End Sub

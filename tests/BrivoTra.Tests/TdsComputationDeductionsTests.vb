@@ -1,4 +1,4 @@
-''' <summary>The section 16 deductions the saved TDS computation took off, as the Q4 24Q and Form 16 read them.</summary>
+''' <summary>The section 16 deductions the saved TDS computation took off, as the Q4 24Q reads them.</summary>
 <Collection("Program")>
 Public Class TdsComputationDeductionsTests
     Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
@@ -44,16 +44,5 @@ Public Class TdsComputationDeductionsTests
         Assert.Equal({"1008000.00", "52500.00", "955500.00"}, {sd(12), sd(15), sd(16)})
         Assert.Contains(lines, Function(l) l.EndsWith("^16(iii)^2500.00^"))
         Assert.Contains(lines, Function(l) l.EndsWith("^16(ia)^50000.00^"))
-    End Sub
-
-    <Fact>
-    Public Sub Form16FilledFromTheComputationShowsTheProfessionalTaxItTookOff()
-        Answering(Sub() Main.Form16FY1112ToolStripMenuItem.PerformClick())
-        Dim form16 = BrivoTra.My.MyProject.Forms.frmForm16New
-        Press(form16.btnNew)
-        form16.cboEmpName.SelectedIndex = form16.cboEmpName.FindStringExact("Asha  Rao")
-        Press(form16.btnFillFromComputation)
-        Assert.Equal("2500", form16.txtTaxOnEmployement.Text)
-        form16.Close()
     End Sub
 End Class

@@ -55,4 +55,14 @@ Public Class TdsDetailsTests
         f.Close()
         Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee TDS Computation Details] Where DeductorAssesseeNo=@p0 And FY=@p1 And YtoDTDSType=2", FormsOrg.AssesseeNo, FY())))
     End Sub
+
+    <Fact>
+    Public Sub UpdateEstimatedTaxTakesTheNewRegimeForTheTickedRowOnly()
+        Main.DefineTDSDetailsToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmTDSComputation
+        f.sprEmployeeTDSSheet_Sheet1.Cells(0, 1).Value = True ' Asha opts for 115BAC, Ravi does not
+        Answering(Sub() f.UpdateEstimatedTaxasPerThePayScaleInvestmentDeductionsDefinedToolStripMenuItem.PerformClick(), answer:="Yes")
+        Assert.Equal({"55848", "107744"}, {f.sprEmployeeTDSSheet_Sheet1.Cells(0, 4).Text, f.sprEmployeeTDSSheet_Sheet1.Cells(1, 4).Text})
+        f.Close()
+    End Sub
 End Class
