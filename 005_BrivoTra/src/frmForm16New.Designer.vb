@@ -336,6 +336,7 @@ Partial Class frmForm16New
         'sprDeductions
         '
         Me.sprDeductions.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprDeductions_Sheet1})
+        Me.sprDeductions.ContextMenuStrip = Me.ContextMenuStrip1
         Me.sprDeductions.Location = New System.Drawing.Point(8, 8)
         Me.sprDeductions.Name = "sprDeductions"
         Me.sprDeductions.Size = New System.Drawing.Size(560, 170)
@@ -2032,6 +2033,7 @@ Partial Class frmForm16New
         'SprInvestment
         '
         Me.SprInvestment.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.SprInvestment_Sheet1})
+        Me.SprInvestment.ContextMenuStrip = Me.ContextMenuStrip1
         Me.SprInvestment.Location = New System.Drawing.Point(8, 248)
         Me.SprInvestment.Name = "SprInvestment"
         Me.SprInvestment.Size = New System.Drawing.Size(560, 170)

@@ -1684,6 +1684,7 @@ Partial Class frmMISReportNew
         'sprReport
         '
         Me.sprReport.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprReport_Sheet1})
+        Me.sprReport.ContextMenuStrip = Me.ContextMenuStrip1
         Me.sprReport.Location = New System.Drawing.Point(8, 34)
         Me.sprReport.Name = "sprReport"
         Me.sprReport.Size = New System.Drawing.Size(972, 154)

@@ -100,6 +100,7 @@ Partial Class frmTDSComputation
         'sprEmployeeTDSSheet
         '
         Me.sprEmployeeTDSSheet.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprEmployeeTDSSheet_Sheet1})
+        Me.sprEmployeeTDSSheet.ContextMenuStrip = Me.ContextMenuStrip1
         Me.sprEmployeeTDSSheet.Location = New System.Drawing.Point(8, 8)
         Me.sprEmployeeTDSSheet.Name = "sprEmployeeTDSSheet"
         Me.sprEmployeeTDSSheet.Size = New System.Drawing.Size(560, 170)
@@ -289,6 +290,7 @@ Partial Class frmTDSComputation
         'sprTDSBifurcations
         '
         Me.sprTDSBifurcations.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprTDSBifurcations_Sheet1})
+        Me.sprTDSBifurcations.ContextMenuStrip = Me.ContextMenuStrip1
         Me.sprTDSBifurcations.Location = New System.Drawing.Point(8, 20)
         Me.sprTDSBifurcations.Name = "sprTDSBifurcations"
         Me.sprTDSBifurcations.Size = New System.Drawing.Size(560, 170)
@@ -592,6 +594,7 @@ Partial Class frmTDSComputation
         'sprTDSAdjustment
         '
         Me.sprTDSAdjustment.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprTDSAdjustment_Sheet1})
+        Me.sprTDSAdjustment.ContextMenuStrip = Me.ContextMenuStrip1
         Me.sprTDSAdjustment.Location = New System.Drawing.Point(8, 113)
         Me.sprTDSAdjustment.Name = "sprTDSAdjustment"
         Me.sprTDSAdjustment.Size = New System.Drawing.Size(560, 170)

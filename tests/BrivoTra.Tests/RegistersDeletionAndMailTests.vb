@@ -77,7 +77,7 @@ Public Class RegistersDeletionAndMailTests
             RunMenu("MISReportsNewToolStripMenuItem6_Click")
             Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
             Answering(Sub() f.EarlyLateCountReportToolStripMenuItem1.PerformClick(), Sub(d) Typing(day.ToString("dd/MM/yyyy"), d))
-            Assert.Contains("Mail sent to 2 of 2 employee(s).", Answering(Sub() f.EMailEalryLateReportToAllEmployeesToolStripMenuItem.PerformClick()))
+            Assert.Contains("Mail sent to 2 of 2 employee(s).", Answering(Sub() f.sprReport.ContextMenuStrip.Items("EMailEalryLateReportToAllEmployeesToolStripMenuItem").PerformClick()))
             Dim mails = Directory.GetFiles(pickup).Select(Function(p) File.ReadAllText(p)).ToArray()
             Assert.Single(mails, Function(m) m.Contains("To: emp1@acme.example") And m.Contains("Total Late Count : 1  Early Count : 0"))
             Assert.Single(mails, Function(m) m.Contains("To: emp2@acme.example") And m.Contains("Total Late Count : 1  Early Count : 1"))
