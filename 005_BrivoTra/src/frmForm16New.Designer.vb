@@ -1893,6 +1893,9 @@ Partial Class frmForm16New
         Me.TableLayoutPanel1.Controls.Add(Me.Label10)
         Me.TableLayoutPanel1.Controls.Add(Me.Label9)
         Me.TableLayoutPanel1.Controls.Add(Me.SprInvestment)
+        Me.TableLayoutPanel1.ColumnCount = 3
+        Me.TableLayoutPanel1.RowCount = 8
+        Me.TableLayoutPanel1.SetColumnSpan(Me.SprInvestment, 3)
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(8, 2924)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         Me.TableLayoutPanel1.Size = New System.Drawing.Size(576, 426)
