@@ -50,7 +50,7 @@ Public Class frmEmployeeCodeGeneration
         If optCommon.Checked Then
             adSettings = New SqlDataAdapter("Select IdField As IDField,IncludeField,StartingEmployeeCode,NoOfDigitsInCode,ResetFlag From [Common Employee Code Generation Settings] Order By SrNo", cnTpForms)
         Else
-            adSettings = New SqlDataAdapter("Select IDField,IncludeField,NoOfdigitInCode As NoOfDigitsInCode From [Organisation Wise Code Generation Settings] Where DeductorAssesseeNo=@DeductorAssesseeNo", cnTpForms)
+            adSettings = New SqlDataAdapter("Select IDField,IncludeField,NoOfdigitInCode As NoOfDigitsInCode From [Organisation Wise Code Generation Settings] Where DeductorAssesseeNo=@DeductorAssesseeNo Order By SrNo", cnTpForms)
             adSettings.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
         End If
         adSettings.Fill(tblSettings)

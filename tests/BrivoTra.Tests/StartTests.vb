@@ -30,6 +30,8 @@ Public Class StartTests
         ' As a new process starts: the settings the last start read and wrote are not carried over.
         BrivoTra.TPFormMain.dsApplicationSetting = New DataSet
         BrivoTra.TPFormMain.dsDBChangeInfo = New DataSet
+        ' The organisation list outlives the main form here, so its Load does not put the code generation type back.
+        BrivoTra.My.MyProject.Forms.frmOrganisationIndex.EmployeeCodeGenerationType = -1
         File.Delete(Path.Combine(Application.StartupPath, "ApplicationSetting.xml"))
         File.Delete(Path.Combine(Application.StartupPath, "DBChangesInfo.xml"))
         NewDatabase()
