@@ -5,15 +5,8 @@ Public Class Form16FromComputationTests
     <Fact>
     Public Sub Form16FilledFromTheSavedComputationShowsItsGrossSalaryAndTax()
         FormsOrg.Open()
-        Dim year = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
         Dim main = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
-        main.SalaryStructToolStripMenuItem.PerformClick()
-        Dim heads = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
-        heads.lstPredefinedHeads.SelectedItem = "HRA"
-        heads.btnAddEarning.PerformClick()
-        Answering(Sub() heads.btnSave.PerformClick())
-        heads.Close()
-        Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],[HRA]) Values (@p0,@p1,1,@p2,'APR',0,60000,24000)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        FormsOrg.PaidFromApril(1)
         main.DefineTDSDetailsToolStripMenuItem1.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmTDSComputation
         Answering(Sub() f.UpdateEstimatedTaxasPerThePayScaleInvestmentDeductionsDefinedToolStripMenuItem.PerformClick(), answer:="Yes")

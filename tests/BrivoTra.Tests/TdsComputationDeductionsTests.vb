@@ -6,13 +6,7 @@ Public Class TdsComputationDeductionsTests
     ''' <summary>Asha's 60000 + 24000 a month from April, her tax computed in the old regime and saved.</summary>
     Public Sub New()
         FormsOrg.Open()
-        Main.SalaryStructToolStripMenuItem.PerformClick()
-        Dim heads = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
-        heads.lstPredefinedHeads.SelectedItem = "HRA"
-        heads.btnAddEarning.PerformClick()
-        Answering(Sub() heads.btnSave.PerformClick())
-        heads.Close()
-        Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],[HRA]) Values (@p0,@p1,1,@p2,'APR',0,60000,24000)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, FY())
+        FormsOrg.PaidFromApril(1)
         Main.DefineTDSDetailsToolStripMenuItem1.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmTDSComputation
         Answering(Sub() f.UpdateEstimatedTaxasPerThePayScaleInvestmentDeductionsDefinedToolStripMenuItem.PerformClick(), answer:="Yes")

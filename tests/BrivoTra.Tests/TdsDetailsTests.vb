@@ -9,15 +9,7 @@ Public Class TdsDetailsTests
     Public Sub New()
         FormsOrg.Open()
         Main = BrivoTra.My.MyProject.Forms.frmTaxProMainForm
-        Main.SalaryStructToolStripMenuItem.PerformClick()
-        Dim heads = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
-        heads.lstPredefinedHeads.SelectedItem = "HRA"
-        heads.btnAddEarning.PerformClick()
-        Answering(Sub() heads.btnSave.PerformClick())
-        heads.Close()
-        For Each id In {1, 2}
-            Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],[HRA]) Values (@p0,@p1,@p2,@p3,'APR',0,60000,24000)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, id, FY())
-        Next
+        FormsOrg.PaidFromApril(1, 2)
     End Sub
 
     Private Function Details() As BrivoTra.frmTDSEntryForPayrollOnly
