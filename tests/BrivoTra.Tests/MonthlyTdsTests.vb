@@ -22,6 +22,10 @@ Public Class MonthlyTdsTests
         Dim f = AprilPrepared()
         ' The year's 107744 over 12 months: 8633.33 tax and 345.33 cess.
         Assert.Equal(8978.66, CDbl(Scalar("Select TDS From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=1 And SalMonth='APR'", FormsOrg.AssesseeNo)))
+        ' The payslip's TDS row keeps the paise.
+        f.sprpaymentSummary.Focus()
+        Answering(Sub() f.DefaultPayslipForAllEmployeesToolStripMenuItem.PerformClick())
+        Assert.Equal(8978.66, CDbl(Scalar("Select Deduction From [Report Monthly Salary Details] Where EmployeeID=1 And DeductionHead='TDS'")))
         Answering(Sub() f.Close())
     End Sub
 

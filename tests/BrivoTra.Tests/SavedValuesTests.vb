@@ -26,6 +26,8 @@ Public Class SavedValuesTests
         opts.txtRetiermentAge.Text = "58"
         opts.chkSHowLogoinPayslip.Checked = True
         opts.chkUseIDAsExterNalEmpID.Checked = True
+        opts.chkGenerateEmployeeID.Checked = True
+        opts.txtEmployeePrefix.Text = "HO-"
         Answering(Sub() opts.btnOk.PerformClick())
         Dim item = org.lstAssesseeDisplay.Items(0)
         Answering(Sub()
@@ -40,7 +42,14 @@ Public Class SavedValuesTests
         opts = BrivoTra.My.MyProject.Forms.frmDeductorOptions
         Assert.Equal("58", opts.txtRetiermentAge.Text)
         Assert.True(opts.chkSHowLogoinPayslip.Checked)
+        Assert.Equal("HO-", opts.txtEmployeePrefix.Text)
         Answering(Sub() opts.Close())
+        ' The employee screen's Add numbers a new employee after the saved prefix.
+        Answering(Sub() Main.EmployeeDetailsToolStripMenuItem_Click(Nothing, EventArgs.Empty))
+        Dim emp = BrivoTra.My.MyProject.Forms.frmEmployeeIndex
+        Answering(Sub() emp.cmdAddEmployee1.PerformClick())
+        Assert.Equal("HO-1", emp.txtEmployeeId.Text)
+        Answering(Sub() emp.Close())
     End Sub
 
     <Fact>

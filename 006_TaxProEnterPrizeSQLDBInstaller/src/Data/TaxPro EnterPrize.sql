@@ -213,7 +213,7 @@ CREATE TABLE [dbo].[Deductor Option Details] (
 	[ComputeYtoDTDS] [int] NULL,
 	[EstablishmentNature] [nvarchar] (100) NULL,
 	[PrintOtherInfoDetailsInPayslip] [int] NULL,
-	[EmployeeIDPrefix] [bigint] NULL,
+	[EmployeeIDPrefix] [nvarchar] (100) NULL,
 	[ShowLogo] [int] NULL,
 	[OrganisationLogo] [image] NULL,
 	[PopulateHeadofficeName] [nvarchar] (100) NULL,
@@ -2153,7 +2153,7 @@ CREATE TABLE [dbo].[Report Monthly Salary Details] (
 	[IncomeHead] [nvarchar] (100) NULL,
 	[Income] [float] NULL,
 	[DeductionHead] [nvarchar] (100) NULL,
-	[Deduction] [int] NULL,
+	[Deduction] [float] NULL,
 	[YtoDFig] [nvarchar] (100) NULL,
 	[YtoDDeduction] [float] NULL
 )
