@@ -34,15 +34,19 @@ Public NotInheritable Class FormsOrg
              DeductorId, id, AssesseeNo, first, last, joined, left, uan, "E" & id)
     End Sub
 
-    ''' <summary>The HRA head added on Salary Structure, and 60000 Basic + 24000 HRA a month from April for each of
-    ''' <paramref name="ids"/>.</summary>
-    Public Shared Sub PaidFromApril(ParamArray ids As Integer())
+    ''' <summary>The HRA head added on Salary Structure and saved.</summary>
+    Public Shared Sub AddHraHead()
         BrivoTra.My.MyProject.Forms.frmTaxProMainForm.SalaryStructToolStripMenuItem.PerformClick()
         Dim heads = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
         heads.lstPredefinedHeads.SelectedItem = "HRA"
         heads.btnAddEarning.PerformClick()
         Answering(Sub() heads.btnSave.PerformClick())
         heads.Close()
+    End Sub
+
+    ''' <summary>The HRA head, and 60000 Basic + 24000 HRA a month from April for each of <paramref name="ids"/>.</summary>
+    Public Shared Sub PaidFromApril(ParamArray ids As Integer())
+        AddHraHead()
         For Each id In ids
             Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],[HRA]) Values (@p0,@p1,@p2,@p3,'APR',0,60000,24000)", AssesseeNo, DeductorId, id, FY())
         Next

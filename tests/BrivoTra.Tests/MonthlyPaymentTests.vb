@@ -10,12 +10,7 @@ Public Class MonthlyPaymentTests
     ''' registration is done.</summary>
     Friend Function OpenAtApril() As BrivoTra.frmDeductorWiseEmployeepaymentStructure
         FormsOrg.Open()
-        Main.SalaryStructToolStripMenuItem.PerformClick()
-        Dim s = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
-        s.lstPredefinedHeads.SelectedItem = "HRA"
-        s.btnAddEarning.PerformClick()
-        Answering(Sub() s.btnSave.PerformClick())
-        s.Close()
+        FormsOrg.AddHraHead()
         BrivoTra.My.MyProject.Forms.frmOrganisationIndex.btnDeductorPFESICDetails.PerformClick()
         Dim pf = BrivoTra.My.MyProject.Forms.frmDeductorPFESICDetails
         pf.mskPFRegistrationDate.Text = "01/04/2020"

@@ -12,12 +12,7 @@ Public Class PayrollFollowUpTests
     Public Sub PaySheetOfAnOrganisationWithHeadsButNoLeavesListsItsEmployee()
         FormsOrg.Open()
         Dim year = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
-        Main.SalaryStructToolStripMenuItem.PerformClick()
-        Dim screen = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
-        screen.lstPredefinedHeads.SelectedItem = "HRA"
-        screen.btnAddEarning.PerformClick()
-        Answering(Sub() screen.btnSave.PerformClick())
-        screen.Close()
+        FormsOrg.AddHraHead()
         Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],[HRA]) Values (@p0,@p1,1,@p2,'APR',1,20000,5000)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
         Exec("Insert Into [Employee Attaindence Register] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,WorhinkDays,PresentDays) Values (@p0,@p1,1,@p2,'APR',30,28)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
         Assert.Empty(Answering(Sub() Main.PaySheetToolStripMenuItem.PerformClick()))

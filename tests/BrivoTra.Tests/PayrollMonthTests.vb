@@ -12,12 +12,7 @@ Public Class PayrollMonthTests
     Private Shared Sub OpenWithYearFrom(start As String)
         FormsOrg.Open()
         Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf,WeekStartFrom,WeekEndAt) Values (@p0,@p1,@p2,'01','Month End','1','Monday','Sunday')", FormsOrg.AssesseeNo, FY(), start)
-        BrivoTra.My.MyProject.Forms.frmTaxProMainForm.SalaryStructToolStripMenuItem.PerformClick()
-        Dim s = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
-        s.lstPredefinedHeads.SelectedItem = "HRA"
-        s.btnAddEarning.PerformClick()
-        Answering(Sub() s.btnSave.PerformClick())
-        s.Close()
+        FormsOrg.AddHraHead()
     End Sub
 
     ''' <summary>Pay scales typed on Pay Structure at <paramref name="month"/> (row, column, text: 6 Basic Pay*, 7 HRA), and saved.</summary>
