@@ -63,6 +63,7 @@ namespace TaxProEnterPrizeSQLDBInstaller
             if (File.Exists(Application.StartupPath + "\\ApplicationSetting.xml"))
             {
                 Application.Exit();
+                return;
             }
 
             grpProgressPanel.Visible = true;
@@ -526,13 +527,18 @@ namespace TaxProEnterPrizeSQLDBInstaller
                             AttachFailed = true;
                         }
                     }
+                    else
+                    {
+                        bgInstaller.ReportProgress(85, "Error in Database Attach.");
+                        AttachFailed = true;
+                    }
                 }
 
                 bgInstaller.ReportProgress(98, "Please wait...Saving Application Setting...");
 
                 bgInstaller.ReportProgress(0, "Console : Saving Application Setting.");
 
-                // AttachFailed is set only when the .mdf is missing on the existing-instance path.
+                // AttachFailed is set when the .mdf is missing or the master connection is not open.
                 if (AttachFailed == false)
                 {
                     string AppSettingXML = Application.StartupPath + "\\ApplicationSetting.xml";
@@ -953,6 +959,7 @@ namespace TaxProEnterPrizeSQLDBInstaller
                     AddUpdateApplicationSetting("SQLServerType", "4");
                     AddUpdateApplicationSetting("SQlServerName", TPTools.EncryptString(SQLInstanceName.Trim()));
 
+                    AuthMode = 1;
                     AddUpdateApplicationSetting("AuthenticationMode", (AuthMode + 1).ToString());
                     if (AuthMode == 1)
                     {
@@ -1031,10 +1038,11 @@ namespace TaxProEnterPrizeSQLDBInstaller
                         AddUpdateApplicationSetting("SQLServerType", "4");
                         AddUpdateApplicationSetting("SQlServerName", TPTools.EncryptString(SQLInstanceName.Trim()));
 
+                        AuthMode = 1;
                         AddUpdateApplicationSetting("AuthenticationMode", (AuthMode + 1).ToString());
                         if (AuthMode == 1)
                         {
-                            AddUpdateApplicationSetting("UserName", TPTools.EncryptString("sa"));
+                            AddUpdateApplicationSetting("UserName", TPTools.EncryptString(txtSQLUserName.Text.Trim()));
                             AddUpdateApplicationSetting("Password", TPTools.EncryptString(txtSQLPassword.Text.Trim()));
                         }
 
