@@ -90,7 +90,7 @@ namespace SQLDBInstaller.Tests
         string Connect()
         {
             Form.Controls.Find("cboInstanceList", true)[0].Text = Instance;
-            Form.Controls.Find("txtSQLUserName", true)[0].Text = "sa";
+            Form.Controls.Find("txtSQLUserName", true)[0].Text = "payroll";
             Form.Controls.Find("txtSQLPassword", true)[0].Text = "sa";
             Answering(() => ((Button)Form.Controls.Find("btnTestConnectionAndOpenSoftware", true)[0]).PerformClick());
             return Form.Controls.Find("lblStatus", true)[0].Text;
@@ -105,12 +105,16 @@ namespace SQLDBInstaller.Tests
             Assert.True(File.Exists(Settings), status);
             var ds = new DataSet();
             ds.ReadXml(Settings);
-            string encoded = (string)ds.Tables[0].Select("KeyName = 'SQLConnectionString'")[0]["KeyValue"];
+            string Value(string key) => (string)ds.Tables[0].Select("KeyName = '" + key + "'")[0]["KeyValue"];
+            string encoded = Value("SQLConnectionString");
             // Decoded as 004 (DBPatches.DecryptString) and 005 (TPFormMain.DecryptString) read it.
             string decoded = string.Concat(encoded.Select(c => Strings.Chr(Strings.Asc(c) - 127)));
-            string expected = "Data Source =" + Instance + " ; Integrated Security=False ;  User Id=sa ; Password=sa ; Initial Catalog = TaxPro EnterPrize";
+            string expected = "Data Source =" + Instance + " ; Integrated Security=False ;  User Id=payroll ; Password=sa ; Initial Catalog = TaxPro EnterPrize";
             Assert.Equal(new TPUtility.TPUtility().EncryptString(expected), encoded);
             Assert.Equal(expected, decoded);
+            // The typed login, as 005's reports log on with it (AuthenticationMode 2).
+            Assert.Equal("2", Value("AuthenticationMode"));
+            Assert.Equal(new TPUtility.TPUtility().EncryptString("payroll"), Value("UserName"));
             using (var con = new SqlConnection(decoded))
             {
                 con.Open();

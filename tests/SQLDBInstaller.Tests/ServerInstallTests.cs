@@ -102,5 +102,19 @@ namespace SQLDBInstaller.Tests
                     new SqlCommand("select physical_name from sys.databases where name = 'TaxPro EnterPrize'", master).ExecuteScalar());
             }
         }
+
+        // A settings file is written only when setup completes, so a later start just closes.
+        [Fact]
+        public void StartAfterCompletedSetupClosesAndInstallsNothing()
+        {
+            File.WriteAllText(Path.Combine(Bin, "ApplicationSetting.xml"), "<NewDataSet />");
+            var start = new ProcessStartInfo("mono", "TaxProEnterPrizeSQLDBInstaller.exe") { WorkingDirectory = Bin, UseShellExecute = false };
+            start.EnvironmentVariables["NTLM_USER_FILE"] = Path.Combine(AppContext.BaseDirectory, "ntlm-users");
+            Installer = Process.Start(start);
+
+            Assert.True(Installer.WaitForExit(60000), "the installer did not close");
+            Assert.False(Directory.Exists(Path.Combine(App, "SQL Database")));
+            Assert.Empty(MainPrograms());
+        }
     }
 }
