@@ -191,7 +191,7 @@ namespace TaxProEnterPrizeSQLDBInstaller
             this.btnTestConnectionAndOpenSoftware.TabIndex = 3;
             this.btnTestConnectionAndOpenSoftware.Text = "Test Connection and Open Software";
             this.btnTestConnectionAndOpenSoftware.UseVisualStyleBackColor = true;
-            this.btnTestConnectionAndOpenSoftware.Click += new System.EventHandler(this.button1_Click);
+            this.btnTestConnectionAndOpenSoftware.Click += new System.EventHandler(this.btnTestConnectionAndOpenSoftware_Click);
             // 
             // label3
             // 

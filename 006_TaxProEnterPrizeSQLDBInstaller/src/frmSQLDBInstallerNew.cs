@@ -994,7 +994,7 @@ namespace TaxProEnterPrizeSQLDBInstaller
         /// Same flow as the automatic connect, but uses the typed user name and password. Any
         /// exception is shown in the status label.
         /// </summary>
-        private void button1_Click(object sender, EventArgs e)
+        private void btnTestConnectionAndOpenSoftware_Click(object sender, EventArgs e)
         {
             try
             {
