@@ -182,9 +182,9 @@ Partial Public Class frmMISReportNew
                         sprReport_Sheet1.Cells(intRow, 1).Text = IIf(IsDBNull(ds.Tables(0).Select(strFilter)(0)("EmpID")), "", ds.Tables(0).Select(strFilter)(0)("EmpID"))
                         sprReport_Sheet1.Cells(intRow, 2).Text = IIf(IsDBNull(ds.Tables(0).Select(strFilter)(0)("Name")), "", ds.Tables(0).Select(strFilter)(0)("Name"))
 
-                        For intCol = 3 To sprReport_Sheet1.ColumnCount - 1 Step 1 + 1
+                        For intCol = 3 To sprReport_Sheet1.ColumnCount - 1 Step 2
                             ' The allowance name is taken from the top header of the first column
-                            ' of each pair. Step 1 + 1 is simply 2, one pair per loop.
+                            ' of each pair, one pair per loop.
                             strName = sprReport_Sheet1.ColumnHeader.Cells(0, intCol).Text
                             If ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNo<=" & cboMonth.SelectedIndex.ToString, "MonthNo DESC").Length > 0 Then
                                 sngValue = IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNo<=" & cboMonth.SelectedIndex.ToString, "MonthNo DESC")(0)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNo<=" & cboMonth.SelectedIndex.ToString, "MonthNo DESC")(0)(strName))
@@ -394,7 +394,7 @@ Partial Public Class frmMISReportNew
                             ' carry-forward logic below.
                             intCurrMonth = ds.Tables(0).Select(strFilter + " And MonthID>=" & 0, "MonthID ASC")(j)("MonthID")
 
-                            For intCol = 5 To sprReport_Sheet1.ColumnCount - 1 Step 1 + 1
+                            For intCol = 5 To sprReport_Sheet1.ColumnCount - 1 Step 2
                                 strName = sprReport_Sheet1.ColumnHeader.Cells(0, intCol).Text
                                 If ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNo<=" & intCurrMonth.ToString, "MonthNo DESC").Length > 0 Then
                                     sngValue = IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNo<=" & intCurrMonth.ToString, "MonthNo DESC")(0)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNo<=" & intCurrMonth.ToString, "MonthNo DESC")(0)(strName))
