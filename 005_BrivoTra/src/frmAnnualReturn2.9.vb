@@ -90,7 +90,7 @@ Partial Public Class frmAnnualReturn2
         dbfCmd3 = New SqlDataAdapter(StrSql, cnTpForms)
         dbfCmd3.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
         ' CInt throws if the first four characters of the financial-year text are not digits.
-        dbfCmd3.SelectCommand.Parameters.AddWithValue("@FY", CInt(CInt(Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4)) - 1).ToString)
+        dbfCmd3.SelectCommand.Parameters.AddWithValue("@FY", (CInt(Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4)) - 1).ToString)
         dbfds3.Clear()
         dbfCmd3.Fill(dbfds3, "ContributionDetails")
         StrSql = ""
