@@ -18,8 +18,8 @@ Partial Module DBPatches
         DBUpdateCommand.ExecuteNonQuery()
 
         DBUpdatestring = "Alter Table [DeductorInfo] Alter Column [FirstName] [nvarchar] (200) Null"
-        DBUpdateCommand.CommandTimeout = 0
         DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms)
+        DBUpdateCommand.CommandTimeout = 0
         DBUpdateCommand.ExecuteNonQuery()
 
         DBUpdatestring = "Alter Table [Deductor Salary Structure] Alter Column [AllType] [nvarchar] (100) Null"
@@ -167,7 +167,7 @@ Partial Module DBPatches
         DBUpdateCommand.CommandTimeout = 0
         DBUpdateCommand.ExecuteNonQuery()
 
-        DBUpdatestring = "Alter Table [Form No 5 Info] Add [FormSrNo] [bigint] Not Null"
+        DBUpdatestring = "Alter Table [Form No 5 Info] Add [FormSrNo] [bigint] Not Null Default 0"
         DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms)
         DBUpdateCommand.CommandTimeout = 0
         DBUpdateCommand.ExecuteNonQuery()
