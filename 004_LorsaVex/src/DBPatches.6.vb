@@ -22,7 +22,9 @@ Partial Module DBPatches
         DBUpdateCommand.CommandTimeout = 0
         ' ExecuteScalar returns Nothing when the schema query finds no row, which means the column
         ' is absent.
-        If DBUpdateCommand.ExecuteScalar Is Nothing Then
+        Dim colFound As Object = DBNull.Value
+        colFound = DBUpdateCommand.ExecuteScalar
+        If colFound Is Nothing Then
             'Column added here [Deductor PT Reg Details].....
             Dim da As New SqlDataAdapter
             Dim ds As New DataSet
@@ -92,7 +94,9 @@ Partial Module DBPatches
         DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms)
         ' Only ProfessionTax is checked. The other two tables get Branch in the same batch, on the
         ' assumption that all three are at the same schema level.
-        If DBUpdateCommand.ExecuteScalar Is Nothing Then
+        colFound = DBNull.Value
+        colFound = DBUpdateCommand.ExecuteScalar
+        If colFound Is Nothing Then
             DBUpdatestring = "Alter Table [ProfessionTax] Add [Branch] [nvarchar] (50) Null"
             DBUpdatestring = DBUpdatestring & Chr(13) & Chr(10) & "Alter Table [ProfTaxNoOfEmployees] Add [Branch] [nvarchar] (50) Null"
             DBUpdatestring = DBUpdatestring & Chr(13) & Chr(10) & "ALter Table [TaxesFromEmployements] Add [Branch] [nvarchar] (50) Null"
@@ -116,7 +120,9 @@ Partial Module DBPatches
         DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms)
         ' Branch and the six interest columns are added together, so checking Branch alone decides
         ' whether all seven exist.
-        If DBUpdateCommand.ExecuteScalar Is Nothing Then
+        colFound = DBNull.Value
+        colFound = DBUpdateCommand.ExecuteScalar
+        If colFound Is Nothing Then
             DBUpdatestring = "Alter Table [Employee Provident Fund Challan Details] Add [Branch] [nvarchar] (50) Null, [Interest1] [float] Null,[Interest2] [float] Null,[Interest10] [float] Null,[Interest21] [float] Null, [Interest22] [float] Null,[InterestTotal] [float] Null"
             DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms)
             DBUpdateCommand.CommandTimeout = 0
@@ -146,7 +152,9 @@ Partial Module DBPatches
         DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms)
         DBUpdateCommand.CommandTimeout = 0
         ' Branch stands for the whole group of columns added below.
-        If DBUpdateCommand.ExecuteScalar Is Nothing Then
+        colFound = DBNull.Value
+        colFound = DBUpdateCommand.ExecuteScalar
+        If colFound Is Nothing Then
             DBUpdatestring = "Alter Table [ESIC Challan Details] Add [Branch] [nvarchar] (50) Null,[Interest] [float] Null,[Damages] [float] Null,[Others] [float] Null,[RONo] [nvarchar] (25) Null,[RoDate] [nvarchar] (10) Null,[BankDate] [nvarchar] (10) Null,[NatureOfPayment] [nvarchar] (25) Null"
             DBUpdateCommand = New SqlCommand(DBUpdatestring, cnTpForms)
             DBUpdateCommand.CommandTimeout = 0
