@@ -56,10 +56,9 @@ Partial Module DBPatches
             DBUpdateCommand.ExecuteNonQuery()
 
 
-            ' Every existing slab row gets the same effective date. DateValue parses the literal
-            ' under the machine's current culture, and Format writes it back month first. Which
-            ' day and month result depends on that culture.
-            DBUpdatestring = "Update [PT Slabs Details] Set PTWEF='" & Format(DateValue("01/04/2008"), "MM/dd/yyyy") & "'"
+            ' Every existing slab row gets the same effective date, 1 April 2008, and Format writes
+            ' it month first.
+            DBUpdatestring = "Update [PT Slabs Details] Set PTWEF='" & Format(New Date(2008, 4, 1), "MM/dd/yyyy") & "'"
             DBUpdateCommand = New SqlClient.SqlCommand(DBUpdatestring, cnTpForms)
             DBUpdateCommand.CommandTimeout = 0
             DBUpdateCommand.ExecuteNonQuery()
@@ -91,7 +90,7 @@ Partial Module DBPatches
                 DBUpdateCommand = New SqlClient.SqlCommand(strSQL, cnTpForms)
                 DBUpdateCommand.Parameters.AddWithValue("@DeductorAssesseeNo", dtPT.Rows(ir)("DeductorAssesseeNo"))
                 DBUpdateCommand.Parameters.AddWithValue("@State", dtPT.Rows(ir)("State"))
-                DBUpdateCommand.Parameters.AddWithValue("@PTWEF", Format(dtPT.Rows(ir)("PTWEF"), "MM/dd/yyyy"))
+                DBUpdateCommand.Parameters.AddWithValue("@PTWEF", Format(dtPT.Rows(ir)("PTWEF"), "MM'/'dd'/'yyyy"))
                 DBUpdateCommand.CommandTimeout = 0
                 DBUpdateCommand.ExecuteNonQuery()
             Next
