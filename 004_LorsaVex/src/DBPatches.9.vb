@@ -245,8 +245,8 @@ Partial Module DBPatches
                     If PFApplicatbleDate = "-1" Then
                         PFApplicatbleDate = dsPF.Tables(0).Select("DeductorAssesseeNo=" & dtPF.Rows(cntr1)("DeductorAssesseeNo").ToString & " And EmployeeID=" & dtPF.Rows(cntr1)("EmployeeID").ToString & "")(cntr2)("PFApplicableDate")
                     End If
-                    ' DateValue parses the stored text with the current culture settings.
-                    If DateValue(PFApplicatbleDate) <= DateValue(dsPF.Tables(0).Select("DeductorAssesseeNo=" & dtPF.Rows(cntr1)("DeductorAssesseeNo").ToString & " And EmployeeID=" & dtPF.Rows(cntr1)("EmployeeID").ToString & "")(cntr2)("PFApplicableDate")) Then
+                    ' The stored text is parsed day-first, matching style 103 used in the query above.
+                    If Date.Parse(PFApplicatbleDate, New System.Globalization.CultureInfo("en-GB")) <= Date.Parse(dsPF.Tables(0).Select("DeductorAssesseeNo=" & dtPF.Rows(cntr1)("DeductorAssesseeNo").ToString & " And EmployeeID=" & dtPF.Rows(cntr1)("EmployeeID").ToString & "")(cntr2)("PFApplicableDate").ToString, New System.Globalization.CultureInfo("en-GB")) Then
                         PFApplicatbleDate = dsPF.Tables(0).Select("DeductorAssesseeNo=" & dtPF.Rows(cntr1)("DeductorAssesseeNo").ToString & " And EmployeeID=" & dtPF.Rows(cntr1)("EmployeeID").ToString & "")(cntr2)("PFApplicableDate")
                     End If
                 Next
