@@ -283,6 +283,7 @@ Partial Module DBPatches
         Dim txtReader As StreamReader = File.OpenText(Application.StartupPath & "\Template.sql")
         Dim strTables As String
         strTables = txtReader.ReadToEnd
+        txtReader.Close()
 
         strTables = Replace(strTables, vbCrLf & "GO", ";", 1, -1, CompareMethod.Text)
 
@@ -338,6 +339,7 @@ Partial Module DBPatches
         Dim txtReader As StreamReader = File.OpenText(Application.StartupPath & "\Template.sql")
         Dim strTables As String
         strTables = txtReader.ReadToEnd
+        txtReader.Close()
 
         strTables = Replace(strTables, vbCrLf & "GO", ";", 1, -1, CompareMethod.Text)
 
