@@ -60,13 +60,13 @@ Module RegistryAccess
     ' DateTime  : 11/15/2005 09:45
     ' Purpose   : Get a registry key value
     Public Function GetKeyValueHKLU(ByVal KeyName As String, ByVal SubKeyEntry As String) As String
-        ' Same as GetKeyValue but under HKEY_LOCAL_MACHINE, where creating a key usually needs
-        ' administrator rights; a refusal is not caught here.
+        ' Same as GetKeyValue but under HKEY_LOCAL_MACHINE; the key is opened read-only and is not
+        ' created, so a missing key or entry returns an empty string.
         Dim OpenedKey As RegistryKey
         Try
 
             'open registry key in LocalMachine branch
-            OpenedKey = Registry.LocalMachine.CreateSubKey(KeyName)
+            OpenedKey = Registry.LocalMachine.OpenSubKey(KeyName)
             'Get value for the specified subkey of opened key
             GetKeyValueHKLU = OpenedKey.GetValue(SubKeyEntry, "").ToString
         Catch ex As NullReferenceException
