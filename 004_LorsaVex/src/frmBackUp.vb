@@ -57,10 +57,11 @@ Public Class frmBackUp
                 ' once the backup attempt is over.
                 Me.Hide()
                 If Trim(txtBNackUpPath.Text) = "" Then
-                    InputBox("Please give the Back up Folder Name." & vbCrLf & "Specify the folder / path on which EnterPrize Database is present.", "EnterPrize Database BackUp.")
+                    strBackUpFolder = InputBox("Please give the Back up Folder Name." & vbCrLf & "Specify the folder / path on which EnterPrize Database is present.", "EnterPrize Database BackUp.")
                     If Trim(strBackUpFolder) = "" Then
                         End
                     End If
+                    txtBNackUpPath.Text = strBackUpFolder
                 End If
                 btnBackUp_Click(sender, e)
             End If
@@ -84,6 +85,7 @@ Public Class frmBackUp
 
     End Sub
     Private Sub btnBackUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackUp.Click
+        Dim blnRetried As Boolean
         On Error GoTo ErrH
         Me.Cursor = Cursors.WaitCursor
         If Trim(txtBNackUpPath.Text) = "" Then
@@ -116,12 +118,13 @@ raiseerror2:
         Exit Sub
 
 ErrH:
-        ' Error 5 closes the connection and retries the whole backup from raiseerror. Any other
-        ' error is shown, and execution resumes at raiseerror2 to close the connection and reset
+        ' The first error 5 closes the connection and retries the whole backup once from raiseerror.
+        ' Any other error is shown, and execution resumes at raiseerror2 to close the connection and reset
         ' the cursor.
-        If Err.Number = 5 Then
+        If Err.Number = 5 AndAlso Not blnRetried Then
+            blnRetried = True
             cnTpForms.Close()
-            GoTo raiseerror
+            Resume raiseerror
         Else
             MsgBox(Err.Description, MsgBoxStyle.Information)
             Me.Cursor = Cursors.Default
