@@ -46,7 +46,7 @@ Public Class frmDatabsePatch
                 crsLocal = New SqlCommand(strSQL, cnTpForms)
                 ' Zero means the command has no time limit.
                 crsLocal.CommandTimeout = 0
-                Dim DRTemp As SqlDataReader = crsLocal.ExecuteReader
+                Using DRTemp As SqlDataReader = crsLocal.ExecuteReader
 
                 If DRTemp.Read Then
                     dbVersion = IIf(IsDBNull(DRTemp!Version) = True, "", DRTemp!Version)
@@ -54,7 +54,7 @@ Public Class frmDatabsePatch
                     dbVerMajor = IIf(IsDBNull(DRTemp!Major) = True, 0, DRTemp!Major)
                 End If
 
-                DRTemp.Close()
+                End Using
 
                 ' Versions are compared as strings, one character at a time, so "10.0.0" sorts
                 ' below "9.8.0"; the numeric Major decides which path applies.
