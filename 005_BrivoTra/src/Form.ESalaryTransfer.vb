@@ -39,6 +39,7 @@ Partial Public Class frmESalaryTransfer
         sprFile4.Visible = False
         sprFile3.Visible = True
         sprFile3_Sheet1.ClearRange(0, 0, sprFile3_Sheet1.RowCount, sprFile3_Sheet1.ColumnCount, True)
+        sprFile3_Sheet1.RowCount = 0
         ' strETransferQuery must end without its own ORDER BY and must use the alias D. The ORDER
         ' BY appended here sets the order in which employees are numbered.
         StrSql = strETransferQuery
@@ -50,7 +51,7 @@ Partial Public Class frmESalaryTransfer
             StrSql += " Order By D.FirstName DESC"
         End If
 
-        sprFile.Visible = True
+        sprFile.Visible = False
 
         sprEtransferFile.Visible = False
         sprFile2.Visible = False
