@@ -25,10 +25,10 @@ Partial Public Class frmChallanForEmployeePF
             txtADM2.Text = 0
         End If
         If txtADM3.Text = vbNullString Then
-            txtADM3.Text = vbNullString
+            txtADM3.Text = 0
         End If
         If txtEER1.Text = vbNullString Then
-            txtEER1.Text = vbNullString
+            txtEER1.Text = 0
         End If
         If txtEER2.Text = vbNullString Then
             txtEER2.Text = 0
@@ -57,14 +57,14 @@ Partial Public Class frmChallanForEmployeePF
         If txtEmployerContShare1.Text = vbNullString Then
             txtEmployerContShare1.Text = 0
         End If
-        If txtEmployerShareYear2.Text = vbNullString Then
+        If txtEmployerContShare2.Text = vbNullString Then
             txtEmployerContShare2.Text = 0
         End If
         If txtEmployerContShare3.Text = vbNullString Then
             txtEmployerContShare3.Text = 0
         End If
         If txtEmpoyerContShare4.Text = vbNullString Then
-            txtEmployerShareYear2.Text = 0
+            txtEmpoyerContShare4.Text = 0
         End If
         If txtESS1.Text = vbNullString Then
             txtESS1.Text = 0
@@ -109,7 +109,7 @@ Partial Public Class frmChallanForEmployeePF
             txtMiscPay6.Text = 0
         End If
         If txtPart1AmountReceived.Text = vbNullString Then
-            txtPart1AmountReceived.Text = vbNullString
+            txtPart1AmountReceived.Text = 0
         End If
         If txtpart1Total1.Text = vbNullString Then
             txtpart1Total1.Text = 0
