@@ -211,29 +211,40 @@ Partial Public Class frmEmployeeIndex
 
         '--------Department Designation and Class
 
-        StrSql = "Select B.Designation,B.DesignationCode ,A.Departmentname,A.ShiftApplicable,A.DeptCode, C.ClassName,C.ClassCode " & _
-                        "From [Employee Class Info] C ,  [Employee Department Info] A,[Employee Designation Info] B " & _
-                        "Where  A.DeductorAssesseeNo=" & cboCompanyList.Items(cboCompanyList.SelectedIndex)(3).ToString() & " " & _
-                        " And B.DeductorAssesseeNo=" & cboCompanyList.Items(cboCompanyList.SelectedIndex)(3).ToString() & _
-                        " And C.DeductorAssesseeNo=" & cboCompanyList.Items(cboCompanyList.SelectedIndex)(3).ToString() & _
-                        "  Order By A.DepartmentName,B.Designation,C.ClassName"
+        StrSql = "Select A.Departmentname,A.ShiftApplicable,A.DeptCode From [Employee Department Info] A " & _
+                        "Where  A.DeductorAssesseeNo=@DeductorAssesseeNo" & _
+                        "  Order By A.DepartmentName"
 
 
-        ' The three tables are listed with no join condition, so this is a cross product and each
-        ' list below is recovered with a distinct ToTable. If any one of the three tables has no
-        ' rows for the organisation, the product is empty and department, designation and class
-        ' all come back empty.
+        ' Each of the three tables is read on its own and each list below is taken with a
+        ' distinct ToTable, so a table with no rows for the organisation leaves only its own
+        ' list empty.
         CheckDatabaseConnection()
         adDeptDesgClass = New SqlDataAdapter(StrSql, cnTpForms)
-        adDeptDesgClass.Fill(ds, "DeptDesgClassList")
+        adDeptDesgClass.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", cboCompanyList.Items(cboCompanyList.SelectedIndex)(3))
+        adDeptDesgClass.Fill(ds, "DeptList")
         columnNames = New String(2) {"DepartmentName", "ShiftApplicable", "DeptCode"}
-        dtDept = ds.Tables("DeptDesgClassList").DefaultView.ToTable(True, columnNames)
+        dtDept = ds.Tables("DeptList").DefaultView.ToTable(True, columnNames)
 
+        StrSql = "Select B.Designation,B.DesignationCode From [Employee Designation Info] B " & _
+                        "Where  B.DeductorAssesseeNo=@DeductorAssesseeNo" & _
+                        "  Order By B.Designation"
+        CheckDatabaseConnection()
+        adDeptDesgClass = New SqlDataAdapter(StrSql, cnTpForms)
+        adDeptDesgClass.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", cboCompanyList.Items(cboCompanyList.SelectedIndex)(3))
+        adDeptDesgClass.Fill(ds, "DesgList")
         columnNames = New String(1) {"Designation", "DesignationCode"}
-        dtDesignation = ds.Tables("DeptDesgClassList").DefaultView.ToTable(True, columnNames)
+        dtDesignation = ds.Tables("DesgList").DefaultView.ToTable(True, columnNames)
 
+        StrSql = "Select C.ClassName,C.ClassCode From [Employee Class Info] C " & _
+                        "Where  C.DeductorAssesseeNo=@DeductorAssesseeNo" & _
+                        "  Order By C.ClassName"
+        CheckDatabaseConnection()
+        adDeptDesgClass = New SqlDataAdapter(StrSql, cnTpForms)
+        adDeptDesgClass.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", cboCompanyList.Items(cboCompanyList.SelectedIndex)(3))
+        adDeptDesgClass.Fill(ds, "ClassList")
         columnNames = New String(1) {"ClassName", "ClassCode"}
-        dtClass = ds.Tables("DeptDesgClassList").DefaultView.ToTable(True, columnNames)
+        dtClass = ds.Tables("ClassList").DefaultView.ToTable(True, columnNames)
 
         cboDepartment.DataSource = dtDept
         cboDepartment.DisplayMember = dtDept.Columns(0).ColumnName
