@@ -183,9 +183,8 @@ Partial Public Class frmPFEReturnNew
                     End If
                 End If
 
-                ' Column 5 is zeroed only when age is strictly above 58. Column 8 below is zeroed
-                ' from 58 upward.
-                If dblAge > 58 Then
+                ' Column 5 is zeroed from 58 upward, the same as column 8 below.
+                If dblAge >= 58 Then
                     sprECR_Sheet1.Cells(intRowNo, 5).Text = "0"
                 Else
                     ' PF wages above 15000 are capped at 15000.
