@@ -93,10 +93,13 @@ Partial Public Class PFAnnualReturn1
 
             ' When no flag is set, no command is sent.
             If StrSql <> "" Then
-                sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-                ' A timeout of 0 makes the command wait with no limit.
-                sqlCmdTPForms.CommandTimeout = 0
-                sqlCmdTPForms.ExecuteNonQuery()
+                Using trnForm6A As SqlTransaction = cnTpForms.BeginTransaction()
+                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms, trnForm6A)
+                    ' A timeout of 0 makes the command wait with no limit.
+                    sqlCmdTPForms.CommandTimeout = 0
+                    sqlCmdTPForms.ExecuteNonQuery()
+                    trnForm6A.Commit()
+                End Using
             End If
 
             ' The flags are cleared only after the batch has run. After an error they stay set, so
