@@ -64,14 +64,14 @@ Friend Module RegistryAccess
             regkey = Registry.LocalMachine.CreateSubKey(KeyName)
             Return (regkey.GetValue(SubKeyEntry, "").ToString)
 
-        Catch ex As NullReferenceException
+        Catch ex As Exception
 
             'Return blank if exception occured i.e. Key not found
             Return ""
 
         Finally
 
-            regkey.Close()
+            If regkey IsNot Nothing Then regkey.Close()
 
         End Try
 
