@@ -131,6 +131,8 @@ Module TPFormMain
                 strDeduction = "80CCE"
             Case "IDBI Bonds"
                 strDeduction = "80CCE"
+            Case "ICICI Bonds"
+                strDeduction = "80CCE"
             Case "Deferred Annuity Scheme"
                 strDeduction = "80CCE"
             Case "Approved Superannuation Fund"
