@@ -213,17 +213,17 @@ Partial Module TPFormMain
                                 End If
                             ElseIf intTDSDueDay > intJuneDay Then
                                 If Val(strTDSYear) > Val(strNewTDSInterestYear) Then
-                                    intNewTDSInterestMonth = CInt(intTDSInterestMonth + (12 * (Val(strTDSYear) - Val(strNewTDSInterestYear))) - intJuneInterestMonth + 1)
+                                    intNewTDSInterestMonth = CInt(intTDSInterestMonth + (12 * (Val(strTDSYear) - Val(strNewTDSInterestYear))) - intJuneInterestMonth)
                                 Else
-                                    ' Challan 20/09/2010 gives 9 - 6 + 1 = 4 months at 1.5%.
-                                    intNewTDSInterestMonth = intTDSInterestMonth - intJuneInterestMonth + 1
+                                    ' Challan 20/09/2010 gives 9 - 6 = 3 months at 1.5%.
+                                    intNewTDSInterestMonth = intTDSInterestMonth - intJuneInterestMonth
                                 End If
                             Else
                                 If Val(strTDSYear) > Val(strNewTDSInterestYear) Then
-                                    ' Challan 10/02/2011 gives 2 + 12 - 6 + 1 = 9 months at 1.5%.
-                                    intNewTDSInterestMonth = CInt(intTDSInterestMonth + (12 * (Val(strTDSYear) - Val(strNewTDSInterestYear))) - intJuneInterestMonth + 1)
+                                    ' Challan 10/02/2011 gives 2 + 12 - 6 = 8 months at 1.5%.
+                                    intNewTDSInterestMonth = CInt(intTDSInterestMonth + (12 * (Val(strTDSYear) - Val(strNewTDSInterestYear))) - intJuneInterestMonth)
                                 Else
-                                    intNewTDSInterestMonth = intTDSInterestMonth - intJuneInterestMonth + 1
+                                    intNewTDSInterestMonth = intTDSInterestMonth - intJuneInterestMonth
                                 End If
                             End If
                             If intNewTDSInterestMonth > 0 Then
@@ -354,8 +354,8 @@ Partial Module TPFormMain
                                 If intTDSDueDay > 1 Then
                                     If Val(strTDSYear) > Val(strNewTDSInterestYear) Then
                                         ' A challan month before July falls in a later year.
-                                        ' Challan 10/02/2011 gives 2 + 12 - 7 = 7 months.
-                                        intNewTDSInterestMonth = CInt(intTDSInterestMonth + (12 * (Val(strTDSYear) - Val(strNewTDSInterestYear))) - (intJuneInterestMonth + 1))
+                                        ' Challan 10/02/2011 gives 2 + 12 - 7 + 1 = 8 months.
+                                        intNewTDSInterestMonth = CInt(intTDSInterestMonth + (12 * (Val(strTDSYear) - Val(strNewTDSInterestYear))) - (intJuneInterestMonth + 1) + 1)
                                     Else
                                         intNewTDSInterestMonth = intTDSInterestMonth - (intJuneInterestMonth + 1)
                                     End If
