@@ -72,6 +72,7 @@ Partial Module TPFormMain
                     intDeductionMonth = Month(intPaymentDate)
                     intActualDeductionMonth = Month(dtDeductionDateActual)
                     intDueMonth = Month(intDueYear)
+                    intChallandate = DatePart("d", dtChallanDateActual)
 
                     ' No interest unless the challan is dated after the due date.
                     If dtChallanDateActual > intDueYear Then
@@ -152,7 +153,7 @@ Partial Module TPFormMain
                     intChallanMonth = Month(dtChallanDateActual)
                     ' For any other payment, the due date is the 7th of the following month.
                     ' Example: payment 15/08/2010 gives due date 07/09/2010.
-                    intDueYear = DateValue("07" & "/" & Month(intPaymentDate.AddMonths(1)).ToString & "/" & Year(intPaymentDate).ToString)
+                    intDueYear = DateValue("07" & "/" & Month(intPaymentDate.AddMonths(1)).ToString & "/" & Year(intPaymentDate.AddMonths(1)).ToString)
                     intDeductionMonth = Month(intPaymentDate)
                     intActualDeductionMonth = Month(dtDeductionDateActual)
                     ' The due month is recomputed from the due date, so a December payment gives 1
@@ -181,9 +182,9 @@ Partial Module TPFormMain
                                 ' A challan after the 7th counts its own month as a further month
                                 ' of delay.
                                 If intChallandate > 7 Then
-                                    noOfDaysForChallanDateMiddleI = (intChallanMonth - intDueMonth) + 1
+                                    noOfDaysForChallanDateMiddleI = DateDiff(DateInterval.Month, intDueYear, dtChallanDateActual) + 1
                                 Else
-                                    noOfDaysForChallanDateMiddleI = (intChallanMonth - intDueMonth)
+                                    noOfDaysForChallanDateMiddleI = DateDiff(DateInterval.Month, intDueYear, dtChallanDateActual)
                                 End If
                             End If
                             If noOfDaysForChallanDateMiddleI > 0 Then
@@ -204,7 +205,7 @@ Partial Module TPFormMain
                             End If
 
                             If intCurrentYearEndMonth = intChallanMonth Then
-                                noOfDaysForChallanDateMiddleII = intChallanMonth - intCurrentYearEndMonth - 1
+                                noOfDaysForChallanDateMiddleII = DateDiff(DateInterval.Month, dt, dtChallanDateActual)
                             Else
                                 If intChallandate > intCurrentYearEndDay Then
                                     noOfDaysForChallanDateMiddleII = (intChallanMonth - intCurrentYearEndMonth) + 1
@@ -247,15 +248,15 @@ Partial Module TPFormMain
                 Else
                     intDueMonth = Month(intPaymentDate) + 1
                     intChallanMonth = Month(dtChallanDateActual)
-                    intDueYear = DateValue("07" & "/" & Month(intPaymentDate.AddMonths(1)).ToString & "/" & Year(intPaymentDate).ToString)
+                    intDueYear = DateValue("07" & "/" & Month(intPaymentDate.AddMonths(1)).ToString & "/" & Year(intPaymentDate.AddMonths(1)).ToString)
                     intChallandate = DatePart("d", dtChallanDateActual)
                     If dtChallanDateActual > intDueYear Then
                         If intChallandate > 7 Then
                             ' Example: payment 15/08/2009, due 07/09/2009, challan 20/11/2009
                             ' gives 11 - 9 + 1 = 3 months, so 10000 gives 300.
-                            intDelayMonths = (intChallanMonth - intDueMonth) + 1
+                            intDelayMonths = DateDiff(DateInterval.Month, intDueYear, dtChallanDateActual) + 1
                         Else
-                            intDelayMonths = (intChallanMonth - intDueMonth)
+                            intDelayMonths = DateDiff(DateInterval.Month, intDueYear, dtChallanDateActual)
                         End If
                     Else
                         intDelayMonths = 0
