@@ -27,7 +27,7 @@ Partial Public Class frmAnnualReturn2
         ' Only the input and output paths get doubled backslashes; strFVUPreparedFileName keeps
         ' the path exactly as chosen.
         Dim InFilePath As String = Replace(DirectoryPath, "\", "\\")
-        Dim FileNameType As String
+        Dim FileNameType As String = System.IO.Path.GetFileName(DirectoryPath)
         TPFormMain.strInFilePath = InFilePath
         TPFormMain.strErrorDirPath = Mid(InFilePath, 1, Len(InFilePath) - Len(FileNameType))
         TPFormMain.strOutFilePath = InFilePath
