@@ -18,9 +18,10 @@ Partial Public Class frmAnnualReturn2
         StrSql = Nothing
 
         StrSql = "select Sum(AmountOfWages) as Wages,Sum(EPF) as EPF, Sum(EPFDiff) as EPFDiff,Sum(PensionFund) as PensionFund " & _
-                                    " from [Annual Return Contribution Info] where AssesseeNo = '" & intDeductorAssesseeNo.ToString & "'"
+                                    " from [Annual Return Contribution Info] where AssesseeNo = '" & intDeductorAssesseeNo.ToString & "' And FY = @FY"
 
         adptr = New SqlDataAdapter(StrSql, cnTpForms)
+        adptr.SelectCommand.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4))
         Ds.Clear()
         adptr.Fill(Ds, "TotalContribution")
 
@@ -43,13 +44,14 @@ Partial Public Class frmAnnualReturn2
             " From [EmployeeInfo] A" & _
             " Right Join " & _
             "(Select Distinct PFAccountNo,EmployeeID As EmpID,PFApplicable From [Employee PFVPF Details] Where DeductorAssesseeNo = '" & intDeductorAssesseeNo.ToString & "' And PFApplicable = 1 ) B On A.EmployeeID=B.EmpID " & _
-            " Where A.DeductorID = '" & intDeductorId.ToString & "' AND Convert(nchar(10),A.JoinDate,103) <= Convert(nchar(10),@PeriodTo,103) " & _
+            " Where A.DeductorID = '" & intDeductorId.ToString & "' AND Convert(datetime,A.JoinDate,103) <= Convert(datetime,@PeriodTo,103) " & _
             " AND A.EmployeeID not IN (select EmployeeID from EmployeeInfo " & _
-            " where ( LeavingDate is not null AND LeavingDate <> '' AND LeavingDate <> '  /  /    ')  And Convert(nchar(10),LeavingDate,103) < Convert(nchar(10),'" & CStr(startmonth.AddMonths(-1)) & "',103))" & _
+            " where ( LeavingDate is not null AND LeavingDate <> '' AND LeavingDate <> '  /  /    ')  And CASE WHEN LeavingDate <> '' AND LeavingDate <> '  /  /    ' THEN Convert(datetime,LeavingDate,103) END < @LeaveBefore)" & _
             " Order By A.FirstName"
 
         adptr = New SqlDataAdapter(StrSql, cnTpForms)
         adptr.SelectCommand.Parameters.AddWithValue("@PeriodTo", mskCurrncyPeriodTo.Text)
+        adptr.SelectCommand.Parameters.AddWithValue("@LeaveBefore", startmonth.AddMonths(-1))
         Ds2.Clear()
         adptr.Fill(Ds2, "EmpDbfDetails")
         '''''SalStatement Info
@@ -88,6 +90,7 @@ Partial Public Class frmAnnualReturn2
             Exit Sub
         End If
 
+        Try
         EmployeeDetailsString = Nothing
         ' From here on FilePath holds the establishment code that prefixes every row, not the
         ' saved file's path.
@@ -160,7 +163,7 @@ Partial Public Class frmAnnualReturn2
                     Next
                 End If
                 EmployeeDetailsString = EmployeeDetailsString & FilePath & PFNumber & "#~#"
-                EmployeeDetailsString = EmployeeDetailsString & ConvertMonthToNum(IIf(IsDBNull(Srow("ContributionMonth")), "", Srow("ContributionMonth"))) & Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4) & "#~#"
+                EmployeeDetailsString = EmployeeDetailsString & ConvertMonthToNum(IIf(IsDBNull(Srow("ContributionMonth")), "", Srow("ContributionMonth"))) & IIf(Val(ConvertMonthToNum(IIf(IsDBNull(Srow("ContributionMonth")), "", Srow("ContributionMonth")))) >= 1 And Val(ConvertMonthToNum(IIf(IsDBNull(Srow("ContributionMonth")), "", Srow("ContributionMonth")))) <= 3, Val(Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4)) + 1, Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4)) & "#~#"
                 EmployeeDetailsString = EmployeeDetailsString & "0#~#"
                 EmployeeDetailsString = EmployeeDetailsString & "0#~#"
                 EmployeeDetailsString = EmployeeDetailsString & "#~#"
@@ -246,9 +249,10 @@ Partial Public Class frmAnnualReturn2
         Next
 
 
-        ' This releases file number 3. It is reached only if every row above was written without
-        ' an exception.
+        Finally
+        ' This releases file number 3, whether or not every row above was written.
         FileClose(3)
+        End Try
 
     End Sub
 
