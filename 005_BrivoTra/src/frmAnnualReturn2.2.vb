@@ -142,6 +142,7 @@ Partial Public Class frmAnnualReturn2
             BlnContributionChanged = False
         Catch ex As Exception
             LogError(ex.Message, "SaveAnnualReturn2", True)
+            Exit Sub
         Finally
             ' The shared query text and command are cleared on every exit, and the shared reader
             ' is closed only if it is still open.
