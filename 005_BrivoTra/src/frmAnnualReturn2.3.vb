@@ -154,7 +154,7 @@ Partial Public Class frmAnnualReturn2
         ' The period fields are a fixed four-character prefix joined to the start and end year of
         ' the financial year text.
         mskCurrencyPeriodFrom.Text = "0104" & Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4)
-        mskCurrncyPeriodTo.Text = "3004" & Microsoft.VisualBasic.Right(Me.cboFinancialYear.Text, 4)
+        mskCurrncyPeriodTo.Text = "3103" & Microsoft.VisualBasic.Right(Me.cboFinancialYear.Text, 4)
         lblYearRange.Text = Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4) & " - " & Microsoft.VisualBasic.Right(cboFinancialYear.Text, 4)
         txtVoluntaryRate.Text = Nothing
         mskVerificationDate.Text = Format(Today, "dd/MM/yyyy")
