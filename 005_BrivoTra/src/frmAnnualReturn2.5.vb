@@ -190,15 +190,14 @@ Partial Public Class frmAnnualReturn2
             '----------------------------------------------------------------------------------------------
             c = 12
             ' The totals are read from grid row 12, not summed here, so that row must already hold
-            ' the yearly sums. Columns 1 to 4 map to txtTotal1 to txtTotal4, and txtTotal5 is not
-            ' set by this method.
+            ' the yearly sums. Columns 1 to 5 map to txtTotal1 to txtTotal5.
             SetCrText(crAnnualReturn2, "txtTotal1", Val(sprContribution_Sheet1.Cells(c, 1).Text))
             SetCrText(crAnnualReturn2, "txtTotal2", Val(sprContribution_Sheet1.Cells(c, 2).Text))
             SetCrText(crAnnualReturn2, "txtTotal3", Val(sprContribution_Sheet1.Cells(c, 3).Text))
             SetCrText(crAnnualReturn2, "txtTotal4", Val(sprContribution_Sheet1.Cells(c, 4).Text))
-            ' This total adds the pension fund column to the refund column, so 3600 and 400 print
-            ' as 4000.
-            SetCrText(crAnnualReturn2, "txtTotal6", Val(sprContribution_Sheet1.Cells(c, 4).Text) + Val(sprContribution_Sheet1.Cells(c, 5).Text))
+            SetCrText(crAnnualReturn2, "txtTotal5", Val(sprContribution_Sheet1.Cells(c, 5).Text))
+            ' This total is the refund column alone.
+            SetCrText(crAnnualReturn2, "txtTotal6", Val(sprContribution_Sheet1.Cells(c, 5).Text))
             ' The days total comes from column 6 of the totals row.
             SetCrText(crAnnualReturn2, "txtTotal7", Val(sprContribution_Sheet1.Cells(c, 6).Text))
             ' This is the same column 4 value that is sent to txtTotal4.
