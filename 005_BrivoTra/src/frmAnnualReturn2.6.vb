@@ -261,6 +261,7 @@ Partial Public Class frmAnnualReturn2
             End If
 
             'The Code is to Delete the Particular Cell Data
+            If e.KeyCode <> Keys.Delete Then Exit Sub
             Dim intRowIndex As Integer = sprContribution_Sheet1.ActiveRowIndex
             Dim intcolIndex As Integer = sprContribution_Sheet1.ActiveColumnIndex
 
