@@ -39,28 +39,33 @@ Partial Public Class frmAnnualReturn2
         Dim address1, address2 As String
         address1 = String.Empty
         address2 = String.Empty
-        ' An empty text box compares equal to Nothing, so a combined address is stored only when
-        ' both of its lines are filled.
+        ' An empty text box compares equal to Nothing, so an empty second line is left out of the
+        ' stored address.
         If frmOrganisationIndex.txtAddress1.Text <> Nothing Then
             Me.txtEsttAddr1.Text = frmOrganisationIndex.txtAddress1.Text
+            address1 = Me.txtEsttAddr1.Text
             If frmOrganisationIndex.txtAddress2.Text <> Nothing Then
                 address1 = Me.txtEsttAddr1.Text & "," & frmOrganisationIndex.txtAddress2.Text
             End If
         End If
         If frmOrganisationIndex.txtAddress3.Text <> Nothing Then
             Me.txtEsttAddr2.Text = frmOrganisationIndex.txtAddress3.Text
+            address2 = Me.txtEsttAddr2.Text
             If frmOrganisationIndex.txtAddress4.Text <> Nothing Then
                 address2 = Me.txtEsttAddr2.Text & "," & frmOrganisationIndex.txtAddress4.Text
             End If
         End If
 
+        Dim trnReturn As SqlTransaction = Nothing
         Try
+            trnReturn = cnTpForms.BeginTransaction()
             Dim cmdInfo As New SqlCommand
             ' Clears every year up to and including the selected one for this assessee, not only
             ' the selected year.
             StrSql = "Delete From [Annual Return Contribution Info] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY <= @FY"
             StrSql = StrSql & vbCrLf & "Delete From AnnualReturn2BasicInfo Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And FinancialYear <= @FY"
             cmdInfo = New SqlCommand(StrSql, cnTpForms)
+            cmdInfo.Transaction = trnReturn
             ' The year key is the first four characters of the year text, e.g. "2015" from
             ' "2015-2016".
             cmdInfo.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4))
@@ -76,14 +81,16 @@ Partial Public Class frmAnnualReturn2
             StrSql = "Select A.FirstName + ' ' + A.MiddleName + ' ' + A.LastName as Name,A.EmployeeID,A.FatherName,A.LeavingDate, B.PFAccountNo,B.PFApplicable,A.DOB " & _
                     "From [EmployeeInfo] A Right Join " & _
                     "(Select Distinct PFAccountNo,EmployeeID As EmpID,PFApplicable From [Employee PFVPF Details] Where DeductorAssesseeNo = '" & intDeductorAssesseeNo.ToString & "' And PFApplicable = 1 ) B On A.EmployeeID=B.EmpID " & _
-                    " Where A.DeductorID = '" & intDeductorId.ToString & "' AND Convert(nchar(10),A.JoinDate,103) <= Convert(nchar(10),@PeriodTo,103) Order By A.FirstName"
+                    " Where A.DeductorID = '" & intDeductorId.ToString & "' AND Convert(datetime,A.JoinDate,103) <= Convert(datetime,@PeriodTo,103) Order By A.FirstName"
             da = New SqlDataAdapter(StrSql, cnTpForms)
+            da.SelectCommand.Transaction = trnReturn
             da.SelectCommand.Parameters.AddWithValue("@PeriodTo", mskCurrncyPeriodTo.Text)
             dscontribution.Clear()
             da.Fill(dscontribution, "EmpDetails")
             Dim strLeavingDate As String
             For intRow As Integer = 0 To dscontribution.Tables(0).Rows.Count - 1
                 blnJoinGreater = True
+                blnPfTo15000 = False
                 drow = dscontribution.Tables(0).Rows(intRow)
                 ' A null employee ID becomes 0 through Val of an empty string.
                 intEmpId = Val(IIf(IsDBNull(drow.Item("EmployeeID")) = True, "", drow.Item("EmployeeID")))
@@ -99,9 +106,12 @@ Partial Public Class frmAnnualReturn2
                 If blnJoinGreater = True Then
                     If IIf(IsDBNull(drow.Item("DOB")) = True, Date.Now, drow.Item("DOB")) <> Nothing Then
                         If IsDate(IIf(IsDBNull(drow.Item("DOB")) = True, Date.Now, drow.Item("DOB"))) = True Then
-                            ' DateDiff by year counts calendar-year boundaries, not completed
-                            ' birthdays; a null DOB becomes today and gives age 0.
-                            intAgeYear = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(drow.Item("DOB")) = True, Date.Now, drow.Item("DOB"))), Today)
+                            ' Age is counted in completed years at 01 Apr of the selected year;
+                            ' a null DOB becomes today and gives an age below 58.
+                            Dim dtDob As Date = DateValue(IIf(IsDBNull(drow.Item("DOB")) = True, Date.Now, drow.Item("DOB")))
+                            Dim dtAgeAt As Date = DateSerial(CInt(Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)), 4, 1)
+                            intAgeYear = DateDiff(DateInterval.Year, dtDob, dtAgeAt)
+                            If DateAdd(DateInterval.Year, intAgeYear, dtDob) > dtAgeAt Then intAgeYear -= 1
                         End If
                     End If
 
@@ -111,6 +121,7 @@ Partial Public Class frmAnnualReturn2
                     StrSql = "Select Wages,PF,SalMonth,FY From [Monthly Salary Details] " & _
                              "Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY <= @FY  And EmployeeID=" & intEmpId.ToString & " Order by MonthID"
                     da = New SqlDataAdapter(StrSql, cnTpForms)
+                    da.SelectCommand.Transaction = trnReturn
                     da.SelectCommand.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(CboFinancialYear.Text, 4))
                     ds.Clear()
                     da.Fill(ds, "ContributionDetails")
@@ -183,6 +194,7 @@ Partial Public Class frmAnnualReturn2
                             StrSql = "insert into [Annual Return Contribution Info](AssesseeNo, FY, ContributionMonth, AmountOfWages, EPF, EPFDiff, PensionFund, RefAdv, NoofServiceDays, Remarks, PFAccountNo, EmployeeID)" & _
                                         " values(@AssesseeNo, @FY, @ContributionMonth, @AmountOfWages, @EPF, @EPFDiff, @PensionFund, @RefAdv, @NoofServiceDays, @Remarks, @PFAccountNo, @EmployeeID)"
                             Dim cmd As New SqlClient.SqlCommand(StrSql, cnTpForms)
+                            cmd.Transaction = trnReturn
 
                             Dim dblEPSCalc As Double = 0
                             cmd.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = intDeductorAssesseeNo
@@ -247,11 +259,12 @@ Partial Public Class frmAnnualReturn2
                     strLeavingDate1 = "Insert into AnnualReturn2BasicInfo(AssesseeNo,FinancialYear,AccountNo,Name,FatherName,EmployeeID,CurrencyPeriodFrom,CurrencyPeriodTo,EstablishmentName,EsttAddr1,EsttAddr2,StatutoryRate,VoluntaryRate,AccNo,TotalContribution,LeavingDate,ReasonForLeaving) Values(@AssesseeNo,@FinancialYear,@AccountNo,@Name,@FatherName,@EmployeeID,@CurrencyPeriodFrom,@CurrencyPeriodTo,@EstablishmentName,@EsttAddr1,@EsttAddr2,@StatutoryRate,@VoluntaryRate,@AccNo,@TotalContribution,@LeavingDate,@ReasonForLeaving)"
 
                     Dim cmdBasicInfo As New SqlCommand(strLeavingDate1, cnTpForms)
+                    cmdBasicInfo.Transaction = trnReturn
 
                     cmdBasicInfo.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = intDeductorAssesseeNo.ToString
-                    ' For 2015-2016 this stores 01/04/2015 to 30/04/2016.
+                    ' For 2015-2016 this stores 01/04/2015 to 31/03/2016.
                     cmdBasicInfo.Parameters.Add("@CurrencyPeriodFrom", SqlDbType.Char).Value = "01/04/" & Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)
-                    cmdBasicInfo.Parameters.Add("@CurrencyPeriodTo", SqlDbType.Char).Value = "30/04/" & Microsoft.VisualBasic.Right(cboFinancialYear.Text, 4)
+                    cmdBasicInfo.Parameters.Add("@CurrencyPeriodTo", SqlDbType.Char).Value = "31/03/" & Microsoft.VisualBasic.Right(cboFinancialYear.Text, 4)
                     cmdBasicInfo.Parameters.Add("@FinancialYear", SqlDbType.NChar).Value = Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)
                     cmdBasicInfo.Parameters.Add("@AccountNo", SqlDbType.VarChar).Value = IIf(IsDBNull(drow.Item("PFAccountNo")) = True, "", drow.Item("PFAccountNo"))
                     cmdBasicInfo.Parameters.Add("@Name", SqlDbType.VarChar).Value = IIf(IsDBNull(drow.Item("Name")) = True, "", drow.Item("Name"))
@@ -283,10 +296,12 @@ Partial Public Class frmAnnualReturn2
 
                 End If
             Next
+            trnReturn.Commit()
             MsgBox("Completed Sucessfully", MsgBoxStyle.Information)
         Catch ex As Exception
-            ' Any failure stops the run and is logged; rows already deleted or inserted stay, as
-            ' no transaction wraps these commands.
+            ' Any failure stops the run and is logged; rows already deleted or inserted are
+            ' rolled back.
+            If trnReturn IsNot Nothing AndAlso trnReturn.Connection IsNot Nothing Then trnReturn.Rollback()
             LogError(ex.ToString, "btnBulkMonPayDet_Click", True)
         End Try
     End Sub
