@@ -46,22 +46,22 @@ Partial Public Class frmAnnualReturn2
         StrSql = "Select A.FirstName + ' ' + A.MiddleName + ' ' + A.LastName as Name,A.EmployeeID,A.FatherName, B.PFAccountNo,B.PFApplicable" & _
                  " From [EmployeeInfo] A Right Join (Select Distinct PFAccountNo,EmployeeID As EmpID,PFApplicable From [Employee PFVPF Details]" & _
                  " Where DeductorAssesseeNo = @DeductorAssesseeNo And PFApplicable = 1 ) B On A.EmployeeID=B.EmpID  Where A.DeductorID = @DeductorID" & _
-                                    " AND Convert(nchar(10),A.JoinDate,103) <= " & "Convert(nchar(10),@PeriodTo,103) " & _
+                                    " AND Convert(datetime,A.JoinDate,103) <= " & "Convert(datetime,@PeriodTo,103) " & _
                                     " AND A.EmployeeID not IN (select EmployeeID from EmployeeInfo " & _
                                     " where ( LeavingDate is not null AND LeavingDate <> '' AND LeavingDate <> '  /  /    ') " & _
-                                    " And Convert(nchar(10),LeavingDate,103) < " & "Convert(nchar(10),@LeavingBefore,103)) Order By A.FirstName"
+                                    " And Convert(datetime,CASE WHEN LeavingDate <> '' AND LeavingDate <> '  /  /    ' THEN LeavingDate END,103) < " & "@LeavingBefore) Order By A.FirstName"
         dbfCmd = New SqlDataAdapter(StrSql, cnTpForms)
         ' The IDs are passed as strings. SQL Server converts them to the column types when the
         ' query runs.
         dbfCmd.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo.ToString)
         dbfCmd.SelectCommand.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
-        ' The raw text of the period-to mask is sent as-is. SQL Server has to be able to read it
-        ' as a date in its own language settings.
+        ' The raw text of the period-to mask is sent as-is. SQL Server reads it as a dd/mm/yyyy
+        ' date.
         dbfCmd.SelectCommand.Parameters.AddWithValue("@PeriodTo", mskCurrncyPeriodTo.Text)
-        ' The cut-off for leavers is one calendar month before the period-from date. CStr formats
-        ' that date in the current culture, and SQL Server must parse the text back. For example,
+        ' The cut-off for leavers is one calendar month before the period-from date. It is sent
+        ' as a date value. For example,
         ' a period-from on the 1st of any month gives a cut-off on the 1st of the month before.
-        dbfCmd.SelectCommand.Parameters.AddWithValue("@LeavingBefore", CStr(m.AddMonths(-1)))
+        dbfCmd.SelectCommand.Parameters.AddWithValue("@LeavingBefore", m.AddMonths(-1))
         dbfDs.Clear()
         dbfCmd.Fill(dbfDs, "EmpDbfDetails")
 
@@ -110,14 +110,20 @@ Partial Public Class frmAnnualReturn2
         ' opens and closes a closed connection by itself, but ExecuteNonQuery throws
         ' InvalidOperationException on a closed one.
         StrSql = "Delete from Form3ADBF where DeductorAssesseeNo = @DeductorAssesseeNo AND FY = @FY"
-        dbfCmdIns = New SqlCommand(StrSql, cnTpForms)
+        Dim dbfTran As SqlTransaction = cnTpForms.BeginTransaction()
+        dbfCmdIns = New SqlCommand(StrSql, cnTpForms, dbfTran)
         dbfCmdIns.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo.ToString)
         dbfCmdIns.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
-        dbfCmdIns.ExecuteNonQuery()
+        Try
+            dbfCmdIns.ExecuteNonQuery()
+        Catch
+            dbfTran.Rollback()
+            Throw
+        End Try
 
-        ' The delete and the inserts do not share a transaction. If any employee's insert throws,
-        ' the rows already written for earlier employees stay. Later employees are not written,
-        ' and the Catch ends the whole loop.
+        ' The delete and the inserts share one transaction. If any employee's insert throws,
+        ' the delete and all rows written so far are rolled back, and the Catch ends the whole
+        ' loop.
         Try
             ' Employees are processed in the order of the first query, which is by first name.
             For iEmp As Integer = 0 To dbfDs.Tables(0).Rows.Count - 1
@@ -133,7 +139,7 @@ Partial Public Class frmAnnualReturn2
                              "REFUND6, REFUND7, REFUND8, REFUND9, REFUND10, REFUND11, REFUND12,REFUND1,REFUND2,REFUND3,REFUND13) Values(@DeductorAssesseeNo,@FY,@EmployeeID,@EST_CODE,@EST_EXTN,@EMP_NO,@EMP_NAME,@VOL_PEN,@TOTWAGES,@TOTEE,@PFT,@TOTER,@BST,@TOTREF,@WAGE4,@WAGE5,@WAGE6,@WAGE7,@WAGE8,@WAGE9,@WAGE10,@WAGE11,@WAGE12,@WAGE1, @WAGE2,@WAGE3,@WAGE13,@APREE,@MAYEE,@JUNEE,@JULEE,@AUGEE,@SEPEE,@OCTEE,@NOVEE,@DECEE,@JANEE,@FEBEE,@MAREE,@OTHEE,@PF4,@PF5,@PF6,@PF7,@PF8,@PF9,@PF10,@PF11,@PF12,@PF1,@PF2,@PF3,@PF13,@APRER,@MAYER,@JUNER,@JULER, " & _
                              "@AUGER,@SEPER,@OCTER,@NOVER,@DECER,@JANER,@FEBER,@MARER,@OTHER,@BS4,@BS5,@BS6,@BS7,@BS8,@BS9,@BS10,@BS11,@BS12,@BS1,@BS2,@BS3,@BS13,@REFUND4,@REFUND5,@REFUND6,@REFUND7,@REFUND8,@REFUND9,@REFUND10,@REFUND11, " & _
                              "@REFUND12,@REFUND1,@REFUND2,@REFUND3,@REFUND13)"
-                    Dim dbfCmdnsert As New SqlCommand(StrSql, cnTpForms)
+                    Dim dbfCmdnsert As New SqlCommand(StrSql, cnTpForms, dbfTran)
                     ' SqlClient matches parameters by name. The order of the Add calls does not
                     ' have to follow the column list, but every @name in the statement must be
                     ' added exactly once. Otherwise the insert fails.
@@ -564,10 +570,12 @@ Partial Public Class frmAnnualReturn2
                     dbfCmdnsert.ExecuteNonQuery()
                 End If
             Next
+            dbfTran.Commit()
         Catch ex As Exception
             ' The full exception text is shown, and the method then returns normally. The caller
-            ' cannot tell that the export stopped partway, and rows written before the failure
-            ' remain in Form3ADBF.
+            ' cannot tell that the export stopped partway, and Form3ADBF keeps the rows it had
+            ' before this run.
+            dbfTran.Rollback()
             MsgBox(ex.ToString)
         End Try
 
