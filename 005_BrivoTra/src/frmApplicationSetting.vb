@@ -270,18 +270,21 @@ Public Class frmApplicationSetting
                     TextStreamReader = File.OpenText(Application.StartupPath & "\TaxPro EnterPrize Script2005.sql")
             End Select
             Dim fileText As String = TextStreamReader.ReadToEnd()
+            TextStreamReader.Close()
             ' The server does not understand GO as a batch separator, so each line-break-plus-GO
             ' becomes ";" and the whole file runs as one command. The match ignores case, so any
             ' line starting with "go" is changed too.
             Dim sqlscript As String = Replace(fileText, vbCrLf & "GO", ";", , , vbTextCompare)
-            Dim sqlConn As New SqlConnection(ConnectionString)
-            sqlConn.Open()
-            Dim begin_command = New SqlCommand(sqlscript, sqlConn)
-            ' 0 removes the command time limit, so a long script is not cut off.
-            begin_command.CommandTimeout = 0
-            begin_command.ExecuteNonQuery()
+            Using sqlConn As New SqlConnection(ConnectionString)
+                sqlConn.Open()
+                Dim begin_command = New SqlCommand(sqlscript, sqlConn)
+                ' 0 removes the command time limit, so a long script is not cut off.
+                begin_command.CommandTimeout = 0
+                begin_command.ExecuteNonQuery()
+            End Using
         Catch excString As Exception
             LogError(excString.Message, "InstallScript", True)
+            Throw
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
@@ -295,6 +298,7 @@ Public Class frmApplicationSetting
             lblStatus.Visible = True
             TextStreamReader = File.OpenText(Application.StartupPath & "\Taxpro EnterPrize DataBase Script.sql")
             Dim fileText As String = TextStreamReader.ReadToEnd()
+            TextStreamReader.Close()
             ' Same GO-to-";" rewrite as InstallScript, so the database script runs as a single
             ' command.
             Dim sqlscript As String = Replace(fileText, vbCrLf & "GO", ";", , , vbTextCompare)
@@ -312,15 +316,18 @@ Public Class frmApplicationSetting
                     If excString.Message.Substring(0, 7) = "Timeout" Then
                     Else
                         MsgBox("Invalid Connection String.", MsgBoxStyle.Information)
-                        Exit Sub
+                        Throw
                     End If
                 End Try
             Loop
-            Dim begin_command = New SqlCommand(sqlscript, sqlConn)
-            begin_command.CommandTimeout = 0
-            begin_command.ExecuteNonQuery()
+            Using sqlConn
+                Dim begin_command = New SqlCommand(sqlscript, sqlConn)
+                begin_command.CommandTimeout = 0
+                begin_command.ExecuteNonQuery()
+            End Using
         Catch excString As Exception
             LogError(excString.Message, "InstallDatabase", True)
+            Throw
         Finally
             lblStatus.Text = ""
             lblStatus.Visible = False
@@ -336,17 +343,17 @@ Public Class frmApplicationSetting
         Dim dr As SqlDataReader
         Dim DatabaseExist As Boolean
         If blnReadOnly = True And blnAdminLevel = False Then
-            Exit Sub
+            GoTo LabelError
         End If
 
         If Trim(txtServername.Text) = "" Or cboAuthenticationMode.SelectedIndex = -1 Then
             MsgBox("Please Specify Server Name & Authentication Mode.", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo LabelError
         End If
         If cboAuthenticationMode.SelectedIndex = 1 Then
             If Trim(txtuserId.Text) = "" Or Trim(txtPassword.Text) = "" Then
                 MsgBox("In SQL Server Authentication Mode you need to specify User ID. & Password.", MsgBoxStyle.Information)
-                Exit Sub
+                GoTo LabelError
             End If
         End If
         ' Refreshes the shared settings from the controls before they are saved.
@@ -367,7 +374,7 @@ Public Class frmApplicationSetting
         End If
         If Trim(txtConnectionString.Text) = "" Then
             MsgBox("Please Enter All the Fields Properly.", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo LabelError
         End If
         'Checking if TaxPro EnterPrize DataBase exist on Server.
         If optLANInstallation.Checked = True And UCase(Split(txtServername.Text, "\")(0)) = UCase(My.Computer.Name) Then
@@ -558,6 +565,7 @@ Public Class frmApplicationSetting
         End If
         Me.Close()
 LabelError:
+        If con IsNot Nothing Then con.Close()
         Me.Cursor = Cursors.Default
         Exit Sub
 ' Any error clears the shared connection settings and logs the message. Registry and table values
