@@ -10,7 +10,8 @@ Public Class frmAppointmentLetterFormat
     ''' A fresh report is loaded on each click so no value from an earlier run is reused.
     ''' </summary>
     Private Sub btnPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPreview.Click
-        On Error Resume Next
+        Try
+        If ReportToView IsNot frmPreview.CrystalReportViewer1.ReportSource Then ReleaseReport(ReportToView)
         ReportToView = Nothing
         ReportToView = New CrystalDecisions.CrystalReports.Engine.ReportDocument
         ReportToView.Load(Application.StartupPath & "\Appointment.rpt")
@@ -23,8 +24,13 @@ Public Class frmAppointmentLetterFormat
         mMargins.leftMargin = CInt(Val(txtLeft.Text) * 56.7)
         mMargins.topMargin = CInt(Val(txtTop.Text) * 56.7)
         ReportToView.PrintOptions.ApplyPageMargins(mMargins)
+        Dim mOldSource As Object = frmPreview.CrystalReportViewer1.ReportSource
         frmPreview.CrystalReportViewer1.ReportSource = ReportToView
+        If mOldSource IsNot ReportToView Then ReleaseReport(TryCast(mOldSource, CrystalDecisions.CrystalReports.Engine.ReportDocument))
         frmPreview.Show()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
     Private Sub PopulateAppointment()
         On Error Resume Next
@@ -53,7 +59,8 @@ Public Class frmAppointmentLetterFormat
     End Sub
 
     Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
-        On Error Resume Next
+        Try
+        If ReportToView IsNot frmPreview.CrystalReportViewer1.ReportSource Then ReleaseReport(ReportToView)
         ReportToView = Nothing
         ReportToView = New CrystalDecisions.CrystalReports.Engine.ReportDocument
         ReportToView.Load(Application.StartupPath & "\Appointment.rpt")
@@ -65,6 +72,15 @@ Public Class frmAppointmentLetterFormat
         ReportToView.PrintOptions.ApplyPageMargins(mMargins)
         ' One copy, collated, pages 1 to 3.
         ReportToView.PrintToPrinter(1, True, 1, 3)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub ReleaseReport(ByVal mDoc As CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        If mDoc Is Nothing Then Exit Sub
+        mDoc.Close()
+        mDoc.Dispose()
     End Sub
 
     Private Sub frmAppointmentLetterFormat_Load(sender As Object, e As EventArgs) Handles MyBase.Load
