@@ -36,7 +36,7 @@ Public Class frmAttaindenceRegForm
         'Open dialog Box.
         strTopImage = ""
         Dim openFD As OpenFileDialog = New OpenFileDialog
-        openFD.Filter = "All Files (*.jpeg)|*.jgpg|All Files (*.*)|*.*"
+        openFD.Filter = "All Files (*.jpeg)|*.jpeg|All Files (*.*)|*.*"
         If openFD.ShowDialog() <> DialogResult.Cancel Then
             btnSetTopPanelBackground.BackgroundImage = System.Drawing.Image.FromFile(openFD.FileName)
             strTopImage = openFD.FileName
@@ -48,7 +48,7 @@ Public Class frmAttaindenceRegForm
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         strFormImage = ""
         Dim openFD As OpenFileDialog = New OpenFileDialog
-        openFD.Filter = "All Files (*.jpeg)|*.gpg|All Files (*.*)|*.*"
+        openFD.Filter = "All Files (*.jpeg)|*.jpeg|All Files (*.*)|*.*"
         If openFD.ShowDialog() <> DialogResult.Cancel Then
             btnSetFormBackground.BackgroundImage = System.Drawing.Image.FromFile(openFD.FileName)
             strFormImage = openFD.FileName
@@ -59,7 +59,7 @@ Public Class frmAttaindenceRegForm
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         strButtonDefaultImage = ""
         Dim openFD As OpenFileDialog = New OpenFileDialog
-        openFD.Filter = "All Files (*.jpeg)|*.gpg|All Files (*.*)|*.*"
+        openFD.Filter = "All Files (*.jpeg)|*.jpeg|All Files (*.*)|*.*"
         If openFD.ShowDialog() <> DialogResult.Cancel Then
             btnSetButtonDefaultBackground.BackgroundImage = System.Drawing.Image.FromFile(openFD.FileName)
             strButtonDefaultImage = openFD.FileName
@@ -70,7 +70,7 @@ Public Class frmAttaindenceRegForm
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         strButtonMousehoverImage = ""
         Dim openFD As OpenFileDialog = New OpenFileDialog
-        openFD.Filter = "All Files (*.jpeg)|*.gpg|All Files (*.*)|*.*"
+        openFD.Filter = "All Files (*.jpeg)|*.jpeg|All Files (*.*)|*.*"
         If openFD.ShowDialog() <> DialogResult.Cancel Then
             btnSetButtonMouseHoverBackground.BackgroundImage = System.Drawing.Image.FromFile(openFD.FileName)
             strButtonMousehoverImage = openFD.FileName
@@ -106,7 +106,7 @@ Public Class frmAttaindenceRegForm
                 FileCopy(strTopImage, strTargetName)
                 'Read the copied file at Startup Path ,then upload on table.
                 Dim objImageFile As New System.IO.FileStream(Trim(strTargetName), IO.FileMode.Open)
-                Dim arrImageData(objImageFile.Length) As Byte
+                Dim arrImageData(objImageFile.Length - 1) As Byte
                 objImageFile.Read(arrImageData, 0, objImageFile.Length)
 
                 TPFormMain.StrSql = "Insert Into [EnterPrize Theme Collection] (ThemeName,TopPanelBackground,FormBackground,ButtonDefaultBackground,ButtonMouseHoverBackground) Values  " & _
@@ -122,7 +122,7 @@ Public Class frmAttaindenceRegForm
                 strTargetName = Application.StartupPath & "\" & My.Computer.FileSystem.GetName(strFormImage)
                 FileCopy(strFormImage, strTargetName)
                 objImageFile = New System.IO.FileStream(Trim(strTargetName), IO.FileMode.Open)
-                ReDim arrImageData(objImageFile.Length)
+                ReDim arrImageData(objImageFile.Length - 1)
                 objImageFile.Read(arrImageData, 0, objImageFile.Length)
                 TPFormMain.sqlCmdTPForms.Parameters.Add("@FormBackground", SqlDbType.VarBinary).Value = arrImageData
                 objImageFile.Close()
@@ -131,7 +131,7 @@ Public Class frmAttaindenceRegForm
                 strTargetName = Application.StartupPath & "\" & My.Computer.FileSystem.GetName(strButtonDefaultImage)
                 FileCopy(strButtonDefaultImage, strTargetName)
                 objImageFile = New System.IO.FileStream(Trim(strTargetName), IO.FileMode.Open)
-                ReDim arrImageData(objImageFile.Length)
+                ReDim arrImageData(objImageFile.Length - 1)
                 objImageFile.Read(arrImageData, 0, objImageFile.Length)
                 TPFormMain.sqlCmdTPForms.Parameters.Add("@ButtonDefaultBackground", SqlDbType.VarBinary).Value = arrImageData
                 objImageFile.Close()
@@ -140,7 +140,7 @@ Public Class frmAttaindenceRegForm
                 strTargetName = Application.StartupPath & "\" & My.Computer.FileSystem.GetName(strButtonMousehoverImage)
                 FileCopy(strButtonMousehoverImage, strTargetName)
                 objImageFile = New System.IO.FileStream(Trim(strTargetName), IO.FileMode.Open)
-                ReDim arrImageData(objImageFile.Length)
+                ReDim arrImageData(objImageFile.Length - 1)
                 objImageFile.Read(arrImageData, 0, objImageFile.Length)
                 TPFormMain.sqlCmdTPForms.Parameters.Add("@ButtonMouseHoverBackground", SqlDbType.VarBinary).Value = arrImageData
                 objImageFile.Close()
@@ -168,8 +168,9 @@ Public Class frmAttaindenceRegForm
                     FileCopy(strTopImage, strTargetName)
                     'Read the copied file at Startup Path ,then upload on table.
                     Dim objImageFile As New System.IO.FileStream(Trim(strTargetName), IO.FileMode.Open)
-                    Dim arrImageData(objImageFile.Length) As Byte
+                    Dim arrImageData(objImageFile.Length - 1) As Byte
                     objImageFile.Read(arrImageData, 0, objImageFile.Length)
+                    objImageFile.Close()
 
                     ' Both sides are upper-cased, so the row matches whatever the case of the
                     ' stored name. Each image is a separate UPDATE, and a failure part-way keeps
@@ -182,8 +183,6 @@ Public Class frmAttaindenceRegForm
                     TPFormMain.sqlCmdTPForms.CommandTimeout = 0
                     TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
 
-                    objImageFile.Close()
-
                 End If
 
 
@@ -192,9 +191,10 @@ Public Class frmAttaindenceRegForm
                     strTargetName = Application.StartupPath & "\" & My.Computer.FileSystem.GetName(strFormImage)
                     FileCopy(strFormImage, strTargetName)
                     Dim objImageFile1 As New System.IO.FileStream(Trim(strTargetName), IO.FileMode.Open)
-                    Dim arrImageData_1(objImageFile1.Length) As Byte
+                    Dim arrImageData_1(objImageFile1.Length - 1) As Byte
 
                     objImageFile1.Read(arrImageData_1, 0, objImageFile1.Length)
+                    objImageFile1.Close()
                     TPFormMain.StrSql = "Update [EnterPrize Theme Collection] Set FormBackground=@FormBackground Where Upper(ThemeName)=@ThemeName"
                     TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand(TPFormMain.StrSql, TPFormMain.cnTpForms)
 
@@ -203,7 +203,6 @@ Public Class frmAttaindenceRegForm
                     TPFormMain.sqlCmdTPForms.CommandTimeout = 0
 
                     TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
-                    objImageFile1.Close()
                 End If
 
 
@@ -212,9 +211,10 @@ Public Class frmAttaindenceRegForm
                     strTargetName = Application.StartupPath & "\" & My.Computer.FileSystem.GetName(strButtonDefaultImage)
                     FileCopy(strButtonDefaultImage, strTargetName)
                     Dim objImageFile2 As New System.IO.FileStream(Trim(strTargetName), IO.FileMode.Open)
-                    Dim arrImageData_2(objImageFile2.Length) As Byte
+                    Dim arrImageData_2(objImageFile2.Length - 1) As Byte
 
                     objImageFile2.Read(arrImageData_2, 0, objImageFile2.Length)
+                    objImageFile2.Close()
                     TPFormMain.StrSql = "Update [EnterPrize Theme Collection] Set ButtonDefaultBackground=@ButtonDefaultBackground Where Upper(ThemeName)=@ThemeName"
                     TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand(TPFormMain.StrSql, TPFormMain.cnTpForms)
 
@@ -224,7 +224,6 @@ Public Class frmAttaindenceRegForm
                     TPFormMain.sqlCmdTPForms.CommandTimeout = 0
 
                     TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
-                    objImageFile2.Close()
                 End If
 
 
@@ -233,9 +232,10 @@ Public Class frmAttaindenceRegForm
                     strTargetName = Application.StartupPath & "\" & My.Computer.FileSystem.GetName(strButtonMousehoverImage)
                     FileCopy(strButtonMousehoverImage, strTargetName)
                     Dim objImageFile3 As New System.IO.FileStream(Trim(strTargetName), IO.FileMode.Open)
-                    Dim arrImageData_3(objImageFile3.Length) As Byte
+                    Dim arrImageData_3(objImageFile3.Length - 1) As Byte
 
                     objImageFile3.Read(arrImageData_3, 0, objImageFile3.Length)
+                    objImageFile3.Close()
                     TPFormMain.StrSql = "Update [EnterPrize Theme Collection] Set ButtonMouseHoverBackground=@ButtonMouseHoverBackground Where Upper(ThemeName)=@ThemeName"
                     TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand(TPFormMain.StrSql, TPFormMain.cnTpForms)
 
@@ -244,7 +244,6 @@ Public Class frmAttaindenceRegForm
                     TPFormMain.sqlCmdTPForms.CommandTimeout = 0
 
                     TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
-                    objImageFile3.Close()
                 End If
             End If
 
@@ -334,6 +333,8 @@ Public Class frmAttaindenceRegForm
                         chkUseSelectedTheme.Checked = False
                     Else
                         ''Special case To Load theme:
+                        TPFormMain.blnDonotUseAnyTheme = False
+                        TPFormMain.blnUseDefaultScheme = False
 
                         strThemeName = splitTheme(0).ToString
 
@@ -392,6 +393,10 @@ Public Class frmAttaindenceRegForm
 
     Private Sub cboThemeList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboThemeList.SelectedIndexChanged
         'update the Pictureboxes
+        strTopImage = ""
+        strFormImage = ""
+        strButtonDefaultImage = ""
+        strButtonMousehoverImage = ""
         btnSetTopPanelBackground.BackgroundImage = Nothing
         Panel3.BackgroundImage = Nothing
         btnSetFormBackground.BackgroundImage = Nothing
@@ -411,13 +416,15 @@ Public Class frmAttaindenceRegForm
         Dim arrImageDataBytes() As Byte
 
         'Extract the column and convert to Bitmap
-        If dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'").Length > 0 Then
+        Dim strSelTheme As String = Replace(CType(cboThemeList.Items(cboThemeList.SelectedIndex)(0), String), "'", "''")
+        If dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'").Length > 0 Then
             Panel2.Visible = True
+            blnNewTheme = False
 
             ' Each image column is taken from the first row with this name and decoded into a
             ' Bitmap. The MemoryStream is not closed because a GDI+ Bitmap needs its stream for as
             ' long as the image is used.
-            arrImageDataBytes = IIf(IsDBNull(dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'")(0)("TopPanelBackground")), "", dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'")(0)("TopPanelBackground"))
+            arrImageDataBytes = IIf(IsDBNull(dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'")(0)("TopPanelBackground")), "", dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'")(0)("TopPanelBackground"))
 
             'Create a memory stream out of the buffer
             memImageData = New System.IO.MemoryStream(arrImageDataBytes)
@@ -426,7 +433,7 @@ Public Class frmAttaindenceRegForm
             Dim mBitmap As New System.Drawing.Bitmap(memImageData)
             btnSetTopPanelBackground.BackgroundImage = mBitmap
             Panel3.BackgroundImage = btnSetTopPanelBackground.BackgroundImage
-            arrImageDataBytes = IIf(IsDBNull(dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'")(0)("FormBackground")), "", dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'")(0)("FormBackground"))
+            arrImageDataBytes = IIf(IsDBNull(dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'")(0)("FormBackground")), "", dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'")(0)("FormBackground"))
             memImageData = New System.IO.MemoryStream(arrImageDataBytes)
 
             'Convert the memory stream to bitmap
@@ -434,14 +441,14 @@ Public Class frmAttaindenceRegForm
             btnSetFormBackground.BackgroundImage = mBitmap
             Panel2.BackgroundImage = btnSetFormBackground.BackgroundImage
 
-            arrImageDataBytes = IIf(IsDBNull(dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'")(0)("ButtonDefaultBackground")), "", dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'")(0)("ButtonDefaultBackground"))
+            arrImageDataBytes = IIf(IsDBNull(dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'")(0)("ButtonDefaultBackground")), "", dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'")(0)("ButtonDefaultBackground"))
             memImageData = New System.IO.MemoryStream(arrImageDataBytes)
 
             'Convert the memory stream to bitmap
             mBitmap = New System.Drawing.Bitmap(memImageData)
             btnSetButtonDefaultBackground.BackgroundImage = mBitmap
             Button8.BackgroundImage = btnSetButtonDefaultBackground.BackgroundImage
-            arrImageDataBytes = IIf(IsDBNull(dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'")(0)("ButtonMouseHoverBackground")), "", dsDataset.Tables(0).Select("ThemeName='" + cboThemeList.Items(cboThemeList.SelectedIndex)(0) + "'")(0)("ButtonMouseHoverBackground"))
+            arrImageDataBytes = IIf(IsDBNull(dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'")(0)("ButtonMouseHoverBackground")), "", dsDataset.Tables(0).Select("ThemeName='" + strSelTheme + "'")(0)("ButtonMouseHoverBackground"))
             memImageData = New System.IO.MemoryStream(arrImageDataBytes)
 
             'Convert the memory stream to bitmap
@@ -525,7 +532,7 @@ Public Class frmAttaindenceRegForm
 
             If Trim(strNewTheme) <> "" Then
                 'Check That Item Is not Added .
-                If Not cboThemeList.Items.Contains(strNewTheme) Then
+                If cboThemeList.FindStringExact(strNewTheme) = -1 Then
                     ' Rebinding raises selection changes that must not decode images. Selecting
                     ' the new last item afterwards finds no row and switches Save to insert.
                     blnFormLoading = True
