@@ -148,7 +148,7 @@ Partial Public Class frmAttendanceRegister
                         ' example, a 135 minute gap gives "2.15" (not 2.25) and 65 minutes gives
                         ' "1.5". The total builds up over repeated IN punches and is written to
                         ' column 35.
-                        intStartTime = intStartTime + Val(Int((intHours - intMinute) / 60) & "." & intHours - intMinute - (Int((intHours - intMinute) / 60) * 60))
+                        intStartTime = intStartTime + Val(Int((intMinute - intHours) / 60) & "." & intMinute - intHours - (Int((intMinute - intHours) / 60) * 60))
                     ElseIf (LicenseTPCRN = "1000000001" Or LicenseUserId = "sales@vendor.example" Or LicenseTPCRN = "1000000002") And IsDBNull(dr("AttendanceTime")) = False Then
                         sprDatewise_Sheet1.Cells(lngRowCts, 8).Value = dr("AttendanceTime")
                     ElseIf dr("AttendanceStatus").ToString() = "OUT" Then
@@ -238,6 +238,7 @@ L0:
 ' Any error is logged and then resumes at L0 so the wait cursor is always reset.
 L1:
         Me.Cursor = Cursors.Default
+        If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         LogError(Err.Description, "frmAttendanceRegister - cboBranch_SelectedIndexChanged", True)
         Resume L0
     End Sub
