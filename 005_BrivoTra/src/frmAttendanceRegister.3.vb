@@ -165,7 +165,7 @@ Partial Public Class frmAttendanceRegister
         Loop
 ' Reached on success and after an error, so the reader is closed on both paths. After an error the
 ' grid keeps whatever rows were already filled.
-L0:     sqlReader.Close()
+L0:     If Not sqlReader Is Nothing Then sqlReader.Close()
         Exit Sub
 L1:
         LogError(Err.Description, "frmAttendanceRegister - LoadDailyAttendanceRegister", True)
@@ -264,10 +264,11 @@ ReadNext:
         sqlReader.Close()
         ' Shift details are loaded only for the appended rows, from the rotation, rotation date,
         ' date and current-shift columns.
-        For i As Integer = StartRow To sprDatewise_Sheet1.NonEmptyRowCount
+        For i As Integer = StartRow To sprDatewise_Sheet1.NonEmptyRowCount - 1
             LoadShiftDetailsOfEmployee(i, sprDatewise_Sheet1.Cells(i, 36).Value, sprDatewise_Sheet1.Cells(i, 37).Value, sprDatewise_Sheet1.Cells(i, 6).Value, sprDatewise_Sheet1.Cells(i, 38).Value)
         Next
-L0:     Exit Sub
+L0:     If Not sqlReader Is Nothing Then sqlReader.Close()
+        Exit Sub
 L1:
         LogError(Err.Description, "frmAttendanceRegister - LoadEmployeeDetailsNotPresentInDailyAttendance", True)
         Resume L0
