@@ -91,7 +91,7 @@ Partial Public Class frmAttendanceRegister
         intDiffOfDate = DateDiff(DateInterval.Day, dtStartDate, dtEndDate) + 1
 
         ''This condition avoid refresh the serial Board when press refresh tool button without changing the Serial Bound   
-        If sprMonthlyRegister_Sheet1.ColumnCount = (4 + (5 * intDiffOfDate)) Then
+        If sprMonthlyRegister_Sheet1.ColumnCount = (4 + (5 * intDiffOfDate)) AndAlso sprMonthlyRegister_Sheet1.ColumnHeader.Cells(0, 4).Text = dtStartDate.ToString("dd/MM/yyyy") Then
             Exit Sub
         End If
 
@@ -183,7 +183,7 @@ Partial Public Class frmAttendanceRegister
             sprMonthlyRegister_Sheet1.Columns(i + 3).Width = 25
 
             sprMonthlyRegister_Sheet1.ColumnHeader.Cells(1, i + 4).Text = "Req. Code"
-            If sprCustomizeMonthlyRegister_Sheet1.Cells(7, 0).Value = True Then
+            If sprCustomizeMonthlyRegister_Sheet1.Cells(8, 0).Value = True Then
                 sprMonthlyRegister_Sheet1.Columns(i + 4).Visible = False
             Else
                 sprMonthlyRegister_Sheet1.Columns(i + 4).Visible = True
