@@ -22,7 +22,7 @@ Partial Public Class frmAttendanceRegister
 
             sprMonthlyRegister_Sheet1.ClearRange(0, 0, sprMonthlyRegister_Sheet1.NonEmptyRowCount, sprMonthlyRegister_Sheet1.ColumnCount, True)
 
-            ' The upper bound is the day after mskDateTo, compared with <=, so a last-day
+            ' The upper bound is the day after mskDateTo, compared with <, so a last-day
             ' AttendanceDate that carries a time still passes. Dates go into the SQL text as
             ' MM/dd/yyyy. Text that CDate rejects ends the load in the Catch.
             StrSql = "Select A.Branch, A.Department, A.EmpName, A.EmployeeID, A.EmpCode,  A.InTime, A.OutTime, " & _
@@ -33,7 +33,7 @@ Partial Public Class frmAttendanceRegister
                 " Left Join " & _
                 " (Select EmployeeID,SrNo From EmployeeInfo Where DeductorID=" & intDeductorId.ToString & ")as B On A.EmployeeID=B.EmployeeID " & _
                 " Where A.DeductorAssesseeNo =" & intDeductorAssesseeNo.ToString & " And A.AttendanceDate >= '" & Format(CDate(mskDateFrom.Text), "MM/dd/yyyy") & "' " & _
-                " And A.AttendanceDate <= '" & Format(CDate(mskDateTo.Text).AddDays(1), "MM/dd/yyyy") & "' " & _
+                " And A.AttendanceDate < '" & Format(CDate(mskDateTo.Text).AddDays(1), "MM/dd/yyyy") & "' " & _
                 " And A.EmployeeID Is Not Null And A.EmployeeID In (Select Distinct EmployeeID From  [EmployeeInfo]" & _
                 " Where DeductorID=" & intDeductorId.ToString & " "
 
@@ -554,7 +554,7 @@ Partial Public Class frmAttendanceRegister
                         sprMonthlyRegister_Sheet1.Cells(intloop, intCtr + 4).Text = _
                             IIf(IsDBNull(dsMonthlyAttendance.Tables(0).Select(strRegField & _
                             " And AttDate='" & sprMonthlyRegister_Sheet1.ColumnHeader.Cells(0, intCtr).Text & "'")(0)("ApproveReqCode")) = True, "", dsMonthlyAttendance.Tables(0).Select(strRegField & _
-                            " And AttDate='" & DateValue(sprMonthlyRegister_Sheet1.ColumnHeader.Cells(0, intCtr).Text) & "'")(0)("ApproveReqCode"))
+                            " And AttDate='" & sprMonthlyRegister_Sheet1.ColumnHeader.Cells(0, intCtr).Text & "'")(0)("ApproveReqCode"))
                         sprMonthlyRegister_Sheet1.Cells(intloop, intCtr + 4).CellType = cellType1
                         sprMonthlyRegister_Sheet1.Cells(intloop, intCtr + 4).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
                         sprMonthlyRegister_Sheet1.Cells(intloop, intCtr + 4).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
@@ -588,6 +588,8 @@ Partial Public Class frmAttendanceRegister
         Catch ex As Exception
             grpProgrBar.Visible = False
             sprMonthlyRegister.Enabled = True
+            grpProgBar.Visible = False
+            sprHorizontal.Enabled = True
 
             ' Any failure leaves the grid partly filled and is logged under this method name.
             LogError(ex.Message, "LoadMonthlyAttendanceRegister", True)
