@@ -15,7 +15,7 @@ Partial Public Class frmAttendanceRegister
         ' time. So any date up to yesterday passes and today fails. At 15:00, yesterday 00:00 is
         ' accepted but today 00:00 is rejected.
         DtCurrentDate = DateTime.Now.AddDays(-1)
-        If CDate(mskDateFrom.Text) > DtCurrentDate Then
+        If IsDate(mskDateFrom.Text) AndAlso CDate(mskDateFrom.Text) > DtCurrentDate Then
             MsgBox("Date can not be greater than or equals to current date. To view current date attendance use Daily Attendance option", MsgBoxStyle.Information)
             ' The field is reset to yesterday, written as day/month/year.
             mskDateFrom.Text = DtCurrentDate.ToString("dd/MM/yyyy")
@@ -31,7 +31,7 @@ Partial Public Class frmAttendanceRegister
         ' Same cutoff as the from-date: yesterday at the current time, so today or any later date
         ' is rejected.
         DtCurrentDate = DateTime.Now.AddDays(-1)
-        If CDate(mskDateTo.Text) > DtCurrentDate Then
+        If IsDate(mskDateTo.Text) AndAlso CDate(mskDateTo.Text) > DtCurrentDate Then
             MsgBox("Date can not be greater than or equals to current date. To view current date attendance use Daily Attendance option", MsgBoxStyle.Information)
             mskDateTo.Text = DtCurrentDate.ToString("dd/MM/yyyy")
             mskDateTo.Focus()
@@ -74,8 +74,7 @@ Partial Public Class frmAttendanceRegister
         For intI = 0 To sprDatewise_Sheet1.NonEmptyRowCount - 1
 
             ' Both IIf branches are always evaluated. The current time is only a fallback: the
-            ' parameter below sends NULL when the cell is empty, but non-empty text that is not a
-            ' date is stored as the moment of saving.
+            ' parameter below sends NULL when the cell is empty or its text is not a date.
             InTime = IIf(IsDate(sprDatewise_Sheet1.Cells(intI, 7).Text), sprDatewise_Sheet1.Cells(intI, 7).Value, DateTime.Now)
             OutTime = IIf(IsDate(sprDatewise_Sheet1.Cells(intI, 8).Text), sprDatewise_Sheet1.Cells(intI, 8).Value, DateTime.Now)
             ShiftInTime = IIf(IsDate(sprDatewise_Sheet1.Cells(intI, 19).Text), sprDatewise_Sheet1.Cells(intI, 19).Value, DateTime.Now)
@@ -108,8 +107,8 @@ Partial Public Class frmAttendanceRegister
                 ' becomes 02:30:00 PM. This differs from the day-first order used in the entry
                 ' boxes.
                 .AddWithValue("@AttendanceDate", IIf(sprDatewise_Sheet1.Cells(intI, 6).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 6).Text) = False, DBNull.Value, Format(sprDatewise_Sheet1.Cells(intI, 6).Value, "MM/dd/yyyy hh:mm:ss tt")))
-                .AddWithValue("@InTime", IIf(sprDatewise_Sheet1.Cells(intI, 7).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 7).Text) = False, DBNull.Value, Format(InTime, "MM/dd/yyyy hh:mm:ss tt")))
-                .AddWithValue("@OutTime", IIf(sprDatewise_Sheet1.Cells(intI, 8).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 8).Text) = False, DBNull.Value, Format(OutTime, "MM/dd/yyyy hh:mm:ss tt")))
+                .AddWithValue("@InTime", IIf(sprDatewise_Sheet1.Cells(intI, 7).Text = "" Or IsDate(sprDatewise_Sheet1.Cells(intI, 7).Text) = False, DBNull.Value, Format(InTime, "MM/dd/yyyy hh:mm:ss tt")))
+                .AddWithValue("@OutTime", IIf(sprDatewise_Sheet1.Cells(intI, 8).Text = "" Or IsDate(sprDatewise_Sheet1.Cells(intI, 8).Text) = False, DBNull.Value, Format(OutTime, "MM/dd/yyyy hh:mm:ss tt")))
                 .AddWithValue("@NoHrLate", Val(sprDatewise_Sheet1.Cells(intI, 9).Value))
                 .AddWithValue("@NoHrEarlyGoing", Val(sprDatewise_Sheet1.Cells(intI, 10).Value))
                 .AddWithValue("@LateCount", Val(sprDatewise_Sheet1.Cells(intI, 11).Value))
@@ -120,11 +119,11 @@ Partial Public Class frmAttendanceRegister
                 .AddWithValue("@ApproveReqCode", sprDatewise_Sheet1.Cells(intI, 16).Text)
                 .AddWithValue("@WeekDayOff1", sprDatewise_Sheet1.Cells(intI, 17).Text)
                 .AddWithValue("@WeekDayOff2", sprDatewise_Sheet1.Cells(intI, 18).Text)
-                .AddWithValue("@ShiftIN", IIf(sprDatewise_Sheet1.Cells(intI, 19).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 19).Text) = False, DBNull.Value, Format(ShiftInTime, "MM/dd/yyyy hh:mm:ss tt")))
-                .AddWithValue("@ShiftOut", IIf(sprDatewise_Sheet1.Cells(intI, 20).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 20).Text) = False, DBNull.Value, Format(ShiftOutTime, "MM/dd/yyyy hh:mm:ss tt")))
+                .AddWithValue("@ShiftIN", IIf(sprDatewise_Sheet1.Cells(intI, 19).Text = "" Or IsDate(sprDatewise_Sheet1.Cells(intI, 19).Text) = False, DBNull.Value, Format(ShiftInTime, "MM/dd/yyyy hh:mm:ss tt")))
+                .AddWithValue("@ShiftOut", IIf(sprDatewise_Sheet1.Cells(intI, 20).Text = "" Or IsDate(sprDatewise_Sheet1.Cells(intI, 20).Text) = False, DBNull.Value, Format(ShiftOutTime, "MM/dd/yyyy hh:mm:ss tt")))
                 .AddWithValue("@HalfDay", sprDatewise_Sheet1.Cells(intI, 21).Text)
-                .AddWithValue("@HalfDayIN", IIf(sprDatewise_Sheet1.Cells(intI, 22).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 22).Text) = False, DBNull.Value, Format(HalfDayInTime, "MM/dd/yyyy hh:mm:ss tt")))
-                .AddWithValue("@HalfDayOut", IIf(sprDatewise_Sheet1.Cells(intI, 23).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 23).Text) = False, DBNull.Value, Format(HalfDayOutTime, "MM/dd/yyyy hh:mm:ss tt")))
+                .AddWithValue("@HalfDayIN", IIf(sprDatewise_Sheet1.Cells(intI, 22).Text = "" Or IsDate(sprDatewise_Sheet1.Cells(intI, 22).Text) = False, DBNull.Value, Format(HalfDayInTime, "MM/dd/yyyy hh:mm:ss tt")))
+                .AddWithValue("@HalfDayOut", IIf(sprDatewise_Sheet1.Cells(intI, 23).Text = "" Or IsDate(sprDatewise_Sheet1.Cells(intI, 23).Text) = False, DBNull.Value, Format(HalfDayOutTime, "MM/dd/yyyy hh:mm:ss tt")))
                 .AddWithValue("@HPattern", sprDatewise_Sheet1.Cells(intI, 24).Text)
                 ' Only a cell value of True gives 1; an empty or unchecked cell gives 0.
                 .AddWithValue("@TimeFlexibility", IIf(sprDatewise_Sheet1.Cells(intI, 25).Value = True, 1, 0))
@@ -136,8 +135,8 @@ Partial Public Class frmAttendanceRegister
                 ' 1.
                 .AddWithValue("@CombineGraceApplicable", IIf(Val(sprDatewise_Sheet1.Cells(intI, 31).Value) > 0, 1, 0))
                 .AddWithValue("@CombineGracePeriod", Val(sprDatewise_Sheet1.Cells(intI, 31).Value))
-                .AddWithValue("@BreakStart", IIf(sprDatewise_Sheet1.Cells(intI, 32).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 32).Text) = False, DBNull.Value, Format(BreakStartTime, "MM/dd/yyyy hh:mm:ss tt")))
-                .AddWithValue("@BreakEnd", IIf(sprDatewise_Sheet1.Cells(intI, 33).Text = "" And IsDate(sprDatewise_Sheet1.Cells(intI, 33).Text) = False, DBNull.Value, Format(BreakEndTime, "MM/dd/yyyy hh:mm:ss tt")))
+                .AddWithValue("@BreakStart", IIf(sprDatewise_Sheet1.Cells(intI, 32).Text = "" Or IsDate(sprDatewise_Sheet1.Cells(intI, 32).Text) = False, DBNull.Value, Format(BreakStartTime, "MM/dd/yyyy hh:mm:ss tt")))
+                .AddWithValue("@BreakEnd", IIf(sprDatewise_Sheet1.Cells(intI, 33).Text = "" Or IsDate(sprDatewise_Sheet1.Cells(intI, 33).Text) = False, DBNull.Value, Format(BreakEndTime, "MM/dd/yyyy hh:mm:ss tt")))
                 .AddWithValue("@ConsiderExtraWorkingHr", IIf(sprDatewise_Sheet1.Cells(intI, 34).Value = True, 1, 0))
                 .AddWithValue("@DelayInTime", Val(sprDatewise_Sheet1.Cells(intI, 35).Value))
                 .AddWithValue("@RotationID", Val(sprDatewise_Sheet1.Cells(intI, 36).Value))
