@@ -28,8 +28,9 @@ Partial Public Class frmAttendanceRegister
                 ' A block header looks like "FROM : <date> : <date>". Each date is taken from the
                 ' first 12 characters after a colon.
                 If UCase(Strings.Left(strReader(i), 6)) = "FROM :" Then
-                    ' The query runs only for the first "FROM :" block. Later blocks reuse the
-                    ' same data set, whose cutoff is the first block's To date.
+                    ' The query runs again for each "FROM :" block, with that block's To date as
+                    ' the cutoff.
+                    uptDtaset.Tables.Clear()
                     If uptDtaset.Tables.Count = 0 Then
                         strDate = Split(strReader(i), ":")
                         dtFromdate = DateValue(Trim(Strings.Left(strDate(1), 12)))
@@ -40,7 +41,7 @@ Partial Public Class frmAttendanceRegister
                         StrSql = "Select M.EmpID,M.Branch,M.Designation,M.Department,M.Class,T.* From [EmployeeInfo] M INNER JOIN " & _
                                   "(Select S.NoOfShift,S.RotationType,S.RotationPeriod,T.* From  [RotationMaster] S INNER JOIN " & _
                                   "(Select A.Branch,A.ShiftID,A.RotationID,A.FomDate,A.ToDate, A.SrNo, B.CurrentShift,B.RDate,B.EmployeeID From [RotationDetails] A RIGHT JOIN " & _
-                                  "(Select R.RotationID, R.CurrentShift,R.RDate,R.EmployeeID From [EmployeeShiftDetails] R Where R.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And COnvert(nvarchar(10),R.RDate,101)<='" & Format(dtTodate, "MM/dd/yyyy") & "') B " & _
+                                  "(Select R.RotationID, R.CurrentShift,R.RDate,R.EmployeeID From [EmployeeShiftDetails] R Where R.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And COnvert(nvarchar(10),R.RDate,112)<='" & Format(dtTodate, "yyyyMMdd") & "') B " & _
                                   "On A.RotationID =B.RotationID  Where A.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " ) T On S.RotationID=T.RotationID Where S.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & ") T  " & _
                                   "On M.EmployeeID=T.EmployeeID And M.DeductorID=" & intDeductorId.ToString & " Order By M.EmpID,RDate DESC"
                         CheckDatabaseConnection()
@@ -48,12 +49,11 @@ Partial Public Class frmAttendanceRegister
                         cmdattendance.Fill(uptDtaset, "ShiftDetails")
 
                     End If
-                    ' Detail lines start seven lines after the header. The loop stops only at an
-                    ' empty line, so each block must be followed by a blank line before the file
-                    ' ends.
+                    ' Detail lines start seven lines after the header. The loop stops at an
+                    ' empty line or at the end of the file.
                     Dim len As Integer = 7
                     l = i + len
-                    Do While strReader(l) <> ""
+                    Do While l < strReader.Length AndAlso strReader(l) <> ""
                         ' A line starting with "IN" holds the times. The line above starts with
                         ' the employee ID, and the line below holds the in/out codes.
                         If UCase(Strings.Left(strReader(l), 2)) = "IN" Then
@@ -90,12 +90,13 @@ Partial Public Class frmAttendanceRegister
                                             ' week. With DayOfWeek counted Sunday = 0, a Wednesday
                                             ' (3) and intWeekstartFrom = 1 moves back 2 days to
                                             ' Monday. If intWeekstartFrom is greater than
-                                            ' DayOfWeek, the date moves forward instead.
-                                            dtFromDate1 = sdatFromDateDetailsFile.AddDays(-sdatFromDateDetailsFile.DayOfWeek + intWeekstartFrom)
+                                            ' DayOfWeek, the date moves back into the previous
+                                            ' calendar week.
+                                            dtFromDate1 = sdatFromDateDetailsFile.AddDays(-((sdatFromDateDetailsFile.DayOfWeek - intWeekstartFrom + 7) Mod 7))
                                             Dim dtrotationCount As Integer = Val(uptDtaset.Tables(0).Select("EmpID='" & strEmpID & "' And Rdate<='" & DateValue(sdatToDateDetailsFile) & "'", "Rdate DESC")(0)("NoOfShift"))
                                             dtFromdates = CDate(uptDtaset.Tables(0).Select("EmpID='" & strEmpID & "' And RDate<='" & DateValue(sdatToDateDetailsFile) & "'", "Rdate DESC")(0)("RDate"))
-                                            dtAtteandenceRecal = dtFromdates.AddDays(-dtFromdates.DayOfWeek + intWeekstartFrom)
-                                            j = uptDtaset.Tables(0).Rows(0)("CurrentShift")
+                                            dtAtteandenceRecal = dtFromdates.AddDays(-((dtFromdates.DayOfWeek - intWeekstartFrom + 7) Mod 7))
+                                            j = uptDtaset.Tables(0).Select("EmpID='" & strEmpID & "' And RDate<='" & DateValue(sdatToDateDetailsFile) & "'", "RDate DESC")(0)("CurrentShift")
                                             Dim cntrAties As Integer = 0
 
                                             While cntrAties <= dtrotationCount - 1
@@ -124,16 +125,16 @@ Partial Public Class frmAttendanceRegister
                                         ElseIf dtRotationPeriod = 1 Then
                                             dtFromdates = CDate(uptDtaset.Tables(0).Select("EmpID='" & strEmpID & "' And RDate <='" & DateValue(sdatToDateDetailsFile) & "'", "RDate DESC")(0)("RDate"))
                                             Dim intRotationCount As Integer = Val(uptDtaset.Tables(0).Select("EmpID='" & strEmpID & "' And RDate<='" & DateValue(sdatToDateDetailsFile) & "'", "RDate DESC")(0)("NoOfShift"))
-                                            ' Fortnight anchors are the 1st and the 15th. For
-                                            ' example, the 20th becomes the 15th (20 - 5) and the
+                                            ' Fortnight anchors are the 1st and the 16th. For
+                                            ' example, the 20th becomes the 16th (20 - 4) and the
                                             ' 9th becomes the 1st (9 - 8).
                                             If dtFromdates.Day >= 16 Then
-                                                dtAtteandenceAauto = dtFromdates.AddDays(-(dtFromdates.Day - 15))
+                                                dtAtteandenceAauto = dtFromdates.AddDays(-(dtFromdates.Day - 16))
                                             Else
                                                 dtAtteandenceAauto = dtFromdates.AddDays(-dtFromdates.Day + 1)
                                             End If
-                                            If Date.Now.Day >= 16 Then
-                                                dtFromDate1 = sdatFromDateDetailsFile.AddDays(-(sdatFromDateDetailsFile.Day - 15))
+                                            If sdatFromDateDetailsFile.Day >= 16 Then
+                                                dtFromDate1 = sdatFromDateDetailsFile.AddDays(-(sdatFromDateDetailsFile.Day - 16))
                                             Else
                                                 dtFromDate1 = sdatFromDateDetailsFile.AddDays(-sdatFromDateDetailsFile.Day + 1)
                                             End If
@@ -191,9 +192,9 @@ Partial Public Class frmAttendanceRegister
                                             ' The assignment date is snapped to the 1st of its
                                             ' month so that DateDiff counts whole months.
                                             dtAtteandenceRecal = dtFromdates.AddDays(-dtFromdates.Day + 1)
-                                            ' The strict less-than lets at most NoOfShift - 1
-                                            ' positions be tried in the monthly cycle.
-                                            While cntrAties < dtrotationCount - 1
+                                            ' The loop tries each of the NoOfShift positions
+                                            ' once in the monthly cycle.
+                                            While cntrAties <= dtrotationCount - 1
                                                 ' Counts whole months between the assignment month
                                                 ' plus k and the file month, modulo the number of
                                                 ' shifts. Example: 3 shifts and a gap of 6 months
@@ -214,22 +215,22 @@ Partial Public Class frmAttendanceRegister
                                         ElseIf dtRotationPeriod = 3 Then
                                             dtFromdates = CDate(uptDtaset.Tables(0).Select("EmpID='" & strEmpID & "' And RDate<='" & DateValue(sdatToDateDetailsFile) & "'", "RDate DESC")(0)("RDate"))
                                             Dim intRotationCount As Integer = Val(uptDtaset.Tables(0).Select("EmpId='" & strEmpID & "' And RDate<='" & DateValue(sdatToDateDetailsFile) & "'", "Rdate DESC")(0)("NoOfShift"))
-                                            ' Ten-day anchors are the 1st, the 10th and the 20th.
-                                            ' For example, the 14th becomes the 10th and the 25th
-                                            ' becomes the 20th.
+                                            ' Ten-day anchors are the 1st, the 11th and the 21st.
+                                            ' For example, the 14th becomes the 11th and the 25th
+                                            ' becomes the 21st.
                                             If dtFromdates.Day >= 11 And dtFromdates.Day < 21 Then
-                                                dtAtteandenceRecal = dtFromdates.AddDays(-(dtFromdates.Day - 10))
+                                                dtAtteandenceRecal = dtFromdates.AddDays(-(dtFromdates.Day - 11))
                                             ElseIf dtFromdates.Day >= 21 Then
-                                                dtAtteandenceRecal = dtFromdates.AddDays(-(dtFromdates.Day - 20))
+                                                dtAtteandenceRecal = dtFromdates.AddDays(-(dtFromdates.Day - 21))
                                             Else
                                                 dtAtteandenceRecal = dtFromdates.AddDays(-dtFromdates.Day + 1)
                                             End If
                                             If sdatFromDateDetailsFile.Day >= 11 And sdatFromDateDetailsFile.Day < 21 Then
-                                                dtFromDate1 = sdatFromDateDetailsFile.AddDays(-(sdatFromDateDetailsFile.Day - 10))
-                                            ElseIf Date.Now.Day >= 21 Then
-                                                dtFromDate1 = sdatFromDateDetailsFile.AddDays(-(Date.Now.Day - 20))
+                                                dtFromDate1 = sdatFromDateDetailsFile.AddDays(-(sdatFromDateDetailsFile.Day - 11))
+                                            ElseIf sdatFromDateDetailsFile.Day >= 21 Then
+                                                dtFromDate1 = sdatFromDateDetailsFile.AddDays(-(sdatFromDateDetailsFile.Day - 21))
                                             Else
-                                                dtFromDate1 = sdatFromDateDetailsFile.AddDays(-Date.Now.Day + 1)
+                                                dtFromDate1 = sdatFromDateDetailsFile.AddDays(-sdatFromDateDetailsFile.Day + 1)
                                             End If
                                             j = uptDtaset.Tables(0).Select("EmpId='" & strEmpID & "' And RDate<='" & DateValue(sdatToDateDetailsFile) & "'", "RDate DESC")(0)("CurrentShift")
                                             Dim cntrAties = 0
@@ -323,7 +324,7 @@ Partial Public Class frmAttendanceRegister
         ' Column hiding applies only while the date-wise grid has focus.
         If Me.ActiveControl.Name = "sprDatewise" Then
             lngDataColumn = sprDatewise_Sheet1.GetSelections(0).Column
-            For i = lngDataColumn To sprDatewise_Sheet1.GetSelections.Length - 1
+            For i = lngDataColumn To lngDataColumn + sprDatewise_Sheet1.GetSelections(0).ColumnCount - 1
                 ' The first index is stored without a leading comma, so the list reads like
                 ' "2,3,4".
                 If strHiddenObjects = "" Then
