@@ -476,7 +476,7 @@ Partial Public Class frmAttendanceRegister
             sqlCmdTPForms = Nothing
             ' The reader is closed again here so it is also released when an exception skips the
             ' close inside the Try.
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         End Try
 
     End Sub
