@@ -567,7 +567,7 @@ L1:
                 drSalary("EmployeeName") = sprPartname_Sheet1.Cells(I, 0).Text ' Employee Name
                 ' The file name is the name, "-", and the PAN. Brackets and quotes are removed and
                 ' dots become spaces. For example, "A.B. Rao (HUF)" with PAN "X1" gives "A B  Rao
-                ' HUF-X1". Other characters, such as / or :, are kept as they are.
+                ' HUF-X1". Characters not allowed in a file name, such as / or :, are removed.
                 FileName = sprPartname_Sheet1.Cells(I, 0).Text & "-" & sprPartname_Sheet1.Cells(I, 2).Text
 
 
@@ -578,6 +578,7 @@ L1:
                 FileName = FileName.Replace("[", "")
                 FileName = FileName.Replace("]", "")
                 FileName = FileName.Replace("'", "")
+                FileName = String.Join("", FileName.Split(System.IO.Path.GetInvalidFileNameChars()))
 
                 ' The LEFT JOIN repeats the salary columns on every TDS row of a certificate, so
                 ' the first matching row is enough for the single-value fields.
@@ -1090,7 +1091,7 @@ L1:
                 dtForm16A.Rows.Add(drForm16As)
 
 
-                ' Rows are not removed from [ReportFormNo16New] between exports here. Each Update
+                ' Rows are removed from [ReportFormNo16New] after each export here. Each Update
                 ' inserts only the row added in this pass.
                 If blnExportCertificate Then
 
@@ -1107,6 +1108,11 @@ L1:
                         oRpt.DataSourceConnections(0).SetLogon(strSQLServerUserName, strSQLServerPassword)
                     End If
                     oRpt.ExportToDisk(ExportFormatType.PortableDocFormat, strSelectedFolderName & "\" & FileName & ".pdf")
+
+                    StrSql = "Delete From [ReportFormNo16New]"
+                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                    sqlCmdTPForms.CommandTimeout = 0
+                    sqlCmdTPForms.ExecuteNonQuery()
 
                 End If
 
