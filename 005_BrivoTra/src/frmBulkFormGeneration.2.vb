@@ -74,14 +74,12 @@ Partial Public Class frmBulkFormGeneration
                         ' and the rest use 2023.
                         If cboCertificateGenerationType.SelectedIndex > 10 Then
                             dt_Mnth1 = DateValue("01/" & cboCertificateGenerationType.Text & "/" & Strings.Right(cboFY.Text, 4))
-                            ' This builds the last day of the month as a day/month/year string.
-                            ' For February 2024 it is "29/2/2024". DateValue parses with the
-                            ' current culture, so a month-first culture reads it wrongly or
-                            ' throws, and the error is logged.
-                            dt_Mnth2 = DateValue(DateTime.DaysInMonth(Strings.Right(cboFY.Text, 4), Month(dt_Mnth1)).ToString & "/" & Month(dt_Mnth1).ToString & "/" & Strings.Right(cboFY.Text, 4))
+                            ' This builds the last day of the month from its first day.
+                            ' For February 2024 it is 29 February 2024.
+                            dt_Mnth2 = dt_Mnth1.AddMonths(1).AddDays(-1)
                         Else
                             dt_Mnth1 = DateValue("01/" & cboCertificateGenerationType.Text & "/" & Strings.Left(cboFY.Text, 4))
-                            dt_Mnth2 = DateValue(DateTime.DaysInMonth(Strings.Left(cboFY.Text, 4), Month(dt_Mnth1)).ToString & "/" & Month(dt_Mnth1).ToString & "/" & Strings.Left(cboFY.Text, 4))
+                            dt_Mnth2 = dt_Mnth1.AddMonths(1).AddDays(-1)
                         End If
 
                         If IsDate(dt_Mnth1) = False Then Exit Sub
