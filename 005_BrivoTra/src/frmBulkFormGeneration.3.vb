@@ -125,7 +125,7 @@ Partial Public Class frmBulkFormGeneration
                 ' Column 0 of dtCertificates is the employee name and column 1 is the PAN. Each
                 ' certificate needs at least one salary row matching both. Otherwise
                 ' Select(...)(0) throws and the Catch ends the run.
-                strFilter = "EmployeePAN='" & dtCertificates.Rows(I)(1) & "' And EmployeeName='" & dtCertificates.Rows(I)(0) & "'"
+                strFilter = "EmployeePAN='" & dtCertificates.Rows(I)(1) & "' And EmployeeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "'"
 
                 drF16New = dtCorp.NewRow
                 intSrNo = intSrNo + 1
@@ -138,7 +138,7 @@ Partial Public Class frmBulkFormGeneration
                 drF16New("SalaryA") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("GrossSalary17_1")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("GrossSalary17_1"))
                 drF16New("SalaryB") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("GrossSalary17_2")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("GrossSalary17_2"))
                 drF16New("SalaryC") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("GrossSalary17_3")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("GrossSalary17_3"))
-                drF16New("SalaryTotal") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("GrossSalary17_3")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("GrossSalary17_3"))
+                drF16New("SalaryTotal") = Val(drF16New("SalaryA")) + Val(drF16New("SalaryB")) + Val(drF16New("SalaryC"))
                 drF16New("Allowance") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("Lessundersection10")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("Lessundersection10"))
                 ' Section 10 and other-income rows are collected into one SQL batch and run after
                 ' the adapters save. @AY is bound once for the whole batch.
@@ -166,7 +166,7 @@ Partial Public Class frmBulkFormGeneration
                 drF16New("TotalIncome") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("TotTaxableIncome340")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("TotTaxableIncome340"))
                 drF16New("TaxOnTotalIncome") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("TaxOnTotalIncome341")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("TaxOnTotalIncome341"))
                 drF16New("EducationCess") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("EducationCess343")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("EducationCess343"))
-                drF16New("TaxPlusSCEduCess") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("EducationCess343")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("EducationCess343"))
+                drF16New("TaxPlusSCEduCess") = Val(drF16New("TaxOnTotalIncome")) + Val(IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("Surcharge342")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("Surcharge342"))) + Val(drF16New("EducationCess"))
                 drF16New("Relief89") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("TaxRelief89_344")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("TaxRelief89_344"))
                 drF16New("TaxPayable") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter)(0)("NetTaxPayable345")), 0, dsSalaryDetails.Tables(0).Select(strFilter)(0)("NetTaxPayable345"))
                 drF16New("Place") = frmOrganisationIndex.cboCity.Text
@@ -204,10 +204,10 @@ Partial Public Class frmBulkFormGeneration
                 ' Status, issue date and certificate number come from a certificate saved earlier
                 ' under the same name and PAN, read before the delete. A certificate with no
                 ' earlier match starts as "Prepared".
-                If dsCorp.Tables("Form16new").Select("EmployeeName='" & dtCertificates.Rows(I)(0) & "' And PAN='" & dtCertificates.Rows(I)(1) & "'").Length > 0 Then
-                    drF16New("CertificateStatus") = IIf(IsDBNull(dsCorp.Tables("Form16new").Select("EmployeeName='" & dtCertificates.Rows(I)(0) & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("CertificateStatus")), "", dsCorp.Tables("Form16new").Select("EmployeeName='" & dtCertificates.Rows(I)(0) & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("CertificateStatus"))
-                    drF16New("IssueDate") = IIf(IsDBNull(dsCorp.Tables("Form16new").Select("EmployeeName='" & dtCertificates.Rows(I)(0) & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("IssueDate")), "", dsCorp.Tables("Form16new").Select("EmployeeName='" & dtCertificates.Rows(I)(0) & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("IssueDate"))
-                    drF16New("CertificateNo") = IIf(IsDBNull(dsCorp.Tables("Form16new").Select("EmployeeName='" & dtCertificates.Rows(I)(0) & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("CertificateNo")), "", dsCorp.Tables("Form16new").Select("EmployeeName='" & dtCertificates.Rows(I)(0) & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("CertificateNo"))
+                If dsCorp.Tables("Form16new").Select("EmployeeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "' And PAN='" & dtCertificates.Rows(I)(1) & "'").Length > 0 Then
+                    drF16New("CertificateStatus") = IIf(IsDBNull(dsCorp.Tables("Form16new").Select("EmployeeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("CertificateStatus")), "", dsCorp.Tables("Form16new").Select("EmployeeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("CertificateStatus"))
+                    drF16New("IssueDate") = IIf(IsDBNull(dsCorp.Tables("Form16new").Select("EmployeeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("IssueDate")), "", dsCorp.Tables("Form16new").Select("EmployeeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("IssueDate"))
+                    drF16New("CertificateNo") = IIf(IsDBNull(dsCorp.Tables("Form16new").Select("EmployeeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("CertificateNo")), "", dsCorp.Tables("Form16new").Select("EmployeeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "' And PAN='" & dtCertificates.Rows(I)(1) & "'")(0)("CertificateNo"))
                 Else
                     drF16New("CertificateStatus") = "Prepared"
                 End If
@@ -272,7 +272,7 @@ Partial Public Class frmBulkFormGeneration
                     drTDS("FormSrNo") = intSrNo
                     drTDS("Description") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("DeductionFor")), "", dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("DeductionFor"))
                     drTDS("SectionID") = IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("SectionID")), "", dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("SectionID"))
-                    drTDS("DeductibleAmt") = Val(IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("AmtDeductible338")), 0, dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("DeductibleAmount")))
+                    drTDS("DeductibleAmt") = Val(IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("DeductibleAmount")), 0, dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("DeductibleAmount")))
                     drTDS("GrossAmount") = Val(IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("GrossAmount")), 0, dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("GrossAmount")))
                     drTDS("QualifyingAmt") = Val(IIf(IsDBNull(dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("QualifyingAmount")), 0, dsSalaryDetails.Tables(0).Select(strFilter & " And AmtDeductible338 > 0 AND UnderSection ='Others' AND SalDetailSrNo = " & intSalDetailSrNo.ToString & "")(J)("QualifyingAmount")))
                     drTDS("UnderSection") = "Others"
@@ -289,7 +289,7 @@ Partial Public Class frmBulkFormGeneration
                         ' the deductee is matched by name within the quarter instead of by PAN.
                         If UCase(dtCertificates.Rows(I)(1)) = "PANAPPLIED" Or UCase(dtCertificates.Rows(I)(1)) = "PANNOTAVBL" _
                             Or UCase(dtCertificates.Rows(I)(1)) = "PANINVALID" Or UCase(dtCertificates.Rows(I)(1)) = "" Then
-                            strSelect = "DudecteeName='" & dtCertificates.Rows(I)(0) & "'  And Quarter='Q" & (K + 1).ToString & "'"
+                            strSelect = "DudecteeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "'  And Quarter='Q" & (K + 1).ToString & "'"
                         Else
                             strSelect = " DudecteePAN='" & dtCertificates.Rows(I)(1) & "' And Quarter='Q" & (K + 1).ToString & "'"
                         End If
@@ -353,7 +353,7 @@ Partial Public Class frmBulkFormGeneration
                         strSelect = ""
                         If UCase(dtCertificates.Rows(I)(1)) = "PANAPPLIED" Or UCase(dtCertificates.Rows(I)(1)) = "PANNOTAVBL" _
                           Or UCase(dtCertificates.Rows(I)(1)) = "PANINVALID" Or UCase(dtCertificates.Rows(I)(1)) = "" Then
-                            strSelect = "DudecteeName='" & dtCertificates.Rows(I)(0) & "'  And Quarter='Q" & (K + 1).ToString & "'"
+                            strSelect = "DudecteeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "'  And Quarter='Q" & (K + 1).ToString & "'"
                         Else
                             strSelect = "DudecteePAN='" & dtCertificates.Rows(I)(1) & "' And Quarter='Q" & (K + 1).ToString & "'"
                         End If
@@ -418,7 +418,7 @@ Partial Public Class frmBulkFormGeneration
                         strSelect = ""
                         If UCase(dtCertificates.Rows(I)(1)) = "PANAPPLIED" Or UCase(dtCertificates.Rows(I)(1)) = "PANNOTAVBL" _
                             Or UCase(dtCertificates.Rows(I)(1)) = "PANINVALID" Or UCase(dtCertificates.Rows(I)(1)) = "" Then
-                            strSelect = "DudecteeName='" & dtCertificates.Rows(I)(0) & "' And Quarter='Q" & (K + 1).ToString & "'"
+                            strSelect = "DudecteeName='" & Replace(dtCertificates.Rows(I)(0).ToString, "'", "''") & "' And Quarter='Q" & (K + 1).ToString & "'"
                         Else
                             strSelect = "DudecteePAN='" & dtCertificates.Rows(I)(1) & "' And Quarter='Q" & (K + 1).ToString & "'"
                         End If
