@@ -25,6 +25,7 @@ Partial Public Class frmBulkFormGeneration
     ''' single period that uses the form-level strFromDate and strToDate.
     ''' </summary>
     Private Sub GenerateForm16A()
+        Dim trnCertificates As SqlTransaction = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim da As New SqlDataAdapter
@@ -104,9 +105,11 @@ Partial Public Class frmBulkFormGeneration
                 Next
                 ' A timeout of 0 lets the batch run with no time limit.
                 sqlCmdTPForms.CommandTimeout = 0
-                ' The deletes are committed here, before any new row is built. An exception later
-                ' in the loop goes straight to the Catch and skips both Update calls, so the
-                ' cleared certificates stay deleted with nothing put back.
+                ' The deletes run inside a transaction that is committed only after both Update
+                ' calls succeed. An exception later in the loop goes to the Catch, which rolls
+                ' the transaction back so the earlier certificates are kept.
+                trnCertificates = cnTpForms.BeginTransaction()
+                sqlCmdTPForms.Transaction = trnCertificates
                 sqlCmdTPForms.ExecuteNonQuery()
 
                 ' The maximum is read after the delete, so numbering continues from the
@@ -118,6 +121,7 @@ Partial Public Class frmBulkFormGeneration
                 sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
                 sqlCmdTPForms.Parameters.AddWithValue("@AY", Microsoft.VisualBasic.Right(cboFY.Text, 4))
                 sqlCmdTPForms.CommandTimeout = 0
+                sqlCmdTPForms.Transaction = trnCertificates
                 lngFormSrNo = IIf(IsDBNull(sqlCmdTPForms.ExecuteScalar()), 0, sqlCmdTPForms.ExecuteScalar())
 
                 For I = 0 To dtCertificates.Rows.Count - 1
@@ -125,14 +129,14 @@ Partial Public Class frmBulkFormGeneration
                     ' skipped by Continue For still uses up a serial number.
                     lngFormSrNo = lngFormSrNo + 1
                     If cboCertificateGenerationType.SelectedIndex = 0 Then
-                        strFilter = "DudecteePAN='" & dtCertificates.Rows(I).Item("DudecteePAN") & "' And DudecteeName='" & dtCertificates.Rows(I).Item("DudecteeName") & "' And SectionCode='" & dtCertificates.Rows(I).Item("SectionCode") & "'"
+                        strFilter = "DudecteePAN='" & dtCertificates.Rows(I).Item("DudecteePAN") & "' And DudecteeName='" & dtCertificates.Rows(I).Item("DudecteeName").ToString.Replace("'", "''") & "' And SectionCode='" & dtCertificates.Rows(I).Item("SectionCode") & "'"
                         ' cboFY must start and end with a four-digit year. For "2023-2024" the
                         ' annual period is 01/04/2023 to 31/03/2024, and AY is stored as "2024".
                         strFromDate = "01/04/" & Microsoft.VisualBasic.Left(cboFY.Text, 4)
                         strToDate = "31/03/" & Microsoft.VisualBasic.Right(cboFY.Text, 4)
                         strQuarterName = "Annual"
                     ElseIf cboCertificateGenerationType.SelectedIndex = 1 Then
-                        strFilter = "DudecteePAN='" & dtCertificates.Rows(I).Item("DudecteePAN") & "' And DudecteeName='" & dtCertificates.Rows(I).Item("DudecteeName") & "' And SectionCode='" & dtCertificates.Rows(I).Item("SectionCode") & "' And Quarter='" & dtCertificates.Rows(I).Item("Quarter") & "'"
+                        strFilter = "DudecteePAN='" & dtCertificates.Rows(I).Item("DudecteePAN") & "' And DudecteeName='" & dtCertificates.Rows(I).Item("DudecteeName").ToString.Replace("'", "''") & "' And SectionCode='" & dtCertificates.Rows(I).Item("SectionCode") & "' And Quarter='" & dtCertificates.Rows(I).Item("Quarter") & "'"
                         ' Sheet rows 0 to 3 stand for Q1 to Q4. Column 1 is the tick and column 2
                         ' the return type, and any text other than "Revised" counts as "Original".
                         ' Q1 to Q3 use the first year and Q4 uses the second.
@@ -194,7 +198,7 @@ Partial Public Class frmBulkFormGeneration
                         ' plus the return type chosen for that quarter.
                         strChallanFilter = strFilter & " And ReturnType='" & strReturnType & "'"
                     Else
-                        strFilter = "DudecteePAN='" & dtCertificates.Rows(I).Item("DudecteePAN") & "' And DudecteeName='" & dtCertificates.Rows(I).Item("DudecteeName") & "' And SectionCode='" & dtCertificates.Rows(I).Item("SectionCode") & "'"
+                        strFilter = "DudecteePAN='" & dtCertificates.Rows(I).Item("DudecteePAN") & "' And DudecteeName='" & dtCertificates.Rows(I).Item("DudecteeName").ToString.Replace("'", "''") & "' And SectionCode='" & dtCertificates.Rows(I).Item("SectionCode") & "'"
                         strFromDate = Me.strFromDate
                         strToDate = Me.strToDate
                         strQuarterName = cboCertificateGenerationType.Text
@@ -248,7 +252,7 @@ Partial Public Class frmBulkFormGeneration
                     End If
                     ' This finds the payee's earlier certificate for the same section and period
                     ' in the snapshot taken before the delete.
-                    strQuarter = "PayeeName='" & dtCertificates.Rows(I).Item("DudecteeName") & "' And PayeePAN='" & dtCertificates.Rows(I).Item("DudecteePAN") & "' And SectionCode='" & dtCertificates.Rows(I).Item("SectionCode") & "' And Quarter='" & strQuarterName & "'"
+                    strQuarter = "PayeeName='" & dtCertificates.Rows(I).Item("DudecteeName").ToString.Replace("'", "''") & "' And PayeePAN='" & dtCertificates.Rows(I).Item("DudecteePAN") & "' And SectionCode='" & dtCertificates.Rows(I).Item("SectionCode") & "' And Quarter='" & strQuarterName & "'"
 
                     dRowF16 = dtF16Master.NewRow
 
@@ -346,7 +350,7 @@ Partial Public Class frmBulkFormGeneration
                             dRowChallan("AssesseeNo") = intDeductorAssesseeNo
                             dRowChallan("AY") = Microsoft.VisualBasic.Right(cboFY.Text, 4)
                             dRowChallan("SectionCode") = dtCertificates.Rows(I).Item("SectionCode")
-                            dRowChallan("Quarter") = "Annual"
+                            dRowChallan("Quarter") = strQuarterName
 
                             dRowChallan("DateOfPayment") = IIf(IsDBNull(dsCertificate.Tables(0).Select(strChallanFilter)(J).Item("DateOfCredit")) = True, "", dsCertificate.Tables(0).Select(strChallanFilter)(J).Item("DateOfCredit"))
                             dRowChallan("AmountPaid") = IIf(IsDBNull(dsCertificate.Tables(0).Select(strChallanFilter)(J).Item("AmountOfPayment")) = True, 0, dsCertificate.Tables(0).Select(strChallanFilter)(J).Item("AmountOfPayment"))
@@ -372,16 +376,26 @@ Partial Public Class frmBulkFormGeneration
                 ' Only rows added in this run are inserted, and the rows loaded earlier stay
                 ' unchanged.
                 cmdBuilder = New SqlCommandBuilder(da)
+                da.SelectCommand.Transaction = trnCertificates
+                da.InsertCommand = cmdBuilder.GetInsertCommand()
+                da.InsertCommand.Transaction = trnCertificates
                 da.Update(dschallan, "Form16")
-                ' The detail rows are saved after the master rows, in a separate call with no
-                ' shared transaction. A failure here leaves the certificate rows already saved
-                ' without their detail rows.
+                ' The detail rows are saved after the master rows, in a separate call within the
+                ' same transaction, so a failure here keeps neither of them.
                 cmdBuilder = New SqlCommandBuilder(dataAdapter)
+                dataAdapter.SelectCommand.Transaction = trnCertificates
+                dataAdapter.InsertCommand = cmdBuilder.GetInsertCommand()
+                dataAdapter.InsertCommand.Transaction = trnCertificates
                 dataAdapter.Update(dschallan, "Form16TDS")
+                trnCertificates.Commit()
+                trnCertificates = Nothing
 
             End If
             MsgBox("All Certificate Generated Successfully from available data in Form No. 26Q For F.Y." & Me.cboFY.Text & ".", MsgBoxStyle.Information)
         Catch ex As Exception
+            If Not trnCertificates Is Nothing Then
+                trnCertificates.Rollback()
+            End If
             Call Errors.LogError(ex.Message, "GenerateForm16A", True)
         Finally
             ' The shared command field is cleared here. sqlReaderTPForms is closed if it is set,
