@@ -149,10 +149,9 @@ Partial Public Class frmBulkFormGeneration
                 ' the deduction details loaded below.
                 sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                 sqlCmdTPForms.Parameters.AddWithValue("@AY", VB.Right(cboFY.Text, 4))
-                Dim sqlrdr As SqlClient.SqlDataReader
                 ' This reader must be closed before the adapter Fill further down. Without MARS,
                 ' SQL Server allows only one open reader per connection.
-                sqlrdr = sqlCmdTPForms.ExecuteReader
+                Using sqlrdr As SqlClient.SqlDataReader = sqlCmdTPForms.ExecuteReader
                 Do While sqlrdr.Read
                     Select Case sqlrdr.Item("Quarter")
                         Case "Q1"
@@ -174,7 +173,7 @@ Partial Public Class frmBulkFormGeneration
                     End Select
 
                 Loop
-                sqlrdr.Close()
+                End Using
 
 
                 'Form24Q certificate register show details of all uploaded challan
@@ -205,8 +204,7 @@ Partial Public Class frmBulkFormGeneration
 
                 sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                 sqlCmdTPForms.Parameters.AddWithValue("@AY", VB.Right(cboFY.Text, 4))
-                Dim sqlrdr As SqlClient.SqlDataReader
-                sqlrdr = sqlCmdTPForms.ExecuteReader
+                Using sqlrdr As SqlClient.SqlDataReader = sqlCmdTPForms.ExecuteReader
                 Do While sqlrdr.Read
                     ' A NULL ReturnType becomes an empty string, so the comparison with "Revised"
                     ' does not throw.
@@ -252,7 +250,7 @@ Partial Public Class frmBulkFormGeneration
                     End Select
 
                 Loop
-                sqlrdr.Close()
+                End Using
 
 
                 'Form24Q certificate register show details of all uploaded challan
