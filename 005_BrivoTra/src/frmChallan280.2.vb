@@ -7,6 +7,10 @@ Imports CrystalDecisions.Shared
 Partial Public Class frmChallan280
     Inherits System.Windows.Forms.Form
 
+    ' The year the shown challan is stored under. IDs restart for each year, so an overwrite
+    ' finds its row by this year, not by the one on screen.
+    Private strSavedAY As String
+
     ''' <summary>
     ''' The form attaches itself to the default instance of the main form as an MDI child whenever
     ''' it is created.
@@ -116,6 +120,7 @@ Partial Public Class frmChallan280
                 ' If this throws, the list is not updated and blnNewChallan stays True, so the
                 ' next save tries the insert again.
                 TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
+                Me.strSavedAY = Microsoft.VisualBasic.Left(Me.cboAssessmentYear.Text, 4)
                 ' List entries read "AY |  date |  type |  total |  id" with the ID last. For
                 ' example: "2015 |  01/04/2015 |  Advance Tax |  5000 |  12".
                 Me.cboChallanList1.Items.Add(Microsoft.VisualBasic.Left(Me.cboAssessmentYear.Text, 4) & " |  " & Me.mskChallanDate.Text & " |  " & Me.strPaymentType & " |  " & Me.txtTotalPayment.Text.ToString & " |  " & Me.intChallanId.ToString)
@@ -136,9 +141,9 @@ Partial Public Class frmChallan280
                         Exit Sub
                     End If
 
-                    ' The WHERE clause matches AY against the same new value used in SET. If the
-                    ' year was changed on screen, no row matches and nothing is updated. ChallanNo
-                    ' and AssesseeNo are never changed here.
+                    ' The WHERE clause matches AY against the year the challan is stored under, so a
+                    ' year changed on screen is saved as well. ChallanNo and AssesseeNo are never
+                    ' changed here.
                     TPFormMain.strsql = "Update [Challan] set AY=@AY" & _
                                         ",ChallanDate=@ChallanDate" & _
                                         ",InstallmentNo=@InstallmentNo" & _
@@ -160,7 +165,7 @@ Partial Public Class frmChallan280
                                         ",EducationCess=@EducationCess" & _
                                         " Where ChallanID=@ChallanID" & _
                                         " And AssesseeNo=@AssesseeNo" & _
-                                        " And AY=@AY"
+                                        " And AY=@SavedAY"
 
                     TPFormMain.sqlCmdTPForms = New SqlCommand(TPFormMain.strsql, TPFormMain.cnTpForms)
                     ' SqlClient binds parameters by name, so the order of these calls need not
@@ -186,8 +191,10 @@ Partial Public Class frmChallan280
                     TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@EducationCess", Val(Me.txtEducationcess.Text))
                     TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@ChallanID", Me.intChallanId)
                     TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@AssesseeNo", TPFormMain.intDeductorAssesseeNo)
+                    TPFormMain.sqlCmdTPForms.Parameters.AddWithValue("@SavedAY", If(Me.strSavedAY, Microsoft.VisualBasic.Left(Me.cboAssessmentYear.Text, 4)))
                     ' The on-screen list entry is not refreshed after an overwrite.
                     TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
+                    Me.strSavedAY = Microsoft.VisualBasic.Left(Me.cboAssessmentYear.Text, 4)
                     ' Cleared only after a successful write. If the update throws, blnUpdate stays
                     ' True.
                     TPFormMain.blnUpdate = False

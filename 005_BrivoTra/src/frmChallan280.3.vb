@@ -146,6 +146,7 @@ Partial Public Class frmChallan280
                     ' The full year text is shown, while only its first four characters are used
                     ' to find the row.
                     cboAssessmentYear.Text = strAy
+                    strSavedAY = Strings.Left(strAy, 4)
 
                     txtTax.Text = IIf(IsDBNull(sqlDR("Incometax")), "", sqlDR("Incometax"))
                     txtInterest.Text = IIf(IsDBNull(sqlDR("Interest")), "", sqlDR("Interest"))
