@@ -12,7 +12,7 @@ Partial Public Class frmChallan280
     Public Sub LoadChallnForAssessee()
         Dim sqlCmdDelete As New SqlCommand
         Dim sqlComm As SqlCommand
-        Dim sqlDR As SqlDataReader
+        Dim sqlDR As SqlDataReader = Nothing
         Dim strQuery As String
 
         Try
@@ -38,6 +38,7 @@ Partial Public Class frmChallan280
                 Dim strAY As String
                 While sqlDR.Read()
 
+                    strTypeOfPayment = String.Empty
                     Select Case sqlDR("TypeOfPayment")
                         Case "100"
                             strTypeOfPayment = "Advance Tax"
@@ -47,6 +48,8 @@ Partial Public Class frmChallan280
                             strTypeOfPayment = "SA Tax"
                         Case "106"
                             strTypeOfPayment = "Distributed profit Of Domestic Companies"
+                        Case "400"
+                            strTypeOfPayment = "Tax on Regular Assessment"
                     End Select
 
                     ' AY is stored as the starting year, and the label shows it with the next
@@ -81,6 +84,7 @@ Partial Public Class frmChallan280
         Catch ex As Exception
             Call LogError(ex.Message, "LoadChallnForAssessee", True)
         Finally
+            If sqlDR IsNot Nothing AndAlso Not sqlDR.IsClosed Then sqlDR.Close()
             StrSql = Nothing
         End Try
     End Sub
@@ -91,12 +95,13 @@ Partial Public Class frmChallan280
     ''' </summary>
     Public Sub LoadChallan(ByVal strAy As String)
         Dim sqlComm As SqlCommand
-        Dim sqlDR As SqlDataReader
+        Dim sqlDR As SqlDataReader = Nothing
 
         Try
             Dim sqlCmdDelete As New SqlCommand
-            StrSql = "Select * From Challan Where ChallanID=@ChallanID And AY=@AY"
+            StrSql = "Select * From Challan Where ChallanID=@ChallanID And AY=@AY And AssesseeNo=@AssesseeNo"
             sqlComm = New SqlCommand(StrSql, cnTpForms)
+            sqlComm.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
             sqlComm.Parameters.AddWithValue("@ChallanID", intChallanId)
             sqlComm.Parameters.AddWithValue("@AY", Strings.Left(strAy, 4))
             sqlDR = sqlComm.ExecuteReader()
@@ -171,6 +176,7 @@ Partial Public Class frmChallan280
         Catch ex As Exception
             Call LogError(ex.Message, "LoadChallan", True)
         Finally
+            If sqlDR IsNot Nothing AndAlso Not sqlDR.IsClosed Then sqlDR.Close()
             StrSql = Nothing
             ' Cleared after the controls are filled, so the save prompt on closing only reacts to
             ' edits made after the load.
@@ -282,8 +288,8 @@ Partial Public Class frmChallan280
             'getting the bank names available for the selected deductor 
             sqlDaBank = New SqlDataAdapter(StrSql, cnTpForms)
             sqlDaBank.SelectCommand.Parameters.AddWithValue("@AssesseeNo", intDeductorAssesseeNo)
-            ' Both bank combos are bound to this one table. Within the same BindingContext they
-            ' share a position, so picking a bank in one moves the other.
+            ' The payment bank combo is bound to a copy of this table, so the two combos keep
+            ' separate positions.
             sqlDaBank.Fill(dsBank, "Bank")
 
             'Copy result(in dataset) into datatble
@@ -296,7 +302,7 @@ Partial Public Class frmChallan280
             cboDrawnBank.DisplayMember = dtBank.Columns(0).ColumnName
 
             'set the combo values
-            cboPaymentBank.DataSource = dtBank
+            cboPaymentBank.DataSource = dtBank.Copy()
             'create the display member for the combo
             cboPaymentBank.DisplayMember = dtBank.Columns(0).ColumnName
 
@@ -341,10 +347,10 @@ Partial Public Class frmChallan280
 
             If Not frmOrganisationIndex.txtMiddleName.Text = Nothing Then
                 txtname.Text = txtname.Text & " " & frmOrganisationIndex.txtMiddleName.Text
+            End If
 
-                If Not frmOrganisationIndex.txtLastName.Text = Nothing Then
-                    txtname.Text = txtname.Text & " " & frmOrganisationIndex.txtLastName.Text
-                End If
+            If Not frmOrganisationIndex.txtLastName.Text = Nothing Then
+                txtname.Text = txtname.Text & " " & frmOrganisationIndex.txtLastName.Text
             End If
         End If
 
@@ -352,7 +358,7 @@ Partial Public Class frmChallan280
             txtAddress1.Text = frmOrganisationIndex.txtAddress1.Text
 
             If Not frmOrganisationIndex.txtAddress2.Text = Nothing Then
-                txtAddress2.Text = txtAddress1.Text & "," & frmOrganisationIndex.txtAddress2.Text
+                txtAddress1.Text = txtAddress1.Text & "," & frmOrganisationIndex.txtAddress2.Text
             End If
 
         End If
