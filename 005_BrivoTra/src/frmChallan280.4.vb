@@ -66,7 +66,7 @@ Partial Public Class frmChallan280
         SetCrText(crChallan280, "txtTotal", FormatNumber(Val(txtTotalPayment.Text), 0, TriState.False, TriState.False, TriState.True))
 
         ' lnTotalPayment drives the amount-in-boxes section below.
-        lnTotalPayment = Val(FormatNumber(Val(txtTotalPayment.Text), 0, TriState.False, TriState.False, TriState.True))
+        lnTotalPayment = Val(FormatNumber(Val(txtTotalPayment.Text), 0, TriState.False, TriState.False, TriState.False))
 
         ' The amount boxes are filled only for a positive total. A blank, zero or non-numeric
         ' total leaves every crore to unit field unset.
@@ -365,7 +365,7 @@ Partial Public Class frmChallan280
 
     Private Sub txtEducationcess_KeyPress(sender As Object, e As KeyPressEventArgs) _
 Handles txtPenalty.KeyPress, txtInterest.KeyPress, txtEducationcess.KeyPress, txtTax.KeyPress
-        If Asc(e.KeyChar) < Asc(0) And Asc(e.KeyChar) > Asc(9) Then
+        If (Asc(e.KeyChar) < Asc(0) Or Asc(e.KeyChar) > Asc(9)) And Not Char.IsControl(e.KeyChar) Then
             e.KeyChar = Chr(0)
         End If
     End Sub
