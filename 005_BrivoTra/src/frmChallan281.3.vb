@@ -41,8 +41,8 @@ Partial Public Class frmChallan281
                     cboAssessmentYear.Text = strAY & "-" & Convert.ToInt16(strAY) + 1
                 End If
                 txtChallanNo.Text = IIf(IsDBNull(myDataReader("ChallanSrno")), "", myDataReader("ChallanSrno"))
-                cboPymentbank.Text = IIf(IsDBNull(myDataReader("DrawnOnBank")), "", myDataReader("DrawnOnBank"))
-                cboDrawnBank.Text = IIf(IsDBNull(myDataReader("BankBranchName")), "", myDataReader("BankBranchName"))
+                cboDrawnBank.Text = IIf(IsDBNull(myDataReader("DrawnOnBank")), "", myDataReader("DrawnOnBank"))
+                cboPymentbank.Text = IIf(IsDBNull(myDataReader("BankBranchName")), "", myDataReader("BankBranchName"))
                 mskChallanDate.Text = IIf(IsDBNull(myDataReader("Challandate")), "__/__/____", myDataReader("Challandate"))
                 mskDateOfCheque.Text = IIf(IsDBNull(myDataReader("Chqdate")), "__/__/____", myDataReader("Chqdate"))
                 mskDateOfPayment.Text = IIf(IsDBNull(myDataReader("DateOfPayment")), "__/__/____", myDataReader("DateOfPayment"))
@@ -133,9 +133,9 @@ Partial Public Class frmChallan281
             dtCategory = dtsMobile.Tables("Bank")
             cboDrawnBank.DataSource = dtCategory
             cboDrawnBank.DisplayMember = dtCategory.Columns(0).ColumnName
-            ' Both combos bind to the same DataTable, so under the form's shared BindingContext
-            ' they share one position; picking a bank in one list also moves the other.
-            cboPymentbank.DataSource = dtCategory
+            ' The payment combo binds to a copy of the table, so each list keeps its own
+            ' position under the form's BindingContext.
+            cboPymentbank.DataSource = dtCategory.Copy()
             cboPymentbank.DisplayMember = dtCategory.Columns(0).ColumnName
             LoadAssesseeChallan()
             ' With no saved challans there is no ID to save under until one is generated.
@@ -166,9 +166,9 @@ Partial Public Class frmChallan281
             txtName.Text = frmOrganisationIndex.txtFirstName.Text
             If frmOrganisationIndex.txtMiddleName.Text <> Nothing Then
                 txtName.Text = txtName.Text & " " & frmOrganisationIndex.txtMiddleName.Text
-                If frmOrganisationIndex.txtLastName.Text <> Nothing Then
-                    txtName.Text = txtName.Text & " " & frmOrganisationIndex.txtLastName.Text
-                End If
+            End If
+            If frmOrganisationIndex.txtLastName.Text <> Nothing Then
+                txtName.Text = txtName.Text & " " & frmOrganisationIndex.txtLastName.Text
             End If
         End If
         If frmOrganisationIndex.txtAddress1.Text <> Nothing Then
