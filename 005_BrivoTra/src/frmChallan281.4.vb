@@ -8,9 +8,8 @@ Imports BrivoTra.TPFormMain
 Partial Public Class frmChallan281
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Fills the text fields of crChallan281 from the form for preview. Any exception, such as an
-    ''' amount field holding non-numeric or empty text, stops the fill at that point and is only
-    ''' logged, so the fields set before it keep their values.
+    ''' Fills the text fields of crChallan281 from the form for preview. Any exception stops the
+    ''' fill at that point and is only logged, so the fields set before it keep their values.
     ''' </summary>
     Public Sub PopulateChallan282ForPreview()
 
@@ -53,15 +52,15 @@ Partial Public Class frmChallan281
                 SetCrText(crChallan281, "txtBCTAN", UCase(txtTan.Text))
             End If
 
-            ' Formats with no decimals and with digit grouping for display. FormatNumber throws on
-            ' empty or non-numeric text.
-            SetCrText(crChallan281, "txtIncomeTax", FormatNumber(txtTax.Text, 0, TriState.False, TriState.False, TriState.True))
-            SetCrText(crChallan281, "txtFees", FormatNumber(txtFees.Text, 0, TriState.False, TriState.False, TriState.True))
-            SetCrText(crChallan281, "txtSC", FormatNumber(txtSurcharge.Text, 0, TriState.False, TriState.False, TriState.True))
-            SetCrText(crChallan281, "txtEduCess", FormatNumber(txtEducationCess.Text, 0, TriState.False, TriState.False, TriState.True))
-            SetCrText(crChallan281, "txtInterest", FormatNumber(txtInterest.Text, 0, TriState.False, TriState.False, TriState.True))
-            SetCrText(crChallan281, "txtPenalty", FormatNumber(txtPenalty.Text, 0, TriState.False, TriState.False, TriState.True))
-            SetCrText(crChallan281, "txtOthers", FormatNumber(txtOthers.Text, 0, TriState.False, TriState.False, TriState.True))
+            ' Formats with no decimals and with digit grouping for display. Val reads empty text
+            ' as 0, as the total calculation does.
+            SetCrText(crChallan281, "txtIncomeTax", FormatNumber(Val(txtTax.Text), 0, TriState.False, TriState.False, TriState.True))
+            SetCrText(crChallan281, "txtFees", FormatNumber(Val(txtFees.Text), 0, TriState.False, TriState.False, TriState.True))
+            SetCrText(crChallan281, "txtSC", FormatNumber(Val(txtSurcharge.Text), 0, TriState.False, TriState.False, TriState.True))
+            SetCrText(crChallan281, "txtEduCess", FormatNumber(Val(txtEducationCess.Text), 0, TriState.False, TriState.False, TriState.True))
+            SetCrText(crChallan281, "txtInterest", FormatNumber(Val(txtInterest.Text), 0, TriState.False, TriState.False, TriState.True))
+            SetCrText(crChallan281, "txtPenalty", FormatNumber(Val(txtPenalty.Text), 0, TriState.False, TriState.False, TriState.True))
+            SetCrText(crChallan281, "txtOthers", FormatNumber(Val(txtOthers.Text), 0, TriState.False, TriState.False, TriState.True))
             SetCrText(crChallan281, "txtTOtal", FormatNumber(txtTotalPayment.Text, 0, TriState.False, TriState.False, TriState.True))
 
             ' Grouping is turned off here because Val stops at the first comma. A grouped
@@ -97,7 +96,7 @@ Partial Public Class frmChallan281
                     If crLpos <> 0 Then
 
                         SetCrText(crChallan281, "txtCrores1", Microsoft.VisualBasic.Left(lncrs, crLpos - 1))
-                        SetCrText(crChallan281, "txtCrores1", Mid(lncrs, crLpos + 1))
+                        SetCrText(crChallan281, "txtCrores2", Mid(lncrs, crLpos + 1))
 
                     Else
                         SetCrText(crChallan281, "txtCrores1", lncrs)
@@ -231,8 +230,8 @@ Partial Public Class frmChallan281
     End Sub
 
     ''' <summary>
-    ''' Cess is recomputed only for the two listed years. For any other year the cess box keeps its
-    ''' current value and the total uses it.
+    ''' Cess is recomputed for every year. Years other than the two listed use the same rates as
+    ''' the surcharge handler.
     ''' </summary>
     Private Sub txtTax_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTax.TextChanged
         blnUpdate = True
@@ -243,6 +242,18 @@ Partial Public Class frmChallan281
                 txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.02)
             Case "2008-2009"
                 txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.03)
+            Case Else
+                If cboAssessmentYear.Text <= "2007-2008" Then
+                    txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.02)
+                ElseIf cboAssessmentYear.Text >= "2008-2009" And Val(txtSurcharge.Text) >= 0 Then
+                    If cboAssessmentYear.Text >= "2019-2020" Then
+                        txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.04)
+                    Else
+                        txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.03)
+                    End If
+                Else
+                    txtEducationCess.Text = 0
+                End If
         End Select
 
         ' The cess has to be assigned before this sum so the total includes the new cess. Setting
