@@ -95,8 +95,8 @@ Partial Public Class frmChallanForEmployeePF
                 ' form in new mode.
                 cboMonth_SelectedIndexChanged(cboMonth, Nothing)
             Else
-                ' This statement sets neither Branch nor the Interest columns; only the insert
-                ' writes them. The row is found by assessee, the four-character year prefix, month
+                ' This statement also sets Branch and the Interest columns, as the insert does.
+                ' The row is found by assessee, the four-character year prefix, month
                 ' and the sequence number taken from the challan list text. If nothing matches,
                 ' ExecuteNonQuery changes no row and no message is shown.
                 StrSql = "Update  [Employee Provident Fund Challan Details] Set " & _
@@ -134,9 +134,17 @@ Partial Public Class frmChallanForEmployeePF
                             "Part2DepositorName='" & SqlText(Me.txtPart2DepositerName.Text) & "'," & _
                             " Part2AmountReceived=" & Val(txtPart2AmountReceived.Text).ToString & ",Part2PresentationDate='" & SqlText(Me.mskPArt2PresentaionDate.Text) & "'," & _
                             "Part2RealisationDate='" & SqlText(Me.mskPart2RealisationDate.Text) & "',Part2BranchName='" & SqlText(Me.txtPart2BranchName.Text) & "'," & _
-                            "Part2BSRCode='" & SqlText(Me.txtpart2BSRCode.Text) & "',Part2ParticularAmount=" & Val(txtpart2Total.Text).ToString & " " & _
+                            "Part2BSRCode='" & SqlText(Me.txtpart2BSRCode.Text) & "',Part2ParticularAmount=" & Val(txtpart2Total.Text).ToString & ",Branch=@Branch," & _
+                            "Interest1=@Interest1,Interest2=@Interest2,Interest10=@Interest10,Interest21=@Interest21,Interest22=@Interest22,InterestTotal=@InterestTotal " & _
                             "Where AssesseeNo=" & intChallanForEPFAssesseeNo.ToString & " And AY='" & SqlText(Microsoft.VisualBasic.Left(Me.cboAY.Text, 4)) & "' And Month='" & SqlText(cboMonth.Text) & "' And ChallanSeqID=" & Val(strSplt(0).ToString.Trim).ToString
                 sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                sqlCmdTPForms.Parameters.AddWithValue("@Branch", Me.txtChallanBranch.Text)
+                sqlCmdTPForms.Parameters.AddWithValue("@Interest1", Val(Me.txtInterest1.Text))
+                sqlCmdTPForms.Parameters.AddWithValue("@Interest2", Val(Me.txtInterest2.Text))
+                sqlCmdTPForms.Parameters.AddWithValue("@Interest10", Val(Me.txtInterest10.Text))
+                sqlCmdTPForms.Parameters.AddWithValue("@Interest21", Val(Me.txtInterest21.Text))
+                sqlCmdTPForms.Parameters.AddWithValue("@Interest22", Val(Me.txtInterest22.Text))
+                sqlCmdTPForms.Parameters.AddWithValue("@InterestTotal", Val(Me.txtInterestTotal.Text))
                 sqlCmdTPForms.ExecuteNonQuery()
             End If
             Me.lblStatus.Visible = False
