@@ -34,13 +34,13 @@ Partial Public Class frmChallanForEmployeePF
             Branch = Split(txtChallanBranch.Text, ",")
 
             For i = 0 To Branch.Length - 1
-                If UCase(Branch(i)) <> "ALL" Then
+                If UCase(Trim(Branch(i))) <> "ALL" Then
                     If strBranch = "" Then
                         strBranch = "@Branch" & lstBranchValues.Count
                     Else
                         strBranch = strBranch & ",@Branch" & lstBranchValues.Count
                     End If
-                    lstBranchValues.Add(Branch(i))
+                    lstBranchValues.Add(UCase(Trim(Branch(i))))
                 End If
             Next
 
@@ -213,6 +213,7 @@ Partial Public Class frmChallanForEmployeePF
             dr_6500wages = 0
 
             Do While sqlReaderTPForms.Read
+                dblDueDate = 0
                 If IIf(IsDBNull(sqlReaderTPForms("DOB")), Date.Now, sqlReaderTPForms("DOB")) <> Nothing Then
                     If IsDate(IIf(IsDBNull(sqlReaderTPForms("DOB")), Date.Now, sqlReaderTPForms("DOB"))) = True Then
                         Dim strTempDate1 As String
@@ -243,7 +244,7 @@ Partial Public Class frmChallanForEmployeePF
                 txtTotalWagesAc21.Text = Math.Round(Val(txtTotalWagesAc21.Text) + 6500, 0)
                 txtTotalWagesAC1.Text = Math.Round(Val(txtTotalWagesAC1.Text) + dr_6500wages, 0)
                 txtTotalSubscriberAC1.Text = Val(txtTotalSubscriberAC1.Text) + 1
-                txtTotalSubscriberAc10.Text = Val(txtTotalSubscriberAC1.Text)
+                If dblDueDate < 58 Then txtTotalSubscriberAc10.Text = Val(txtTotalSubscriberAc10.Text) + 1
                 txtTotalSubscriberAc21.Text = Val(txtTotalSubscriberAC1.Text)
                 dblTotalWages_Above6500 = dblTotalWages_Above6500 + dr_6500wages
                 If dblDueDate >= 58 Then
