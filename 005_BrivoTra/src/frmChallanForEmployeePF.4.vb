@@ -141,8 +141,8 @@ Partial Public Class frmChallanForEmployeePF
                     If IsDate(IIf(IsDBNull(sqlReaderTPForms.Item("DOB")) = True, Date.Now, sqlReaderTPForms.Item("DOB"))) Then
                         Dim StrTemp As String
                         ' JAN and FEB take the second year of the year text. With "2019-2020", Jan
-                        ' gives 15-Jan-2020 and Jun gives 15-Jun-2019. MAR measures age to today
-                        ' instead.
+                        ' gives 15-Jan-2020 and Jun gives 15-Jun-2019. MAR measures age to 15-Mar
+                        ' of the second year.
                         If cboMonth.Text.ToUpper = "JAN" Or cboMonth.Text.ToUpper = "FEB" Then
                             StrTemp = "15-" & cboMonth.Text & "-" & cboAY.Text.Substring(5)
                         Else
@@ -150,7 +150,7 @@ Partial Public Class frmChallanForEmployeePF
                         End If
 
                         If cboMonth.Text.ToUpper = "MAR" Then
-                            dblAge = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms.Item("DOB")) = True, Date.Now, sqlReaderTPForms.Item("DOB"))), Today, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
+                            dblAge = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms.Item("DOB")) = True, Date.Now, sqlReaderTPForms.Item("DOB"))), CDate("15-" & cboMonth.Text & "-" & cboAY.Text.Substring(5)), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                         Else
                             ' Age is whole months divided by 12. A DOB of 15-Jun-1962 measured to
                             ' 15-Jun-2020 gives 696 months, or 58.0.
@@ -266,8 +266,9 @@ Partial Public Class frmChallanForEmployeePF
             dateOfBirth = 0
             dblWages = 0 : dblVPF = 0 : dblPF = 0 : dblPF10 = 0 : intCounter = 0
             With sqlReaderTPForms
-                ' Age is reset only before this loop, not for each record.
+                ' Age is reset for each record.
                 Do While .Read
+                    dblAge = 0
                     If IIf(IsDBNull(sqlReaderTPForms.Item("DOB")) = True, Date.Now, sqlReaderTPForms.Item("DOB")) <> Nothing Then
                         If IsDate(IIf(IsDBNull(sqlReaderTPForms.Item("DOB")) = True, Date.Now, sqlReaderTPForms.Item("DOB"))) Then
                             Dim StrTemp As String
@@ -277,7 +278,7 @@ Partial Public Class frmChallanForEmployeePF
                                 StrTemp = "15-" & cboMonth.Text & "-" & cboAY.Text.Substring(0, 4)
                             End If
                             If cboMonth.Text.ToUpper = "MAR" Then
-                                dblAge = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms.Item("DOB")) = True, Date.Now, sqlReaderTPForms.Item("DOB"))), Today, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
+                                dblAge = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms.Item("DOB")) = True, Date.Now, sqlReaderTPForms.Item("DOB"))), CDate("15-" & cboMonth.Text & "-" & cboAY.Text.Substring(5)), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                             Else
                                 dblAge = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms.Item("DOB")) = True, Date.Now, sqlReaderTPForms.Item("DOB"))), CDate(StrTemp), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                             End If
@@ -299,10 +300,11 @@ Partial Public Class frmChallanForEmployeePF
                     End If
                     txtTotalWagesAc21.Text = Math.Round(Val(txtTotalWagesAc21.Text) + 15000, 0)
                     txtTotalWagesAC1.Text = Math.Round(Val(txtTotalWagesAC1.Text) + dblWages, 0)
-                    ' The count continues from the first pass through the text box. The Ac10 and
-                    ' Ac21 counts are then set to the AC1 count, whatever the age.
+                    ' The count continues from the first pass through the text box. The Ac21
+                    ' count is set to the AC1 count, and the Ac10 count covers those under 58.
                     txtTotalSubscriberAC1.Text = Val(txtTotalSubscriberAC1.Text) + 1
-                    txtTotalSubscriberAc10.Text = Val(txtTotalSubscriberAC1.Text)
+                    If dblAge < 58 Then intCounter2 = intCounter2 + 1
+                    txtTotalSubscriberAc10.Text = intCounter2
                     txtTotalSubscriberAc21.Text = Val(txtTotalSubscriberAC1.Text)
 
                     dblTotalWagesAc1 = dblTotalWagesAc1 + dblWages
@@ -363,9 +365,9 @@ Partial Public Class frmChallanForEmployeePF
                 ' is zero. Wages of 80000 give 400, which is raised to 500.
                 txtADM1.Text = Math.Round(Val(txtTotalWagesAC1.Text) * 0.005)
                 If Val(txtADM1.Text) < 500 Then
-                    ' Employee share 1 is written only at the end of this method. This test sees
-                    ' the text the box held before this run.
-                    If Val(txtEmployeeContShare1.Text) = 0 Then
+                    ' Employee share 1 is written only at the end of this method. This test uses
+                    ' the running total computed in this run.
+                    If Math.Round(dblTotalEmployeeShare, 0) = 0 Then
                         txtADM1.Text = "75"
                     Else
                         txtADM1.Text = "500"
@@ -377,7 +379,7 @@ Partial Public Class frmChallanForEmployeePF
                 If cboAY.Text = "2018-2019" And cboMonth.SelectedIndex >= 2 Then
                     txtADM1.Text = Math.Round(Val(txtTotalWagesAC1.Text) * 0.005)
                     If Val(txtADM1.Text) < 500 Then
-                        If Val(txtEmployeeContShare1.Text) = 0 Then
+                        If Math.Round(dblTotalEmployeeShare, 0) = 0 Then
                             txtADM1.Text = "75"
                         Else
                             txtADM1.Text = "500"
