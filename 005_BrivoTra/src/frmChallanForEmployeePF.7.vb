@@ -357,6 +357,7 @@ Partial Public Class frmChallanForEmployeePF
     End Sub
 
     Private Sub txtESS1_TextChanged(sender As Object, e As EventArgs) Handles txtESS1.TextChanged, txtESS2.TextChanged, txtESS3.TextChanged
+        txtPart2Total1.Text = Val(txtEER1.Text) + Val(txtESS1.Text) + Val(txtIntOnSecu1.Text)
         txtPart2Total3.Text = Val(txtEER3.Text) + Val(txtESS2.Text)
         txtPart2Total6.Text = Val(txtEEr6.Text) + Val(txtESS3.Text) + Val(txtIntOnSec2.Text)
         blnUpdate = True
