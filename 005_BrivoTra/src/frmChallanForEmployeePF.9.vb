@@ -112,15 +112,15 @@ Partial Public Class frmChallanForEmployeePF
     Private Sub txtEmpoyerContShare4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMiscPay6.TextChanged, txtEmployeeContShare3.TextChanged, txtEmpoyerContShare4.TextChanged, txtADM3.TextChanged, txtINSP3.TextChanged
         blnUpdate = True
         ' Val turns a blank or non-numeric box into 0, so empty fields add nothing to the total.
-        txtPart1Total6.Text = Val(txtEmpoyerContShare4.Text) + Val(txtEmployeeContShare3.Text) + Val(txtADM3.Text) + Val(txtINSP3.Text) + Val(txtPenalDamages6.Text) + Val(txtMiscPay6.Text)
+        txtPart1Total6.Text = Val(txtEmpoyerContShare4.Text) + Val(txtEmployeeContShare3.Text) + Val(txtADM3.Text) + Val(txtINSP3.Text) + Val(txtPenalDamages6.Text) + Val(txtInterestTotal.Text) + Val(txtMiscPay6.Text)
     End Sub
 
     Private Sub txtEmployerContShare1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEmployerContShare3.TextChanged, txtEmployerContShare1.TextChanged, txtEmployerContShare2.TextChanged
         blnUpdate = True
         txtEmpoyerContShare4.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployerContShare2.Text) + Val(txtEmployerContShare3.Text)
         txtpart1Total1.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployeeContShare1.Text) + Val(txtPenalDamages1.Text) + Val(txtMiscPaY1.Text) + Val(txtInterest1.Text)
-        txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtMiscPay3.Text)
-        txtPart1Total4.Text = Val(txtEmployerContShare3.Text) + Val(txtpenalDamages4.Text) + Val(txtMiscPay4.Text)
+        txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtInterest10.Text) + Val(txtMiscPay3.Text)
+        txtPart1Total4.Text = Val(txtEmployerContShare3.Text) + Val(txtpenalDamages4.Text) + Val(txtInterest21.Text) + Val(txtMiscPay4.Text)
     End Sub
 
     Private Sub txtIntOnSecu1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIntOnSecu1.TextChanged, txtIntOnSec2.TextChanged
@@ -210,10 +210,9 @@ Partial Public Class frmChallanForEmployeePF
         If cboAY.Text >= "2019-2020" Then
             txtADM1.Text = Math.Round(Val(txtTotalWagesAC1.Text) * 0.005)
             If Val(txtADM1.Text) < 500 Then
-                ' This reads the employee share already in the box. That box is recomputed only at
-                ' the end of this handler, so the 75 or 500 floor follows its value from before
-                ' this change.
-                If Val(txtEmployeeContShare1.Text) = 0 Then
+                ' This uses the employee share this change produces, the sum of employer shares 1
+                ' and 2 set above, so the 75 or 500 floor follows the current wages.
+                If Val(txtEmployerContShare1.Text) + Val(txtEmployerContShare2.Text) = 0 Then
                     txtADM1.Text = "75"
                 Else
                     txtADM1.Text = "500"
@@ -374,7 +373,7 @@ Partial Public Class frmChallanForEmployeePF
                 End If
             Next
         Else
-            For i = 0 To frmOrganisationIndex.sprBranchInfo_Sheet1.NonEmptyRowCount - 1
+            For i = 0 To frmOrganisationIndex.sprSubBranchDetails_Sheet1.NonEmptyRowCount - 1
                 If Not Trim(frmOrganisationIndex.sprSubBranchDetails_Sheet1.Cells(i, 0).Text) = "" Then
                     If cboState.SelectedIndex >= 0 Then
                         If UCase(frmOrganisationIndex.sprSubBranchDetails_Sheet1.Cells(i, 3).Text) = UCase(cboState.Text) Then
