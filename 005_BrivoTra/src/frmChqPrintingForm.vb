@@ -146,7 +146,10 @@ Public Class frmChqPrintingForm
             If cboCheque.SelectedIndex <> -1 And blnDImensionChanged = True Then
                 ' Exit Sub still runs the Finally block, so the form closes whichever answer is
                 ' given.
-                If MsgBox("Do you want to save the dimensions for " & cboCheque.Text & ".?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+                If MsgBox("Do you want to save the dimensions for " & cboCheque.Text & ".?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                    blnDImensionChanged = False
+                    Exit Sub
+                End If
                 Call SaveDimensions()
             End If
         Catch ex As Exception
@@ -213,7 +216,7 @@ Public Class frmChqPrintingForm
 
     End Sub
 
-    Private Sub txtClientTopMargin_TextChanged(sender As Object, e As EventArgs) Handles txtClientLeftMargin.TextChanged, txtClientTopMargin.TextChanged, txtClientTopMargin.TextChanged, txtAmtInWordsleftMargin.TextChanged, txtAmtinWordsTopMargin.TextChanged, txtFigInAmtLeftmargin.TextChanged, txtFigInAmtTopMargin.TextChanged, txtBackTextLeftMargin.TextChanged, txtBackTextTopMargin.TextChanged
+    Private Sub txtClientTopMargin_TextChanged(sender As Object, e As EventArgs) Handles txtClientLeftMargin.TextChanged, txtClientTopMargin.TextChanged, mskDateleftMargin.TextChanged, mskDateTopMargin.TextChanged, txtAmtInWordsleftMargin.TextChanged, txtAmtinWordsTopMargin.TextChanged, txtFigInAmtLeftmargin.TextChanged, txtFigInAmtTopMargin.TextChanged, txtBackTextLeftMargin.TextChanged, txtBackTextTopMargin.TextChanged
         blnUpdate = True
         blnDImensionChanged = True
     End Sub
