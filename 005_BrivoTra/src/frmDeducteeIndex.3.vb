@@ -104,7 +104,7 @@ Partial Public Class frmDeducteeIndex
 Err_Ext:
         TPFormMain.StrSql = Nothing
         TPFormMain.sqlCmdTPForms = Nothing
-        TPFormMain.sqlReaderTPForms.Close()
+        If TPFormMain.sqlReaderTPForms IsNot Nothing Then TPFormMain.sqlReaderTPForms.Close()
         Exit Sub
 Err_Renamed:
         LogError(Err.Description, "frmAI - LoadDeucteeInfo", True)
