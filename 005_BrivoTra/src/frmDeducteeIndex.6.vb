@@ -328,7 +328,7 @@ errHandler:
             MsgBox("Please Update the Details.", MsgBoxStyle.Information)
             Exit Sub
         End If
-        If (lstAssesseeDisplay.Items.Count = 0 OrElse lstAssesseeDisplay.Items.Item(lstAssesseeDisplay.SelectedItems.Item(0).Index).SubItems(4).Text = "<No entries found for selected criteria>") Then
+        If (lstAssesseeDisplay.Items.Count = 0 OrElse lstAssesseeDisplay.Items.Item(0).SubItems(4).Text = "<No entries found for selected criteria>") Then
 
             Cursor = Cursors.Default
             Exit Sub
