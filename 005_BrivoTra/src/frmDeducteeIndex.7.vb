@@ -111,6 +111,7 @@ Partial Public Class frmDeducteeIndex
         End If
         ' Reloading the list removes the deleted entry from view.
         LoadAssesseeList()
+        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub PictureBox3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
