@@ -97,7 +97,7 @@ Partial Public Class frmDeductorOptions
                                     IIf(chkPupulateDeductorAddress.Checked = True, 1, 0).ToString & "," & _
                                     IIf(chkPupulateDeductorAddress.Checked = True, 1, 0).ToString & "," & _
                                     intComputeTDSOnEstimateBasis.ToString & "," & _
-                                    intComputeTDSOnEstimateBasis.ToString & "," & _
+                                    intComputeOnYtoDBasis.ToString & "," & _
                                     intEstablishmentNature.ToString & "," & _
                                     IIf(chkSHowOtherInfoDetailsInMonthlyPayslip.CheckState = CheckState.Checked, 1, 0).ToString & ",'" & _
                                     Replace(strPrefix, "'", "''") & "'," & _
@@ -169,10 +169,10 @@ Partial Public Class frmDeductorOptions
                                     "PopulateCommAddr=" & IIf(chkPupulateDeductorAddress.Checked = True, 1, 0).ToString & ", " & _
                                     "PopulateEstablishmentAddr=" & IIf(chkPupulateDeductorAddress.Checked = True, 1, 0).ToString & "," & _
                                     "ComputeEstimatedTDS=" & intComputeTDSOnEstimateBasis.ToString & "," & _
-                                    "ComputeYtoDTDS=" & intComputeTDSOnEstimateBasis.ToString & "," & _
+                                    "ComputeYtoDTDS=" & IIf(chkComputeTdsOnYtoDBasis.Checked = True, 1, 0).ToString & "," & _
                                     "EstablishmentNature=" & intEstablishmentNature.ToString & ", " & _
                                     "PrintOtherInfoDetailsInPayslip=" & IIf(chkSHowOtherInfoDetailsInMonthlyPayslip.CheckState = CheckState.Checked, 1, 0).ToString & "," & _
-                                    "EmployeeIDPrefix='" & Replace(txtEmployeePrefix.Text, "'", "''") & "'," & _
+                                    "EmployeeIDPrefix='" & Replace(CStr(IIf(chkGenerateEmployeeID.Checked = True, IIf(txtEmployeePrefix.Text = "", "E", txtEmployeePrefix.Text), "")), "'", "''") & "'," & _
                                     "ShowLogo=" & IIf(chkSHowLogoinPayslip.Checked = True, 1, 0).ToString & "," & _
                                     "OrganisationLogo='" & Replace(strPhotoPathToSave, "'", "''") & "', " & _
                                     "PopulateHeadofficeName=" & TPFormMain.intHeadOfficeName.ToString & "," & _
@@ -238,8 +238,8 @@ Partial Public Class frmDeductorOptions
                 TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand(TPFormMain.StrSql, TPFormMain.cnTpForms)
                 TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
                 If Trim(strLogopath) <> "" Then
-                    Dim fstream As New FileStream(strLogopath, FileMode.Open)
-                    Dim PhotoBytes(fstream.Length) As Byte
+                    Using fstream As New FileStream(strLogopath, FileMode.Open)
+                    Dim PhotoBytes(fstream.Length - 1) As Byte
                     fstream.Read(PhotoBytes, 0, fstream.Length)
                     TPFormMain.StrSql = "INSERT INTO [Organisation Logo Details] (DeductorAssesseeNo,OrganisationLogo) VALUES (@DeductorAssesseeNo,@OrganisationLogo)"
                     TPFormMain.sqlCmdTPForms = New SqlClient.SqlCommand(TPFormMain.StrSql, TPFormMain.cnTpForms)
@@ -251,6 +251,7 @@ Partial Public Class frmDeductorOptions
                     ' Clearing the path stops a later save from deleting and re-inserting the same
                     ' file unless a new logo is picked.
                     strLogopath = ""
+                    End Using
                 End If
             End If
             ' Reached only when every save above succeeded. An exception skips it and leaves the
