@@ -7,11 +7,14 @@ Partial Public Class frmDeductorOptions
     ''' </summary>
     Private Sub SaveRecruitementDetails()
         Dim i As Integer
+        Dim trans As SqlClient.SqlTransaction = Nothing
         Try
             ' With no type selected there is no RGroup to match, so nothing is deleted or saved.
             If cboRecruitementType.SelectedIndex = -1 Then Exit Sub
+            trans = cnTpForms.BeginTransaction()
             StrSql = "Delete From [RecruitementAgencyDetails] Where DeductorAssesseeNo=" + intDeductorAssesseeNo.ToString + " And RGroup=@RGroup"
             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdTPForms.Transaction = trans
             ' Concatenating with an empty string turns a Nothing text into an empty string, so the
             ' parameter always carries a value.
             sqlCmdTPForms.Parameters.AddWithValue("@RGroup", "" & cboRecruitementType.Text)
@@ -23,6 +26,7 @@ Partial Public Class frmDeductorOptions
                 If Trim(sprContractorDetails_Sheet1.Cells(i, 0).Text) <> "" Then
                     StrSql = "Insert Into [RecruitementAgencyDetails] (DeductorAssesseeNo,RGroup,Name,Addr1,Addr2,Addr3,City,District,State,PinCode,Email,CellNo) Values (" + intDeductorAssesseeNo.ToString + ",@RGroup,@Name,@Addr1,@Addr2,@Addr3,@City,@District,@State,@PinCode,@Email,@CellNo)"
                     sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                    sqlCmdTPForms.Transaction = trans
                     sqlCmdTPForms.Parameters.AddWithValue("@RGroup", "" & cboRecruitementType.Text)
                     ' Values are cut to fixed lengths before insert, for example a 120-character
                     ' name is stored as its first 100 characters.
@@ -43,17 +47,20 @@ Partial Public Class frmDeductorOptions
                     sqlCmdTPForms = Nothing
                 End If
             Next
+            trans.Commit()
+            ' The flag is cleared only after a successful save, so pressing OK again after a
+            ' failure saves the grid again.
+            blnRecruitementDetailChanged = False
         Catch exp As Exception
-            ' An exception stops the loop, so the delete stays done and only rows inserted before
-            ' the failure remain.
+            ' An exception stops the loop and the delete and any inserts are rolled back, so the
+            ' stored rows stay as they were.
+            If trans IsNot Nothing Then trans.Rollback()
             Errors.LogError(exp.Message, "SaveRecruitementDetails", True)
+            blnExecption = True
 
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            ' The flag is cleared even after a failure, so pressing OK again does not retry unless
-            ' the grid is edited.
-            blnRecruitementDetailChanged = False
         End Try
 
     End Sub
@@ -180,8 +187,8 @@ Partial Public Class frmDeductorOptions
             ' Refreshes the organisation list so it shows the saved settings.
             My.Forms.frmOrganisationIndex.LoadOptions()
         Catch exp As Exception
-            ' Only an exception reaching this handler keeps the form open; failures logged inside
-            ' SaveRecruitementDetails do not reach it, so the form still closes.
+            ' An exception reaching this handler keeps the form open; SaveRecruitementDetails sets
+            ' the same flag when its save fails, so the form also stays open then.
             Errors.LogError(exp.Message, "btnOk_Click", True)
             blnExecption = True
         Finally
