@@ -89,10 +89,10 @@ Public Class frmDeductorPTRegForm
             StrSql = "Select * From [Deductor PT Reg Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " Order By PTState"
             adPTRegistrationDetail = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
             adPTRegistrationDetail.Fill(PTRegistrationDetail, "PTDetails")
-            ' When exactly one row is stored, its values go into the first grid row whatever its
-            ' PTState is. Otherwise each grid row is matched to stored rows by state name, and the
-            ' first match is used.
-            If PTRegistrationDetail.Tables(0).Rows.Count = 1 Then
+            ' When exactly one row is stored and at most one state is listed, its values go into
+            ' the first grid row whatever its PTState is. Otherwise each grid row is matched to
+            ' stored rows by state name, and the first match is used.
+            If PTRegistrationDetail.Tables(0).Rows.Count = 1 And sprStateWisePTRegDetails_Sheet1.NonEmptyRowCount <= 1 Then
                 sprStateWisePTRegDetails_Sheet1.Cells(I, 1).Text = IIf(IsDBNull(PTRegistrationDetail.Tables(0).Rows(0).Item("ProffessionalTaxRegNo")), "", PTRegistrationDetail.Tables(0).Rows(I).Item("ProffessionalTaxRegNo"))
                 sprStateWisePTRegDetails_Sheet1.Cells(I, 2).Text = IIf(IsDBNull(PTRegistrationDetail.Tables(0).Rows(0).Item("BSTRCNo")), "", PTRegistrationDetail.Tables(0).Rows(I).Item("BSTRCNo"))
                 sprStateWisePTRegDetails_Sheet1.Cells(I, 3).Text = IIf(IsDBNull(PTRegistrationDetail.Tables(0).Rows(0).Item("EnrollmentCertificateNo")), "", PTRegistrationDetail.Tables(0).Rows(0).Item("EnrollmentCertificateNo"))
@@ -136,6 +136,7 @@ Public Class frmDeductorPTRegForm
     End Sub
 
     Private Sub btnSavePTDetails_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSavePTDetails.Click
+        Dim trans As SqlClient.SqlTransaction = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Read-only users without admin rights leave without saving, and the form stays open.
@@ -160,15 +161,20 @@ Public Class frmDeductorPTRegForm
                     lstParameters.Add(New SqlClient.SqlParameter("@PTState" & I, If(sprStateWisePTRegDetails_Sheet1.Cells(I, 0).Text, "")))
                 Next
                 If Not StrSql = "" Then
-                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                    ' The batch runs in a transaction, so a failing insert also undoes the delete.
+                    trans = cnTpForms.BeginTransaction()
+                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms, trans)
                     sqlCmdTPForms.Parameters.AddRange(lstParameters.ToArray())
                     ' A timeout of 0 lets the batch run with no time limit.
                     sqlCmdTPForms.CommandTimeout = 0
                     sqlCmdTPForms.ExecuteNonQuery()
+                    trans.Commit()
+                    trans = Nothing
                 End If
             End If
             Me.Close()
         Catch ex As Exception
+            If trans IsNot Nothing Then trans.Rollback()
             LogError(ex.Message, "btnSavePTDetails_Click", True)
         Finally
             StrSql = Nothing
@@ -240,6 +246,7 @@ Public Class frmDeductorPTRegForm
             Case Keys.Delete, Keys.Escape
                 ' Delete and Escape both pass the active row to DeleteRowFromSpread.
                 DeleteRowFromSpread(sprStateWisePTRegDetails, intRow)
+                blnPTDetailsChanged = True
         End Select
     End Sub
 
