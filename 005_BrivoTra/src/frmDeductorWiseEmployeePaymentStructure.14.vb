@@ -50,29 +50,29 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 Select Case strArr(2).ToString
                                     Case "<"
                                         ' In the AND branches of the last row dblSlab must be
-                                        ' strictly above AllFrom, so a value equal to AllFrom pays
-                                        ' nothing here.
-                                        If dblSlab > AllowanceSlab(i)("AllFrom") And dblCheckVal < dblOtherVal Then
+                                        ' at or above AllFrom, so a value equal to AllFrom pays
+                                        ' when the condition holds.
+                                        If dblSlab >= AllowanceSlab(i)("AllFrom") And dblCheckVal < dblOtherVal Then
                                             Return AllowanceSlab(i)("AllPayable")
                                         End If
                                     Case "<="
-                                        If dblSlab > AllowanceSlab(i)("AllFrom") And dblCheckVal <= dblOtherVal Then
+                                        If dblSlab >= AllowanceSlab(i)("AllFrom") And dblCheckVal <= dblOtherVal Then
                                             Return AllowanceSlab(i)("AllPayable")
                                         End If
                                     Case ">"
-                                        If dblSlab > AllowanceSlab(i)("AllFrom") And dblCheckVal > dblOtherVal Then
+                                        If dblSlab >= AllowanceSlab(i)("AllFrom") And dblCheckVal > dblOtherVal Then
                                             Return AllowanceSlab(i)("AllPayable")
                                         End If
                                     Case ">="
-                                        If dblSlab > AllowanceSlab(i)("AllFrom") And dblCheckVal >= dblOtherVal Then
+                                        If dblSlab >= AllowanceSlab(i)("AllFrom") And dblCheckVal >= dblOtherVal Then
                                             Return AllowanceSlab(i)("AllPayable")
                                         End If
                                     Case "="
-                                        If dblSlab > AllowanceSlab(i)("AllFrom") And dblCheckVal = dblOtherVal Then
+                                        If dblSlab >= AllowanceSlab(i)("AllFrom") And dblCheckVal = dblOtherVal Then
                                             Return AllowanceSlab(i)("AllPayable")
                                         End If
                                     Case "<>"
-                                        If dblSlab > AllowanceSlab(i)("AllFrom") And dblCheckVal <> dblOtherVal Then
+                                        If dblSlab >= AllowanceSlab(i)("AllFrom") And dblCheckVal <> dblOtherVal Then
                                             Return AllowanceSlab(i)("AllPayable")
                                         End If
                                 End Select
