@@ -55,7 +55,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         intRowCtr = sprpaymentSummary_Sheet1.ActiveRowIndex
         ' With no active row, or with the non-employee last row active, the first employee is
         ' preselected instead.
-        If intRowCtr = -1 Or intRowCtr = sprpaymentSummary_Sheet1.NonEmptyRowCount - 1 Or intRowCtr > sprpaymentSummary_Sheet1.NonEmptyRowCount Then
+        If intRowCtr = -1 Or intRowCtr = sprpaymentSummary_Sheet1.NonEmptyRowCount - 1 Or intRowCtr >= sprpaymentSummary_Sheet1.NonEmptyRowCount Then
             cboEmployeeName.SelectedIndex = 0
         Else
             cboEmployeeName.SelectedIndex = intRowCtr
@@ -211,7 +211,7 @@ L1:
         intRowCount1 = sprLoanAdjustment_Sheet1.ActiveRowIndex
         intRowCount2 = sprpaymentSummary_Sheet1.ActiveRowIndex
 
-        If intRowCount1 < sprLoanAdjustment_Sheet1.NonEmptyRowCount Then
+        If e.KeyCode = Keys.Delete And intRowCount1 < sprLoanAdjustment_Sheet1.NonEmptyRowCount Then
             If MsgBox("This will delete the adjustment for selected month." + vbCrLf + "Do you want to continue?", vbYesNo + vbInformation) = vbNo Then Exit Sub
 
             StrSql = "Delete From [Loan Adjustment Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
@@ -219,6 +219,7 @@ L1:
                      " And MonthAdjusted=@MonthAdjusted" & _
                      " And FY=@FY"
 
+            Err.Clear()
             CheckDatabaseConnection()
             sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
             sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", sprpaymentSummary_Sheet1.Cells(intRowCount2, 0).Text.ToString)
@@ -228,6 +229,10 @@ L1:
             sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(sprLoanAdjustment_Sheet1.Cells(intRowCount1, 0).Text, 4))
             sqlCmdTPForms.CommandTimeout = 0
             sqlCmdTPForms.ExecuteNonQuery()
+            If Err.Number <> 0 Then
+                Errors.LogError(Err.Description, "frmDeductorWiseEmployeePaymentStructure - sprLoanAdjustment_KeyDown", True)
+                Exit Sub
+            End If
 
             ' The grid row is removed after the database delete so the sheet matches the table
             ' without a reload.
@@ -302,9 +307,9 @@ L1:
 
         Select Case frmOrganisationIndex.varRUSDA
             Case frmOrganisationIndex.RUSDA.Show_R
-                StrSql = StrSql & " And (ERUA=1 Or ERUA Is Null)"
+                strCondition = strCondition & " And (ERUA=1 Or ERUA Is Null)"
             Case frmOrganisationIndex.RUSDA.Show_U
-                StrSql = StrSql & " And ERUA=0"
+                strCondition = strCondition & " And ERUA=0"
         End Select
 
         intSelectedCtrl = cboPFStatus.SelectedIndex
