@@ -46,10 +46,10 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         '************** Check DB Connection Start ********************
         CheckDatabaseConnection()
         '************** Check DB Connection End **********************
-        If MsgBox("This will delete all the Attendance & Payment Details for the Month of : " & cboMonth.Text & " & import the Attendance from Monthly Attendance Register. Weekday Off will be considered as unpaid leaves for the Employees on Daily Wages basis." & vbCrLf & "Do you want to continue?", vbInformation + vbYesNo) = vbNo Then Exit Sub
+        If MsgBox("This will delete all the Attendance & Payment Details for the Month of : " & cboMonth.Text & " & import the Attendance from Monthly Attendance Register. Weekday Off will be considered as unpaid leaves for the Employees on Daily Wages basis." & vbCrLf & "Do you want to continue?", vbInformation + vbYesNo) = vbNo Then GoTo Label_10
 
         ' The grid is left untouched when the user declines or when it has no rows.
-        If sprAttaindenceReg_Sheet1.NonEmptyRowCount = 0 Then Exit Sub
+        If sprAttaindenceReg_Sheet1.NonEmptyRowCount = 0 Then GoTo Label_10
 
         ' Clears two computed columns starting at column 5 for every filled row, keeping
         ' formatting.
@@ -253,7 +253,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 ' Statuses 11 and 2 return 0.5 without charging leave.
                                 If IIf(IsDBNull(dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AlternateReqStatus")), 0, dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AlternateReqStatus")) > 0 Then
                                     If dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AlternateReqStatus") = 1 Then
-                                        If dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceStatus") = dsAttendanceCodeCount.Tables(0).Select("AttCodeType='First Halfday Present Mark'")(0).ItemArray(0).ToString Or dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceStatus") = dsAttendanceCodeCount.Tables(0).Select("AttCodeType='Second Halfday Present Mark'")(0).ItemArray(1).ToString Then
+                                        If dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceStatus") = dsAttendanceCodeCount.Tables(0).Select("AttCodeType='First Halfday Present Mark'")(0).ItemArray(1).ToString Or dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceStatus") = dsAttendanceCodeCount.Tables(0).Select("AttCodeType='Second Halfday Present Mark'")(0).ItemArray(1).ToString Then
                                             intBalHalfdaypresent = intBalHalfdaypresent + 0.5
                                             strLeaveType = IIf(IsDBNull(dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("LeaveType")), "", dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("LeaveType"))
                                             dblAval2 = 0.5
@@ -320,7 +320,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 ' The window runs from 30 days before the absent day up to and
                                 ' including it, newest first. Row 0 is the absent day itself,
                                 ' which is why the walk below starts at index 1.
-                                StrSql = "Select AttendanceStatus,AttendanceDate,AttendanceCodeID,RequestID,TotalWorkinhHr,Convert(varchar,AttendanceDate,103) As AttDate From [Daily Attendance Register] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  EmployeeID=@EmployeeID And Convert(varchar,AttendanceDate,103)>= convert(varchar,'" & dtePeriodFrom2.ToString("dd/MM/yyyy") & "',103) And Convert(varchar,AttendanceDate,103)<= Convert(varchar, '" & dtePeriodTill.ToString("dd/MM/yyyy") & "',103) Order By AttendanceDate DESC"
+                                StrSql = "Select AttendanceStatus,AttendanceDate,AttendanceCodeID,RequestID,TotalWorkinhHr,Convert(varchar,AttendanceDate,103) As AttDate From [Daily Attendance Register] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  EmployeeID=@EmployeeID And Convert(datetime,AttendanceDate,103)>= Convert(datetime,'" & dtePeriodFrom2.ToString("dd/MM/yyyy") & "',103) And Convert(datetime,AttendanceDate,103)<= Convert(datetime,'" & dtePeriodTill.ToString("dd/MM/yyyy") & "',103) Order By AttendanceDate DESC"
                                 dsPreviousAttendance.Clear()
                                 '************** Check DB Connection Start ********************
                                 CheckDatabaseConnection()
@@ -364,7 +364,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                             If UCase(Trim(strLeaveType)) = UCase(Trim(sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, h).Text)) Then
                                                 dblAval2 = dblAval2 + Val(sprAttaindenceReg_Sheet1.Cells(intRow, h + (intPaidLeavesbalanceColumn - 8)).Text)
 
-                                                If Val(sprAttaindenceReg_Sheet1.Cells(intRow, h).Text) <= dblAval2 Then
+                                                If dblAval2 <= Val(sprAttaindenceReg_Sheet1.Cells(intRow, h).Text) Then
 
                                                     sprAttaindenceReg_Sheet1.Cells(intRow, h + (intPaidLeavesbalanceColumn - h)).Text = dblAval2
                                                     sprAttaindenceReg_Sheet1.Cells(intRow, h).Text = Val(sprAttaindenceReg_Sheet1.Cells(intRow, h).Text) - dblAval2
@@ -434,7 +434,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 If (dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceCodeID") = dsAttendanceCodeCount.Tables(0).Select("AttCodeType='Absent Mark'")(0).ItemArray(0).ToString Or dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceStatus") = "0") And dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("RequestID") <> dsAttendanceCodeCount.Tables(0).Select("AttCodeType='Compensatory Off'")(0).ItemArray(0).ToString Then
                                     dtePeriodTill = dsAttendance_Multi_Right.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceDate")
                                     Dim dtePeriodFrom2 As Date = dtePeriodTill.AddDays(-30)
-                                    StrSql = "Select AttendanceStatus,AttendanceDate,AttendanceCodeID,RequestID,TotalWorkinhHr,Convert(varchar,AttendanceDate,103) As AttDate From [Daily Attendance Register] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  EmployeeID=@EmployeeID And Convert(varchar,AttendanceDate,103)>= Convert(varchar,'" & dtePeriodFrom2.ToString("dd/MM/yyyy") & "',103) And Convert(varchar,AttendanceDate,103)<=convert(varchar,'" & dtePeriodTill.ToString("dd/MM/yyyy") & "',103) Order By AttendanceDate DESC"
+                                    StrSql = "Select AttendanceStatus,AttendanceDate,AttendanceCodeID,RequestID,TotalWorkinhHr,Convert(varchar,AttendanceDate,103) As AttDate From [Daily Attendance Register] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  EmployeeID=@EmployeeID And Convert(datetime,AttendanceDate,103)>= Convert(datetime,'" & dtePeriodFrom2.ToString("dd/MM/yyyy") & "',103) And Convert(datetime,AttendanceDate,103)<=Convert(datetime,'" & dtePeriodTill.ToString("dd/MM/yyyy") & "',103) Order By AttendanceDate DESC"
                                     dsPreviousAttendance.Clear()
                                     Dim adpAttendanceStructure3 As New SqlDataAdapter(StrSql, cnTPForms)
                                     adpAttendanceStructure3.SelectCommand.Parameters.AddWithValue("@EmployeeID", sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString)
@@ -460,7 +460,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         Next
                     End If
                     'Holiday Deduction End
-                    lngWeekday = IIf(IsDBNull(dsAttendance_Multi_Right.Tables(0).Compute("Sum(LateCount)", "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & "")), 0, dsAttendance_Multi_Right.Tables(0).Compute("Sum(LateCount)", "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " ")) + IIf(IsDBNull(dsAttendance_Multi_Right.Tables(0).Compute("Sum(EarlyCount)", "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " ")), 0, dsAttendance_Multi_Right.Tables(0).Compute("Sum(EarlyCount)", "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " "))
+                    lngWeekday = IIf(IsDBNull(dsAttendanceCode.Tables(0).Compute("Sum(LateCount)", "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & "")), 0, dsAttendanceCode.Tables(0).Compute("Sum(LateCount)", "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " ")) + IIf(IsDBNull(dsAttendanceCode.Tables(0).Compute("Sum(EarlyCount)", "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " ")), 0, dsAttendanceCode.Tables(0).Compute("Sum(EarlyCount)", "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " "))
                     ' Late and early marks are added together before the rule thresholds are
                     ' applied.
                     If lngWeekday > 0 Then
@@ -485,6 +485,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                             End If
                             strArray = strArray & " And ShiftID=" & intShift1.ToString & ""
+                            l = 0 : k = 0
                             If dsShiftrule.Tables(0).Select(strArray).Length > 0 Then
                                 ' A null threshold counts as 0. A zero full-day threshold adds no
                                 ' full-day deduction.
@@ -499,8 +500,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 intBalHalfdaypresent = intBalHalfdaypresent + Int(lngWeekday / l)
                                 dblLateMarkDays = dblLateMarkDays + Int(lngWeekday / l)
                             End If
-                            If (lngWeekday - (Int(lngWeekday / l) * l)) >= k Then
-                                lngWeekday = lngWeekday - (Int(lngWeekday / l) * l)
+                            If l > 0 Then lngWeekday = lngWeekday - (Int(lngWeekday / l) * l)
+                            If lngWeekday >= k Then
                                 If k > 0 Then
                                     intBalHalfdaypresent = intBalHalfdaypresent + (Int(lngWeekday / k) / 2)
                                     dblLateMarkDays = dblLateMarkDays + (Int(lngWeekday / k) / 2)
@@ -510,34 +511,6 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                     End If
 
-                    If blnShowOvertimeColumn Then
-                        If dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5").Length > 0 Then
-                            For intOVERRow As Integer = 0 To dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5").Length - 1
-                                dblOTHoliday = dblOTHoliday + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=5")(intOVERRow).Item("ExtraWorkingHr")))
-                            Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForHoliday).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTHoliday))
-                        End If
-                        If dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3").Length > 0 Then
-                            For intBWOFFRow As Integer = 0 To dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3").Length - 1
-                                dblOTWeekDayOff = dblOTWeekDayOff + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=3")(intBWOFFRow).Item("ExtraWorkingHr")))
-                            Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayoff).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTWeekDayOff))
-                        End If
-
-                        If dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16").Length > 0 Then
-                            For intBWHOD As Integer = 0 To dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16").Length - 1
-                                dblOTWeekDayCumHoliday = dblOTWeekDayCumHoliday + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID=16")(intBWHOD).Item("ExtraWorkingHr")))
-                            Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOTHRSColumnForWeekDayCumHoliday).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTWeekDayCumHoliday))
-                        End If
-
-                        If dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16").Length > 0 Then
-                            For intNFHRow As Integer = 0 To dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16").Length - 1
-                                dblOTOther = dblOTOther + frmImportAttendance.ConvertHoursToMinits(CDbl(dsAttendance_Multi_Right.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AttendanceCodeID <> 5 And AttendanceCodeID <> 3 And AttendanceCodeID <> 16")(intNFHRow).Item("ExtraWorkingHr")))
-                            Next
-                            sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeHrsColumn).Text = frmImportAttendance.ConvertMinitsToHour(CInt(dblOTOther))
-                        End If
-                    End If
                     ' With no working days left after the adjustments, no paid offs are granted.
                     If intWorkingDaysForMonth = 0 Then intPaidOFF = 0
                     sprAttaindenceReg_Sheet1.Cells(intRow, 8).Text = intPaidOFF
@@ -651,7 +624,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                             If (dsAttendanceCode.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceCodeID") = dsAttendanceCodeCount.Tables(0).Select("AttCodeType='Absent Mark'")(0).ItemArray(0).ToString) And dsAttendanceCode.Tables(0).Select(strArray, strArray2)(o).Item("RequestID") <> dsAttendanceCodeCount.Tables(0).Select("AttCodeType='Compensatory Off'")(0).ItemArray(0).ToString Then
                                 dtePeriodTill = dsAttendanceCode.Tables(0).Select(strArray, strArray2)(o).Item("AttendanceDate")
                                 Dim dtePeriodFrom2 As Date = dtePeriodTill.AddDays(-30)
-                                StrSql = "Select AttendanceStatus,AttendanceDate,AttendanceCodeID,RequestID,TotalWorkinhHr,Convert(varchar,AttendanceDate,103) As AttDate From [Daily Attendance Register] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  EmployeeID=@EmployeeID And Convert(varchar,AttendanceDate,103)>= convert(varchar,'" & dtePeriodFrom2.ToString("dd/MM/yyyy") & "',103) And Convert(varchar,AttendanceDate,103)<= COnvert(varchar,'" & dtePeriodTill.ToString("dd/MM/yyyy") & "',103) Order By AttendanceDate DESC"
+                                StrSql = "Select AttendanceStatus,AttendanceDate,AttendanceCodeID,RequestID,TotalWorkinhHr,Convert(varchar,AttendanceDate,103) As AttDate From [Daily Attendance Register] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  EmployeeID=@EmployeeID And Convert(datetime,AttendanceDate,103)>= Convert(datetime,'" & dtePeriodFrom2.ToString("dd/MM/yyyy") & "',103) And Convert(datetime,AttendanceDate,103)<= Convert(datetime,'" & dtePeriodTill.ToString("dd/MM/yyyy") & "',103) Order By AttendanceDate DESC"
                                 dsPreviousAttendance.Clear()
                                 '************** Check DB Connection Start ********************
                                 CheckDatabaseConnection()
@@ -734,6 +707,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                             End If
                             strArray = strArray & " And ShiftID=" & intShift1.ToString & ""
 
+                            l = 0 : k = 0
                             If dsShiftrule.Tables(0).Select(strArray).Length > 0 Then
                                 l = IIf(IsDBNull(dsShiftrule.Tables(0).Select(strArray)(0).Item("FullDayLateMark")), 0, dsShiftrule.Tables(0).Select(strArray)(0).Item("FullDayLateMark"))
                                 k = IIf(IsDBNull(dsShiftrule.Tables(0).Select(strArray)(0).Item("HalfDayLateMark")), 0, dsShiftrule.Tables(0).Select(strArray)(0).Item("HalfDayLateMark"))
