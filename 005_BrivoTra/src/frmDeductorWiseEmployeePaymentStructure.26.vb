@@ -70,6 +70,11 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             ' In hourly mode this variable holds the full-day working hours, not a day count; it
             ' is the divisor that turns hours into days below. A null result becomes 0.
             dblMonthdays = IIf(IsDBNull(sqlCmdTPForms.ExecuteScalar), 0, sqlCmdTPForms.ExecuteScalar)
+            If dblMonthdays <= 0 Then
+                MsgBox("Full day working hours are not set in Manual Attendance Codes for this deductor.", vbInformation + vbOKOnly)
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             StrSql = "Select EmployeeID,ExtraWorkingHr,WorkingHr,AttCodeID From [Manual Daily Attendance] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString _
                         & " And Convert(datetime,AttendanceDate,103)>= Convert(datetime,@PeriodFrom,103)" _
                         & " And  Convert(datetime,AttendanceDate,103)<= Convert(datetime,@PeriodTo,103)" _
