@@ -148,7 +148,7 @@ L1:
             ' 5 on the employee row.
             If sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 5).Locked = True Then
                 MsgBox("Payslip is prepared for " & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 1).Text & ",can't delete the arrears details.", MsgBoxStyle.Information)
-                Exit Sub
+                GoTo L0
             Else
                 Dim intRowNoArrears As Integer = sprArrears_Sheet1.GetSelections()(0).Row()
                 Dim intSelectedArrearsRowCount As Integer = sprArrears_Sheet1.GetSelections()(0).RowCount()
@@ -157,7 +157,7 @@ L1:
                 ' and 4 and stops before 5.
                 intSelectedArrearsRowCount = intSelectedArrearsRowCount + intRowNoArrears
                 If MsgBox("This will delete the Arrears Details for selected Month(s)." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = vbNo Then
-                    Exit Sub
+                    GoTo L0
                 End If
 
                 Dim lstArrearsParameters As New List(Of SqlParameter)
@@ -262,7 +262,7 @@ L1:
             ' filled.
             sprArrears_Sheet1.RowCount = 0
             sprArrears_Sheet1.RowCount = 50
-            If Trim(mskArrearsToFY.Text) <> "    -    " Then
+            If Trim(mskArrearsToFY.Text) <> "-" Then
                 If mskArrearsToFY.Text > cboFinancialYear.Text Then
                     MsgBox("You can not receive Arrears for future F.Y.", MsgBoxStyle.Information)
                     mskArrearsToFY.Text = cboFinancialYear.Text
@@ -318,9 +318,9 @@ L1:
                     inti = inti + 1
                     sprArrears_Sheet1.Cells(j - 1, 1).Text = cboArrearsReceivedFrom.Items(inti)
                     sprArrears_Sheet1.Cells(j - 1, 2).Text = Arrearsfy
-                    ' The day count uses the first year of the FY text. The year 1999 only serves
-                    ' to turn the month name into a month number.
-                    sprArrears_Sheet1.Cells(j - 1, 0).Text = Date.DaysInMonth(Microsoft.VisualBasic.Left(Arrearsfy, 4), Month(DateValue("01/" & cboArrearsReceivedFrom.Items(inti) & "/1999"))).ToString
+                    ' The day count uses the calendar year of the month within the FY text. The
+                    ' year 1999 only serves to turn the month name into a month number.
+                    sprArrears_Sheet1.Cells(j - 1, 0).Text = Date.DaysInMonth(IIf(inti > IIf(cboMonth.Items(0) = "APR", 8, 9), Microsoft.VisualBasic.Right(Arrearsfy, 4), Microsoft.VisualBasic.Left(Arrearsfy, 4)), Month(DateValue("01/" & cboArrearsReceivedFrom.Items(inti) & "/1999"))).ToString
                     ' After the last month in the list, the index wraps to the first month and the
                     ' FY moves forward: "2023-2024" becomes "2024-2025".
                     If inti = cboArrearsReceivedFrom.Items.Count - 1 Then
