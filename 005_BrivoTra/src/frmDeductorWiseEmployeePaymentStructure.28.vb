@@ -14,6 +14,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         On Error GoTo Err_Handler
         Me.Cursor = Cursors.WaitCursor
         If cboArrearsPayScale.SelectedIndex = -1 Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
         Dim dblBasicPayDiff As Double
@@ -200,6 +201,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             If Trim(sprArrears_Sheet1.Cells(intRowCount, 1).Text) <> "" And Trim(sprArrears_Sheet1.Cells(intRowCount, 2).Text) <> "" Then
                 lngGrossSalary = 0
                 lngGrossSalaryForESIC = 0
+                lnESICFund = 0
                 ' Clears every column from 3 onward. Days, month and year stay as entered, and
                 ' stale PF and ESIC values from an earlier pass are removed.
                 sprArrears_Sheet1.ClearRange(intRowCount, 3, 1, sprArrears_Sheet1.ColumnCount, True)
@@ -257,6 +259,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 i = sprArrears_Sheet1.Columns(intCount).Label
                                 dblPayslipAmnt = IIf(IsDBNull(dsPaySlips.Tables(0).Select(strSalaryMonth)(0).Item(i)), 0, dsPaySlips.Tables(0).Select(strSalaryMonth)(0).Item(i))
                                 arr = Split(sprArrears_Sheet1.Columns(intCount).Tag, "&")
+                                Arr1 = Split(sprArrears_Sheet1.ColumnHeader.Columns(intCount).Tag, "&")
                                 dblAmount = IIf(IsDBNull(dsPayScale.Tables(0).Select(strKeyID)(0).Item(i)), 0, dsPayScale.Tables(0).Select(strKeyID)(0).Item(i))
                                 ' The paid amount is kept in the cell's Tag alongside the arrears
                                 ' shown in its text.
@@ -269,6 +272,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 Else
                                     If Microsoft.VisualBasic.Left(Trim(arr(1)), 1) = "1" Then
                                         blnChecked = True
+                                    Else
+                                        blnChecked = False
                                     End If
                                 End If
                                 If blnChecked Then
@@ -283,7 +288,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                     End If
 
                                 ElseIf dsAllowanceSlab.Tables(0).Select("SlabAlliwance='" & sprArrears_Sheet1.Columns(intCount).Label & "' And SlabDate<='" & datPayScaleMonth & "'").Length > 0 And (frmOrganisationIndex.cboOfficeType.Text = "Stand Alone" Or FeaturesCollection.Tables(0).Select("FeatureID='" & EncryptString("2") & "'").Length = 0) Then
-                                    If Array.BinarySearch(strToCalculatePF, i) >= 0 Then
+                                    If Array.IndexOf(strToCalculatePF, i) >= 0 Then
                                         dblActualAmnt = 0
                                     Else
                                         ' Transport Allowance for deductor type index 0 takes the
@@ -317,7 +322,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 ElseIf FeaturesCollection.Tables(0).Select("FeatureID='" & EncryptString("2") & "'").Length > 0 And dsAllowanceSlab.Tables(0).Select("SlabAlliwance='" & sprArrears_Sheet1.Columns(intCount).Label & "' And SlabDate<='" & datPayScaleMonth & "' And Branch='" & strBranch & "'").Length > 0 Then
 
 
-                                    If Array.BinarySearch(strToCalculatePF, i) >= 0 Then
+                                    If Array.IndexOf(strToCalculatePF, i) >= 0 Then
 
                                         dblActualAmnt = 0
                                     Else
@@ -353,11 +358,14 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                     Else
 
                                         ' The revised amount is prorated over the payslip's
-                                        ' WorkingDays. A null value reads as 0, and Double
-                                        ' division by 0 gives Infinity or NaN rather than an
-                                        ' error. Example: 30000 / 30 * 28 = 28000, less 26000
+                                        ' WorkingDays. A null or zero value falls back to the
+                                        ' calendar days of the arrears month. Example: 30000 /
+                                        ' 30 * 28 = 28000, less 26000
                                         ' paid, leaves 2000.
                                         intnoOfDaysInMonth = IIf(IsDBNull(dsPaySlips.Tables(0).Select(strSalaryMonth)(0).Item("WorkingDays")), 0, dsPaySlips.Tables(0).Select(strSalaryMonth)(0).Item("WorkingDays"))
+                                        If intnoOfDaysInMonth = 0 Then
+                                            intnoOfDaysInMonth = Date.DaysInMonth(Year(datArrears), Month(datArrears))
+                                        End If
 
                                         dblActualAmnt = dblAmount / intnoOfDaysInMonth
                                         dblActualAmnt = Math.Round(dblActualAmnt * Val(sprArrears_Sheet1.Cells(intRowCount, 0).Text), 2)
