@@ -14,7 +14,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End If
 
 
-        If blnReadOnly And blnAdminLevel = True Then
+        If blnReadOnly And blnAdminLevel = False Then
             Exit Sub
         End If
         ' Cheques are taken only from the payment summary grid, so nothing happens while the
@@ -32,6 +32,13 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End If
         strCheckDate = InputBox("Enter the Date for which you want to prepare the Cheque(s)." & vbCrLf & "Date should be from Salary Sheet.", "TaxPro Enterprize", "")
         If IsDate(strCheckDate) = False Then
+            Exit Sub
+        End If
+        Dim strChqDate As String
+        ' The cheque date is free text that defaults to today's date. It is stored as typed;
+        ' only an empty entry stops the run.
+        strChqDate = InputBox("Enter the Date to be printed on Cheque.", "TaxPro EnterPrize", Format(Today, "dd/MM/yyyy"))
+        If strChqDate = "" Then
             Exit Sub
         End If
 
@@ -91,10 +98,6 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             Exit Sub
         End If
         ReDim Preserve EmpCheQueInfo(intCheckCount - 1)
-        Dim strChqDate As String
-        ' The cheque date is free text that defaults to today's date. It is stored as typed
-        ' without being checked.
-        strChqDate = InputBox("Enter the Date to be printed on Cheque.", "TaxPro EnterPrize", Format(Today, "dd/MM/yyyy"))
 
         ' This clears the whole table, not only this deductor's rows, so it holds just this batch.
         StrSql = "Delete From [Report Check Table]"
@@ -159,7 +162,7 @@ L1:
         End If
         Me.Cursor = Cursors.WaitCursor
         If blnReadOnly And blnAdminLevel = False Then
-            Exit Sub
+            GoTo Err_Handler
         End If
         CheckDatabaseConnection()
         Select Case Me.ActiveControl.Name
@@ -167,7 +170,7 @@ L1:
                 intLoopCheck = sprAttaindenceReg_Sheet1.ActiveRowIndex
                 ' The loop starts at the active row, so selected rows above it are not visited.
                 If intLoopCheck = -1 Or intLoopCheck > sprAttaindenceReg_Sheet1.NonEmptyRowCount Then Exit Sub
-                If MsgBox("This will delete the Attaindance & Payment details for selected row(s)." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub
+                If MsgBox("This will delete the Attaindance & Payment details for selected row(s)." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then GoTo Err_Handler
                 StrSql = ""
                 sqlCmdTPForms = New SqlClient.SqlCommand()
                 ' The shared parameters are added once. Each employee gets its own parameter named
@@ -207,7 +210,7 @@ L1:
                 intLoopCheck = sprpaymentSummary_Sheet1.ActiveRowIndex
                 ' The last non-empty row is excluded here, as in cheque printing.
                 If intLoopCheck = -1 Or intLoopCheck > sprpaymentSummary_Sheet1.NonEmptyRowCount - 2 Then Exit Sub
-                If MsgBox("Do you want to delete the selected row(s).", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub
+                If MsgBox("Do you want to delete the selected row(s).", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then GoTo Err_Handler
                 For intLoopCheck = intLoopCheck To sprpaymentSummary_Sheet1.NonEmptyRowCount - 2
                     ' StrSql is reset for every row, so rows that are unselected or already paid
                     ' run no command.
@@ -341,6 +344,9 @@ L1:
                 strSearch = InputBox("Enter the Employee Name to Search.", "", "")
                 If strSearch = "" Then Exit Sub
                 sprpaymentSummary.Search(0, strSearch, False, False, False, True, 0, 0, 3, 3, intFoundRow, intFoundColumn)
+                If Not (intFoundRow = -1) And Not (intFoundColumn = -1) Then
+                    sprpaymentSummary_Sheet1.SetActiveCell(intFoundRow, intFoundColumn)
+                End If
 
         End Select
 Err_Handler:
