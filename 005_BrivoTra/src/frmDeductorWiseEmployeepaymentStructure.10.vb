@@ -129,7 +129,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             sprpaymentSummary_Sheet1.ColumnHeader.Rows(1).Height = 40
             sprpaymentSummary_Sheet1.ColumnHeader.Rows(2).Visible = True
             sprpaymentSummary_Sheet1.ColumnHeader.Rows(2).Height = 1
-            sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, 0).Text = "Employee Name"
+            sprpaymentSummary_Sheet1.ColumnHeader.Cells(0, 1).Text = "Employee Name"
             sprpaymentSummary_Sheet1.Columns(1).Width = 159
             sprpaymentSummary_Sheet1.Columns(1).AllowAutoFilter = True
             sprpaymentSummary_Sheet1.ColumnHeader.Cells(0, 0).RowSpan = 2
@@ -316,7 +316,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                     End If
                                     sprArrears_Sheet1.Columns(intArrearColumnCount).Label = sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, intColumn).Text
                                     sprArrears_Sheet1.Columns(intArrearColumnCount).CellType = nCol
-                                    sprArrears_Sheet1.Columns(intArrearColumnCount).Width = sprpaymentSummary_Sheet1.Columns(intArrearColumnCount).GetPreferredWidth()
+                                    sprArrears_Sheet1.Columns(intArrearColumnCount).Width = sprpaymentSummary_Sheet1.Columns(intColumn).GetPreferredWidth()
                                     sprArrears_Sheet1.Columns(intArrearColumnCount).Tag = 0
                                     If sprpaymentSummary_Sheet1.ColumnHeader.Cells(1, intColumn).Tag = 1 Then
                                         sprArrears_Sheet1.Columns(intArrearColumnCount).Tag = 1
@@ -1128,7 +1128,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End If
 
         sprpaymentSummary_Sheet1.ColumnHeader.Cells(0, intColumn).RowSpan = 2
-        sprpaymentSummary_Sheet1.ColumnHeader.Cells(0, intColumn).Text = "Paid Holidays"
+        sprpaymentSummary_Sheet1.ColumnHeader.Cells(0, intColumn).Text = "Lay Off"
         sprpaymentSummary_Sheet1.Columns(intColumn).CellType = nCol
         sprpaymentSummary_Sheet1.Columns(intColumn).Locked = True
         If blnAdminLevel = False Then
