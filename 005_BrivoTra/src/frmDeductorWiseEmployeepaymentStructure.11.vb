@@ -1,7 +1,7 @@
 Partial Public Class frmDeductorWiseEmployeepaymentStructure
     Inherits Form
 
-    Private Function ComputeAllowanceSlabOfPreviousMonth(ByVal AllowanceSlabFormula As String, ByVal I As Integer, ByVal strLastPayScaleFilter As String, ByVal strLastPayScaleOrder As String, ByVal dblUnpaidLeaves As Double, Optional ByVal intPos As Integer = 0)
+    Private Function ComputeAllowanceSlabOfPreviousMonth(ByVal AllowanceSlabFormula As String, ByVal I As Integer, ByVal strLastPayScaleFilter As String, ByVal strLastPayScaleOrder As String, ByVal dblUnpaidLeaves As Double, Optional ByRef intPos As Integer = 0)
         ' If any statement fails, such as a pay head that is not a column of the table, that
         ' statement is skipped and evaluation carries on.
         On Error Resume Next
@@ -30,6 +30,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         ' in the given order. If no row matches, the term is skipped and tc is
                         ' left unchanged.
                         If dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder).Length > 0 Then
+                            dblAmount = 0
                             dblAmount = IIf(IsDBNull(dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I + 1))), 0, dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I + 1)))
                             ' A null or non-positive amount counts as 0. Otherwise it is prorated
                             ' over 30 days: 9000 with 2 unpaid leave days gives 600.
@@ -47,6 +48,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         I = I + 1
                     Else
                         If dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder).Length > 0 Then
+                            dblAmount = 0
                             dblAmount = IIf(IsDBNull(dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I + 1))), 0, dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I + 1)))
                             tc = tc - (IIf(dblAmount <= 0, 0, ((dblAmount / 30) * dblUnpaidLeaves)))
                         End If
@@ -63,6 +65,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         I = I + 1
                     Else
                         If dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder).Length > 0 Then
+                            dblAmount = 0
                             dblAmount = IIf(IsDBNull(dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I + 1))), 0, dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I + 1)))
                             tc = tc * (IIf(dblAmount <= 0, 0, ((dblAmount / 30) * dblUnpaidLeaves)))
                         End If
@@ -78,8 +81,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         I = I + 1
                     Else
                         If dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder).Length > 0 Then
+                            dblAmount = 0
                             dblAmount = IIf(IsDBNull(dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I + 1))), 0, dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I + 1)))
-                            tc = tc / (IIf(dblAmount <= 0, 0, ((dblAmount / 30) * dblUnpaidLeaves)))
+                            If dblAmount > 0 AndAlso dblUnpaidLeaves <> 0 Then tc = tc / ((dblAmount / 30) * dblUnpaidLeaves)
                         End If
                         I = I + 1
 
@@ -102,6 +106,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                     Else
                         If dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder).Length > 0 Then
+                            dblAmount = 0
                             dblAmount = IIf(IsDBNull(dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I))), 0, dsPayScale.Tables(0).Select(strLastPayScaleFilter, strLastPayScaleOrder)(0).Item(strActualFormula(I)))
                             tc = (IIf(dblAmount <= 0, 0, ((dblAmount / 30) * dblUnpaidLeaves)))
                         End If
