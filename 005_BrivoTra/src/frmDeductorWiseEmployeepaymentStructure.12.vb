@@ -35,7 +35,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 Case "+"
                     If arr(I + 1) = "(" Then
                         ' The bracket's first token is two ahead, past the operator and the "(".
-                        ComputeAllowanceSlab = ComputeAllowanceSlab + ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos)
+                        intPos = arr.Length
+                        ComputeAllowanceSlab = ComputeAllowanceSlab + ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, strFilter, strSortOrder, dblPresentDays, dblWorkingDays, intPreviousPayScaleDays, strPreviousFilter, strPreviousSortOrder)
                         I = intPos
                     ElseIf IsNumeric(arr(I + 1)) Then
                         ' A numeric token is taken as a literal, so it never reaches the column or
