@@ -10,8 +10,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 #Region "Calculating Allowance Slab - Arrears"
 
     Private Function ComputeArrearsSlab(ByVal AllowanceSlabFormula As String, ByVal I As Integer, ByVal intEmployeeRow As Integer, Optional ByRef intPos As Integer = 0)
-        ' Runtime errors do not stop the function; execution continues at the next statement.
-        On Error Resume Next
+        ' Runtime errors are not handled here; they pass to the caller.
+        On Error GoTo 0
 
         Dim arrFormula() As Object
         Dim dblArrearsTotal As Double
