@@ -392,6 +392,7 @@ Partial Module DBPatches
         ' error is skipped like any other step above.
         scriptReader = File.OpenText(Application.StartupPath & "\TPSVT.sql")
         fileReader = scriptReader.ReadToEnd()
+        scriptReader.Close()
         ' SqlCommand cannot run the GO separator, so each GO following a line break becomes a
         ' semicolon and the whole file runs as one batch. The text comparison also catches
         ' lower-case go.
