@@ -115,6 +115,26 @@ Public Class PatcherTests
     End Sub
 
     <Fact>
+    Public Sub PatchRunOnAMonthFirstMachineDatesTheProfessionTaxSlabsFromFirstApril2008()
+        ' The base [PT Slabs Details] has no PTWEF, so the 9.4.0 step adds it and dates every slab 1 April 2008.
+        Using con As SqlConnection = Open()
+            Exec(con, "Insert Into [PT Slabs Details] (DeductorAssesseeNo, State, intRowNO, FromRs, ToRs, PtPayable) Values (1, 'Maharashtra', '1', '0', '5000', '0')")
+            Exec(con, "Insert Into [PT Slabs Details] (DeductorAssesseeNo, State, intRowNO, FromRs, ToRs, PtPayable) Values (1, 'Maharashtra', '2', '5001', '10000', '175')")
+        End Using
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            PatchRun()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal({"Database updated to 10.0.0"}, Messages)
+        Assert.Equal(New Date(2008, 4, 1), CDate(Scalar("Select Min(PTWEF) From [PT Slabs Details]")))
+        Assert.Equal(New Date(2008, 4, 1), CDate(Scalar("Select Max(PTWEF) From [PT Slabs Details]")))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [PT Slabs Details] Where SlabCount=2")))
+    End Sub
+
+    <Fact>
     Public Sub BackUpAndRestoreThroughTheBackUpForm()
         File.WriteAllText(Path.Combine(Application.StartupPath, "EnterPrize Auto Backup.xml"),
                           "<NewDataSet><BackUpPath><Path>" & Work & "</Path></BackUpPath></NewDataSet>")
