@@ -117,12 +117,12 @@ Partial Public Class frmChallanForEmployeePF
                         Else
                             strTempDate = "15" & "-" & cboMonth.Text & "-" & cboAY.Text.Substring(0, 4)
                         End If
-                        ' For March the age is measured to today instead of the 15th.
+                        ' For March the age is measured to 15-Mar of the second year.
                         If cboMonth.Text.ToUpper = "MAR" Then
                             ' DateDiff counts month boundaries crossed, not whole months, so
                             ' 31-Jan to 15-Feb counts as 1. Dividing by 12 gives a fractional age
                             ' in years.
-                            dblDueDate = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")), Date.Now, sqlReaderTPForms("DOB"))), Today, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
+                            dblDueDate = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")), Date.Now, sqlReaderTPForms("DOB"))), CDate("15-" & cboMonth.Text & "-" & cboAY.Text.Substring(5)), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                         Else
                             dblDueDate = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")), Date.Now, sqlReaderTPForms("DOB"))), CDate(strTempDate), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                         End If
@@ -223,7 +223,7 @@ Partial Public Class frmChallanForEmployeePF
                             strTempDate1 = "15" & "-" & cboMonth.Text & "-" & cboAY.Text.Substring(0, 4)
                         End If
                         If cboMonth.Text.ToUpper = "MAR" Then
-                            dblDueDate = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")), Date.Now, sqlReaderTPForms("DOB"))), Today, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
+                            dblDueDate = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")), Date.Now, sqlReaderTPForms("DOB"))), CDate("15-" & cboMonth.Text & "-" & cboAY.Text.Substring(5)), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                         Else
                             dblDueDate = Val(DateDiff(DateInterval.Month, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")), Date.Now, sqlReaderTPForms("DOB"))), CDate(strTempDate1), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) / 12
                         End If
