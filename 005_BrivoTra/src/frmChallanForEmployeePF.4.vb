@@ -28,15 +28,15 @@ Partial Public Class frmChallanForEmployeePF
             dblTotalWagesAc21 = 0
 
             ' Builds a quoted SQL list from the comma-separated branch text, skipping "ALL" and
-            ' doubling apostrophes. For example, "North,O'Hara" gives 'North','O''Hara'.
+            ' doubling apostrophes. For example, "North, O'Hara" gives 'NORTH','O''HARA'.
             arrBranch = Split(txtChallanBranch.Text, ",")
             For intCounter = 0 To arrBranch.Length - 1
-                If UCase(arrBranch(intCounter)) <> "ALL" Then
+                If UCase(Trim(arrBranch(intCounter))) <> "ALL" Then
 
                     If strListOfBrn = "" Then
-                        strListOfBrn = "'" & Replace(arrBranch(intCounter), "'", "''") & "'"
+                        strListOfBrn = "'" & Replace(UCase(Trim(arrBranch(intCounter))), "'", "''") & "'"
                     Else
-                        strListOfBrn = strListOfBrn & ",'" & Replace(arrBranch(intCounter), "'", "''") & "'"
+                        strListOfBrn = strListOfBrn & ",'" & Replace(UCase(Trim(arrBranch(intCounter))), "'", "''") & "'"
                     End If
                 End If
             Next
