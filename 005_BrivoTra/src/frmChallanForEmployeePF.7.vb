@@ -323,8 +323,8 @@ Partial Public Class frmChallanForEmployeePF
         txtADM3.Text = Val(txtADM1.Text) + Val(txtADM2.Text)
         ' Each part 1 total sums one column of entries. For example, ADM1 100 + INSP1 50 + penal 0
         ' + misc 25 gives Total2 = 175.
-        txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtMiscPay2.Text)
-        txtPart1Total5.Text = Val(txtADM2.Text) + Val(txtINSP2.Text) + Val(txtPenalDamages5.Text) + Val(txtMiscPay5.Text)
+        txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtInterest2.Text) + Val(txtMiscPay2.Text)
+        txtPart1Total5.Text = Val(txtADM2.Text) + Val(txtINSP2.Text) + Val(txtPenalDamages5.Text) + Val(txtInterest22.Text) + Val(txtMiscPay5.Text)
         blnUpdate = True
     End Sub
 
@@ -348,7 +348,7 @@ Partial Public Class frmChallanForEmployeePF
         ' txtEmployeeContShare3 is not a handled box, so setting it does not retrigger this code.
         txtEmployeeContShare3.Text = Val(txtEmployeeContShare1.Text) + Val(txtEmployeeContShare2.Text)
         txtpart1Total1.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployeeContShare1.Text) + Val(txtPenalDamages1.Text) + Val(txtMiscPaY1.Text) + Val(txtInterest1.Text)
-        txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtMiscPay3.Text)
+        txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtInterest10.Text) + Val(txtMiscPay3.Text)
         blnUpdate = True
     End Sub
 
@@ -369,8 +369,8 @@ Partial Public Class frmChallanForEmployeePF
 
     Private Sub txtINSP1_TextChanged(sender As Object, e As EventArgs) Handles txtINSP2.TextChanged, txtINSP1.TextChanged
         txtINSP3.Text = Val(txtINSP1.Text) + Val(txtINSP2.Text)
-        txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtMiscPay2.Text)
-        txtPart1Total5.Text = Val(txtADM2.Text) + Val(txtINSP2.Text) + Val(txtPenalDamages5.Text) + Val(txtMiscPay5.Text)
+        txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtInterest2.Text) + Val(txtMiscPay2.Text)
+        txtPart1Total5.Text = Val(txtADM2.Text) + Val(txtINSP2.Text) + Val(txtPenalDamages5.Text) + Val(txtInterest22.Text) + Val(txtMiscPay5.Text)
         blnUpdate = True
     End Sub
 
@@ -379,10 +379,10 @@ Partial Public Class frmChallanForEmployeePF
         ' not recurse.
         txtMiscPay6.Text = Val(txtMiscPaY1.Text) + Val(txtMiscPay2.Text) + Val(txtMiscPay3.Text) + Val(txtMiscPay4.Text) + Val(txtMiscPay5.Text)
         txtpart1Total1.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployeeContShare1.Text) + Val(txtPenalDamages1.Text) + Val(txtMiscPaY1.Text) + Val(txtInterest1.Text)
-        txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtMiscPay2.Text)
-        txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtMiscPay3.Text)
-        txtPart1Total4.Text = Val(txtEmployerContShare3.Text) + Val(txtpenalDamages4.Text) + Val(txtMiscPay4.Text)
-        txtPart1Total5.Text = Val(txtADM2.Text) + Val(txtINSP2.Text) + Val(txtPenalDamages5.Text) + Val(txtMiscPay5.Text)
+        txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtInterest2.Text) + Val(txtMiscPay2.Text)
+        txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtInterest10.Text) + Val(txtMiscPay3.Text)
+        txtPart1Total4.Text = Val(txtEmployerContShare3.Text) + Val(txtpenalDamages4.Text) + Val(txtInterest21.Text) + Val(txtMiscPay4.Text)
+        txtPart1Total5.Text = Val(txtADM2.Text) + Val(txtINSP2.Text) + Val(txtPenalDamages5.Text) + Val(txtInterest22.Text) + Val(txtMiscPay5.Text)
         blnUpdate = True
     End Sub
 
