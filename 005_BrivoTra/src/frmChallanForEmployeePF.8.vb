@@ -14,11 +14,11 @@ Partial Public Class frmChallanForEmployeePF
         ' totals written here are not in the Handles list, so setting them does not run this
         ' handler again.
         txtPenalDamages6.Text = Val(txtPenalDamages1.Text) + Val(txtPenalDameges2.Text) + Val(txtPenalDamages3.Text) + Val(txtpenalDamages4.Text) + Val(txtPenalDamages5.Text)
-        txtpart1Total1.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployeeContShare1.Text) + Val(txtPenalDamages1.Text) + Val(txtMiscPaY1.Text)
-        txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtMiscPay2.Text)
-        txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtMiscPay3.Text)
-        txtPart1Total4.Text = Val(txtEmployerContShare3.Text) + Val(txtpenalDamages4.Text) + Val(txtMiscPay4.Text)
-        txtPart1Total5.Text = Val(txtADM2.Text) + Val(txtINSP2.Text) + Val(txtPenalDamages5.Text) + Val(txtMiscPay5.Text)
+        txtpart1Total1.Text = Val(txtEmployerContShare1.Text) + Val(txtEmployeeContShare1.Text) + Val(txtPenalDamages1.Text) + Val(txtMiscPaY1.Text) + Val(txtInterest1.Text)
+        txtPart1Total2.Text = Val(txtADM1.Text) + Val(txtINSP1.Text) + Val(txtPenalDameges2.Text) + Val(txtInterest2.Text) + Val(txtMiscPay2.Text)
+        txtPart1Total3.Text = Val(txtEmployerContShare2.Text) + Val(txtEmployeeContShare2.Text) + Val(txtPenalDamages3.Text) + Val(txtInterest10.Text) + Val(txtMiscPay3.Text)
+        txtPart1Total4.Text = Val(txtEmployerContShare3.Text) + Val(txtpenalDamages4.Text) + Val(txtInterest21.Text) + Val(txtMiscPay4.Text)
+        txtPart1Total5.Text = Val(txtADM2.Text) + Val(txtINSP2.Text) + Val(txtPenalDamages5.Text) + Val(txtInterest22.Text) + Val(txtMiscPay5.Text)
         blnUpdate = True
 
     End Sub
