@@ -226,7 +226,7 @@ Partial Public Class frmChallanForEmployeePF
                 ' and 500 otherwise.
                 txtADM1.Text = Math.Round(Val(txtTotalWagesAC1.Text) * 0.005)
                 If Val(txtADM1.Text) < 500 Then
-                    If Val(txtEmployeeContShare1.Text) = 0 Then
+                    If Val(txtEmployerContShare1.Text) + Val(txtEmployerContShare2.Text) = 0 Then
                         txtADM1.Text = "75"
                     Else
                         txtADM1.Text = "500"
