@@ -139,4 +139,23 @@ Public Class OrganisationSetupTests
         Answering(Sub() opts.btnOk.PerformClick())
         Assert.True(CBool(Scalar("Select DoNotShowBonusColumn From [Deductor Option Details] Where DeductorAssesseeNo=@p0", BrivoTra.TPFormMain.intDeductorAssesseeNo)))
     End Sub
+
+    <Fact>
+    Public Sub TheYearToDateTdsOptionIsSavedAsTicked()
+        StartWithAnOrganisation()
+        OrganisationTests.Org.btnOrganisationSettings.PerformClick()
+        Dim opts = BrivoTra.My.MyProject.Forms.frmDeductorOptions
+        opts.chkComputeTDSOnEstimateBasis.Checked = False
+        opts.chkComputeTdsOnYtoDBasis.Checked = True
+        Answering(Sub() opts.btnOk.PerformClick())
+        Dim saved = Function() Scalar("Select Convert(nvarchar, ComputeEstimatedTDS) + '|' + Convert(nvarchar, ComputeYtoDTDS) From [Deductor Option Details] Where DeductorAssesseeNo=@p0", BrivoTra.TPFormMain.intDeductorAssesseeNo)
+        Assert.Equal("0|1", saved())
+        ' Saved again over the row, the other way round.
+        OrganisationTests.Org.btnOrganisationSettings.PerformClick()
+        opts = BrivoTra.My.MyProject.Forms.frmDeductorOptions
+        opts.chkComputeTDSOnEstimateBasis.Checked = True
+        opts.chkComputeTdsOnYtoDBasis.Checked = False
+        Answering(Sub() opts.btnOk.PerformClick())
+        Assert.Equal("1|0", saved())
+    End Sub
 End Class

@@ -92,4 +92,65 @@ Public Class PfTests
         Assert.Contains("10000", fields)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub AnEditOfASavedChallansInterestIsSavedOverIt()
+        FormsOrg.Open()
+        Main.MonthlyChallanToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmChallanForEmployeePF
+        Dim fy = Left(f.cboAY.Text, 4)
+        f.cboMonth.SelectedIndex = 0
+        Answering(Sub() f.btnNew.PerformClick())
+        f.txtTotalWagesAC1.Text = "20000"
+        Answering(Sub() f.cmdSave1.PerformClick())
+        ' The challan numbered as the upgraded database numbers it, and picked again from the month's list.
+        Exec("Update [Employee Provident Fund Challan Details] Set ChallanSeqID='1' Where AssesseeNo=@p0", FormsOrg.AssesseeNo)
+        f.cboMonth.SelectedIndex = 1
+        f.cboMonth.SelectedIndex = 0
+        Assert.Equal("20000", f.txtTotalWagesAC1.Text)
+        ' Its interest is entered and saved over it.
+        f.txtInterest10.Text = "150"
+        Answering(Sub() f.cmdSave1.PerformClick())
+        Assert.Equal(150.0, CDbl(Scalar("Select Interest10 From [Employee Provident Fund Challan Details] Where AssesseeNo=@p0 And AY=@p1 And Month='APR'", FormsOrg.AssesseeNo, fy)))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InterestStaysInTheChallanTotalsWhenTheWagesAreEnteredAfterIt()
+        FormsOrg.Open()
+        Main.MonthlyChallanToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmChallanForEmployeePF
+        f.cboMonth.SelectedIndex = 0
+        Answering(Sub() f.btnNew.PerformClick())
+        f.txtInterest10.Text = "100"
+        f.txtInterest21.Text = "40"
+        f.txtTotalWagesAc10.Text = "15000"
+        f.txtTotalWagesAc21.Text = "15000"
+        f.txtTotalWagesAC1.Text = "20000"
+        Assert.Equal(Val(f.txtEmployerContShare2.Text) + Val(f.txtEmployeeContShare2.Text) + 100, Val(f.txtPart1Total3.Text))
+        Assert.Equal(Val(f.txtEmployerContShare3.Text) + 40, Val(f.txtPart1Total4.Text))
+        Assert.Equal(Val(f.txtEmpoyerContShare4.Text) + Val(f.txtEmployeeContShare3.Text) + Val(f.txtADM3.Text) + 140, Val(f.txtPart1Total6.Text))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OnlyMembersUnder58CountForAccount10AboveTheWageCeiling()
+        FormsOrg.Open()
+        Main.MonthlyChallanToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmChallanForEmployeePF
+        Dim fy = Left(f.cboAY.Text, 4)
+        ' Asha is past 58; Ravi's date of birth is not recorded, so he counts as under 58.
+        Exec("Update [EmployeeInfo] Set DOB='01/01/1940' Where EmployeeId=1")
+        Exec("Update [EmployeeInfo] Set DOB='' Where EmployeeId=2")
+        Salary(1, fy, "APR", 20000, 2400)
+        Salary(2, fy, "APR", 20000, 2400)
+        f.cboMonth.SelectedIndex = 0
+        Answering(Sub() f.btnNew.PerformClick())
+        f.txtChallanBranch.Text = "ALL"
+        Answering(Sub() f.btnFromComputation.PerformClick())
+        Assert.Equal("2", f.txtTotalSubscriberAC1.Text)
+        Assert.Equal("1", f.txtTotalSubscriberAc10.Text)
+        Assert.Equal("15000", f.txtTotalWagesAc10.Text)
+        f.Close()
+    End Sub
 End Class
