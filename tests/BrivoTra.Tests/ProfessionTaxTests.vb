@@ -103,4 +103,23 @@ Public Class ProfessionTaxTests
         Assert.Equal("-300", f.txtBalanceOrRefund.Text)
         Answering(Sub() f.Close())
     End Sub
+
+    <Fact>
+    Public Sub AStatesStoredRegistrationShowsAndIsSavedUnderThatState()
+        FormsOrg.Open()
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        index.cboOfficeType.SelectedIndex = 0 ' a head office: the states come from its branches
+        index.sprBranchInfo_Sheet1.Cells(0, 0).Text = "Pune" : index.sprBranchInfo_Sheet1.Cells(0, 3).Text = "MAHARASHTRA"
+        index.sprBranchInfo_Sheet1.Cells(1, 0).Text = "Panaji" : index.sprBranchInfo_Sheet1.Cells(1, 3).Text = "GOA"
+        Exec("Insert Into [Deductor PT Reg Details](DeductorAssesseeNo,ProffessionalTaxRegNo,PTState) Values(@p0,'GOA-123','GOA')", FormsOrg.AssesseeNo)
+        Main.PTRegDetailsToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmDeductorPTRegForm
+        Dim sheet = f.sprStateWisePTRegDetails_Sheet1
+        Assert.Equal({"MAHARASHTRA", "", "GOA", "GOA-123"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 1).Text, sheet.Cells(1, 0).Text, sheet.Cells(1, 1).Text})
+        ' As an edit in the grid marks it changed; Save rewrites a row for each listed state.
+        GetType(BrivoTra.frmDeductorPTRegForm).GetField("blnPTDetailsChanged", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(f, True)
+        Answering(Sub() f.btnSavePTDetails.PerformClick())
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Deductor PT Reg Details] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo)))
+        Assert.Equal("GOA", Scalar("Select PTState From [Deductor PT Reg Details] Where DeductorAssesseeNo=@p0 And ProffessionalTaxRegNo='GOA-123'", FormsOrg.AssesseeNo))
+    End Sub
 End Class
