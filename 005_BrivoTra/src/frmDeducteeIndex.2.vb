@@ -316,7 +316,7 @@ err_Renamed:
 Closing:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
-        sqlReaderTPForms.Close()
+        If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         Exit Sub
 
 err_Renamed:
