@@ -105,4 +105,18 @@ Public Class EmployeeTests
         ded.Close()
         Assert.Equal(1, CInt(Scalar("Select Count(*) From [DeducteeInfo] Where DeductorId=@p0 And PAN='AAAFR1234R'", BrivoTra.TPFormMain.intDeductorId)))
     End Sub
+
+    ''' <summary>An organisation with departments and designations but no class yet still lists them on the employee screen.</summary>
+    <Fact>
+    Public Sub DepartmentsAndDesignationsAreListedBeforeAnyClassIsDefined()
+        OpenEmployees()
+        Dim no = Emp.cboCompanyList.Items(Emp.cboCompanyList.SelectedIndex)(3)
+        Exec("Delete From [Employee Class Info] Where DeductorAssesseeNo=@p0", no)
+        Exec("Insert Into [Employee Department Info](DeductorAssesseeNo,Departmentname) Values(@p0,'Accounts')", no)
+        Exec("Insert Into [Employee Designation Info](DeductorAssesseeNo,Designation) Values(@p0,'Clerk')", no)
+        Emp.Close()
+        Assert.Empty(OpenByMenu())
+        Assert.Contains("Accounts", Emp.cboDepartment.Items.Cast(Of Object)().Select(Function(i) Emp.cboDepartment.GetItemText(i)))
+        Assert.Contains("Clerk", Emp.cboDesignation.Items.Cast(Of Object)().Select(Function(i) Emp.cboDesignation.GetItemText(i)))
+    End Sub
 End Class
