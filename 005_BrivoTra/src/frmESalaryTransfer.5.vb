@@ -93,9 +93,10 @@ Partial Public Class frmESalaryTransfer
                 Dim objCell As New TextCellType
                 sprFile.Visible = True
                 sprEtransferFile.Visible = False
-                ' Only sprFile is emptied here. sprFile2 and sprFile4 reuse their old rows and are
-                ' cut back to size once the grand total is written.
+                ' sprFile and sprFile2 are emptied here, so no old grand-total span is left. sprFile4
+                ' reuses its old rows and is cut back to size once the grand total is written.
                 sprFile_Sheet1.RowCount = 0
+                sprFile2_Sheet1.RowCount = 0
 
                 sprFile_Sheet1.Columns(0).Label = "Customer Name"
                 sprFile_Sheet1.Columns(2).Label = "Account No."
