@@ -80,6 +80,61 @@ Public Class PayrollScreenTests
         f.Close()
     End Sub
 
+    ''' <summary>Two employees paid into their Canara Bank accounts (the second only when <paramref name="both"/>), and the
+    ''' e-transfer screen opened for April as the salary screen opens it.</summary>
+    Private Shared Function CanaraTransfer(both As Boolean) As BrivoTra.frmESalaryTransfer
+        FormsOrg.Open()
+        Dim fy = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo) Values(@p0,'CANARA BANK','120001234567')", FormsOrg.AssesseeNo)
+        Exec("Update [EmployeeInfo] Set AssesseeNo=7010+EmployeeId Where EmployeeId In (1,2)")
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName,AccountNo,IFSCCode,UseForSalaryTransfer) Values(7011,'Canara Bank','130001','CNRB0000001',1),(7012,'Canara Bank','130002','CNRB0000001',1)")
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,SalaryPayable) Values(@p0,1,@p1,'APR',16000,15000)", FormsOrg.AssesseeNo, Left(fy, 4))
+        If both Then PayRaviInApril()
+        BrivoTra.TPFormMain.strMonth = "APR"
+        BrivoTra.TPFormMain.strFinancialYear = fy
+        BrivoTra.TPFormMain.strSalPeriod = "Apr" & Right(Left(fy, 4), 2)
+        Dim f = BrivoTra.My.MyProject.Forms.frmESalaryTransfer
+        f.Show()
+        Answering(Sub() f.cboBankList1.SelectedIndex = 0)
+        Return f
+    End Function
+
+    Private Shared Sub PayRaviInApril()
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,GrossSalary,SalaryPayable) Values(@p0,2,@p1,'APR',12000,11000)", FormsOrg.AssesseeNo, Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4))
+    End Sub
+
+    ''' <summary>Format 3 run again with more employees: the old grand-total row's span and the sheet's spare rows are gone,
+    ''' and only the format 3 sheet is shown.</summary>
+    <Fact>
+    Public Sub BankTransferFormat3RunAgainListsEveryEmployeeInFull()
+        Dim f = CanaraTransfer(True)
+        f.cboOperator.Text = "="
+        f.txtAmount.Text = "-1"
+        f.optFormat3.Checked = True
+        Assert.Equal("GRAND TOTAL", f.sprFile3_Sheet1.Cells(0, 0).Text)
+        Assert.False(f.sprFile.Visible)
+        f.optFormat2.Checked = True
+        f.cboOperator.Text = ">="
+        f.optFormat3.Checked = True
+        Assert.Equal(3, f.sprFile3_Sheet1.RowCount)
+        Assert.Equal(1, f.sprFile3_Sheet1.Cells(0, 0).ColumnSpan)
+        Assert.Equal("GRAND TOTAL", f.sprFile3_Sheet1.Cells(2, 0).Text)
+        f.Close()
+    End Sub
+
+    ''' <summary>The bank picked again after another employee is paid: the old grand-total span of format 2 stays off his row.</summary>
+    <Fact>
+    Public Sub BankTransferPickedAgainListsTheNewEmployeeInFull()
+        Dim f = CanaraTransfer(False)
+        Assert.Equal("GRAND TOTAL", f.sprFile2_Sheet1.Cells(1, 0).Text)
+        PayRaviInApril()
+        f.cboBankList1.SelectedIndex = -1
+        Answering(Sub() f.cboBankList1.SelectedIndex = 0)
+        Assert.Equal({"Ravi Shah", "Asha Rao", "GRAND TOTAL"}, {f.sprFile2_Sheet1.Cells(0, 1).Text, f.sprFile2_Sheet1.Cells(1, 1).Text, f.sprFile2_Sheet1.Cells(2, 0).Text})
+        Assert.Equal(1, f.sprFile2_Sheet1.Cells(1, 0).ColumnSpan)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub EsicChallanTotalsTheMonthsContributionsAndPreviewsThem()
         FormsOrg.Open()
