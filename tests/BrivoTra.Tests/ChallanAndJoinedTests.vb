@@ -19,6 +19,24 @@ Public Class ChallanAndJoinedTests
     End Sub
 
     <Fact>
+    Public Sub AdvanceTaxChallanMovedToAnotherYearIsSavedThereAndLeavesTheSameIdOfOtherYearsAlone()
+        Dim ay = CInt(FY())
+        Exec("Delete From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS280'", AssesseeNo)
+        Exec("Insert Into [Challan] (ChallanID,AssesseeNo,AY,ChallanNo,ChallanDate,TypeOfPayment,IncomeTax,Total) Values (1,@p0,@p1,'ITNS280','10/06/2025','100',7000,7000)", AssesseeNo, CStr(ay - 1))
+        Exec("Insert Into [Challan] (ChallanID,AssesseeNo,AY,ChallanNo,ChallanDate,TypeOfPayment,IncomeTax,Total) Values (1,@p0,@p1,'ITNS280','10/06/2026','100',5000,5000)", AssesseeNo, CStr(ay))
+        RunMenu("Challan280ToolStripMenuItem6_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan280
+        Raise(f, "cboChallanList1_SelectedIndexChanged", EventArgs.Empty) ' the year's only challan, as a click picks it
+        Assert.Equal("5000", f.txtTax.Text)
+        f.cboAssessmentYear.Text = (ay + 1) & "-" & Right(CStr(ay + 2), 2) ' typed, not picked from the list
+        f.txtTax.Text = "6000"
+        Answering(Sub() f.butSave.PerformClick(), answer:="Yes")
+        Assert.Equal(6000.0, CDbl(Scalar("Select IncomeTax From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS280' And AY=@p1", AssesseeNo, CStr(ay + 1))))
+        Assert.Equal(7000.0, CDbl(Scalar("Select IncomeTax From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS280' And AY=@p1", AssesseeNo, CStr(ay - 1))))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS280'", AssesseeNo)))
+    End Sub
+
+    <Fact>
     Public Sub EmployeesJoinedListsThoseWhoJoinedInTheOrganisationsYear()
         Exec("Delete From [EmployeeInfo] Where DeductorId=@p0 And EmployeeId=620", DeductorId)
         Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,JoinDate) Values (@p0,620,@p1,'20','Newly','Joined',@p2)", DeductorId, AssesseeNo, "01/07/" & FY())
