@@ -37,6 +37,19 @@ Public Class ChallanAndJoinedTests
     End Sub
 
     <Fact>
+    Public Sub TdsChallanShowsItsDrawnOnAndPaymentBanksEachInItsOwnBox()
+        Exec("Delete From [DeductorBankDetails] Where AssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName) Values(@p0,'Bank Of Drawing')", AssesseeNo)
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName) Values(@p0,'Bank Of Payment')", AssesseeNo)
+        Exec("Delete From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS281'", AssesseeNo)
+        Exec("Insert Into [Challan] (ChallanID,AssesseeNo,AY,ChallanNo,ChallanDate,IncomeTax,Total,DrawnOnBank,BankBranchName) Values (1,@p0,@p1,'ITNS281','10/06/2026',5000,5000,'Bank Of Drawing','Bank Of Payment')", AssesseeNo, CStr(CInt(FY()) + 1)) ' the assessment year the challan opens in
+        RunMenu("Challan281ToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan281
+        Assert.Equal("5000", f.txtTax.Text)
+        Assert.Equal("Bank Of Drawing|Bank Of Payment", f.cboDrawnBank.Text & "|" & f.cboPymentbank.Text)
+    End Sub
+
+    <Fact>
     Public Sub EmployeesJoinedListsThoseWhoJoinedInTheOrganisationsYear()
         Exec("Delete From [EmployeeInfo] Where DeductorId=@p0 And EmployeeId=620", DeductorId)
         Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,JoinDate) Values (@p0,620,@p1,'20','Newly','Joined',@p2)", DeductorId, AssesseeNo, "01/07/" & FY())
