@@ -37,6 +37,20 @@ Public Class ChallanAndJoinedTests
     End Sub
 
     <Fact>
+    Public Sub AdvanceTaxChallanPreviewWritesTheWholeTotalInItsAmountBoxes()
+        RunMenu("Challan280ToolStripMenuItem6_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan280
+        Press(f.btnNew)
+        f.mskChallanDate.Text = "10/06/" & FY()
+        f.optadvetax.PerformClick()
+        f.txtTax.Text = "12000"
+        Assert.Equal("12480", f.txtTotalPayment.Text) ' with the cess of 4%
+        Press(f.butPreview)
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("Twelve|Four", FormsOrg.Text(report, "txtThousand1") & "|" & FormsOrg.Text(report, "txthundred"))
+    End Sub
+
+    <Fact>
     Public Sub TdsChallanShowsItsDrawnOnAndPaymentBanksEachInItsOwnBox()
         Exec("Delete From [DeductorBankDetails] Where AssesseeNo=@p0", AssesseeNo)
         Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName) Values(@p0,'Bank Of Drawing')", AssesseeNo)
