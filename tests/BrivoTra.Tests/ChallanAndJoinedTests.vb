@@ -64,6 +64,15 @@ Public Class ChallanAndJoinedTests
     End Sub
 
     <Fact>
+    Public Sub TdsChallanTaxOfARecentYearTakesItsCessIntoTheTotal()
+        Exec("Delete From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS281'", AssesseeNo)
+        RunMenu("Challan281ToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan281
+        f.txtTax.Text = "10000"
+        Assert.Equal("400|10400", f.txtEducationCess.Text & "|" & f.txtTotalPayment.Text) ' 4% from 2019-2020
+    End Sub
+
+    <Fact>
     Public Sub EmployeesJoinedListsThoseWhoJoinedInTheOrganisationsYear()
         Exec("Delete From [EmployeeInfo] Where DeductorId=@p0 And EmployeeId=620", DeductorId)
         Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,JoinDate) Values (@p0,620,@p1,'20','Newly','Joined',@p2)", DeductorId, AssesseeNo, "01/07/" & FY())
