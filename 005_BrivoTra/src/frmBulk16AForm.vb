@@ -146,7 +146,7 @@ Public Class frmBulk16AForm
 
                     ' JAN, FEB and MAR (index 14 to 16) fall in the second calendar year of the
                     ' financial year. For example, FEB in "2013-2014" gives "01/FEB/2014".
-                    ' DaysInMonth(2014, 2) is 28, so Period To becomes "28/2/2014".
+                    ' Period To is the last day of that month, 28/02/2014.
                     If cboPeriod.SelectedIndex >= 14 Then
                         ' for Jan-Mar FY
                         strDateFrom = "01/" & cboPeriod.Text & "/" & Microsoft.VisualBasic.Right(strFY, 4)
@@ -154,14 +154,14 @@ Public Class frmBulk16AForm
                         ' DateValue parses the month name and writes the date back using the
                         ' current culture.
                         mskPeriodFrom.Text = DateValue(strDateFrom).ToString
-                        mskPeriodTo.Text = DateValue(DateTime.DaysInMonth(CInt(Microsoft.VisualBasic.Right(strFY, 4)), Month(DateValue(strDateFrom))).ToString & "/" & Month(DateValue(strDateFrom)).ToString & "/" & Microsoft.VisualBasic.Right(strFY, 4)).ToString
+                        mskPeriodTo.Text = DateValue(strDateFrom).AddMonths(1).AddDays(-1).ToString
 
                     Else
                         ' for Apr-Dec FY
                         strDateFrom = "01/" & cboPeriod.Text & "/" & Microsoft.VisualBasic.Left(strFY, 4)
 
                         mskPeriodFrom.Text = DateValue(strDateFrom).ToString
-                        mskPeriodTo.Text = DateValue(DateTime.DaysInMonth(CInt(Microsoft.VisualBasic.Left(strFY, 4)), Month(DateValue(strDateFrom))).ToString & "/" & Month(DateValue(strDateFrom)).ToString & "/" & Microsoft.VisualBasic.Left(strFY, 4)).ToString
+                        mskPeriodTo.Text = DateValue(strDateFrom).AddMonths(1).AddDays(-1).ToString
 
                     End If
 
