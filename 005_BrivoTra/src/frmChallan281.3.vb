@@ -3,7 +3,7 @@ Partial Public Class frmChallan281
     Inherits System.Windows.Forms.Form
 
     Private Sub LoadChallan()
-        Dim myDataReader As SqlDataReader
+        Dim myDataReader As SqlDataReader = Nothing
         Dim cmd As New SqlClient.SqlCommand
         Dim strBCode() As String
         Dim k As Integer
@@ -80,6 +80,7 @@ Partial Public Class frmChallan281
         Catch ex As Exception
             LogError(ex.Message, "LoadChallan", True)
         Finally
+            If myDataReader IsNot Nothing AndAlso Not myDataReader.IsClosed Then myDataReader.Close()
             StrSql = Nothing
             ' Cleared so values just loaded are not counted as unsaved edits when the form closes.
             blnUpdate = False
