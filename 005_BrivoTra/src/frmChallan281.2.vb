@@ -17,6 +17,7 @@ Partial Public Class frmChallan281
     ''' selected assessment year. Errors are logged and not rethrown.
     ''' </summary>
     Private Sub LoadAssesseeChallan()
+        Dim FirstChallanDataReader As SqlClient.SqlDataReader = Nothing
         Try
             Dim FirstChallanCommand As New SqlClient.SqlCommand
 
@@ -30,7 +31,6 @@ Partial Public Class frmChallan281
             ' "2015".
             FirstChallanCommand.Parameters.AddWithValue("@AY", Strings.Left(cboAssessmentYear.Text, 4))
 
-            Dim FirstChallanDataReader As SqlClient.SqlDataReader
             FirstChallanDataReader = FirstChallanCommand.ExecuteReader
 
             Dim Asyear As String
@@ -63,6 +63,7 @@ Partial Public Class frmChallan281
         Catch exp As Exception
             LogError(exp.Message, "LoadAssesseeChallan", True)
         Finally
+            If FirstChallanDataReader IsNot Nothing AndAlso Not FirstChallanDataReader.IsClosed Then FirstChallanDataReader.Close()
             TPFormMain.StrSql = Nothing
         End Try
     End Sub
