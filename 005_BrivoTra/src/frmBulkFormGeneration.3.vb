@@ -97,7 +97,8 @@ Partial Public Class frmBulkFormGeneration
             ' each run rebuilds all certificates rather than merging. The reads above must run
             ' first: the loaded Form16new rows still hold earlier certificate status, issue date
             ' and number for carry-over, and each adapter needs its select to build commands for
-            ' Update.
+            ' Update. The delete runs only after every certificate is built, so an error on the
+            ' way keeps the earlier certificates.
             StrSql = "Delete From [FormNo16NewCorp] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
             StrSql = StrSql & vbCrLf & "Delete From [FormNo16newChapVIADeduction] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
             StrSql = StrSql & vbCrLf & "Delete From [FormNo16newTdsBIN] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
@@ -105,19 +106,14 @@ Partial Public Class frmBulkFormGeneration
             StrSql = StrSql & vbCrLf & "Delete From [FormNo16NewSummTDS] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
             StrSql = StrSql & vbCrLf & "Delete From [Form16DedUnderSection10] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
             StrSql = StrSql & vbCrLf & "Delete From [FormNo16OtherDeduction] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
-            sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
-            sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Right(cboFY.Text, 4))
+            Dim cmdDeleteOld As New SqlCommand(StrSql, cnTpForms)
+            cmdDeleteOld.Parameters.AddWithValue("@AY", Strings.Right(cboFY.Text, 4))
             ' A timeout of 0 lets the command run with no time limit.
-            sqlCmdTPForms.CommandTimeout = 0
-            sqlCmdTPForms.ExecuteNonQuery()
-            StrSql = "Select Max(FormSrNo) From [FormNo16NewCorp] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
-            sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
-            sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Right(cboFY.Text, 4))
-            sqlCmdTPForms.CommandTimeout = 0
-            ' The delete above removed every row matching the same deductor and year, so Max
-            ' returns NULL here and numbering restarts at 1. Each certificate then takes the next
-            ' FormSrNo, which links it to its Chapter VI-A, TDS, annexure and batched insert rows.
-            intSrNo = IIf(IsDBNull(sqlCmdTPForms.ExecuteScalar()), 0, sqlCmdTPForms.ExecuteScalar())
+            cmdDeleteOld.CommandTimeout = 0
+            ' The delete replaces every row of the same deductor and year, so numbering restarts
+            ' at 1. Each certificate then takes the next FormSrNo, which links it to its Chapter
+            ' VI-A, TDS, annexure and batched insert rows.
+            intSrNo = 0
 
             ' Each certificate row produces exactly one Form16new row and one FormSrNo.
             For I = 0 To dtCertificates.Rows.Count - 1
@@ -473,6 +469,7 @@ Partial Public Class frmBulkFormGeneration
             ' this run are Added; rows loaded before the delete stay Unchanged and are not sent.
             ' If one of those loaded rows were edited, Update would issue an UPDATE against a
             ' deleted row, affect zero rows and throw DBConcurrencyException.
+            cmdDeleteOld.ExecuteNonQuery()
             cmdBd = New SqlCommandBuilder(taCorp)
             intRes = taCorp.Update(dsCorp, "Form16new")
             cmdBd = New SqlCommandBuilder(taChapVIAcorp)
