@@ -51,6 +51,20 @@ Public Class ChallanAndJoinedTests
     End Sub
 
     <Fact>
+    Public Sub ChequeDateMarginChangedAloneIsSavedForTheBank()
+        Exec("Delete From [DeductorBankDetails] Where AssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName) Values(@p0,'Cheque Bank')", AssesseeNo)
+        Exec("Delete From [ChequeBookDimensions] Where ChequeBookName='Cheque Bank'")
+        RunMenu("Challan280ToolStripMenuItem6_Click")
+        Press(Global.BrivoTra.My.MyProject.Forms.frmChallan280.butPrintCheque)
+        Dim c = Global.BrivoTra.My.MyProject.Forms.frmChqPrintingForm
+        Assert.Equal("Cheque Bank", c.cboCheque.Text)
+        c.mskDateTopMargin.Text = "25"
+        Assert.Contains("Do you want to save the dimensions for Cheque Bank.?", Answering(Sub() c.cmdCancel.PerformClick(), answer:="Yes"))
+        Assert.Equal("25", CStr(Scalar("Select DateTop From [ChequeBookDimensions] Where ChequeBookName='Cheque Bank'")))
+    End Sub
+
+    <Fact>
     Public Sub TdsChallanShowsItsDrawnOnAndPaymentBanksEachInItsOwnBox()
         Exec("Delete From [DeductorBankDetails] Where AssesseeNo=@p0", AssesseeNo)
         Exec("Insert Into [DeductorBankDetails](AssesseeNo,BankName) Values(@p0,'Bank Of Drawing')", AssesseeNo)
