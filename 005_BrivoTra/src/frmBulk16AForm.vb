@@ -1052,6 +1052,7 @@ L1:
             If blnSelected = False OrElse I = sprPartname_Sheet1.ActiveRowIndex Then
 
                 FileName = sprPartname_Sheet1.Cells(I, 0).Text.ToString
+                FileName = String.Join("", FileName.Split(System.IO.Path.GetInvalidFileNameChars()))
                 strFilter = "SrNo='" & sprPartname_Sheet1.Cells(I, 1).Text.ToString & "'"
 
                 drForm16As = dtForm16A.NewRow
