@@ -102,9 +102,9 @@ Partial Module TPFormMain
                                 noOfDaysForChallanDateMiddleI = intChallanMonth - intActualDeductionMonth + 1
                             Else
                                 If intChallandate > intDedactionDate Then
-                                    noOfDaysForChallanDateMiddleI = (intChallanMonth - intDueMonth) + 1
+                                    noOfDaysForChallanDateMiddleI = DateDiff(DateInterval.Month, intDueYear, dtChallanDateActual) + 1
                                 Else
-                                    noOfDaysForChallanDateMiddleI = intChallanMonth - intDueMonth
+                                    noOfDaysForChallanDateMiddleI = DateDiff(DateInterval.Month, intDueYear, dtChallanDateActual)
                                 End If
                             End If
                             If noOfDaysForChallanDateMiddleI > 0 Then
@@ -127,12 +127,12 @@ Partial Module TPFormMain
                             End If
 
                             If intCurrentYearEndMonth = intChallanMonth Then
-                                noOfDaysForChallanDateMiddleII = intChallanMonth - intCurrentYearEndMonth - 1
+                                noOfDaysForChallanDateMiddleII = DateDiff(DateInterval.Month, dt, dtChallanDateActual)
                             Else
                                 If intChallandate > intCurrentYearEndDay Then
-                                    noOfDaysForChallanDateMiddleII = (intChallanMonth - intCurrentYearEndMonth) + 1
+                                    noOfDaysForChallanDateMiddleII = DateDiff(DateInterval.Month, dt, dtChallanDateActual) + 1
                                 Else
-                                    noOfDaysForChallanDateMiddleII = intChallanMonth - intCurrentYearEndMonth
+                                    noOfDaysForChallanDateMiddleII = DateDiff(DateInterval.Month, dt, dtChallanDateActual)
                                 End If
 
                             End If
@@ -208,9 +208,9 @@ Partial Module TPFormMain
                                 noOfDaysForChallanDateMiddleII = DateDiff(DateInterval.Month, dt, dtChallanDateActual)
                             Else
                                 If intChallandate > intCurrentYearEndDay Then
-                                    noOfDaysForChallanDateMiddleII = (intChallanMonth - intCurrentYearEndMonth) + 1
+                                    noOfDaysForChallanDateMiddleII = DateDiff(DateInterval.Month, dt, dtChallanDateActual) + 1
                                 Else
-                                    noOfDaysForChallanDateMiddleII = (intChallanMonth - intCurrentYearEndMonth)
+                                    noOfDaysForChallanDateMiddleII = DateDiff(DateInterval.Month, dt, dtChallanDateActual)
                                 End If
                             End If
                             If noOfDaysForChallanDateMiddleII > 0 Then
@@ -241,7 +241,7 @@ Partial Module TPFormMain
                     End If
                     intChallanMonth = Month(dtChallanDateActual)
                     If dtChallanDateActual > intDueYear Then
-                        intDelayMonths = (intChallanMonth - intDueMonth)
+                        intDelayMonths = DateDiff(DateInterval.Month, intDueYear, dtChallanDateActual)
                     Else
                         intDelayMonths = 0
                     End If
