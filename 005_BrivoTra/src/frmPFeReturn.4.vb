@@ -63,9 +63,9 @@ Partial Public Class frmPFeReturn
                 sprPF_Sheet1.Cells(intCnt, 1).Text = IIf(IsDBNull(objDr("FullName")), "", objDr("FullName"))
                 sprPF_Sheet1.Cells(intCnt, 2).Text = IIf(IsDBNull(objDr("Wages")), 0, objDr("Wages"))
 
-                ' Over age 58 no wages are subject to the fund; otherwise the wages are capped at
+                ' From age 58 no wages are subject to the fund; otherwise the wages are capped at
                 ' 6500.
-                If dblWagesPF > 58 Then
+                If dblWagesPF >= 58 Then
                     sprPF_Sheet1.Cells(intCnt, 3).Text = "0"
                 Else
 
@@ -81,9 +81,7 @@ Partial Public Class frmPFeReturn
                 sprPF_Sheet1.Cells(intCnt, 4).Text = Round(IIf(IsDBNull(objDr("Wages")), 0, objDr("Wages")) * 0.12)
                 sprPF_Sheet1.Cells(intCnt, 5).Text = Round(IIf(IsDBNull(objDr("Wages")), 0, objDr("Wages")) * 0.12)
 
-                ' From age 58 there is no pension share, and the whole 12% goes to cols 8–9. At
-                ' exactly 58 col 3 still holds the capped wages, because the earlier age check is
-                ' a strict greater-than.
+                ' From age 58 there is no pension share, and the whole 12% goes to cols 8–9.
                 If dblWagesPF >= 58 Then
 
                     sprPF_Sheet1.Cells(intCnt, 6).Text = "0"
