@@ -359,6 +359,19 @@ Public Class PfFormTests
     End Sub
 
     <Fact>
+    Public Sub Form3ABulkFillTakesTheMembersWhoJoinedByTheYearsEnd()
+        Dim f = OpenForm3A()
+        FormsOrg.Employee(3, "Kiran", "Joshi", "31/05/" & (CInt(Fy) - 1), "") ' a member since the year before
+        FormsOrg.Employee(4, "Meera", "Iyer", "05/04/" & (CInt(Fy) + 1), "") ' joins after the year's 31 March
+        Exec("Update [EmployeeInfo] Set AssesseeNo=9000+EmployeeId, MiddleName=''")
+        PfMember(3, "MH/PUN/123/46") : PfMember(4, "MH/PUN/123/47")
+        Assert.Contains("Completed Sucessfully", Answering(Sub() f.btnBulkMonPayDet.PerformClick()))
+        Dim ids = Enumerable.Range(1, 4).Where(Function(id) CInt(Scalar("Select Count(*) From [AnnualReturn2BasicInfo] Where AssesseeNo=@p0 And EmployeeID=@p1", FormsOrg.AssesseeNo, id)) > 0)
+        Assert.Equal({1, 2, 3}, ids)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form3ASavesTypedContributionsReloadsAndDeletesThem()
         Dim f = OpenForm3A()
         Dim sheet = f.sprContribution_Sheet1

@@ -148,6 +148,22 @@ Public Class ReportsAndChallanTests
         Assert.Equal(2, CInt(Scalar("Select ChallanFlag From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And EmployeeID=607", AssesseeNo)))
     End Sub
     <Fact>
+    Public Sub ChallanInterestOnTdsOfMay2010PaidInFebruary2011CountsFebruaryAt1Point5Percent()
+        ' 10000 deducted and paid 15/05/2010, the challan 10/02/2011: 1% for May and June, 1.5% for July to February.
+        Dim interest As Double
+        TPFormMain.CalculateTDSInterestForProfessional("N", "15/05/2010", "2010-2011", 10000, "10/02/2011", "15/05/2010", interest)
+        Assert.Equal(2 * 100.0 + 8 * 150.0, interest)
+    End Sub
+
+    <Fact>
+    Public Sub ChallanInterestOnMarch2010TdsChargesJuneOnlyAt1Percent()
+        ' 10000 deducted on 31/03/2010 (book entry), due 31/05/2010, the challan 20/09/2010: 1% for March to June, 1.5% for July to September.
+        Dim interest As Double
+        TPFormMain.CalculateTDSInterestForProfessional("Y", "31/03/2010", "2009-2010", 10000, "20/09/2010", "31/03/2010", interest)
+        Assert.Equal(4 * 100.0 + 3 * 150.0, interest)
+    End Sub
+
+    <Fact>
     Public Sub CertificatesFrom24QListTheQ4EmployeesOfTheYearsStatements()
         Dim f = Form16()
         Dim ay = Left(f.cboAssessmentYear.Text, 4)
