@@ -372,6 +372,16 @@ Public Class PfFormTests
     End Sub
 
     <Fact>
+    Public Sub Form3ABulkFillKeepsThePensionShareOfAMemberStill57WhenTheYearStarts()
+        Dim f = OpenForm3A()
+        Exec("Update [EmployeeInfo] Set DOB=@p0 Where EmployeeId=2", "01/06/" & (Today.Year - 58)) ' Ravi turns 58 in June
+        Assert.Contains("Completed Sucessfully", Answering(Sub() f.btnBulkMonPayDet.PerformClick()))
+        Dim may = "From [Annual Return Contribution Info] Where AssesseeNo=@p0 And FY=@p1 And EmployeeID=2 And ContributionMonth='MAY'"
+        Assert.Equal({367.0, 833.0}, {CDbl(Scalar("Select EPFDiff " & may, FormsOrg.AssesseeNo, Fy)), CDbl(Scalar("Select PensionFund " & may, FormsOrg.AssesseeNo, Fy))})
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form3ASavesTypedContributionsReloadsAndDeletesThem()
         Dim f = OpenForm3A()
         Dim sheet = f.sprContribution_Sheet1
