@@ -153,4 +153,22 @@ Public Class PfTests
         Assert.Equal("15000", f.txtTotalWagesAc10.Text)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub EcrOfAMember58ThisMonthHasNoPensionWagesNorShare()
+        FormsOrg.Open()
+        Exec("Update [EmployeeInfo] Set UAN='100123456789' Where EmployeeId=1")
+        Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,MonthStartFrom,MonthEndAT,MonthOf,StartingYear,WeekStartFrom) Values(@p0,'2007','01','Month End',1,'APR','MON')", FormsOrg.AssesseeNo)
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1)", FormsOrg.AssesseeNo)
+        Main.PFEReturnNew.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFEReturnNew
+        Salary(1, Left(f.cboFinancialYear.Text, 4), "APR", 10000, 1200)
+        f.cboMonth.Text = "APR"
+        Dim monthStart = CDate(f.mskDateFrom.Text)
+        Exec("Update [EmployeeInfo] Set DOB=@p0 Where EmployeeId=1", "15/" & monthStart.ToString("MM") & "/" & (monthStart.Year - 58)) ' Asha turns 58 this month
+        Answering(Sub() f.btnFillFromSalaryDetails.PerformClick())
+        Dim row = Enumerable.Range(0, f.sprECR_Sheet1.RowCount).First(Function(r) f.sprECR_Sheet1.Cells(r, 1).Text = "100123456789")
+        Assert.Equal({"0", "0"}, {f.sprECR_Sheet1.Cells(row, 5).Text, f.sprECR_Sheet1.Cells(row, 8).Text}) ' pension wages and pension share
+        f.Close()
+    End Sub
 End Class
