@@ -121,6 +121,16 @@ Public Class frmPFSummaryReport
     End Function
 
     ''' <summary>
+    ''' Completed years of age on the 1st of the month of grid row intRow, row 0 being April of the
+    ''' year's start.
+    ''' </summary>
+    Private Function AgeAtMonth(ByVal dtDob As Date, ByVal strFinancialYear As String, ByVal intRow As Integer) As Integer
+        Dim dtAt As Date = DateSerial(CInt(Microsoft.VisualBasic.Left(strFinancialYear, 4)), 4 + intRow, 1)
+        AgeAtMonth = DateDiff(DateInterval.Year, dtDob, dtAt)
+        If DateAdd(DateInterval.Year, AgeAtMonth, dtDob) > dtAt Then AgeAtMonth -= 1
+    End Function
+
+    ''' <summary>
     ''' Pre-2018-2019 dues: wages are split at 6500 and fixed percentages are used.
     ''' </summary>
     Private Sub LoadEmployerWages(ByVal strFinancialYear As String)
@@ -178,11 +188,8 @@ Public Class frmPFSummaryReport
                 ' Age stays 0 when DOB is not a date, so those employees take the under-58 branch.
                 If IIf(IsDBNull(drPfWagesLessThanEqual6500("DOB")) = True, Now(), drPfWagesLessThanEqual6500("DOB")) <> Nothing Then
                     If IsDate(IIf(IsDBNull(drPfWagesLessThanEqual6500("DOB")) = True, Now(), drPfWagesLessThanEqual6500("DOB"))) = True Then
-                        ' DateDiff with DateInterval.Year counts calendar-year boundaries crossed
-                        ' and ignores the birthday, and it measures to Today rather than to the
-                        ' salary month. An employee can therefore reach 58 here before their
-                        ' birthday.
-                        intAge = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(drPfWagesLessThanEqual6500("DOB")) = True, Now(), drPfWagesLessThanEqual6500("DOB"))), Today)
+                        ' Age is counted in completed years on the 1st of the salary month.
+                        intAge = AgeAtMonth(DateValue(IIf(IsDBNull(drPfWagesLessThanEqual6500("DOB")) = True, Now(), drPfWagesLessThanEqual6500("DOB"))), strFinancialYear, intRow)
                     End If
                 End If
                 dblWages = dblWages + Math.Round(IIf(IsDBNull(drPfWagesLessThanEqual6500("Wages")) = True, 0, drPfWagesLessThanEqual6500("Wages")))
@@ -225,7 +232,7 @@ Public Class frmPFSummaryReport
                 intAge = 0
                 If IIf(IsDBNull(drPfWagesGreaterThan6500("DOB")) = True, Now(), drPfWagesGreaterThan6500("DOB")) <> Nothing Then
                     If IsDate(IIf(IsDBNull(drPfWagesGreaterThan6500("DOB")) = True, Now(), drPfWagesGreaterThan6500("DOB"))) = True Then
-                        intAge = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(drPfWagesGreaterThan6500("DOB")) = True, Now(), drPfWagesGreaterThan6500("DOB"))), Today)
+                        intAge = AgeAtMonth(DateValue(IIf(IsDBNull(drPfWagesGreaterThan6500("DOB")) = True, Now(), drPfWagesGreaterThan6500("DOB"))), strFinancialYear, intRow)
 
                     End If
                 End If
@@ -333,7 +340,7 @@ Public Class frmPFSummaryReport
                 intAge = 0
                 If IIf(IsDBNull(drPfWagesLessThanEqual15000("DOB")) = True, Now(), drPfWagesLessThanEqual15000("DOB")) <> Nothing Then
                     If IsDate(IIf(IsDBNull(drPfWagesLessThanEqual15000("DOB")) = True, Now(), drPfWagesLessThanEqual15000("DOB"))) = True Then
-                        intAge = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(drPfWagesLessThanEqual15000("DOB")) = True, Now(), drPfWagesLessThanEqual15000("DOB"))), Today)
+                        intAge = AgeAtMonth(DateValue(IIf(IsDBNull(drPfWagesLessThanEqual15000("DOB")) = True, Now(), drPfWagesLessThanEqual15000("DOB"))), strFinancialYear, intRow)
                     End If
                 End If
                 dblWages = dblWages + Math.Round(IIf(IsDBNull(drPfWagesLessThanEqual15000("Wages")) = True, 0, drPfWagesLessThanEqual15000("Wages")))
@@ -381,7 +388,7 @@ Public Class frmPFSummaryReport
                 intAge = 0
                 If IIf(IsDBNull(drPfWagesGreaterThan15000("DOB")) = True, Now(), drPfWagesGreaterThan15000("DOB")) <> Nothing Then
                     If IsDate(IIf(IsDBNull(drPfWagesGreaterThan15000("DOB")) = True, Now(), drPfWagesGreaterThan15000("DOB"))) = True Then
-                        intAge = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(drPfWagesGreaterThan15000("DOB")) = True, Now(), drPfWagesGreaterThan15000("DOB"))), Today)
+                        intAge = AgeAtMonth(DateValue(IIf(IsDBNull(drPfWagesGreaterThan15000("DOB")) = True, Now(), drPfWagesGreaterThan15000("DOB"))), strFinancialYear, intRow)
 
                     End If
                 End If
