@@ -213,20 +213,19 @@ Partial Public Class frmAttendanceRegister
                     Dim intColumnCounter As Integer
                     ' Columns are filled left to right, and the clubbing rule below reads the
                     ' statuses already written in earlier columns. That includes cells it rewrote
-                    ' itself, so reversing the order changes the result. Every column from 3 on
-                    ' must carry a Tag that CDate accepts.
+                    ' itself, so reversing the order changes the result.
                     For intColumnCounter = 3 To sprHorizontal_Sheet1.ColumnCount - 1
                         intCtr = intCurRow
-                        ' AttDate comes from SQL style 103 (dd/mm/yyyy), and the Tag date is
-                        ' concatenated in the current culture's short date form. The two match
-                        ' only when that form is dd/MM/yyyy. When no row matches, that day's six
-                        ' cells stay empty. Only the first matching row is used.
+                        ' AttDate comes from SQL style 103 (dd/mm/yyyy), and the Tag holds the
+                        ' date as dd/MM/yyyy text, which is compared as it is. When no row
+                        ' matches, that day's six cells stay empty. Only the first matching row
+                        ' is used.
                         If dsMonthlyAttendance.Tables(0).Select(strRegField & _
-                           " And AttDate='" & CDate(sprHorizontal_Sheet1.Columns(intColumnCounter).Tag) & "'").Length > 0 Then
+                           " And AttDate='" & sprHorizontal_Sheet1.Columns(intColumnCounter).Tag & "'").Length > 0 Then
 
                             Dim mrowMonthlyRegister As Object
                             mrowMonthlyRegister = dsMonthlyAttendance.Tables(0).Select(strRegField & _
-                                                  " And AttDate='" & CDate(sprHorizontal_Sheet1.Columns(intColumnCounter).Tag) & "'")(0)
+                                                  " And AttDate='" & sprHorizontal_Sheet1.Columns(intColumnCounter).Tag & "'")(0)
                             If Not IsDBNull(mrowMonthlyRegister("InTime")) Then
                                 sprHorizontal_Sheet1.Cells(intCtr, intColumnCounter).CellType = cellType1
                                 sprHorizontal_Sheet1.Cells(intCtr, intColumnCounter).Text = Format(mrowMonthlyRegister("InTime"), "HH:mm")
