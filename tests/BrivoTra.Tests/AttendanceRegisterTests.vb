@@ -51,6 +51,32 @@ Public Class AttendanceRegisterTests
     End Sub
 
     <Fact>
+    Public Sub LoadRegisterOfAnotherMonthOfTheSameLengthShowsThatMonthsDates()
+        Exec("Delete From [Daily Attendance Register] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [Daily Attendance Register] (DeductorAssesseeNo,EmployeeID,Branch,Department,EmpCode,EmpName,AttendanceDate,InTime,OutTime,TotalWorkinhHr,AttendanceStatus) Values (@p0,605,'','','5','Emp5 Rao',@p1,@p2,@p3,8,'P')",
+             AssesseeNo, New Date(CInt(FY()), 7, 2), New Date(CInt(FY()), 7, 2, 9, 0, 0), New Date(CInt(FY()), 7, 2, 17, 0, 0))
+        Dim f = Register()
+        Answering(Sub() f.butShowResult.PerformClick()) ' May: 31 days
+        Answering(Sub() f.cboMonth.Text = "JUL")        ' July: 31 days too
+        Answering(Sub() f.butShowResult.PerformClick())
+        Dim sheet = f.sprMonthlyRegister_Sheet1
+        Assert.Equal({"01/07/" & FY(), "02/07/" & FY()}, {sheet.ColumnHeader.Cells(0, 4).Text, sheet.ColumnHeader.Cells(0, 9).Text})
+        Assert.Equal({"Emp5 Rao", "09:00:00"}, {sheet.Cells(0, 2).Text, sheet.Cells(0, 9).Text})
+    End Sub
+
+    <Fact>
+    Public Sub LoadRegisterLeavesOutTheFirstDayOfTheNextMonth()
+        Exec("Delete From [Daily Attendance Register] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [Daily Attendance Register] (DeductorAssesseeNo,EmployeeID,EmpCode,EmpName,AttendanceDate,AttendanceStatus) Values (@p0,605,'5','Emp5 Rao',@p1,'P'),(@p0,606,'6','Emp6 Rao',@p2,'P')",
+             AssesseeNo, New Date(CInt(FY()), 5, 2), New Date(CInt(FY()), 6, 1))
+        Dim f = Register()
+        Answering(Sub() f.butShowResult.PerformClick())
+        Dim sheet = f.sprMonthlyRegister_Sheet1
+        Assert.Equal(1, sheet.NonEmptyRowCount) ' Emp6 worked on 1 June only
+        Assert.Equal("Emp5 Rao", sheet.Cells(0, 2).Text)
+    End Sub
+
+    <Fact>
     Public Sub ExpiredTrialLoadsTheRegisterOfTenEmployeesOnly()
         Exec("Delete From [Daily Attendance Register] Where DeductorAssesseeNo=@p0", AssesseeNo)
         For i = 1 To 11
