@@ -652,7 +652,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                             If UCase(Trim(strLeaveType)) = UCase(Trim(sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, h).Text)) Then
                                                 dblAval2 = dblAval2 + Val(sprAttaindenceReg_Sheet1.Cells(intRow, h + (intPaidLeavesbalanceColumn - 8)).Text)
 
-                                                If Val(sprAttaindenceReg_Sheet1.Cells(intRow, h).Text) <= dblAval2 Then
+                                                If dblAval2 <= Val(sprAttaindenceReg_Sheet1.Cells(intRow, h).Text) Then
 
                                                     sprAttaindenceReg_Sheet1.Cells(intRow, h + (intPaidLeavesbalanceColumn - h)).Text = dblAval2
                                                     sprAttaindenceReg_Sheet1.Cells(intRow, h).Text = Val(sprAttaindenceReg_Sheet1.Cells(intRow, h).Text) - dblAval2
@@ -717,8 +717,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 intBalHalfdaypresent = intBalHalfdaypresent + Int(lngWeekday / l)
                                 dblLateMarkDays = dblLateMarkDays + Int(lngWeekday / l)
                             End If
-                            If (lngWeekday - (Int(lngWeekday / l) * l)) >= k Then
-                                lngWeekday = lngWeekday - (Int(lngWeekday / l) * l)
+                            If l > 0 Then lngWeekday = lngWeekday - (Int(lngWeekday / l) * l)
+                            If lngWeekday >= k Then
                                 If k > 0 Then
                                     intBalHalfdaypresent = intBalHalfdaypresent + (Int(lngWeekday / k) / 2)
                                     dblLateMarkDays = dblLateMarkDays + (Int(lngWeekday / k) / 2)
