@@ -677,6 +677,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 Else
                                     If Microsoft.VisualBasic.Left(Trim(arr(1)), 1) = "1" Then
                                         blnFixedChecked = True
+                                    Else
+                                        blnFixedChecked = False
                                     End If
                                 End If
                                 If blnFixedChecked Then
