@@ -28,7 +28,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 Case "("
                     ' A "(" in operand position adds the bracketed value to the total. The nested
                     ' call returns at the matching ")".
-                    ComputeAllowanceSlab = ComputeAllowanceSlab + ComputeAllowanceSlab(AllowanceSlabFormula, I + 1, intEmployeeRow, intPos)
+                    intPos = arr.Length
+                    ComputeAllowanceSlab = ComputeAllowanceSlab + ComputeAllowanceSlab(AllowanceSlabFormula, I + 1, intEmployeeRow, intPos, strFilter, strSortOrder, dblPresentDays, dblWorkingDays, intPreviousPayScaleDays, strPreviousFilter, strPreviousSortOrder)
                     I = intPos
                     I = I + 1
 
@@ -236,7 +237,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 ' subtracted.
                 Case "-"
                     If arr(I + 1) = "(" Then
-                        ComputeAllowanceSlab = ComputeAllowanceSlab - ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos)
+                        intPos = arr.Length
+                        ComputeAllowanceSlab = ComputeAllowanceSlab - ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, strFilter, strSortOrder, dblPresentDays, dblWorkingDays, intPreviousPayScaleDays, strPreviousFilter, strPreviousSortOrder)
                         I = intPos
                     ElseIf IsNumeric(arr(I + 1)) Then
                         ComputeAllowanceSlab = ComputeAllowanceSlab - Val(arr(I + 1))
@@ -358,7 +360,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 ' total 0.
                 Case "*"
                     If arr(I + 1) = "(" Then
-                        ComputeAllowanceSlab = ComputeAllowanceSlab * ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos)
+                        intPos = arr.Length
+                        ComputeAllowanceSlab = ComputeAllowanceSlab * ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, strFilter, strSortOrder, dblPresentDays, dblWorkingDays, intPreviousPayScaleDays, strPreviousFilter, strPreviousSortOrder)
                         I = intPos
                     ElseIf IsNumeric(arr(I + 1)) Then
                         ComputeAllowanceSlab = ComputeAllowanceSlab * Val(arr(I + 1))
@@ -481,7 +484,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 Case "/"
 
                     If arr(I + 1) = "(" Then
-                        ComputeAllowanceSlab = ComputeAllowanceSlab / ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos)
+                        intPos = arr.Length
+                        ComputeAllowanceSlab = ComputeAllowanceSlab / ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, strFilter, strSortOrder, dblPresentDays, dblWorkingDays, intPreviousPayScaleDays, strPreviousFilter, strPreviousSortOrder)
                         I = intPos
                     ElseIf IsNumeric(arr(I + 1)) Then
                         ComputeAllowanceSlab = ComputeAllowanceSlab / Val(arr(I + 1))
@@ -607,7 +611,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 Case Else
 
                     If arr(I) = "(" Then
-                        ComputeAllowanceSlab = ComputeAllowanceSlab - ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos)
+                        intPos = arr.Length
+                        ComputeAllowanceSlab = ComputeAllowanceSlab - ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, strFilter, strSortOrder, dblPresentDays, dblWorkingDays, intPreviousPayScaleDays, strPreviousFilter, strPreviousSortOrder)
                         I = intPos
                     ElseIf IsNumeric(arr(I)) Then
                         ' A token with no operator before it replaces the total rather than adding
