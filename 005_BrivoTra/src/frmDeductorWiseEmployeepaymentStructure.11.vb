@@ -15,11 +15,13 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         While I <= strActualFormula.Length - 1
             Select Case strActualFormula(I)
                 Case "("
+                    intPos = strActualFormula.Length
                     tc = tc + ComputeAllowanceSlabOfPreviousMonth(AllowanceSlabFormula, I + 1, strLastPayScaleFilter, strLastPayScaleOrder, dblUnpaidLeaves, intPos)
                     I = intPos
                     I = I + 1
                 Case "+"
                     If strActualFormula(I + 1) = "(" Then
+                        intPos = strActualFormula.Length
                         tc = tc + ComputeAllowanceSlabOfPreviousMonth(AllowanceSlabFormula, I + 2, strLastPayScaleFilter, strLastPayScaleOrder, dblUnpaidLeaves, intPos)
                         I = intPos
                     ElseIf Not (IsNumeric(strActualFormula(I + 1))) = False Then
@@ -41,6 +43,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     I = I + 1
                 Case "-"
                     If strActualFormula(I + 1) = "(" Then
+                        intPos = strActualFormula.Length
                         tc = tc - ComputeAllowanceSlabOfPreviousMonth(AllowanceSlabFormula, I + 2, strLastPayScaleFilter, strLastPayScaleOrder, dblUnpaidLeaves, intPos)
                         I = intPos
                     ElseIf Not (IsNumeric(strActualFormula(I + 1))) = False Then
@@ -58,6 +61,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     I = I + 1
                 Case "*"
                     If strActualFormula(I + 1) = "(" Then
+                        intPos = strActualFormula.Length
                         tc = tc * ComputeAllowanceSlabOfPreviousMonth(AllowanceSlabFormula, I + 2, strLastPayScaleFilter, strLastPayScaleOrder, dblUnpaidLeaves, intPos)
                         I = intPos
                     ElseIf Not (IsNumeric(strActualFormula(I + 1))) = False Then
@@ -74,6 +78,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     I = I + 1
                 Case "/"
                     If strActualFormula(I + 1) = "(" Then
+                        intPos = strActualFormula.Length
                         tc = tc / ComputeAllowanceSlabOfPreviousMonth(AllowanceSlabFormula, I + 2, strLastPayScaleFilter, strLastPayScaleOrder, dblUnpaidLeaves, intPos)
                         I = intPos
                     ElseIf Not (IsNumeric(strActualFormula(I + 1))) = False Then
@@ -97,6 +102,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     Return tc
                 Case Else
                     If strActualFormula(I) = "(" Then
+                        intPos = strActualFormula.Length
                         tc = tc - ComputeAllowanceSlabOfPreviousMonth(AllowanceSlabFormula, I + 2, strLastPayScaleFilter, strLastPayScaleOrder, dblUnpaidLeaves, intPos)
                         I = intPos
                     ElseIf Not (IsNumeric(strActualFormula(I))) = False Then
