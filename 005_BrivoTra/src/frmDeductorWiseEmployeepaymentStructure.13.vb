@@ -25,6 +25,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     ' The bracketed group is evaluated by ComputeAllowanceSlab, which reports
                     ' through intPos the index where the group ended. Stepping one past that index
                     ' skips the closing bracket.
+                    intPos = arrFormula.Length
                     dblArrearsTotal = dblArrearsTotal + ComputeAllowanceSlab(AllowanceSlabFormula, I + 1, intEmployeeRow, intPos, "", "", 0, 30, 0, "", "")
                     I = intPos
                     I = I + 1
@@ -33,6 +34,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     ' Each operator consumes the next token as its operand, so a plain operand
                     ' moves the loop two places.
                     If arrFormula(I + 1) = "(" Then
+                        intPos = arrFormula.Length
                         dblArrearsTotal = dblArrearsTotal + ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, "", "", 0, 30, 0, "", "")
                         I = intPos
                     ElseIf IsNumeric(arrFormula(I + 1)) Then
@@ -59,6 +61,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     I = I + 1
                 Case "-"
                     If arrFormula(I + 1) = "(" Then
+                        intPos = arrFormula.Length
                         dblArrearsTotal = dblArrearsTotal - ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, "", "", 0, 30, 0, "", "")
                         I = intPos
                     ElseIf IsNumeric(arrFormula(I + 1)) Then
@@ -80,6 +83,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     I = I + 1
                 Case "*"
                     If arrFormula(I + 1) = "(" Then
+                        intPos = arrFormula.Length
                         dblArrearsTotal = dblArrearsTotal * ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, "", "", 0, 30, 0, "", "")
                         I = intPos
                     ElseIf IsNumeric(arrFormula(I + 1)) Then
@@ -102,6 +106,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                 Case "/"
                     If arrFormula(I + 1) = "(" Then
+                        intPos = arrFormula.Length
                         dblArrearsTotal = dblArrearsTotal / ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, "", "", 0, 30, 0, "", "")
                         I = intPos
                     ElseIf IsNumeric(arrFormula(I + 1)) Then
@@ -129,6 +134,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                 Case Else
                     If arrFormula(I) = "(" Then
+                        intPos = arrFormula.Length
                         dblArrearsTotal = dblArrearsTotal - ComputeAllowanceSlab(AllowanceSlabFormula, I + 2, intEmployeeRow, intPos, "", "", 0, 30, 0, "", "")
                         I = intPos
                     ElseIf IsNumeric(arrFormula(I)) Then
