@@ -62,4 +62,56 @@ Public Class MonthlyPaymentTests
         IO.Directory.Delete(folder, True)
         Answering(Sub() f.Close())
     End Sub
+
+    <Fact>
+    Public Sub DeletingAMonthWhileOnlyRegisteredEmployeesAreShownKeepsTheOthers()
+        Dim f = OpenAtApril()
+        Exec("Update [EmployeeInfo] Set ERUA='1' Where DeductorId=@p0 And EmployeeId=1; Update [EmployeeInfo] Set ERUA='0' Where DeductorId=@p0 And EmployeeId=2", FormsOrg.DeductorId)
+        Org.Raise(f, "frmDeductorWiseEmployeepaymentStructure_KeyDown", New KeyEventArgs(Keys.F5))
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        Dim shown = index.varRUSDA
+        index.varRUSDA = BrivoTra.frmOrganisationIndex.RUSDA.Show_R
+        Try
+            Dim delete = f.GetType().GetMethod("btnDelete_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            Dim said = Answering(Sub() delete.Invoke(f, {f.btnDelete, EventArgs.Empty}), answer:="Yes")
+            Assert.Contains(said, Function(m) m.StartsWith("This will delete the Attendance & Payment details of all Employees for APR"))
+        Finally
+            index.varRUSDA = shown
+        End Try
+        Dim left = From id In {1, 2} Select CInt(Scalar("Select Count(*) From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=@p1 And SalMonth='APR'", FormsOrg.AssesseeNo, id))
+        Assert.Equal({0, 1}, left) ' the unregistered employee is not in the view, so his month stays
+        Answering(Sub() f.Close())
+    End Sub
+
+    ''' <summary>A private function of the payment screen, run on a screen that is not shown.</summary>
+    Private Shared Function Compute(name As String, ParamArray args As Object()) As Object
+        Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
+        Answering(Sub() f = New BrivoTra.frmDeductorWiseEmployeepaymentStructure()) ' its masked boxes say so as they are set up
+        Dim m = f.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim result As Object = Nothing
+        Dim run = Threading.Tasks.Task.Run(Sub() result = m.Invoke(f, args))
+        Dim done = run.Wait(20000)
+        If done Then Answering(Sub() f.Dispose())
+        Assert.True(done, name & " is still working")
+        Return result
+    End Function
+
+    <Fact>
+    Public Sub TheLastSlabPaysAtItsLowerBoundWhenItsConditionHolds()
+        Dim slab As New DataTable()
+        For Each c In {"AllFrom", "AllTo", "AllPayable", "OtherCompareValue"}
+            slab.Columns.Add(c, GetType(Double))
+        Next
+        For Each c In {"AlternateCodnBoleanOperator", "AlternateFormula", "AlternateCompareOperator"}
+            slab.Columns.Add(c, GetType(String))
+        Next
+        slab.Rows.Add(0, 9999, 100, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value)
+        slab.Rows.Add(10000, DBNull.Value, 500, 1000, "AND", "1500", ">=") ' 10000 and up, when 1500 >= 1000
+        Assert.Equal(500.0, CDbl(Compute("ComupteAllowanceFromSlab", 10000.0, slab.Select(), 2, 0, False, "", "", 0.0)))
+    End Sub
+
+    <Fact>
+    Public Sub AFormulaWithABracketIsWorkedOutForThePreviousMonth()
+        Assert.Equal(10.0, CDbl(Compute("ComputeAllowanceSlabOfPreviousMonth", "1   +   (   2   +   3   )   +   4", 0, "", "", 0.0, 0)))
+    End Sub
 End Class
