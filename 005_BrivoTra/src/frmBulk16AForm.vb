@@ -146,7 +146,7 @@ Public Class frmBulk16AForm
 
                     ' JAN, FEB and MAR (index 14 to 16) fall in the second calendar year of the
                     ' financial year. For example, FEB in "2013-2014" gives "01/FEB/2014".
-                    ' DaysInMonth(2014, 2) is 28, so Period To becomes "28/2/2014".
+                    ' Period To is the last day of that month, 28/02/2014.
                     If cboPeriod.SelectedIndex >= 14 Then
                         ' for Jan-Mar FY
                         strDateFrom = "01/" & cboPeriod.Text & "/" & Microsoft.VisualBasic.Right(strFY, 4)
@@ -154,14 +154,14 @@ Public Class frmBulk16AForm
                         ' DateValue parses the month name and writes the date back using the
                         ' current culture.
                         mskPeriodFrom.Text = DateValue(strDateFrom).ToString
-                        mskPeriodTo.Text = DateValue(DateTime.DaysInMonth(CInt(Microsoft.VisualBasic.Right(strFY, 4)), Month(DateValue(strDateFrom))).ToString & "/" & Month(DateValue(strDateFrom)).ToString & "/" & Microsoft.VisualBasic.Right(strFY, 4)).ToString
+                        mskPeriodTo.Text = DateValue(strDateFrom).AddMonths(1).AddDays(-1).ToString
 
                     Else
                         ' for Apr-Dec FY
                         strDateFrom = "01/" & cboPeriod.Text & "/" & Microsoft.VisualBasic.Left(strFY, 4)
 
                         mskPeriodFrom.Text = DateValue(strDateFrom).ToString
-                        mskPeriodTo.Text = DateValue(DateTime.DaysInMonth(CInt(Microsoft.VisualBasic.Left(strFY, 4)), Month(DateValue(strDateFrom))).ToString & "/" & Month(DateValue(strDateFrom)).ToString & "/" & Microsoft.VisualBasic.Left(strFY, 4)).ToString
+                        mskPeriodTo.Text = DateValue(strDateFrom).AddMonths(1).AddDays(-1).ToString
 
                     End If
 
@@ -567,7 +567,7 @@ L1:
                 drSalary("EmployeeName") = sprPartname_Sheet1.Cells(I, 0).Text ' Employee Name
                 ' The file name is the name, "-", and the PAN. Brackets and quotes are removed and
                 ' dots become spaces. For example, "A.B. Rao (HUF)" with PAN "X1" gives "A B  Rao
-                ' HUF-X1". Other characters, such as / or :, are kept as they are.
+                ' HUF-X1". Characters not allowed in a file name, such as / or :, are removed.
                 FileName = sprPartname_Sheet1.Cells(I, 0).Text & "-" & sprPartname_Sheet1.Cells(I, 2).Text
 
 
@@ -578,6 +578,7 @@ L1:
                 FileName = FileName.Replace("[", "")
                 FileName = FileName.Replace("]", "")
                 FileName = FileName.Replace("'", "")
+                FileName = String.Join("", FileName.Split(System.IO.Path.GetInvalidFileNameChars()))
 
                 ' The LEFT JOIN repeats the salary columns on every TDS row of a certificate, so
                 ' the first matching row is enough for the single-value fields.
@@ -1051,6 +1052,7 @@ L1:
             If blnSelected = False OrElse I = sprPartname_Sheet1.ActiveRowIndex Then
 
                 FileName = sprPartname_Sheet1.Cells(I, 0).Text.ToString
+                FileName = String.Join("", FileName.Split(System.IO.Path.GetInvalidFileNameChars()))
                 strFilter = "SrNo='" & sprPartname_Sheet1.Cells(I, 1).Text.ToString & "'"
 
                 drForm16As = dtForm16A.NewRow
@@ -1090,7 +1092,7 @@ L1:
                 dtForm16A.Rows.Add(drForm16As)
 
 
-                ' Rows are not removed from [ReportFormNo16New] between exports here. Each Update
+                ' Rows are removed from [ReportFormNo16New] after each export here. Each Update
                 ' inserts only the row added in this pass.
                 If blnExportCertificate Then
 
@@ -1107,6 +1109,11 @@ L1:
                         oRpt.DataSourceConnections(0).SetLogon(strSQLServerUserName, strSQLServerPassword)
                     End If
                     oRpt.ExportToDisk(ExportFormatType.PortableDocFormat, strSelectedFolderName & "\" & FileName & ".pdf")
+
+                    StrSql = "Delete From [ReportFormNo16New]"
+                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                    sqlCmdTPForms.CommandTimeout = 0
+                    sqlCmdTPForms.ExecuteNonQuery()
 
                 End If
 

@@ -359,6 +359,29 @@ Public Class PfFormTests
     End Sub
 
     <Fact>
+    Public Sub Form3ABulkFillTakesTheMembersWhoJoinedByTheYearsEnd()
+        Dim f = OpenForm3A()
+        FormsOrg.Employee(3, "Kiran", "Joshi", "31/05/" & (CInt(Fy) - 1), "") ' a member since the year before
+        FormsOrg.Employee(4, "Meera", "Iyer", "05/04/" & (CInt(Fy) + 1), "") ' joins after the year's 31 March
+        Exec("Update [EmployeeInfo] Set AssesseeNo=9000+EmployeeId, MiddleName=''")
+        PfMember(3, "MH/PUN/123/46") : PfMember(4, "MH/PUN/123/47")
+        Assert.Contains("Completed Sucessfully", Answering(Sub() f.btnBulkMonPayDet.PerformClick()))
+        Dim ids = Enumerable.Range(1, 4).Where(Function(id) CInt(Scalar("Select Count(*) From [AnnualReturn2BasicInfo] Where AssesseeNo=@p0 And EmployeeID=@p1", FormsOrg.AssesseeNo, id)) > 0)
+        Assert.Equal({1, 2, 3}, ids)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form3ABulkFillKeepsThePensionShareOfAMemberStill57WhenTheYearStarts()
+        Dim f = OpenForm3A()
+        Exec("Update [EmployeeInfo] Set DOB=@p0 Where EmployeeId=2", "01/06/" & (Today.Year - 58)) ' Ravi turns 58 in June
+        Assert.Contains("Completed Sucessfully", Answering(Sub() f.btnBulkMonPayDet.PerformClick()))
+        Dim may = "From [Annual Return Contribution Info] Where AssesseeNo=@p0 And FY=@p1 And EmployeeID=2 And ContributionMonth='MAY'"
+        Assert.Equal({367.0, 833.0}, {CDbl(Scalar("Select EPFDiff " & may, FormsOrg.AssesseeNo, Fy)), CDbl(Scalar("Select PensionFund " & may, FormsOrg.AssesseeNo, Fy))})
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form3ASavesTypedContributionsReloadsAndDeletesThem()
         Dim f = OpenForm3A()
         Dim sheet = f.sprContribution_Sheet1
