@@ -230,8 +230,8 @@ Partial Public Class frmChallan281
     End Sub
 
     ''' <summary>
-    ''' Cess is recomputed for every year. Years other than the two listed use the same rates as
-    ''' the surcharge handler.
+    ''' Cess is recomputed for every year. Years other than the two listed take it from the
+    ''' surcharge handler.
     ''' </summary>
     Private Sub txtTax_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTax.TextChanged
         blnUpdate = True
@@ -243,17 +243,7 @@ Partial Public Class frmChallan281
             Case "2008-2009"
                 txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.03)
             Case Else
-                If cboAssessmentYear.Text <= "2007-2008" Then
-                    txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.02)
-                ElseIf cboAssessmentYear.Text >= "2008-2009" And Val(txtSurcharge.Text) >= 0 Then
-                    If cboAssessmentYear.Text >= "2019-2020" Then
-                        txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.04)
-                    Else
-                        txtEducationCess.Text = Math.Round((Val(txtTax.Text) + Val(txtSurcharge.Text)) * 0.03)
-                    End If
-                Else
-                    txtEducationCess.Text = 0
-                End If
+                txtSurcharge_TextChanged(sender, e)
         End Select
 
         ' The cess has to be assigned before this sum so the total includes the new cess. Setting
