@@ -91,7 +91,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
         If blnExportPayslipForAll = True And blnEmailPayslip = False Then
             If myFolderDlg.ShowDialog = Windows.Forms.DialogResult.Cancel Then
-                Exit Sub
+                GoTo Exit_Handler
             End If
             strReportPath = myFolderDlg.SelectedPath
             lblExport.Text = "Exporting Payslips on " & strReportPath
@@ -693,9 +693,8 @@ StrSql = "Delete From [Report Monthly Basic Details]"
                             strDeductorName = strDeductorName & " " & UCase(frmOrganisationIndex.txtLastName.Text)
                         End If
                     End If
-                    ' This switches error handling to Resume Next for the rest of the call,
-                    ' including later employees and the closing messages. After the first payslip
-                    ' reaches this point, errors no longer go to Err_Handler.
+                    ' This switches error handling to Resume Next while the report is set up.
+                    ' Err_Handler is restored before the PDF export and the mail send.
                     On Error Resume Next
                     crPayslip = Nothing
                     crPayslip = New EmployeeMonthlyPayslip
@@ -901,6 +900,7 @@ StrSql = "Delete From [Report Monthly Basic Details]"
                             crphyrepsec = crPayslip
                             CustomizePayslipLabels(crphyrepsec)
                             crPayslip = crphyrepsec
+                            On Error GoTo Err_Handler
                             If blnExportPayslipForAll = True And blnEmailPayslip = False Then
                                 ' The file name is the employee name, the month text and "
                                 ' Payslip.pdf" with no separator. Two employees with the same name
@@ -997,7 +997,7 @@ StrSql = "Delete From [Report Monthly Basic Details]"
                                     strFileToSend = strReportPath & "\" & EmpMonthlySlipBasicDetails(intloopcounter).strEmpName & cboMonth.Text & " Payslip" & ".pdf"
                                 End If
 
-                                If SendEmailFromOutlook(strayMailmsg, "Dear " & EmpMonthlySlipBasicDetails(intloopcounter).strEmpName & ", " & Environment.NewLine & strMailMsg, EmpMonthlySlipBasicDetails(intloopcounter).strEmployeeID, strCCAddr, strFileToSend, "", strOutlookSenderAddr, True) = True Then
+                                If SendEmailFromOutlook(strayMailmsg, "Dear " & EmpMonthlySlipBasicDetails(intloopcounter).strEmpName & ", " & Environment.NewLine & strMailMsg, EmpMonthlySlipBasicDetails(intloopcounter).strEmail, strCCAddr, strFileToSend, "", strOutlookSenderAddr, True) = True Then
                                     intPayslipEmailStatus(intloopcounter) = 1
                                 End If
 
@@ -1012,8 +1012,10 @@ StrSql = "Delete From [Report Monthly Basic Details]"
                                 If intMonthRange = 1 Then
                                     If cboMonth.SelectedIndex > 8 Then
                                         strSubject = "Payslip For " & cboMonth.Text & "-" & Microsoft.VisualBasic.Right(Me.cboFinancialYear.Text, 4)
+                                        mailmsg = strSubject
                                     Else
                                         strSubject = "Payslip For " & cboMonth.Text & "-" & Microsoft.VisualBasic.Left(Me.cboFinancialYear.Text, 4)
+                                        mailmsg = strSubject
                                     End If
                                 Else
                                     If cboMonth.SelectedIndex > 9 Then
@@ -1068,11 +1070,11 @@ StrSql = "Delete From [Report Monthly Basic Details]"
             If blnExportPayslipForAll = True And blnEmailPayslip = False Then
                 lblExport.Visible = False
                 MsgBox("Salary Slips for all Employees has been successfully exported on path " & strReportPath, MsgBoxStyle.Information)
-                Exit Sub
+                GoTo Exit_Handler
             ElseIf blnEmailPayslip = True Then
                 MsgBox("Salary Slip(s) has been successfully emailed for marked with Green Color.", MsgBoxStyle.Information)
                 Me.Cursor = Cursors.Default
-                Exit Sub
+                GoTo Exit_Handler
             Else
                 strDeductorName = UCase(frmOrganisationIndex.txtFirstName.Text)
                 If frmOrganisationIndex.txtMiddleName.Text <> Nothing Then
