@@ -40,7 +40,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End If
         MailMessage.IsBodyHtml = IsBodyHTML
         'Smtp Object
-        Dim SmtpMail As New SmtpClient
+        Dim SmtpMail As SmtpClient
         'host, port number
         If String.IsNullOrEmpty(SmtpOutPort) Then
             ' With no port given, SmtpClient's default port applies.
@@ -67,6 +67,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         ' leaves a trace per employee.
         Errors.LogError(strReceiverAddr & " - " & strAttachment, "EmailUsingSMTP", False)
 ExitHere:
+        If SmtpMail IsNot Nothing Then SmtpMail.Dispose()
+        If MailMessage IsNot Nothing Then MailMessage.Dispose()
+        If AttachmentFile IsNot Nothing Then AttachmentFile.Dispose()
         Exit Function
 CatchError:
         Errors.LogError(Err.Description, "EmailUsingSMTP", True)
