@@ -51,6 +51,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
         If (blnReadOnly = True And blnAdminLevel = False) Or (blnAdminLevel = False And blnReadOnly = True) _
             Or cboFinancialYear.Text = Constants.vbNullString Or cboMonth.Text = Constants.vbNullString Or sprAttaindenceReg.Sheets(0).NonEmptyRowCount = 0 Then
+            Cursor = Cursors.Default
             Exit Sub
         End If
         ' The renewal check applies only to a licence consumer on the two listed licence types,
@@ -146,7 +147,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End If
         ' When no pay allowances or deductions are configured for the deductor, the method stops
         ' here and nothing is written.
-        If Trim(strCurrentPayAllowancesDeductions) = Constants.vbNullString Then Exit Sub
+        If Trim(strCurrentPayAllowancesDeductions) = Constants.vbNullString Then Cursor = Cursors.Default : Exit Sub
         If blnShowOvertimeColumn = True Then
             adOvertimeRate = Nothing
             dsOvertimeRate.Clear()
@@ -194,12 +195,13 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 BranchName = UCase(frmOrganisationIndex.cboState.Text)
                 If BranchList.Tables.Count > 0 Then
                     If BranchList.Tables(0).Rows.Count > 0 Then
-                        If BranchList.Tables(0).Select("BranchName='" + strImArr(2) + "'").Length > 0 Then
-                            BranchName = BranchList.Tables(0).Select("BranchName='" + strImArr(2) + "'")(0).ItemArray(1)
+                        If BranchList.Tables(0).Select("BranchName='" + Replace(CStr(strImArr(2)), "'", "''") + "'").Length > 0 Then
+                            BranchName = BranchList.Tables(0).Select("BranchName='" + Replace(CStr(strImArr(2)), "'", "''") + "'")(0).ItemArray(1)
                         End If
                     End If
                 End If
-                If FeaturesCollection.Tables(0).Select("FeatureID='" & EncryptString("2") & "'").Length > 0 And FormulaDefinitionParameter > 0 Then
+                If FeaturesCollection.Tables(0).Select("FeatureID='" & EncryptString("2") & "'").Length > 0 And FormulaDefinitionParameter > 0 _
+                    And dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg.Sheets(0).Cells(I, 0).Text.ToString).Length > 0 Then
                     Select Case FormulaDefinitionParameter
                         Case 1
                             strImArr(2) = IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg.Sheets(0).Cells(I, 0).Text.ToString)(0)("Class")) = True, "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg.Sheets(0).Cells(I, 0).Text.ToString)(0)("Class"))
