@@ -124,9 +124,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         Call TPFormMain.CheckDatabaseConnection()
 
         ' When any head carries forward FBP and a month after the first is chosen, the rows for
-        ' all earlier months are loaded instead of just the selected month.
+        ' the selected month and all earlier months are loaded instead of just the selected month.
         If dtADDetails.Select("FBPCarryforward=1").Length > 0 And cboMonth.SelectedIndex > 0 Then
-            TPFormMain.StrSql = "Select * From [Monthly Salary Details] Where DeductorAssesseeNo=" & TPFormMain.intDeductorAssesseeNo.ToString & " And FY=@FY And MonthID <=" & (cboMonth.SelectedIndex - 1).ToString() & ""
+            TPFormMain.StrSql = "Select * From [Monthly Salary Details] Where DeductorAssesseeNo=" & TPFormMain.intDeductorAssesseeNo.ToString & " And FY=@FY And MonthID <=" & cboMonth.SelectedIndex.ToString() & ""
         Else
             TPFormMain.StrSql = "Select * From [Monthly Salary Details] Where DeductorAssesseeNo=" & TPFormMain.intDeductorAssesseeNo.ToString & " And FY=@FY And Upper(SalMonth)=@SalMonth"
         End If
