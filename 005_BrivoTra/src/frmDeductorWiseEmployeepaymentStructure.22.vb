@@ -13,7 +13,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         Dim strFY, strNewFY, strNewFinancialYear As String
         Dim dtCurrMonthMaxWeekDate, dtTemp, dtNextMonthMinWeekDate As Date
         Me.Cursor = Cursors.WaitCursor
-        If cboMonth.Text = Nothing Or cboMonth.SelectedIndex = -1 Then Exit Sub
+        If cboMonth.Text = Nothing Or cboMonth.SelectedIndex = -1 Then Me.Cursor = Cursors.Default : Exit Sub
         CheckDatabaseConnection()
         butImportAttendanceTemplate.Enabled = False
         butSaveAttendanceDetails.Enabled = False
