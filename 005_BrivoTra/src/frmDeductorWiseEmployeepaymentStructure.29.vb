@@ -337,8 +337,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             If intMergeRow >= frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.RowCount - 1 Then
                 frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.Rows.Count = frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.Rows.Count + 1
             End If
-            frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.Cells(intMergeRow, 0).Text = "Amount of shortfall in Notice Period"
-            frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.Cells(intMergeRow, 1).Text = dblReductionNoticePeriodamount
+            frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.Cells(intMergeRow, 2).Text = "Amount of shortfall in Notice Period"
+            frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.Cells(intMergeRow, 3).Text = dblReductionNoticePeriodamount
             frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.Cells(intMergeRow, 0, intMergeRow, 3).Border = dblBorderUnderlineStyle
             frmEmployeeFinalSettelmentForm.sprFinalSettlement.ActiveSheet.Cells(intMergeRow, 1).CellType = intnumbers
             dblDeductionAmount = dblDeductionAmount + dblReductionNoticePeriodamount
