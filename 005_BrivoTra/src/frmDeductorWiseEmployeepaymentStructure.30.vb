@@ -29,9 +29,12 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             If DateValue(sLeavingDate) <= DateValue(lblPeriodTo.Text) Then
                 ''Full & Final Settlement. -------------------------------------------
                 Dim intNoticePeriod As Integer
-                ' Cancel or non-numeric input gives 0 days. Decimals round when stored, so "12.7"
+                ' Cancel or non-numeric input ends without preparing. Decimals round when stored, so "12.7"
                 ' becomes 13.
-                intNoticePeriod = Val(InputBox("Enter the Notice Period in days.", "Notice Period", 30))
+                Dim sNoticePeriod As String
+                sNoticePeriod = InputBox("Enter the Notice Period in days.", "Notice Period", 30)
+                If Not IsNumeric(sNoticePeriod) Then GoTo L0
+                intNoticePeriod = Val(sNoticePeriod)
                 PrepareFullandFinalSettlement(intCurrentRow, intNoticePeriod)
                 ''Full & Final Settlement. -------------------------------------------
             Else
