@@ -48,10 +48,12 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
         ' Nothing is generated while the attendance register has focus.
         If Me.ActiveControl.Name = "sprAttaindenceReg" Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
         If sprpaymentSummary_Sheet1.NonEmptyRowCount = 0 Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -637,6 +639,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         strFilterBasicDetails = "EmployeeID=" & u.ToString & " And AY<'" & Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4) & "'"
                         strSortBasicDetails = "AY DESC,MonthNo DESC"
                     End If
+                Else
+                    strFilterBasicDetails = "EmployeeID=" & u.ToString
                 End If
                 ' Each EmpAttr row carries one income head and one deduction head side by side, so
                 ' one sheet row shows both. rowcnt walks the employee's EmpAttr rows and stops
@@ -897,8 +901,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         Dim drCtr As DataRow
                         drCtr = dtAdvanceSummary.Rows(ctr)
 
-                        r1 = r1 + 1
                         If CDate(drCtr("AdvanceDate").ToString) <= CDate(lblPeriodTo.Text) Then
+                            r1 = r1 + 1
                             frmPaySlip.sprPayslipOther.ActiveSheet.Rows.Add(r1, 1)
                             frmPaySlip.sprPayslipOther.ActiveSheet.Cells(r1, 0).Text = drCtr("AdvanceDate").ToString
                             frmPaySlip.sprPayslipOther.ActiveSheet.Cells(r1, 0).Border = New FarPoint.Win.LineBorder(Color.Black, 1, False, False, True, True)
