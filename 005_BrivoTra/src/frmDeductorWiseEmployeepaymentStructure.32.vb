@@ -50,8 +50,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         '
         ' -- checking if any employee is selected
         '
-        If ActiveControl.Name = "sprAttaindenceReg" Then Exit Sub
-        If sprpaymentSummary_Sheet1.NonEmptyRowCount = 0 Then Exit Sub
+        If ActiveControl.Name = "sprAttaindenceReg" Then GoTo LastLine
+        If sprpaymentSummary_Sheet1.NonEmptyRowCount = 0 Then GoTo LastLine
         blnSpreadReport = True
         ' MonthName is upper-cased on both sides, so the case of the stored text does not matter.
         ' AY is the first four characters of the financial-year text, which is its starting year.
@@ -744,7 +744,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 2).HorizontalAlignment = CellHorizontalAlignment.Center
 
                         frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 3).Text = IIf(IsDBNull(dr.Item("LoanAmount")), 0, dr.Item("LoanAmount")) 'Loan Amount
-                        PrincipleSum = PrincipleSum + Val(frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 3).Text)
+                        PrincipleSum = Val(frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 3).Text)
 
                         frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 3).Border = New LineBorder(Color.Black, 1, False, False, True, True)
                         frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 3).Font = New Font("Arial", 8.25, FontStyle.Bold, GraphicsUnit.Point, 0)
@@ -783,7 +783,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         ' up to and including the RowID due this month. Installments are matched
                         ' to the loan only by LDate text equal to the loan date shown in column 2,
                         ' so both must use the same date format.
-                        frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 4).Text = dtIns.Compute("Sum(PrincipleSum)", "LDate='" + frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 2).Text + "' And RowID <=" + nPrincipleSum.ToString)
+                        frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 4).Text = Val(dtIns.Compute("Sum(PrincipleSum)", "LDate='" + frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 2).Text + "' And RowID <=" + nPrincipleSum.ToString).ToString)
 
                         nTotalLoanPaid = CType(Val(frmPaySlip.sprPayslip.ActiveSheet().Cells(i, 4).Text), Long)
 
