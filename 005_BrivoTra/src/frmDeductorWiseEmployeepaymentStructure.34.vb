@@ -44,10 +44,10 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         Dim DsAttendance As New DataSet
 
         ' Nothing is built while the attendance register grid has focus.
-        If ActiveControl.Name = "sprAttaindenceReg" Then Exit Sub
+        If ActiveControl.Name = "sprAttaindenceReg" Then Me.Cursor = Cursors.Default : Exit Sub
 
         ' An empty summary sheet means there are no payslips to build.
-        If sprpaymentSummary_Sheet1.NonEmptyRowCount = 0 Then Exit Sub
+        If sprpaymentSummary_Sheet1.NonEmptyRowCount = 0 Then Me.Cursor = Cursors.Default : Exit Sub
         blnSpreadReport = True
         blnGeneratePayslipForAll = True
         ' This is the attendance of the selected assessment year (the first four characters of the
@@ -731,6 +731,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     strExpression = "EmployeeID=" & intEmployeeId.ToString & " And AY<'" & Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4) & "'"
                     strSort = "AY DESC,MonthNo DESC"
                 End If
+            Else
+                strExpression = "EmployeeID=" & intEmployeeId.ToString
+                strSort = ""
             End If
             ' Each DataRow of the employee pairs one earning head with one deduction head, so line
             ' n of the block shows the nth earning and the nth deduction side by side. A zero
@@ -1071,7 +1074,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 ' index is stepped back after each removal so the row that moves into the freed
                 ' position is checked too.
                 For LoanIndex = 0 To dsLoan.Tables(0).Rows.Count - 1
-                    If dsLoan.Tables(0).Rows.Count > 0 Then
+                    If LoanIndex < dsLoan.Tables(0).Rows.Count Then
                         dr1 = dsLoan.Tables(0).Rows(LoanIndex)
                         If IsDate(dr1("LoanDate").ToString) Then
                             If CDate(dr1("LoanDate").ToString) > CDate(lblPeriodTo.Text) Then
@@ -1281,6 +1284,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
 
                 ' A blank address skips sending for this employee.
+                strReceiverAddr = ""
                 strReceiverAddr = IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & intEmployeeId.ToString & "")(0)("EMail")) = True, "", dsEmployee.Tables(0).Select("MasterId=" & intEmployeeId.ToString & "")(0)("EMail")) 'Reading Deductor ID
                 If Trim(strReceiverAddr) <> "" Then
                     ' Windows file names ignore case, so the "Temppayslip" spelling used for
@@ -1408,6 +1412,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End If
 
 Lretry:
+        If objStream IsNot Nothing Then objStream.Close()
         StrSql = Nothing
         sqlCmdTPForms = Nothing
         sqlReaderTPForms.Close()
