@@ -7,6 +7,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
 
     Private Sub mnuSaveAttRegister_Click(sender As System.Object, e As System.EventArgs) Handles mnuSaveAttRegister.Click
+        Dim lstLockState As New List(Of Tuple(Of Integer, Integer, Boolean))
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim adpAttendance As New SqlDataAdapter
@@ -31,6 +32,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 ' Column 6 gets locked on save, so a locked column 6 marks a row as already saved
                 ' and skips it. A row with a blank paid-leave cell is not saved either.
                 If sprAttaindenceReg_Sheet1.Cells(intRow, 6).Locked = False And Trim(sprAttaindenceReg_Sheet1.Cells(intRow, intPaidLeaveColumn).Text) <> "" Then
+                    For i = 0 To sprAttaindenceReg_Sheet1.ColumnCount - 1
+                        lstLockState.Add(Tuple.Create(intRow, i, sprAttaindenceReg_Sheet1.Cells(intRow, i).Locked))
+                    Next
                     If intAttLeaveEncashmentColumn <= 0 Then
                         intVariableCalCulationColumnStart = sprAttaindenceReg_Sheet1.ColumnCount - 13
                     Else
@@ -78,8 +82,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         For i = intPaidLeavesbalanceColumn To intPaidLeaveColumn - 1
                             ' Leave-balance columns are matched to table columns by the header
                             ' text in header row 1. A header with no matching column throws.
-                            ' Update is then never reached, so nothing is written, but cells in
-                            ' earlier rows stay locked.
+                            ' Update is then never reached, so nothing is written, and cells in
+                            ' earlier rows get their lock state back.
                             dr(sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, i).Text) = Val(sprAttaindenceReg_Sheet1.Cells(intRow, i).Text)
                             sprAttaindenceReg_Sheet1.Cells(intRow, i).Locked = True
                         Next
@@ -187,6 +191,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             adpAttendance.Update(ds, "AttendanceDetails")
             Exit Sub
         Catch ex As Exception
+            For Each tplLock As Tuple(Of Integer, Integer, Boolean) In lstLockState
+                sprAttaindenceReg_Sheet1.Cells(tplLock.Item1, tplLock.Item2).Locked = tplLock.Item3
+            Next
             LogError(ex.Message, "mnuSaveAttRegister_Click", True)
         Finally
             ' StrSql and sqlCmdTPForms are shared by the whole form, so they are cleared here
