@@ -181,9 +181,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         End If
 
                         '==>
-                        If Val(xlWorkSheet.Cells(lngExRow, 3).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, 5).Locked = False Then
-                            ' Val of a blank cell is 0, so a blank present value still passes the
-                            ' test and copies empty text into the grid. The raw text is copied
+                        If IsNumeric(xlWorkSheet.Cells(lngExRow, 3).Text) And Val(xlWorkSheet.Cells(lngExRow, 3).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, 5).Locked = False Then
+                            ' Only numeric text passes the test, so a blank or non-numeric present
+                            ' value leaves the grid cell as it was. The raw text is copied
                             ' here, not the Val result, unlike the leave columns.
                             sprAttaindenceReg_Sheet1.Cells(lngRow, 5).Text = xlWorkSheet.Cells(lngExRow, 3).Text
                             ' This runs after the text is set, so the recalculation sees the
@@ -192,13 +192,13 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         End If
 
                         '==>
-                        If Val(xlWorkSheet.Cells(lngExRow, 4).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, 7).Locked = False Then
+                        If IsNumeric(xlWorkSheet.Cells(lngExRow, 4).Text) And Val(xlWorkSheet.Cells(lngExRow, 4).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, 7).Locked = False Then
                             sprAttaindenceReg_Sheet1.Cells(lngRow, 7).Text = xlWorkSheet.Cells(lngExRow, 4).Text
                             ChangeEventForAbsentDays(lngRow)
                         End If
 
                         '==>
-                        If Val(xlWorkSheet.Cells(lngExRow, 5).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, intOvertimeHrsColumn).Locked = False Then
+                        If IsNumeric(xlWorkSheet.Cells(lngExRow, 5).Text) And Val(xlWorkSheet.Cells(lngExRow, 5).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, intOvertimeHrsColumn).Locked = False Then
                             sprAttaindenceReg_Sheet1.Cells(lngRow, intOvertimeHrsColumn).Text = xlWorkSheet.Cells(lngExRow, 5).Text
                         End If
                         ' Only the first grid row with this code is updated. A later row with the
@@ -270,19 +270,19 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         End If
 
                         '==>
-                        If Val(xlWorkSheet.Cells(lngExRow, 3).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, 5).Locked = False Then
+                        If IsNumeric(xlWorkSheet.Cells(lngExRow, 3).Text) And Val(xlWorkSheet.Cells(lngExRow, 3).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, 5).Locked = False Then
                             sprAttaindenceReg_Sheet1.Cells(lngRow, 5).Text = xlWorkSheet.Cells(lngExRow, 3).Text
                             ChangeEventForPresentDays(lngRow)
                         End If
 
                         '==>
-                        If Val(xlWorkSheet.Cells(lngExRow, 4).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, 7).Locked = False Then
+                        If IsNumeric(xlWorkSheet.Cells(lngExRow, 4).Text) And Val(xlWorkSheet.Cells(lngExRow, 4).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, 7).Locked = False Then
                             sprAttaindenceReg_Sheet1.Cells(lngRow, 7).Text = xlWorkSheet.Cells(lngExRow, 4).Text
                             ChangeEventForAbsentDays(lngRow)
                         End If
 
                         '==>
-                        If Val(xlWorkSheet.Cells(lngExRow, 5).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, intOvertimeHrsColumn).Locked = False Then
+                        If IsNumeric(xlWorkSheet.Cells(lngExRow, 5).Text) And Val(xlWorkSheet.Cells(lngExRow, 5).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngRow, intOvertimeHrsColumn).Locked = False Then
                             sprAttaindenceReg_Sheet1.Cells(lngRow, intOvertimeHrsColumn).Text = xlWorkSheet.Cells(lngExRow, 5).Text
                         End If
                         Exit For
@@ -306,9 +306,14 @@ EndLine:
         blnImportAttendanceTemplate = False
         Exit Sub
 ErrHand:
-        ' Resume EndLine restores the cursor and clears the import flag after the error is logged.
+        ' After the error is logged, Excel is closed and EndLine restores the cursor and clears the import flag.
         Call Errors.LogError(Err.Description, "frmDeductorWiseEmployeePaymentStructure - ImportAttendanceTemplateVeltetra", True)
-        Resume EndLine
+        Resume ExcelCleanup
+ExcelCleanup:
+        On Error Resume Next
+        If Not xlWorkBook Is Nothing Then xlWorkBook.Close(False)
+        If Not xlApp Is Nothing Then xlApp.Quit()
+        GoTo EndLine
 
     End Sub
 
