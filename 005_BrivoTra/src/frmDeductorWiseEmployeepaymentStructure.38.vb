@@ -155,10 +155,12 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         ' Present days take priority. Absent days are written only when column 3
                         ' is not positive. Val of blank text is 0, so a blank present cell also
                         ' routes to the absent branch.
-                        If Val(xlWorkSheet.Cells(intRowCnt, 3).Text) > 0 And sprAttaindenceReg_Sheet1.Cells(lngSprRow, 5).Locked = False Then
-                            ' The cell text is copied as it stands, not through Val.
-                            sprAttaindenceReg_Sheet1.Cells(lngSprRow, 5).Text = xlWorkSheet.Cells(intRowCnt, 3).Text
-                            ChangeEventForPresentDays(lngSprRow)
+                        If Val(xlWorkSheet.Cells(intRowCnt, 3).Text) > 0 Then
+                            If sprAttaindenceReg_Sheet1.Cells(lngSprRow, 5).Locked = False Then
+                                ' The cell text is copied as it stands, not through Val.
+                                sprAttaindenceReg_Sheet1.Cells(lngSprRow, 5).Text = xlWorkSheet.Cells(intRowCnt, 3).Text
+                                ChangeEventForPresentDays(lngSprRow)
+                            End If
                         ElseIf Val(xlWorkSheet.Cells(intRowCnt, 4).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngSprRow, 7).Locked = False Then
                             sprAttaindenceReg_Sheet1.Cells(lngSprRow, 7).Text = xlWorkSheet.Cells(intRowCnt, 4).Text
                             ChangeEventForAbsentDays(lngSprRow)
@@ -204,8 +206,13 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         xlWorkBook.SaveAs(Application.StartupPath & "\Employee Attendance.xls", Excel.XlFileFormat.xlWorkbookNormal)
         MsgBox("Attendance Imported Successfully for Those Employee Code / Employee Name is match", MsgBoxStyle.Information)
         xlApp.Quit()
+        xlWorkBook = Nothing
+        xlApp = Nothing
 
 Exit_Sub:
+        On Error Resume Next
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+        If xlApp IsNot Nothing Then xlApp.Quit()
         Me.Cursor = Cursors.Default
         blnImportAttendanceTemplate = False
         Exit Sub
@@ -315,9 +322,14 @@ Err_Handler:
         xlWorkBook.SaveAs(Application.StartupPath & "\Employee Attendance.xls", Excel.XlFileFormat.xlWorkbookNormal)
         ' Excel is closed before the message here.
         xlApp.Quit()
+        xlWorkBook = Nothing
+        xlApp = Nothing
         MsgBox("Attendance Imported Successfully for Those Employee Code / Employee Name is match", MsgBoxStyle.Information)
 
 Exit_Handler:
+        On Error Resume Next
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+        If xlApp IsNot Nothing Then xlApp.Quit()
         Me.Cursor = Cursors.Default
         blnImportAttendanceTemplate = False
         Exit Sub
