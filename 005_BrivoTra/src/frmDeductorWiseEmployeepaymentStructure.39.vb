@@ -164,10 +164,10 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     dbtotalleave = dbtotalleave + Val(sprAttaindenceReg_Sheet1.Cells(celRow, intAttLayOff).Text)
                     dbmonthdays = IIf(Val(sprAttaindenceReg_Sheet1.Cells(celRow, 4).Value) - dbtotalleave <= 0, 0, Val(sprAttaindenceReg_Sheet1.Cells(celRow, 4).Value) - dbtotalleave)
                     dblValuePrevious = Val(sprAttaindenceReg_Sheet1.Cells(celRow, 7).Text)
-                    ' Unlike the other cases, this result is not clamped at zero, so column 5 can
-                    ' go negative when column 7 exceeds the remaining days.
-                    sprAttaindenceReg_Sheet1.Cells(celRow, 5).Value = dbmonthdays - dblValuePrevious
-                    dblValueNow = dbtotalleave + Val(sprAttaindenceReg_Sheet1.Cells(celRow, 5).Value)
+                    ' As in the other cases, this result is clamped at zero; column 7 is counted in
+                    ' the total below so an excess over the remaining days still warns.
+                    sprAttaindenceReg_Sheet1.Cells(celRow, 5).Value = IIf(dbmonthdays - dblValuePrevious <= 0, 0, dbmonthdays - dblValuePrevious)
+                    dblValueNow = dbtotalleave + Val(sprAttaindenceReg_Sheet1.Cells(celRow, 5).Value) + dblValuePrevious
                     Dim strSplitemp, employeecode As Object
                     strSplitemp = Split(Me.sprAttaindenceReg_Sheet1.Cells(celRow, 3).Text, ",")
                     If UCase(strSplitemp(7)) = "ON DAILYWAGES" Then
