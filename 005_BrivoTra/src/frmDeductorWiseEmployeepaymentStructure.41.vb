@@ -31,9 +31,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         Me.Cursor = Cursors.WaitCursor
         If sprAttaindenceReg_Sheet1.NonEmptyRowCount = 0 Then
             MsgBox("Select the Month First to Load the Employee for that Month in Salary Processing", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo Ext_Err
         End If
-        If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
+        If blnReadOnly = True And blnAdminLevel = False Then GoTo Ext_Err
 
         Dim intDAColumn As Integer
         Dim intOtherEarningColumn As Integer
@@ -120,7 +120,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         End If
 
         Dim oDlg As New OpenFileDialog
-        If oDlg.ShowDialog() = DialogResult.Cancel Then Exit Sub
+        If oDlg.ShowDialog() = DialogResult.Cancel Then GoTo Ext_Err
 
 
         Dim xlApp As New Excel.Application
@@ -296,6 +296,8 @@ Ext_Err:
 Err_Renamed:
         ' Resuming at Ext_Err restores the default cursor after the error is reported.
         MsgBox("Error at frmDeductorWiseEmployeepaymentStructure - ImportVariableAllowanceAndDeduction" & Err.Description)
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+        If xlApp IsNot Nothing Then xlApp.Quit()
         Resume Ext_Err
     End Sub
     ''' <summary>
