@@ -218,7 +218,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             ' CarryForward is read from the structure in force by the selected FY, while
             ' balance and entitlement came from the one in force by strLastLeaveAY. The two
             ' differ only for JAN to MAR in calendar-year mode.
-            If dsLeaveSchema.Tables(0).Select("EmployeeID=" & intEID.ToString & " And PaidLeaveID=" & lngSrNo.ToString & " And StructureEffectiveFY<='" & cboFinancialYear.Text & "'", "StructureEffectiveFY DESC")(0).Item("CarryForward") = True Then                              'True means leave carry forward is allowed
+            If IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("EmployeeID=" & intEID.ToString & " And PaidLeaveID=" & lngSrNo.ToString & " And StructureEffectiveFY<='" & cboFinancialYear.Text & "'", "StructureEffectiveFY DESC")(0).Item("CarryForward")), False, dsLeaveSchema.Tables(0).Select("EmployeeID=" & intEID.ToString & " And PaidLeaveID=" & lngSrNo.ToString & " And StructureEffectiveFY<='" & cboFinancialYear.Text & "'", "StructureEffectiveFY DESC")(0).Item("CarryForward")) = True Then                              'True means leave carry forward is allowed
                 ' Carry forward adds one year's entitlement for every year between the
                 ' structure's start and the leave year. Both non-zero arms reduce to
                 ' max(difference, 0) × annual. Example: BalanceLeaves 5, AnnuallyAllowedLeaves
@@ -329,7 +329,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             ' Writes the balance to every column after intAttLeaveEncashmentColumn whose
             ' second header row matches the leave name, ignoring case and spaces. This only
             ' happens when the structure's EncashFlag is set.
-            If intAttLeaveEncashmentColumn > 0 And dsLeaveSchema.Tables(0).Select("EmployeeID=" & intEID.ToString & " And PaidLeaveID=" & lngSrNo.ToString & " And StructureEffectiveFY<='" & cboFinancialYear.Text & "'", "StructureEffectiveFY DESC")(0).Item("EncashFlag") = True Then
+            If intAttLeaveEncashmentColumn > 0 And IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("EmployeeID=" & intEID.ToString & " And PaidLeaveID=" & lngSrNo.ToString & " And StructureEffectiveFY<='" & cboFinancialYear.Text & "'", "StructureEffectiveFY DESC")(0).Item("EncashFlag")), False, dsLeaveSchema.Tables(0).Select("EmployeeID=" & intEID.ToString & " And PaidLeaveID=" & lngSrNo.ToString & " And StructureEffectiveFY<='" & cboFinancialYear.Text & "'", "StructureEffectiveFY DESC")(0).Item("EncashFlag")) = True Then
                 Dim lngAttRegLEavesColumnCount As Integer
                 lngAttRegLEavesColumnCount = intAttLeaveEncashmentColumn + 1
                 For j As Integer = lngAttRegLEavesColumnCount To sprAttaindenceReg_Sheet1.ColumnCount - 1
