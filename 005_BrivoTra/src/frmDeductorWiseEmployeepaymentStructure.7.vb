@@ -40,7 +40,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         If blnUseEmployeeWiseLeaveStructure = False Then
             StrSql = "Select * From" & " [Organisation Leave Structure]" & " Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And " & _
                         " FY=(Select Max(FY) From [Organisation Leave Structure] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And " & _
-                        " FY<=@FY And PaidLeave Is Not Null And PaidLeave <> '' And FY Is Not Null And FY <> '')"
+                        " FY<=@FY And PaidLeave Is Not Null And PaidLeave <> '' And FY Is Not Null And FY <> '')" & _
+                        " Order By PaidLeave"
             Call CheckDatabaseConnection()
             adLeaveSchema = New SqlDataAdapter(StrSql, cnTpForms)
             ' The combo text is cut to its first four characters, so "2023-24" gives "2023".
