@@ -148,7 +148,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 mskArrearsReceivedFY.Text = (Convert.ToInt64(Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)) - 1).ToString & "-" & Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)
                 cboArrearsReceivedFrom.SelectedIndex = 0
                 cboArrearsTo.SelectedIndex = cboArrearsTo.Items.Count - 1
-                mskArrearsToFY.Text = cboFinancialYear.Text
+                mskArrearsToFY.Text = mskArrearsReceivedFY.Text
             Else
                 mskArrearsReceivedFY.Text = cboFinancialYear.Text
                 cboArrearsReceivedFrom.SelectedIndex = 0
@@ -157,6 +157,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             End If
             ' Clears rows left from the previous employee.
             sprArrears_Sheet1.RowCount = 0
+            intCount = 0
 
             ' A blank employee ID leaves the grid empty.
             If Microsoft.VisualBasic.Trim(sprAttaindenceReg_Sheet1.Cells(e.Row, 0).Text) <> "" Then
