@@ -112,12 +112,11 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 End If
                 Dim PaidLeaveAllocatedcolumn As Integer
                 ' This is the same offset as in the employee-wise branch. The category lookups
-                ' below take row (0) of the Select result without a count check. When no structure
-                ' matches the leave, category and year, the index raises, the error handler logs
-                ' it, and the handler exits without recalculating.
+                ' below check that a structure matches the leave, category and year before
+                ' reading row (0), and apply no monthly limit when none does.
                 PaidLeaveAllocatedcolumn = intPaidLeavesbalanceColumn - 9
                 'check leave structure
-                If IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")), 0, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")) > 0 Then
+                If dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'").Length > 0 AndAlso IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")), 0, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")) > 0 Then
                     If Val(sprAttaindenceReg_Sheet1.Cells(e.Row, e.Column).Value) > IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")), 0, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")) Then
                         MsgBox("You can not take " & VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, e.Column).Value).ToString & Space(1) & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & " in a month." & vbCrLf & "Maximum " & IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")), 0, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")).ToString & " leave(s) are allowed in a month.", MsgBoxStyle.Information) : sprAttaindenceReg_Sheet1.Cells(e.Row, e.Column).Text = 0 : GoTo PaidDays
                     End If
@@ -125,7 +124,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 ' This flag is read from the first row for the leave name alone, whatever its
                 ' category or year. A null counts as not set.
                 If IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "'")(0).Item("SetMnthlyLeaveMinMax")), False, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "'")(0).Item("SetMnthlyLeaveMinMax")) = True Then
-                    If IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")), 0, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")) > 0 Then
+                    If dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'").Length > 0 AndAlso IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")), 0, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")) > 0 Then
                         If VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, e.Column).Value) < IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")), 0, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")) Then
                             MsgBox("You should take " & VB.IIf(IsDBNull(dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")), 0, dsLeaveSchema.Tables(0).Select("PaidLeave='" & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & "' And CategoryName='" & sprAttaindenceReg_Sheet1.Cells(e.Row, 2).Text & "' And FY<='" & VB.Left(FYText, 4) & "'", "FY DESC")(0).Item("MonthlyLeaves")).ToString & sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, e.Column).Text & " at a time.", MsgBoxStyle.Information) : sprAttaindenceReg_Sheet1.Cells(e.Row, e.Column).Text = 0 : GoTo PaidDays
                         End If
@@ -163,7 +162,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     TotalAttendance = 0 : PaidDays = 0 : LWPDays = 0
                     For colindex = intPaidLeavesbalanceColumn To intPaidLeaveColumn - 1
                         If blnPaidLeaveCustomizationLWCOALOD = True And sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, colindex).Text = "LW" Then
-                            LWPDays = VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text)
+                            LWPDays = Math.Abs(VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text))
                         End If
                         TotalAttendance = TotalAttendance + VB.IIf(VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text) < 0, VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text) * -1, VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text))
                     Next
@@ -189,26 +188,28 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 Case intAttLayOff, intAttPaidHoliday
                     For rowindex = 0 To sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1
                         blnPaidHolidayEdited = True
+                        Dim blnRowCopied As Boolean = False
                         ' Only blank or zero, unlocked rows receive the copied value. Rows with
                         ' their own value and locked cells keep theirs.
                         If rowindex <> e.Row And VB.Val(VB.Trim(sprAttaindenceReg_Sheet1.Cells(rowindex, e.Column).Text)) = 0 And sprAttaindenceReg_Sheet1.Cells(rowindex, e.Column).Locked = False Then
                             blnPaidHolidayEdited = True
                             sprAttaindenceReg_Sheet1.Cells(rowindex, e.Column).Text = VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, e.Column).Text)
-                            blnPaidHolidayEdited = False
-                        Else
+                            blnRowCopied = True
+                        End If
+                        If rowindex = e.Row Or blnRowCopied = True Then
                             If blnPaidHolidayEdited = True Then
                                 Dim rw As Integer
                                 Dim totattend As Double = 0
                                 Dim leavecreditvar As Double = 0
                                 Dim leaveallowe As Double = 0
                                 Dim leavesDebited As Double = 0
-                                ' All recalculation in this block targets the edited row, not
-                                ' rowindex.
-                                rw = e.Row
+                                ' All recalculation in this block targets the current row, which
+                                ' is the edited row or one that received the copied value.
+                                rw = rowindex
                                 LWPDays = 0
                                 For colindex = intPaidLeavesbalanceColumn To intPaidLeaveColumn - 1
                                     If blnPaidLeaveCustomizationLWCOALOD = True And sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, colindex).Text = "LW" Then
-                                        LWPDays = VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text)
+                                        LWPDays = Math.Abs(VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, colindex).Text))
                                     End If
                                     totattend = totattend + VB.IIf(VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, colindex).Text) < 0, VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, colindex).Text) * -1, VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, colindex).Text))
                                 Next
@@ -242,6 +243,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                             End If
                         End If
                     Next rowindex
+                    blnPaidHolidayEdited = False
                     Exit Sub
                 ' Columns 7 and 8 skip validation and go straight to the totals below.
                 Case 7, 8
@@ -256,7 +258,7 @@ PaidDays:
         'Paid days
         For colindex = intPaidLeavesbalanceColumn To intPaidLeaveColumn - 1
             If blnPaidLeaveCustomizationLWCOALOD = True And sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, colindex).Text = "LW" Then
-                LWPDays = VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text)
+                LWPDays = Math.Abs(VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text))
             End If
             TotalAttendance = TotalAttendance + VB.IIf(VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text) < 0, VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text) * -1, VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, colindex).Text))
         Next
@@ -268,9 +270,9 @@ PaidDays:
 
         If TPFormMain.blnElClAutoCalculation = True Then
             ' Auto calculation derives column 7 as days less column 5 less attendance, floored at
-            ' 0. LW days are subtracted only from a positive result. For example, 30 − 20 − 5 = 5,
+            ' 0 after LW days are also taken off. For example, 30 − 20 − 5 = 5,
             ' and 1 LW day leaves 4.
-            balanceLeaves = VB.IIf((VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 4).Text) - VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 5).Text) - TotalAttendance) <= 0, 0, VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 4).Text) - VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 5).Text) - TotalAttendance - LWPDays)
+            balanceLeaves = VB.IIf((VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 4).Text) - VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 5).Text) - TotalAttendance - LWPDays) <= 0, 0, VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 4).Text) - VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 5).Text) - TotalAttendance - LWPDays)
         Else
             balanceLeaves = VB.IIf((VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 7).Text) - TotalAttendance) <= 0, 0, VB.Val(sprAttaindenceReg_Sheet1.Cells(e.Row, 7).Text) - TotalAttendance - LWPDays)
         End If
