@@ -122,7 +122,11 @@ Public Class frmDemoExtension
 
                 Dim objStreamReader As StreamReader
                 objStreamReader = File.OpenText(txtDemoFile.Text)
-                strScriptContents += vbCrLf + objStreamReader.ReadToEnd() + ""
+                Try
+                    strScriptContents += vbCrLf + objStreamReader.ReadToEnd() + ""
+                Finally
+                    objStreamReader.Close()
+                End Try
                 strScriptContents = Replace(strScriptContents, vbCrLf & "GO", ";", 1, -1, CompareMethod.Text)
 
                 sqlCmdTPForms = New SqlClient.SqlCommand(strScriptContents, cnTpForms)
