@@ -53,7 +53,7 @@ Partial Public Class frmESalaryTransfer
         ' Excel row 3.
         iRowHead = intColHeader + 1
         'Row Setting
-        On Error Resume Next
+        On Error GoTo Err1
         ' Here iCol walks grid rows and iRow walks grid columns; only rows up to the last filled
         ' one are copied.
         For iCol = 0 To sprSpread.ActiveSheet.NonEmptyRowCount - 1
@@ -114,22 +114,31 @@ Partial Public Class frmESalaryTransfer
             iRowHead = iRowHead + 1
         Next
         ' Excel still holds the opened file, so the workbook is saved to a fixed file under the
-        ' startup folder and moved over the target only after Quit.
+        ' startup folder and copied over the target only after Quit.
         xlBook.SaveAs(Application.StartupPath & "\ExportReport.xls", -4143)
         xlBook.Close()
         xlApp.Quit()
+        ' Releasing is best effort: an object that is not a COM object cannot be released.
+        On Error Resume Next
+        If rng IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(rng)
+        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
+        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
         System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
-        If System.IO.File.Exists(strFileName) Then System.IO.File.Delete(strFileName)
-        System.IO.File.Move(Application.StartupPath & "\ExportReport.xls", strFileName)
-        ' If the move failed, this removes the leftover file so the next export starts clean.
+        On Error GoTo Err1
+        xlBook = Nothing
+        xlApp = Nothing
+        System.IO.File.Copy(Application.StartupPath & "\ExportReport.xls", strFileName, True)
+        ' Once copied, this removes the temporary file so the next export starts clean.
         If System.IO.File.Exists(Application.StartupPath & "\ExportReport.xls") Then System.IO.File.Delete(Application.StartupPath & "\ExportReport.xls")
 ErrHandler:
         Me.Cursor = Cursors.Default
         Exit Sub
 Err1:
         If xlBook IsNot Nothing Then xlBook.Close()
-        xlApp.Quit()
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+        If xlApp IsNot Nothing Then
+            xlApp.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+        End If
         Errors.LogError(Err.Description, "frmMISReport -ExportReport", True)
         Resume ErrHandler
     End Sub
