@@ -157,6 +157,7 @@ Partial Public Class frmESalaryTransfer
                 ' The grand-total row goes directly after the last employee, at index lngCount.
                 If lngCount >= sprFile_Sheet1.RowCount - 1 Then sprFile_Sheet1.RowCount = sprFile_Sheet1.RowCount + 1
                 If lngCount >= sprFile2_Sheet1.RowCount - 1 Then sprFile2_Sheet1.RowCount = sprFile2_Sheet1.RowCount + 1
+                If lngCount >= sprFile4_Sheet1.RowCount - 1 Then sprFile4_Sheet1.RowCount = sprFile4_Sheet1.RowCount + 1
                 sprFile_Sheet1.Cells(lngCount, 0).Text = "GRAND TOTAL"
                 sprFile2_Sheet1.Cells(lngCount, 0).Text = "GRAND TOTAL"
                 sprFile4_Sheet1.Cells(lngCount, 3).Text = "TOTAL"
