@@ -75,8 +75,10 @@ Public Class frmEmpPaysheet
 
 
         ' This needs LoadMonthCombo to have filled the list, which happens only when a range row
-        ' exists with StartingYear MAR or APR. An empty list cannot take index 0.
-        cboMonth.SelectedIndex = 0
+        ' exists with StartingYear MAR or APR. An empty list is left without a selection.
+        If cboMonth.Items.Count > 0 Then
+            cboMonth.SelectedIndex = 0
+        End If
 
         sprPaysheet.Width = Me.Width - 10
         sprPaysheet.Height = Me.Height - Panel1.Height - 50
@@ -232,9 +234,9 @@ Public Class frmEmpPaysheet
             End If
 
 
-            ' The query takes the latest structure year at or before the selected one, plus every
-            ' year after it. Each row may carry an allowance name, a deduction name, or both.
-            StrSql = "select * from [Deductor Salary Structure] where AssesseeNo = '" & intDeductorAssesseeNo.ToString & "' and FinancialYear >= (select Max(FinancialYear) from [Deductor Salary Structure] where FinancialYear <= @FY And AssesseeNo = '" & intDeductorAssesseeNo.ToString & "')"
+            ' The query takes only the latest structure year at or before the selected one.
+            ' Each row may carry an allowance name, a deduction name, or both.
+            StrSql = "select * from [Deductor Salary Structure] where AssesseeNo = '" & intDeductorAssesseeNo.ToString & "' and FinancialYear = (select Max(FinancialYear) from [Deductor Salary Structure] where FinancialYear <= @FY And AssesseeNo = '" & intDeductorAssesseeNo.ToString & "')"
 
 
             da = New SqlDataAdapter(StrSql, cnTpForms)
@@ -255,7 +257,7 @@ Public Class frmEmpPaysheet
 
                 StrSql = "Select A.* From " & _
                             "[Deductor Salray Detail] A " & _
-                            "  Where A.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And A.DeductorId=" & intDeductorId.ToString & " And A.AY >=(Select " & _
+                            "  Where A.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And A.DeductorId=" & intDeductorId.ToString & " And A.AY =(Select " & _
                             "MAX(AY) From [Deductor Salray Detail] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  DeductorID=" & intDeductorId.ToString & " And AY<=@PayScaleFY" & _
                             " And EmployeeID=A.EmployeeID) Order By AY DESC, MonthNo DESC,EmployeeID"
                 strPayScaleFY = (CInt(Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4)) - 1).ToString
@@ -286,14 +288,14 @@ Public Class frmEmpPaysheet
 
                     ' A structure row gets a column only when its salary name is not blank and
                     ' CTCApplicable is not set. Rows carrying only a deduction name add nothing.
-                    If (Trim(IIf(IsDBNull(ds.Tables(0).Rows(i).Item("SalaryDetails")) = True, "", ds.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(i).Item("SalaryDetails"))) <> "" And IIf(IsDBNull(ds.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(i).Item("CTCApplicable")) = True, False, ds.Tables(0).Select("FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(i).Item("CTCApplicable")) = False) Then
+                    If (Trim(IIf(IsDBNull(ds.Tables(0).Rows(i).Item("SalaryDetails")) = True, "", ds.Tables(0).Rows(i).Item("SalaryDetails"))) <> "" And IIf(IsDBNull(ds.Tables(0).Rows(i).Item("CTCApplicable")) = True, False, ds.Tables(0).Rows(i).Item("CTCApplicable")) = False) Then
 
                         ' With the single-column option on, a name that counts as an other
                         ' specified item gets no column of its own. It only sets blnSP or blnDF,
                         ' which later add the GrossSalary column or a second PF header. The salary
                         ' name is checked first, so a row where both names qualify sets only
                         ' blnSP.
-                        If (blnUseSingleColumnForOtherSpecifiedItems = True And IsOtherSpecifiedItems(ds.Tables(0).Rows(i).Item("SalaryDetails"))) Or (blnUseSingleColumnForOtherSpecifiedItems = True And IsOtherSpecifiedItems(ds.Tables(0).Rows(i).Item("DeductionDetails"))) Then
+                        If (blnUseSingleColumnForOtherSpecifiedItems = True And IsOtherSpecifiedItems(ds.Tables(0).Rows(i).Item("SalaryDetails"))) Or (blnUseSingleColumnForOtherSpecifiedItems = True And IsOtherSpecifiedItems(IIf(IsDBNull(ds.Tables(0).Rows(i).Item("DeductionDetails")), "", ds.Tables(0).Rows(i).Item("DeductionDetails")))) Then
                             If IsOtherSpecifiedItems(IIf(IsDBNull(ds.Tables(0).Rows(i).Item("SalaryDetails")), "", ds.Tables(0).Rows(i).Item("SalaryDetails"))) Then
                                 blnSP = True
                             ElseIf IsOtherSpecifiedItems(IIf(IsDBNull(ds.Tables(0).Rows(i).Item("DeductionDetails")), "", ds.Tables(0).Rows(i).Item("DeductionDetails"))) Then
@@ -307,7 +309,7 @@ Public Class frmEmpPaysheet
                                     StrAllowance = StrAllowance & "," & QuoteIdentifier(IIf(IsDBNull(ds.Tables(0).Rows(i).Item("SalaryDetails")) = True, "", ds.Tables(0).Rows(i).Item("SalaryDetails")))
                                 End If
                             End If
-                            If ds.Tables(0).Rows(i).Item("DeductionDetails") <> "" Then
+                            If IIf(IsDBNull(ds.Tables(0).Rows(i).Item("DeductionDetails")) = True, "", ds.Tables(0).Rows(i).Item("DeductionDetails")) <> "" Then
                                 If StrDeduction = "" Then
                                     StrDeduction = QuoteIdentifier(IIf(IsDBNull(ds.Tables(0).Rows(i).Item("DeductionDetails")) = True, "", ds.Tables(0).Rows(i).Item("DeductionDetails")))
                                 Else
@@ -337,7 +339,7 @@ Public Class frmEmpPaysheet
                                 sprPaysheet_Sheet1.ColumnHeader.Cells(1, i + 4).Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
                                 sprPaysheet_Sheet1.ColumnHeader.Cells(1, i + 4).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
                             End If
-                            If ds.Tables(0).Rows(i).Item("DeductionDetails") <> "" Then
+                            If IIf(IsDBNull(ds.Tables(0).Rows(i).Item("DeductionDetails")) = True, "", ds.Tables(0).Rows(i).Item("DeductionDetails")) <> "" Then
                                 If i + 4 >= sprPaysheet_Sheet1.ColumnCount - 1 Then
                                     sprPaysheet_Sheet1.ColumnCount = sprPaysheet_Sheet1.ColumnCount + 1
                                 End If
@@ -347,7 +349,7 @@ Public Class frmEmpPaysheet
                                 sprPaysheet_Sheet1.ColumnHeader.Cells(3, i + 4).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
                                 sprPaysheet_Sheet1.Columns(i + 4).Width = sprPaysheet_Sheet1.Columns(i + 4).GetPreferredWidth
                                 sprPaysheet_Sheet1.Columns(i + 4).Label = " "
-                                intDeductionCount = intDeductionCount + 1
+                                intDeductionCount = i + 1
                             End If
                         End If
                     End If
@@ -409,7 +411,7 @@ Public Class frmEmpPaysheet
                 If cboDepartment.Text <> "ALL" Then
                     StrSql = StrSql & " And Department = @Department"
                 End If
-                StrSql = StrSql & "Order By V.EmployeeId,V.AY DESC,V.MonthNo "
+                StrSql = StrSql & " Order By V.EmployeeId,V.AY DESC,V.MonthNo "
 
                 daLoadDetails = New SqlDataAdapter(StrSql, cnTpForms)
                 ' @Department is added even when the department filter is off; a parameter the SQL
@@ -623,7 +625,7 @@ Public Class frmEmpPaysheet
                 ' column 14.
                 If intSalaryCount > intDeductionCount Then
                     intTotalCount = intSalaryCount + 4
-                    If intTotalCount > intLeavecount + 7 Then
+                    If intTotalCount > intLeavecount + 7 AndAlso sprPaysheet_Sheet1.ColumnHeader.Cells(2, intTotalCount - 1).Text = "" AndAlso sprPaysheet_Sheet1.ColumnHeader.Cells(3, intTotalCount - 1).Text = "" Then
                         sprPaysheet_Sheet1.Columns(intTotalCount - 1).Visible = False
                     End If
                 Else
@@ -898,7 +900,7 @@ Public Class frmEmpPaysheet
                         j = columnIndex
 
                         'L.W.P.
-                        sprPaysheet_Sheet1.Cells(j, 8 + intLeavecount - 4).Text = sum
+                        sprPaysheet_Sheet1.Cells(j, 8 + intLeavecount - 4).Text = IIf(IsDBNull(dsLoadDetails.Tables(0).Select(strEmpFilter)(0).Item("Unpaidleaves")) = True, "", dsLoadDetails.Tables(0).Select(strEmpFilter)(0).Item("Unpaidleaves"))
 
                         ' intTotalCount
                         If intSalaryCount > intDeductionCount Then
@@ -1150,15 +1152,15 @@ Public Class frmEmpPaysheet
         Dim strHead As String, strFoot As String
 
         ' In Visual Basic a String equals Nothing when it is empty. Each name part is therefore
-        ' added only when it and every part before it has text, so an empty middle name also drops
-        ' the last name.
+        ' added only when it has text, and the middle and last names only when the first name
+        ' has text.
         If Not frmOrganisationIndex.txtFirstName.Text = Nothing Then
             FullName = frmOrganisationIndex.txtFirstName.Text
             If Not frmOrganisationIndex.txtMiddleName.Text = Nothing Then
                 FullName = FullName + " " + frmOrganisationIndex.txtMiddleName.Text
-                If Not frmOrganisationIndex.txtLastName.Text = Nothing Then
-                    FullName = FullName + " " + frmOrganisationIndex.txtLastName.Text
-                End If
+            End If
+            If Not frmOrganisationIndex.txtLastName.Text = Nothing Then
+                FullName = FullName + " " + frmOrganisationIndex.txtLastName.Text
             End If
         End If
 
