@@ -74,7 +74,7 @@ Public Class frmEmpSalaryVoucher
         Me.cboClass.SelectedIndex = 0
         cboDepartment.SelectedIndex = 0
         cboWorkingAT.SelectedIndex = 0
-        cboMonth.SelectedIndex = 0
+        If cboMonth.SelectedIndex = -1 Then cboMonth.SelectedIndex = 0
         ' The grid is sized from the form: 70 pixels narrower, and 50 pixels shorter than the
         ' space left under the filter panel.
         sprSalaryVoucher.Width = Me.Width - 70
