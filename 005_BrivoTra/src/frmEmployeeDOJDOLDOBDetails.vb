@@ -68,7 +68,7 @@ Public Class frmEmployeeDOJDOLDOBDetails
         cboClass.SelectedIndex = 0
         cboDepartment.SelectedIndex = 0
         cboWorkingAT.SelectedIndex = 0
-        cboMonth.SelectedIndex = 0
+        If cboMonth.SelectedIndex = -1 Then cboMonth.SelectedIndex = 0
         sprEmployeeList.Width = Me.Width - 70
         sprEmployeeList.Height = Me.Height - Panel1.Height - 50
         ' The designer leaves all three boxes unchecked, so this raises CheckedChanged and loads
@@ -549,8 +549,8 @@ L1:
     ''' DOL. Each combo filter whose text is not ALL or empty is added.
     ''' </summary>
     Private Sub LoadEmployeeList()
-        ' Any failing statement is skipped and the next one runs. Nothing is logged from here.
-        On Error Resume Next
+        ' Any error stops the load and is logged.
+        On Error GoTo L1
         Dim adEmpList As New SqlClient.SqlDataAdapter
         Dim DsEmpList As New DataSet
         Dim drEmpList As DataRow = Nothing
@@ -614,6 +614,9 @@ L1:
                 sprEmployeeList_Sheet1.Cells(intRow, 3).Text = drEmpList.Item("LeavingDate")
             End If
         Next
+        Exit Sub
+L1:
+        Call LogError(Err.Description, "LoadEmployeeList", True)
     End Sub
 
     ''' <summary>
@@ -685,9 +688,9 @@ L1:
         Select Case strCntrlname
             Case "sprEmployeeList"
                 ' FarPoint print codes: /c centres, /fz sets font size, /fb1 turns bold on, and /n
-                ' starts a new line. The year shown comes from the main form's year, not this
-                ' form's combo.
-                Header1 = "/c/fz""10""/fb1 " & Strnamefrmorgindex & "/n/c/fz""10""/fb1 EMPLOYEE LIST FOR THE MONTH OF  " & cboMonth.Text & "-" & Microsoft.VisualBasic.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "/n  " & "/n " & "/n/fz""9""/fb1DEPARTMENT: " & UCase(cboDepartment.Text) & "/n"
+                ' starts a new line. The year shown is the calendar year of the selected month
+                ' within this form's year combo.
+                Header1 = "/c/fz""10""/fb1 " & Strnamefrmorgindex & "/n/c/fz""10""/fb1 EMPLOYEE LIST FOR THE MONTH OF  " & cboMonth.Text & "-" & IIf((intMonthRange = 2 And cboMonth.SelectedIndex > 8) Or (intMonthRange <> 2 And cboMonth.SelectedIndex > 9), Microsoft.VisualBasic.Right(cboFinancialYear.Text, 4), Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)) & "/n  " & "/n " & "/n/fz""9""/fb1DEPARTMENT: " & UCase(cboDepartment.Text) & "/n"
 
                 PrintSpreadSheet(sprEmployeeList, Header1, Footer1)
 
