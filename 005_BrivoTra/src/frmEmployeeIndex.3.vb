@@ -19,6 +19,12 @@ Partial Public Class frmEmployeeIndex
         Return strName
     End Function
 
+    Private Shared Function AddDateParameter(ByVal sqlParams As List(Of SqlParameter), ByVal dtmValue As Date) As String
+        Dim strName As String = "@p" & sqlParams.Count.ToString
+        sqlParams.Add(New SqlParameter(strName, SqlDbType.DateTime) With {.Value = dtmValue})
+        Return strName
+    End Function
+
     Private Sub SaveEmployeeOptionalInfo()
         ' Any failure below is logged and jumps to the cleanup at L0. The change flags are then
         ' not reset, so the next save retries every section still marked.
@@ -192,8 +198,8 @@ Partial Public Class frmEmployeeIndex
                         StrSql = "Insert Into [Material Supplied] Values (" & _
                                   intOrganisationAssesseeNo.ToString & "," & _
                                   intEmployeeId.ToString & "," & _
-                                  AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 1).Text) & ",'" & _
-                                  DateValue(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Text) & "', " & _
+                                  AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 1).Text) & "," & _
+                                  AddDateParameter(sqlParams, DateValue(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Text)) & ", " & _
                                    Val(sprMaterialSuppli_Sheet1.Cells(intCount1, 2).Text).ToString & "," & _
                                   AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 3).Text) & _
                                   ")"
@@ -201,8 +207,8 @@ Partial Public Class frmEmployeeIndex
                         StrSql = StrSql & vbCrLf & "Insert Into [Material Supplied] Values (" & _
                                   intOrganisationAssesseeNo.ToString & "," & _
                                   intEmployeeId.ToString & "," & _
-                                  AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 1).Text) & ",'" & _
-                                  DateValue(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Text) & "', " & _
+                                  AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 1).Text) & "," & _
+                                  AddDateParameter(sqlParams, DateValue(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Text)) & ", " & _
                                   Val(sprMaterialSuppli_Sheet1.Cells(intCount1, 2).Text).ToString & "," & _
                                   AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 3).Text) & _
                                   ")"
@@ -211,14 +217,14 @@ Partial Public Class frmEmployeeIndex
                 Else
                     If StrSql = "" Then
                         StrSql = "Update [Material Supplied] Set MaterialDescription=" & AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 1).Text) & _
-                    ",IssueDate='" & DateValue(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Text) & _
-                    "',MaterialCost=" & Val(sprMaterialSuppli_Sheet1.Cells(intCount1, 2).Text).ToString & _
+                    ",IssueDate=" & AddDateParameter(sqlParams, DateValue(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Text)) & _
+                    ",MaterialCost=" & Val(sprMaterialSuppli_Sheet1.Cells(intCount1, 2).Text).ToString & _
                     ",Remark=" & AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 3).Text) & " Where " & _
                     " MaterialID=" & Val(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Tag).ToString & ""
                     Else
                         StrSql = StrSql & vbCrLf & "Update [Material Supplied] Set MaterialDescription=" & AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 1).Text) & _
-                                ",IssueDate='" & DateValue(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Text) & _
-                                "',MaterialCost=" & Val(sprMaterialSuppli_Sheet1.Cells(intCount1, 2).Text).ToString & _
+                                ",IssueDate=" & AddDateParameter(sqlParams, DateValue(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Text)) & _
+                                ",MaterialCost=" & Val(sprMaterialSuppli_Sheet1.Cells(intCount1, 2).Text).ToString & _
                                 ",Remark=" & AddTextParameter(sqlParams, sprMaterialSuppli_Sheet1.Cells(intCount1, 3).Text) & " Where " & _
                                 " MaterialID=" & Val(sprMaterialSuppli_Sheet1.Cells(intCount1, 0).Tag).ToString & ""
                     End If
