@@ -656,7 +656,7 @@ Partial Class frmEmployeeIndex
         Me.txtMonthlyNote.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMonthlyNote.Location = New System.Drawing.Point(20, 395)
         Me.txtMonthlyNote.Margin = New System.Windows.Forms.Padding(4)
-        Me.txtMonthlyNote.MaxLength = 10
+        Me.txtMonthlyNote.MaxLength = 32767
         Me.txtMonthlyNote.Multiline = True
         Me.txtMonthlyNote.Name = "txtMonthlyNote"
         Me.txtMonthlyNote.Size = New System.Drawing.Size(781, 41)
