@@ -32,7 +32,7 @@ Partial Public Class frmEmployeeIndex
         If TPFormMain.sqlReaderTPForms.HasRows Then
             intCounter = 0
             Do While TPFormMain.sqlReaderTPForms.Read
-                If intCounter <= sprEducationalInfo_Sheet1.RowCount - 1 Then sprEducationalInfo_Sheet1.AddRows(intCounter, 1)
+                If intCounter >= sprEducationalInfo_Sheet1.RowCount Then sprEducationalInfo_Sheet1.AddRows(intCounter, 1)
                 ' NULL columns become empty text. IIf evaluates both branches, so the column is
                 ' read twice.
                 sprEducationalInfo_Sheet1.Cells(intCounter, 0).Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms.Item("DegereeName")), "", TPFormMain.sqlReaderTPForms.Item("DegereeName"))
