@@ -41,11 +41,11 @@ Partial Public Class frmEmployeeIndex
                 CheckDatabaseConnection()
                 sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
                 sqlCmdTPForms.CommandTimeout = 0
-                ' The next number is the employee count plus one. For example, 41 existing rows
-                ' give 42.
+                ' The next number is the employee count plus the starting code, or plus one when no
+                ' starting code is set. For example, 41 existing rows and starting code 1 give 42.
                 lngNextEmpNo = IIf(IsDBNull(sqlCmdTPForms.ExecuteScalar) = True, -1, sqlCmdTPForms.ExecuteScalar)
-                If lngNextEmpNo = -1 Then
-                    lngNextEmpNo = IIf(IsDBNull(CodeGeneration.Tables(0).Rows(0).Item("StartingEmployeeCode")) = True, 0, CodeGeneration.Tables(0).Rows(0).Item("StartingEmployeeCode"))
+                If Not IsDBNull(CodeGeneration.Tables(0).Rows(0).Item("StartingEmployeeCode")) Then
+                    lngNextEmpNo = lngNextEmpNo + CodeGeneration.Tables(0).Rows(0).Item("StartingEmployeeCode")
                 Else
                     lngNextEmpNo = lngNextEmpNo + 1
                 End If
@@ -327,12 +327,13 @@ Partial Public Class frmEmployeeIndex
                     ' the number is the StartFrom of the criterion whose ResetType equals the
                     ' selected text, used as it stands without adding one. For example, StartFrom
                     ' 100 gives 100 for the first employee.
+                    Dim strResetFilter As String = "ResetType='" & strResetParameter.Replace("'", "''") & "'"
                     If lngNextEmpNo = 0 Then
                         ' The criterion is found by comparing ResetType with the selected text as
                         ' written. If no row matches, the number cannot be seeded and generation
                         ' stops.
-                        If CodeGeneration.Tables(0).Select("ResetType='" & strResetParameter & "'").Length > 0 Then
-                            lngNextEmpNo = IIf(IsDBNull(CodeGeneration.Tables(0).Select("ResetType='" & strResetParameter & "'")(0).Item("StartFrom")), 0, CodeGeneration.Tables(0).Select("ResetType='" & strResetParameter & "'")(0).Item("StartFrom"))
+                        If CodeGeneration.Tables(0).Select(strResetFilter).Length > 0 Then
+                            lngNextEmpNo = IIf(IsDBNull(CodeGeneration.Tables(0).Select(strResetFilter)(0).Item("StartFrom")), 0, CodeGeneration.Tables(0).Select(strResetFilter)(0).Item("StartFrom"))
                         Else
                             intEntpMessageType = 21
                             If frmOrganisationIndex.MessageCollection.Tables(0).Select("MessageType=" & intEntpMessageType.ToString & " And DisplayFlag=1").Length = 0 Then dlgEnterPrizeMessage.ShowDialog()
@@ -342,12 +343,13 @@ Partial Public Class frmEmployeeIndex
                         End If
                     Else
                         lngNextEmpNo = lngNextEmpNo + 1
-                        If CodeGeneration.Tables(0).Select("ResetType='" & strResetParameter & "'").Length > 0 Then
+                        If CodeGeneration.Tables(0).Select(strResetFilter).Length > 0 Then
+                            If Not IsDBNull(CodeGeneration.Tables(0).Select(strResetFilter)(0).Item("StartFrom")) Then lngNextEmpNo = lngNextEmpNo - 1 + CLng(CodeGeneration.Tables(0).Select(strResetFilter)(0).Item("StartFrom"))
                             ' The next number must not pass MaxRange of the matching criterion; a
                             ' null MaxRange counts as 0, so every number fails the check. For
                             ' example, MaxRange 50 with 50 employees already in the category gives
                             ' 51, and the code is not issued.
-                            If lngNextEmpNo <= IIf(IsDBNull(CodeGeneration.Tables(0).Select("ResetType='" & strResetParameter & "'")(0).Item("MaxRange")) = True, 0, CodeGeneration.Tables(0).Select("ResetType='" & strResetParameter & "'")(0).Item("MaxRange")) Then
+                            If lngNextEmpNo <= IIf(IsDBNull(CodeGeneration.Tables(0).Select(strResetFilter)(0).Item("MaxRange")) = True, 0, CodeGeneration.Tables(0).Select(strResetFilter)(0).Item("MaxRange")) Then
                                 lngNextEmpNo = lngNextEmpNo
                             Else
                                 intEntpMessageType = 22
