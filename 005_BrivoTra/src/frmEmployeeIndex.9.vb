@@ -123,6 +123,7 @@ L1:     LogError(Err.Description, "frmAI - GenerateEmpId", True)
         chkbyCheque.Checked = False
         chkByETransfer.Checked = False
         chkDoNotComputePT.Checked = False
+        chkDoNotComputeMLWF.Checked = False
         chkDoNotEmailPayslip.Checked = False
         chkPhysicallyHandicapped.Checked = False
         chkUnregisteredEmployee.Checked = False
