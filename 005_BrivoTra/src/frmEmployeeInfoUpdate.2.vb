@@ -48,7 +48,7 @@ Partial Public Class frmEmployeeInfoUpdate
         cboDepartment.SelectedIndex = 0
         cboWorkingAT.SelectedIndex = 0
         cboFilterby.SelectedIndex = 0
-        cboMonth.SelectedIndex = 0
+        If cboMonth.SelectedIndex = -1 Then cboMonth.SelectedIndex = 0
 
         ' The grid is sized from the form size once, at load.
         sprEmployeeInfo.Width = Me.Width - 50
@@ -256,7 +256,7 @@ Err_Handler1:
 Err_Handler:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
-        sqlReaderTPForms.Close()
+        If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
         Exit Sub
 
 Err_Handler1:
