@@ -21,7 +21,7 @@ Partial Public Class frmEmployeeInfoUpdate
                 sprBankdetails.Focus()
                 ' Clears the bank grid so accounts of the previously opened employee don't remain
                 ' when this one has fewer.
-                sprBankdetails_Sheet1.ClearRange(0, 0, sprEmployeeInfo_Sheet1.RowCount, sprEmployeeInfo_Sheet1.ColumnCount, True)
+                sprBankdetails_Sheet1.ClearRange(0, 0, sprBankdetails_Sheet1.RowCount, sprBankdetails_Sheet1.ColumnCount, True)
                 loadBankDetails(e.Row)
             End If
         ElseIf e.Column = 45 Then
@@ -70,8 +70,8 @@ Partial Public Class frmEmployeeInfoUpdate
         daBankDetails.Fill(dtBankdetails)
         For v = 0 To dtBankdetails.Rows.Count - 1
             drBankDet = dtBankdetails.Rows(v)
-            If v > sprEmployeeInfo_Sheet1.RowCount - 1 Then
-                sprEmployeeInfo_Sheet1.RowCount = sprEmployeeInfo_Sheet1.RowCount + 1
+            If v > sprBankdetails_Sheet1.RowCount - 1 Then
+                sprBankdetails_Sheet1.RowCount = sprBankdetails_Sheet1.RowCount + 1
             End If
             sprBankdetails_Sheet1.Cells(v, 0).Text = IIf(IsDBNull(drBankDet("BankName")) = True, "", drBankDet("BankName"))
             sprBankdetails_Sheet1.Cells(v, 1).Text = IIf(IsDBNull(drBankDet("BranchName")) = True, "", drBankDet("BranchName"))
@@ -199,10 +199,14 @@ L1:
         daBnakDet.Fill(dtbankdet)
         For i = 0 To sprBankdetails_Sheet1.NonEmptyRowCount - 1
 
+            If i > dtbankdet.Rows.Count - 1 Then
+                drbnkdet = dtbankdet.NewRow
+                drbnkdet("AssesseeNo") = sprEmployeeInfo_Sheet1.Cells(sprEmployeeInfo_Sheet1.ActiveRow.Index, 3).Text.Trim
+                dtbankdet.Rows.Add(drbnkdet)
+            End If
             If dtbankdet.Rows.Count > 0 Then
-                ' Grid row i is paired with table row i by position and no rows are added, so the
-                ' bank grid must not hold more non-empty rows than the table; otherwise the index
-                ' raises, control jumps to L1 and the EmployeeInfo update below is skipped.
+                ' Grid row i is paired with table row i by position; grid rows beyond the table
+                ' are added as new rows above.
                 drbnkdet = dtbankdet.Rows(i)
                 drbnkdet("BankName") = sprBankdetails_Sheet1.Cells(i, 0).Text
                 drbnkdet("BranchName") = sprBankdetails_Sheet1.Cells(i, 1).Text
@@ -212,8 +216,8 @@ L1:
                 drbnkdet("MICRCode") = sprBankdetails_Sheet1.Cells(i, 6).Text
                 drbnkdet("ECS") = sprBankdetails_Sheet1.Cells(i, 7).Text
                 drbnkdet("IFSCCode") = sprBankdetails_Sheet1.Cells(i, 9).Text
-                ' Stored as the text "1" or "0", the same values loadBankDetails reads back.
-                drbnkdet("UseForSalaryTransfer") = IIf(sprBankdetails_Sheet1.Cells(i, 4).Value = True, 1, 0).ToString
+                ' The column is a bit, so the tick is stored as True or False.
+                drbnkdet("UseForSalaryTransfer") = (sprBankdetails_Sheet1.Cells(i, 4).Value = True)
             End If
         Next
         ' SqlCommandBuilder derives the UPDATE from the SELECT above, which needs a primary key or
@@ -402,6 +406,7 @@ L1:
         chkEmpPFApplicable.Checked = False
         chkEmpVPFApplicable.Checked = False
         chkFixPFTo15000.Checked = False
+        chkAlwaysClaculatePFOnBasicOnly.Checked = False
         txtEmployeePFAccountNo.Text = Nothing
         mskPFRegistrationDate.Text = ""
         mskPFSettlementDate.Text = ""
