@@ -89,6 +89,7 @@ Err_Handler:
         Dim intFY As Integer
         ' With no month chosen there is no period to compute, so nothing is loaded.
         If cboMonth.Text = Nothing Or cboMonth.SelectedIndex = -1 Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
         CheckDatabaseConnection()
@@ -223,9 +224,9 @@ Err_Handler:
         ' month is assumed. Selecting a month raises cboMonth_SelectedIndexChanged, which sets the
         ' period and loads the list.
         If Val(Date.Now.ToString("dd", System.Globalization.CultureInfo.InvariantCulture)) <= 15 Then
-            cboMonth.Text = Date.Now.AddMonths(-1).ToString("MMM")
+            cboMonth.Text = Date.Now.AddMonths(-1).ToString("MMM", System.Globalization.CultureInfo.InvariantCulture)
         Else
-            cboMonth.Text = Date.Now.ToString("MMM")
+            cboMonth.Text = Date.Now.ToString("MMM", System.Globalization.CultureInfo.InvariantCulture)
         End If
 Err_Executed:
         StrSql = Nothing
@@ -247,6 +248,8 @@ Err_Handler:
         Dim objSheet As New SheetView
         Me.Cursor = Cursors.WaitCursor
         Dim spr As FpSpread = sprEmployee
+        Dim blnTitleAdded As Boolean = False
+        Dim blnRowHeaderVisible As Boolean = True
         If spr Is Nothing Then Exit Sub
 
         ' The middle name is added only after a first name, and the last name only after a middle
@@ -278,7 +281,9 @@ Err_Handler:
 
         ' A temporary title row spanning every column is inserted for the file only. The row
         ' header is hidden so it does not appear in the export.
+        blnRowHeaderVisible = spr.ActiveSheet.RowHeader.Visible
         spr.ActiveSheet.ColumnHeader.Rows.Add(0, 1)
+        blnTitleAdded = True
         spr.ActiveSheet.ColumnHeader.Cells(0, 0).Text = "Employees for which ABRY is Applicable and EPF Govt. Contribution Period of 24 Months Completion Details"
         spr.ActiveSheet.ColumnHeader.Cells(0, 0).ColumnSpan = spr.ActiveSheet.ColumnCount
         spr.ActiveSheet.RowHeader.Visible = False
@@ -292,9 +297,13 @@ Err_Handler:
         End If
         Rename(My.Computer.FileSystem.GetParentPath(obf.FileName) & "\" & str1 & ".html", My.Computer.FileSystem.GetParentPath(obf.FileName) & "\" & str1 & ".xls")
         MsgBox("Report Successfully exported on " & My.Computer.FileSystem.GetParentPath(obf.FileName) & "\" & str1 & ".xls", MsgBoxStyle.Information)
-        ' Removing the title row returns the on-screen grid to its normal header.
-        spr.ActiveSheet.ColumnHeader.Rows.Remove(0, 1)
 Err_Executed:
+        ' Removing the title row returns the on-screen grid to its normal header.
+        If blnTitleAdded Then
+            blnTitleAdded = False
+            spr.ActiveSheet.ColumnHeader.Rows.Remove(0, 1)
+            spr.ActiveSheet.RowHeader.Visible = blnRowHeaderVisible
+        End If
         Me.Cursor = Cursors.Default
         Exit Sub
 Err_Handler:
@@ -369,14 +378,14 @@ Err_Handler:
                         & " And Convert (smalldatetime,@PeriodTo,103) >  B.ContributionExpAppDate "
             End If
 
+            ' Setting RowCount to 0 clears the previous result before the refill, so an empty
+            ' result leaves an empty grid.
+            sprEmployee_Sheet1.RowCount = 0
+
             Dim da As SqlDataAdapter = New SqlDataAdapter(StrSql, cnTpForms)
             da.SelectCommand.Parameters.AddWithValue("@PeriodTo", lblPeriodTo.Text)
             Dim dt As New DataTable
             da.Fill(dt)
-
-            ' Setting RowCount to 0 clears the previous result before the refill, so an empty
-            ' result leaves an empty grid.
-            sprEmployee_Sheet1.RowCount = 0
 
             If dt.Rows.Count > 0 Then
                 ' Five blank rows are left after the data.
