@@ -28,15 +28,17 @@ Partial Public Class frmEmployeepayStructure
             ' row 0 with no gaps.
             lngLastRowwithData = sprPaymentStructure_Sheet1.NonEmptyRowCount
             Dim I As Integer
+            Dim R As Integer
             For I = 0 To sprAmployeeMasterList_Sheet1.GetSelections.Length - 1
+                For R = sprAmployeeMasterList_Sheet1.GetSelections()(I).Row To sprAmployeeMasterList_Sheet1.GetSelections()(I).Row + sprAmployeeMasterList_Sheet1.GetSelections()(I).RowCount - 1
                 If lngLastRowwithData >= sprPaymentStructure_Sheet1.RowCount Then
                     sprPaymentStructure_Sheet1.RowCount += 1
                 End If
-                sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, 0).Text = sprAmployeeMasterList_Sheet1.Cells(sprAmployeeMasterList_Sheet1.GetSelections()(I).Row, 0).Text
-                sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, 1).Text = sprAmployeeMasterList_Sheet1.Cells(sprAmployeeMasterList_Sheet1.GetSelections()(I).Row, 1).Text
-                sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, 2).Text = sprAmployeeMasterList_Sheet1.Cells(sprAmployeeMasterList_Sheet1.GetSelections()(I).Row, 2).Text
+                sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, 0).Text = sprAmployeeMasterList_Sheet1.Cells(R, 0).Text
+                sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, 1).Text = sprAmployeeMasterList_Sheet1.Cells(R, 1).Text
+                sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, 2).Text = sprAmployeeMasterList_Sheet1.Cells(R, 2).Text
                 sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, 3).Text = Trim(Me.cboMonth.Text)
-                sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, intBranchColumn).Text = sprAmployeeMasterList_Sheet1.Cells(sprAmployeeMasterList_Sheet1.GetSelections()(I).Row, 3).Text
+                sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, intBranchColumn).Text = sprAmployeeMasterList_Sheet1.Cells(R, 3).Text
 
 
                 'Find & Fill the Pay Scale of the employees from their last maintained pay scale
@@ -130,7 +132,7 @@ Partial Public Class frmEmployeepayStructure
                     ' and the "Added" status in the two columns after it.
                     sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, intSalaryModifiedByColumn).Text = strLoginUserName
                     sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, intSalaryModifiedByColumn).Tag = "1"
-                    sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, intSalaryModifiedByColumn + 1).Text = DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss")
+                    sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, intSalaryModifiedByColumn + 1).Text = DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss")
 
                     sprPaymentStructure_Sheet1.Cells(lngLastRowwithData, intSalaryModifiedByColumn + 2).Text = "Added"
                 End If
@@ -138,6 +140,7 @@ Partial Public Class frmEmployeepayStructure
                 ' The row index moves on even when no earlier record is found, so every selected
                 ' employee gets its own row, with only ID, name, month and branch filled.
                 lngLastRowwithData += 1
+                Next
             Next
 
             ' The picker is hidden only when every selection was added; after an error the Catch
@@ -310,7 +313,7 @@ Partial Public Class frmEmployeepayStructure
             End If
         Catch ex As Exception
             Call LogError(ex.Message, "ToolStripMenuItem2_Click", True)
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
