@@ -74,7 +74,7 @@ Partial Public Class frmEmployeeWiseLeaveStructure
                         ' Each leave type needs its own nullable float column in the attendance
                         ' register, named exactly after the leave. The column is added only if
                         ' absent. Any "]" is doubled so the bracketed name stays valid.
-                        If dsLeavesRec.Tables(0).Select("ColName='" & sprOrgLeaves_Sheet1.Cells(i, 1).Text & "'").Length = 0 Then
+                        If dsLeavesRec.Tables(0).Select("ColName='" & Replace(sprOrgLeaves_Sheet1.Cells(i, 1).Text, "'", "''") & "'").Length = 0 Then
 
                             If strAlterColumn = "" Then
                                 strAlterColumn = "[" & Replace(sprOrgLeaves_Sheet1.Cells(i, 1).Text, "]", "]]") & "] [float] Null"
@@ -88,7 +88,7 @@ Partial Public Class frmEmployeeWiseLeaveStructure
                         Dim strColumn As String
                         strColumn = "Encash" & sprOrgLeaves_Sheet1.Cells(i, 1).Text
 
-                        If dsLeavesRec.Tables(0).Select("ColName='" & strColumn & "'").Length = 0 Then
+                        If dsLeavesRec.Tables(0).Select("ColName='" & Replace(strColumn, "'", "''") & "'").Length = 0 Then
 
                             If strAlterColumn = "" Then
                                 strAlterColumn = "[" & Replace(strColumn, "]", "]]") & "] [float] Null"
@@ -167,9 +167,12 @@ Partial Public Class frmEmployeeWiseLeaveStructure
 
     Private Sub btnCloseLeave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCloseLeave.Click
         If blnLeaveMasterChanged = True Then
-            ' The flag is cleared whatever the answer, so choosing No discards the edits.
+            ' Choosing No clears the flag, so the edits are discarded.
             If MsgBox("Do you want to save the changes made in Leaves Master?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = vbYes Then
                 btnSaveLeave_Click(sender, e)
+                If blnLeaveMasterChanged = True Then
+                    Exit Sub
+                End If
             End If
         End If
         blnLeaveMasterChanged = False
