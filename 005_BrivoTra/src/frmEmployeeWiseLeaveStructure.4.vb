@@ -10,8 +10,7 @@ Partial Public Class frmEmployeeWiseLeaveStructure
 #End Region
 
     Private Sub btnReplaceLeaveStructure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReplaceLeaveStructure.Click
-        ' Any failure shows the error text and leaves through L0, skipping the save and the Excel
-        ' shutdown.
+        ' Any failure shows the error text, skips the save, closes Excel and leaves through L0.
         On Error GoTo L1
 
         If MsgBox("This will do the Following : " & vbNewLine & _
@@ -72,17 +71,17 @@ Partial Public Class frmEmployeeWiseLeaveStructure
             ' Reset each row so a leave id from the previous row is never reused when this row's
             ' leave type is not found.
             intPaidLeaveId = -1
-            If dtEmployeeInfo.Select("EmpID='" & strEmpCode & "'").Length > 0 Then
+            If dtEmployeeInfo.Select("EmpID='" & Replace(strEmpCode, "'", "''") & "'").Length > 0 Then
 
-                lngEmpId = Val(dtEmployeeInfo.Select("EmpID='" & strEmpCode & "'")(0)("EmployeeID"))
+                lngEmpId = Val(dtEmployeeInfo.Select("EmpID='" & Replace(strEmpCode, "'", "''") & "'")(0)("EmployeeID"))
 
                 If lngEmpId > 0 Then
 
                     '********** PAID LEAVE **********************************
-                    If dsLeavMaster.Tables(0).Select("PaidLeave='" & strLeaveType & "'").Length > 0 Then
+                    If dsLeavMaster.Tables(0).Select("PaidLeave='" & Replace(strLeaveType, "'", "''") & "'").Length > 0 Then
                         ' dsLeavMaster must already be filled when this runs, with PaidLeave and
                         ' PaidLeaveID in its first table.
-                        intPaidLeaveId = dsLeavMaster.Tables(0).Select("PaidLeave='" & strLeaveType & "'")(0)("PaidLeaveID")
+                        intPaidLeaveId = dsLeavMaster.Tables(0).Select("PaidLeave='" & Replace(strLeaveType, "'", "''") & "'")(0)("PaidLeaveID")
                     End If
 
                     ' The financial year must be exactly nine characters. Rows failing this, or
@@ -92,11 +91,11 @@ Partial Public Class frmEmployeeWiseLeaveStructure
                         Dim blnNewEntry As Boolean = False
 
                         ''***** Searching Data *************
-                        If dtEmployeeWiseLeaveStructure.Select("EmployeeID=" & lngEmpId.ToString & " And PaidLeaveID=" & intPaidLeaveId.ToString & " And StructureEffectiveFY='" & strFY & "'").Length = 0 Then
+                        If dtEmployeeWiseLeaveStructure.Select("EmployeeID=" & lngEmpId.ToString & " And PaidLeaveID=" & intPaidLeaveId.ToString & " And StructureEffectiveFY='" & Replace(strFY, "'", "''") & "'").Length = 0 Then
                             dr = dtEmployeeWiseLeaveStructure.NewRow
                             blnNewEntry = True
                         Else
-                            dr = dtEmployeeWiseLeaveStructure.Select("EmployeeID=" & lngEmpId.ToString & " And PaidLeaveID=" & intPaidLeaveId.ToString & " And StructureEffectiveFY='" & strFY & "'")(0)
+                            dr = dtEmployeeWiseLeaveStructure.Select("EmployeeID=" & lngEmpId.ToString & " And PaidLeaveID=" & intPaidLeaveId.ToString & " And StructureEffectiveFY='" & Replace(strFY, "'", "''") & "'")(0)
                         End If
 
                         dr("DeductorAssesseeNo") = intDeductorAssesseeNo
@@ -142,12 +141,22 @@ Partial Public Class frmEmployeeWiseLeaveStructure
         MsgBox("Records Imported Successfully")
         bks.Close()
         apps.Quit()
+        Runtime.InteropServices.Marshal.ReleaseComObject(sht)
+        Runtime.InteropServices.Marshal.ReleaseComObject(bks)
         Runtime.InteropServices.Marshal.ReleaseComObject(apps)
 L0:
         Exit Sub
 L1:
         MsgBox("Error at frmEmployeeWiseLeaveStructure - btnReplaceLeaveStructure_Click " & Err.Description)
-        Resume L0
+        Resume L2
+L2:
+        On Error Resume Next
+        If Not bks Is Nothing Then bks.Close(False)
+        If Not apps Is Nothing Then apps.Quit()
+        If Not sht Is Nothing Then Runtime.InteropServices.Marshal.ReleaseComObject(sht)
+        If Not bks Is Nothing Then Runtime.InteropServices.Marshal.ReleaseComObject(bks)
+        If Not apps Is Nothing Then Runtime.InteropServices.Marshal.ReleaseComObject(apps)
+        GoTo L0
     End Sub
     Private Sub btnReplaceLeaveStructure_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReplaceLeaveStructure.MouseHover
         If blnApplyColorTheme = True Then frmAttaindenceRegForm.BtnMouseoverEffect(btnReplaceLeaveStructure)
