@@ -252,7 +252,7 @@ Partial Public Class frmEmployeepayStructure
             Me.Cursor = Cursors.WaitCursor
             ' When the name is not found, intRow and intColumn come back as -1 and the active cell
             ' stays where it was.
-            sprPaymentStructure.Search(0, strName, False, False, False, True, 0, 0, 3, 3, intRow, intColumn)
+            sprPaymentStructure.Search(0, strName, False, False, False, True, 0, 0, sprPaymentStructure_Sheet1.NonEmptyRowCount - 1, 3, intRow, intColumn)
             If intRow <> -1 And intColumn <> -1 Then
                 sprPaymentStructure_Sheet1.SetActiveCell(intRow, intColumn)
             End If
