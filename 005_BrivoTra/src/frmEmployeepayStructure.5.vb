@@ -719,6 +719,7 @@ Partial Public Class frmEmployeepayStructure
                             Me.sprPaymentStructure_Sheet1.Cells(d, intBranchColumn).Text = rowCurrentRow("Designation").ToString
                     End Select
                     strArrFlag = Split(rowCurrentRow("FormulaChangedFlag").ToString, "$")
+                    Array.Sort(strArrFlag)
                     Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn).Tag = ""
                     Me.sprPaymentStructure_Sheet1.Cells(d, 4).Text = rowCurrentRow("PayGrade").ToString
                     Me.sprPaymentStructure_Sheet1.Cells(d, 5).Text = rowCurrentRow("RevisionWEFDate").ToString
@@ -855,6 +856,8 @@ ExitHand:
             Exit Sub
 ErrHand:
             MsgBox("Error at frmEmployeePayStructure - LoadPayStructureNew :" & Err.Description, MsgBoxStyle.OkOnly)
+            grpProgBarload.Visible = False
+            Me.sprPaymentStructure.Enabled = True
             Resume ExitHand
         End If
     End Sub
