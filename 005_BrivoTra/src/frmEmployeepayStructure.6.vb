@@ -107,9 +107,9 @@ Partial Public Class frmEmployeepayStructure
             End If
         Catch ex As Exception
             LogError(ex.Message, "LoadMonthCombo", True)
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         Finally
-            StrSql = Nothing : sqlCmdTPForms = Nothing : sqlReaderTPForms.Close()
+            StrSql = Nothing : sqlCmdTPForms = Nothing : If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         End Try
     End Sub
 End Class
