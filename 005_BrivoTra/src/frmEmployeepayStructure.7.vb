@@ -86,7 +86,7 @@ Partial Public Class frmEmployeepayStructure
             strValue = "-1"
 
             'Latest Salary Structure is picked by the procedure below 
-            StrSql = "Select * From [Deductor Salary Structure]  Where AssesseeNo=@AssesseeNo And DeductorId=@DeductorId And  FinancialYear =(Select Max(FinancialYear) From  [Deductor Salary Structure]  Where AssesseeNo=@AssesseeNo And FinancialYear<=@FinancialYear)  ORDER BY FinancialYear DESC"
+            StrSql = "Select * From [Deductor Salary Structure]  Where AssesseeNo=@AssesseeNo And DeductorId=@DeductorId And  FinancialYear =(Select Max(FinancialYear) From  [Deductor Salary Structure]  Where AssesseeNo=@AssesseeNo And DeductorId=@DeductorId And FinancialYear<=@FinancialYear)  ORDER BY FinancialYear DESC"
 
             CheckDatabaseConnection()
             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
@@ -128,6 +128,8 @@ Partial Public Class frmEmployeepayStructure
                             strSalaryName = Replace(sqlReaderTPForms.Item("SalaryDetails"), "''", "'")
 
                             sprPaymentStructure_Sheet1.Columns(intCol).Label = Replace(IIf(IsDBNull(sqlReaderTPForms.Item("SalaryDetails")) = True, "", sqlReaderTPForms.Item("SalaryDetails")), "''", "'")
+                            sprPaymentStructure_Sheet1.Columns(intCol).BackColor = Color.Empty
+                            sprPaymentStructure_Sheet1.Columns(intCol).DataField = ""
                             sprPaymentStructure_Sheet1.Columns(intCol).CellType = ct
                             sprPaymentStructure_Sheet1.Columns(intCol).Width = sprPaymentStructure_Sheet1.Columns(intCol).GetPreferredWidth()
                             ' CTC-applicable allowances are shaded, and any one of them sets
@@ -335,11 +337,11 @@ Partial Public Class frmEmployeepayStructure
         Catch exc As Exception
             ' Any failure is logged and the grid keeps whatever columns were built before it.
             LogError(exc.Message, "LoadSalarySpreadSchema", True)
-            sqlReaderTPForms.Close()
+            If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
         End Try
     End Sub
 
