@@ -99,7 +99,11 @@ Partial Public Class frmEmployeepayStructure
                             ' boxes.
                             dt.Select(strFilterCriteria)(0).Item("SurchargeApplicable") = IIf(sprPaymentStructure_Sheet1.Cells(i, intSurchargeApplicableColumn).Value = True, 1, 2)
                             dt.Select(strFilterCriteria)(0).Item("LastModifiedBy") = sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn).Text
-                            dt.Select(strFilterCriteria)(0).Item("LastModifiedOn") = CDate(sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 1).Text)
+                            If IsDate(sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 1).Text) Then
+                                dt.Select(strFilterCriteria)(0).Item("LastModifiedOn") = CDate(sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 1).Text)
+                            Else
+                                dt.Select(strFilterCriteria)(0).Item("LastModifiedOn") = Now
+                            End If
                             strRemarks = sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 2).Text
                             dt.Select(strFilterCriteria)(0).Item("Remark") = strRemarks
                         Else
@@ -143,7 +147,11 @@ Partial Public Class frmEmployeepayStructure
                             dr.Item("HRAApplicable") = IIf(sprPaymentStructure_Sheet1.Cells(i, intHRAApplicable).Value = True, 1, 0)
                             dr.Item("SurchargeApplicable") = IIf(sprPaymentStructure_Sheet1.Cells(i, intSurchargeApplicableColumn).Value = True, 1, 2)
                             dr.Item("LastModifiedBy") = strLoginUserName
-                            dr.Item("LastModifiedOn") = CDate(sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 1).Text)
+                            If IsDate(sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 1).Text) Then
+                                dr.Item("LastModifiedOn") = CDate(sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 1).Text)
+                            Else
+                                dr.Item("LastModifiedOn") = Now
+                            End If
                             ' New rows always get this remark and the logged-in user, ignoring the
                             ' grid's remark and modified-by cells.
                             dr.Item("Remark") = "Newly Added"
@@ -163,7 +171,7 @@ Partial Public Class frmEmployeepayStructure
                         dr1.Item("EmpName") = sprPaymentStructure_Sheet1.Cells(i, 2).Text
                         dr1.Item("TotalSalary") = Val(sprPaymentStructure_Sheet1.Cells(i, intSalaryColumn).Text)
                         dr1.Item("LastModifiedBy") = sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn).Text
-                        ' Unlike the pay row, the log falls back to the current time when the
+                        ' Like the pay row, the log falls back to the current time when the
                         ' modified-on cell is not a date.
                         If IsDate(sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 1).Text) Then
                             dr1.Item("LastModifiedOn") = CDate(sprPaymentStructure_Sheet1.Cells(i, intSalaryModifiedByColumn + 1).Text)
@@ -192,9 +200,8 @@ Partial Public Class frmEmployeepayStructure
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            ' Cleared even when saving failed, because the exception is only logged and not
-            ' rethrown.
-            blnPayStructureChanged = False
+            ' The changed flag is cleared only after both updates succeed, so a failed save
+            ' leaves it set.
             Cursor = Cursors.Default
         End Try
     End Sub
