@@ -8,9 +8,9 @@ Partial Public Class frmEmployeepayStructure
     Inherits System.Windows.Forms.Form
 
     Private Sub sprPaymentStructure_EditChange(sender As Object, e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprPaymentStructure.EditChange
-        ' After any runtime error, such as DateValue on text it cannot parse, execution continues
-        ' with the next statement instead of leaving the handler.
-        On Error Resume Next
+        ' After any runtime error, such as DateValue on text it cannot parse, the remaining
+        ' statements are skipped and the handler is left.
+        On Error GoTo EditChangeExit
         Dim intI As Integer, dblSalary As Double
         Dim dblTotalAmount As Double
         Dim strRevisedMonthDate As String
@@ -31,7 +31,7 @@ Partial Public Class frmEmployeepayStructure
         If sprPaymentStructure_Sheet1.Cells(e.Row, 1).Text <> "" Or Val(sprPaymentStructure_Sheet1.Cells(e.Row, 0).Text) > 0 Then
             sprPaymentStructure_Sheet1.Cells(e.Row, intSalaryModifiedByColumn).Text = strLoginUserName
             sprPaymentStructure_Sheet1.Cells(e.Row, intSalaryModifiedByColumn).Tag = "1"
-            sprPaymentStructure_Sheet1.Cells(e.Row, intSalaryModifiedByColumn + 1).Text = System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss")
+            sprPaymentStructure_Sheet1.Cells(e.Row, intSalaryModifiedByColumn + 1).Text = System.DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss")
             sprPaymentStructure_Sheet1.Cells(e.Row, intSalaryModifiedByColumn + 2).Text = "Modified / Changed"
         End If
         If e.Column = 5 Then
@@ -171,6 +171,7 @@ Partial Public Class frmEmployeepayStructure
             ' Edits to the revision date column (5) do not set this flag.
             blnPayStructureChanged = True
         End If
+EditChangeExit:
     End Sub
 
     Private Sub sprPaymentStructure_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles sprPaymentStructure.KeyDown
@@ -191,7 +192,7 @@ Partial Public Class frmEmployeepayStructure
             If sprPaymentStructure_Sheet1.Cells(intRow, 1).Text <> "" Or Val(sprPaymentStructure_Sheet1.Cells(intRow, 0).Text) > 0 Then
                 sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn).Text = strLoginUserName
                 sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn).Tag = "1"
-                sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 1).Text = System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss")
+                sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 1).Text = System.DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss")
                 sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 2).Text = "Modified / Changed"
             End If
             ' Row 0 and the no-active-row value -1 are never cleared. The salary, deduction and PT
