@@ -36,7 +36,7 @@ Partial Public Class frmEnterPrizePermissionSettings
             i = 0
 
             If Trim(sprUserList_Sheet1.Cells(e.Row, 0).Text) = "" Then
-                MsgBox("User ID can not blank.", MsgBoxStyle.Information, MsgBoxStyle.OkOnly)
+                MsgBox("User ID can not blank.", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly)
                 Exit Sub
             End If
 
@@ -94,7 +94,7 @@ Partial Public Class frmEnterPrizePermissionSettings
 #Region "Form Permission Assigning User wise"
     Private Sub btnApply_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnApply.Click
         Try
-            If blnReadOnly = True And blnAdminLevel = True Then Exit Sub
+            If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
             If blnUserPermissionChanged = True Then
                 Dim cmdParams As New List(Of SqlParameter)
                 StrSql = "Delete From [User Permissions] Where Upper(UserID)=@UserIDUpper"
@@ -195,7 +195,7 @@ Partial Public Class frmEnterPrizePermissionSettings
         Dim i As Integer
 
         If e.Column = 0 Then
-            If Trim(sprUserList_Sheet1.Cells(i, 0).Text) <> "" Then
+            If Trim(sprUserList_Sheet1.Cells(e.Row, 0).Text) <> "" Then
                 For i = 0 To sprUserList_Sheet1.NonEmptyRowCount - 1
                     If sprUserList_Sheet1.Cells(e.Row, e.Column).Text = sprUserList_Sheet1.Cells(i, 0).Text And e.Row <> i Then
                         MsgBox("The User already exist in your list.", MsgBoxStyle.Information)
