@@ -73,9 +73,11 @@ Partial Public Class frmForm12A
 
 
             ' Uses the PF master row for the state, with 12 when its rate is null. If no row
-            ' matches, the rate keeps its previous value, which is 0 on first load.
+            ' matches, 12 is used.
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'").Length > 0 Then
                 Me.dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'")(0).Item("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'")(0).Item("PFContributionRate"))
+            Else
+                Me.dblBranchPFContributionRate = 12
             End If
 
         ElseIf chkRegistrationNoWise.Checked = True Then
@@ -91,6 +93,8 @@ Partial Public Class frmForm12A
             End Select
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'").Length > 0 Then
                 Me.dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'")(0).Item("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'")(0).Item("PFContributionRate"))
+            Else
+                Me.dblBranchPFContributionRate = 12
             End If
 
         Else
@@ -114,10 +118,8 @@ Partial Public Class frmForm12A
             ' split.
             If IIf(IsDBNull(sqlReaderTPForms!DOB), Date.Now(), sqlReaderTPForms!DOB) <> Nothing Then
                 If IsDate(IIf(IsDBNull(sqlReaderTPForms!DOB), Date.Now(), sqlReaderTPForms!DOB)) Then
-                    ' DateDiff by year counts calendar-year boundaries, not completed years.
-                    ' Someone born in December is therefore counted as 58 from January of that
-                    ' year.
-                    intOver58 = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(sqlReaderTPForms!DOB), Date.Now(), sqlReaderTPForms!DOB)), Today)
+                    ' The age is counted in completed years, so it rises only on the birthday.
+                    intOver58 = CompletedYears(DateValue(IIf(IsDBNull(sqlReaderTPForms!DOB), Date.Now(), sqlReaderTPForms!DOB)), Today)
                 End If
             End If
             dblMonthlyGrandTotalAmt = 0
@@ -194,7 +196,7 @@ Partial Public Class frmForm12A
             intOver58 = 0
             If IIf(IsDBNull(sqlReaderTPForms!DOB), Date.Now(), sqlReaderTPForms!DOB) <> Nothing Then
                 If IsDate(IIf(IsDBNull(sqlReaderTPForms!DOB), Date.Now(), sqlReaderTPForms!DOB)) Then
-                    intOver58 = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(sqlReaderTPForms!DOB), Date.Now(), sqlReaderTPForms!DOB)), Today)
+                    intOver58 = CompletedYears(DateValue(IIf(IsDBNull(sqlReaderTPForms!DOB), Date.Now(), sqlReaderTPForms!DOB)), Today)
                 End If
             End If
             intNoofEmployees = intCtr + 1
@@ -221,8 +223,8 @@ Partial Public Class frmForm12A
             ' The running total is re-rounded on every row, so only whole amounts accumulate.
             dblEmployerGrandTotalAmt = (Math.Round(dblEmployerGrandTotalAmt)) + Math.Round(intEmployerTotalPF + dblExcessWagesPFAmt, 0)
             ' A flat 541 is round(6500 × 0.0833) = round(541.45). It is added for every row of
-            ' this loop.
-            dblPensionFundGrandTotalAmt = Math.Round(dblPensionFundGrandTotalAmt) + 541
+            ' this loop under 58.
+            If intOver58 < 58 Then dblPensionFundGrandTotalAmt = Math.Round(dblPensionFundGrandTotalAmt) + 541
             intCtr = intCtr + 1
 
         End While
@@ -267,5 +269,11 @@ LogErr:
         Resume Calculate
 
     End Sub
+
+    Private Function CompletedYears(ByVal dtFrom As Date, ByVal dtTo As Date) As Integer
+        Dim intYears As Integer = dtTo.Year - dtFrom.Year
+        If dtFrom.AddYears(intYears) > dtTo Then intYears = intYears - 1
+        Return intYears
+    End Function
 
 End Class
