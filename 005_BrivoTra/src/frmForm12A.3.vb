@@ -111,11 +111,12 @@ Partial Public Class frmForm12A
         j = 0
         Do While sqlReaderTPForms.Read
             intAge = 0
-            ' A null DOB is replaced by today, which gives age 0. DateDiff by year counts year
-            ' boundaries crossed, so DOB 31-Dec-1966 checked on 1-Jan-2024 gives 58.
+            ' A null DOB is replaced by today, which gives age 0. The age counts completed years,
+            ' so DOB 31-Dec-1966 checked on 1-Jan-2024 gives 57.
             If IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB")) <> Nothing Then
                 If IsDate(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))) = True Then
                     intAge = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))), Today)
+                    If DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))).AddYears(intAge) > Today Then intAge = intAge - 1
                 End If
             End If
             dblNoOfDays = 0
@@ -179,6 +180,7 @@ Partial Public Class frmForm12A
             If IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB")) <> Nothing Then
                 If IsDate(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))) = True Then
                     intAge = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))), Today)
+                    If DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))).AddYears(intAge) > Today Then intAge = intAge - 1
                 End If
             End If
             j = j + 1
@@ -208,8 +210,8 @@ Partial Public Class frmForm12A
                 dblEPFDifference = dblEPFDifference + ((dblNoOfDays - 15000) * 0.0116)
             End If
             dblFPF = Math.Round(dblFPF) + Math.Round((dblPF + strVariablePFWagesComponent), 0)
-            ' 1250 is 8.33% of 15000, rounded, and it is added for every row in this pass.
-            dblEPF = Math.Round(dblEPF) + Math.Round(1250)
+            ' 1250 is 8.33% of 15000, rounded, and it is added for every row under age 58 in this pass.
+            If intAge < 58 Then dblEPF = Math.Round(dblEPF) + Math.Round(1250)
             j = j + 1
         Loop
         sqlReaderTPForms.Close()
