@@ -242,6 +242,7 @@ Partial Public Class frmForm12A
         sprSubscribersDetails_Sheet1.Cells(2, 2).Text = Val(sprSubscribersDetails_Sheet1.Cells(2, 1).Text)
         sprSubscribersDetails_Sheet1.Cells(2, 3).Text = Val(sprSubscribersDetails_Sheet1.Cells(2, 1).Text)
 L0:     StrSql = Nothing
+        If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         sqlCmdTPForms = Nothing
         sqlReaderTPForms.Close()
         Exit Sub
