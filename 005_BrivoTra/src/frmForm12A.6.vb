@@ -124,7 +124,7 @@ ErrHandler:
         blnUpdate = False
         StrSql = Nothing
         sqlCmdTPForms = Nothing
-        sqlReaderTPForms.Close()
+        If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         blnNewChallan = False
         Cursor = Cursors.Default
         Exit Sub
@@ -188,25 +188,25 @@ ErrHandler1:
 
     Private Sub txtContract_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtContract.KeyPress
         ' Asc(0) converts 0 to the string "0" and gives 48, and Asc(9) gives 57, so only the keys
-        ' 0 to 9 pass. Any other key, Backspace included, becomes Chr(0), which the TextBox
+        ' 0 to 9 and Backspace pass. Any other key becomes Chr(0), which the TextBox
         ' ignores. Text set from code is not checked here.
-        If Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9) Then
+        If (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back Then
         Else
             e.KeyChar = Chr(0)
         End If
     End Sub
     Private Sub txtRest_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtRest.KeyPress
-        ' Same digits-only rule as txtContract: only 48 to 57 pass, and every other key becomes
-        ' Chr(0).
-        If Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9) Then
+        ' Same digits-only rule as txtContract: only 48 to 57 and Backspace pass, and every other
+        ' key becomes Chr(0).
+        If (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back Then
         Else
             e.KeyChar = Chr(0)
         End If
     End Sub
     Private Sub txtTotalNoOfEmployees_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtTotalNoOfEmployees.KeyPress
-        ' Same digits-only rule as txtContract: only 48 to 57 pass, and every other key becomes
-        ' Chr(0).
-        If Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9) Then
+        ' Same digits-only rule as txtContract: only 48 to 57 and Backspace pass, and every other
+        ' key becomes Chr(0).
+        If (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back Then
         Else
             e.KeyChar = Chr(0)
         End If
@@ -221,8 +221,8 @@ ErrHandler1:
         ' Nothing compares equal to an empty string here, so an empty box skips the length test.
         If Not txtCodeNo.Text = Nothing Then
             ' The length is tested before the key lands. With 5 characters a sixth is still
-            ' accepted, and at 6 every key, Backspace too, is dropped.
-            If Len(txtCodeNo.Text) > 5 Then
+            ' accepted, and at 6 every key except Backspace is dropped.
+            If Len(txtCodeNo.Text) > 5 And e.KeyChar <> ControlChars.Back Then
                 e.KeyChar = Chr(0)
             End If
         End If
