@@ -49,8 +49,8 @@ Partial Public Class frmForm12A
         Me.Cursor = Windows.Forms.Cursors.WaitCursor
 
         ' Without a selected statement, saving is allowed only in New mode. The Exit Sub here
-        ' returns before the cleanup at L0.
-        If (cboChallanList1.SelectedIndex = -1 And blnNewChallan = False) Then MsgBox("Please click the 'New' button to prepare new return", MsgBoxStyle.Information, Me.Text) : Exit Sub
+        ' returns before the cleanup at L0, so the cursor is restored first.
+        If (cboChallanList1.SelectedIndex = -1 And blnNewChallan = False) Then MsgBox("Please click the 'New' button to prepare new return", MsgBoxStyle.Information, Me.Text) : Me.Cursor = Windows.Forms.Cursors.Default : Exit Sub
 
         If blnNewChallan Then
 
