@@ -273,9 +273,16 @@ Partial Public Class frmForm15
                 End If
 
                 If StrSql <> "" Then
-                    sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-                    sqlCmdTPForms.CommandTimeout = 0
-                    sqlCmdTPForms.ExecuteNonQuery()
+                    Dim trnRows As SqlClient.SqlTransaction = cnTpForms.BeginTransaction()
+                    Try
+                        sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms, trnRows)
+                        sqlCmdTPForms.CommandTimeout = 0
+                        sqlCmdTPForms.ExecuteNonQuery()
+                        trnRows.Commit()
+                    Catch
+                        trnRows.Rollback()
+                        Throw
+                    End Try
                 End If
 
             End If
