@@ -80,7 +80,7 @@ Partial Public Class frmForm15
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
             ' Filling the text boxes and grid fires the TextChanged and Change handlers, which set
             ' blnUpdate. It is cleared here, after all the filling, so a freshly loaded return
             ' does not count as an unsaved edit.
