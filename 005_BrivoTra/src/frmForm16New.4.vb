@@ -67,9 +67,14 @@ Partial Public Class frmForm16New
         txtTotalSalary.Text = Nothing
         txttotInvestAmt.Text = Nothing
         txttotOtherDeduAmt.Text = Nothing
+        txtAggrgate.Text = Nothing
+        txtBalance.Text = Nothing
+        txtGrossTotalIncome.Text = Nothing
+        txtTotalIncome.Text = Nothing
+        txtBCTT.Text = Nothing
 
         ' The last argument True clears data only, so cell types and formatting stay in place.
-        SprTDSBIN_Sheet1.ClearRange(0, 0, SprTDSBIN_Sheet1.RowCount, SprTDSCIN_Sheet1.ColumnCount, True)
+        SprTDSBIN_Sheet1.ClearRange(0, 0, SprTDSBIN_Sheet1.RowCount, SprTDSBIN_Sheet1.ColumnCount, True)
         SprTDSCIN_Sheet1.ClearRange(0, 0, SprTDSCIN_Sheet1.RowCount, SprTDSCIN_Sheet1.ColumnCount, True)
 
         sprDeductions_Sheet1.ClearRange(0, 0, sprDeductions_Sheet1.RowCount, sprDeductions_Sheet1.ColumnCount, True)
@@ -165,9 +170,9 @@ Partial Public Class frmForm16New
             txtEmployerName.Text = frmOrganisationIndex.txtFirstName.Text
             If frmOrganisationIndex.txtMiddleName.Text <> vbNullString Then
                 txtEmployerName.Text = txtEmployerName.Text & " " & frmOrganisationIndex.txtMiddleName.Text
-                If frmOrganisationIndex.txtLastName.Text <> vbNullString Then
-                    txtEmployerName.Text = txtEmployerName.Text & " " & frmOrganisationIndex.txtLastName.Text
-                End If
+            End If
+            If frmOrganisationIndex.txtLastName.Text <> vbNullString Then
+                txtEmployerName.Text = txtEmployerName.Text & " " & frmOrganisationIndex.txtLastName.Text
             End If
         End If
 
@@ -370,14 +375,14 @@ Partial Public Class frmForm16New
         Select Case Me.ActiveControl.Name
             Case "SprInvestment"
                 If SprInvestment.ActiveSheetIndex = 0 Then
-                    SprInvestment_Sheet1.PrintInfo.Preview = True
+                    SprInvestment_Sheet1.PrintInfo.Preview = False
                     SprInvestment_Sheet1.PrintInfo.ShowPrintDialog = True
                     SprInvestment_Sheet1.PrintInfo.JobName = "TaxPro EnterPrize"
                     SprInvestment.PrintSheet(SprInvestment_Sheet1)
                 End If
             Case "sprDeductions"
                 If sprDeductions.ActiveSheetIndex = 0 Then
-                    sprDeductions_Sheet1.PrintInfo.Preview = True
+                    sprDeductions_Sheet1.PrintInfo.Preview = False
                     sprDeductions_Sheet1.PrintInfo.ShowPrintDialog = True
                     sprDeductions_Sheet1.PrintInfo.JobName = "TaxPro EnterPrize"
                     sprDeductions.PrintSheet(sprDeductions_Sheet1)
