@@ -26,8 +26,10 @@ Partial Public Class frmForm1ESIC
     ''' </summary>
     Private Sub SaveForm1ESICInfo()
         'Save Form1 Main Info
+        Dim Tran As SqlTransaction = cnTpForms.BeginTransaction()
+        Try
         StrSql = "DELETE FROM dbo.[FormNo1_ESIC] WHERE AssesseeNo=" & cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString & ""
-        Dim Cmd As New SqlCommand(StrSql, cnTpForms)
+        Dim Cmd As New SqlCommand(StrSql, cnTpForms, Tran)
         Cmd.ExecuteScalar()
 
         ' If none of the three boxes is checked, the Char keeps its default Chr(0), and that value
@@ -42,7 +44,7 @@ Partial Public Class frmForm1ESIC
         End If
 
         StrSql = "INSERT INTO dbo.[FormNo1_ESIC] (Name,FatherName,InsuranceNo,DOB,MaritalStatus, Sex,PresentAdd1,PresentAdd2,PresentPin,BrOffice,PermanentAdd1,PermanentAdd2, PermanentPin,Dispensary,Validity,PrevInsNo,PrevEmployersCode,PrevEmployerName, PrevEmployerAdd1,PrevEmployerEmail,Dated,EmployerCode,AppDate,PresentPhone,PresentEmail,PermanentPhone,PermanentEmail,PrevPin,AssesseeNo) VALUES (@Name,@FatherName,@InsuranceNo,@DOB,@MaritalStatus,@Sex, @PresentAdd1,@PresentAdd2,@PresentPin, @BrOffice,@PermanentAdd1,@PermanentAdd2, @PermanentPin,@Dispensary,@Validity, @PrevInsNo,@PrevEmployersCode,@PrevEmployerName, @PrevEmployerAdd1,@PrevEmployerEmail,@Dated,@EmployerCode, @AppDate,@PresentPhone,@PresentEmail,@PermanentPhone,@PermanentEmail,@PrevPin," & cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString & ")"
-        Cmd = New SqlCommand(StrSql, cnTpForms)
+        Cmd = New SqlCommand(StrSql, cnTpForms, Tran)
         Cmd.Parameters.AddWithValue("@Name", cboempName.Text)
         Cmd.Parameters.AddWithValue("@FatherName", txtFatherName.Text)
         Cmd.Parameters.AddWithValue("@InsuranceNo", txtInsuranceNo.Text)
@@ -75,7 +77,7 @@ Partial Public Class frmForm1ESIC
         Cmd.ExecuteScalar()
 
         StrSql = "DELETE FROM dbo.[FormNo1_ESIC_NomineeDetails] WHERE AssesseeNo=" & cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString & " "
-        Cmd = New SqlCommand(StrSql, cnTpForms)
+        Cmd = New SqlCommand(StrSql, cnTpForms, Tran)
         Cmd.ExecuteScalar()
         StrSql = ""
         ' The command starts without a connection. It is attached only when there is SQL to run.
@@ -94,11 +96,12 @@ Partial Public Class frmForm1ESIC
         If StrSql <> "" Then
             Cmd.CommandText = StrSql
             Cmd.Connection = cnTpForms
+            Cmd.Transaction = Tran
             Cmd.ExecuteScalar()
         End If
 
         StrSql = "DELETE FROM dbo.[FormNo1_ESIC_FamilyDetails] WHERE AssesseeNo=" & cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString & " "
-        Cmd = New SqlCommand(StrSql, cnTpForms)
+        Cmd = New SqlCommand(StrSql, cnTpForms, Tran)
         Cmd.ExecuteScalar()
         StrSql = ""
         Cmd = New SqlCommand()
@@ -120,8 +123,14 @@ Partial Public Class frmForm1ESIC
         If StrSql <> "" Then
             Cmd.CommandText = StrSql
             Cmd.Connection = cnTpForms
+            Cmd.Transaction = Tran
             Cmd.ExecuteScalar()
         End If
+        Tran.Commit()
+        Catch
+            Tran.Rollback()
+            Throw
+        End Try
     End Sub
 
     Public Sub New()
