@@ -11,7 +11,9 @@ Public Class frmForm5A
         ' cnTpForms is shared and may already be open; it is opened only when closed, and every
         ' command below reuses it.
         If cnTpForms.State = ConnectionState.Closed Then cnTpForms.Open()
-        Dim Cmd As New SqlClient.SqlCommand(StrSql, cnTpForms)
+        Dim Tran As SqlClient.SqlTransaction = cnTpForms.BeginTransaction()
+        Try
+        Dim Cmd As New SqlClient.SqlCommand(StrSql, cnTpForms, Tran)
         Cmd.Parameters.AddWithValue("@FY", cboFY.Text)
         Cmd.Parameters.AddWithValue("@ESICMonth", cboMonth.Text)
         Cmd.ExecuteScalar()
@@ -19,7 +21,7 @@ Public Class frmForm5A
             "VALUES (@FY,@ESICMonth,@TotContrAmt,@Comprising," & _
             "@EmployerShare,@Place,@Date,@DuePeriod, " & _
             "@AmtPaidInAdvance,@Balance," & intDeductorAssesseeNo.ToString & ")"
-        Cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        Cmd = New SqlClient.SqlCommand(StrSql, cnTpForms, Tran)
         Cmd.Parameters.AddWithValue("@FY", cboFY.Text)
         Cmd.Parameters.AddWithValue("@ESICMonth", cboMonth.Text)
         ' Header values go in as text box strings. Any conversion to the column types happens in
@@ -37,7 +39,7 @@ Public Class frmForm5A
         ' This command becomes one batch: the delete followed by one INSERT per grid row, all run
         ' by the single ExecuteScalar at the end.
         StrSql = "DELETE FROM dbo.[Form5A_ESIC_Details] WHERE AssesseeNo=" & intDeductorAssesseeNo.ToString & " and FY=@FY and ESICMonth=@ESICMonth"
-        Cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        Cmd = New SqlClient.SqlCommand(StrSql, cnTpForms, Tran)
         Cmd.Parameters.AddWithValue("@FY", cboFY.Text)
         Cmd.Parameters.AddWithValue("@ESICMonth", cboMonth.Text)
         ' The loop starts at row 0, so the Opening Balance row is saved as well. ClearRange starts
@@ -57,6 +59,11 @@ Public Class frmForm5A
         Next
         Cmd.CommandText = StrSql
         Cmd.ExecuteScalar()
+        Tran.Commit()
+        Catch
+            Tran.Rollback()
+            Throw
+        End Try
 
     End Sub
     Public Sub New()
@@ -318,9 +325,8 @@ Public Class frmForm5A
                 SearchInSpreadSheet(SprAdvancePayment, 70)
             End If
         End If
-        ' Unlike the Ctrl+F branch, this one checks no modifier, so N reaches it with or without
-        ' Ctrl.
-        If e.KeyCode = Keys.N Then
+        ' Like the Ctrl+F branch, this one needs Ctrl, so a plain N is left to the cell.
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.N Then
             SearchInSpreadSheet(SprAdvancePayment, 78)
         End If
     End Sub
