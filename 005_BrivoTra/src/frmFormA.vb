@@ -94,24 +94,26 @@ Public Class frmFormA
     End Sub
     ''' <summary>
     ''' Saving replaces the employer's row by deleting every FormA row for intDeductorId and then
-    ''' inserting one new row, so each DeductorID keeps a single saved copy. The two commands are
-    ''' separate, so if the insert throws, the delete has already run and the previous row is gone.
+    ''' inserting one new row, so each DeductorID keeps a single saved copy. The two commands run
+    ''' in one transaction, so if the insert throws, the delete is rolled back and the previous row stays.
     ''' </summary>
     Private Sub SaveFormA()
         Dim cmd As SqlCommand
+        Dim tran As SqlTransaction = Nothing
 
         Try
             Me.Cursor = Cursors.WaitCursor
 
+            tran = cnTpForms.BeginTransaction()
             StrSql = "DELETE FROM dbo.[FormA] WHERE DeductorID=@DeductorID"
-            cmd = New SqlCommand(StrSql, cnTpForms)
+            cmd = New SqlCommand(StrSql, cnTpForms, tran)
             cmd.Parameters.AddWithValue("@DeductorID", intDeductorId)
             cmd.ExecuteReader.Close()
 
             ' All values go in as the raw control text, including the masked dates, so the stored
             ' dates are strings in the same dd/MM/yyyy layout the masks show.
             StrSql = "INSERT INTO [FormA] (Seasonal,HeadOfficeName,HeadOfficeAddress1,HeadOfficeAddress2,HeadOfficeAddress3,NoOfEmpInHeadOffice,CAAddress1,CAAddress2,CAAddress3,MaxNoOfEmp,MaxEmpDate,EmpCoveredByAct,EstablishmentName,EstAddress1,EstAddress2,EstAddress3,EmployerName,EmployerDesignation,NoOfPersonsEmployed,NatureOfIndustry,DateOfOpening,Branch1Name,Branch2Name,Branch3Name,Branch1Address,Branch2Address,Branch3Address,Place,Date,DeductorID)  VALUES (@Seasonal, @HeadOfficeName, @HeadOfficeAddress1, @HeadOfficeAddress2, @HeadOfficeAddress3, @NoOfEmpInHeadOffice, @CAAddress1, @CAAddress2, @CAAddress3, @MaxNoOfEmp, @MaxEmpDate, @EmpCoveredByAct, @EstablishmentName, @EstAddress1, @EstAddress2, @EstAddress3, @EmployerName, @EmployerDesignation, @NoOfPersonsEmployed, @NatureOfIndustry, @DateOfOpening, @Branch1Name, @Branch2Name, @Branch3Name, @Branch1Address, @Branch2Address, @Branch3Address, @Place, @Date, @DeductorID)"
-            cmd = New SqlCommand(StrSql, cnTpForms)
+            cmd = New SqlCommand(StrSql, cnTpForms, tran)
             cmd.Parameters.AddWithValue("@Seasonal", cboWheatherSeasonal.Text)
             cmd.Parameters.AddWithValue("@HeadOfficeName", txtHeadOfficeName.Text)
             cmd.Parameters.AddWithValue("@HeadOfficeAddress1", txtHeadOfficeAddress.Text)
@@ -143,9 +145,11 @@ Public Class frmFormA
             cmd.Parameters.AddWithValue("@Date", txtDate.Text)
             cmd.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             cmd.ExecuteNonQuery()
+            tran.Commit()
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If tran IsNot Nothing AndAlso tran.Connection IsNot Nothing Then tran.Rollback()
             MsgBox(ex.ToString)
         Finally
             Me.Cursor = Cursors.Default
