@@ -8,6 +8,7 @@ Public Class frmFormB
 #Region "Variable Declaration "
 
     Dim crFormB As FormB
+    Dim blnFormBSaved As Boolean
 
 #End Region
 
@@ -150,19 +151,23 @@ Public Class frmFormB
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveFormB()
-        LoadFormB(intDeductorId)
+        If blnFormBSaved Then LoadFormB(intDeductorId)
     End Sub
 
     Private Sub SaveFormB()
+        Dim trSave As SqlClient.SqlTransaction = Nothing
+        blnFormBSaved = False
         Try
 
                 Me.Cursor = Cursors.WaitCursor
 
                 ' One row per DeductorID is kept by deleting before inserting. The two commands
-                ' are separate, so if the insert fails after the delete, this deductor has no
-                ' saved row.
+                ' share one transaction, so if the insert fails after the delete, the saved row
+                ' is kept.
+                trSave = cnTpForms.BeginTransaction()
                 StrSql = "DELETE FROM dbo.[FormB] WHERE DeductorID=" & intDeductorId.ToString
                 Dim sqlComm As New SqlClient.SqlCommand(StrSql, cnTpForms)
+                sqlComm.Transaction = trSave
                 Dim sqlDelRead As SqlClient.SqlDataReader
                 ' The reader is closed straight away so the connection is free for the insert.
                 sqlDelRead = sqlComm.ExecuteReader
@@ -173,6 +178,7 @@ Public Class frmFormB
                     "(ChangesWithEffectFrom,NoticeDate,Name,Address1,Address2,Address3,CAAddress1,CAAddress2,CAAddress3,Place,Date,EstablishmentName,EstAddress1,EstAddress2,EstAddress3,EmployerName,NatureOfBusiness,DeductorID) " & _
                     " VALUES (@ChangesWithEffectFrom, @NoticeDate, @Name, @Address1, @Address2, @Address3, @CAAddress1, @CAAddress2, @CAAddress3, @Place, @Date, @EstablishmentName, @EstAddress1, @EstAddress2, @EstAddress3, @EmployerName, @NatureOfBusiness, @DeductorID)"
                 Dim cmd As New SqlClient.SqlCommand(StrSql, cnTpForms)
+                cmd.Transaction = trSave
                 ' The date fields are stored as the masked text, for example "05/03/2024", not as
                 ' date values.
                 cmd.Parameters.AddWithValue("@ChangesWithEffectFrom", txtWithEffectFrom.Text)
@@ -194,10 +200,13 @@ Public Class frmFormB
                 cmd.Parameters.AddWithValue("@NatureOfBusiness", txtNatureOfBusiness.Text)
                 cmd.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
                 cmd.ExecuteNonQuery()
+                trSave.Commit()
+                blnFormBSaved = True
                 MsgBox("Data Saved", MsgBoxStyle.Information)
 
 
         Catch ex As Exception
+            If trSave IsNot Nothing AndAlso trSave.Connection IsNot Nothing Then trSave.Rollback()
             MsgBox(ex.ToString)
         Finally
             Me.Cursor = Cursors.Default
