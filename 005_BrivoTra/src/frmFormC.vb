@@ -5,6 +5,7 @@
 Public Class frmFormC
     Private crFormC As FormC
     Dim blnLoadForm As Boolean
+    Dim blnFormCSaved As Boolean
     Public Sub New()
 
         ' This call is required by the designer.
@@ -131,22 +132,25 @@ Public Class frmFormC
         SaveFormC()
         ' Reloading after the save makes the fields and the "Filled From Saved Data" label show
         ' what is now stored.
-        Call LoadFormC(intDeductorId)
+        If blnFormCSaved Then Call LoadFormC(intDeductorId)
     End Sub
     Private Sub SaveFormC()
+        Dim trnFormC As SqlClient.SqlTransaction = Nothing
+        blnFormCSaved = False
         Try
             Me.Cursor = Cursors.WaitCursor
+            trnFormC = cnTpForms.BeginTransaction()
 
             ' Saving replaces any earlier row for this deductor, so the reload after Save finds at
             ' most one row.
             StrSql = "DELETE FROM dbo.[FormC] WHERE DeductorID=" & intDeductorId.ToString
-            Dim sqlCMDCopyFormC As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim sqlCMDCopyFormC As New SqlClient.SqlCommand(StrSql, cnTpForms, trnFormC)
             ' The DELETE runs through a reader that is closed at once, which frees the connection
             ' for the INSERT.
             sqlCMDCopyFormC.ExecuteReader.Close()
 
             StrSql = "INSERT INTO [FormC] (CloseWithEffectFrom,HeadOfficeName,HeadOfficeAddress1,HeadOfficeAddress2,HeadOfficeAddress3,NoOfPersonsInEmployment,NoOfEmpEntitledToGratuity,AmountOfGratuity,CAAddress1,CAAddress2,CAAddress3,Place,Date,EstablishmentName,EstAddress1,EstAddress2,EstAddress3,EmployerName,EmployerDesignation,DeductorID)  VALUES (@CloseWithEffectFrom, @HeadOfficeName, @HeadOfficeAddress1, @HeadOfficeAddress2, @HeadOfficeAddress3, @NoOfPersonsInEmployment, @NoOfEmpEntitledToGratuity, @AmountOfGratuity, @CAAddress1, @CAAddress2, @CAAddress3, @Place, @Date, @EstablishmentName, @EstAddress1, @EstAddress2, @EstAddress3, @EmployerName, @EmployerDesignation, @DeductorID)"
-            Dim sqlCMD As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim sqlCMD As New SqlClient.SqlCommand(StrSql, cnTpForms, trnFormC)
             sqlCMD.Parameters.AddWithValue("@CloseWithEffectFrom", Me.txtWithEffectFrom.Text)
             sqlCMD.Parameters.AddWithValue("@HeadOfficeName", Me.txtHeadOfficeName.Text)
             sqlCMD.Parameters.AddWithValue("@HeadOfficeAddress1", Me.txtHeadOfficeAddress.Text)
@@ -168,9 +172,13 @@ Public Class frmFormC
             sqlCMD.Parameters.AddWithValue("@EmployerDesignation", Me.txtEmployerDesignation.Text)
             sqlCMD.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             sqlCMD.ExecuteNonQuery()
+            trnFormC.Commit()
+            blnFormCSaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If trnFormC IsNot Nothing AndAlso trnFormC.Connection IsNot Nothing Then trnFormC.Rollback()
+            MsgBox(ex.ToString)
             Return
         Finally
             Me.Cursor = Cursors.Default
