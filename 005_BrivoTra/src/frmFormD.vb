@@ -96,13 +96,9 @@ Public Class frmFormD
 
         daEmpList.Fill(dsEmpList, "EmpList")
         dtEmpList = dsEmpList.Tables(0)
-        Me.cboFemaleEmployeeName.DataSource = dtEmpList
-        Me.cboFemaleEmployeeName.DisplayMember = dtEmpList.Columns(0).ColumnName
-        ' Column 6 is EmployeeId. Binding the DataSource selects the first row, so this takes the
-        ' first employee's id.
-        intEmployeeId = Me.cboFemaleEmployeeName.Items(Me.cboFemaleEmployeeName.SelectedIndex)(6)
         ' Organisation details are read from the controls of frmOrganisationIndex as they stand
-        ' when this form loads.
+        ' when this form loads. They are set before binding so a saved row loaded by binding
+        ' replaces them.
         Me.txtEstablishmentName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text
         Me.txtEmployerName.Text = frmOrganisationIndex.txtFatherName.Text
         Me.txtEmployerAddress.Text = frmOrganisationIndex.txtAddress1.Text & ", " & frmOrganisationIndex.txtAddress2.Text
@@ -113,6 +109,12 @@ Public Class frmFormD
         Me.txtDeclarationDate.Text = Format(Date.Today, "dd/MM/yyyy")
         Me.txtDateOfNotice.Text = Format(Date.Today, "dd/MM/yyyy")
         Me.txtDateUseByEmployer.Text = Format(Date.Today, "dd/MM/yyyy")
+
+        Me.cboFemaleEmployeeName.DisplayMember = dtEmpList.Columns(0).ColumnName
+        Me.cboFemaleEmployeeName.DataSource = dtEmpList
+        ' Column 6 is EmployeeId. Binding the DataSource selects the first row, so this takes the
+        ' first employee's id.
+        If Me.cboFemaleEmployeeName.SelectedIndex <> -1 Then intEmployeeId = Me.cboFemaleEmployeeName.Items(Me.cboFemaleEmployeeName.SelectedIndex)(6)
 
     End Sub
 
@@ -197,6 +199,7 @@ Public Class frmFormD
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             sqlReaderTPForms.Close()
         End Try
@@ -204,12 +207,15 @@ Public Class frmFormD
     End Sub
 
     Private Sub SaveFormD()
+        Dim sqlTran As SqlClient.SqlTransaction = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Deleting before the insert means a save replaces the stored row. Each DeductorId and
             ' EmployeeID pair keeps one row.
             StrSql = "DELETE FROM dbo.[FormD] WHERE DeductorId=" & intDeductorId.ToString & "And EmployeeID=" & intEmployeeId.ToString & ""
+            sqlTran = cnTpForms.BeginTransaction()
             Dim sqlCmdDelete As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlCmdDelete.Transaction = sqlTran
             Dim sqlReader As SqlClient.SqlDataReader = sqlCmdDelete.ExecuteReader
             sqlReader.Close()
 
@@ -218,6 +224,7 @@ Public Class frmFormD
                         "@PostWithSerialNo, @Department, @EmpAddress1, @EmpAddress2, @HusbandName, @EmployerName, @EmployerAddress1, @EmployerAddress2, @EmployeeID, @DeductorId)"
 
             Dim sqlProcessCmd As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlProcessCmd.Transaction = sqlTran
             sqlProcessCmd.Parameters.AddWithValue("@ReferenceNo", Me.txtReferenceNo.Text)
             sqlProcessCmd.Parameters.AddWithValue("@DateUseByEmployer", Me.txtDateUseByEmployer.Text)
             sqlProcessCmd.Parameters.AddWithValue("@Witness1Name", Me.txtWitness1Name.Text)
@@ -242,8 +249,16 @@ Public Class frmFormD
             sqlProcessCmd.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             sqlProcessCmd.Parameters.AddWithValue("@DeductorId", intDeductorId.ToString)
             sqlProcessCmd.ExecuteNonQuery()
+            sqlTran.Commit()
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            If sqlTran IsNot Nothing Then
+                Try
+                    sqlTran.Rollback()
+                Catch
+                End Try
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
             TPFormMain.sqlReaderTPForms.Close()
