@@ -8,6 +8,7 @@ Public Class frmFormE
     ''' print last assigned here.
     ''' </summary>
     Dim crFormE As FormE 'By Default private
+    Dim blnFormESaved As Boolean
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -113,10 +114,10 @@ Public Class frmFormE
         dAdapter = New SqlDataAdapter(StrSql, cnTpForms)
         dAdapter.Fill(dSet, "EmpList")
         dTable = dSet.Tables(0)
-        cboEmployeeName.DataSource = dTable
         ' The name column has no alias, so DisplayMember uses whatever name the DataTable gave it
         ' rather than a fixed string.
         cboEmployeeName.DisplayMember = dTable.Columns(0).ColumnName
+        cboEmployeeName.DataSource = dTable
         ' Binding a non-empty table selects the first row. With no matching employees the index
         ' stays -1 and intEmployeeId keeps its previous value.
         If cboEmployeeName.SelectedIndex <> -1 Then
@@ -219,6 +220,7 @@ Public Class frmFormE
 
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             sqlReaderTPForms.Close()
         End Try
@@ -230,16 +232,19 @@ Public Class frmFormE
         SaveFormE()
         ' Reloading after the save shows the stored values and turns on the "Filled From Saved
         ' Data" label.
-        LoadFormE(intEmployeeId, intDeductorId)
+        If blnFormESaved Then LoadFormE(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub SaveFormE()
+        Dim sqlTran As SqlClient.SqlTransaction = Nothing
+        blnFormESaved = False
         Try
             Cursor = Cursors.WaitCursor
+            sqlTran = cnTpForms.BeginTransaction()
             ' Saving is delete-then-insert on the same DeductorID and EmployeeId pair that
             ' LoadFormE reads, so at most one row per employee is kept by this screen.
             StrSql = "DELETE FROM dbo.[FormE] WHERE DeductorID=" & intDeductorId.ToString() & "And EmployeeId=" & intEmployeeId.ToString() & ""
-            Dim sqlCmdDelete As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim sqlCmdDelete As New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
             ' Closing the reader straight away frees the connection for the INSERT that follows on
             ' the same connection.
             sqlCmdDelete.ExecuteReader().Close()
@@ -254,7 +259,7 @@ Public Class frmFormE
             " @EmployerName, @EmployerAddress1, @EmployerAddress2," & _
             " @EmployerAddress3, @EmployeeName, @PostWithSerialNo, @Department, " & _
             "@EmpAddress1, @EmpAddress2, @HusbandName, @EmployeeId, @DeductorID)"
-            Dim sqlCmd As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim sqlCmd As New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
             With sqlCmd.Parameters
                 .AddWithValue("@DateOfNoticeWithdrawl", txtNoticeWitdrawlDate.Text)
                 .AddWithValue("@ReferenceNo", txtReferenceNo.Text)
@@ -283,8 +288,12 @@ Public Class frmFormE
                 .AddWithValue("@DeductorID", intDeductorId.ToString())
             End With
             sqlCmd.ExecuteNonQuery()
+            sqlTran.Commit()
+            blnFormESaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Cursor = Cursors.Default
             sqlReaderTPForms.Close()
