@@ -123,6 +123,9 @@ Public Class frmFormH
         txtCertificateDate.Text = Format(Date.Today, "dd/MM/yyyy")
         txtAckDate.Text = Format(Date.Today, "dd/MM/yyyy")
         Call LoadReligenCombo("EmpReligen", "FormH", cboReligen)
+        If cboEmployeeName.SelectedIndex <> -1 Then
+            LoadFormH(intEmployeeId, intDeductorId)
+        End If
     End Sub
 
     Private Sub LoadFormH(ByVal intEmpID As Integer, ByVal intDedID As Integer)
@@ -183,6 +186,8 @@ Public Class frmFormH
 
             End If
         Catch ex As Exception
+            lblFiilFromSave.Visible = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
 
             ' The reader is closed here as well, so the connection is free even when the read
@@ -200,6 +205,7 @@ Public Class frmFormH
 
     Private Sub SaveFormH()
         Dim cmdSave As SqlClient.SqlCommand
+        Dim trnSave As SqlClient.SqlTransaction = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
 
@@ -208,7 +214,9 @@ Public Class frmFormH
             StrSql = "DELETE FROM " & _
                         "dbo.[FormH] WHERE DeductorID=" & intDeductorId.ToString & _
                         " AND EmployeeID=" & intEmployeeId.ToString & ""
+            trnSave = cnTpForms.BeginTransaction()
             cmdSave = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmdSave.Transaction = trnSave
             ' The DELETE runs through a reader that is closed at once, which frees the connection
             ' for the INSERT below.
             cmdSave.ExecuteReader.Close()
@@ -273,6 +281,7 @@ Public Class frmFormH
                             "@EmployeeID, " & _
                             "@DeductorID)"
             cmdSave = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmdSave.Transaction = trnSave
             cmdSave.Parameters.AddWithValue("@NominationFiledDate", txtNomineeFiledDate.Text)
             cmdSave.Parameters.AddWithValue("@ReferenceNo", txtReferenceNo.Text)
             cmdSave.Parameters.AddWithValue("@NomineeRecordedDate", txtRecordingDate.Text)
@@ -303,10 +312,13 @@ Public Class frmFormH
             cmdSave.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             cmdSave.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             cmdSave.ExecuteNonQuery()
+            trnSave.Commit()
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If trnSave IsNot Nothing AndAlso trnSave.Connection IsNot Nothing Then trnSave.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
             sqlReaderTPForms.Close()
