@@ -139,10 +139,15 @@ Public Class frmFormI
                     lblFiilFromSave.Visible = True
                 Loop
             Else
-                ' With no saved row, only the application-specific fields are cleared.
-                ' Register-derived fields and the establishment details stay as filled.
+                ' With no saved row, the application-specific fields are cleared.
+                ' Register-derived fields stay as filled; the establishment details and date are reset.
                 lblFiilFromSave.Visible = False
                 Call ClearFields()
+                txtEstablishmentName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text
+                txtEstablishmentAddress.Text = frmOrganisationIndex.txtAddress1.Text & ", " & frmOrganisationIndex.txtAddress2.Text
+                txtEstablishmentAddress2.Text = frmOrganisationIndex.txtAddress3.Text & ", " & frmOrganisationIndex.txtAddress4.Text
+                txtEstablishmentAddress3.Text = frmOrganisationIndex.cboCity.Text & ", " & frmOrganisationIndex.cboState.Text
+                txtDate.Text = Format(Date.Today, "dd/MM/yyyy")
             End If
         Catch ex As Exception
 
@@ -159,12 +164,14 @@ Public Class frmFormI
         Call LoadFormI(intEmployeeId, intDeductorId)
     End Sub
     Private Sub SaveFormI()
+        Dim trans As SqlClient.SqlTransaction = Nothing
         Try
             Cursor = Cursors.WaitCursor
+            trans = cnTpForms.BeginTransaction()
             ' Saving replaces rather than updates, so there is at most one FormI row per
             ' DeductorID and EmployeeID pair after each save.
             StrSql = "DELETE FROM dbo.[FormI] WHERE DeductorID=" & intDeductorId.ToString & " AND EmployeeID=" & intEmployeeId.ToString & ""
-            Dim CmdDel As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim CmdDel As New SqlClient.SqlCommand(StrSql, cnTpForms, trans)
             ' The reader is closed at once so the shared connection is free for the insert that
             ' follows.
             Dim dread As SqlClient.SqlDataReader = CmdDel.ExecuteReader()
@@ -179,7 +186,7 @@ Public Class frmFormI
             "@AppointmentDate, @TotalPeriodOfService, @TerminationDate, @ApplicationDate, " & _
             "@ApplicationPlace, @EmployeeID, @DeductorID)"
 
-            Dim CmdAddNew As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim CmdAddNew As New SqlClient.SqlCommand(StrSql, cnTpForms, trans)
             CmdAddNew.Parameters.AddWithValue("@WithEffectFrom", txtWthEffectFrom.Text)
             CmdAddNew.Parameters.AddWithValue("@AmountOfWages", txtAmountOdWages.Text)
             CmdAddNew.Parameters.AddWithValue("@AmountOfGratuityClaimed", txtAmountOfGratuityClaimed.Text)
@@ -204,10 +211,19 @@ Public Class frmFormI
             CmdAddNew.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             CmdAddNew.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             CmdAddNew.ExecuteNonQuery()
+            trans.Commit()
+            trans = Nothing
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If trans IsNot Nothing Then
+                Try
+                    trans.Rollback()
+                Catch
+                End Try
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         Finally
             Cursor = Cursors.Default
