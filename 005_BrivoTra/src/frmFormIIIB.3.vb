@@ -65,11 +65,13 @@ Line1:
         Dim da As New SqlDataAdapter()
         Dim ds As New DataSet("Computation")
         Dim dt As New DataTable("Computation")
+        Dim tran As SqlTransaction = Nothing
 
         ' Deleting first means the select below finds no rows for this key, so every row added in
         ' the loop is an insert.
         StrSql = "Delete From [FormIIIB_Computation] Where DeductorID = @DeductorID And FY = @FY And ReturnMonth = @ReturnMonth And ReturnType = @ReturnType And Branch = @Branch"
-        sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
+        tran = cnTpForms.BeginTransaction()
+        sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms, tran)
         AddFormKeyParameters(sqlCmdTPForms)
         sqlCmdTPForms.ExecuteNonQuery()
         sqlCmdTPForms = Nothing
@@ -79,6 +81,7 @@ Line1:
         StrSql = "Select * From [FormIIIB_Computation] Where DeductorID = @DeductorID And FY = @FY And ReturnMonth = @ReturnMonth And ReturnType = @ReturnType And Branch = @Branch"
         da = New SqlDataAdapter(StrSql, cnTpForms)
         AddFormKeyParameters(da.SelectCommand)
+        da.SelectCommand.Transaction = tran
         da.Fill(ds, "Computation")
         dt = ds.Tables("Computation")
 
@@ -117,10 +120,13 @@ Line1:
 
         Dim cb As New SqlCommandBuilder(da)
         cb.DataAdapter.Update(dt)
+        tran.Commit()
+        tran = Nothing
 
 ExitPath:
         Exit Sub
 Line1:
+        If Not tran Is Nothing AndAlso Not tran.Connection Is Nothing Then tran.Rollback()
         MsgBox("Error at frmFormIIIB : SaveComputation " & vbCrLf & Err.Description, vbInformation)
         Resume ExitPath
     End Sub
@@ -140,10 +146,17 @@ Line1:
         da.Fill(ds, "Computation")
         dt = ds.Tables("Computation")
 
-        ' Stored rows are placed on the sheet in the order the select returns them, row n going to
-        ' sheet row n.
-        For iRow As Integer = 0 To dt.Rows.Count - 1
-            drRow = dt.Rows(iRow)
+        ' Each stored row goes to the sheet row whose slab label matches it; a row with no matching
+        ' label goes to the sheet row of its position.
+        For dtRow As Integer = 0 To dt.Rows.Count - 1
+            drRow = dt.Rows(dtRow)
+            Dim iRow As Integer = dtRow
+            For r As Integer = 0 To 5
+                If sprComputation_Sheet1.Cells(r, 0).Text = drRow("Slab").ToString Then
+                    iRow = r
+                    Exit For
+                End If
+            Next r
             sprComputation_Sheet1.Cells(iRow, 2).Text = IIf(IsDBNull(drRow("EmpMar")), "", drRow("EmpMar"))
             sprComputation_Sheet1.Cells(iRow, 3).Text = IIf(IsDBNull(drRow("EmpApr")), "", drRow("EmpApr"))
             sprComputation_Sheet1.Cells(iRow, 4).Text = IIf(IsDBNull(drRow("EmpMay")), "", drRow("EmpMay"))
@@ -156,7 +169,7 @@ Line1:
             sprComputation_Sheet1.Cells(iRow, 11).Text = IIf(IsDBNull(drRow("EmpDec")), "", drRow("EmpDec"))
             sprComputation_Sheet1.Cells(iRow, 12).Text = IIf(IsDBNull(drRow("EmpJan")), "", drRow("EmpJan"))
             sprComputation_Sheet1.Cells(iRow, 13).Text = IIf(IsDBNull(drRow("EmpFeb")), "", drRow("EmpFeb"))
-        Next iRow
+        Next dtRow
 
 ExitPath:
         Exit Sub
@@ -172,11 +185,13 @@ Line1:
         Dim da As New SqlDataAdapter()
         Dim ds As New DataSet("FormIIIB")
         Dim dt As New DataTable("FormIIIB")
+        Dim tran As SqlTransaction = Nothing
 
         ' The existing row for this key is removed first, and the row is then written again from
         ' the form.
         StrSql = "Delete From [FormIIIB] Where DeductorID = @DeductorID And FY = @FY And ReturnMonth = @ReturnMonth And ReturnType = @ReturnType And Branch = @Branch"
-        sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
+        tran = cnTpForms.BeginTransaction()
+        sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms, tran)
         AddFormKeyParameters(sqlCmdTPForms)
         sqlCmdTPForms.ExecuteNonQuery()
         sqlCmdTPForms = Nothing
@@ -186,6 +201,7 @@ Line1:
         StrSql = "Select * From [FormIIIB] Where DeductorID = @DeductorID And FY = @FY And ReturnMonth = @ReturnMonth And ReturnType = @ReturnType And Branch = @Branch"
         da = New SqlDataAdapter(StrSql, cnTpForms)
         AddFormKeyParameters(da.SelectCommand)
+        da.SelectCommand.Transaction = tran
         da.Fill(ds, "FormIIIB")
         dt = ds.Tables("FormIIIB")
 
@@ -237,10 +253,13 @@ Line1:
 
         Dim cb As New SqlCommandBuilder(da)
         cb.DataAdapter.Update(dt)
+        tran.Commit()
+        tran = Nothing
 
 ExitPath:
         Exit Sub
 Line1:
+        If Not tran Is Nothing AndAlso Not tran.Connection Is Nothing Then tran.Rollback()
         MsgBox("Error at frmFormIIIB : SaveMainForm " & vbCrLf & Err.Description, vbInformation)
         Resume ExitPath
     End Sub
