@@ -290,7 +290,6 @@ ErrHandler2:
     ''' </summary>
     Private Sub butMTR6_Click(sender As System.Object, e As System.EventArgs) Handles butMTR6.Click
         On Error GoTo ErrHandler
-        Cursor = Cursors.WaitCursor
         ' The preview is blocked only when the payroll flag is off and the trial has expired.
         ' Either condition alone lets it continue.
         If blnPayRollModule = False And TrialVersionExpired = True Then
@@ -318,6 +317,7 @@ ErrHandler2:
         frmR.crsReportViewer.ReportSource = crChallanMTR6
         frmR.Show()
 ErrHandler1:
+        Cursor = Cursors.Default
         Exit Sub
 ' Errors here go to LogError rather than a message box.
 ErrHandler:
