@@ -9,9 +9,8 @@ Partial Public Class frmFormIIIB
     ''' </summary>
     Private Sub PopulatePTReturnFromFY20232024()
 
-        ' Any failing statement is skipped and the next one runs, so a bad field leaves its cell
-        ' blank instead of stopping the export.
-        On Error Resume Next
+        ' Any failing statement stops the export and the error is reported to the user.
+        On Error GoTo ExportError
         Dim sourcepath As String = Application.StartupPath & "\Template"
         Dim targetpath As String = Application.StartupPath
         Dim FILENAME As String = "FORM-IIIB-V-1.0.004.xlsb"
@@ -67,7 +66,7 @@ Partial Public Class frmFormIIIB
                 Case "JAN"
                     oWKSht.Cells(10, 26) = cboFY.Text.Substring(5, 4) + " " + "January"
                 Case "FEB"
-                    oWKSht.Cells(10, 26) = cboFY.Text.Substring(5, 4) + " " + "Febuary"
+                    oWKSht.Cells(10, 26) = cboFY.Text.Substring(5, 4) + " " + "February"
                 Case "MAR"
                     oWKSht.Cells(10, 26) = cboFY.Text.Substring(5, 4) + " " + "March"
             End Select
@@ -120,6 +119,9 @@ Partial Public Class frmFormIIIB
         oWKSht.Cells(35, 23) = sprChallan_Sheet1.Cells(0, 3).Text
         oWKSht.Cells(35, 26) = sprChallan_Sheet1.Cells(0, 4).Text
 
+        Exit Sub
+ExportError:
+        MsgBox("The return could not be filled: " & Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 
 End Class
