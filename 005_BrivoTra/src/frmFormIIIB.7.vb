@@ -22,10 +22,10 @@ Partial Public Class frmFormIIIB
     Inherits System.Windows.Forms.Form
 
     Private Sub PopulatePTReturnUptoFY20222023()
-        ' With On Error Resume Next, any failing statement is skipped and the next one runs. A
-        ' missing template, or a date box without two "/" characters, leaves cells blank rather
-        ' than stopping the export.
-        On Error Resume Next
+        ' With On Error GoTo, a failing statement stops the export and the error is shown. A
+        ' missing template, or a date box without two "/" characters, is reported rather
+        ' than leaving cells blank.
+        On Error GoTo ErrHandler
         Dim SourcePath As String = System.Windows.Forms.Application.StartupPath & "\Template"
         Dim StartPath As String = System.Windows.Forms.Application.StartupPath
         ' This is a plain string comparison. It works because the year text is fixed-width, so
@@ -159,6 +159,9 @@ Partial Public Class frmFormIIIB
             appWorkSheet.Cells(39 + iCnt10, 25).Value2 = sprChallan_Sheet1.Cells(iCnt10, 4).Text
 
         Next
+        Exit Sub
+ErrHandler:
+        System.Windows.Forms.MessageBox.Show(Err.Description)
     End Sub
 
     Private Sub sprChallan_Sheet1_CellChanged(sender As Object, e As SheetViewEventArgs) Handles sprChallan_Sheet1.CellChanged
