@@ -525,7 +525,7 @@ Partial Class frmFormIIIB
         Me.txtTaxPayerName.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTaxPayerName.ForeColor = System.Drawing.Color.Black
         Me.txtTaxPayerName.Location = New System.Drawing.Point(127, 17)
-        Me.txtTaxPayerName.MaxLength = 15
+        Me.txtTaxPayerName.MaxLength = 32767
         Me.txtTaxPayerName.Multiline = True
         Me.txtTaxPayerName.Name = "txtTaxPayerName"
         Me.txtTaxPayerName.Size = New System.Drawing.Size(335, 22)
@@ -559,7 +559,7 @@ Partial Class frmFormIIIB
         Me.txtEmail.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtEmail.ForeColor = System.Drawing.Color.Black
         Me.txtEmail.Location = New System.Drawing.Point(179, 973)
-        Me.txtEmail.MaxLength = 15
+        Me.txtEmail.MaxLength = 32767
         Me.txtEmail.Multiline = True
         Me.txtEmail.Name = "txtEmail"
         Me.txtEmail.Size = New System.Drawing.Size(431, 22)
@@ -594,7 +594,7 @@ Partial Class frmFormIIIB
         Me.txtVerName.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtVerName.ForeColor = System.Drawing.Color.Black
         Me.txtVerName.Location = New System.Drawing.Point(179, 927)
-        Me.txtVerName.MaxLength = 15
+        Me.txtVerName.MaxLength = 32767
         Me.txtVerName.Multiline = True
         Me.txtVerName.Name = "txtVerName"
         Me.txtVerName.Size = New System.Drawing.Size(431, 22)
@@ -1217,7 +1217,7 @@ Partial Class frmFormIIIB
         Me.txtEmployerEmail.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtEmployerEmail.ForeColor = System.Drawing.Color.Black
         Me.txtEmployerEmail.Location = New System.Drawing.Point(257, 109)
-        Me.txtEmployerEmail.MaxLength = 15
+        Me.txtEmployerEmail.MaxLength = 32767
         Me.txtEmployerEmail.Multiline = True
         Me.txtEmployerEmail.Name = "txtEmployerEmail"
         Me.txtEmployerEmail.Size = New System.Drawing.Size(241, 22)
