@@ -176,6 +176,7 @@ Public Class frmFormK
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             ' The shared reader is closed even when the query fails, so later commands on
             ' cnTpForms can open their own reader.
@@ -227,8 +228,8 @@ Public Class frmFormK
 
     End Sub
     ''' <summary>
-    ''' Clears only the claim and applicant fields and resets the date to today. The name,
-    ''' establishment, department, post and service dates are kept.
+    ''' Clears only the claim, applicant and employing establishment fields and resets the date to
+    ''' today. The name, establishment name and address, department, post and service dates are kept.
     ''' </summary>
     Private Sub ClearFields()
 
@@ -243,6 +244,9 @@ Public Class frmFormK
         txtServiceOn.Text = ""
         txtRetirementDate.Text = ""
         txtWithEffectFrom.Text = ""
+        txtApplicantName.Text = ""
+        txtApplicantAddress.Text = ""
+        txtEmployeeWorkingEstablishment.Text = ""
         cboMaritalStatusOfApplicant.Text = ""
         cboReligionApplicant.Text = ""
         cboRelationship.Text = ""
@@ -262,13 +266,16 @@ Public Class frmFormK
         LoadFormK(intEmployeeId, intDeductorId)
     End Sub
     Private Sub SaveFormK()
+        Dim sqlTrans As SqlTransaction = Nothing
         Try
             Cursor = Cursors.WaitCursor
+            sqlTrans = cnTpForms.BeginTransaction()
 
             ' Deleting before inserting keeps a single row per deductor and employee, so Save
             ' always replaces the earlier application.
             StrSql = "DELETE FROM dbo.[FormK] WHERE DeductorID=" & intDeductorId.ToString & " AND EmployeeID=" & intEmployeeId.ToString & ""
             Dim sqlCmdDelete = New SqlCommand(StrSql, cnTpForms)
+            sqlCmdDelete.Transaction = sqlTrans
 
             ' The delete is run through a reader that is closed at once, so the connection is free
             ' for the insert.
@@ -278,6 +285,7 @@ Public Class frmFormK
                 " VALUES (@EmployeeReligen, @TotalWages, @GratuityPayableToEmployee, @CausesOfTermination, @DateOfDeath, @EvidenceOfDeath, @SuperannuationOn, @GratuityPayableDate, @WithEffectFrom, @ApplicantName, @ApplicantAddress, @ApplicantMaritalStatus, @ApplicantReligen, @ApplicantRelationWithEmployee, @BasisOfClaim, @EvidenceOfClaim, @PercentageOfGratuityClaimed, @EstablishmentName, @EstAddress, @EmployeeOf, @EmpMaritalStatus, @Department, @PostWithSerialNo, @AppointmentDate, @TerminationDate, @EmployeeID, @DeductorID)"
 
             Dim sqlCmdInsert = New SqlCommand(StrSql, cnTpForms)
+            sqlCmdInsert.Transaction = sqlTrans
             sqlCmdInsert.Parameters.AddWithValue("@EmployeeReligen", cboReligionEmployee.Text)
             sqlCmdInsert.Parameters.AddWithValue("@TotalWages", txtTotalWages.Text)
             sqlCmdInsert.Parameters.AddWithValue("@GratuityPayableToEmployee", txtTotalGratuityPayable.Text)
@@ -306,8 +314,11 @@ Public Class frmFormK
             sqlCmdInsert.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             sqlCmdInsert.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             sqlCmdInsert.ExecuteNonQuery()
+            sqlTrans.Commit()
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            If sqlTrans IsNot Nothing AndAlso sqlTrans.Connection IsNot Nothing Then sqlTrans.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         Finally
             Cursor = Cursors.Default
