@@ -46,9 +46,14 @@ Public Class frmFormL
         SetCrText(crFormL, "txtGratuityPayment", Me.txtGratuityPayment.Text & " /-")
 
         ' The gratuity text must convert to a non-negative whole number. Empty text, letters or a
-        ' minus sign raise an exception here, and nothing in this method catches it, so the
-        ' preview or print stops before it is shown.
-        strNumber = AmtToWords(CLng(CULng(Me.txtGratuityPayment.Text)))
+        ' minus sign leave the words line blank.
+        Try
+            strNumber = AmtToWords(CLng(CULng(Me.txtGratuityPayment.Text)))
+        Catch ex As InvalidCastException
+            strNumber = ""
+        Catch ex As OverflowException
+            strNumber = ""
+        End Try
         SetCrText(crFormL, "txtRupees", strNumber & " Only")
 
         SetCrText(crFormL, "txtNominationMadeBy", Me.cboEmployeeName.Text)
@@ -113,9 +118,11 @@ Public Class frmFormL
         cboApplicantName.DataSource = dtbEmployeeName
         cboApplicantName.DisplayMember = dtbEmployeeName.Columns(0).ColumnName
 
-        ' Column 2 is EmployeeId. When the query returns no rows, SelectedIndex is -1 and this
-        ' lookup throws.
-        intEmployeeId = cboApplicantName.Items(cboApplicantName.SelectedIndex)(2)
+        ' Column 2 is EmployeeId. When the query returns no rows, SelectedIndex is -1 and the
+        ' lookup is skipped.
+        If cboApplicantName.SelectedIndex <> -1 Then
+            intEmployeeId = cboApplicantName.Items(cboApplicantName.SelectedIndex)(2)
+        End If
 
         txtCallAtPlace.Text = frmOrganisationIndex.cboCity.Text
         txtCallOnDate.Text = Format(Date.Today, "dd/MM/yyyy")
@@ -171,6 +178,7 @@ Public Class frmFormL
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             sqlReaderTPForms.Close()
         End Try
@@ -185,14 +193,16 @@ Public Class frmFormL
     Private Sub SaveFormL()
 
         Dim sqlCmd As SqlCommand
+        Dim sqlTran As SqlTransaction = Nothing
 
         Try
             Me.Cursor = Cursors.WaitCursor
+            sqlTran = cnTpForms.BeginTransaction()
             'First Clear the Old Data
             StrSql = "DELETE FROM dbo.[FormL] " & _
                      "WHERE DeductorID=" & intDeductorId.ToString & _
                      " AND EmployeeID=" & intEmployeeId.ToString & ""
-            sqlCmd = New SqlCommand(StrSql, cnTpForms)
+            sqlCmd = New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmd.ExecuteReader.Close()
 
             'Insert Data To Table
@@ -201,7 +211,7 @@ Public Class frmFormL
                      " VALUES (@ApplicantName, @ApplicantAddress, @GratuityAmount, @NominationMadeBy, @NomineeMadeDate, @NomineeRecordedIn, @LegalHeirOf, @EmployeeOf, @CallingPlace, " & _
                      "@CallingDate, @CallingTime, @PostalMoneyOrderBy, @TotalYears, @TotalMonths, @TotalWages, @GratuityPayableProportion, @AmountPayable, @EmployeeID, @DeductorID)"
 
-            sqlCmd = New SqlCommand(StrSql, cnTpForms)
+            sqlCmd = New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmd.Parameters.AddWithValue("@ApplicantName", Me.cboApplicantName.Text)
             sqlCmd.Parameters.AddWithValue("@ApplicantAddress", Me.txtApplicantAddress.Text)
             sqlCmd.Parameters.AddWithValue("@GratuityAmount", Me.txtGratuityPayment.Text)
@@ -222,9 +232,11 @@ Public Class frmFormL
             sqlCmd.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             sqlCmd.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             sqlCmd.ExecuteNonQuery()
+            sqlTran.Commit()
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
-
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
             ' Leaves the shared reader closed for the next command on cnTpForms.
