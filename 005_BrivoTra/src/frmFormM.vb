@@ -96,7 +96,7 @@ Public Class frmFormM
         dtEmp = dsEmp.Tables(0)
         cboApplicantName.DataSource = dtEmp
         cboApplicantName.DisplayMember = dtEmp.Columns(0).ColumnName
-        intEmployeeId = cboApplicantName.Items(cboApplicantName.SelectedIndex)(3)
+        If cboApplicantName.SelectedIndex >= 0 Then intEmployeeId = cboApplicantName.Items(cboApplicantName.SelectedIndex)(3)
         ' dd/MM/yyyy fills the ##/##/#### mask on txtDate exactly.
         txtDate.Text = Format(DateTime.Today, "dd/MM/yyyy")
         txtPlace.Text = frmOrganisationIndex.cboCity.Text
@@ -138,7 +138,7 @@ Public Class frmFormM
 
 
         Catch ex As Exception
-            'No handeling
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             ' The Finally block always closes the shared reader, even after an error, so later
             ' commands on the connection can run.
@@ -156,13 +156,15 @@ Public Class frmFormM
     End Sub
     Private Sub SaveFormM()
         Dim sqlCmdFormM As SqlCommand
+        Dim sqlTrFormM As SqlTransaction = Nothing
 
         Try
             Me.Cursor = Cursors.WaitCursor
+            sqlTrFormM = cnTpForms.BeginTransaction()
             ' The save replaces the row: any saved notice for this employer and employee is
             ' deleted before the insert, so this form keeps at most one row per pair.
             StrSql = "DELETE FROM dbo.[FormM] WHERE DeductorID=" & intDeductorId.ToString & "AND EmployeeID=" & intEmployeeId.ToString
-            sqlCmdFormM = New SqlCommand(StrSql, cnTpForms)
+            sqlCmdFormM = New SqlCommand(StrSql, cnTpForms, sqlTrFormM)
             ' The reader is closed at once because a connection allows only one open reader at a
             ' time, and the insert below reuses cnTpForms.
             sqlCmdFormM.ExecuteReader.Close()
@@ -172,7 +174,7 @@ Public Class frmFormM
             StrSql &= "EstablishmentName,EstAddress1,EstAddress2,EstAddress3,DeductorID,EmployeeID) "
             StrSql &= " VALUES (@ApplicationForm, @ReasonsOfRejectingClaim, @ApplicantName, @ApplicantAddress1, @ApplicantAddress2, @EstablishmentName, @EstAddress1, @EstAddress2, @EstAddress3, @DeductorID, @EmployeeID)"
 
-            sqlCmdFormM = New SqlCommand(StrSql, cnTpForms)
+            sqlCmdFormM = New SqlCommand(StrSql, cnTpForms, sqlTrFormM)
             sqlCmdFormM.Parameters.AddWithValue("@ApplicationForm", txtForm.Text)
             sqlCmdFormM.Parameters.AddWithValue("@ReasonsOfRejectingClaim", txtReasons.Text)
             sqlCmdFormM.Parameters.AddWithValue("@ApplicantName", cboApplicantName.Text)
@@ -185,11 +187,15 @@ Public Class frmFormM
             sqlCmdFormM.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             sqlCmdFormM.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             sqlCmdFormM.ExecuteNonQuery()
+            sqlTrFormM.Commit()
+            sqlTrFormM = Nothing
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
 
         Catch ex As Exception
+            If sqlTrFormM IsNot Nothing AndAlso sqlTrFormM.Connection IsNot Nothing Then sqlTrFormM.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -227,6 +233,7 @@ Public Class frmFormM
         ' applicant's reasons are not carried over. LoadFormM then overwrites the fields if a
         ' saved row exists.
         ClearFields()
+        If cboApplicantName.SelectedIndex < 0 Then Exit Sub
 
         Me.txtApplicantAddress.Text = IIf(IsDBNull(cboApplicantName.Items(cboApplicantName.SelectedIndex)(1)) = True, "", cboApplicantName.Items(cboApplicantName.SelectedIndex)(1))
         Me.txtApplicantAddress2.Text = IIf(IsDBNull(cboApplicantName.Items(cboApplicantName.SelectedIndex)(2)) = True, "", cboApplicantName.Items(cboApplicantName.SelectedIndex)(2))
