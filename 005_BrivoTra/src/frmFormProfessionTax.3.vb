@@ -159,7 +159,7 @@ Partial Public Class frmFormProfessionTax
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         End Try
 
     End Sub
