@@ -106,13 +106,13 @@ Partial Public Class frmFormProfessionTax
 
     ''' <summary>
     ''' Overwrites FORM-IIIB.xls in the startup folder with a fresh copy of the template before each
-    ''' fill. The copy runs outside the Try, so a failed copy is not handled here.
+    ''' fill. The copy runs inside the Try, so a failed copy is logged like other errors.
     ''' </summary>
     Private Sub btnValidate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnValidate.Click
-        Dim MetaDataDirectory As String = Application.StartupPath & "\Template"
-        Dim DestMetaDataDirectory As String = Application.StartupPath
-        CopyDirectory(MetaDataDirectory, DestMetaDataDirectory, "FORM-IIIB.xls")
         Try
+            Dim MetaDataDirectory As String = Application.StartupPath & "\Template"
+            Dim DestMetaDataDirectory As String = Application.StartupPath
+            CopyDirectory(MetaDataDirectory, DestMetaDataDirectory, "FORM-IIIB.xls")
             Dim objExcel As New Excel.ApplicationClass
             Dim strFileName As String = Application.StartupPath & "\FORM-IIIB.xls"
             Dim Obj_WorkBook As Excel.Workbook = objExcel.Workbooks.Open(strFileName)
@@ -218,7 +218,7 @@ Partial Public Class frmFormProfessionTax
                 ' total.
                 dblNetAmount = Val(CStr(sprChallandet_Sheet1.Cells(I, 1).Text)) + dblNetAmount
                 ' CDate throws on a blank or unparseable date. The outer Catch then ends the fill
-                ' silently, leaving a partly filled workbook open.
+                ' and logs the error, leaving a partly filled workbook open.
                 Obj_WorkSheet.Cells(34 + I, 15).Value2 = CStr(Format(CDate(sprChallandet_Sheet1.Cells(I, 2).Text), "dd/MM/yy")) 'Dated
                 Obj_WorkSheet.Cells(34 + I, 20).Value2 = CStr(sprChallandet_Sheet1.Cells(I, 3).Text) 'Bank 
                 Obj_WorkSheet.Cells(34 + I, 25).Value2 = CStr(sprChallandet_Sheet1.Cells(I, 4).Text) 'Branch 
@@ -229,6 +229,7 @@ Partial Public Class frmFormProfessionTax
             Obj_WorkSheet.Cells(47, 7).Value2 = AmtToWords(CLng(dblNetAmount))
 
         Catch myerror As Exception
+            Errors.LogError(myerror.Message, "btnValidate_Click", True)
         End Try
     End Sub
 
