@@ -39,6 +39,11 @@ Partial Public Class frmFormProfessionTaxNew
             TPFormMain.SetCrText(TPFormMain.crFormProfession, "txtNoOfEmployees1", FormatNumber((Val(sprTaxesOnEmployments_Sheet1.Cells(0, 2).Value)), 0, TriState.False, TriState.False, TriState.True))
         End If
 
+        If Val(sprTaxesOnEmployments_Sheet1.Cells(0, 3).Value) = 0 Then
+            TPFormMain.SetCrText(TPFormMain.crFormProfession, "txtAmtTaxDeducted1", "Nil")
+        Else
+            TPFormMain.SetCrText(TPFormMain.crFormProfession, "txtAmtTaxDeducted1", FormatNumber((Val(sprTaxesOnEmployments_Sheet1.Cells(0, 3).Value)), 0, TriState.False, TriState.False, TriState.True))
+        End If
         If Val(sprTaxesOnEmployments_Sheet1.Cells(1, 2).Value) = 0 Then
             TPFormMain.SetCrText(TPFormMain.crFormProfession, "txtNoOfEmployees2", "Nil")
         Else
