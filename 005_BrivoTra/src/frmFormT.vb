@@ -6,6 +6,7 @@ Imports System.Data.SqlClient
 
 Public Class frmFormT
     Dim crFormT As FormT
+    Dim blnSaveFailed As Boolean
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -217,16 +218,19 @@ Public Class frmFormT
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveFormT()
         ' Reloading after the save shows the "Filled From Saved Data" label for the stored row.
-        LoadFormT(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormT(intEmployeeId, intDeductorId)
     End Sub
     Private Sub SaveFormT()
+        Dim sqlTran As SqlTransaction = Nothing
+        blnSaveFailed = False
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Only one saved Form T is kept per deductor and employee, so the old row is removed
             ' before the insert. The reload after saving then finds that single row.
             StrSql = "DELETE FROM dbo.[FormT] " & _
                      "WHERE DeductorID=" & intDeductorId.ToString() & " AND EmployeeID=" & intEmployeeId.ToString() & ""
-            Dim sqlCmd As New SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            Dim sqlCmd As New SqlCommand(StrSql, cnTpForms, sqlTran)
 
             Dim sqlReader As SqlDataReader = sqlCmd.ExecuteReader
             sqlReader.Close()
@@ -254,7 +258,7 @@ Public Class frmFormT
                          "@EmployerAddress, @EmployeeName, @EmployeeID, @DeductorID)"
             End If
 
-            Dim sqlCmd1 As New SqlCommand(StrSql, cnTpForms)
+            Dim sqlCmd1 As New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmd1.Parameters.AddWithValue("@ApplicantIs", cboApplicant.Text)
             sqlCmd1.Parameters.AddWithValue("@ApplicantName", cboApplicantName.Text)
             sqlCmd1.Parameters.AddWithValue("@ApplicantAddress", txtApplicantAddress.Text)
@@ -278,10 +282,14 @@ Public Class frmFormT
             sqlCmd1.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString())
 
             sqlCmd1.ExecuteNonQuery()
+            sqlTran.Commit()
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
             sqlReaderTPForms.Close()
         Catch ex As Exception
+            blnSaveFailed = True
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
             sqlReaderTPForms.Close()
@@ -332,6 +340,7 @@ Public Class frmFormT
                 ClearFields()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             sqlReaderTPForms.Close()
         End Try
