@@ -134,7 +134,7 @@ L1:
 L0:
         ' The reader is closed on both the normal and the error path, so the shared connection is
         ' free for the next command.
-        rsFileSetting.Close()
+        If rsFileSetting IsNot Nothing Then rsFileSetting.Close()
         Exit Sub
 L1:
         LogError(Err.Description, Me.Name.Replace("_", " ") & " - " & "LoadFileSetting", True)
@@ -251,7 +251,7 @@ L1:
                 If IsDate(line.Substring(Val(txtATTDateFrom.Text) - 1, Val(txtATTDateTo.Text) - Val(txtATTDateFrom.Text) + 1)) = False Then
                     ' A slice that IsDate does not recognise must be eight digits in yyyyMMdd
                     ' form. Otherwise ParseExact throws.
-                    dtRsltDate = DateTime.ParseExact(line.Substring(Val(txtATTDateFrom.Text) - 1, Val(txtATTDateTo.Text) - Val(txtATTDateFrom.Text) + 1), "yyyyMMdd", Nothing).ToString("dd/MM/yyyy")
+                    dtRsltDate = DateTime.ParseExact(line.Substring(Val(txtATTDateFrom.Text) - 1, Val(txtATTDateTo.Text) - Val(txtATTDateFrom.Text) + 1), "yyyyMMdd", Nothing)
                 Else
                     dtRsltDate = DateValue(line.Substring(Val(txtATTDateFrom.Text) - 1, Val(txtATTDateTo.Text) - Val(txtATTDateFrom.Text) + 1))
                 End If
