@@ -126,7 +126,7 @@ Partial Public Class frmImportAttendance
                             intShiftID = CInt(dsShiftMaster.Tables(0).Select(strFilterText)(0).Item("ShiftID"))
                             Exit For
                         End If
-                    ElseIf (Hour(CDate(Format(dtBaseInTime, "hh:mm:ss tt"))) >= 0 And Hour(CDate(Format(dtBaseInTime, "hh:mm:ss tt"))) > 4) AndAlso Microsoft.VisualBasic.Right(Format(dtFirstInTime, "hh:mm:ss tt"), 2) = "AM" Then
+                    ElseIf (Hour(CDate(Format(dtBaseInTime, "hh:mm:ss tt"))) >= 0 And Hour(CDate(Format(dtBaseInTime, "hh:mm:ss tt"))) < 4) AndAlso Microsoft.VisualBasic.Right(Format(dtFirstInTime, "hh:mm:ss tt"), 2) = "AM" Then
                         ' The lower bound is the start hour minus one.
                         Dim lnTempHour As Int16 = CShort(Hour(CDate(Format(dtBaseInTime, "hh:mm:ss tt"))) - 1)
                         If ((Hour(CDate(Format(dtFirstInTime, "hh:mm:ss tt"))) + 24) >= lnTempHour) And (Hour(CDate(Format(dtFirstInTime, "hh:mm:ss tt"))) + 24) > Hour(CDate(Format(dtBaseOutTime, "hh:mm:ss tt"))) Then
@@ -204,7 +204,7 @@ Partial Public Class frmImportAttendance
                     adDailyAttendance.Fill(dsDailyAttendance, "DailyAttendance")
 
                     'Shift Master
-                    StrSql = "Select * From [ShiftMaster] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString _
+                    StrSql = "Select * From [ShiftMaster] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString _
                              & " Order By BranchName,ShiftID"
                     adShiftMaster = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
                     dsShiftMaster.Clear()
@@ -217,7 +217,7 @@ Partial Public Class frmImportAttendance
                     Dim dtrBranchRow As DataRow
 
                     StrSql = "Select Distinct BranchName From [Employee Branch Info]" _
-                                & " Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString _
+                                & " Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString _
                                 & " And BranchName Is Not Null And  BranchName <> ''" _
                                 & " Order By BranchName"
                     adBranch = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
