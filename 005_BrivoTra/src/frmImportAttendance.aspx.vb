@@ -34,7 +34,7 @@ Partial Public Class frmImportAttendance
     ''' the mixed list, which holds both day-first and month-first patterns.
     ''' </summary>
     Public Shared Function ConvertoDate(ByVal dateString As String, ByRef result As DateTime, Optional ByVal strDateFormat As String = "dd/MM/yyyy") As Boolean
-        On Error Resume Next
+        On Error GoTo PROC_ERR
         Dim strDateFormats() As String
         Select Case strDateFormat
             Case "dd/MM/yyyy", "dd-MM-yyyy"
@@ -54,6 +54,7 @@ Partial Public Class frmImportAttendance
         result = DateTime.ParseExact(dateString, strDateFormats, CultureInfo.CurrentCulture, DateTimeStyles.None)
         ConvertoDate = True
         Return ConvertoDate
+PROC_ERR:
         LogError(Err.Description, "frmImportAttendance - ConvertoDate", True) : Return False : Resume PROC_EXIT
 PROC_EXIT:
         Return ConvertoDate
@@ -227,6 +228,7 @@ PROC_EXIT:
         Next intI
 
 PROC_EXIT:
+        If conPayroll IsNot Nothing Then conPayroll.Dispose()
         Exit Sub
 
 ' Any failure is logged and the grid keeps whatever state it reached.
