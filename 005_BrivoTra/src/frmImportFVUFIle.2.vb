@@ -156,7 +156,7 @@ Partial Public Class frmImportFVUFIle
 
                                 strDeducteeStatus = rDeductee("Status")  'Used to insert in Transaction table
 
-                                rDeductee("Name") = Replace(SprTDSDetails_Sheet1.Cells(j, 3).Text, "'", "''")
+                                rDeductee("Name") = SprTDSDetails_Sheet1.Cells(j, 3).Text
 
                                 dtDeductee.Rows.Add(rDeductee)      'Add New Row in Deductee Table
 
@@ -400,12 +400,14 @@ Partial Public Class frmImportFVUFIle
                             ' find nothing to delete.
                             StrSql = "Delete From Challan Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY And " & _
                                 " ChallanID  In (Select Distinct ChllanID From [TDS Other Than Salary Computation Details]" & _
-                                   " Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  Convert(nvarchar,DeductionDate,101)>='" & dtDateFrom & "' And Convert(nvarchar,DeductionDate,101)<='" & dtDateTo & "')"
+                                   " Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  DeductionDate>=@DateFrom And DeductionDate<@DateToNext)"
 
-                            StrSql = StrSql & vbCrLf & "Delete From [TDS Other Than Salary Computation Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  Convert(nvarchar,DeductionDate,101)>='" & dtDateFrom & "' And Convert(nvarchar,DeductionDate,101)<='" & dtDateTo & "'"
+                            StrSql = StrSql & vbCrLf & "Delete From [TDS Other Than Salary Computation Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  DeductionDate>=@DateFrom And DeductionDate<@DateToNext"
 
                             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                             sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Left(strAY, 4))
+                            sqlCmdTPForms.Parameters.AddWithValue("@DateFrom", dtDateFrom)
+                            sqlCmdTPForms.Parameters.AddWithValue("@DateToNext", dtDateTo.AddDays(1))
                             ' 0 means no timeout.
                             sqlCmdTPForms.CommandTimeout = 0
                             sqlCmdTPForms.ExecuteNonQuery()
@@ -424,11 +426,13 @@ Partial Public Class frmImportFVUFIle
                         ElseIf cboTransactionType.SelectedIndex = 1 Then
                             StrSql = "Delete From Challan Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY And " &
                                 "  ChallanID In (Select Distinct ChallanID From [TCS Transaction Entry Table] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString &
-                                   " And FY=@FY And  Convert(nvarchar,DeductionDate,101)>='" & dtDateFrom & "' And Convert(nvarchar,DeductionDate,101)<='" & dtDateTo & "')"
-                            StrSql = StrSql & vbCrLf & "Delete  From [TCS Transaction Entry Table] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY=@FY And  Convert(nvarchar,DeductionDate,101)>='" & dtDateFrom & "' And Convert(nvarchar,DeductionDate,101)<='" & dtDateTo & "'"
+                                   " And FY=@FY And  DeductionDate>=@DateFrom And DeductionDate<@DateToNext)"
+                            StrSql = StrSql & vbCrLf & "Delete  From [TCS Transaction Entry Table] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY=@FY And  DeductionDate>=@DateFrom And DeductionDate<@DateToNext"
                             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                             sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Left(strAY, 4))
                             sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(strFY, 4))
+                            sqlCmdTPForms.Parameters.AddWithValue("@DateFrom", dtDateFrom)
+                            sqlCmdTPForms.Parameters.AddWithValue("@DateToNext", dtDateTo.AddDays(1))
                             sqlCmdTPForms.CommandTimeout = 0
                             sqlCmdTPForms.ExecuteNonQuery()
 
@@ -445,10 +449,10 @@ Partial Public Class frmImportFVUFIle
                         Else
                             StrSql = "Delete From Challan Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY And " & _
                              "ChallanID In ( Select Distinct ChallanID From [Salary TDS Transaction Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
-                               " And FY=@FY And  Convert(nvarchar,DeductionDate,101)>='" & dtDateFrom & "' And Convert(nvarchar,DeductionDate,101)<='" & dtDateTo & "')"
+                               " And FY=@FY And  DeductionDate>=@DateFrom And DeductionDate<@DateToNext)"
 
                             StrSql = StrSql & vbCrLf & "Delete From [Salary TDS Transaction Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY=@FY And " & _
-                                " Convert(nvarchar,DeductionDate,101)>='" & dtDateFrom & "' ANd Convert(nvarchar,DeductionDate,101)<='" & dtDateTo & "'"
+                                " DeductionDate>=@DateFrom ANd DeductionDate<@DateToNext"
                             ' A Q4 return also replaces the annual salary details for the whole
                             ' FY.
                             If strQuarter = "Q4" Then
@@ -460,6 +464,8 @@ Partial Public Class frmImportFVUFIle
                             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                             sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Left(strAY, 4))
                             sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(strFY, 4))
+                            sqlCmdTPForms.Parameters.AddWithValue("@DateFrom", dtDateFrom)
+                            sqlCmdTPForms.Parameters.AddWithValue("@DateToNext", dtDateTo.AddDays(1))
                             sqlCmdTPForms.CommandTimeout = 0
                             sqlCmdTPForms.ExecuteNonQuery()
 
@@ -549,6 +555,10 @@ Partial Public Class frmImportFVUFIle
             ' partly saved.
             LogError(ex.Message, "btnImport_Click", True)
         Finally
+            If FVUfile IsNot Nothing Then
+                FVUfile.Close()
+                FVUfile = Nothing
+            End If
             Me.Cursor = Cursors.Default
         End Try
     End Sub
