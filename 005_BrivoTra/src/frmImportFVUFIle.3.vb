@@ -19,16 +19,16 @@ Partial Public Class frmImportFVUFIle
     Private Sub ReadSalaryDetails(ByVal FVUFields)
         Try
             ' The name is split on single spaces. Three words are read as first, middle and last
-            ' name; any other count matches on the first two words only.
+            ' name; any other count matches on the first and last words only.
             Dim FullName = Split(FVUFields(8), " ")
             Dim strPAN As String
             If FullName.length = 3 Then
-                strPAN = "FirstName='" + FullName(0) + "' And MiddleName='" + FullName(1) + "' And LastName='" + FullName(2) + "'"
+                strPAN = "FirstName='" + Replace(FullName(0), "'", "''") + "' And MiddleName='" + Replace(FullName(1), "'", "''") + "' And LastName='" + Replace(FullName(2), "'", "''") + "'"
             Else
-                strPAN = "FirstName='" + FullName(0) + "' And LastName='" + FullName(1) + "'"
+                strPAN = "FirstName='" + Replace(FullName(0), "'", "''") + "' And LastName='" + Replace(FullName(FullName.length - 1), "'", "''") + "'"
             End If
 
-            strPAN = strPAN + " And PAN='" + FVUFields(6) + "' And DeductorID=" + TPFormMain.intDeductorId.ToString + ""
+            strPAN = strPAN + " And PAN='" + Replace(FVUFields(6), "'", "''") + "' And DeductorID=" + TPFormMain.intDeductorId.ToString + ""
 
             Dim lnEmpNo As Long
             ' An employee counts as on file only when name, PAN and deductor all match. Otherwise
@@ -128,7 +128,7 @@ Partial Public Class frmImportFVUFIle
             If Emp.length = 3 Then
                 strPAN = "FirstName='" + Emp(0) + "' And MiddleName='" + Emp(1) + "' And LastName='" + Emp(2) + "'"
             Else
-                strPAN = "FirstName='" + Emp(0) + "' And LastName='" + Emp(1) + "'"
+                strPAN = "FirstName='" + Emp(0) + "' And LastName='" + Emp(Emp.length - 1) + "'"
             End If
 
             strPAN = strPAN + " And PAN='" + FVUFields(9) + "' And DeductorId=" + TPFormMain.intDeductorId.ToString + ""
