@@ -98,7 +98,7 @@ Partial Public Class frmImportFVUFIle
         Try
 
 
-            strFilterDeductee = "PAN='" + FVUFields(9) + "' And Name='" + FVUFields(12) + "' And DeductorId=" + TPFormMain.intDeductorId.ToString() + ""
+            strFilterDeductee = "PAN='" + FVUFields(9) + "' And Name='" + Replace(FVUFields(12), "'", "''") + "' And DeductorId=" + TPFormMain.intDeductorId.ToString() + ""
 
             ' An existing buyer must match on PAN, Name and DeductorId together. A new spelling of
             ' a name creates a new buyer.
