@@ -55,6 +55,9 @@ Partial Public Class frmImportFVUFIle
                 Case "I"
                     strPaymentDescription = "Tendu leaves"
                     strSectionCode = "6CI"
+                Case Else
+                    strPaymentDescription = ""
+                    strSectionCode = ""
             End Select
 
             rChallan.Item("SectionCode") = strSectionCode
