@@ -74,7 +74,7 @@ Partial Public Class frmImportFVUFIle
                     End Select
 
                     strStatus = rDeductee.Item("Status")
-                    rDeductee.Item("Name") = Replace(FVUFields(12), "'", "''")
+                    rDeductee.Item("Name") = FVUFields(12)
                     dtDeductee.Rows.Add(rDeductee)
                     ' The deductee is written at once, before its link row and before the
                     ' transaction is built.
