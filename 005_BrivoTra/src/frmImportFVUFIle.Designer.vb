@@ -202,7 +202,7 @@ Partial Class frmImportFVUFIle
         NumberCellType4.MinimumValue = -9999999999999.99R
         NumberCellType4.Separator = ","
         NumberCellType4.ShowSeparator = True
-        Me.sprChallanDetails_Sheet1.Columns.Get(8).CellType = NumberCellType4
+        Me.sprChallanDetails_Sheet1.Columns.Get(8).CellType = New FarPoint.Win.Spread.CellType.TextCellType()
         Me.sprChallanDetails_Sheet1.Columns.Get(8).Label = "Cheque / DD No."
         Me.sprChallanDetails_Sheet1.Columns.Get(8).Locked = True
         Me.sprChallanDetails_Sheet1.Columns.Get(8).Width = 70.0!
