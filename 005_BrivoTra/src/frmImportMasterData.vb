@@ -43,6 +43,7 @@ Public Class frmImportMasterData
         Dim oledbCmd As New OleDb.OleDbCommand(StrSql, cnTemp)
         Dim oledbrdr As OleDb.OleDbDataReader
         oledbrdr = oledbCmd.ExecuteReader
+        sprEmployeeInfo_Sheet1.ClearRange(0, 0, sprEmployeeInfo_Sheet1.RowCount, sprEmployeeInfo_Sheet1.ColumnCount, True)
         Dim lngCounter As Long = 0
         While oledbrdr.Read
 
@@ -62,14 +63,15 @@ Public Class frmImportMasterData
                 ' the other parts keep their leading space.
                 Dim arrAddress = Split(IIf(IsDBNull(oledbrdr("Address")) = True, "", oledbrdr("Address")), ",")
 
-                ' Resume Next covers address lines that have fewer than three parts. Once set, it
-                ' stays in force for the rest of this handler, so later errors in the loop no
-                ' longer jump to L1.
+                ' Resume Next covers address lines that have fewer than three parts. The handler
+                ' is set back to L1 after the three address cells, so later errors in the loop
+                ' still jump to L1.
                 On Error Resume Next
 
                 sprEmployeeInfo_Sheet1.Cells(lngCounter, 6).Text = arrAddress(0)
                 sprEmployeeInfo_Sheet1.Cells(lngCounter, 7).Text = arrAddress(1)
                 sprEmployeeInfo_Sheet1.Cells(lngCounter, 8).Text = arrAddress(2)
+                On Error GoTo L1
 
                 sprEmployeeInfo_Sheet1.Cells(lngCounter, 9).Text = IIf(IsDBNull(oledbrdr("City")) = True, "", oledbrdr("City"))
                 sprEmployeeInfo_Sheet1.Cells(lngCounter, 10).Text = IIf(IsDBNull(oledbrdr("State")) = True, "", oledbrdr("State"))
@@ -98,6 +100,7 @@ Public Class frmImportMasterData
         End While
 L0:
         If oledbrdr IsNot Nothing Then oledbrdr.Close()
+        cnTemp.Close()
         oledbCmd = Nothing
         Exit Sub
 L1:
@@ -185,7 +188,7 @@ L1:
                 ' Values are positional, and each @cN carries the text of grid column N. Middle
                 ' name fills both FatherName and MiddleName, City fills both City and District,
                 ' Phone No goes to CellNo, Employee Code goes to EmpID and Display Name goes to
-                ' NameOnCheck. The loop below binds only columns 1 to 17, which matches the
+                ' NameOnCheck. The loop below binds only columns 1 to 18, which matches the
                 ' highest placeholder.
                 StrSql = "Insert Into [AssesseeLinkTable] (AssesseeNo,DeductorId) Values (@AssesseeNo,@DeductorId)" & vbCrLf & "Insert Into [EmployeeInfo] " & _
                         "(DeductorId,EmployeeId,AssesseeNo,PAN,EmpStatus,EmpResStatus,FatherName,Designation,FirstName,MiddleName,LastName," & _
@@ -199,12 +202,12 @@ L1:
                         "@c9,@c10,@c11, " & _
                         "'','',@c17,'',@c14,@c12,@c15," & _
                         "@c16, '','','','','','','','' , " & _
-                        "'','','','','','',@c1,@c5,'',0,'','',@c17,'','','" & Date.Now.ToString & "')"
+                        "'','','','','','',@c1,@c5,'',0,'','',@c18,'','','" & Date.Now.ToString & "')"
 
                 Dim SQLIns As New SqlCommand(StrSql, cnTpForms)
                 SQLIns.Parameters.AddWithValue("@AssesseeNo", intAssesseeNo)
                 SQLIns.Parameters.AddWithValue("@DeductorId", intDeductorId)
-                For intCol As Integer = 1 To 17
+                For intCol As Integer = 1 To 18
                     ' Empty cells are sent as an empty string because a Nothing value would leave
                     ' the parameter unsent.
                     SQLIns.Parameters.AddWithValue("@c" & intCol, If(sprEmployeeInfo_Sheet1.Cells(lngRowId, intCol).Text, ""))
