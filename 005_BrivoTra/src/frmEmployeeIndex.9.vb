@@ -122,11 +122,13 @@ L1:     LogError(Err.Description, "frmAI - GenerateEmpId", True)
         chkByCash.Checked = False
         chkbyCheque.Checked = False
         chkByETransfer.Checked = False
+        chkONHold.Checked = False
         chkDoNotComputePT.Checked = False
         chkDoNotComputeMLWF.Checked = False
         chkDoNotEmailPayslip.Checked = False
         chkPhysicallyHandicapped.Checked = False
         chkUnregisteredEmployee.Checked = False
+        chkABRYEligible.Checked = False
         cboNamePrefix.SelectedIndex = -1
 
         txtEmailMonths.Text = Nothing
