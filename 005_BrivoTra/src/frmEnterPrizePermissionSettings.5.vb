@@ -12,9 +12,8 @@ Partial Public Class frmEnterPrizePermissionSettings
             ' The wait cursor is set before the guard exits, but those exits are inside the Try,
             ' so the Finally block still puts the cursor back to default.
             Cursor = Cursors.WaitCursor
-            ' Both flags must be set for the save to be skipped. Each flag alone lets the save go
-            ' on.
-            If blnReadOnly And blnAdminLevel Then Exit Sub
+            ' A read-only user who is not an administrator cannot save.
+            If blnReadOnly And Not blnAdminLevel Then Exit Sub
             ' With no level selected there is no key for the delete or the inserts, so nothing is
             ' written.
             If cboPermissionLevels.SelectedIndex = -1 Then Exit Sub
