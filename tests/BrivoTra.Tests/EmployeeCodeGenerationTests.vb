@@ -77,4 +77,32 @@ Public Class EmployeeCodeGenerationTests
             features.Rows.Remove(feature)
         End Try
     End Sub
+    <Fact>
+    Public Sub CommonNumberingStartsAtTheStartingCodeAndCountsOnFromIt()
+        If Emp.Visible Then Emp.Close()
+        OrganisationTests.Restart()
+        OrganisationTests.AddOrganisation("Acme Works")
+        Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.EmployeeDetailsToolStripMenuItem_Click(Nothing, EventArgs.Empty)))
+        Dim features = BrivoTra.TPFormMain.FeaturesCollection.Tables(0)
+        Dim feature = features.NewRow()
+        feature("FeatureID") = BrivoTra.TPFormMain.EncryptString("1")
+        features.Rows.Add(feature)
+        Try
+            ' HR > Employee Code Generation: common to all organisations, the running number alone, from 100.
+            BrivoTra.My.MyProject.Forms.frmTaxProMainForm.EmployeeCodeGenerationToolStripMenuItem.PerformClick()
+            Dim f = BrivoTra.My.MyProject.Forms.frmEmployeeCodeGeneration
+            f.optCommon.Checked = True
+            f.txtStartingCode.Text = "100"
+            Assert.Equal({"Employee code generation settings saved."}, Answering(Sub() f.btnSave.PerformClick()))
+            f.Close()
+            Dim shown As New List(Of String)
+            Assert.Equal("100", AddedEmployeeId(shown))
+            Exec("Insert Into [EmployeeInfo](EmployeeId,DeductorId,AssesseeNo,FirstName,EmpID) Values(1,@p0,1,'Asha','100')", BrivoTra.TPFormMain.intDeductorId)
+            Assert.Equal("101", AddedEmployeeId(shown))
+            Assert.Empty(shown)
+        Finally
+            features.Rows.Remove(feature)
+            BrivoTra.My.MyProject.Forms.frmOrganisationIndex.EmployeeCodeGenerationType = -1
+        End Try
+    End Sub
 End Class
