@@ -151,4 +151,19 @@ Public Class EmployeeMasterTests
         Assert.Equal("Ravi", Scalar("Select FirstName From [EmployeeInfo]"))
         Assert.Equal(1, Emp.lstAssesseeDisplay.Items.Cast(Of ListViewItem)().Count(Function(i) Val(i.SubItems(2).Text) > 0))
     End Sub
+    <Fact>
+    Public Sub ABankAccountTypedInTheEmployeeUpdateBankPanelIsSaved()
+        If Upd.Visible Then Upd.Close()
+        EmployeeTests.OpenEmployees()
+        AddEmployee("Asha")
+        Pick("Asha")
+        Emp.btnEmployeePFDetails.PerformClick()
+        Dim row = Upd.sprEmployeeInfo_Sheet1.ActiveRowIndex
+        GetType(BrivoTra.frmEmployeeInfoUpdate).GetMethod("sprEmployeeInfo_ButtonClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Upd, {Upd.sprEmployeeInfo, New FarPoint.Win.Spread.EditorNotifyEventArgs(row, 44)})
+        Upd.sprBankdetails_Sheet1.Cells(0, 0).Text = "State Bank"
+        Upd.sprBankdetails_Sheet1.Cells(0, 3).Text = "1122334455"
+        Assert.Equal({"Bank Details Modified Sucessfully"}, Answering(Sub() Upd.btnSaveBankDet.PerformClick()))
+        Upd.Close()
+        Assert.Equal("1122334455", Scalar("Select AccountNo From [DeductorBankDetails] Where AssesseeNo=@p0", AssesseeNo("Asha")))
+    End Sub
 End Class
