@@ -73,7 +73,7 @@ Partial Public Class frmLeaveManagement
             cboLeaveType.Items = lstLeaveTypes.ToArray
             sprLeaveHistory_Sheet1.Columns(0).CellType = cboLeaveType
 
-            cboMonth.Text = UCase(Format(Today, "MMM"))
+            cboMonth.Text = UCase(Today.ToString("MMM", System.Globalization.CultureInfo.InvariantCulture))
             SetMonthPeriod()
             blnFormLoading = False
             LoadEmployeeList()
