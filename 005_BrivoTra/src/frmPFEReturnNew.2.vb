@@ -339,10 +339,9 @@ Err_Handler:
         cboFinancialYear.Items.AddRange(frmOrganisationIndex.FinancialYearRange)
         cboFinancialYear.SelectedIndex = frmOrganisationIndex.cboFinancialYear.SelectedIndex
         LoadMonthCombo()
-        ' The default is the previous month, taken from the "MMM" format in the current culture.
-        ' For example, a form opened in May selects "APR". This matches a list item only when the
-        ' culture gives English abbreviations.
-        cboMonth.Text = Date.Today.AddMonths(-1).ToString("MMM").ToUpper
+        ' The default is the previous month, taken from the English "MMM" abbreviation. For
+        ' example, a form opened in May selects "APR".
+        cboMonth.Text = Date.Today.AddMonths(-1).ToString("MMM", System.Globalization.CultureInfo.InvariantCulture).ToUpper
         UpdateTableInfo()
 
         ' The flag is cleared before cboECRType is set, so the type change that follows loads the
