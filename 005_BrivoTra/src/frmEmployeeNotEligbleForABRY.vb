@@ -77,7 +77,7 @@ Err_Executed:
         sqlCmdTPForms = Nothing
         ' Closing again here covers the paths that skip the close inside the Read block, including
         ' an error jump.
-        sqlReaderTPForms.Close()
+        If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
         Exit Sub
 Err_Handler:
         LogError(Err.Description, "frmEmployeeNotEligbleForABRY - LoadMonthCombo", True)
@@ -202,7 +202,7 @@ Err_Handler:
 Err_Executed:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
-        sqlReaderTPForms.Close()
+        If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
         Me.Cursor = Cursors.Default
         Exit Sub
 Err_Handler:
@@ -231,7 +231,7 @@ Err_Handler:
 Err_Executed:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
-        sqlReaderTPForms.Close()
+        If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
         Exit Sub
 Err_Handler:
         LogError(Err.Description, "frmEmployeeNotEligbleForABRY - cboFY_SelectedIndexChanged", True)
