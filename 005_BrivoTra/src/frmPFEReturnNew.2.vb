@@ -421,7 +421,7 @@ Err_Exit:
         sqlCmdTPForms = Nothing
         ' The reader may already be closed at this point; it is closed here again so it is also
         ' released after an error.
-        sqlReaderTPForms.Close()
+        If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
         Exit Sub
 Err_Handler:
         MsgBox("Error at frmPFEReturnNew - LoadMonthCombo :-" & Err.Description)
