@@ -166,4 +166,15 @@ Public Class EmployeeMasterTests
         Upd.Close()
         Assert.Equal("1122334455", Scalar("Select AccountNo From [DeductorBankDetails] Where AssesseeNo=@p0", AssesseeNo("Asha")))
     End Sub
+    <Fact>
+    Public Sub AnEmployeeAddedAfterPickingOneOnHoldForABRYTakesNeitherFlag()
+        EmployeeTests.OpenEmployees()
+        AddEmployee("Asha")
+        Exec("Update [EmployeeInfo] Set EligibleForABRY=1, PaymentMode=4 Where FirstName='Asha'")
+        Emp.lstAssesseeDisplay.SelectedItems.Clear()
+        Pick("Asha")
+        Assert.True(Emp.chkABRYEligible.Checked And Emp.chkONHold.Checked)
+        AddEmployee("Ravi")
+        Assert.Equal("0 0", Scalar("Select Convert(nvarchar,EligibleForABRY) + ' ' + Convert(nvarchar,PaymentMode) From [EmployeeInfo] Where FirstName='Ravi'"))
+    End Sub
 End Class
