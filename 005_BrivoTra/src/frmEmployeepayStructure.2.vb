@@ -195,7 +195,7 @@ Partial Public Class frmEmployeepayStructure
         If sprPaymentStructure_Sheet1.Cells(intRow, 1).Text <> "" Or Val(sprPaymentStructure_Sheet1.Cells(intRow, 0).Text) > 0 Then
             sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn).Text = strLoginUserName
             sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn).Tag = "1"
-            sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 1).Text = System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss")
+            sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 1).Text = System.DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss")
             sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 2).Text = "Modified / Changed"
             blnPayStructureChanged = True
         End If

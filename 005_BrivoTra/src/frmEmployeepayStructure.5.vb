@@ -284,7 +284,7 @@ Partial Public Class frmEmployeepayStructure
                             Me.sprPaymentStructure_Sheet1.Cells(d, intHRAApplicable).Value = IIf(IsDBNull(rowCurrentRow("HRAApplicable")) = True, False, rowCurrentRow("HRAApplicable"))
                             Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn).Value = rowCurrentRow("LastModifiedBy").ToString
                             If IsDate(rowCurrentRow("LastModifiedOn").ToString) Then
-                                Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy hh:mm:ss")
+                                Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy HH:mm:ss")
                             End If
                             Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 2).Value = rowCurrentRow("Remark").ToString
                             If IIf(IsDBNull(rowCurrentRow("RentedHouse")) = True, False, rowCurrentRow("RentedHouse")) = True Then
@@ -414,7 +414,7 @@ Partial Public Class frmEmployeepayStructure
                             Me.sprPaymentStructure_Sheet1.Cells(d, intHRAApplicable).Value = IIf(IsDBNull(InrementToGiveManually.Select("MasterID=" & rowCurrentRow("MasterID").ToString & " And IncrementFlag=1")(0)("HRAApplicable")) = True, False, InrementToGiveManually.Select("MasterID=" & rowCurrentRow("MasterID").ToString & " And IncrementFlag=1")(0)("HRAApplicable"))
                             Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn).Value = rowCurrentRow("LastModifiedBy").ToString
                             If IsDate(rowCurrentRow("LastModifiedOn").ToString) Then
-                                Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy hh:mm:ss")
+                                Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy HH:mm:ss")
                             End If
                             Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 2).Value = rowCurrentRow("Remark").ToString
                             If IIf(IsDBNull(InrementToGiveManually.Select("MasterID=" & rowCurrentRow("MasterID").ToString & " And IncrementFlag=1")(0)("RentedHouse")) = True, False, InrementToGiveManually.Select("MasterID=" & rowCurrentRow("MasterID").ToString & " And IncrementFlag=1")(0)("RentedHouse")) = True Then
@@ -778,7 +778,7 @@ Partial Public Class frmEmployeepayStructure
                     Me.sprPaymentStructure_Sheet1.Cells(d, intHRAApplicable).Value = IIf(IsDBNull(rowCurrentRow("HRAApplicable")) = True, False, rowCurrentRow("HRAApplicable"))
                     Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn).Value = rowCurrentRow("LastModifiedBy").ToString
                     If IsDate(rowCurrentRow("LastModifiedOn").ToString) Then
-                        Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy hh:mm:ss")
+                        Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy HH:mm:ss")
                     End If
                     Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 2).Value = rowCurrentRow("Remark").ToString
                     If IIf(IsDBNull(rowCurrentRow("RentedHouse")) = True, False, rowCurrentRow("RentedHouse")) = True Then
