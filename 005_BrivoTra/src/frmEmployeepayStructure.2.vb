@@ -137,7 +137,6 @@ Partial Public Class frmEmployeepayStructure
         If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
         If cboFinancialYear.SelectedIndex = -1 Or cboMonth.SelectedIndex = -1 Then Exit Sub
         InsertPaymentRows()
-        blnPayStructureChanged = False
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
