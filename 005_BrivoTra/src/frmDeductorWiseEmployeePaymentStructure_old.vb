@@ -333,7 +333,7 @@ L1:
                 If sprAttaindenceReg_Sheet1.NonEmptyRowCount = 0 Then Exit Sub
                 strSearch = InputBox("Enter the Employee Name to Search.", "", "")
                 If strSearch = "" Then Exit Sub
-                sprAttaindenceReg.Search(0, strSearch, False, False, False, True, 0, 0, 3, 3, intFoundRow, intFoundColumn)
+                sprAttaindenceReg.Search(0, strSearch, False, False, False, True, 0, 0, sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1, 3, intFoundRow, intFoundColumn)
                 ' The active cell moves only when neither the found row nor the found column is
                 ' -1.
                 If Not (intFoundRow = -1) And Not (intFoundColumn = -1) Then
@@ -343,7 +343,7 @@ L1:
                 If sprpaymentSummary_Sheet1.NonEmptyRowCount = 1 Then Exit Sub
                 strSearch = InputBox("Enter the Employee Name to Search.", "", "")
                 If strSearch = "" Then Exit Sub
-                sprpaymentSummary.Search(0, strSearch, False, False, False, True, 0, 0, 3, 3, intFoundRow, intFoundColumn)
+                sprpaymentSummary.Search(0, strSearch, False, False, False, True, 0, 0, sprpaymentSummary_Sheet1.NonEmptyRowCount - 1, 3, intFoundRow, intFoundColumn)
                 If Not (intFoundRow = -1) And Not (intFoundColumn = -1) Then
                     sprpaymentSummary_Sheet1.SetActiveCell(intFoundRow, intFoundColumn)
                 End If
