@@ -224,8 +224,8 @@ Partial Public Class frmEmployeeWiseLeaveStructure
                     Dim lnLeaveId As Long = -1
                     ' The chosen leave name is mapped to its ID through the cached master. An
                     ' unknown name leaves the ID at -1, so nothing is filled in.
-                    If dsLeavMaster.Tables(0).Select("PaidLeave='" & sprLeaveStructure_Sheet1.Cells(e.Row, 1).Text & "'").Length > 0 Then
-                        lnLeaveId = dsLeavMaster.Tables(0).Select("PaidLeave='" & sprLeaveStructure_Sheet1.Cells(e.Row, 1).Text & "'")(0).Item("PaidLeaveID")
+                    If dsLeavMaster.Tables(0).Select("PaidLeave='" & Replace(sprLeaveStructure_Sheet1.Cells(e.Row, 1).Text, "'", "''") & "'").Length > 0 Then
+                        lnLeaveId = dsLeavMaster.Tables(0).Select("PaidLeave='" & Replace(sprLeaveStructure_Sheet1.Cells(e.Row, 1).Text, "'", "''") & "'")(0).Item("PaidLeaveID")
                     End If
 
                     If lnLeaveId > 0 Then
