@@ -746,7 +746,7 @@ Public Class frmForm5AKarnataka
             End If
         End If
 
-        If e.KeyCode = Keys.N Then
+        If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.N Then
             Call SearchInSpreadSheet(SprAdvancePayment, SearchFlags.NoCaseSensitive Or SearchFlags.AllColumns Or SearchFlags.Next)
         End If
     End Sub
