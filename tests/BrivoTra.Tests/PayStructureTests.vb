@@ -43,4 +43,25 @@ Public Class PayStructureTests
         End With
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub EmployeesPickedAsOneBlockAreAllAdded()
+        NewDatabase()
+        Dim f As New BrivoTra.frmEmployeepayStructure()
+        f.GetType().GetField("intBranchColumn", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, 10)
+        f.sprPaymentStructure_Sheet1.ColumnCount = 14
+        With f.sprAmployeeMasterList_Sheet1 ' as Add Employees lists them
+            .RowCount = 3
+            For r = 0 To 2
+                .Cells(r, 0).Text = CStr(7 + r) : .Cells(r, 1).Text = "E" & (7 + r) : .Cells(r, 2).Text = "Emp " & (7 + r)
+            Next
+            ' The first two rows picked with one drag: one selection of two rows.
+            .GetType().GetMethod("AddSelection", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.sprAmployeeMasterList_Sheet1, New Object() {0, -1, 2, -1})
+        End With
+        Org.Raise(f, "btnAdd_Click", EventArgs.Empty)
+        With f.sprPaymentStructure_Sheet1
+            Assert.Equal({"7", "8", ""}, {.Cells(0, 0).Text, .Cells(1, 0).Text, .Cells(2, 0).Text})
+        End With
+        f.Dispose()
+    End Sub
 End Class
