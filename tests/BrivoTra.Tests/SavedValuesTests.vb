@@ -99,6 +99,23 @@ Public Class SavedValuesTests
     End Sub
 
     <Fact>
+    Public Sub APayScaleIsSavedWhenItsChangeTimeWasCleared()
+        FormsOrg.Open()
+        YearSettings(FormsOrg.AssesseeNo)
+        Answering(Sub() Main.ToolStripMenuItem8.PerformClick())
+        Dim f = BrivoTra.My.MyProject.Forms.frmEmployeepayStructure
+        f.GetType().GetMethod("MarkPayStructureRowModified", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {1})
+        ' Delete pressed on the second row's change time clears it.
+        Dim timeColumn = CInt(f.GetType().GetField("intSalaryModifiedByColumn", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)) + 1
+        f.sprPaymentStructure_Sheet1.SetActiveCell(1, timeColumn)
+        Org.Raise(f, "sprPaymentStructure_KeyDown", New KeyEventArgs(Keys.Delete))
+        Assert.Equal("", f.sprPaymentStructure_Sheet1.Cells(1, timeColumn).Text)
+        Answering(Sub() f.cmdSave.PerformClick())
+        Answering(Sub() f.Close())
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Deductor Salray Detail] Where DeductorAssesseeNo=@p0 And LastModifiedOn Is Not Null", FormsOrg.AssesseeNo)))
+    End Sub
+
+    <Fact>
     Public Sub TheProfessionTaxReturnShowsItsSavedPeriodsAgain()
         FormsOrg.Open()
         Main.MAHARASHTRAToolStripMenuItem.PerformClick()
@@ -197,6 +214,36 @@ Public Class SavedValuesTests
         Assert.Equal("1|10|from template", Scalar("Select Count(*) From [EmployeeWiseLeaveStructure] Where DeductorAssesseeNo=@p0", AssesseeNo).ToString() & "|" &
                      Scalar("Select AnnuallyAllowedLeaves From [EmployeeWiseLeaveStructure] Where DeductorAssesseeNo=@p0", AssesseeNo).ToString() & "|" &
                      Scalar("Select Remark From [EmployeeWiseLeaveStructure] Where DeductorAssesseeNo=@p0", AssesseeNo).ToString())
+        IO.File.Delete(file)
+    End Sub
+
+    <Fact>
+    Public Sub ALeaveWithAnApostropheIsImportedFromTheTemplate()
+        Org.Ready()
+        If CInt(Scalar("Select Count(*) From [OrgEmpleaveMaster] Where DeductorAssesseeNo=@p0 And PaidLeave='Mother''s Leave'", AssesseeNo)) = 0 Then
+            Exec("Insert Into [OrgEmpleaveMaster](DeductorAssesseeNo,PaidLeave,Remark) Values(@p0,'Mother''s Leave','ML')", AssesseeNo)
+        End If
+        Dim leave = Scalar("Select PaidLeaveID From [OrgEmpleaveMaster] Where DeductorAssesseeNo=@p0 And PaidLeave='Mother''s Leave'", AssesseeNo)
+        Dim year = FY() & "-" & (CInt(FY()) + 1)
+        Exec("Delete From [EmployeeWiseLeaveStructure] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Dim file = Path.Combine(Path.GetTempPath(), "leave-" & Guid.NewGuid().ToString("N") & ".xls")
+        Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim rows = {({"EmpCode", "Name", "FY", "Leave", "CarryForward", "Encash", "Monthly", "Annual", "Continuation", "Balance", "Remark"}),
+                    ({"1", "Emp1 Rao", year, "Mother's Leave", "Yes", "No", "1", "10", "3", "2", "from template"})}
+        Dim sheet = book.CreateSheet("Sheet1")
+        For r = 0 To rows.Length - 1
+            Dim row = sheet.CreateRow(r)
+            For c = 0 To rows(r).Length - 1
+                row.CreateCell(c).SetCellValue(rows(r)(c))
+            Next
+        Next
+        Using fs = IO.File.Create(file)
+            book.Write(fs)
+        End Using
+        RunMenu("EmployeewiseLeaveStructureToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmEmployeeWiseLeaveStructure
+        Answering(Sub() f.btnReplaceLeaveStructure.PerformClick(), Sub(d) ChooseFile(d, file), "Yes")
+        Assert.Equal(10.0, CDbl(Scalar("Select AnnuallyAllowedLeaves From [EmployeeWiseLeaveStructure] Where DeductorAssesseeNo=@p0 And PaidLeaveID=@p1", AssesseeNo, leave)))
         IO.File.Delete(file)
     End Sub
 End Class
