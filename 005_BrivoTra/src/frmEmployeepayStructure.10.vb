@@ -105,11 +105,11 @@ Partial Public Class frmEmployeepayStructure
             blnPayStructureChanged = True
         Catch ex As Exception
             Call Errors.LogError(ex.Message, "btnCopyDetails_Click", True)
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
             Me.Cursor = Cursors.Default
         End Try
     End Sub
@@ -166,11 +166,11 @@ Partial Public Class frmEmployeepayStructure
             Next
         Catch ex As Exception
             Call Errors.LogError(ex.Message, "cboFinancialYear_ClickEvent", True)
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         End Try
     End Sub
 
@@ -229,11 +229,11 @@ Partial Public Class frmEmployeepayStructure
             Call LoadPayStructureNew()
         Catch ex As Exception
             Call Errors.LogError(ex.Message, "cboMonth_SelectedIndexChanged", True)
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            If sqlReaderTPForms.IsClosed = False Then
+            If sqlReaderTPForms IsNot Nothing AndAlso sqlReaderTPForms.IsClosed = False Then
                 sqlReaderTPForms.Close()
             End If
             Me.Cursor = Cursors.Default
@@ -294,7 +294,7 @@ Partial Public Class frmEmployeepayStructure
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         End Try
     End Sub
 
@@ -330,7 +330,7 @@ Partial Public Class frmEmployeepayStructure
                 grpPayScale.BringToFront()
         Catch ex As Exception
             Call Errors.LogError(ex.Message, "mnuApplyPayScaleRange_Click", True)
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing

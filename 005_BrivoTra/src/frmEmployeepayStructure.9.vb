@@ -226,7 +226,7 @@ EditChangeExit:
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            If Not sqlReaderTPForms.IsClosed Then
+            If sqlReaderTPForms IsNot Nothing AndAlso Not sqlReaderTPForms.IsClosed Then
                 sqlReaderTPForms.Close()
             End If
         End Try
