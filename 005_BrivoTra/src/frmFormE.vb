@@ -141,6 +141,7 @@ Public Class frmFormE
             txtPlaceOfNotice.Text = .cboCity.Text
             txtDecarationPlace.Text = .cboCity.Text
         End With
+        If cboEmployeeName.SelectedIndex <> -1 Then LoadFormE(intEmployeeId, intDeductorId)
 
     End Sub
 
