@@ -94,6 +94,7 @@ Public Class frmFormI
         txtEstablishmentAddress3.Text = frmOrganisationIndex.cboCity.Text & ", " & frmOrganisationIndex.cboState.Text
         ' This format matches the ##/##/#### mask on txtDate.
         txtDate.Text = Format(Date.Today, "dd/MM/yyyy")
+        If cboEmployeeName.SelectedIndex <> -1 Then Call LoadFormI(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub LoadFormI(ByVal intEmpID As Integer, ByVal intDedID As Integer)
