@@ -113,6 +113,7 @@ Public Class frmFormK
 
         LoadReligenCombo("EmployeeReligen", "FormK", cboReligionEmployee)
         LoadReligenCombo("EmployeeReligen", "FormK", cboReligionApplicant)
+        If cboEmployeeName.SelectedIndex <> -1 Then LoadFormK(intEmployeeId, intDeductorId)
 
     End Sub
 
