@@ -78,8 +78,8 @@ Public Class frmFormI
 
         ' Binding the table selects its first row, if it has any. That fires TextChanged, which
         ' fills the employee fields.
-        cboEmployeeName.DataSource = DTabEmpList
         cboEmployeeName.DisplayMember = DTabEmpList.Columns(0).ColumnName
+        cboEmployeeName.DataSource = DTabEmpList
         If cboEmployeeName.SelectedIndex <> -1 Then
             ' Column 7 is EmployeeId only because of its position in the SELECT above. Reordering
             ' that column list breaks this line and every index read in
@@ -151,7 +151,7 @@ Public Class frmFormI
                 txtDate.Text = Format(Date.Today, "dd/MM/yyyy")
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             ' The reader is closed even when the query or a field read throws.
             sqlReaderTPForms.Close()
