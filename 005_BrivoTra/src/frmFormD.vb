@@ -196,6 +196,10 @@ Public Class frmFormD
             Else
                 Me.lblFiilFromSave.Visible = False
                 ClearFields()
+                Me.txtEstablishmentName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text
+                Me.txtEmployerName.Text = frmOrganisationIndex.txtFatherName.Text
+                Me.txtEmployerAddress.Text = frmOrganisationIndex.txtAddress1.Text & ", " & frmOrganisationIndex.txtAddress2.Text
+                Me.txtEmployerAddress1.Text = frmOrganisationIndex.txtAddress3.Text & ", " & frmOrganisationIndex.txtAddress4.Text & ", " & frmOrganisationIndex.cboCity.Text
             End If
 
         Catch ex As Exception
