@@ -214,10 +214,16 @@ Public Class frmFormE
 
                 End While
             Else
-                ' With no saved row, only the notice, witness and controlling-authority fields are
-                ' reset. Employee details from the list stay.
+                ' With no saved row, the notice, witness and controlling-authority fields are reset
+                ' and the establishment details go back to the organisation's. Employee details from
+                ' the list stay.
                 lblFiilFromSave.Visible = False
                 ClearFields()
+                txtEstablishmentName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text
+                txtEmployerName.Text = frmOrganisationIndex.txtFatherName.Text
+                txtEstablishmentAddress.Text = frmOrganisationIndex.txtAddress1.Text & "," & " " & frmOrganisationIndex.txtAddress2.Text
+                txtEstablishmentAddress2.Text = frmOrganisationIndex.txtAddress3.Text & "," & " " & frmOrganisationIndex.txtAddress4.Text
+                txtEstablishmentAddress3.Text = frmOrganisationIndex.cboCity.Text & "," & " " & frmOrganisationIndex.cboState.Text
 
             End If
         Catch ex As Exception
