@@ -180,9 +180,16 @@ Public Class frmFormH
                 End While
             Else
                 lblFiilFromSave.Visible = False
-                ' When no saved row exists, only the form-specific fields are cleared; the
+                ' When no saved row exists, the form-specific fields are cleared and the
+                ' establishment details and statement date go back to the defaults; the
                 ' employee-derived fields set by the caller stay.
                 ClearFields()
+                txtEstablishmentName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text
+                txtEmployerDesignation.Text = frmOrganisationIndex.txtDesignation.Text
+                txtEstablishmentAddress.Text = frmOrganisationIndex.txtAddress1.Text & ", " & frmOrganisationIndex.txtAddress2.Text
+                txtEstablishmentAddress2.Text = frmOrganisationIndex.txtAddress3.Text & ", " & frmOrganisationIndex.txtAddress4.Text
+                txtEstablishmentAddress3.Text = frmOrganisationIndex.cboCity.Text & ", " & frmOrganisationIndex.cboState.Text
+                txtStatemetDate.Text = Format(Date.Today, "dd/MM/yyyy")
 
             End If
         Catch ex As Exception
