@@ -173,6 +173,8 @@ Public Class frmFormK
 
                 lblFiilFromSave.Visible = False
                 ClearFields()
+                txtEstablishmentName.Text = frmOrganisationIndex.txtFirstName.Text + Space(1) + frmOrganisationIndex.txtMiddleName.Text + Space(1) + frmOrganisationIndex.txtLastName.Text
+                txtEstablishmentAddress.Text = frmOrganisationIndex.txtAddress1.Text + ", " + frmOrganisationIndex.txtAddress2.Text + ", " + frmOrganisationIndex.txtAddress3.Text + ", " + frmOrganisationIndex.txtAddress4.Text + ", " + frmOrganisationIndex.cboCity.Text + ", " + frmOrganisationIndex.cboState.Text
 
             End If
 
