@@ -120,4 +120,61 @@ Public Class GratuityTests
         Assert.Equal("50 ,  01/04/2024", FormsOrg.Text(report, "txtMaxNoOfPersons"))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub FormDOpensWhenNoEmployeeIsAWoman()
+        FormsOrg.Open()
+        Main.FormDToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormD
+        Assert.True(f.Visible)
+        Assert.Equal(-1, f.cboFemaleEmployeeName.SelectedIndex)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SavedFormsShowTheirOwnEstablishmentWhenOpenedAgain()
+        FormsOrg.Open()
+        Exec("Update [EmployeeInfo] Set Sex='Female'")
+        Dim forms As New List(Of Tuple(Of ToolStripMenuItem, Func(Of Form)))
+        forms.Add(Tuple.Create(Of ToolStripMenuItem, Func(Of Form))(Main.FormDToolStripMenuItem, Function() BrivoTra.My.MyProject.Forms.frmFormD))
+        forms.Add(Tuple.Create(Of ToolStripMenuItem, Func(Of Form))(Main.FormEToolStripMenuItem, Function() BrivoTra.My.MyProject.Forms.frmFormE))
+        forms.Add(Tuple.Create(Of ToolStripMenuItem, Func(Of Form))(Main.FormHToolStripMenuItem, Function() BrivoTra.My.MyProject.Forms.frmFormH))
+        forms.Add(Tuple.Create(Of ToolStripMenuItem, Func(Of Form))(Main.FormIToolStripMenuItem, Function() BrivoTra.My.MyProject.Forms.frmFormI))
+        forms.Add(Tuple.Create(Of ToolStripMenuItem, Func(Of Form))(Main.FormKToolStripMenuItem, Function() BrivoTra.My.MyProject.Forms.frmFormK))
+        For Each item In forms
+            item.Item1.PerformClick()
+            Dim f As Form = item.Item2.Invoke()
+            Dim establishment = f.Controls.Find("txtEstablishmentName", True)(0)
+            establishment.Text = "Acme Works Unit 2"
+            Assert.Contains("Data Saved", Answering(Sub() DirectCast(f.Controls.Find("btnSave", True)(0), Button).PerformClick()))
+            f.Close()
+
+            ' Opened again, it shows the saved row, the first employee's, not the organisation's defaults.
+            Assert.Empty(Answering(Sub() item.Item1.PerformClick()))
+            f = item.Item2.Invoke()
+            Assert.Equal(f.Name & " Acme Works Unit 2", f.Name & " " & f.Controls.Find("txtEstablishmentName", True)(0).Text)
+            ' The second employee has no saved row: the organisation's name, not the first employee's saved one.
+            DirectCast(f.Controls.Find(If(TypeOf f Is BrivoTra.frmFormD, "cboFemaleEmployeeName", "cboEmployeeName"), True)(0), ComboBox).SelectedIndex = 1
+            Assert.Equal(f.Name & " Acme Works", f.Name & " " & Trim(f.Controls.Find("txtEstablishmentName", True)(0).Text))
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FormKForTheNextEmployeeHoldsNoneOfThePreviousApplication()
+        FormsOrg.Open()
+        Main.FormKToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormK
+        f.cboEmployeeName.SelectedIndex = 0
+        f.txtApplicantName.Text = "Meena Rao"
+        f.txtApplicantAddress.Text = "2 Lane, Wakad"
+        f.txtEmployeeWorkingEstablishment.Text = "Acme Works"
+        Assert.Contains("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
+
+        f.cboEmployeeName.SelectedIndex = 1
+        Assert.Equal("", f.txtApplicantName.Text)
+        Assert.Equal("", f.txtApplicantAddress.Text)
+        Assert.Equal("", f.txtEmployeeWorkingEstablishment.Text)
+        f.Close()
+    End Sub
 End Class
