@@ -3,6 +3,7 @@ Imports System.Data.SqlClient
 Public Class frmFormL
 
     Dim crFormL As FormL
+    Dim blnSaveFailed As Boolean
 
     Public Sub New()
 
@@ -187,13 +188,14 @@ Public Class frmFormL
         Call SaveFormL()
         ' Reloading after the save shows the "Filled From Saved Data" label for the row just
         ' written.
-        LoadFormL(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormL(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub SaveFormL()
 
         Dim sqlCmd As SqlCommand
         Dim sqlTran As SqlTransaction = Nothing
+        blnSaveFailed = False
 
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -235,6 +237,7 @@ Public Class frmFormL
             sqlTran.Commit()
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            blnSaveFailed = True
             If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
