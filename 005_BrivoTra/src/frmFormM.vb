@@ -2,6 +2,7 @@ Imports System.Data.SqlClient
 
 Public Class frmFormM
     Dim crFormM As FormM
+    Dim blnSaveFailed As Boolean
 
     Public Sub New()
 
@@ -152,11 +153,12 @@ Public Class frmFormM
         SaveFormM()
         ' Reloading after the save shows the stored values and turns on the "Filled From Saved
         ' Data" label.
-        LoadFormM(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormM(intEmployeeId, intDeductorId)
     End Sub
     Private Sub SaveFormM()
         Dim sqlCmdFormM As SqlCommand
         Dim sqlTrFormM As SqlTransaction = Nothing
+        blnSaveFailed = False
 
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -194,6 +196,7 @@ Public Class frmFormM
 
 
         Catch ex As Exception
+            blnSaveFailed = True
             If sqlTrFormM IsNot Nothing AndAlso sqlTrFormM.Connection IsNot Nothing Then sqlTrFormM.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
 
