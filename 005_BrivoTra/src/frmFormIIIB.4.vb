@@ -332,8 +332,10 @@ ErrHandler:
     Private Sub SaveChallan()
         On Error GoTo Line1
         Dim cmd As SqlClient.SqlCommand
+        Dim tran As SqlClient.SqlTransaction = Nothing
         StrSql = "Delete From [FormIIIB_Challan] Where DeductorID = @DeductorID And FY = @FY And ReturnMonth = @ReturnMonth And ReturnType = @ReturnType And Branch = @Branch"
-        cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        tran = cnTpForms.BeginTransaction()
+        cmd = New SqlClient.SqlCommand(StrSql, cnTpForms, tran)
         AddFormKeyParameters(cmd)
         cmd.ExecuteNonQuery()
 
@@ -342,7 +344,7 @@ ErrHandler:
         For iRow As Integer = 0 To sprChallan_Sheet1.NonEmptyRowCount - 1
             ' Rows with neither a CIN nor an amount are blank entry rows.
             If Trim(sprChallan_Sheet1.Cells(iRow, 0).Text) = "" And Val(sprChallan_Sheet1.Cells(iRow, 1).Text) = 0 Then Continue For
-            cmd = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmd = New SqlClient.SqlCommand(StrSql, cnTpForms, tran)
             AddFormKeyParameters(cmd)
             cmd.Parameters.AddWithValue("@CIN", sprChallan_Sheet1.Cells(iRow, 0).Text)
             cmd.Parameters.AddWithValue("@Amt", Val(sprChallan_Sheet1.Cells(iRow, 1).Text))
@@ -351,11 +353,14 @@ ErrHandler:
             cmd.Parameters.AddWithValue("@BranchName", sprChallan_Sheet1.Cells(iRow, 4).Text)
             cmd.ExecuteNonQuery()
         Next iRow
+        tran.Commit()
+        tran = Nothing
 
 ExitPath:
         StrSql = Nothing
         Exit Sub
 Line1:
+        If Not tran Is Nothing AndAlso Not tran.Connection Is Nothing Then tran.Rollback()
         MsgBox("Error at frmFormIIIB : SaveChallan " & vbCrLf & Err.Description, vbInformation)
         Resume ExitPath
     End Sub
