@@ -105,6 +105,23 @@ Public Class ProfessionTaxTests
     End Sub
 
     <Fact>
+    Public Sub FormIIIBShowsEachStoredSlabCountUnderItsOwnSlab()
+        FormsOrg.Open()
+        Main.MAHARASHTRANewReturnToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormIIIB
+        Dim sheet = f.sprComputation_Sheet1
+        ' The server returns the stored rows in no set order; here the top slab comes first.
+        For r = 5 To 0 Step -1
+            Exec("Insert Into [FormIIIB_Computation](DeductorID,FY,ReturnMonth,ReturnType,Branch,Slab,EmpApr) Values(@p0,@p1,@p2,@p3,@p4,@p5,@p6)",
+                 FormsOrg.DeductorId, f.cboFY.Text, f.cboMonths.Text, f.cboReturnType.Text, f.cboBranch.Text, sheet.Cells(r, 0).Text, CStr(r + 1))
+        Next
+        f.cboMonths.SelectedIndex = 1
+        f.cboMonths.SelectedIndex = 0
+        Assert.Equal({"1", "2", "3", "4", "5", "6"}, Enumerable.Range(0, 6).Select(Function(r) sheet.Cells(r, 3).Text))
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub AStatesStoredRegistrationShowsAndIsSavedUnderThatState()
         FormsOrg.Open()
         Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
