@@ -105,6 +105,30 @@ Public Class GratuityTests
     End Sub
 
     <Fact>
+    Public Sub FormLPreviewsAnApplicantWhoseGratuityIsNotFilledIn()
+        FormsOrg.Open()
+        Main.FormLToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormL
+        f.cboEmployeeName.SelectedIndex = 1
+        Assert.Equal("", f.txtGratuityPayment.Text)
+        f.btnPreview.PerformClick()
+        Assert.Equal(" Only", FormsOrg.Text(FormsOrg.Previewed(), "txtRupees"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FormsLAndMOpenForAnOrganisationWithNoEmployeesYet()
+        FormsOrg.Open()
+        Exec("Delete From [EmployeeInfo] Where DeductorId=@p0", FormsOrg.DeductorId)
+        Main.FormLToolStripMenuItem.PerformClick()
+        Assert.True(BrivoTra.My.MyProject.Forms.frmFormL.Visible)
+        Main.FormMToolStripMenuItem.PerformClick()
+        Assert.True(BrivoTra.My.MyProject.Forms.frmFormM.Visible)
+        BrivoTra.My.MyProject.Forms.frmFormL.Close()
+        BrivoTra.My.MyProject.Forms.frmFormM.Close()
+    End Sub
+
+    <Fact>
     Public Sub FormAPreviewPutsTheEstablishmentIntoTheReport()
         FormsOrg.Open()
         Main.FormAToolStripMenuItem.PerformClick()
