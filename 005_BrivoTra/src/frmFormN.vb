@@ -10,6 +10,7 @@ Public Class frmFormN
     ''' This is the report being filled. It is replaced on every preview or print.
     ''' </summary>
     Private crFormN As FormN
+    Dim blnSaveFailed As Boolean
 
     ''' <summary>
     ''' The MDI parent is the frmTaxProMainForm instance, so this screen opens inside the main
@@ -267,21 +268,24 @@ Public Class frmFormN
         SaveFormN()
         ' Reloading after save shows lblFiilFromSave and confirms the row reads back for the
         ' current applicant type.
-        LoadFormN(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormN(intEmployeeId, intDeductorId)
     End Sub
     Private Sub SaveFormN()
+        Dim sqlTran As SqlTransaction = Nothing
+        blnSaveFailed = False
         Try
             Cursor = Cursors.WaitCursor
             ' Saving replaces rather than updates. Each DeductorID and EmployeeID pair keeps a
             ' single row, whatever ApplicantIs is, so saving as Nominee overwrites a row saved as
             ' Employee for the same employee.
             StrSql = "DELETE FROM dbo.[FormN] WHERE DeductorID=" & intDeductorId.ToString & " AND EmployeeID=" & intEmployeeId.ToString & ""
-            Dim sqlCmdDelete As New SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            Dim sqlCmdDelete As New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmdDelete.ExecuteReader.Close()
 
             StrSql = "INSERT INTO dbo.[FormN] (Application,ApplicantIs,ApplicantName,ApplicantAddress1,ApplicantAddress2,SuperannuationOn,Resignation,ResignationOn,TotalPeriodOfService,ContineousService,WithEffectFrom,DeathDate,DateOfSubmittion,NoticeDate1,UnderClause1,Rule1,NoticeDate2,UnderClause2,Rule2,BasisOfClaim,CausesOfTermination,TotalGratuityPayable,AmountOfGrauityClaimed,TotalWages,ReferenceNo,NomineeRecordingDate,LegalHeirWitness,CausesOfDeath,DeathWitness,PercentageOfGratuityPayableToNominee,EmployeeName,EmpAddress1,EmpAddress2,EmpMaritalStatus,Department,PostWithSerialNo,AppointmentDate,TerminationDate,EmployeeID,DeductorID) " & _
                     " VALUES (@Application, @ApplicantIs, @ApplicantName, @ApplicantAddress1, @ApplicantAddress2, @SuperannuationOn, @Resignation, @ResignationOn, @TotalPeriodOfService, @ContineousService, @WithEffectFrom, @DeathDate, @DateOfSubmittion, @NoticeDate1, @UnderClause1, @Rule1, @NoticeDate2, @UnderClause2, @Rule2, @BasisOfClaim, @CausesOfTermination, @TotalGratuityPayable, @AmountOfGrauityClaimed, @TotalWages, @ReferenceNo, @NomineeRecordingDate, @LegalHeirWitness, @CausesOfDeath, @DeathWitness, @PercentageOfGratuityPayableToNominee, @EmployeeName, @EmpAddress1, @EmpAddress2, @EmpMaritalStatus, @Department, @PostWithSerialNo, @AppointmentDate, @TerminationDate, @EmployeeID, @DeductorID)"
-            Dim sqlCmdInsert As New SqlCommand(StrSql, cnTpForms)
+            Dim sqlCmdInsert As New SqlCommand(StrSql, cnTpForms, sqlTran)
             With sqlCmdInsert.Parameters
                 .AddWithValue("@Application", txtApplication.Text)
                 .AddWithValue("@ApplicantIs", cboApplicant.Text)
@@ -327,10 +331,13 @@ Public Class frmFormN
                 .AddWithValue("@DeductorID", intDeductorId.ToString)
             End With
             sqlCmdInsert.ExecuteNonQuery()
+            sqlTran.Commit()
             MsgBox("Data Saved", MsgBoxStyle.Information)
             sqlReaderTPForms.Close()
         Catch ex As Exception
-
+            blnSaveFailed = True
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Cursor = Cursors.Default
             sqlReaderTPForms.Close()
@@ -400,6 +407,7 @@ Public Class frmFormN
                 ClearFields()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             sqlReaderTPForms.Close()
         End Try
