@@ -7,6 +7,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmFormO
     Dim crFormO As FormO
+    Dim blnSaveFailed As Boolean
 
     Public Sub New()
 
@@ -142,7 +143,7 @@ Public Class frmFormO
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If cboEmployeeName.SelectedIndex = -1 Then Exit Sub
         SaveFormO()
-        LoadFormO(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormO(intEmployeeId, intDeductorId)
     End Sub
 
     ''' <summary>
@@ -150,13 +151,16 @@ Public Class frmFormO
     ''' </summary>
     Private Sub SaveFormO()
         Dim sqlCmdFormO As SqlCommand
+        Dim sqlTran As SqlTransaction = Nothing
+        blnSaveFailed = False
         Try
             Me.Cursor = Cursors.WaitCursor
             StrSql = "DELETE FROM dbo.[FormO] WHERE DeductorID=@DeductorID AND EmployeeID=@EmployeeID"
             StrSql &= vbCrLf & "INSERT INTO dbo.[FormO] "
             StrSql &= "(EmployeeName,ApplicantIs,ApplicantName,AppearingDay,AppearingMonth,AppearingYear,AppearingTime,AppearingSession,AppearingPlace,SealDay,SealMonth,SealYear,EmployerName,EmployerAddress,DeductorID,EmployeeID) "
             StrSql &= "VALUES (@EmployeeName,@ApplicantIs,@ApplicantName,@AppearingDay,@AppearingMonth,@AppearingYear,@AppearingTime,@AppearingSession,@AppearingPlace,@SealDay,@SealMonth,@SealYear,@EmployerName,@EmployerAddress,@DeductorID,@EmployeeID)"
-            sqlCmdFormO = New SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            sqlCmdFormO = New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmdFormO.Parameters.AddWithValue("@EmployeeName", cboEmployeeName.Text)
             sqlCmdFormO.Parameters.AddWithValue("@ApplicantIs", cboApplicantIs.Text)
             sqlCmdFormO.Parameters.AddWithValue("@ApplicantName", txtApplicantName.Text)
@@ -174,9 +178,12 @@ Public Class frmFormO
             sqlCmdFormO.Parameters.AddWithValue("@DeductorID", intDeductorId)
             sqlCmdFormO.Parameters.AddWithValue("@EmployeeID", intEmployeeId)
             sqlCmdFormO.ExecuteNonQuery()
+            sqlTran.Commit()
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            blnSaveFailed = True
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
             LogError(ex.Message, "SaveFormO", True)
         Finally
             Me.Cursor = Cursors.Default
