@@ -7,6 +7,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmFormP
     Dim crFormP As FormP
+    Dim blnSaveFailed As Boolean
 
     Public Sub New()
 
@@ -133,7 +134,7 @@ Public Class frmFormP
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If cboClaimForGratuityBy.SelectedIndex = -1 Then Exit Sub
         SaveFormP()
-        LoadFormP(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormP(intEmployeeId, intDeductorId)
     End Sub
 
     ''' <summary>
@@ -141,13 +142,16 @@ Public Class frmFormP
     ''' </summary>
     Private Sub SaveFormP()
         Dim sqlCmdFormP As SqlCommand
+        Dim sqlTran As SqlTransaction = Nothing
+        blnSaveFailed = False
         Try
             Me.Cursor = Cursors.WaitCursor
             StrSql = "DELETE FROM dbo.[FormP] WHERE DeductorID=@DeductorID AND EmployeeID=@EmployeeID"
             StrSql &= vbCrLf & "INSERT INTO dbo.[FormP] "
             StrSql &= "(ClaimForGratuityBy,Name,Address,OnBehalfOf,ClaimForGratuityFrom,AppearingDay,AppearingMonth,AppearingYear,AppearingTime,AppearingSession,ListOfDocuments,DeductorID,EmployeeID) "
             StrSql &= "VALUES (@ClaimForGratuityBy,@Name,@Address,@OnBehalfOf,@ClaimForGratuityFrom,@AppearingDay,@AppearingMonth,@AppearingYear,@AppearingTime,@AppearingSession,@ListOfDocuments,@DeductorID,@EmployeeID)"
-            sqlCmdFormP = New SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            sqlCmdFormP = New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmdFormP.Parameters.AddWithValue("@ClaimForGratuityBy", cboClaimForGratuityBy.Text)
             sqlCmdFormP.Parameters.AddWithValue("@Name", txtName.Text)
             sqlCmdFormP.Parameters.AddWithValue("@Address", txtAddress.Text)
@@ -162,9 +166,12 @@ Public Class frmFormP
             sqlCmdFormP.Parameters.AddWithValue("@DeductorID", intDeductorId)
             sqlCmdFormP.Parameters.AddWithValue("@EmployeeID", intEmployeeId)
             sqlCmdFormP.ExecuteNonQuery()
+            sqlTran.Commit()
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            blnSaveFailed = True
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
             LogError(ex.Message, "SaveFormP", True)
         Finally
             Me.Cursor = Cursors.Default
