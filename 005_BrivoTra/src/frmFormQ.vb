@@ -7,6 +7,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmFormQ
     Dim crFormQ As FormQ
+    Dim blnSaveFailed As Boolean
 
     Public Sub New()
 
@@ -172,7 +173,7 @@ Public Class frmFormQ
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If cboApplicantName.SelectedIndex = -1 Then Exit Sub
         SaveFormQ()
-        LoadFormQ(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormQ(intEmployeeId, intDeductorId)
     End Sub
 
     ''' <summary>
@@ -180,13 +181,16 @@ Public Class frmFormQ
     ''' </summary>
     Private Sub SaveFormQ()
         Dim sqlCmdFormQ As SqlCommand
+        Dim sqlTran As SqlTransaction = Nothing
+        blnSaveFailed = False
         Try
             Me.Cursor = Cursors.WaitCursor
             StrSql = "DELETE FROM dbo.[FormQ] WHERE DeductorID=@DeductorID AND EmployeeID=@EmployeeID"
             StrSql &= vbCrLf & "INSERT INTO dbo.[FormQ] "
             StrSql &= "(ApplicantName,ApplicantAddress1,ApplicantAddress2,SerialNo,ApplicationDate,AmountOfGratuityClaimed,NoticeIssuedDate,HearingDate,FindingsWithDate,AmountAwarded,CostAwarded,IssueOfFinalNoticeDate,AppealDate,Decision,GratuityPaymentDate,PaymentMode,RecoveryCertificateIssueDate,RecoveryDate,GratuityRecoveryReceiptDate,OtherRemarks,EmployerName,EmployerAddress1,EmployerAddress2,EmployerAddress3,DeductorID,EmployeeID) "
             StrSql &= "VALUES (@ApplicantName,@ApplicantAddress1,@ApplicantAddress2,@SerialNo,@ApplicationDate,@AmountOfGratuityClaimed,@NoticeIssuedDate,@HearingDate,@FindingsWithDate,@AmountAwarded,@CostAwarded,@IssueOfFinalNoticeDate,@AppealDate,@Decision,@GratuityPaymentDate,@PaymentMode,@RecoveryCertificateIssueDate,@RecoveryDate,@GratuityRecoveryReceiptDate,@OtherRemarks,@EmployerName,@EmployerAddress1,@EmployerAddress2,@EmployerAddress3,@DeductorID,@EmployeeID)"
-            sqlCmdFormQ = New SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            sqlCmdFormQ = New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmdFormQ.Parameters.AddWithValue("@ApplicantName", cboApplicantName.Text)
             sqlCmdFormQ.Parameters.AddWithValue("@ApplicantAddress1", txtApplicantAddress1.Text)
             sqlCmdFormQ.Parameters.AddWithValue("@ApplicantAddress2", txtApplicantAddress2.Text)
@@ -214,9 +218,12 @@ Public Class frmFormQ
             sqlCmdFormQ.Parameters.AddWithValue("@DeductorID", intDeductorId)
             sqlCmdFormQ.Parameters.AddWithValue("@EmployeeID", intEmployeeId)
             sqlCmdFormQ.ExecuteNonQuery()
+            sqlTran.Commit()
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            blnSaveFailed = True
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
             LogError(ex.Message, "SaveFormQ", True)
         Finally
             Me.Cursor = Cursors.Default
