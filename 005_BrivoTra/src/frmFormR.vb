@@ -7,6 +7,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmFormR
     Dim crFormR As FormR
+    Dim blnSaveFailed As Boolean
 
     Public Sub New()
 
@@ -139,7 +140,7 @@ Public Class frmFormR
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If cboEmployeeName.SelectedIndex = -1 Then Exit Sub
         SaveFormR()
-        LoadFormR(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormR(intEmployeeId, intDeductorId)
     End Sub
 
     ''' <summary>
@@ -147,13 +148,16 @@ Public Class frmFormR
     ''' </summary>
     Private Sub SaveFormR()
         Dim sqlCmdFormR As SqlCommand
+        Dim sqlTran As SqlTransaction = Nothing
+        blnSaveFailed = False
         Try
             Me.Cursor = Cursors.WaitCursor
             StrSql = "DELETE FROM dbo.[FormR] WHERE DeductorID=@DeductorID AND EmployeeID=@EmployeeID"
             StrSql &= vbCrLf & "INSERT INTO dbo.[FormR] "
             StrSql &= "(EmployeeName,ApplicantIs,ApplicantName,ApplicantOf,AnEmployee,HearingDate,PaymentOfGratuity,AmountDirectToPay,SealDay,SealMonth,SealYear,EmployerName,EmployerAddress,DeductorID,EmployeeID) "
             StrSql &= "VALUES (@EmployeeName,@ApplicantIs,@ApplicantName,@ApplicantOf,@AnEmployee,@HearingDate,@PaymentOfGratuity,@AmountDirectToPay,@SealDay,@SealMonth,@SealYear,@EmployerName,@EmployerAddress,@DeductorID,@EmployeeID)"
-            sqlCmdFormR = New SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            sqlCmdFormR = New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmdFormR.Parameters.AddWithValue("@EmployeeName", cboEmployeeName.Text)
             sqlCmdFormR.Parameters.AddWithValue("@ApplicantIs", cboApplicantIs.Text)
             sqlCmdFormR.Parameters.AddWithValue("@ApplicantName", txtApplicantName.Text)
@@ -170,9 +174,12 @@ Public Class frmFormR
             sqlCmdFormR.Parameters.AddWithValue("@DeductorID", intDeductorId)
             sqlCmdFormR.Parameters.AddWithValue("@EmployeeID", intEmployeeId)
             sqlCmdFormR.ExecuteNonQuery()
+            sqlTran.Commit()
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            blnSaveFailed = True
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
             LogError(ex.Message, "SaveFormR", True)
         Finally
             Me.Cursor = Cursors.Default
