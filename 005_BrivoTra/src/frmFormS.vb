@@ -7,6 +7,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmFormS
     Dim crFormS As FormS
+    Dim blnSaveFailed As Boolean
 
     Public Sub New()
 
@@ -133,7 +134,7 @@ Public Class frmFormS
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If cboApplicantName.SelectedIndex = -1 Then Exit Sub
         SaveFormS()
-        LoadFormS(intEmployeeId, intDeductorId)
+        If Not blnSaveFailed Then LoadFormS(intEmployeeId, intDeductorId)
     End Sub
 
     ''' <summary>
@@ -141,13 +142,16 @@ Public Class frmFormS
     ''' </summary>
     Private Sub SaveFormS()
         Dim sqlCmdFormS As SqlCommand
+        Dim sqlTran As SqlTransaction = Nothing
+        blnSaveFailed = False
         Try
             Me.Cursor = Cursors.WaitCursor
             StrSql = "DELETE FROM dbo.[FormS] WHERE DeductorID=@DeductorID AND EmployeeID=@EmployeeID"
             StrSql &= vbCrLf & "INSERT INTO dbo.[FormS] "
             StrSql &= "(ApplicantName,NamePrefix1,NoticeGivenDate,MakePayment,AmountPaid,AmountDirectToPay,SealDay,SealMonth,SealYear,EmployerName,EmployerAddress,DeductorID,EmployeeID) "
             StrSql &= "VALUES (@ApplicantName,@NamePrefix1,@NoticeGivenDate,@MakePayment,@AmountPaid,@AmountDirectToPay,@SealDay,@SealMonth,@SealYear,@EmployerName,@EmployerAddress,@DeductorID,@EmployeeID)"
-            sqlCmdFormS = New SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            sqlCmdFormS = New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmdFormS.Parameters.AddWithValue("@ApplicantName", cboApplicantName.Text)
             sqlCmdFormS.Parameters.AddWithValue("@NamePrefix1", cboNamePrefix1.Text)
             sqlCmdFormS.Parameters.AddWithValue("@NoticeGivenDate", mskNoticeGivenDate.Text)
@@ -162,9 +166,12 @@ Public Class frmFormS
             sqlCmdFormS.Parameters.AddWithValue("@DeductorID", intDeductorId)
             sqlCmdFormS.Parameters.AddWithValue("@EmployeeID", intEmployeeId)
             sqlCmdFormS.ExecuteNonQuery()
+            sqlTran.Commit()
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            blnSaveFailed = True
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
             LogError(ex.Message, "SaveFormS", True)
         Finally
             Me.Cursor = Cursors.Default
