@@ -138,12 +138,11 @@ Partial Public Class frmFormProfessionTaxNew
 
         Dim sourceDir As String
         sourceDir = Application.StartupPath & "\" & "Template"
-        ' The template is copied over the working file in the startup folder each time, so every
-        ' run starts from an unfilled sheet. This call sits outside the Try, so a copy error is
-        ' not handled below.
-        CopyDirectory(sourceDir, Application.StartupPath, "FORM-IIIB.xls")
         Const cst_ExcelFilename As String = "\FORM-IIIB.xls"
         Try
+            ' The template is copied over the working file in the startup folder each time, so
+            ' every run starts from an unfilled sheet. A copy error is logged below.
+            CopyDirectory(sourceDir, Application.StartupPath, "FORM-IIIB.xls")
             Dim excelApp As New Excel.Application
             Dim strExpFileName As String = Application.StartupPath & cst_ExcelFilename
             Dim xlWorkBook As Excel.Workbook = excelApp.Workbooks.Open(strExpFileName)
@@ -249,8 +248,8 @@ Partial Public Class frmFormProfessionTaxNew
                 dblTotal = Microsoft.VisualBasic.Val(sprChallandet_Sheet1.Cells(intRowCls, 1).Text) + dblTotal
 
                 ' CDate needs real date text in column 2. An empty or unparseable cell throws, the
-                ' outer Catch ends the fill, and later challan rows and the total in words stay
-                ' blank.
+                ' outer Catch logs the error and ends the fill, and later challan rows and the
+                ' total in words stay blank.
                 CType(workSheet.Cells(34 + intRowCls, 15), Excel.Range).Value2 = Format(CDate(sprChallandet_Sheet1.Cells(intRowCls, 2).Text), "dd/MM/yy")
 
                 CType(workSheet.Cells(34 + intRowCls, 20), Excel.Range).Value2 = sprChallandet_Sheet1.Cells(intRowCls, 3).Text
@@ -262,6 +261,7 @@ Partial Public Class frmFormProfessionTaxNew
             ' becomes 1502.
             CType(workSheet.Cells(47, 7), Excel.Range).Value2 = AmtToWords(CLng(dblTotal))
         Catch ex As Exception
+            LogError(ex.Message, "btnValidate_Click", True)
         End Try
 
     End Sub
