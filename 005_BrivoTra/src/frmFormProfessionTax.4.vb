@@ -35,6 +35,12 @@ Partial Public Class frmFormProfessionTax
             SetCrText(crFormProfession, "txtNoOfEmployees1", FormatNumber(Val(sprTaxesOnEmployments_Sheet1.Cells(0, 2).Value), 0, False, False, True))
         End If
 
+        If Val(sprTaxesOnEmployments_Sheet1.Cells(0, 3).Value) = 0 Then
+            SetCrText(crFormProfession, "txtAmtTaxDeducted1", "Nil")
+        Else
+            SetCrText(crFormProfession, "txtAmtTaxDeducted1", FormatNumber(Val(sprTaxesOnEmployments_Sheet1.Cells(0, 3).Value), 0, False, False, True))
+        End If
+
         If Val(sprTaxesOnEmployments_Sheet1.Cells(1, 2).Value) = 0 Then
             SetCrText(crFormProfession, "txtNoOfEmployees2", "Nil")
         Else
@@ -42,7 +48,6 @@ Partial Public Class frmFormProfessionTax
         End If
 
 
-        ' Rows 1 to 4 also supply column 3 as tax deducted. Row 0 feeds only the employee count.
         If Val(sprTaxesOnEmployments_Sheet1.Cells(1, 3).Value) = 0 Then
             SetCrText(crFormProfession, "txtAmtTaxDeducted2", "Nil")
         Else
