@@ -341,6 +341,10 @@ Partial Public Class frmFormProfessionTax
             ' assessee, the first four characters of the FY text, the month text and the branch.
             ' The branch is compared in upper case, so branch names differing only in case count
             ' as the same return.
+            Dim dtPeriodFrom As Date = CDate(tpdtPeriodFrom.Text)
+            Dim dtPeriodTo As Date = CDate(tpdtPeriodTo.Text)
+            Dim dtPeriodFromPartB As Date = CDate(tpdtDatedfrom.Text)
+            Dim dtPeriodToPartB As Date = CDate(tpdtDatedto.Text)
             StrSql = "Delete From ProfessionTax Where AssesseeNo=" & intDeductorAssesseeNo.ToString & _
             " And FY=@FY And ReturnPeriod=@ReturnPeriod And Upper(Branch)=@Branch"
             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
@@ -364,12 +368,13 @@ Partial Public Class frmFormProfessionTax
             sqlCmdTPForms.Parameters.Add("@InterestAmount", SqlDbType.Float).Value = Val(txtInterestAmount.Text)
             sqlCmdTPForms.Parameters.Add("@LessExcessTaxPaid", SqlDbType.Float).Value = Val(txtLessExcessPaid.Text)
             sqlCmdTPForms.Parameters.Add("@NetAmountPayable", SqlDbType.Float).Value = Val(txtNetAmountPayable.Text)
-            ' CDate throws on text that does not parse. The delete above has already run by then,
-            ' and no transaction wraps these statements, so each one commits on its own.
-            sqlCmdTPForms.Parameters.Add("@PeriodFrom", SqlDbType.SmallDateTime).Value = CDate(tpdtPeriodFrom.Text)
-            sqlCmdTPForms.Parameters.Add("@PeriodTo", SqlDbType.SmallDateTime).Value = CDate(tpdtPeriodTo.Text)
-            sqlCmdTPForms.Parameters.Add("@PeriodFrom_PARTB", SqlDbType.SmallDateTime).Value = CDate(tpdtDatedfrom.Text)
-            sqlCmdTPForms.Parameters.Add("@PeriodTo_PARTB", SqlDbType.SmallDateTime).Value = CDate(tpdtDatedto.Text)
+            ' The dates were parsed before the delete above, so text that does not parse stops
+            ' the save before anything is removed. No transaction wraps these statements, so each
+            ' one commits on its own.
+            sqlCmdTPForms.Parameters.Add("@PeriodFrom", SqlDbType.SmallDateTime).Value = dtPeriodFrom
+            sqlCmdTPForms.Parameters.Add("@PeriodTo", SqlDbType.SmallDateTime).Value = dtPeriodTo
+            sqlCmdTPForms.Parameters.Add("@PeriodFrom_PARTB", SqlDbType.SmallDateTime).Value = dtPeriodFromPartB
+            sqlCmdTPForms.Parameters.Add("@PeriodTo_PARTB", SqlDbType.SmallDateTime).Value = dtPeriodToPartB
             sqlCmdTPForms.Parameters.Add("@Emp2500", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(0, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 0).Text).ToString
             ' The stored count is the slab count in column 2 of the taxes sheet less row 12 of the
             ' monthly sheet for that slab. For example, 40 and 15 give 25.
