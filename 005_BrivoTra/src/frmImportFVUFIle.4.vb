@@ -152,7 +152,7 @@ Partial Public Class frmImportFVUFIle
 
                 strDeducteeStatus = rDeductee("Status")
 
-                rDeductee("Name") = Replace(FVUFields(12), "'", "''")
+                rDeductee("Name") = FVUFields(12)
                 dtDeductee.Rows.Add(rDeductee)
                 'Add deductee details in database
 
