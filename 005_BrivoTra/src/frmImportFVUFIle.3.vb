@@ -126,12 +126,12 @@ Partial Public Class frmImportFVUFIle
 
             Dim strPAN As String
             If Emp.length = 3 Then
-                strPAN = "FirstName='" + Emp(0) + "' And MiddleName='" + Emp(1) + "' And LastName='" + Emp(2) + "'"
+                strPAN = "FirstName='" + Replace(Emp(0), "'", "''") + "' And MiddleName='" + Replace(Emp(1), "'", "''") + "' And LastName='" + Replace(Emp(2), "'", "''") + "'"
             Else
-                strPAN = "FirstName='" + Emp(0) + "' And LastName='" + Emp(Emp.length - 1) + "'"
+                strPAN = "FirstName='" + Replace(Emp(0), "'", "''") + "' And LastName='" + Replace(Emp(Emp.length - 1), "'", "''") + "'"
             End If
 
-            strPAN = strPAN + " And PAN='" + FVUFields(9) + "' And DeductorId=" + TPFormMain.intDeductorId.ToString + ""
+            strPAN = strPAN + " And PAN='" + Replace(FVUFields(9), "'", "''") + "' And DeductorId=" + TPFormMain.intDeductorId.ToString + ""
 
             Dim lnEmpNo As Long
             If dtDeductee.Select(strPAN).Length > 0 Then
