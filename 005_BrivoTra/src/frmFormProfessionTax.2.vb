@@ -221,7 +221,7 @@ Partial Public Class frmFormProfessionTax
             ' These are shared fields, cleared here whether or not the fill succeeded.
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
 
         End Try
     End Sub

@@ -307,7 +307,7 @@ Partial Public Class frmFormProfessionTax
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
             Cursor = Cursors.Default
         End Try
 

@@ -204,7 +204,7 @@ Partial Public Class frmFormProfessionTaxNew
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         End Try
     End Sub
 

@@ -568,7 +568,7 @@ Partial Public Class frmFormProfessionTaxNew
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
             Cursor = Cursors.Default
         End Try
 
