@@ -78,6 +78,20 @@ Public Class EmployeeMasterTests
     End Sub
 
     <Fact>
+    Public Sub AnEmployeeImportedFromTheAttendanceSystemKeepsItsPhoneAndItsAttendancePassword()
+        EmployeeTests.OpenEmployees()
+        Dim imp = BrivoTra.My.MyProject.Forms.frmImportMasterData
+        imp.Show()
+        imp.sprEmployeeInfo_Sheet1.Cells(0, 0).Value = True
+        imp.sprEmployeeInfo_Sheet1.Cells(0, 2).Text = "Asha"
+        imp.sprEmployeeInfo_Sheet1.Cells(0, 17).Text = "9822012345" ' Phone No
+        imp.sprEmployeeInfo_Sheet1.Cells(0, 18).Text = "4711" ' Password
+        Assert.Empty(Answering(Sub() imp.butImportSelectedRecord.PerformClick()))
+        imp.Close()
+        Assert.Equal({"9822012345", "4711"}, {CStr(Scalar("Select CellNo From [EmployeeInfo] Where FirstName='Asha'")), CStr(Scalar("Select AttendancePassword From [EmployeeInfo] Where FirstName='Asha'"))})
+    End Sub
+
+    <Fact>
     Public Sub TheAttendanceIdIsSavedAndShownAgain()
         EmployeeTests.OpenEmployees()
         AddEmployee("Asha", "BIO-17")

@@ -121,6 +121,34 @@ Public Class ProfessionTaxFormTests
     End Sub
 
     <Fact>
+    Public Sub AReturnSavedAgainWithABlankPeriodDateKeepsTheSavedReturn()
+        FormsOrg.Open()
+        MaharashtraSalaries()
+        Main.MAHARASHTRAToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormProfessionTax
+        f.txtInterestAmount.Text = "25"
+        f.butSave1.PerformClick()
+        f.tpdtPeriodTo.Text = ""
+        Answering(Sub() f.butSave1.PerformClick())
+        Assert.Equal(400.0, CDbl(Scalar("Select NetAmountPayable From [ProfessionTax] Where AssesseeNo=@p0 And ReturnPeriod='APR'", FormsOrg.AssesseeNo)))
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub ANewerReturnSavedAgainWithABlankPeriodDateKeepsTheSavedReturn()
+        FormsOrg.Open()
+        MaharashtraSalaries()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormProfessionTaxNew
+        f.Show()
+        f.txtInterestAmount.Text = "25"
+        f.butSave1.PerformClick()
+        f.tpdtPeriodTo.Text = ""
+        Answering(Sub() f.butSave1.PerformClick())
+        Assert.Equal(400.0, CDbl(Scalar("Select NetAmountPayable From [ProfessionTax] Where AssesseeNo=@p0 And ReturnPeriod='APR'", FormsOrg.AssesseeNo)))
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub BonusRegistersAreComputedFromTheSalariesAndSaved()
         FormsOrg.Open()
         Salary(1, "APR", 10000, 26) : Salary(1, "MAY", 12000, 25) : Salary(2, "APR", 8000, 20)
