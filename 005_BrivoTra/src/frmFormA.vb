@@ -5,6 +5,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmFormA
     Dim crFormA As FormA
+    Dim blnFormASaved As Boolean
     ''' <summary>
     ''' The form opens as an MDI child of frmTaxProMainForm.
     ''' </summary>
@@ -90,7 +91,7 @@ Public Class frmFormA
         SaveFormA()
         ' Reloading after save shows the "Filled From Saved Data" label and redisplays the fields
         ' from the stored row.
-        LoadFormA(intDeductorId)
+        If blnFormASaved Then LoadFormA(intDeductorId)
     End Sub
     ''' <summary>
     ''' Saving replaces the employer's row by deleting every FormA row for intDeductorId and then
@@ -100,6 +101,7 @@ Public Class frmFormA
     Private Sub SaveFormA()
         Dim cmd As SqlCommand
         Dim tran As SqlTransaction = Nothing
+        blnFormASaved = False
 
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -146,6 +148,7 @@ Public Class frmFormA
             cmd.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             cmd.ExecuteNonQuery()
             tran.Commit()
+            blnFormASaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
