@@ -1,6 +1,7 @@
 Imports System.Data.SqlClient
 Public Class frmFormD
     Dim crFormD As FormD 'Form D
+    Dim blnFormDSaved As Boolean
 
     ''' <summary>
     ''' Every instance opens as a child of the main MDI form.
@@ -212,6 +213,7 @@ Public Class frmFormD
 
     Private Sub SaveFormD()
         Dim sqlTran As SqlClient.SqlTransaction = Nothing
+        blnFormDSaved = False
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Deleting before the insert means a save replaces the stored row. Each DeductorId and
@@ -254,6 +256,7 @@ Public Class frmFormD
             sqlProcessCmd.Parameters.AddWithValue("@DeductorId", intDeductorId.ToString)
             sqlProcessCmd.ExecuteNonQuery()
             sqlTran.Commit()
+            blnFormDSaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
             If sqlTran IsNot Nothing Then
@@ -272,7 +275,7 @@ Public Class frmFormD
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveFormD()
         ' Reloads after saving so the boxes show the stored row and the saved-data label appears.
-        LoadFormD(intEmployeeId, intDeductorId)
+        If blnFormDSaved Then LoadFormD(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
