@@ -1,5 +1,6 @@
 Public Class frmFormH
     Dim crFormH As FormH
+    Dim blnFormHSaved As Boolean
     ''' <summary>
     ''' The form opens inside the main MDI window.
     ''' </summary>
@@ -207,12 +208,13 @@ Public Class frmFormH
         ' Reloading after the save fills the screen from the stored row and turns on the "Filled
         ' From Saved Data" label.
         SaveFormH()
-        LoadFormH(intEmployeeId, intDeductorId)
+        If blnFormHSaved Then LoadFormH(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub SaveFormH()
         Dim cmdSave As SqlClient.SqlCommand
         Dim trnSave As SqlClient.SqlTransaction = Nothing
+        blnFormHSaved = False
         Try
             Me.Cursor = Cursors.WaitCursor
 
@@ -320,6 +322,7 @@ Public Class frmFormH
             cmdSave.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             cmdSave.ExecuteNonQuery()
             trnSave.Commit()
+            blnFormHSaved = True
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
