@@ -1,5 +1,6 @@
 Public Class frmFormI
     Dim crFormI As FormI
+    Dim blnFormISaved As Boolean
 
     ''' <summary>
     ''' The form opens as an MDI child of the main form.
@@ -162,10 +163,11 @@ Public Class frmFormI
         Call SaveFormI()
         ' Reloading after the save shows the stored values and sets the "Filled From Saved Data"
         ' label.
-        Call LoadFormI(intEmployeeId, intDeductorId)
+        If blnFormISaved Then Call LoadFormI(intEmployeeId, intDeductorId)
     End Sub
     Private Sub SaveFormI()
         Dim trans As SqlClient.SqlTransaction = Nothing
+        blnFormISaved = False
         Try
             Cursor = Cursors.WaitCursor
             trans = cnTpForms.BeginTransaction()
@@ -214,6 +216,7 @@ Public Class frmFormI
             CmdAddNew.ExecuteNonQuery()
             trans.Commit()
             trans = Nothing
+            blnFormISaved = True
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
