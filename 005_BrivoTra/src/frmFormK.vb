@@ -2,6 +2,7 @@ Imports System.Data.SqlClient
 
 Public Class frmFormK
     Private crFormK As FormK
+    Private blnFormKSaved As Boolean
     Sub New()
 
         InitializeComponent()
@@ -266,10 +267,11 @@ Public Class frmFormK
         ' Reloading after saving brings the form back in line with the stored row and shows the
         ' saved-data label.
         SaveFormK()
-        LoadFormK(intEmployeeId, intDeductorId)
+        If blnFormKSaved Then LoadFormK(intEmployeeId, intDeductorId)
     End Sub
     Private Sub SaveFormK()
         Dim sqlTrans As SqlTransaction = Nothing
+        blnFormKSaved = False
         Try
             Cursor = Cursors.WaitCursor
             sqlTrans = cnTpForms.BeginTransaction()
@@ -318,6 +320,7 @@ Public Class frmFormK
             sqlCmdInsert.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             sqlCmdInsert.ExecuteNonQuery()
             sqlTrans.Commit()
+            blnFormKSaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
             If sqlTrans IsNot Nothing AndAlso sqlTrans.Connection IsNot Nothing Then sqlTrans.Rollback()
