@@ -3,6 +3,7 @@ Public Class frmFormJ
     Inherits System.Windows.Forms.Form
 
     Dim crFormJ As FormJ
+    Dim blnFormJSaved As Boolean
 
     ''' <summary>
     ''' Opens as a child window of the main form.
@@ -292,17 +293,20 @@ Public Class frmFormJ
         SaveFormJ()
         ' Reloading after save shows the stored row and turns on the "Filled From Saved Data"
         ' label.
-        LoadFormJ(intEmployeeId, intDeductorId)
+        If blnFormJSaved Then LoadFormJ(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub SaveFormJ()
+        Dim sqlTran As SqlClient.SqlTransaction = Nothing
+        blnFormJSaved = False
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Saving is delete-then-insert keyed on DeductorID and EmployeeID, so one FormJ row is
-            ' kept per employee. The two statements run separately, so an insert that throws
-            ' leaves the employee with no saved row.
+            ' kept per employee. Both run in one transaction, so an insert that throws leaves the
+            ' saved row as it was.
             StrSql = "DELETE FROM dbo.[FormJ] WHERE DeductorID=" & intDeductorId.ToString & " AND EmployeeID=" & intEmployeeId.ToString & ""
-            Dim cmdDelete As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            Dim cmdDelete As New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
             cmdDelete.ExecuteReader.Close()
 
             ' Every value is stored as the text shown on screen. Masked dates keep their
@@ -321,7 +325,7 @@ Public Class frmFormJ
                     "@TotalYearsofService, @TotalMonthOfService, @ApplicantName, " &
                     "@ApplicantAddress, @Relationship, @EmployeeOf, @EmployeeID, @DeductorID)"
 
-            Dim cmdInsert As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim cmdInsert As New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
             cmdInsert.Parameters.AddWithValue("@ApplicantMaritalStatus", cboMaritalStatusOfApplicant.Text)
             cmdInsert.Parameters.AddWithValue("@TotalWages", txtTotalWages.Text)
             cmdInsert.Parameters.AddWithValue("@GratuityPayableToEmployee", txtTotalGratuityPayable.Text)
@@ -350,11 +354,13 @@ Public Class frmFormJ
             cmdInsert.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             cmdInsert.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             cmdInsert.ExecuteNonQuery()
-            ' Reached only when the insert did not throw. The empty Catch shows nothing on
-            ' failure.
+            sqlTran.Commit()
+            blnFormJSaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
             sqlReaderTPForms.Close()
