@@ -191,12 +191,13 @@ Partial Module TPFormMain
     End Sub
 
     ''' <summary>
-    ''' Puts in intNomineeId the next free gratuity nominee number (1 for an empty table).
+    ''' Puts in intNomineeId the next free gratuity nominee number (1 for an empty table). A save
+    ''' running in a transaction passes it, as SqlClient refuses other commands on that connection.
     ''' </summary>
-    Public Sub GenerateNomineeID()
+    Public Sub GenerateNomineeID(Optional ByVal sqlTran As SqlTransaction = Nothing)
         Try
             CheckDatabaseConnection()
-            Dim cmdNominee As New SqlCommand("Select Max(NomineeID) From [GratuityNomineeDetails]", cnTpForms)
+            Dim cmdNominee As New SqlCommand("Select Max(NomineeID) From [GratuityNomineeDetails]", cnTpForms, sqlTran)
             Dim objMax As Object = cmdNominee.ExecuteScalar()
             intNomineeId = IIf(objMax Is Nothing OrElse IsDBNull(objMax), 0, Val(objMax & "")) + 1
         Catch ex As Exception

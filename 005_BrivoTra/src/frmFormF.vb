@@ -219,10 +219,13 @@ Public Class frmFormF
     ''' a new one inserted, so this path keeps at most one row per pair.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        Dim sqlTran As SqlTransaction = Nothing
+        Dim blnFormFSaved As Boolean = False
         Try
             Me.Cursor = Cursors.WaitCursor
             StrSql = "DELETE FROM dbo.[FormF] WHERE DeductorID=" & intDeductorId.ToString & " AND EmployeeID=" & intEmployeeId.ToString & ""
-            Dim sqlCmd As SqlCommand = New SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            Dim sqlCmd As SqlCommand = New SqlCommand(StrSql, cnTpForms, sqlTran)
             ' Closing the reader at once frees the shared connection; SqlClient allows one open
             ' reader per connection unless multiple active result sets are enabled.
             sqlCmd.ExecuteReader().Close()
@@ -237,7 +240,7 @@ Public Class frmFormF
                    "@EmployeeName, @EmployeeSex, @MaritalStatus, @Department, @PostWithSerialNo, " & _
                    "@AppointmentDate, @StatementDate, @StatementPlace, @EstablishmentName, @EmployerDesignation, " & _
                    "@EstAddress1, @EstAddress2, @EstAddress3, @EmployeeID, @DeductorID)"
-            Dim cmda = New SqlCommand(StrSql, cnTpForms)
+            Dim cmda = New SqlCommand(StrSql, cnTpForms, sqlTran)
             ' Values go in as the text shown on screen. Dates are not converted, so each date
             ' parameter carries the dd/MM/yyyy string.
             cmda.Parameters.AddWithValue("@DateOfExcludingEmployeesHusband", txtExcludingEmployeeHusbandDate.Text)
@@ -274,43 +277,47 @@ Public Class frmFormF
             cmda.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             cmda.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             cmda.ExecuteNonQuery()
-            ' Nominees are saved after the form row. SaveNomineeDetails shows its own message, so
-            ' a successful save shows two.
-            SaveNomineeDetails()
+            ' Nominees are saved after the form row, in the same transaction.
+            SaveNomineeDetails(sqlTran)
+            sqlTran.Commit()
+            blnFormFSaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
             sqlReaderTPForms.Close()
         End Try
         ' Reloading shows the stored values and the "Filled From Saved Data" label.
-        LoadFormF(intEmployeeId, intDeductorId)
+        If blnFormFSaved Then LoadFormF(intEmployeeId, intDeductorId)
     End Sub
     ''' <summary>
     ''' Replaces the nominee rows for the current employee with the grid contents: all rows are
-    ''' deleted, then one insert per grid row.
+    ''' deleted, then one insert per grid row, all in the caller's transaction; an error goes back
+    ''' to the caller, which rolls back.
     ''' </summary>
-    Private Sub SaveNomineeDetails()
+    Private Sub SaveNomineeDetails(ByVal sqlTran As SqlTransaction)
         Dim intRowIndex As Integer
         Try
             Me.Cursor = Cursors.WaitCursor
             StrSql = "DELETE FROM dbo.[GratuityNomineeDetails] WHERE DeductorID=" & intDeductorId.ToString & " AND EmployeeID=" & intEmployeeId.ToString & ""
-            Dim sqlCmd As SqlCommand = New SqlCommand(StrSql, cnTpForms)
+            Dim sqlCmd As SqlCommand = New SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmd.ExecuteReader().Close()
             ' NonEmptyRowCount runs up to the last row holding data, so a blank row between filled
             ' rows is saved as an empty nominee. Example: data in rows 0 and 2 gives a count of 3
             ' and three inserts.
             For intRowIndex = 0 To sprNominee_Sheet1.NonEmptyRowCount - 1
                 ' Called once per row, before intNomineeId goes into the insert.
-                GenerateNomineeID()
+                GenerateNomineeID(sqlTran)
                 StrSql = "INSERT INTO dbo.[GratuityNomineeDetails] " & _
                          "(NomineeName,NomineeAddress,NomineeRelationship,NomineeAge,NomineeGratuityProportion,DeductorID,EmployeeID,NomineeID)" & _
                          "  VALUES (@NomineeName, @NomineeAddress, " & _
                          "@NomineeRelationship, @NomineeAge, " & _
                          "@NomineeGratuityProportion, " & _
                          "@DeductorID, @EmployeeID, @NomineeID)"
-                Dim cmda = New SqlCommand(StrSql, cnTpForms)
+                Dim cmda = New SqlCommand(StrSql, cnTpForms, sqlTran)
                 cmda.Parameters.AddWithValue("@NomineeName", sprNominee_Sheet1.Cells(intRowIndex, 0).Text)
                 cmda.Parameters.AddWithValue("@NomineeAddress", sprNominee_Sheet1.Cells(intRowIndex, 1).Text)
                 cmda.Parameters.AddWithValue("@NomineeRelationship", sprNominee_Sheet1.Cells(intRowIndex, 2).Text)
@@ -321,8 +328,8 @@ Public Class frmFormF
                 cmda.Parameters.AddWithValue("@NomineeID", intNomineeId.ToString)
                 cmda.ExecuteNonQuery()
             Next intRowIndex
-            MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            Throw
         Finally
             sqlReaderTPForms.Close()
         End Try
@@ -484,17 +491,26 @@ Public Class frmFormF
     ''' form-only fields. Master values stay on screen.
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        StrSql = "DELETE FROM dbo.[FormF] WHERE DeductorId=" & intDeductorId.ToString & "And EmployeeID=" & intEmployeeId.ToString & ""
-        sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
-        sqlReaderTPForms.Close()
-        sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
-        sqlReaderTPForms.Close()
+        Dim sqlTran As SqlTransaction = Nothing
+        Try
+            StrSql = "DELETE FROM dbo.[FormF] WHERE DeductorId=" & intDeductorId.ToString & "And EmployeeID=" & intEmployeeId.ToString & ""
+            sqlReaderTPForms.Close()
+            sqlTran = cnTpForms.BeginTransaction()
+            sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms, sqlTran)
+            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            sqlReaderTPForms.Close()
 
-        StrSql = "DELETE FROM dbo.[GratuityNomineeDetails] WHERE DeductorID=" & intDeductorId.ToString & "And EmployeeID=" & intEmployeeId.ToString & ""
-        sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
-        sqlReaderTPForms.Close()
-        sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
-        sqlReaderTPForms.Close()
+            StrSql = "DELETE FROM dbo.[GratuityNomineeDetails] WHERE DeductorID=" & intDeductorId.ToString & "And EmployeeID=" & intEmployeeId.ToString & ""
+            sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms, sqlTran)
+            sqlReaderTPForms.Close()
+            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            sqlReaderTPForms.Close()
+            sqlTran.Commit()
+        Catch ex As Exception
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         ClearFields()
         lblFiilFromSave.Visible = False
         cboEmployeeName.Focus()
