@@ -6,6 +6,7 @@ Public Class frmFormG
     ''' Holds the report currently being filled. It is replaced on every preview or print.
     ''' </summary>
     Dim crFormG As FormG
+    Dim blnFormGSaved As Boolean
 
     ''' <summary>
     ''' MdiParent is set to the default instance of frmTaxProMainForm, so this screen always opens
@@ -238,7 +239,10 @@ Public Class frmFormG
 
     End Sub
 
-    Private Sub SaveNomineeDetails()
+    ''' <summary>
+    ''' Runs in the caller's transaction; an error goes back to the caller, which rolls back.
+    ''' </summary>
+    Private Sub SaveNomineeDetails(ByVal sqlTran As SqlClient.SqlTransaction)
         Dim intLoop As Integer
         Try
 
@@ -247,14 +251,14 @@ Public Class frmFormG
             ' A save is a full replace. Every nominee row for this deductor and employee is
             ' deleted, then the current grid rows are inserted again.
             StrSql = "DELETE FROM dbo.[GratuityNomineeDetails] WHERE DeductorID=" + intDeductorId.ToString + " AND EmployeeID=" + intEmployeeId.ToString + ""
-            Dim sqlCmdDelete As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim sqlCmdDelete As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
             ' The reader is closed at once because the connection is shared, and SqlClient allows
             ' only one open reader per connection unless MARS is enabled.
             sqlCmdDelete.ExecuteReader.Close()
             ' The designer gives the grid three rows, so at most three nominees are written here.
             For intLoop = 0 To sprNominee_Sheet1.NonEmptyRowCount - 1
                 ' Called once per row, before the INSERT text reads intNomineeId.
-                GenerateNomineeID()
+                GenerateNomineeID(sqlTran)
                 StrSql = "INSERT INTO dbo.[GratuityNomineeDetails] (NomineeName,NomineeAddress,NomineeRelationship,NomineeAge,NomineeGratuityProportion," _
                      + "DeductorID,EmployeeID,NomineeID) " _
                      + " VALUES (" _
@@ -267,7 +271,7 @@ Public Class frmFormG
                      + "'" + intEmployeeId.ToString + "', " _
                      + "'" + intNomineeId.ToString + "')"
 
-                Dim sqlCmdNominee As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms)
+                Dim sqlCmdNominee As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
                 sqlCmdNominee.Parameters.AddWithValue("@NomineeName", sprNominee_Sheet1.Cells(intLoop, 0).Text)
                 sqlCmdNominee.Parameters.AddWithValue("@NomineeAddress", sprNominee_Sheet1.Cells(intLoop, 1).Text)
                 sqlCmdNominee.Parameters.AddWithValue("@NomineeRelationship", sprNominee_Sheet1.Cells(intLoop, 2).Text)
@@ -275,8 +279,8 @@ Public Class frmFormG
                 sqlCmdNominee.Parameters.AddWithValue("@NomineeGratuityProportion", sprNominee_Sheet1.Cells(intLoop, 4).Text)
                 sqlCmdNominee.ExecuteNonQuery()
             Next
-            MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -401,13 +405,16 @@ Public Class frmFormG
     ''' shown, not parsed.
     ''' </summary>
     Private Sub SaveFormG()
+        Dim sqlTran As SqlClient.SqlTransaction = Nothing
+        blnFormGSaved = False
         Try
 
             Cursor = Cursors.WaitCursor
 
             ' Delete-then-insert keeps one Form G row per deductor and employee.
             StrSql = "DELETE FROM dbo.[FormG] WHERE DeductorID=" + intDeductorId.ToString + " AND EmployeeID=" + intEmployeeId.ToString + ""
-            Dim sqlCmdDelete As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            sqlTran = cnTpForms.BeginTransaction()
+            Dim sqlCmdDelete As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmdDelete.ExecuteReader.Close()
 
             StrSql = "INSERT INTO dbo.[FormG] (WithEffectFromDate,WithEffectInManner,ExcludingHusbandDate,EmpReligen," _
@@ -446,7 +453,7 @@ Public Class frmFormG
                         + "'" + intEmployeeId.ToString + "', " _
                         + "'" + intDeductorId.ToString + "')"
 
-            Dim sqlCmdFormG As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim sqlCmdFormG As SqlClient.SqlCommand = New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
             sqlCmdFormG.Parameters.AddWithValue("@WithEffectFromDate", txtWithEffectFrom.Text)
             sqlCmdFormG.Parameters.AddWithValue("@WithEffectInManner", txtInManner.Text)
             sqlCmdFormG.Parameters.AddWithValue("@ExcludingHusbandDate", txtExcludingHusbandDate.Text)
@@ -478,10 +485,14 @@ Public Class frmFormG
             sqlCmdFormG.Parameters.AddWithValue("@EmployerDesignation", txtEmployerDesignation.Text)
             sqlCmdFormG.ExecuteNonQuery()
 
-            SaveNomineeDetails()
+            SaveNomineeDetails(sqlTran)
+            sqlTran.Commit()
+            blnFormGSaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
             Exit Sub
         Catch ex As Exception
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             ' The reader may already be closed here; closing it again has no effect.
             sqlReaderTPForms.Close()
@@ -514,7 +525,7 @@ Public Class frmFormG
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         SaveFormG()
-        LoadFormG(intEmployeeId, intDeductorId)
+        If blnFormGSaved Then LoadFormG(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
@@ -538,21 +549,30 @@ Public Class frmFormG
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
 
-        StrSql = "DELETE FROM dbo.[FormG] WHERE DeductorID=" + intDeductorId.ToString + "And EmployeeID=" + intEmployeeId.ToString + ""
-        sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        Dim sqlTran As SqlClient.SqlTransaction = Nothing
+        Try
+            StrSql = "DELETE FROM dbo.[FormG] WHERE DeductorID=" + intDeductorId.ToString + "And EmployeeID=" + intEmployeeId.ToString + ""
+            sqlReaderTPForms.Close()
+            sqlTran = cnTpForms.BeginTransaction()
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
 
-        sqlReaderTPForms.Close()
-        ' ExecuteReader runs the DELETE. The reader is closed straight away to free the shared
-        ' connection.
-        sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
-        sqlReaderTPForms.Close()
+            ' ExecuteReader runs the DELETE. The reader is closed straight away to free the shared
+            ' connection.
+            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            sqlReaderTPForms.Close()
 
-        StrSql = "DELETE FROM dbo.[GratuityNomineeDetails] WHERE DeductorID=" + intDeductorId.ToString + "And EmployeeID=" + intEmployeeId.ToString + ""
-        sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            StrSql = "DELETE FROM dbo.[GratuityNomineeDetails] WHERE DeductorID=" + intDeductorId.ToString + "And EmployeeID=" + intEmployeeId.ToString + ""
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms, sqlTran)
 
-        sqlReaderTPForms.Close()
-        sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
-        sqlReaderTPForms.Close()
+            sqlReaderTPForms.Close()
+            sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+            sqlReaderTPForms.Close()
+            sqlTran.Commit()
+        Catch ex As Exception
+            If sqlTran IsNot Nothing AndAlso sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
 
         ClearFields()
         lblFiilFromSave.Visible = False
