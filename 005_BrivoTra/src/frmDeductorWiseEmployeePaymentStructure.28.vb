@@ -418,7 +418,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 ' 12.
                                 If blnUseStatewisePFandESICDetails Then
                                     Dim strbranchName1 As String
-                                    strbranchName1 = IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch"))
+                                    strbranchName1 = Replace(IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "'", "''")
                                     If BranchList.Tables(0).Select("BranchName='" & strbranchName1 & "'").Length > 0 Then
                                         strState = IIf(IsDBNull(BranchList.Tables(0).Select("BranchName='" & strbranchName1 & "'")(0).Item("State")), "", BranchList.Tables(0).Select("BranchName='" & strbranchName1 & "'")(0).Item("State"))
                                     End If
@@ -543,7 +543,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                                 If blnUseStatewisePFandESICDetails Then
                                     Dim strbranchName As String
-                                    strbranchName = IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch"))
+                                    strbranchName = Replace(IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "'", "''")
 
                                     If BranchList.Tables(0).Select("BranchName='" & strbranchName & "'").Length > 0 Then
                                         ' The State of the employee's branch is looked up here and
@@ -766,7 +766,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 dblPFRate = 12
                                 If blnUseStatewisePFandESICDetails Then
                                     Dim strbranchName1 As String
-                                    strbranchName1 = IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch"))
+                                    strbranchName1 = Replace(IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "'", "''")
                                     If BranchList.Tables(0).Select("BranchName='" & strbranchName1 & "'").Length > 0 Then
                                         strState = IIf(IsDBNull(BranchList.Tables(0).Select("BranchName='" & strbranchName1 & "'")(0).Item("State")), "", BranchList.Tables(0).Select("BranchName='" & strbranchName1 & "'")(0).Item("State"))
                                     End If
@@ -856,7 +856,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                                 If blnUseStatewisePFandESICDetails Then
                                     Dim strbranchName As String
-                                    strbranchName = IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch"))
+                                    strbranchName = Replace(IIf(IsDBNull(dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "", dsEmployee.Tables(0).Select("MasterID=" & sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.ActiveRowIndex, 0).Text.ToString & "")(0).Item("Branch")), "'", "''")
 
                                     If BranchList.Tables(0).Select("BranchName='" & strbranchName & "'").Length > 0 Then
                                         strESIApplicableDate = IIf(IsDBNull(BranchList.Tables(0).Select("BranchName='" & strbranchName & "'")(0).Item("State")), "", BranchList.Tables(0).Select("BranchName='" & strbranchName & "'")(0).Item("State"))

@@ -334,9 +334,9 @@ StrSql = "Delete From [Report Monthly Basic Details]"
                 ' If no such row exists, the bare account number stays.
                 If Trim(EmpMonthlySlipBasicDetails(intloopcounter).strPFAccountNo) <> "" Then
                     If blnUseStatewisePFandESICDetails = True Then
-                        If BranchList.Tables(0).Select("BranchName='" & EmpMonthlySlipBasicDetails(intloopcounter).strLocation & "'").Length > 0 Then
-                            If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" + BranchList.Tables(0).Select("BranchName='" & EmpMonthlySlipBasicDetails(intloopcounter).strLocation & "'")(0)("State") + "'").Length > 0 Then
-                                EmpMonthlySlipBasicDetails(intloopcounter).strPFAccountNo = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" + BranchList.Tables(0).Select("BranchName='" & EmpMonthlySlipBasicDetails(intloopcounter).strLocation & "'")(0)("State") + "'")(0)("PFRegistrationNo")) = True, "", frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" + BranchList.Tables(0).Select("BranchName='" & EmpMonthlySlipBasicDetails(intloopcounter).strLocation & "'")(0)("State") + "'")(0)("PFRegistrationNo")) + "/" + EmpMonthlySlipBasicDetails(intloopcounter).strPFAccountNo
+                        If BranchList.Tables(0).Select("BranchName='" & Microsoft.VisualBasic.Replace(EmpMonthlySlipBasicDetails(intloopcounter).strLocation, "'", "''") & "'").Length > 0 Then
+                            If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" + BranchList.Tables(0).Select("BranchName='" & Microsoft.VisualBasic.Replace(EmpMonthlySlipBasicDetails(intloopcounter).strLocation, "'", "''") & "'")(0)("State") + "'").Length > 0 Then
+                                EmpMonthlySlipBasicDetails(intloopcounter).strPFAccountNo = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" + BranchList.Tables(0).Select("BranchName='" & Microsoft.VisualBasic.Replace(EmpMonthlySlipBasicDetails(intloopcounter).strLocation, "'", "''") & "'")(0)("State") + "'")(0)("PFRegistrationNo")) = True, "", frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" + BranchList.Tables(0).Select("BranchName='" & Microsoft.VisualBasic.Replace(EmpMonthlySlipBasicDetails(intloopcounter).strLocation, "'", "''") & "'")(0)("State") + "'")(0)("PFRegistrationNo")) + "/" + EmpMonthlySlipBasicDetails(intloopcounter).strPFAccountNo
                             End If
                         End If
                     Else
