@@ -798,7 +798,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).HorizontalAlignment = CellHorizontalAlignment.Center
 
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 3).Text = IIf(IsDBNull(objLoan.Item("LoanAmount")) = True, 0, objLoan.Item("LoanAmount"))
-                    AdvAmt = AdvAmt + Val(frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 3).Text)
+                    AdvAmt = Val(frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 3).Text)
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 3).Border = New LineBorder(Color.Black, 1, False, False, True, True)
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 3).Font = New System.Drawing.Font("Arial", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 3).CellType = numCellType
@@ -822,15 +822,14 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     ' LDate up to the RowID due this month. Loans are matched to their schedule by
                     ' LDate equal to the loan-date cell text, so LoanDate and LDate must share the
                     ' same text form.
-                    frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 4).Text = Employeeloan1.Compute("Sum(PrincipleSum)", "LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And RowID <=" & intMaxValue.ToString)
+                    frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 4).Text = Val(Employeeloan1.Compute("Sum(PrincipleSum)", "LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And RowID <=" & intMaxValue.ToString).ToString)
                     dlbAmount = Val(frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 4).Text)
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 4).Border = New LineBorder(Color.Black, 1, False, False, True, True)
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 4).Font = New System.Drawing.Font("Arial", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 4).CellType = numCellType
 
-                    ' AdvAmt is a running sum over all loan rows listed so far, so column 5 is
-                    ' that sum minus this row's paid amount. Example: loans of 50000 and 20000
-                    ' with 5000 paid on the second give 65000 on the second line.
+                    ' Column 5 is this loan's amount minus its paid amount. Example: a loan of
+                    ' 20000 with 5000 paid gives 15000.
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 5).Text = AdvAmt - Val(frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 4).Text)
                     Dim dblLAmount As Long = Val(frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 5).Text)
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 5).Border = New LineBorder(Color.Black, 1, False, False, True, True)
