@@ -28,9 +28,10 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
         Dim sdaAttaindence As New SqlDataAdapter
         Dim dsAttfindence As New DataSet
         If Me.ActiveControl.Name = "sprAttaindenceReg" Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
-        If sprpaymentSummary_Sheet1.NonEmptyRowCount = 0 Then Exit Sub
+        If sprpaymentSummary_Sheet1.NonEmptyRowCount = 0 Then Me.Cursor = Cursors.Default : Exit Sub
         blnSpreadReport = True
         blnGeneratePayslipForAll = True
 
