@@ -152,6 +152,7 @@ Public Class frmSendMail
                 Errors.LogError(strAddress & " - " & ex.Message, "frmSendMail - SendToAll", True)
             End Try
         Next
+        smtpMail.Dispose()
         Return intSent
     End Function
 
