@@ -83,6 +83,21 @@ Public Class MonthlyPaymentTests
         Answering(Sub() f.Close())
     End Sub
 
+    <Fact>
+    Public Sub ASalaryChangedInALaterMonthWithFBPCarriedForwardIsSavedOnItsRow()
+        Answering(Sub() OpenAtApril().Close())
+        Exec("Update [Deductor Salary Structure] Set FBPCarryForward=1 Where AssesseeNo=@p0 And SalaryDetails='HRA'", FormsOrg.AssesseeNo)
+        Dim f = FormsOrg.PaymentScreen("MAY")
+        Org.Raise(f, "frmDeductorWiseEmployeepaymentStructure_KeyDown", New KeyEventArgs(Keys.F5))
+        Dim net = CInt(f.GetType().GetField("intNetsalaryColumn", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f))
+        f.sprpaymentSummary_Sheet1.Cells(0, net).Text = "20000" ' the net salary changed on the salary sheet, and the row saved again
+        Dim modify = f.GetType().GetMethod("ModifyDetails", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Answering(Sub() modify.Invoke(f, {0}))
+        Dim saved = From c In {"Count(*)", "Min(NetSalary)", "Max(NetSalary)"} Select CDbl(Scalar("Select " & c & " From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=1 And SalMonth='MAY'", FormsOrg.AssesseeNo))
+        Assert.Equal({1.0, 20000.0, 20000.0}, saved) ' one row for MAY, holding the change
+        Answering(Sub() f.Close())
+    End Sub
+
     ''' <summary>A private function of the payment screen, run on a screen that is not shown.</summary>
     Private Shared Function Compute(name As String, ParamArray args As Object()) As Object
         Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
