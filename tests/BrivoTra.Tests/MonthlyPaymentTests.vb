@@ -98,6 +98,15 @@ Public Class MonthlyPaymentTests
         Answering(Sub() f.Close())
     End Sub
 
+    <Fact>
+    Public Sub TheArrearsOfAnEmployeeWithNoneShowNoRows()
+        Dim f = OpenAtApril()
+        Dim arrears = CInt(f.GetType().GetField("intAttArearsColumn", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f))
+        Answering(Sub() Org.Raise(f, "sprAttaindenceReg_ButtonClicked", New EditorNotifyEventArgs(0, arrears)))
+        Assert.Equal(0, f.sprArrears_Sheet1.RowCount)
+        Answering(Sub() f.Close())
+    End Sub
+
     ''' <summary>A private function of the payment screen, run on a screen that is not shown.</summary>
     Private Shared Function Compute(name As String, ParamArray args As Object()) As Object
         Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
