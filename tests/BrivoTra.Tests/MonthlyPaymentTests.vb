@@ -107,6 +107,26 @@ Public Class MonthlyPaymentTests
         Answering(Sub() f.Close())
     End Sub
 
+    <Fact>
+    Public Sub TheAttendanceOfAnEmployeeOfABranchWithAnApostropheIsSaved()
+        Answering(Sub() OpenAtApril().Close())
+        Exec("Insert Into [Employee Branch Info](DeductorAssesseeNo,BranchName,State) Values(@p0,'St. Mary''s Road','MAHARASHTRA')", FormsOrg.AssesseeNo)
+        Exec("Update [EmployeeInfo] Set Branch='St. Mary''s Road' Where DeductorId=@p0 And EmployeeId=1", FormsOrg.DeductorId)
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        Dim office = index.cboOfficeType.SelectedIndex
+        Answering(Sub() index.cboOfficeType.SelectedIndex = 0) ' an office whose branches are listed
+        Try
+            Dim f = FormsOrg.PaymentScreen("APR")
+            f.sprAttaindenceReg_Sheet1.Cells(0, 5).Text = "28" ' present days, typed
+            Org.Raise(f, "sprAttaindenceReg_EditChange", New EditorNotifyEventArgs(0, 5))
+            Answering(Sub() f.butSaveAttendanceDetails.PerformClick())
+            Assert.Equal(28.0, CDbl(Scalar("Select PresentDays From [Employee Attaindence Register] Where DeductorAssesseeNo=@p0 And EmployeeId=1 And MonthName='APR'", FormsOrg.AssesseeNo)))
+            Answering(Sub() f.Close())
+        Finally
+            Answering(Sub() index.cboOfficeType.SelectedIndex = office)
+        End Try
+    End Sub
+
     ''' <summary>A private function of the payment screen, run on a screen that is not shown.</summary>
     Private Shared Function Compute(name As String, ParamArray args As Object()) As Object
         Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
