@@ -274,12 +274,9 @@ ExportLabel:
         ExcelApp.Quit()
         ' Only the Application object is released. Quit must come before the release.
         System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelApp)
-        ' File.Move throws if the destination exists, so the original is deleted first. If the
-        ' move then fails, the original is already gone.
-        If File.Exists(strFileName) Then File.Delete(strFileName)
-        File.Move(Application.StartupPath & "\" & "ExportReport.xls", strFileName)
-        ' After a successful move the temporary file is already gone. This line removes it only
-        ' when the move did not happen.
+        ' The copy overwrites the original, so a failed copy leaves the original in place.
+        File.Copy(Application.StartupPath & "\" & "ExportReport.xls", strFileName, True)
+        ' Once copied, this removes the temporary file.
         If File.Exists(Application.StartupPath & "\" & "ExportReport.xls") Then File.Delete(Application.StartupPath & "\" & "ExportReport.xls")
 ResumeLabel:
         Me.Cursor = Cursors.Default
