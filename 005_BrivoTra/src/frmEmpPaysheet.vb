@@ -332,7 +332,7 @@ Public Class frmEmpPaysheet
                                 sprPaysheet_Sheet1.ColumnHeader.Cells(2, i + 4).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
                                 sprPaysheet_Sheet1.Columns(i + 4).Width = sprPaysheet_Sheet1.Columns(i + 4).GetPreferredWidth
                                 sprPaysheet_Sheet1.Columns(i + 4).Label = " "
-                                intSalaryCount = intSalaryCount + 1
+                                intSalaryCount = i + 1
                                 ' Header row 1 takes the pay-scale name with " A" appended, in the
                                 ' same column as the month's allowance in row 2.
                                 sprPaysheet_Sheet1.ColumnHeader.Cells(1, i + 4).Text = IIf(IsDBNull(ds.Tables(0).Rows(i).Item("SalaryDetails")) = True, "", ds.Tables(0).Rows(i).Item("SalaryDetails")) & " A"
