@@ -22,6 +22,21 @@ Public Class PayrollFollowUpTests
     End Sub
 
     <Fact>
+    Public Sub PaySheetOfOneDepartmentListsItsEmployee()
+        FormsOrg.Open()
+        Dim year = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        FormsOrg.AddHraHead()
+        Exec("Update [EmployeeInfo] Set Department='Accounts' Where DeductorId=@p0 And EmployeeId=1", FormsOrg.DeductorId)
+        Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],[HRA]) Values (@p0,@p1,1,@p2,'APR',1,20000,5000)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        Exec("Insert Into [Employee Attaindence Register] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,WorhinkDays,PresentDays) Values (@p0,@p1,1,@p2,'APR',30,28)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
+        Assert.Empty(Answering(Sub() Main.PaySheetToolStripMenuItem.PerformClick()))
+        Dim f = BrivoTra.My.MyProject.Forms.frmEmpPaysheet
+        Assert.Empty(Answering(Sub() f.cboDepartment.Text = "Accounts"))
+        Assert.Equal({"Asha Rao", "20000"}, {f.sprPaysheet_Sheet1.Cells(0, 2).Text, f.sprPaysheet_Sheet1.Cells(1, 4).Text})
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub SavedDayWithCombinedGraceLoadsTicked()
         Org.Ready()
         Dim day = New Date(CInt(FY()), 5, 4)
