@@ -178,17 +178,15 @@ Partial Public Class PFAnnualReturn1
             btnClose.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
             btnSave.BackgroundImage = frmAttaindenceRegForm.Button6.BackgroundImage
 
-            ' The name is built as a chain. The middle name is added only if there is a first
-            ' name, and the last name only if there is a middle name, so first "A", empty middle
-            ' and last "B" gives "A". With no first name, strDeductorName keeps whatever value it
-            ' already had.
+            ' The middle and last names are added only if there is a first name, each when it has
+            ' text. With no first name, strDeductorName keeps whatever value it already had.
             If Not frmOrganisationIndex.txtFirstName.Text = Nothing Then
                 strDeductorName = frmOrganisationIndex.txtFirstName.Text
                 If Not frmOrganisationIndex.txtMiddleName.Text = Nothing Then
                     strDeductorName = strDeductorName & " " & frmOrganisationIndex.txtMiddleName.Text
-                    If Not frmOrganisationIndex.txtLastName.Text = Nothing Then
-                        strDeductorName = strDeductorName & " " & frmOrganisationIndex.txtLastName.Text
-                    End If
+                End If
+                If Not frmOrganisationIndex.txtLastName.Text = Nothing Then
+                    strDeductorName = strDeductorName & " " & frmOrganisationIndex.txtLastName.Text
                 End If
             End If
 
