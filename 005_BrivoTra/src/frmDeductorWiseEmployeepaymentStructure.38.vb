@@ -161,7 +161,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 sprAttaindenceReg_Sheet1.Cells(lngSprRow, 5).Text = xlWorkSheet.Cells(intRowCnt, 3).Text
                                 ChangeEventForPresentDays(lngSprRow)
                             End If
-                        ElseIf Val(xlWorkSheet.Cells(intRowCnt, 4).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngSprRow, 7).Locked = False Then
+                        ElseIf IsNumeric(xlWorkSheet.Cells(intRowCnt, 4).Text) And Val(xlWorkSheet.Cells(intRowCnt, 4).Text) >= 0 And sprAttaindenceReg_Sheet1.Cells(lngSprRow, 7).Locked = False Then
                             sprAttaindenceReg_Sheet1.Cells(lngSprRow, 7).Text = xlWorkSheet.Cells(intRowCnt, 4).Text
                             ChangeEventForAbsentDays(lngSprRow)
                         End If
