@@ -37,7 +37,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         ' subtracted again at the end. If several headers read "LW", only the last
                         ' one's value is kept.
                         If blnPaidLeaveCustomizationLWCOALOD And sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, lngcnt).Text = "LW" Then
-                            dbllw = Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text)
+                            dbllw = Math.Abs(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
                         End If
                         ' Negative leave entries count by their size, so -2 and 2 both add 2.
                         dblTotalLeaves = dblTotalLeaves + IIf(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text) < 0, Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text) * -1, Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
@@ -94,7 +94,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     Dim paidDay, workDay, PaidLeave As Double
                     For lngcnt = intPaidLeavesbalanceColumn To intPaidLeaveColumn - 1
                         If blnPaidLeaveCustomizationLWCOALOD And Me.sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, lngcnt).Text = "LW" Then
-                            dbllw = Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text)
+                            dbllw = Math.Abs(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
                         End If
                         dblTotalLeaves = dblTotalLeaves + IIf(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text) < 0, Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text) * -1, Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
                     Next
@@ -154,7 +154,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     dbllw = 0
                     For lngcnt = intPaidLeavesbalanceColumn To intPaidLeaveColumn - 1
                         If blnPaidLeaveCustomizationLWCOALOD And Me.sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, lngcnt).Text = "LW" Then
-                            dbllw = Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text)
+                            dbllw = Math.Abs(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
                         End If
                         dbtotalleave = dbtotalleave + IIf(Val(sprAttaindenceReg_Sheet1.Cells(celRow, lngcnt).Text) < 0, Val(sprAttaindenceReg_Sheet1.Cells(celRow, lngcnt).Text) * -1, Val(sprAttaindenceReg_Sheet1.Cells(celRow, lngcnt).Text))
                     Next
