@@ -36,4 +36,25 @@ Public Class LeaveEncashmentPayTests
         Assert.Equal({"E1", "APR", "2", "1333.33"}, {register.Cells(0, 0).Text, register.Cells(0, 2).Text, CStr(register.Cells(0, 4).Value), CStr(register.Cells(0, 5).Value)})
         BrivoTra.My.MyProject.Forms.frmLeaveEncashment.Close()
     End Sub
+
+    ''' <summary>CL typed for an employee whose category has no CL in the leave structure: the entry is checked against
+    ''' his balance and the row worked out again, as for any other employee.</summary>
+    <Fact>
+    Public Sub LeaveTypedForACategoryWithoutThatLeaveIsCheckedAgainstTheBalance()
+        FormsOrg.Open()
+        FormsOrg.AddHraHead()
+        Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        Exec("Update [EmployeeInfo] Set Class='Staff' Where EmployeeId=1; Update [EmployeeInfo] Set Class='Workers' Where EmployeeId=2")
+        Exec("Insert Into [Organisation Leave Structure](DeductorAssesseeNo,FY,PaidLeave,CategoryName,AnnualLeaves,MonthlyLeaves) Values(@p0,@p1,'CL','Staff',12,2)", FormsOrg.AssesseeNo, fy)
+        Dim f = FormsOrg.PaymentScreen("APR")
+        Dim att = f.sprAttaindenceReg_Sheet1
+        Dim field = Function(name As String) CInt(f.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f))
+        Dim cl = Enumerable.Range(field("intPaidLeavesbalanceColumn"), field("intPaidLeaveColumn") - field("intPaidLeavesbalanceColumn")).First(Function(c) att.ColumnHeader.Cells(1, c).Text = "CL")
+        Dim ravi = Enumerable.Range(0, att.RowCount).First(Function(r) att.Cells(r, 1).Text.StartsWith("Ravi"))
+        att.Cells(ravi, cl).Text = "1"
+        Dim said = Answering(Sub() Org.Raise(f, "sprAttaindenceReg_EditChange", New EditorNotifyEventArgs(ravi, cl)))
+        Assert.Equal({"Maximum Leaves can be utilised are 0"}, said)
+        Assert.Equal(0.0, Val(att.Cells(ravi, cl).Text))
+        Answering(Sub() f.Close())
+    End Sub
 End Class
