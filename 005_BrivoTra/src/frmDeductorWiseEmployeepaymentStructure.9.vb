@@ -219,9 +219,10 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                                 totattend = totattend + VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, intAttLayOff).Text)
                                 leaveallowe = VB.IIf((VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, 4).Value) - totattend) <= 0, 0, VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, 4).Value) - totattend)
                                 leavesDebited = VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, 7).Text)
-                                ' Unlike the column 5 case, this difference is not floored at 0.
-                                sprAttaindenceReg_Sheet1.Cells(rw, 5).Value = leaveallowe - leavesDebited
-                                leavecreditvar = totattend + VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, 5).Value)
+                                ' Floored at 0 as in the other cases; column 7 is counted in the total below so
+                                ' an excess over the remaining days still warns.
+                                sprAttaindenceReg_Sheet1.Cells(rw, 5).Value = VB.IIf(leaveallowe - leavesDebited <= 0, 0, leaveallowe - leavesDebited)
+                                leavecreditvar = totattend + VB.Val(sprAttaindenceReg_Sheet1.Cells(rw, 5).Value) + leavesDebited
                                 'paiddays
                                 PaidLeaveOnDailyWagesPosition = VB.Split(sprAttaindenceReg_Sheet1.Cells(rw, 3).Text, ",")
                                 If UCase(PaidLeaveOnDailyWagesPosition(7)) = "ON DAILYWAGES" Then
