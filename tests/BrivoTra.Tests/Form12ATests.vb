@@ -48,6 +48,26 @@ Public Class Form12ATests
     End Sub
 
     <Fact>
+    Public Sub PensionShareGoesOnlyToThoseUnder58InCompletedYears()
+        Dim f = OpenForm()
+        Dim fy = Left(f.cboAY.Text, 4)
+        ' Asha is 60; Ravi turns 58 tomorrow, so he is still 57 and still pays into the pension fund.
+        Exec("Update [EmployeeInfo] Set DOB=@p0 Where EmployeeID=1", Today.AddYears(-60).ToString("dd/MM/yyyy"))
+        Exec("Update [EmployeeInfo] Set DOB=@p0 Where EmployeeID=2", Today.AddYears(-58).AddDays(1).ToString("dd/MM/yyyy"))
+        For Each s In {({1, 20000}), ({2, 10000})}
+            Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,Wages,PF,GrossSalary) Values(@p0,@p1,@p2,'APR',@p3,@p4,@p3)", FormsOrg.AssesseeNo, s(0), fy, s(1), s(1) * 0.12)
+        Next
+        f.cboMonth.Text = "APR"
+        f.btnNew.PerformClick()
+        f.txtChallanBranch.Text = "ALL"
+        Answering(Sub() f.btnFromComputation.PerformClick())
+        ' Pension (A/c 10) is 8.33% of Ravi's 10000; the employer's A/c 1 share is the rest of 12% of both wages.
+        Dim p = f.sprPartcularDetails_Sheet1
+        Assert.Equal({833.0, 2767}, {Val(p.Cells(1, 3).Text), Val(p.Cells(0, 3).Text)})
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub SaveNeedsNewAndACodeNumber()
         Dim f = OpenForm()
         f.cboMonth.Text = "APR"
