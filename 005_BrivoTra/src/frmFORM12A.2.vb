@@ -102,6 +102,8 @@ Partial Public Class frmForm12A
             ' PFState is null.
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'").Length > 0 Then
                 Me.dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'")(0).Item("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'")(0).Item("PFContributionRate"))
+            Else
+                Me.dblBranchPFContributionRate = 12
             End If
 
         End If

@@ -78,6 +78,8 @@ Partial Public Class frmForm12A
             End Select
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'").Length > 0 Then
                 dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'")(0)("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'")(0)("PFContributionRate"))
+            Else
+                dblBranchPFContributionRate = 12
             End If
         ElseIf chkRegistrationNoWise.Checked Then
             Select Case cboRegistrationNo.SelectedIndex
@@ -88,12 +90,16 @@ Partial Public Class frmForm12A
             End Select
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'").Length > 0 Then
                 dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'")(0)("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'")(0)("PFContributionRate"))
+            Else
+                dblBranchPFContributionRate = 12
             End If
         Else
             ' With neither filter checked, the rate comes from the master row whose PFState is
             ' null.
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'").Length > 0 Then
                 dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'")(0)("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'")(0)("PFContributionRate"))
+            Else
+                dblBranchPFContributionRate = 12
             End If
         End If
         sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
