@@ -67,7 +67,7 @@ Partial Public Class frmChallanForEmployeePF
 
             ' Only one filter applies: state first, then registration number, then the plain
             ' branch list. Each mode also picks the contribution rate. When no master row matches,
-            ' the rate keeps its earlier value.
+            ' the rate is 12.
             If chkStateWise.Checked = True Then
                 Select Case Trim(strListOfBrn)
                     Case "", "ALL"
@@ -87,6 +87,8 @@ Partial Public Class frmChallanForEmployeePF
                 If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'").Length > 0 Then
                     ' A null PFContributionRate in the matching master row falls back to 12.
                     dblBranchPFContributionRate = Val(IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'")(0).Item("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'")(0).Item("PFContributionRate")))
+                Else
+                    dblBranchPFContributionRate = 12
                 End If
             Else
 
@@ -104,6 +106,8 @@ Partial Public Class frmChallanForEmployeePF
 
                     If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'").Length > 0 Then
                         dblBranchPFContributionRate = Val(IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'")(0).Item("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'")(0).Item("PFContributionRate")))
+                    Else
+                        dblBranchPFContributionRate = 12
                     End If
 
 
@@ -120,6 +124,8 @@ Partial Public Class frmChallanForEmployeePF
                     ' the master row whose PFState is null.
                     If frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'").Length > 0 Then
                         dblBranchPFContributionRate = Val(IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'")(0).Item("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'")(0).Item("PFContributionRate")))
+                    Else
+                        dblBranchPFContributionRate = 12
                     End If
 
                 End If
