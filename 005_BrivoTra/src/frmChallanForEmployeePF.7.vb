@@ -255,64 +255,64 @@ Partial Public Class frmChallanForEmployeePF
 
     Private Sub txtEmployeeContShare1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEmployeeContShare1.KeyPress, txtEmployeeContShare2.KeyPress, txtEmployeeContShare3.KeyPress, txtEmployerContShare1.KeyPress, txtEmployerContShare2.KeyPress, txtEmployerContShare3.KeyPress, txtEmpoyerContShare4.KeyPress
         ' Asc(0) and Asc(9) turn the integers into the strings "0" and "9", giving 48 and 57, so
-        ' only the digits 0 to 9 pass. Any other key, including Backspace and a decimal point,
+        ' only the digits 0 to 9 and Backspace pass. Any other key, a decimal point included,
         ' becomes a null character and is dropped, which keeps these amounts whole numbers. The
         ' same test repeats in each KeyPress handler below.
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtADM1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtADM2.KeyPress, txtADM1.KeyPress, txtADM3.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtEER1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEEr6.KeyPress, txtEER5.KeyPress, txtEER4.KeyPress, txtEER3.KeyPress, txtEER2.KeyPress, txtEER1.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtESS1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtESS2.KeyPress, txtESS3.KeyPress, txtESS1.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtINSP1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtINSP2.KeyPress, txtINSP3.KeyPress, txtINSP1.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtIntOnSec2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtIntOnSec2.KeyPress, txtIntOnSecu1.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtMiscPaY1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtMiscPay2.KeyPress, txtMiscPay5.KeyPress, txtMiscPay6.KeyPress, txtMiscPay4.KeyPress, txtMiscPay3.KeyPress, txtMiscPaY1.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtPenalDamages1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPenalDamages6.KeyPress, txtpenalDamages4.KeyPress, txtPenalDamages3.KeyPress, txtPenalDameges2.KeyPress, txtPenalDamages1.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtTotalSubscriberAC1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtTotalSubscriberAc21.KeyPress, txtTotalSubscriberAc10.KeyPress, txtTotalSubscriberAC1.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
 
     Private Sub txtTotalWagesAC1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtTotalWagesAc21.KeyPress, txtTotalWagesAc10.KeyPress, txtTotalWagesAC1.KeyPress
-        If Not (Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Then
+        If Not ((Convert.ToInt16(e.KeyChar) >= Asc(0) And Convert.ToInt16(e.KeyChar) <= Asc(9)) Or e.KeyChar = ControlChars.Back) Then
             e.KeyChar = ChrW(0)
         End If
     End Sub
