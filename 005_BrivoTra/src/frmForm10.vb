@@ -169,7 +169,15 @@ Public Class frmForm10
             Next
             sqlCmdTPForms.CommandText = StrSql
             sqlCmdTPForms.CommandTimeout = 0
-            sqlCmdTPForms.ExecuteNonQuery()
+            Dim trnRows As SqlTransaction = cnTpForms.BeginTransaction()
+            Try
+                sqlCmdTPForms.Transaction = trnRows
+                sqlCmdTPForms.ExecuteNonQuery()
+                trnRows.Commit()
+            Catch
+                trnRows.Rollback()
+                Throw
+            End Try
             lblFiilFromSave.Visible = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
         Catch ex As Exception
