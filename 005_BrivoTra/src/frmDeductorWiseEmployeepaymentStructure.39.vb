@@ -37,7 +37,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                         ' subtracted again at the end. If several headers read "LW", only the last
                         ' one's value is kept.
                         If blnPaidLeaveCustomizationLWCOALOD And sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, lngcnt).Text = "LW" Then
-                            dbllw = Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text)
+                            dbllw = Math.Abs(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
                         End If
                         ' Negative leave entries count by their size, so -2 and 2 both add 2.
                         dblTotalLeaves = dblTotalLeaves + IIf(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text) < 0, Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text) * -1, Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
@@ -94,7 +94,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     Dim paidDay, workDay, PaidLeave As Double
                     For lngcnt = intPaidLeavesbalanceColumn To intPaidLeaveColumn - 1
                         If blnPaidLeaveCustomizationLWCOALOD And Me.sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, lngcnt).Text = "LW" Then
-                            dbllw = Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text)
+                            dbllw = Math.Abs(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
                         End If
                         dblTotalLeaves = dblTotalLeaves + IIf(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text) < 0, Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text) * -1, Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
                     Next
@@ -154,7 +154,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     dbllw = 0
                     For lngcnt = intPaidLeavesbalanceColumn To intPaidLeaveColumn - 1
                         If blnPaidLeaveCustomizationLWCOALOD And Me.sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, lngcnt).Text = "LW" Then
-                            dbllw = Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text)
+                            dbllw = Math.Abs(Val(sprAttaindenceReg_Sheet1.Cells(e.Row, lngcnt).Text))
                         End If
                         dbtotalleave = dbtotalleave + IIf(Val(sprAttaindenceReg_Sheet1.Cells(celRow, lngcnt).Text) < 0, Val(sprAttaindenceReg_Sheet1.Cells(celRow, lngcnt).Text) * -1, Val(sprAttaindenceReg_Sheet1.Cells(celRow, lngcnt).Text))
                     Next
@@ -164,10 +164,10 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     dbtotalleave = dbtotalleave + Val(sprAttaindenceReg_Sheet1.Cells(celRow, intAttLayOff).Text)
                     dbmonthdays = IIf(Val(sprAttaindenceReg_Sheet1.Cells(celRow, 4).Value) - dbtotalleave <= 0, 0, Val(sprAttaindenceReg_Sheet1.Cells(celRow, 4).Value) - dbtotalleave)
                     dblValuePrevious = Val(sprAttaindenceReg_Sheet1.Cells(celRow, 7).Text)
-                    ' Unlike the other cases, this result is not clamped at zero, so column 5 can
-                    ' go negative when column 7 exceeds the remaining days.
-                    sprAttaindenceReg_Sheet1.Cells(celRow, 5).Value = dbmonthdays - dblValuePrevious
-                    dblValueNow = dbtotalleave + Val(sprAttaindenceReg_Sheet1.Cells(celRow, 5).Value)
+                    ' As in the other cases, this result is clamped at zero; column 7 is counted in
+                    ' the total below so an excess over the remaining days still warns.
+                    sprAttaindenceReg_Sheet1.Cells(celRow, 5).Value = IIf(dbmonthdays - dblValuePrevious <= 0, 0, dbmonthdays - dblValuePrevious)
+                    dblValueNow = dbtotalleave + Val(sprAttaindenceReg_Sheet1.Cells(celRow, 5).Value) + dblValuePrevious
                     Dim strSplitemp, employeecode As Object
                     strSplitemp = Split(Me.sprAttaindenceReg_Sheet1.Cells(celRow, 3).Text, ",")
                     If UCase(strSplitemp(7)) = "ON DAILYWAGES" Then

@@ -137,7 +137,6 @@ Partial Public Class frmEmployeepayStructure
         If blnReadOnly = True And blnAdminLevel = False Then Exit Sub
         If cboFinancialYear.SelectedIndex = -1 Or cboMonth.SelectedIndex = -1 Then Exit Sub
         InsertPaymentRows()
-        blnPayStructureChanged = False
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
@@ -195,7 +194,7 @@ Partial Public Class frmEmployeepayStructure
         If sprPaymentStructure_Sheet1.Cells(intRow, 1).Text <> "" Or Val(sprPaymentStructure_Sheet1.Cells(intRow, 0).Text) > 0 Then
             sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn).Text = strLoginUserName
             sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn).Tag = "1"
-            sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 1).Text = System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss")
+            sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 1).Text = System.DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss")
             sprPaymentStructure_Sheet1.Cells(intRow, intSalaryModifiedByColumn + 2).Text = "Modified / Changed"
             blnPayStructureChanged = True
         End If

@@ -284,7 +284,7 @@ Partial Public Class frmEmployeepayStructure
                             Me.sprPaymentStructure_Sheet1.Cells(d, intHRAApplicable).Value = IIf(IsDBNull(rowCurrentRow("HRAApplicable")) = True, False, rowCurrentRow("HRAApplicable"))
                             Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn).Value = rowCurrentRow("LastModifiedBy").ToString
                             If IsDate(rowCurrentRow("LastModifiedOn").ToString) Then
-                                Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy hh:mm:ss")
+                                Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy HH:mm:ss")
                             End If
                             Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 2).Value = rowCurrentRow("Remark").ToString
                             If IIf(IsDBNull(rowCurrentRow("RentedHouse")) = True, False, rowCurrentRow("RentedHouse")) = True Then
@@ -414,7 +414,7 @@ Partial Public Class frmEmployeepayStructure
                             Me.sprPaymentStructure_Sheet1.Cells(d, intHRAApplicable).Value = IIf(IsDBNull(InrementToGiveManually.Select("MasterID=" & rowCurrentRow("MasterID").ToString & " And IncrementFlag=1")(0)("HRAApplicable")) = True, False, InrementToGiveManually.Select("MasterID=" & rowCurrentRow("MasterID").ToString & " And IncrementFlag=1")(0)("HRAApplicable"))
                             Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn).Value = rowCurrentRow("LastModifiedBy").ToString
                             If IsDate(rowCurrentRow("LastModifiedOn").ToString) Then
-                                Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy hh:mm:ss")
+                                Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy HH:mm:ss")
                             End If
                             Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 2).Value = rowCurrentRow("Remark").ToString
                             If IIf(IsDBNull(InrementToGiveManually.Select("MasterID=" & rowCurrentRow("MasterID").ToString & " And IncrementFlag=1")(0)("RentedHouse")) = True, False, InrementToGiveManually.Select("MasterID=" & rowCurrentRow("MasterID").ToString & " And IncrementFlag=1")(0)("RentedHouse")) = True Then
@@ -719,6 +719,7 @@ Partial Public Class frmEmployeepayStructure
                             Me.sprPaymentStructure_Sheet1.Cells(d, intBranchColumn).Text = rowCurrentRow("Designation").ToString
                     End Select
                     strArrFlag = Split(rowCurrentRow("FormulaChangedFlag").ToString, "$")
+                    Array.Sort(strArrFlag)
                     Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn).Tag = ""
                     Me.sprPaymentStructure_Sheet1.Cells(d, 4).Text = rowCurrentRow("PayGrade").ToString
                     Me.sprPaymentStructure_Sheet1.Cells(d, 5).Text = rowCurrentRow("RevisionWEFDate").ToString
@@ -777,7 +778,7 @@ Partial Public Class frmEmployeepayStructure
                     Me.sprPaymentStructure_Sheet1.Cells(d, intHRAApplicable).Value = IIf(IsDBNull(rowCurrentRow("HRAApplicable")) = True, False, rowCurrentRow("HRAApplicable"))
                     Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn).Value = rowCurrentRow("LastModifiedBy").ToString
                     If IsDate(rowCurrentRow("LastModifiedOn").ToString) Then
-                        Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy hh:mm:ss")
+                        Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 1).Value = CDate(rowCurrentRow("LastModifiedOn").ToString).ToString("dd/MM/yyyy HH:mm:ss")
                     End If
                     Me.sprPaymentStructure_Sheet1.Cells(d, intSalaryModifiedByColumn + 2).Value = rowCurrentRow("Remark").ToString
                     If IIf(IsDBNull(rowCurrentRow("RentedHouse")) = True, False, rowCurrentRow("RentedHouse")) = True Then
@@ -855,6 +856,8 @@ ExitHand:
             Exit Sub
 ErrHand:
             MsgBox("Error at frmEmployeePayStructure - LoadPayStructureNew :" & Err.Description, MsgBoxStyle.OkOnly)
+            grpProgBarload.Visible = False
+            Me.sprPaymentStructure.Enabled = True
             Resume ExitHand
         End If
     End Sub

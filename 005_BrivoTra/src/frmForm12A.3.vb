@@ -78,6 +78,8 @@ Partial Public Class frmForm12A
             End Select
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'").Length > 0 Then
                 dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'")(0)("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFState='" & cboState.Text & "'")(0)("PFContributionRate"))
+            Else
+                dblBranchPFContributionRate = 12
             End If
         ElseIf chkRegistrationNoWise.Checked Then
             Select Case cboRegistrationNo.SelectedIndex
@@ -88,12 +90,16 @@ Partial Public Class frmForm12A
             End Select
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'").Length > 0 Then
                 dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'")(0)("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("PFRegistrationNo='" & cboRegistrationNo.Text & "'")(0)("PFContributionRate"))
+            Else
+                dblBranchPFContributionRate = 12
             End If
         Else
             ' With neither filter checked, the rate comes from the master row whose PFState is
             ' null.
             If frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'").Length > 0 Then
                 dblBranchPFContributionRate = IIf(IsDBNull(frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'")(0)("PFContributionRate")), 12, frmOrganisationIndex.dsPFMaster.Tables(0).Select("ISNULL(PFState,'Null Column')='Null Column'")(0)("PFContributionRate"))
+            Else
+                dblBranchPFContributionRate = 12
             End If
         End If
         sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
@@ -111,11 +117,12 @@ Partial Public Class frmForm12A
         j = 0
         Do While sqlReaderTPForms.Read
             intAge = 0
-            ' A null DOB is replaced by today, which gives age 0. DateDiff by year counts year
-            ' boundaries crossed, so DOB 31-Dec-1966 checked on 1-Jan-2024 gives 58.
+            ' A null DOB is replaced by today, which gives age 0. The age counts completed years,
+            ' so DOB 31-Dec-1966 checked on 1-Jan-2024 gives 57.
             If IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB")) <> Nothing Then
                 If IsDate(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))) = True Then
                     intAge = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))), Today)
+                    If DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))).AddYears(intAge) > Today Then intAge = intAge - 1
                 End If
             End If
             dblNoOfDays = 0
@@ -179,6 +186,7 @@ Partial Public Class frmForm12A
             If IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB")) <> Nothing Then
                 If IsDate(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))) = True Then
                     intAge = DateDiff(DateInterval.Year, DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))), Today)
+                    If DateValue(IIf(IsDBNull(sqlReaderTPForms("DOB")) = True, DateTime.Now, sqlReaderTPForms("DOB"))).AddYears(intAge) > Today Then intAge = intAge - 1
                 End If
             End If
             j = j + 1
@@ -208,8 +216,8 @@ Partial Public Class frmForm12A
                 dblEPFDifference = dblEPFDifference + ((dblNoOfDays - 15000) * 0.0116)
             End If
             dblFPF = Math.Round(dblFPF) + Math.Round((dblPF + strVariablePFWagesComponent), 0)
-            ' 1250 is 8.33% of 15000, rounded, and it is added for every row in this pass.
-            dblEPF = Math.Round(dblEPF) + Math.Round(1250)
+            ' 1250 is 8.33% of 15000, rounded, and it is added for every row under age 58 in this pass.
+            If intAge < 58 Then dblEPF = Math.Round(dblEPF) + Math.Round(1250)
             j = j + 1
         Loop
         sqlReaderTPForms.Close()

@@ -5,6 +5,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmFormA
     Dim crFormA As FormA
+    Dim blnFormASaved As Boolean
     ''' <summary>
     ''' The form opens as an MDI child of frmTaxProMainForm.
     ''' </summary>
@@ -90,28 +91,31 @@ Public Class frmFormA
         SaveFormA()
         ' Reloading after save shows the "Filled From Saved Data" label and redisplays the fields
         ' from the stored row.
-        LoadFormA(intDeductorId)
+        If blnFormASaved Then LoadFormA(intDeductorId)
     End Sub
     ''' <summary>
     ''' Saving replaces the employer's row by deleting every FormA row for intDeductorId and then
-    ''' inserting one new row, so each DeductorID keeps a single saved copy. The two commands are
-    ''' separate, so if the insert throws, the delete has already run and the previous row is gone.
+    ''' inserting one new row, so each DeductorID keeps a single saved copy. The two commands run
+    ''' in one transaction, so if the insert throws, the delete is rolled back and the previous row stays.
     ''' </summary>
     Private Sub SaveFormA()
         Dim cmd As SqlCommand
+        Dim tran As SqlTransaction = Nothing
+        blnFormASaved = False
 
         Try
             Me.Cursor = Cursors.WaitCursor
 
+            tran = cnTpForms.BeginTransaction()
             StrSql = "DELETE FROM dbo.[FormA] WHERE DeductorID=@DeductorID"
-            cmd = New SqlCommand(StrSql, cnTpForms)
+            cmd = New SqlCommand(StrSql, cnTpForms, tran)
             cmd.Parameters.AddWithValue("@DeductorID", intDeductorId)
             cmd.ExecuteReader.Close()
 
             ' All values go in as the raw control text, including the masked dates, so the stored
             ' dates are strings in the same dd/MM/yyyy layout the masks show.
             StrSql = "INSERT INTO [FormA] (Seasonal,HeadOfficeName,HeadOfficeAddress1,HeadOfficeAddress2,HeadOfficeAddress3,NoOfEmpInHeadOffice,CAAddress1,CAAddress2,CAAddress3,MaxNoOfEmp,MaxEmpDate,EmpCoveredByAct,EstablishmentName,EstAddress1,EstAddress2,EstAddress3,EmployerName,EmployerDesignation,NoOfPersonsEmployed,NatureOfIndustry,DateOfOpening,Branch1Name,Branch2Name,Branch3Name,Branch1Address,Branch2Address,Branch3Address,Place,Date,DeductorID)  VALUES (@Seasonal, @HeadOfficeName, @HeadOfficeAddress1, @HeadOfficeAddress2, @HeadOfficeAddress3, @NoOfEmpInHeadOffice, @CAAddress1, @CAAddress2, @CAAddress3, @MaxNoOfEmp, @MaxEmpDate, @EmpCoveredByAct, @EstablishmentName, @EstAddress1, @EstAddress2, @EstAddress3, @EmployerName, @EmployerDesignation, @NoOfPersonsEmployed, @NatureOfIndustry, @DateOfOpening, @Branch1Name, @Branch2Name, @Branch3Name, @Branch1Address, @Branch2Address, @Branch3Address, @Place, @Date, @DeductorID)"
-            cmd = New SqlCommand(StrSql, cnTpForms)
+            cmd = New SqlCommand(StrSql, cnTpForms, tran)
             cmd.Parameters.AddWithValue("@Seasonal", cboWheatherSeasonal.Text)
             cmd.Parameters.AddWithValue("@HeadOfficeName", txtHeadOfficeName.Text)
             cmd.Parameters.AddWithValue("@HeadOfficeAddress1", txtHeadOfficeAddress.Text)
@@ -143,9 +147,12 @@ Public Class frmFormA
             cmd.Parameters.AddWithValue("@Date", txtDate.Text)
             cmd.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             cmd.ExecuteNonQuery()
+            tran.Commit()
+            blnFormASaved = True
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If tran IsNot Nothing AndAlso tran.Connection IsNot Nothing Then tran.Rollback()
             MsgBox(ex.ToString)
         Finally
             Me.Cursor = Cursors.Default

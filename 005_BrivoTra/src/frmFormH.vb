@@ -1,5 +1,6 @@
 Public Class frmFormH
     Dim crFormH As FormH
+    Dim blnFormHSaved As Boolean
     ''' <summary>
     ''' The form opens inside the main MDI window.
     ''' </summary>
@@ -123,6 +124,9 @@ Public Class frmFormH
         txtCertificateDate.Text = Format(Date.Today, "dd/MM/yyyy")
         txtAckDate.Text = Format(Date.Today, "dd/MM/yyyy")
         Call LoadReligenCombo("EmpReligen", "FormH", cboReligen)
+        If cboEmployeeName.SelectedIndex <> -1 Then
+            LoadFormH(intEmployeeId, intDeductorId)
+        End If
     End Sub
 
     Private Sub LoadFormH(ByVal intEmpID As Integer, ByVal intDedID As Integer)
@@ -177,12 +181,21 @@ Public Class frmFormH
                 End While
             Else
                 lblFiilFromSave.Visible = False
-                ' When no saved row exists, only the form-specific fields are cleared; the
+                ' When no saved row exists, the form-specific fields are cleared and the
+                ' establishment details and statement date go back to the defaults; the
                 ' employee-derived fields set by the caller stay.
                 ClearFields()
+                txtEstablishmentName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text
+                txtEmployerDesignation.Text = frmOrganisationIndex.txtDesignation.Text
+                txtEstablishmentAddress.Text = frmOrganisationIndex.txtAddress1.Text & ", " & frmOrganisationIndex.txtAddress2.Text
+                txtEstablishmentAddress2.Text = frmOrganisationIndex.txtAddress3.Text & ", " & frmOrganisationIndex.txtAddress4.Text
+                txtEstablishmentAddress3.Text = frmOrganisationIndex.cboCity.Text & ", " & frmOrganisationIndex.cboState.Text
+                txtStatemetDate.Text = Format(Date.Today, "dd/MM/yyyy")
 
             End If
         Catch ex As Exception
+            lblFiilFromSave.Visible = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
 
             ' The reader is closed here as well, so the connection is free even when the read
@@ -195,11 +208,13 @@ Public Class frmFormH
         ' Reloading after the save fills the screen from the stored row and turns on the "Filled
         ' From Saved Data" label.
         SaveFormH()
-        LoadFormH(intEmployeeId, intDeductorId)
+        If blnFormHSaved Then LoadFormH(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub SaveFormH()
         Dim cmdSave As SqlClient.SqlCommand
+        Dim trnSave As SqlClient.SqlTransaction = Nothing
+        blnFormHSaved = False
         Try
             Me.Cursor = Cursors.WaitCursor
 
@@ -208,7 +223,9 @@ Public Class frmFormH
             StrSql = "DELETE FROM " & _
                         "dbo.[FormH] WHERE DeductorID=" & intDeductorId.ToString & _
                         " AND EmployeeID=" & intEmployeeId.ToString & ""
+            trnSave = cnTpForms.BeginTransaction()
             cmdSave = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmdSave.Transaction = trnSave
             ' The DELETE runs through a reader that is closed at once, which frees the connection
             ' for the INSERT below.
             cmdSave.ExecuteReader.Close()
@@ -273,6 +290,7 @@ Public Class frmFormH
                             "@EmployeeID, " & _
                             "@DeductorID)"
             cmdSave = New SqlClient.SqlCommand(StrSql, cnTpForms)
+            cmdSave.Transaction = trnSave
             cmdSave.Parameters.AddWithValue("@NominationFiledDate", txtNomineeFiledDate.Text)
             cmdSave.Parameters.AddWithValue("@ReferenceNo", txtReferenceNo.Text)
             cmdSave.Parameters.AddWithValue("@NomineeRecordedDate", txtRecordingDate.Text)
@@ -303,10 +321,14 @@ Public Class frmFormH
             cmdSave.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             cmdSave.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             cmdSave.ExecuteNonQuery()
+            trnSave.Commit()
+            blnFormHSaved = True
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If trnSave IsNot Nothing AndAlso trnSave.Connection IsNot Nothing Then trnSave.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
             sqlReaderTPForms.Close()

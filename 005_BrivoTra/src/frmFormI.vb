@@ -1,5 +1,6 @@
 Public Class frmFormI
     Dim crFormI As FormI
+    Dim blnFormISaved As Boolean
 
     ''' <summary>
     ''' The form opens as an MDI child of the main form.
@@ -78,8 +79,8 @@ Public Class frmFormI
 
         ' Binding the table selects its first row, if it has any. That fires TextChanged, which
         ' fills the employee fields.
-        cboEmployeeName.DataSource = DTabEmpList
         cboEmployeeName.DisplayMember = DTabEmpList.Columns(0).ColumnName
+        cboEmployeeName.DataSource = DTabEmpList
         If cboEmployeeName.SelectedIndex <> -1 Then
             ' Column 7 is EmployeeId only because of its position in the SELECT above. Reordering
             ' that column list breaks this line and every index read in
@@ -94,6 +95,7 @@ Public Class frmFormI
         txtEstablishmentAddress3.Text = frmOrganisationIndex.cboCity.Text & ", " & frmOrganisationIndex.cboState.Text
         ' This format matches the ##/##/#### mask on txtDate.
         txtDate.Text = Format(Date.Today, "dd/MM/yyyy")
+        If cboEmployeeName.SelectedIndex <> -1 Then Call LoadFormI(intEmployeeId, intDeductorId)
     End Sub
 
     Private Sub LoadFormI(ByVal intEmpID As Integer, ByVal intDedID As Integer)
@@ -139,13 +141,18 @@ Public Class frmFormI
                     lblFiilFromSave.Visible = True
                 Loop
             Else
-                ' With no saved row, only the application-specific fields are cleared.
-                ' Register-derived fields and the establishment details stay as filled.
+                ' With no saved row, the application-specific fields are cleared.
+                ' Register-derived fields stay as filled; the establishment details and date are reset.
                 lblFiilFromSave.Visible = False
                 Call ClearFields()
+                txtEstablishmentName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text
+                txtEstablishmentAddress.Text = frmOrganisationIndex.txtAddress1.Text & ", " & frmOrganisationIndex.txtAddress2.Text
+                txtEstablishmentAddress2.Text = frmOrganisationIndex.txtAddress3.Text & ", " & frmOrganisationIndex.txtAddress4.Text
+                txtEstablishmentAddress3.Text = frmOrganisationIndex.cboCity.Text & ", " & frmOrganisationIndex.cboState.Text
+                txtDate.Text = Format(Date.Today, "dd/MM/yyyy")
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             ' The reader is closed even when the query or a field read throws.
             sqlReaderTPForms.Close()
@@ -156,15 +163,18 @@ Public Class frmFormI
         Call SaveFormI()
         ' Reloading after the save shows the stored values and sets the "Filled From Saved Data"
         ' label.
-        Call LoadFormI(intEmployeeId, intDeductorId)
+        If blnFormISaved Then Call LoadFormI(intEmployeeId, intDeductorId)
     End Sub
     Private Sub SaveFormI()
+        Dim trans As SqlClient.SqlTransaction = Nothing
+        blnFormISaved = False
         Try
             Cursor = Cursors.WaitCursor
+            trans = cnTpForms.BeginTransaction()
             ' Saving replaces rather than updates, so there is at most one FormI row per
             ' DeductorID and EmployeeID pair after each save.
             StrSql = "DELETE FROM dbo.[FormI] WHERE DeductorID=" & intDeductorId.ToString & " AND EmployeeID=" & intEmployeeId.ToString & ""
-            Dim CmdDel As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim CmdDel As New SqlClient.SqlCommand(StrSql, cnTpForms, trans)
             ' The reader is closed at once so the shared connection is free for the insert that
             ' follows.
             Dim dread As SqlClient.SqlDataReader = CmdDel.ExecuteReader()
@@ -179,7 +189,7 @@ Public Class frmFormI
             "@AppointmentDate, @TotalPeriodOfService, @TerminationDate, @ApplicationDate, " & _
             "@ApplicationPlace, @EmployeeID, @DeductorID)"
 
-            Dim CmdAddNew As New SqlClient.SqlCommand(StrSql, cnTpForms)
+            Dim CmdAddNew As New SqlClient.SqlCommand(StrSql, cnTpForms, trans)
             CmdAddNew.Parameters.AddWithValue("@WithEffectFrom", txtWthEffectFrom.Text)
             CmdAddNew.Parameters.AddWithValue("@AmountOfWages", txtAmountOdWages.Text)
             CmdAddNew.Parameters.AddWithValue("@AmountOfGratuityClaimed", txtAmountOfGratuityClaimed.Text)
@@ -204,10 +214,20 @@ Public Class frmFormI
             CmdAddNew.Parameters.AddWithValue("@EmployeeID", intEmployeeId.ToString)
             CmdAddNew.Parameters.AddWithValue("@DeductorID", intDeductorId.ToString)
             CmdAddNew.ExecuteNonQuery()
+            trans.Commit()
+            trans = Nothing
+            blnFormISaved = True
 
             MsgBox("Data Saved", MsgBoxStyle.Information)
 
         Catch ex As Exception
+            If trans IsNot Nothing Then
+                Try
+                    trans.Rollback()
+                Catch
+                End Try
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         Finally
             Cursor = Cursors.Default

@@ -78,6 +78,20 @@ Public Class EmployeeMasterTests
     End Sub
 
     <Fact>
+    Public Sub AnEmployeeImportedFromTheAttendanceSystemKeepsItsPhoneAndItsAttendancePassword()
+        EmployeeTests.OpenEmployees()
+        Dim imp = BrivoTra.My.MyProject.Forms.frmImportMasterData
+        imp.Show()
+        imp.sprEmployeeInfo_Sheet1.Cells(0, 0).Value = True
+        imp.sprEmployeeInfo_Sheet1.Cells(0, 2).Text = "Asha"
+        imp.sprEmployeeInfo_Sheet1.Cells(0, 17).Text = "9822012345" ' Phone No
+        imp.sprEmployeeInfo_Sheet1.Cells(0, 18).Text = "4711" ' Password
+        Assert.Empty(Answering(Sub() imp.butImportSelectedRecord.PerformClick()))
+        imp.Close()
+        Assert.Equal({"9822012345", "4711"}, {CStr(Scalar("Select CellNo From [EmployeeInfo] Where FirstName='Asha'")), CStr(Scalar("Select AttendancePassword From [EmployeeInfo] Where FirstName='Asha'"))})
+    End Sub
+
+    <Fact>
     Public Sub TheAttendanceIdIsSavedAndShownAgain()
         EmployeeTests.OpenEmployees()
         AddEmployee("Asha", "BIO-17")
@@ -150,5 +164,31 @@ Public Class EmployeeMasterTests
         Assert.Single(Answering(Sub() Click(Emp.PictureBox8), answer:="Yes"))
         Assert.Equal("Ravi", Scalar("Select FirstName From [EmployeeInfo]"))
         Assert.Equal(1, Emp.lstAssesseeDisplay.Items.Cast(Of ListViewItem)().Count(Function(i) Val(i.SubItems(2).Text) > 0))
+    End Sub
+    <Fact>
+    Public Sub ABankAccountTypedInTheEmployeeUpdateBankPanelIsSaved()
+        If Upd.Visible Then Upd.Close()
+        EmployeeTests.OpenEmployees()
+        AddEmployee("Asha")
+        Pick("Asha")
+        Emp.btnEmployeePFDetails.PerformClick()
+        Dim row = Upd.sprEmployeeInfo_Sheet1.ActiveRowIndex
+        GetType(BrivoTra.frmEmployeeInfoUpdate).GetMethod("sprEmployeeInfo_ButtonClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Upd, {Upd.sprEmployeeInfo, New FarPoint.Win.Spread.EditorNotifyEventArgs(row, 44)})
+        Upd.sprBankdetails_Sheet1.Cells(0, 0).Text = "State Bank"
+        Upd.sprBankdetails_Sheet1.Cells(0, 3).Text = "1122334455"
+        Assert.Equal({"Bank Details Modified Sucessfully"}, Answering(Sub() Upd.btnSaveBankDet.PerformClick()))
+        Upd.Close()
+        Assert.Equal("1122334455", Scalar("Select AccountNo From [DeductorBankDetails] Where AssesseeNo=@p0", AssesseeNo("Asha")))
+    End Sub
+    <Fact>
+    Public Sub AnEmployeeAddedAfterPickingOneOnHoldForABRYTakesNeitherFlag()
+        EmployeeTests.OpenEmployees()
+        AddEmployee("Asha")
+        Exec("Update [EmployeeInfo] Set EligibleForABRY=1, PaymentMode=4 Where FirstName='Asha'")
+        Emp.lstAssesseeDisplay.SelectedItems.Clear()
+        Pick("Asha")
+        Assert.True(Emp.chkABRYEligible.Checked And Emp.chkONHold.Checked)
+        AddEmployee("Ravi")
+        Assert.Equal("0 0", Scalar("Select Convert(nvarchar,EligibleForABRY) + ' ' + Convert(nvarchar,PaymentMode) From [EmployeeInfo] Where FirstName='Ravi'"))
     End Sub
 End Class

@@ -83,6 +83,50 @@ Public Class MonthlyPaymentTests
         Answering(Sub() f.Close())
     End Sub
 
+    <Fact>
+    Public Sub ASalaryChangedInALaterMonthWithFBPCarriedForwardIsSavedOnItsRow()
+        Answering(Sub() OpenAtApril().Close())
+        Exec("Update [Deductor Salary Structure] Set FBPCarryForward=1 Where AssesseeNo=@p0 And SalaryDetails='HRA'", FormsOrg.AssesseeNo)
+        Dim f = FormsOrg.PaymentScreen("MAY")
+        Org.Raise(f, "frmDeductorWiseEmployeepaymentStructure_KeyDown", New KeyEventArgs(Keys.F5))
+        Dim net = CInt(f.GetType().GetField("intNetsalaryColumn", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f))
+        f.sprpaymentSummary_Sheet1.Cells(0, net).Text = "20000" ' the net salary changed on the salary sheet, and the row saved again
+        Dim modify = f.GetType().GetMethod("ModifyDetails", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Answering(Sub() modify.Invoke(f, {0}))
+        Dim saved = From c In {"Count(*)", "Min(NetSalary)", "Max(NetSalary)"} Select CDbl(Scalar("Select " & c & " From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID=1 And SalMonth='MAY'", FormsOrg.AssesseeNo))
+        Assert.Equal({1.0, 20000.0, 20000.0}, saved) ' one row for MAY, holding the change
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TheArrearsOfAnEmployeeWithNoneShowNoRows()
+        Dim f = OpenAtApril()
+        Dim arrears = CInt(f.GetType().GetField("intAttArearsColumn", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f))
+        Answering(Sub() Org.Raise(f, "sprAttaindenceReg_ButtonClicked", New EditorNotifyEventArgs(0, arrears)))
+        Assert.Equal(0, f.sprArrears_Sheet1.RowCount)
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TheAttendanceOfAnEmployeeOfABranchWithAnApostropheIsSaved()
+        Answering(Sub() OpenAtApril().Close())
+        Exec("Insert Into [Employee Branch Info](DeductorAssesseeNo,BranchName,State) Values(@p0,'St. Mary''s Road','MAHARASHTRA')", FormsOrg.AssesseeNo)
+        Exec("Update [EmployeeInfo] Set Branch='St. Mary''s Road' Where DeductorId=@p0 And EmployeeId=1", FormsOrg.DeductorId)
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        Dim office = index.cboOfficeType.SelectedIndex
+        Answering(Sub() index.cboOfficeType.SelectedIndex = 0) ' an office whose branches are listed
+        Try
+            Dim f = FormsOrg.PaymentScreen("APR")
+            f.sprAttaindenceReg_Sheet1.Cells(0, 5).Text = "28" ' present days, typed
+            Org.Raise(f, "sprAttaindenceReg_EditChange", New EditorNotifyEventArgs(0, 5))
+            Answering(Sub() f.butSaveAttendanceDetails.PerformClick())
+            Assert.Equal(28.0, CDbl(Scalar("Select PresentDays From [Employee Attaindence Register] Where DeductorAssesseeNo=@p0 And EmployeeId=1 And MonthName='APR'", FormsOrg.AssesseeNo)))
+            Answering(Sub() f.Close())
+        Finally
+            Answering(Sub() index.cboOfficeType.SelectedIndex = office)
+        End Try
+    End Sub
+
     ''' <summary>A private function of the payment screen, run on a screen that is not shown.</summary>
     Private Shared Function Compute(name As String, ParamArray args As Object()) As Object
         Dim f As BrivoTra.frmDeductorWiseEmployeepaymentStructure = Nothing
