@@ -289,7 +289,7 @@ Partial Public Class frmMISReportNew
                                     Me.sprReport_Sheet1.Cells(rowcnt, 0).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
 
                                     rowcnt = rowcnt + 1
-                                    If rowcnt <= Me.sprReport_Sheet1.RowCount - 1 Then
+                                    If rowcnt >= Me.sprReport_Sheet1.RowCount - 1 Then
                                         Me.sprReport_Sheet1.RowCount = Me.sprReport_Sheet1.RowCount + 1
                                     End If
 
