@@ -301,6 +301,7 @@ Partial Public Class frmMISReportNew
                                         While sqlReaderTPForms.Read
                                             If RowNo >= sprReport_Sheet1.RowCount - 1 Then sprReport_Sheet1.RowCount += 1
                                             sprReport_Sheet1.Cells(RowNo, 0).Text = IIf(IsDBNull(sqlReaderTPForms.Item("DeducteeName")) = True, "", sqlReaderTPForms.Item("DeducteeName"))
+                                            sprReport_Sheet1.Cells(RowNo, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("PaymentDate")) = True, "", sqlReaderTPForms.Item("PaymentDate"))
                                             sprReport_Sheet1.Cells(RowNo, 2).Text = IIf(IsDBNull(sqlReaderTPForms.Item("DeductionDate")) = True, "", sqlReaderTPForms.Item("DeductionDate"))
                                             sprReport_Sheet1.Cells(RowNo, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("AmtPaidCredited")) = True, 0, sqlReaderTPForms.Item("AmtPaidCredited"))
                                             If IIf(IsDBNull(sqlReaderTPForms.Item("RateChangedStatus")) = True, 0, sqlReaderTPForms.Item("RateChangedStatus")) = 1 Then
