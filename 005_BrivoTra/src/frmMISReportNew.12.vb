@@ -147,7 +147,7 @@ Partial Public Class frmMISReportNew
         sprReport_Sheet1.Columns(4).Label = "BSR Code"
         sprReport_Sheet1.Columns(4).Tag = "BSRCode"
         sprReport_Sheet1.Columns(5).Label = "TDS"
-        sprReport_Sheet1.Columns(6).Tag = "IncomeTax"
+        sprReport_Sheet1.Columns(5).Tag = "IncomeTax"
         sprReport_Sheet1.Columns(5, 6).HorizontalAlignment = CellHorizontalAlignment.Right
         sprReport_Sheet1.Columns(6).Label = "Surcharge"
         sprReport_Sheet1.Columns(6).Tag = "Surcharge"
