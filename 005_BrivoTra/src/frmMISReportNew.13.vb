@@ -73,6 +73,10 @@ Partial Public Class frmMISReportNew
                         sprReport_Sheet1.Columns(intRow).Visible = True
                         sprReport_Sheet1.Columns(intRow).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(intRow).Label & "'")(0).Item("ColumnWidth")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(intRow).Label & "'")(0).Item("ColumnWidth"))
 
+                    Else
+
+                        sprReport_Sheet1.Columns(intRow).Visible = False
+
                     End If
 
                 End If
