@@ -151,7 +151,7 @@ Partial Public Class frmMISReportNew
         ElseIf blnSortEmployeeBySrNo = True Then
             StrSql = StrSql & " Order By A.SrNo,Y.MonthNo"
         Else
-            StrSql = StrSql & " Order By A.FirstName,Y.MonthNo"
+            StrSql = StrSql & " Order By A.FirstName,Y.EmployeeId,Y.MonthNo"
         End If
 
         CheckDatabaseConnection()
@@ -163,6 +163,7 @@ Partial Public Class frmMISReportNew
         ' A CommandTimeout of 0 lets the query run without a time limit.
         sqlCmdTPForms.CommandTimeout = 0
         sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+        Try
         strPreviousEmployeeId = ""
         If sqlReaderTPForms.HasRows = True Then
             Do While sqlReaderTPForms.Read
@@ -211,7 +212,12 @@ Partial Public Class frmMISReportNew
                 ColCounter = ColCounter + 1
             Loop
         End If
-        sqlReaderTPForms.Close()
+        Catch
+            Me.Cursor = Cursors.Default
+            Throw
+        Finally
+            sqlReaderTPForms.Close()
+        End Try
 
         ' Alternative names replace labels only after the data is filled. Column settings are then
         ' re-applied, so they are looked up by the displayed name.
