@@ -96,7 +96,7 @@ Partial Public Class frmMISReportNew
                                          frmOrganisationIndex.cboCity.Text & "," & _
                                          frmOrganisationIndex.cboState.Text & "/n" & _
                                          "/fz""11""/n/c/fb1" & Qualifier & "/fz""11""" & "/n" & "/c/fb0" & "/n"
-                        Case 30
+                        Case 30, 31
                             If CType(ChildTag, Int32) = 30 Then
                                 Header = "/fz""14""/fb1" _
                                             & "/c" & "REGISTER OF PAYMENT OF WAGES" _
@@ -173,8 +173,8 @@ Partial Public Class frmMISReportNew
             ' Row 0 is forced visible before printing, even if the screen view hid it.
             .ActiveSheet.Rows(0).Visible = True
 
-            sprActtiveSheet.PrintInfo.ShowColumnHeaders = True
-            sprActtiveSheet.PrintInfo.ShowRowHeaders = True
+            .ActiveSheet.PrintInfo.ShowColumnHeaders = True
+            .ActiveSheet.PrintInfo.ShowRowHeaders = True
             .ActiveSheet.PrintInfo.ShowGrid = True
             sprActtiveSheet = .ActiveSheet
             With sprActtiveSheet
