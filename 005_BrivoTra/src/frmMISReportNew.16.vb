@@ -207,17 +207,17 @@ Partial Public Class frmMISReportNew
 
                                         NoOfShift = Val(dtShift.Tables(0).Rows(0)("NoOfShift"))
                                         ' Half-month anchor: a day of 16 or later maps to the
-                                        ' 15th, anything earlier to the 1st. The 20th gives the
-                                        ' 15th; the 9th gives the 1st. The report date gets the
+                                        ' 16th, anything earlier to the 1st. The 20th gives the
+                                        ' 16th; the 9th gives the 1st. The report date gets the
                                         ' same treatment below, so both sides are compared as
                                         ' anchors.
                                         If dtRotationDate.Day >= 16 Then
-                                            WSFDate = dtRotationDate.AddDays(-(dtRotationDate.Day - 15))
+                                            WSFDate = dtRotationDate.AddDays(-(dtRotationDate.Day - 16))
                                         Else
                                             WSFDate = dtRotationDate.AddDays(-(dtRotationDate.Day) + 1)
                                         End If
                                         If RDate.Day >= 16 Then
-                                            WSTDate = RDate.AddDays(-(RDate.Day - 15))
+                                            WSTDate = RDate.AddDays(-(RDate.Day - 16))
                                         Else
                                             WSTDate = RDate.AddDays(-(RDate.Day) + 1)
                                         End If
@@ -271,7 +271,7 @@ Partial Public Class frmMISReportNew
                                         CurrentShift = dtShift.Tables(0).Rows(0)("CurrentShift")
                                         i = 0
                                         WSFDate = dtRotationDate.AddDays(-dtRotationDate.Day + 1)
-                                        While i < NoOfShift - 1
+                                        While i < NoOfShift
                                             If DateDiff(DateInterval.Month, WSFDate.AddMonths(1 * i), WSTDate) Mod (NoOfShift * 1) = 0 Then
                                                 shiftId = dtShift.Tables(0).Rows(CurrentShift - 1)("ShiftID")
                                                 shiftBranch = dtShift.Tables(0).Rows(CurrentShift - 1)("Branch")
@@ -283,20 +283,20 @@ Partial Public Class frmMISReportNew
                                     Case 3
                                         dtRotationDate = dtShift.Tables(0).Rows(0)("RotationDate")
                                         NoOfShift = Val(dtShift.Tables(0).Rows(0)("NoOfShift"))
-                                        ' Ten-day anchor: days 11 to 20 map to the 10th, 21 onward
-                                        ' to the 20th, earlier days to the 1st. The 14th gives the
-                                        ' 10th; the 25th gives the 20th.
+                                        ' Ten-day anchor: days 11 to 20 map to the 11th, 21 onward
+                                        ' to the 21st, earlier days to the 1st. The 14th gives the
+                                        ' 11th; the 25th gives the 21st.
                                         If dtRotationDate.Day >= 11 And dtRotationDate.Day < 21 Then
-                                            WSFDate = dtRotationDate.AddDays(-(dtRotationDate.Day - 10))
+                                            WSFDate = dtRotationDate.AddDays(-(dtRotationDate.Day - 11))
                                         ElseIf dtRotationDate.Day >= 21 Then
-                                            WSFDate = dtRotationDate.AddDays(-(dtRotationDate.Day - 20))
+                                            WSFDate = dtRotationDate.AddDays(-(dtRotationDate.Day - 21))
                                         Else
                                             WSFDate = dtRotationDate.AddDays(-(dtRotationDate.Day) + 1)
                                         End If
                                         If RDate.Day >= 11 And RDate.Day < 21 Then
-                                            WSTDate = RDate.AddDays(-(RDate.Day - 10))
+                                            WSTDate = RDate.AddDays(-(RDate.Day - 11))
                                         ElseIf RDate.Day >= 21 Then
-                                            WSTDate = RDate.AddDays(-(RDate.Day - 20))
+                                            WSTDate = RDate.AddDays(-(RDate.Day - 21))
                                         Else
                                             WSTDate = RDate.AddDays(-(RDate.Day) + 1)
                                         End If
@@ -376,6 +376,7 @@ Partial Public Class frmMISReportNew
 
                     ' Shift names come from ShiftMaster by ShiftID and the slot's Branch. With no
                     ' matching entry the employee row still appears, with the shift columns blank.
+                    shiftBranch = Replace(shiftBranch, "'", "''")
                     If dtShiftName.Tables(0).Select("ShiftID=" & shiftId.ToString & " And BranchName='" & shiftBranch & "'").Length > 0 Then
                         sprReport_Sheet1.Cells(shiftrow, 7).Text = IIf(IsDBNull(dtShiftName.Tables(0).Select("ShiftID=" & shiftId.ToString & " And BranchName='" & shiftBranch & "'")(0)("ShiftName")), "", dtShiftName.Tables(0).Select("ShiftID=" & shiftId.ToString & " And BranchName='" & shiftBranch & "'")(0)("ShiftName"))
                         ' 12-hour clock with AM/PM.
