@@ -75,9 +75,9 @@ Partial Public Class frmMISReportNew
         sprReport_Sheet1.Columns(14).Tag = "Int80GG"
 
         ' The INNER JOIN drops employees who have no declaration row for this deductor and year.
-        ' SQL Server's default null concatenation makes EmpName NULL when FirstName or LastName is
+        ' SQL Server's default null concatenation makes EmpName NULL when FirstName is
         ' NULL, so that cell shows blank.
-        TPFormMain.StrSql = "Select Branch,Department,EmpID,(FIrstName+' '+IsNull(MiddleName,'')+' '+LastName ) as EmpName,B.* " &
+        TPFormMain.StrSql = "Select Branch,Department,EmpID,(FIrstName+' '+IsNull(MiddleName,'')+' '+IsNull(LastName,'') ) as EmpName,B.* " &
                             "From [EmployeeInfo]  " &
                             "INNER JOIN (Select EmployeeID As edID,OtherIncome1,OtherIncome2,OtherDesc1,OtherDesc2,Int80CCE,  " &
                             "Int80D,Int80DD,Int80DDB,Int80E,Int80G,Int80GG " &
@@ -201,9 +201,8 @@ Partial Public Class frmMISReportNew
                     'Set Height
                     For intSummaryColumn = 0 To sprReport.ActiveSheet.NonEmptyRowCount - 1
                         ' Row height and font come from the first saved row for this report and
-                        ' are written again for each matched column. Whichever branch runs for the
-                        ' last column decides the final font and heights. An unlisted last column
-                        ' resets them to 20 and 9 pt.
+                        ' are written again for each column, listed or not. Without saved values
+                        ' they fall back to 20 and 9 pt.
                         If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportRowHeight")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportRowHeight")) > 0 Then
                             sprReport.ActiveSheet.Rows(intSummaryColumn).Height = dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportRowHeight")
                         Else
@@ -234,11 +233,19 @@ Partial Public Class frmMISReportNew
 
                     'Set Height
                     For intSummaryColumn = 0 To sprReport.ActiveSheet.NonEmptyRowCount - 1
-                        sprReport.ActiveSheet.Rows(intSummaryColumn).Height = 20
+                        If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportRowHeight")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportRowHeight")) > 0 Then
+                            sprReport.ActiveSheet.Rows(intSummaryColumn).Height = dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportRowHeight")
+                        Else
+                            sprReport.ActiveSheet.Rows(intSummaryColumn).Height = 20
+                        End If
                     Next
 
                     'Set FontSize
-                    sprReport.Font = New Font("Microsoft Sans Serif", 9, sprReport.Font.Style, GraphicsUnit.Point, 0)
+                    If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportFont")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportFont")) > 0 Then
+                        sprReport.Font = New Font(sprReport.Font.Name, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "")(0)("ReportFont"), sprReport.Font.Style, GraphicsUnit.Point, 0)
+                    Else
+                        sprReport.Font = New Font("Microsoft Sans Serif", 9, sprReport.Font.Style, GraphicsUnit.Point, 0)
+                    End If
                 End If
             Next
         End If
