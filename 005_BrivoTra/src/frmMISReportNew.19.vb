@@ -216,7 +216,7 @@ Partial Public Class frmMISReportNew
                         sprReport_Sheet1.Cells(cntRow, 6).Text = 0
                         sprReport_Sheet1.Cells(cntRow, 7).Text = 0
                         sprReport_Sheet1.Cells(cntRow, 8).Text = dblAdvDue
-                        sprReport_Sheet1.Cells(cntRow, 9).Text = dtEmpInfo.Select("EmployeeID =" & strREmpId)(0)("LeavingDate")
+                        sprReport_Sheet1.Cells(cntRow, 9).Text = IIf(IsDBNull(dtEmpInfo.Select("EmployeeID =" & strREmpId)(0)("LeavingDate")) = True, "", dtEmpInfo.Select("EmployeeID =" & strREmpId)(0)("LeavingDate"))
                         cntRow += 1
                     End If
 
@@ -269,7 +269,7 @@ Partial Public Class frmMISReportNew
                         ' the same month name and FY. Deductions with no matching salary row are
                         ' left out of the deducted total.
                         If dtAdvAdjusted.Select("EmployeeID = " & strREmpId & " And Month = '" & RCaption & "' And MonAdvID =" & intRMonth.ToString).Length > 0 And dtSalary.Select("EmployeeID = " & strREmpId & " And SalMonth = '" & RCaption & "' And FY ='" & RCurrFY & "'").Length > 0 Then
-                            dblTmp = dblTmp + dtAdvAdjusted.Select("EmployeeID = " & strREmpId & " And Month = '" & RCaption & "' And MonAdvID =" & intRMonth.ToString)(0)("AdjustedAmount")
+                            dblTmp = dblTmp + dtAdvAdjusted.Select("EmployeeID = " & strREmpId & " And MonAdvID =" & intRMonth.ToString)(cntCaptionAdv)("AdjustedAmount")
                         End If
                     Next
                     'Advance Taken & Not adjusted according to Cash Adv. for Cash, Modifiy report need to check for the cash adv. remaining after the cash/cheque adjusted
