@@ -104,7 +104,7 @@ Partial Public Class frmMISReportNew
       sqlReaderTPForms.Close()
 
       sqlCmdTPForms = Nothing
-      cboOrganizationName.SelectedIndex = intSelectedIndex
+      If cboOrganizationName.Items.Count > 0 Then cboOrganizationName.SelectedIndex = intSelectedIndex
 
       ' These defaults stay in force when no FY range row exists for the deductor.
       blnExcludeFraction = False
