@@ -8,8 +8,8 @@ Partial Public Class frmMISReportNew
         Dim intColumnCtr As Integer
         Dim strColumnName As String
 
-        ' Any error jumps to L0, which closes the reader and restores the cursor. The sheet is
-        ' left partly filled and no message is shown.
+        ' Any error jumps to L0, which closes the reader, restores the cursor and shows the error
+        ' message. The sheet is left partly filled.
         On Error GoTo L0
 
         ParentTag = ToolStripDropDownButton1.Tag
@@ -191,6 +191,10 @@ L0:
         End If
 
         Me.Cursor = Cursors.Default
+
+        If Err.Number <> 0 Then
+            MsgBox("The yearly salary summary could not be completed. " & Err.Description, MsgBoxStyle.Exclamation)
+        End If
 
     End Sub
 
