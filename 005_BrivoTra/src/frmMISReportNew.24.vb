@@ -36,14 +36,14 @@ Partial Public Class frmMISReportNew
 
         Cursor = Cursors.Default
         ' Maps the combo position to a month number. When the list begins with "MAR", index 0
-        ' gives 3 and a sum of 10 or 11 is folded to 1 or 2. Otherwise index 0 gives 4, and sums
+        ' gives 3 and a sum of 13 or 14 is folded to 1 or 2. Otherwise index 0 gives 4, and sums
         ' of 13, 14 and 15 fold to 1, 2 and 3.
         Select Case UCase(cboMonth.Items(0))
             Case "MAR"
                 intRowNo = cboMonth.SelectedIndex + 3
-                If intRowNo = 10 Then
+                If intRowNo = 13 Then
                     intRowNo = 1
-                ElseIf intRowNo = 11 Then
+                ElseIf intRowNo = 14 Then
                     intRowNo = 2
                 End If
 
@@ -252,16 +252,16 @@ Partial Public Class frmMISReportNew
                     Dim assesseeNumber As String = "-1"
                     ' JoinDate and LeavingDate are text in dd/MM/yyyy form: characters 4–5 are the
                     ' month and the last four are the year. The month is padded, so month 4
-                    ' compares as '04'. A row is kept only when both month and year differ from
-                    ' the report month and @FY. A null date makes the test unknown and drops the
+                    ' compares as '04'. A row is dropped only when a date's month and year both
+                    ' match the report month and @FY. A null date is read as blank and keeps the
                     ' row.
                     TPFormMain.StrSql = "Select P.AssesseeNo,P.DeductorAssesseeNo,(P.FirstName+' '+P.MiddleName+' '+P.LastName) as OrgName,P.Branch, P.Department,P.EmployementType, Sum(P.GrossSalary) AS GrossSalary, Count(P.EmployeeID) As Cnt " _
                         & "From  (Select X.* , Y.* From " _
                         & "(Select DeductorID,AssesseeNo, FirstName, MiddleName, LastName from  [DeductorInfo]) as X Left Join (Select A.EmployeeID,A.DeductorAssesseeNo,A.GrossSalary,B.Branch, " _
                         & " B.Department,EmployementType From [Monthly Salary Details]as A Left Join [EmployeeInfo] as B  On A.EmployeeID = B.EmployeeID " _
                         & "Where A.FY=@FY And A.SalMonth=@SalMonth " _
-                        & " And Right(Left(JoinDate,5),2)<>'" + IIf(Len(intRowNo.ToString) = 1, "0" & intRowNo.ToString, intRowNo.ToString) + "' And Right(JoinDate,4)<>@FY " _
-                        & " And Right(Left(LeavingDate,5),2)<>'" + IIf(Len(intRowNo.ToString) = 1, "0" & intRowNo.ToString, intRowNo.ToString) + "' And Right(LeavingDate,4)<>@FY "
+                        & " And Not (Right(Left(IsNull(JoinDate,''),5),2)='" + IIf(Len(intRowNo.ToString) = 1, "0" & intRowNo.ToString, intRowNo.ToString) + "' And Right(IsNull(JoinDate,''),4)=@FY) " _
+                        & " And Not (Right(Left(IsNull(LeavingDate,''),5),2)='" + IIf(Len(intRowNo.ToString) = 1, "0" & intRowNo.ToString, intRowNo.ToString) + "' And Right(IsNull(LeavingDate,''),4)=@FY) "
                     ' Show_R keeps rows with ERUA 1 or null, and Show_U keeps only 0. Any other
                     ' setting adds no filter.
                     Select Case frmOrganisationIndex.varRUSDA
@@ -288,9 +288,9 @@ Partial Public Class frmMISReportNew
                     Rowtotal = -1
 
                     For intColNo = 0 To dsStaffPosition.Tables(0).Rows.Count - 1
-                        ' A new sheet row starts only when both the organisation number and the
-                        ' branch differ from the previous row; totals restart with it.
-                        If assesseeNumber <> dsStaffPosition.Tables(0).Rows(intColNo).Item("AssesseeNo") And branchname <> IIf(IsDBNull(dsStaffPosition.Tables(0).Rows(intColNo).Item("Branch")), DBNull.Value.ToString, dsStaffPosition.Tables(0).Rows(intColNo).Item("Branch")) Then
+                        ' A new sheet row starts when either the organisation number or the
+                        ' branch differs from the previous row; totals restart with it.
+                        If assesseeNumber <> dsStaffPosition.Tables(0).Rows(intColNo).Item("AssesseeNo") Or branchname <> IIf(IsDBNull(dsStaffPosition.Tables(0).Rows(intColNo).Item("Branch")), DBNull.Value.ToString, dsStaffPosition.Tables(0).Rows(intColNo).Item("Branch")) Then
                             Rowtotal = Rowtotal + 1
                             intTotal = 0
                             dblGrossTotal = 0
@@ -307,7 +307,7 @@ Partial Public Class frmMISReportNew
                         If branchname = "NULL" Then
                             strSearchString = "AssesseeNo=" & assesseeNumber.ToString & " And Branch Is Null"
                         Else
-                            strSearchString = "AssesseeNo=" & assesseeNumber.ToString & " And Branch ='" & branchname & "'"
+                            strSearchString = "AssesseeNo=" & assesseeNumber.ToString & " And Branch ='" & branchname.Replace("'", "''") & "'"
                         End If
 
                         If dsStaffPosition.Tables(0).Select(strSearchString).Length > 0 Then
@@ -318,9 +318,9 @@ Partial Public Class frmMISReportNew
                             For j As Long = 4 To sprReport_Sheet1.ColumnCount - 9 Step 2
                                 strValue = Split(sprReport_Sheet1.ColumnHeader.Cells(0, j).Tag, ":", -1)
                                 If branchname = "NULL" Then
-                                    strSearchString = "AssesseeNo=" & assesseeNumber.ToString & " And Branch Is Null And EmployementType='" & strValue(0) & "' And Department='" & strValue(1) & "'"
+                                    strSearchString = "AssesseeNo=" & assesseeNumber.ToString & " And Branch Is Null And EmployementType='" & CStr(strValue(0)).Replace("'", "''") & "' And Department='" & CStr(strValue(1)).Replace("'", "''") & "'"
                                 Else
-                                    strSearchString = "AssesseeNo=" & assesseeNumber.ToString & " And Branch='" & branchname & "'" & "And EmployementType='" & strValue(0) & "' And Department='" & strValue(1) & "'"
+                                    strSearchString = "AssesseeNo=" & assesseeNumber.ToString & " And Branch='" & branchname.Replace("'", "''") & "'" & "And EmployementType='" & CStr(strValue(0)).Replace("'", "''") & "' And Department='" & CStr(strValue(1)).Replace("'", "''") & "'"
                                 End If
                                 If dsStaffPosition.Tables(0).Select(strSearchString).Length > 0 Then
                                     sprReport_Sheet1.Cells(Rowtotal, j + 1).Text = IIf(IsDBNull(dsStaffPosition.Tables(0).Select(strSearchString)(0).Item("GrossSalary")), 0, dsStaffPosition.Tables(0).Select(strSearchString)(0).Item("GrossSalary"))
@@ -344,7 +344,7 @@ Partial Public Class frmMISReportNew
                             ' adjacent, and the query sets no Order By.
                             intColNo = intColNo + dsStaffPosition.Tables(0).Select("AssesseeNo=" & assesseeNumber.ToString & " And Branch Is Null").Length
                         Else
-                            intColNo = intColNo + dsStaffPosition.Tables(0).Select("AssesseeNo=" & assesseeNumber.ToString & " And Branch='" & branchname & "'").Length
+                            intColNo = intColNo + dsStaffPosition.Tables(0).Select("AssesseeNo=" & assesseeNumber.ToString & " And Branch='" & branchname.Replace("'", "''") & "'").Length
                         End If
                         intColNo = intColNo - 1
                     Next
@@ -502,8 +502,8 @@ Partial Public Class frmMISReportNew
                         & " (Select A.DeductorAssesseeNo,A.EmployeeID,B.Branch,B.Class,B.EmployementType,B.Department,A.GrossSalary From [Monthly Salary Details] A,[EmployeeInfo] B Where  " _
                         & " A.Fy=@FY And A.SalMonth=@SalMonth " _
                         & "And A.EmployeeID=B.EmployeeID And  Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') " _
-                        & "then '" & Format(DateValue(strFromDate).AddDays(-1), "dd/MM/yyyy") & "' end,103) >='" & Format(DateValue(strFromDate), "MM/dd/yyyy") & "' And " _
-                        & " Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') then '" & Format(DateValue(strToDate).AddDays(-1), "dd/MM/yyyy") & "' end,103) <='" & Format(DateValue(strToDate), "MM/dd/yyyy") & "'"
+                        & "then '" & Format(DateValue(strFromDate).AddDays(-1), "dd/MM/yyyy") & "' else LeavingDate end,103) >='" & Format(DateValue(strFromDate), "MM/dd/yyyy") & "' And " _
+                        & " Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') then '" & Format(DateValue(strToDate).AddDays(-1), "dd/MM/yyyy") & "' else LeavingDate end,103) <='" & Format(DateValue(strToDate), "MM/dd/yyyy") & "'"
                     Select Case frmOrganisationIndex.varRUSDA
                         Case frmOrganisationIndex.RUSDA.Show_R
                             TPFormMain.StrSql = TPFormMain.StrSql & " And (ERUA=1 Or ERUA Is Null)"
@@ -551,6 +551,7 @@ Partial Public Class frmMISReportNew
                     sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                     sqlCmdTPForms.Parameters.AddWithValue("@SalMonth", cboMonth.Text)
                     sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+                    Try
                     If sqlReaderTPForms.HasRows = True Then
                         intColNo = 0
                         Do While sqlReaderTPForms.Read
@@ -574,7 +575,7 @@ Partial Public Class frmMISReportNew
                             ' an empty literal never equals a null in DataTable.Select, so such
                             ' groups find no match. Groups present only among joiners or leavers
                             ' get no row, since rows come only from this reader.
-                            strSearchString = "AssesseeNo=" & sqlReaderTPForms("AssesseeNo").ToString & " And Branch='" & sprReport_Sheet1.Cells(intColNo, 1).Text & "' And  Class='" & sprReport_Sheet1.Cells(intColNo, 2).Text & "' And EmployementType='" & sprReport_Sheet1.Cells(intColNo, 3).Text & "' And  Department='" & sprReport_Sheet1.Cells(intColNo, 4).Text & "'"
+                            strSearchString = "AssesseeNo=" & sqlReaderTPForms("AssesseeNo").ToString & " And Branch='" & sprReport_Sheet1.Cells(intColNo, 1).Text.Replace("'", "''") & "' And  Class='" & sprReport_Sheet1.Cells(intColNo, 2).Text.Replace("'", "''") & "' And EmployementType='" & sprReport_Sheet1.Cells(intColNo, 3).Text.Replace("'", "''") & "' And  Department='" & sprReport_Sheet1.Cells(intColNo, 4).Text.Replace("'", "''") & "'"
                             If dsNewJoinEmployee.Tables(0).Select(strSearchString).Length > 0 Then
                                 sprReport_Sheet1.Cells(intColNo, 7).Text = IIf(IsDBNull(dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("EmployeeCount")), 0, dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("EmployeeCount"))
                                 sprReport_Sheet1.Cells(intColNo, 8).Text = IIf(IsDBNull(dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("GrossSalary")), 0, dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("GrossSalary"))
@@ -598,7 +599,9 @@ Partial Public Class frmMISReportNew
                             intColNo = intColNo + 1
                         Loop
                     End If
+                    Finally
                     sqlReaderTPForms.Close()
+                    End Try
 
                     For intColNo = 0 To sprReport_Sheet1.ColumnCount - 1
                         If sprReport_Sheet1.ColumnHeader.Cells(1, intColNo).Text = "" Then
@@ -658,6 +661,7 @@ Partial Public Class frmMISReportNew
                 sqlCmdTPForms = New SqlCommand(TPFormMain.StrSql, cnTpForms)
                 sqlCmdTPForms.CommandTimeout = 0
                 sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+                Try
 
                 ' Class pairs start after the organisation and branch columns.
                 intColNo = 2
@@ -677,7 +681,9 @@ Partial Public Class frmMISReportNew
                     intColNo = intColNo + 2
                 Loop
 
+                Finally
                 sqlReaderTPForms.Close()
+                End Try
                 sqlCmdTPForms = Nothing
 
                 ' intGrandColNo marks the New Employee pair. Left Employee follows at +2 and Gross
@@ -763,8 +769,8 @@ Partial Public Class frmMISReportNew
                         & " (Select A.DeductorAssesseeNo,A.EmployeeID,B.Branch,B.Class,B.EmployementType,B.Department,A.GrossSalary From [Monthly Salary Details] A,[EmployeeInfo] B Where  " _
                         & " A.Fy=@FY And A.SalMonth=@SalMonth " _
                         & "And A.EmployeeID=B.EmployeeID And  Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') " _
-                        & "then '" & Format(DateValue(strFromDate).AddDays(-1), "dd/MM/yyyy") & "' end,103) >='" & Format(DateValue(strFromDate), "MM/dd/yyyy") & "' And " _
-                        & " Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') then '" & Format(DateValue(strToDate).AddDays(-1), "dd/MM/yyyy") & "' end,103) <='" & Format(DateValue(strToDate), "MM/dd/yyyy") & "'"
+                        & "then '" & Format(DateValue(strFromDate).AddDays(-1), "dd/MM/yyyy") & "' else LeavingDate end,103) >='" & Format(DateValue(strFromDate), "MM/dd/yyyy") & "' And " _
+                        & " Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') then '" & Format(DateValue(strToDate).AddDays(-1), "dd/MM/yyyy") & "' else LeavingDate end,103) <='" & Format(DateValue(strToDate), "MM/dd/yyyy") & "'"
                     Select Case frmOrganisationIndex.varRUSDA
                         Case frmOrganisationIndex.RUSDA.Show_R
                             TPFormMain.StrSql = TPFormMain.StrSql & " And (ERUA=1 Or ERUA Is Null)"
@@ -787,6 +793,7 @@ Partial Public Class frmMISReportNew
                     Dim strBranchName As String = ""
                     Dim strNewOrgName As String = ""
                     Dim strNewBranchName As String = ""
+                    Dim strAssesseeNo As String = ""
 
                     TPFormMain.StrSql = "Select S.AssesseeNo,S.OrgName,s.Branch,S.Class  ,Sum(S.GrossSalary) " _
                         & "as GrossSalary,Count(S.EmployeeID) AS EmployeeCount From " _
@@ -814,6 +821,7 @@ Partial Public Class frmMISReportNew
                     sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                     sqlCmdTPForms.Parameters.AddWithValue("@SalMonth", cboMonth.Text)
                     sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+                    Try
                     If sqlReaderTPForms.HasRows = True Then
 
                         intColNo = 0
@@ -841,7 +849,7 @@ Partial Public Class frmMISReportNew
                                 ' must therefore arrive grouped by organisation and branch; the
                                 ' query groups but sets no Order By.
                                 If strBranchName <> strNewBranchName Or strOrgName <> strNewOrgName Then
-                                    strSearchString = "AssesseeNo=" & sqlReaderTPForms("AssesseeNo").ToString & " And Branch='" & sprReport_Sheet1.Cells(intColNo, 1).Text & "'"
+                                    strSearchString = "AssesseeNo=" & strAssesseeNo & " And Branch='" & sprReport_Sheet1.Cells(intColNo, 1).Text & "'"
                                     If dsNewJoinEmployee.Tables(0).Select(strSearchString).Length > 0 Then
                                         sprReport_Sheet1.Cells(intColNo, intGrandColNo).Text = IIf(IsDBNull(dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("EmployeeCount")), 0, dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("EmployeeCount"))
                                         sprReport_Sheet1.Cells(intColNo, intGrandColNo + 1).Text = IIf(IsDBNull(dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("GrossSalary")), 0, dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("GrossSalary"))
@@ -868,6 +876,7 @@ Partial Public Class frmMISReportNew
                             End If
                             strBranchName = strNewBranchName
                             strOrgName = strNewOrgName
+                            strAssesseeNo = sqlReaderTPForms("AssesseeNo").ToString
                             sprReport_Sheet1.Cells(intColNo, 0).Text = strNewOrgName
                             sprReport_Sheet1.Cells(intColNo, 1).Text = strNewBranchName
                             Rowtotal = 2
@@ -886,9 +895,26 @@ Partial Public Class frmMISReportNew
                             Next
 
                         Loop
+                        strSearchString = "AssesseeNo=" & strAssesseeNo & " And Branch='" & sprReport_Sheet1.Cells(intColNo, 1).Text & "'"
+                        If dsNewJoinEmployee.Tables(0).Select(strSearchString).Length > 0 Then
+                            sprReport_Sheet1.Cells(intColNo, intGrandColNo).Text = IIf(IsDBNull(dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("EmployeeCount")), 0, dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("EmployeeCount"))
+                            sprReport_Sheet1.Cells(intColNo, intGrandColNo + 1).Text = IIf(IsDBNull(dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("GrossSalary")), 0, dsNewJoinEmployee.Tables(0).Select(strSearchString)(0).Item("GrossSalary"))
+                            intTotal = intTotal + sprReport_Sheet1.Cells(intColNo, intGrandColNo).Value
+                            dblGrossTotal = dblGrossTotal + sprReport_Sheet1.Cells(intColNo, intGrandColNo + 1).Value
+                        End If
+                        If dsLeftEmployee.Tables(0).Select(strSearchString).Length > 0 Then
+                            sprReport_Sheet1.Cells(intColNo, intGrandColNo + 2).Text = IIf(IsDBNull(dsLeftEmployee.Tables(0).Select(strSearchString)(0).Item("EmployeeCount")), 0, dsLeftEmployee.Tables(0).Select(strSearchString)(0).Item("EmployeeCount"))
+                            sprReport_Sheet1.Cells(intColNo, intGrandColNo + 3).Text = IIf(IsDBNull(dsLeftEmployee.Tables(0).Select(strSearchString)(0).Item("GrossSalary")), 0, dsLeftEmployee.Tables(0).Select(strSearchString)(0).Item("GrossSalary"))
+                            intTotal = intTotal - sprReport_Sheet1.Cells(intColNo, intGrandColNo + 2).Value
+                            dblGrossTotal = dblGrossTotal - sprReport_Sheet1.Cells(intColNo, intGrandColNo + 3).Value
+                        End If
+                        sprReport_Sheet1.Cells(intColNo, intGrandColNo + 4).Text = intTotal
+                        sprReport_Sheet1.Cells(intColNo, intGrandColNo + 5).Text = dblGrossTotal
                     End If
 
+                    Finally
                     sqlReaderTPForms.Close()
+                    End Try
                     sprReport_Sheet1.Columns.Item(0).Width = sprReport_Sheet1.Columns.Item(0).GetPreferredWidth
                     sprReport_Sheet1.Columns.Item(1).Width = sprReport_Sheet1.Columns.Item(1).GetPreferredWidth
                     ' Once the grow step has added columns, it leaves one spare column past the
