@@ -312,7 +312,7 @@ Partial Public Class frmMISReportNew
             ' Employees are listed only if they have an attendance row for the month and an
             ' EmployeeInfo row; missing salary, PF or ESIC data only leaves those fields null.
             ' Pay-scale rows are attached per employee and sorted newest year first.
-            StrSql = "Select V.AY,V.MonthName,V.MonthNo,V.EmployeeId As PayScaleID," & strColumnList2 & ", X.* From [Deductor Salray Detail] V RIGHT JOIN " _
+            StrSql = "Select V.AY,V.MonthName,V.MonthNo,V.EmployeeId As PayScaleID," & IIf(Trim(strColumnList2) = "", "", strColumnList2 & ",") & " X.* From [Deductor Salray Detail] V RIGHT JOIN " _
                    & "(Select E.ESICID ,E.EmployeeID As ESICEmpID,T.* From [Employee ESIC Details] E RIGHT JOIN " _
                    & "(Select Distinct M.PFAccountNo ,M.EmployeeID As PFID,R.* From [Employee PFVPF Details] M RIGHT JOIN" _
                    & "(Select A.EmployeeID,A.FirstName,A.MiddleName,A.LastName,A.Designation,A.FatherName,A.SrNo,S.* From [EmployeeInfo] A INNER JOIN " _
@@ -409,12 +409,14 @@ Partial Public Class frmMISReportNew
                     End If
                     ' Arrears paid in this month are filled into the same Arrears table that the
                     ' sums below read.
+                    If intRow = 0 Then
                     StrSql = "Select * From [Employee Arrears Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Upper(ArrearPaidMonth)=@Month And ArrearPaidFY=@FY"
                     CheckDatabaseConnection()
                     da1 = New SqlDataAdapter(StrSql, cnTpForms)
                     da1.SelectCommand.Parameters.AddWithValue("@Month", UCase(cboMonth.Text))
                     da1.SelectCommand.Parameters.AddWithValue("@FY", Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                     da1.Fill(ds, "Arrears")
+                    End If
                     intRows = intRow * intColumns
                     dblColCD = 0
                     dblTotColWidth = 0
@@ -470,6 +472,7 @@ Partial Public Class frmMISReportNew
             End If
             ' Trims the grid to exactly the filled blocks, or to 0 when no employee matched.
             sprReport_Sheet1.RowCount = intRows
+            sprReport_Sheet1.Columns(0).Width = sprReport_Sheet1.Columns(0).GetPreferredWidth
         End If
 Footer:
         If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
