@@ -193,27 +193,29 @@ Partial Public Class frmMISReportNew
                                 ' never carries forward because there is no earlier month to carry
                                 ' from.
                                 If cboMonth.SelectedIndex > 0 And dsAllowance.Tables(0).Select("SalaryDetails='" & strName & "' And FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(0)("FBPCarryForward") = True Then
-                                    Dim iFromMonth As Integer = cboMonth.SelectedIndex + 1
+                                    Dim iFromMonth As Integer = cboMonth.SelectedIndex
                                     ' With carry-forward, revisions dated before the selected
                                     ' month are added, newest first. Each is weighted by
-                                    ' iFromMonth minus its position in this list, and iFromMonth
+                                    ' iFromMonth minus its MonthNo, and iFromMonth
                                     ' then moves to that revision's MonthNo.
                                     For i = 0 To ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNo<=" & (cboMonth.SelectedIndex - 1).ToString, "MonthNo DESC").Length - 1
                                         Dim iToMonth As Integer = ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (cboMonth.SelectedIndex - 1).ToString, "MonthNo DESC")(i)("MonthNo")
-                                        sngValue = sngValue + ((iFromMonth - i) * IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (cboMonth.SelectedIndex - 1).ToString, "MonthNo DESC")(i)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (cboMonth.SelectedIndex - 1).ToString, "MonthNo DESC")(i)(strName)))
+                                        sngValue = sngValue + ((iFromMonth - iToMonth) * IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (cboMonth.SelectedIndex - 1).ToString, "MonthNo DESC")(i)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (cboMonth.SelectedIndex - 1).ToString, "MonthNo DESC")(i)(strName)))
                                         iFromMonth = iToMonth
                                     Next
                                     ' Claims from months strictly before the selected one are
                                     ' subtracted from the carried-forward entitlement. A result at
                                     ' or below zero is shown as 0, never negative.
-                                    Dim dblValue As Double = IIf(IsDBNull(ds.Tables(0).Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & cboMonth.SelectedIndex.ToString)), 0, ds.Tables(0).Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & cboMonth.SelectedIndex.ToString))
+                                    Dim dtClaims As DataTable = ds.Tables(0).DefaultView.ToTable(True, "EmployeeID", "MonthID", strName + " FBP")
+                                    Dim dblValue As Double = IIf(IsDBNull(dtClaims.Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & cboMonth.SelectedIndex.ToString)), 0, dtClaims.Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & cboMonth.SelectedIndex.ToString))
                                     sngValue = IIf((sngValue - dblValue) <= 0, 0, (sngValue - dblValue))
                                 End If
                             Else
-                                sngValue = IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ", "AY DESC,MonthNo DESC")(0)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ", "AY DESC,MonthNo DESC")(0)(strName))
+                                If ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ").Length = 0 Then sngValue = 0 Else sngValue = IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ", "AY DESC,MonthNo DESC")(0)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ", "AY DESC,MonthNo DESC")(0)(strName))
                                 If cboMonth.SelectedIndex > 0 And dsAllowance.Tables(0).Select("SalaryDetails='" & strName & "' And FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(0)("FBPCarryForward") = True Then
                                     sngValue = sngValue + ((cboMonth.SelectedIndex - 0) * sngValue)
-                                    Dim dblValue As Double = IIf(IsDBNull(ds.Tables(0).Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & cboMonth.SelectedIndex.ToString)), 0, ds.Tables(0).Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & cboMonth.SelectedIndex.ToString))
+                                    Dim dtClaims As DataTable = ds.Tables(0).DefaultView.ToTable(True, "EmployeeID", "MonthID", strName + " FBP")
+                                    Dim dblValue As Double = IIf(IsDBNull(dtClaims.Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & cboMonth.SelectedIndex.ToString)), 0, dtClaims.Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & cboMonth.SelectedIndex.ToString))
                                     sngValue = IIf((sngValue - dblValue) <= 0, 0, (sngValue - dblValue))
                                 End If
                             End If
@@ -221,7 +223,7 @@ Partial Public Class frmMISReportNew
                             sprReport_Sheet1.Cells(intRow, intCol).CellType = oNumCellType
                             ' The Claimed column shows only the selected month's claim, matched by
                             ' SalMonth text. It does not show a year-to-date sum.
-                            sprReport_Sheet1.Cells(intRow, intCol + 1).Value = IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And SalMonth='" & cboMonth.Text & "'")(0)(strName & " FBP")), 0, ds.Tables(0).Select(strFilter & " And SalMonth='" & cboMonth.Text & "'")(0)(strName & " FBP"))
+                            If ds.Tables(0).Select(strFilter & " And SalMonth='" & cboMonth.Text & "'").Length = 0 Then sprReport_Sheet1.Cells(intRow, intCol + 1).Value = 0 Else sprReport_Sheet1.Cells(intRow, intCol + 1).Value = IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And SalMonth='" & cboMonth.Text & "'")(0)(strName & " FBP")), 0, ds.Tables(0).Select(strFilter & " And SalMonth='" & cboMonth.Text & "'")(0)(strName & " FBP"))
                             sprReport_Sheet1.Cells(intRow, intCol + 1).CellType = oNumCellType
                         Next
                     Next
@@ -375,24 +377,25 @@ Partial Public Class frmMISReportNew
                     Dim sngValue As Double
                     Dim iFromMonth As Integer
                     Dim iToMonth As Integer
+                    Dim dtMonths As DataTable = ds.Tables(0).DefaultView.ToTable(True, "EmployeeID", "MonthID", "SalMonth")
 
                     For i = 0 To dt.Rows.Count - 1
                         strFilter = "EmployeeID=" & dt.Rows(i)(0).ToString & ""
                         ' intIndx marks the employee's first line, so the subtotal below sums only
                         ' this employee's block.
                         intIndx = intRow
-                        ' One sheet line is written per fetched row of this employee, in MonthID
+                        ' One sheet line is written per salary month of this employee, in MonthID
                         ' order. MonthID >= 0 filters nothing; it only supplies the sort order.
-                        For j = 0 To ds.Tables(0).Select(strFilter + " And MonthID >= " & 0, "MonthID ASC").Length - 1
+                        For j = 0 To dtMonths.Select(strFilter + " And MonthID >= " & 0, "MonthID ASC").Length - 1
                             If intRow >= sprReport_Sheet1.RowCount - 1 Then sprReport_Sheet1.RowCount = sprReport_Sheet1.RowCount + 1
                             sprReport_Sheet1.Cells(intRow, 0).Text = IIf(IsDBNull(ds.Tables(0).Select(strFilter)(0)("Branch")), "", ds.Tables(0).Select(strFilter)(0)("Branch"))
                             sprReport_Sheet1.Cells(intRow, 1).Text = IIf(IsDBNull(ds.Tables(0).Select(strFilter)(0)("Department")), "", ds.Tables(0).Select(strFilter)(0)("Department"))
                             sprReport_Sheet1.Cells(intRow, 2).Text = IIf(IsDBNull(ds.Tables(0).Select(strFilter)(0)("EmpID")), "", ds.Tables(0).Select(strFilter)(0)("EmpID"))
                             sprReport_Sheet1.Cells(intRow, 3).Text = IIf(IsDBNull(ds.Tables(0).Select(strFilter)(0)("Name")), "", ds.Tables(0).Select(strFilter)(0)("Name"))
-                            sprReport_Sheet1.Cells(intRow, 4).Text = ds.Tables(0).Select(strFilter + " And MonthID>=" & 0, "MonthID ASC")(j)("SalMonth")
+                            sprReport_Sheet1.Cells(intRow, 4).Text = dtMonths.Select(strFilter + " And MonthID>=" & 0, "MonthID ASC")(j)("SalMonth")
                             ' The month number of this line drives the entitlement and
                             ' carry-forward logic below.
-                            intCurrMonth = ds.Tables(0).Select(strFilter + " And MonthID>=" & 0, "MonthID ASC")(j)("MonthID")
+                            intCurrMonth = dtMonths.Select(strFilter + " And MonthID>=" & 0, "MonthID ASC")(j)("MonthID")
 
                             For intCol = 5 To sprReport_Sheet1.ColumnCount - 1 Step 2
                                 strName = sprReport_Sheet1.ColumnHeader.Cells(0, intCol).Text
@@ -402,24 +405,26 @@ Partial Public Class frmMISReportNew
                                     ' row's own MonthID replaces the combo index, so each month
                                     ' line shows what was available in that month.
                                     If intCurrMonth > 0 And dsAllowance.Tables(0).Select("SalaryDetails='" & strName & "' And FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(0)("FBPCarryForward") = True Then
-                                        iFromMonth = intCurrMonth + 1
+                                        iFromMonth = intCurrMonth
                                         For iRcnt = 0 To ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNo<=" & (intCurrMonth - 1).ToString, "MonthNo DESC").Length - 1
                                             iToMonth = ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (intCurrMonth - 1).ToString, "MonthNo DESC")(iRcnt)("MonthNo")
-                                            sngValue = sngValue + ((iFromMonth - iRcnt) * IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (intCurrMonth - 1).ToString, "MonthNo DESC")(iRcnt)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (intCurrMonth - 1).ToString, "MonthNo DESC")(iRcnt)(strName)))
+                                            sngValue = sngValue + ((iFromMonth - iToMonth) * IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (intCurrMonth - 1).ToString, "MonthNo DESC")(iRcnt)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' And MonthNO<=" & (intCurrMonth - 1).ToString, "MonthNo DESC")(iRcnt)(strName)))
                                             iFromMonth = iToMonth
                                         Next
-                                        Dim dblValue As Double = IIf(IsDBNull(ds.Tables(0).Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & intCurrMonth.ToString)), 0, ds.Tables(0).Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & intCurrMonth.ToString))
+                                        Dim dtClaims As DataTable = ds.Tables(0).DefaultView.ToTable(True, "EmployeeID", "MonthID", strName + " FBP")
+                                        Dim dblValue As Double = IIf(IsDBNull(dtClaims.Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & intCurrMonth.ToString)), 0, dtClaims.Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & intCurrMonth.ToString))
                                         sngValue = IIf((sngValue - dblValue) <= 0, 0, (sngValue - dblValue))
                                     End If
                                 Else
-                                    sngValue = IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ", "AY DESC,MonthNo DESC")(0)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ", "AY DESC,MonthNo DESC")(0)(strName))
+                                    If ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ").Length = 0 Then sngValue = 0 Else sngValue = IIf(IsDBNull(ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ", "AY DESC,MonthNo DESC")(0)(strName)), 0, ds.Tables(0).Select(strFilter & " And AY<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "' ", "AY DESC,MonthNo DESC")(0)(strName))
                                     If intCurrMonth > 0 And dsAllowance.Tables(0).Select("SalaryDetails='" & strName & "' And FinancialYear<='" & Strings.Left(frmOrganisationIndex.cboFinancialYear.Text, 4) & "'", "FinancialYear DESC")(0)("FBPCarryForward") = True Then
                                         ' Same fallback as the single-month report, using the
                                         ' row's own MonthID as the month count. For example, 1000
                                         ' at MonthID 2 gives 3000 before earlier claims are
                                         ' subtracted.
                                         sngValue = sngValue + ((intCurrMonth - 0) * sngValue)
-                                        Dim dblValue As Double = IIf(IsDBNull(ds.Tables(0).Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & intCurrMonth.ToString)), 0, ds.Tables(0).Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & intCurrMonth.ToString))
+                                        Dim dtClaims As DataTable = ds.Tables(0).DefaultView.ToTable(True, "EmployeeID", "MonthID", strName + " FBP")
+                                        Dim dblValue As Double = IIf(IsDBNull(dtClaims.Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & intCurrMonth.ToString)), 0, dtClaims.Compute("Sum([" + strName + " FBP])", strFilter & " And MonthID<" & intCurrMonth.ToString))
                                         sngValue = IIf((sngValue - dblValue) <= 0, 0, (sngValue - dblValue))
                                     End If
                                 End If
