@@ -31,6 +31,7 @@ Partial Public Class frmMISReportNew
             ' Starts as "-1" so the first employee always counts as a group change. The zero start
             ' row then stops a subtotal being written before any data exists.
             Dim strDepartmentName As String = "-1"
+            Dim strBranchName As String = "-1"
             Dim arrDedList As New ArrayList()
             sprReport_Sheet1.ColumnHeader.Visible = True
             sprReport_Sheet1.RowHeader.Visible = False
@@ -198,7 +199,7 @@ Partial Public Class frmMISReportNew
                     ' the sum of the group's rows, read back from cell text with Val.
                     Select Case intGroupingOrder
                         Case ReportGrouping.DeprtmentWise, ReportGrouping.BranchWise
-                            If strDepartmentName <> sqlReaderTPForms.Item("Department") Then
+                            If strDepartmentName <> sqlReaderTPForms.Item("Department") OrElse strBranchName <> IIf(IsDBNull(sqlReaderTPForms.Item("Branch")) = True, "", sqlReaderTPForms.Item("Branch")) Then
                                 If intGroupStartRowNo <> 0 Then
                                     ' Keeps a spare row below the one about to be written,
                                     ' matching the column growth rule.
@@ -328,6 +329,7 @@ Partial Public Class frmMISReportNew
                         sprReport_Sheet1.RowCount = sprReport_Sheet1.RowCount + 1
                     End If
                     sprReport_Sheet1.Cells(intGroupStartRowNo, 0).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Branch")) = True, "", sqlReaderTPForms.Item("Branch"))
+                    strBranchName = IIf(IsDBNull(sqlReaderTPForms.Item("Branch")) = True, "", sqlReaderTPForms.Item("Branch"))
                     ' Column 1 gets the department first and is overwritten below with the value
                     ' of the active grouping field.
                     sprReport_Sheet1.Cells(intGroupStartRowNo, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Department")) = True, "", sqlReaderTPForms.Item("Department"))
@@ -361,7 +363,7 @@ Partial Public Class frmMISReportNew
                     Next
                     ' Net Pay is built from the two total cells of this row, so both loops above
                     ' must run first.
-                    sprReport_Sheet1.Cells(intGroupStartRowNo, sprReport_Sheet1.ColumnCount - 1).Text = Val(sprReport_Sheet1.Cells(intGroupStartRowNo, intTotalColumnNo).Text) + Val(sprReport_Sheet1.Cells(intGroupStartRowNo, sprReport_Sheet1.ColumnCount - 2).Text)
+                    sprReport_Sheet1.Cells(intGroupStartRowNo, sprReport_Sheet1.ColumnCount - 1).Text = Val(sprReport_Sheet1.Cells(intGroupStartRowNo, intTotalColumnNo).Text) - IIf(arrDedList.Count > 0, Val(sprReport_Sheet1.Cells(intGroupStartRowNo, sprReport_Sheet1.ColumnCount - 2).Text), 0)
 
                     ' Remembers this row's grouping value for the change test on the next row and
                     ' shows it in column 1.
@@ -415,9 +417,9 @@ Partial Public Class frmMISReportNew
             If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "").Length > 0 Then
                 Dim strColumnName As String
                 For intColumnCount As Integer = 0 To sprReport_Sheet1.ColumnCount - 1
-                    strColumnName = sprReport_Sheet1.Columns(intColumnCount).Label
+                    strColumnName = Replace(sprReport_Sheet1.Columns(intColumnCount).Label, "'", "''")
                     If frmOrganisationIndex.dsAlternativeName.Tables(0).Select("EarningsandDeductions='" & strColumnName & "'").Length > 0 Then
-                        strColumnName = frmOrganisationIndex.dsAlternativeName.Tables(0).Select("EarningsandDeductions='" & strColumnName & "'")(0)("AlternativeName")
+                        strColumnName = Replace(frmOrganisationIndex.dsAlternativeName.Tables(0).Select("EarningsandDeductions='" & strColumnName & "'")(0)("AlternativeName"), "'", "''")
                     End If
                     If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & strColumnName & "'").Length > 0 Then
                         If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & strColumnName & "'")(0)("ColumnVisibleValue")) = True, False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & strColumnName & "'")(0)("ColumnVisibleValue")) = True Then
