@@ -367,7 +367,7 @@ Partial Public Class frmMISReportNew
                             If Trim(cboMonth.Text) = "JAN" Or Trim(cboMonth.Text) = "FEB" Then
                                 StrSql = StrSql & " And JoinDate Is Not Null And JoinDate <> '' And Convert(DATETIME,JoinDate,103)>= Convert(datetime,'01-' + @Month + '-" & (Val(cboYear.Text) + 1).ToString & "',103) And Convert(DATETIME,JoinDate,103)<= Convert(datetime,'" & DateTime.DaysInMonth(Val(cboYear.Text) + 1, (cboMonth.SelectedIndex - 10)).ToString & " - " & cboMonth.Items(cboMonth.SelectedIndex).ToString & " - " & (Val(cboYear.Text) + 1).ToString & " ',103)"
                             Else
-                                StrSql = StrSql & " And JoinDate Is Not Null And JoinDate <> '' And Convert(DATETIME,JoinDate,103)>= Convert(datetime,'01-' + @Month + '-" & Val(frmOrganisationIndex.cboFinancialYear.Text).ToString & "',103) And Convert(DATETIME,JoinDate,103)<= Convert(datetime,'" & DateTime.DaysInMonth(Val(cboYear.Text), (cboMonth.SelectedIndex + 2)).ToString & "-" & cboMonth.Items(cboMonth.SelectedIndex).ToString & "-" & Val(cboYear.Text).ToString & "',103)"
+                                StrSql = StrSql & " And JoinDate Is Not Null And JoinDate <> '' And Convert(DATETIME,JoinDate,103)>= Convert(datetime,'01-' + @Month + '-" & Val(cboYear.Text).ToString & "',103) And Convert(DATETIME,JoinDate,103)<= Convert(datetime,'" & DateTime.DaysInMonth(Val(cboYear.Text), (cboMonth.SelectedIndex + 2)).ToString & "-" & cboMonth.Items(cboMonth.SelectedIndex).ToString & "-" & Val(cboYear.Text).ToString & "',103)"
                             End If
                         ElseIf strFYStartMonth = "APR" Then
                             ' With "APR", index 1 is April, so SelectedIndex + 3 gives the
@@ -524,11 +524,11 @@ Partial Public Class frmMISReportNew
                         RowCount = dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC").Length - 1
                         intDBIndex = 0
                         Do While intDBIndex <= RowCount
-                            If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(intDBIndex).Item("DBColumn")), "", dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(intDBIndex).Item("DBColumn")) <> "" Then
+                            If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(intDBIndex).Item("DBColumnName")), "", dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(intDBIndex).Item("DBColumnName")) <> "" Then
                                 If strAppend = "" Then
-                                    strAppend = " Order By " + dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(intDBIndex).Item("DBColumn")
+                                    strAppend = " Order By " + dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(intDBIndex).Item("DBColumnName")
                                 Else
-                                    strAppend = strAppend + " , " + dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(intDBIndex).Item("DBColumn")
+                                    strAppend = strAppend + " , " + dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(intDBIndex).Item("DBColumnName")
                                 End If
                             End If
                             intDBIndex = intDBIndex + 1
