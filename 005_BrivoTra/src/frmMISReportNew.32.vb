@@ -93,7 +93,7 @@ Partial Public Class frmMISReportNew
             .Columns(4).Tag = "BSRCode"
 
             .Columns(5).Label = "TDS"
-            .Columns(6).Tag = "IncomeTax"
+            .Columns(5).Tag = "IncomeTax"
             ' Right-aligns columns 5 and 6; the same is done for 7 and 8 below.
             .Columns(5, 6).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Right
 
