@@ -117,6 +117,7 @@ Partial Public Class frmMISReportNew
         ' 0 removes the command time limit, so a slow query holds the screen until it finishes.
         sqlCmdTPForms.CommandTimeout = 0
         sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+        Try
 
         I = 0
         If sqlReaderTPForms.HasRows = True Then
@@ -214,8 +215,10 @@ Partial Public Class frmMISReportNew
 
         End If
 
-        sqlReaderTPForms.Close()
-        Me.Cursor = Cursors.Default
+        Finally
+            sqlReaderTPForms.Close()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
 End Class
