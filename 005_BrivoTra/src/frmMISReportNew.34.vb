@@ -72,11 +72,13 @@ Partial Public Class frmMISReportNew
                     ' detaches it from its saved setting.
                     If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & .Columns(i).Label & "'").Length > 0 Then
                         ' A null visibility value counts as not visible. A column matched this way
-                        ' has neither its visibility nor its width changed.
+                        ' is hidden and keeps its width.
                         If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & .Columns(i).Label & "'")(0)("ColumnVisibleValue")), False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & .Columns(i).Label & "'")(0)("ColumnVisibleValue")) = True Then
                             .Columns(i).Visible = True
                             ' A null saved width gives a visible column of width 0.
                             .Columns(i).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & .Columns(i).Label & "'")(0)("ColumnWidth")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & .Columns(i).Label & "'")(0)("ColumnWidth"))
+                        Else
+                            .Columns(i).Visible = False
                         End If
                     End If
                 Next
