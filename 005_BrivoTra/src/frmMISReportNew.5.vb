@@ -103,10 +103,12 @@ Partial Public Class frmMISReportNew
             Dim j As Integer
             For j = 0 To dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1", "SortingOrder ASC").Length - 1
                 If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And  SortOn = 1 ", "SortingOrder ASC")(j).Item("DBColumnName")), "", dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And  SortOn = 1 ", "SortingOrder ASC")(j).Item("DBColumnName")) <> "" And IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And  SortOn = 1 ", "SortingOrder ASC")(j).Item("DBColumnName")), "", dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And  SortOn = 1 ", "SortingOrder ASC")(j).Item("DBColumnName")) <> "Previous Employer" Then
+                If strOrderBy = "" Then
                     strOrderBy = " Order By " + dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(j).Item("DBColumnName")
                 Else
                     strOrderBy = strOrderBy + ", " + dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And SortOn = 1 ", "SortingOrder ASC")(j).Item("DBColumnName")
 
+                End If
                 End If
             Next
         End If
