@@ -232,6 +232,7 @@ Partial Public Class frmMISReportNew
         ' A CommandTimeout of 0 lets the query run without a time limit.
         sqlCmdTPForms.CommandTimeout = 0
         sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+        Try
 
         'Put The Data in Grid from Database Query
         If sqlReaderTPForms.HasRows = True Then
@@ -253,9 +254,9 @@ Partial Public Class frmMISReportNew
                 If sprReport_Sheet1.Cells(I, 5).Text = "  /  /" Then sprReport_Sheet1.Cells(I, 5).ResetText()
                 If IsDate(sprReport_Sheet1.Cells(I, 5).Text) = True Then
                     ' DateDiff by year counts calendar-year boundaries rather than completed
-                    ' years. A birth on the last day of one year shows age 1 on the first day of
-                    ' the next.
-                    sprReport_Sheet1.Cells(I, 6).Text = DateDiff(DateInterval.Year, DateValue(sprReport_Sheet1.Cells(I, 5).Text), Today())
+                    ' years, so one is taken off while this year's birthday is still to come.
+                    Dim dtDOB As Date = DateValue(sprReport_Sheet1.Cells(I, 5).Text)
+                    sprReport_Sheet1.Cells(I, 6).Text = DateDiff(DateInterval.Year, dtDOB, Today()) - If(dtDOB.AddYears(CInt(DateDiff(DateInterval.Year, dtDOB, Today()))) > Today(), 1, 0)
                     sprReport_Sheet1.Cells(I, 5).Text = Format(DateValue(sprReport_Sheet1.Cells(I, 5).Text), "dd/MM/yyyy")
                 End If
                 sprReport_Sheet1.Cells(I, 7).Text = IIf(IsDBNull(sqlReaderTPForms.Item("JoinDate")) = True, "", sqlReaderTPForms.Item("JoinDate"))
@@ -266,8 +267,8 @@ Partial Public Class frmMISReportNew
                 If strPayScaleName <> "" Then
                     ' The displayed value is the second column (Payscale) of the matching name.
                     ' With no match the cell stays blank.
-                    If dsPayScale.Tables(0).Select("PayScaleName ='" & strPayScaleName & "'").Length > 0 Then
-                        sprReport_Sheet1.Cells(I, 9).Text = dsPayScale.Tables(0).Select("PayScaleName ='" & strPayScaleName & "'")(0).ItemArray(1)
+                    If dsPayScale.Tables(0).Select("PayScaleName ='" & Replace(strPayScaleName, "'", "''") & "'").Length > 0 Then
+                        sprReport_Sheet1.Cells(I, 9).Text = dsPayScale.Tables(0).Select("PayScaleName ='" & Replace(strPayScaleName, "'", "''") & "'")(0).ItemArray(1)
                     End If
                 End If
                 sprReport_Sheet1.Cells(I, 10).Text = IIf(IsDBNull(sqlReaderTPForms.Item("RevisionWEFDate")) = True, "", sqlReaderTPForms.Item("RevisionWEFDate"))
@@ -317,17 +318,19 @@ Partial Public Class frmMISReportNew
         sprReport_Sheet1.Columns(8).Width = sprReport_Sheet1.Columns(8).GetPreferredWidth()
         sprReport_Sheet1.Columns(9).Width = sprReport_Sheet1.Columns(9).GetPreferredWidth()
 
-        sqlReaderTPForms.Close()
+        Finally
+            sqlReaderTPForms.Close()
+        End Try
 
         ' The saved layout is applied after the data so that preferred widths reflect the content.
         ' A column saved as visible takes the saved width, with null giving 0. A column saved as
         ' hidden is hidden, and a column with no saved entry is shown at preferred width.
         If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "").Length > 0 Then
             For I = 0 To sprReport_Sheet1.ColumnCount - 1
-                If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'").Length > 0 Then
-                    If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'")(0).Item("ColumnVisibleValue")) = True, False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'")(0).Item("ColumnVisibleValue")) = True Then
+                If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(I).Label, "'", "''") & "'").Length > 0 Then
+                    If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(I).Label, "'", "''") & "'")(0).Item("ColumnVisibleValue")) = True, False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(I).Label, "'", "''") & "'")(0).Item("ColumnVisibleValue")) = True Then
                         sprReport_Sheet1.Columns(I).Visible = True
-                        sprReport_Sheet1.Columns(I).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'")(0).Item("ColumnWidth")) = True, 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'")(0).Item("ColumnWidth"))
+                        sprReport_Sheet1.Columns(I).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(I).Label, "'", "''") & "'")(0).Item("ColumnWidth")) = True, 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & Replace(sprReport_Sheet1.Columns(I).Label, "'", "''") & "'")(0).Item("ColumnWidth"))
                     Else
                         sprReport_Sheet1.Columns(I).Visible = False
                     End If
