@@ -260,6 +260,7 @@ Partial Public Class frmMISReportNew
                 ' trailing spaces are ignored in the comparison.
                 StrSql = StrSql & " And OtherID Not In (Select OtherID From [Other Client Return Status Info] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  FY=@FY And ReturnDate Is Not Null And ReturnDate <> ' ') Order By FirstName "
                 blnChk = False
+                intGroupChk = 3
             Case Else
                 StrSql = Nothing
         End Select
