@@ -481,11 +481,13 @@ Partial Public Class frmMISReports
                                                             & " And ReportID=" & TreeView1.SelectedNode.Index.ToString & " And  SortOn = 1 ", "SortingOrder ASC")(i)("DBColumnName")) = True, "",
                                                       dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
                                                             & " And ReportID=" & TreeView1.SelectedNode.Index.ToString & " And  SortOn = 1 ", "SortingOrder ASC")(i)("DBColumnName")) <> "Previous Employer" Then
-                            dsFilterRecords = " Order By " & dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
+                            If dsFilterRecords = "" Then
+                                dsFilterRecords = " Order By " & dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
                                                                          & " And ReportID=" & TreeView1.SelectedNode.Index.ToString & " And SortOn = 1 ", "SortingOrder ASC")(i)("DBColumnName")
-                        Else
-                            dsFilterRecords = dsFilterRecords & ", " & dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
-                               & " And ReportID=" & TreeView1.SelectedNode.Index.ToString & " And SortOn = 1 ", "SortingOrder ASC")(i)("DBColumnName")
+                            Else
+                                dsFilterRecords = dsFilterRecords & ", " & dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
+                                   & " And ReportID=" & TreeView1.SelectedNode.Index.ToString & " And SortOn = 1 ", "SortingOrder ASC")(i)("DBColumnName")
+                            End If
                         End If
 
                     Next
@@ -883,9 +885,12 @@ Partial Public Class frmMISReports
                                     ' JAN, FEB and MAR take both bounds in cboFY + 1, because
                                     ' those months fall in the second calendar year of the
                                     ' financial year. FY 2023 with Jan gives >= 01-Jan-2024. Other
-                                    ' months use the cboFY year.
+                                    ' months use the cboFY year, except that DEC's upper bound is in cboFY + 1.
                                     Case "JAN", "FEB", "MAR"
-                                        StrSql = StrSql & " And LeavingDate Is Not Null And JoinDate <> '' And Convert(DATETIME,LeavingDate,103)>= Convert(datetime,'01-" & cboFYMonth.Text & "-" & (Val(cboFY.Text) + 1).ToString & "',103) And Convert(DATETIME,LeavingDate,103)< Convert(datetime,'01-" & cboFYMonth.Items(1).ToString & "-" & (Val(cboFY.Text) + 1).ToString & "',103)"
+                                        StrSql = StrSql & " And LeavingDate Is Not Null And LeavingDate <> '' And Convert(DATETIME,LeavingDate,103)>= Convert(datetime,'01-" & cboFYMonth.Text & "-" & (Val(cboFY.Text) + 1).ToString & "',103) And Convert(DATETIME,LeavingDate,103)< Convert(datetime,'01-" & cboFYMonth.Items(1).ToString & "-" & (Val(cboFY.Text) + 1).ToString & "',103)"
+
+                                    Case "DEC"
+                                        StrSql = StrSql & " And LeavingDate Is Not Null And LeavingDate <> '' And Convert(DATETIME,LeavingDate,103)>= Convert(datetime,'01-" & cboFYMonth.Text & "-" & cboFY.Text & "',103) And Convert(DATETIME,LeavingDate,103)< Convert(datetime,'01-" & cboFYMonth.Items(1).ToString & "-" & (Val(cboFY.Text) + 1).ToString & "',103)"
 
                                     Case Else
                                         StrSql = StrSql & " And LeavingDate Is Not Null And LeavingDate <> '' And Convert(DATETIME,LeavingDate,103)>= Convert(datetime,'01-" & cboFYMonth.Text & "-" & cboFY.Text & "',103) And Convert(DATETIME,LeavingDate,103)< Convert(datetime,'01-" & cboFYMonth.Items(1).ToString & "-" & cboFY.Text & "',103)"
@@ -894,7 +899,7 @@ Partial Public Class frmMISReports
                             Else
                                 Select Case UCase(cboFYMonth.Text)
                                     Case "JAN", "FEB", "MAR"
-                                        StrSql = StrSql & " And LeavingDate Is Not Null And JoinDate <> '' And Convert(DATETIME,LeavingDate,103)>= Convert(datetime,'01-" & cboFYMonth.Text & "-" & (Val(cboFY.Text) + 1).ToString & "',103) And Convert(DATETIME,LeavingDate,103)< Convert(datetime,'01-" & cboFYMonth.Items(cboFYMonth.SelectedIndex + 1).ToString & "-" & (Val(cboFY.Text) + 1).ToString & "',103)"
+                                        StrSql = StrSql & " And LeavingDate Is Not Null And LeavingDate <> '' And Convert(DATETIME,LeavingDate,103)>= Convert(datetime,'01-" & cboFYMonth.Text & "-" & (Val(cboFY.Text) + 1).ToString & "',103) And Convert(DATETIME,LeavingDate,103)< Convert(datetime,'01-" & cboFYMonth.Items(cboFYMonth.SelectedIndex + 1).ToString & "-" & (Val(cboFY.Text) + 1).ToString & "',103)"
                                     Case Else
                                         StrSql = StrSql & " And LeavingDate Is Not Null And LeavingDate <> '' And Convert(DATETIME,LeavingDate,103)>= Convert(datetime,'01-" & cboFYMonth.Text & "-" & cboFY.Text & "',103) And Convert(DATETIME,LeavingDate,103)< Convert(datetime,'01-" & cboFYMonth.Items(cboFYMonth.SelectedIndex + 1).ToString & "-" & cboFY.Text & "',103)"
                                 End Select
@@ -912,21 +917,21 @@ Partial Public Class frmMISReports
                                                                & " And SortOn = " & 1 & " ", "SortingOrder ASC").Length - 1
                             If Not IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
                                                                               & " And ReportID=" & TreeView1.SelectedNode.Index.ToString _
-                                                                              & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumn")) _
+                                                                              & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumnName")) _
                                                  And UCase(IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
                                                                        & " And ReportID=" & TreeView1.SelectedNode.Index.ToString _
-                                                                       & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumn")) = True, "",
+                                                                       & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumnName")) = True, "",
                                                                                                 dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
                                                                        & " And ReportID=" & TreeView1.SelectedNode.Index.ToString _
-                                                                       & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumn"))) <> "" Then
+                                                                       & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumnName"))) <> "" Then
                                 If dsFilterRecords = "" Then
                                     dsFilterRecords = " Order By " & dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
                                        & " And ReportID=" & TreeView1.SelectedNode.Index.ToString _
-                                       & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumn")
+                                       & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumnName")
                                 Else
                                     dsFilterRecords = dsFilterRecords & " , " & dsReportStructure.Tables(0).Select("ReportParentID=" & TreeView1.SelectedNode.Parent.Index.ToString _
                                        & " And ReportID=" & TreeView1.SelectedNode.Index.ToString _
-                                       & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumn")
+                                       & " And SortOn = " & 1 & " ", "SortingOrder ASC")(k2)("DBColumnName")
                                 End If
                             End If
 
