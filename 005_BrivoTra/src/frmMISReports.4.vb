@@ -357,6 +357,7 @@ Partial Public Class frmMISReports
                 If cboTransactionFY.SelectedIndex = -1 Then Exit Sub
 
                 strFinancialYear = cboTransactionFY.Text
+                strFYValue = Strings.Left(strFinancialYear, 4)
                 ' With year text like "2015-2016", Left gives 2015 for April–December and Right
                 ' gives 2016 for January–March.
                 Str1 = "01/04/" & Strings.Left(strFinancialYear, 4)
@@ -389,7 +390,7 @@ Partial Public Class frmMISReports
 
                     Select Case intReportType
                         Case 0
-                            strValue = sqlReaderTPForms("Group")
+                            strValue = IIf(IsDBNull(sqlReaderTPForms("Group")), "", sqlReaderTPForms("Group"))
                         Case 1
                             strValue = sqlReaderTPForms("City")
                         Case 2
@@ -415,7 +416,7 @@ Partial Public Class frmMISReports
                     'END OF GROUP HEADING PRINT
                     Select Case intReportType
                         Case 0
-                            StrWork = sqlReaderTPForms("Group")
+                            StrWork = IIf(IsDBNull(sqlReaderTPForms("Group")), "", sqlReaderTPForms("Group"))
                         Case 1
                             StrWork = sqlReaderTPForms("City")
                         Case 2
