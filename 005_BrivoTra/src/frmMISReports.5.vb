@@ -175,8 +175,8 @@ L0:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
 
-        ' Reached on both the normal and the error path, so the reader may already be closed.
-        If sqlReaderTPForms.IsClosed = False Then sqlReaderTPForms.Close()
+        ' Reached on both the normal and the error path, so the reader may already be closed or never created.
+        If sqlReaderTPForms IsNot Nothing AndAlso sqlReaderTPForms.IsClosed = False Then sqlReaderTPForms.Close()
         Me.Cursor = Cursors.Default
         Exit Sub
 
