@@ -131,8 +131,8 @@ Partial Public Class frmMISReports
             ' within that AY the latest MonthNo. The LEFT JOIN keeps employees with no detail
             ' row; their amounts read as null and become 0. FirstName is not wrapped in
             ' Isnull, so a null first name yields a null EmpName, shown blank.
-            StrSql = "Select A.EmployeeID,(A.FirstName+''+" & _
-                   "Isnull(A.MiddleName,'')+''+Isnull(A.LastName ,'') ) As EmpName , " & _
+            StrSql = "Select A.EmployeeID,(A.FirstName+' '+" & _
+                   "Isnull(A.MiddleName,'')+' '+Isnull(A.LastName ,'') ) As EmpName , " & _
                    "A.EmpID,A.Branch,A.Department, A.Designation,A.[Group],A.Class," & _
                    "A.EmployementType,A.WorkingAt,Y.* From [EmployeeInfo] A LEFT JOIN " & _
                    " (Select X.* From [Deductor Salray Detail] X Where X.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString() & " And X.DeductorID=" & intDeductorId.ToString & " And X.AY = (Select Max(AY) From  [Deductor Salray Detail] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString() & " And DeductorID=" & intDeductorId.ToString & " And EmployeeID=X.EmployeeID And AY<=@FY) And  X.MonthNo =(Select Max(MonthNo) From  [Deductor Salray Detail] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString() & " And DeductorID=" & intDeductorId.ToString & " And EmployeeID=X.EmployeeID And AY=X.AY)) Y On A.EmployeeID=Y.EmployeeID" & _
@@ -226,11 +226,11 @@ Partial Public Class frmMISReports
                     'CHECK IF TOTAL HAS TO BE GIVEN ACCORDING TO GROUP
                     Select Case intGroupingOrder
                         Case ReportGrouping.DeprtmentWise, ReportGrouping.AlphabetWise
-                            ' A change in the grouping value closes the previous group with a
-                            ' total row. Only the grouping column is compared, not Branch. The
+                            ' A change in the grouping value or in Branch closes the previous
+                            ' group with a total row. The
                             ' other grouping cases below repeat these steps on their own
                             ' column.
-                            If strBranchName <> sqlReaderTPForms("Department") Then
+                            If strBranchName <> sqlReaderTPForms("Department") OrElse (intTotalRowNo <> 0 AndAlso Trim(sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo - 1, 0).Text) <> Trim(CStr(IIf(IsDBNull(sqlReaderTPForms("Branch")), "", sqlReaderTPForms("Branch"))))) Then
                                 If intTotalRowNo <> 0 Then
 
                                     ' Keeps RowCount at least one past the row about to be
@@ -441,7 +441,7 @@ Partial Public Class frmMISReports
                         sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, sprSalaryIncrementDetails_Sheet1.ColumnCount - 2).Text = Val(sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, sprSalaryIncrementDetails_Sheet1.ColumnCount - 2).Text) + Val(sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, intColumn).Text)
                     Next
                     'Total Net Pay
-                    sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, sprSalaryIncrementDetails_Sheet1.ColumnCount - 1).Text = Val(sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, intTotalEarningsColumn).Text) + Val(sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, sprSalaryIncrementDetails_Sheet1.ColumnCount - 2).Text)
+                    sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, sprSalaryIncrementDetails_Sheet1.ColumnCount - 1).Text = Val(sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, intTotalEarningsColumn).Text) - IIf(arrDeductions.Count > 0, Val(sprSalaryIncrementDetails_Sheet1.Cells(intTotalRowNo, sprSalaryIncrementDetails_Sheet1.ColumnCount - 2).Text), 0)
 
                     ' Records this row's grouping value for the change check on the next row.
                     ' It also becomes the text shown in column 1.
