@@ -21,8 +21,8 @@ Partial Public Class frmMISReports
         ReportHeading = InputBox("Do you want to change Report Heading", "Report Heading", Me.lblReportHeading.Text)
 
         ' Only nodes under the first top-level node get the tag-specific headers. A top-level node
-        ' has no Parent, so the error goes to L1 and nothing prints.
-        If Me.TreeView1.SelectedNode.Parent.Index = 0 Then
+        ' has no Parent, so it gets the general header below.
+        If Me.TreeView1.SelectedNode.Parent IsNot Nothing AndAlso Me.TreeView1.SelectedNode.Parent.Index = 0 Then
             ' The group name is printed only when it is not blank and is not the placeholder
             ' "ORGANISATION INDEX", compared case-insensitively.
             If Trim(frmOrganisationIndex.lblGroupName.Text) <> "" And UCase(frmOrganisationIndex.lblGroupName.Text) <> UCase("ORGANISATION INDEX") Then
@@ -85,9 +85,8 @@ Partial Public Class frmMISReports
                                   "/n/c" & frmOrganisationIndex.txtAddress4.Text & "," & frmOrganisationIndex.cboCity.Text & "," & frmOrganisationIndex.cboState.Text & "/n/fz" & Chr(34) & "11" & Chr(34) & "/n/c/fb1" & ReportHeading & _
                                   "/fz" & Chr(34) & "11" & Chr(34) & "/n/c/fb0"
                         strHeader = Replace(strHeader, "/n", vbCrLf)
-                    ' Only tag 30 reaches the register headings here. Tag 31 falls through to Case
-                    ' Else and gets the general header.
-                    Case 30
+                    ' Tags 30 and 31 reach the register headings here, as in the branch above.
+                    Case 30, 31
                         If Me.TreeView1.SelectedNode.Index = 30 Then
                             strHeader = "/fz" & Chr(34) & "14" & Chr(34) & "/fb1/cREGISTER OF PAYMENT OF WAGES" & "/n/fz" & Chr(34) & "11" & Chr(34) & "/n/c/fb1( FORM X )" & "/fz" & Chr(34) & "10" & Chr(34) & "/n/c[See Rule 26(1)" & _
                             " of Minimum Wages (Central) Rules ,1950 ]/fz" & Chr(34) & "10" & Chr(34) & "/n/cPayment of Wages for the Month of " & Me.cboSalaryMonth.Text & " - " & frmOrganisationIndex.cboFinancialYear.Text & "/fz" & Chr(34) & "11" & Chr(34) & "/n/c/fb0"
@@ -152,7 +151,7 @@ Partial Public Class frmMISReports
             sp = sprOtherClient
         End If
         ' With no visible grid, nothing is printed.
-        If sp Is Nothing Then Exit Sub
+        If sp Is Nothing Then GoTo L0
 
         ' A salary increment sheet with hidden column headers prints as a plain sheet, with no
         ' headers and no grid, centred horizontally.
@@ -168,8 +167,8 @@ Partial Public Class frmMISReports
             sp.ActiveSheet.PrintInfo.Centering = Spread.Centering.Horizontal
         Else
             sp.ActiveSheet.Rows(0).Visible = True
-            ss.PrintInfo.ShowColumnHeaders = True
-            ss.PrintInfo.ShowRowHeaders = True
+            sp.ActiveSheet.PrintInfo.ShowColumnHeaders = True
+            sp.ActiveSheet.PrintInfo.ShowRowHeaders = True
             sp.ActiveSheet.PrintInfo.ShowGrid = True
         End If
 
@@ -347,11 +346,12 @@ L1:
         strFilterStrings = "List of Employees "
 
         ' For these special filter choices the heading is reset and the stored rows are cleared.
-        ' The row-header numbers are left as they were.
+        ' The row headers are renumbered for the rows still filtered in.
         If e.FilterString = "(All)" Or e.FilterString = "(Blanks)" Or e.FilterString = "(NonBlanks)" Then
             Me.lblReportHeading.Text = strFilterStrings
             Erase intRowFilterResult
-            Exit Sub
+            i = 1
+            GoTo L2
         End If
 
         ' The base text already ends in a space, so most labels get two spaces before them. For
@@ -387,7 +387,10 @@ L1:
         Erase intRowFilterResult
         ' The form-level copy keeps the filtered-in row indexes for use outside this handler.
         intRowFilterResult = e.Sheet.RowFilter.GetIntersectedFilteredInRows
+L2:
         IntFilteredRows = e.Sheet.RowFilter.GetIntersectedFilteredInRows
+        ' With no column filtered any more, the list is Nothing and every row is filtered in.
+        If IntFilteredRows Is Nothing Then IntFilteredRows = Enumerable.Range(0, sprResult_Sheet1.NonEmptyRowCount).ToArray()
 
         ' Only rows below NonEmptyRowCount are renumbered. blnFound ends False when k is among the
         ' filtered-in rows.
