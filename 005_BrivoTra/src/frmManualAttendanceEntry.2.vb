@@ -4,6 +4,8 @@ Imports System.Data.SqlClient
 Partial Public Class frmManualAttendanceEntry
     Inherits System.Windows.Forms.Form
 
+    Private blnLoadingAttendance As Boolean
+
 #Region " Windows Form Designer generated code "
 
 #End Region
@@ -13,6 +15,11 @@ Partial Public Class frmManualAttendanceEntry
     ''' grid row for it.
     ''' </summary>
     Private Sub mskDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskDate.KeyPress
+
+        If blnLoadingAttendance Then
+            e.Handled = True
+            Exit Sub
+        End If
 
         On Error GoTo ErrHand
 
@@ -33,6 +40,7 @@ Partial Public Class frmManualAttendanceEntry
                 GoTo ExitEloop
             End If
 
+            blnLoadingAttendance = True
             dsBank.Clear()
             ' Holds in and out times per shift and branch. Null and zero ShiftIDs are excluded so
             ' they never match a lookup.
@@ -66,8 +74,8 @@ Partial Public Class frmManualAttendanceEntry
                 ' cell raises an error and the remaining rows are not loaded.
                 If dsEmptyAttendance.Tables(0).Select("EmployeeID=" & sprAttendanceEntry_Sheet1.Cells(inti, 0).Text.ToString & "").Length > 0 Then
                     For j = 0 To dsEmptyAttendance.Tables(0).Select("EmployeeID=" & sprAttendanceEntry_Sheet1.Cells(inti, 0).Text.ToString & "").Length - 1
-                        ' DoEvents lets the form process input mid-loop, including another key
-                        ' press on mskDate.
+                        ' DoEvents lets the form process input mid-loop. A key press on mskDate
+                        ' is ignored until the load ends.
                         Application.DoEvents()
                         With dsEmptyAttendance.Tables(0).Select("EmployeeID=" & sprAttendanceEntry_Sheet1.Cells(inti, 0).Text.ToString & "")(j)
                             ' Only the first IN goes to column 8. Every later punch, of any
@@ -125,6 +133,7 @@ Partial Public Class frmManualAttendanceEntry
 
 ' Both the normal path and the error path end here, so the wait cursor is always reset.
 ExitEloop:
+        blnLoadingAttendance = False
         Me.Cursor = Cursors.Default
         Exit Sub
 
@@ -221,16 +230,16 @@ ErrHand:
                             Case 1 '2 Week
                                 rotationdate = rstRotation.Tables(0).Rows(0).Item("RotationDate")
                                 shiftDay = Val(rstRotation.Tables(0).Rows(0).Item("NoOfShift"))
-                                ' Half-month anchoring. The 20th maps to the 15th and the 9th maps
+                                ' Half-month anchoring. The 20th maps to the 16th and the 9th maps
                                 ' to the 1st. toDate is snapped the same way below.
                                 If rotationdate.Day >= 16 Then
-                                    adjDate = rotationdate.AddDays(-(rotationdate.Day - 15))
+                                    adjDate = rotationdate.AddDays(-(rotationdate.Day - 16))
                                 Else
                                     adjDate = rotationdate.AddDays(-rotationdate.Day + 1)
                                 End If
 
                                 If dtPayDate.Day >= 16 Then
-                                    toDate = dtPayDate.AddDays(-(dtPayDate.Day - 15))
+                                    toDate = dtPayDate.AddDays(-(dtPayDate.Day - 16))
                                 Else
                                     toDate = dtPayDate.AddDays(-dtPayDate.Day + 1)
                                 End If
@@ -288,10 +297,10 @@ ErrHand:
                                 RowNo = rstRotation.Tables(0).Rows(0).Item("CurrentShift")
                                 j = 0
                                 fromDate = adjDate
-                                Do While j < shiftDay - 1
+                                Do While j < shiftDay
                                     ' Whole months from the rotation month to the pay month are
                                     ' counted. A multiple of NoOfShift selects the current RowNo.
-                                    ' At most NoOfShift - 1 offsets are tried.
+                                    ' At most NoOfShift offsets are tried.
                                     If (DateAndTime.DateDiff(DateInterval.Month, fromDate.AddMonths(1 * j), toDate, FirstDayOfWeek.Sunday, _
                                     FirstWeekOfYear.Jan1) Mod (shiftDay * 1)) = 0 Then
                                         shiftid = rstRotation.Tables(0).Rows(RowNo - 1).Item("ShiftID")
@@ -309,20 +318,20 @@ ErrHand:
                             Case 3
                                 rotationdate = rstRotation.Tables(0).Rows(0).Item("RotationDate")
                                 shiftDay = Val(rstRotation.Tables(0).Rows(0).Item("NoOfShift"))
-                                ' Ten-day anchoring. The 15th maps to the 10th, the 25th to the
-                                ' 20th, and the 5th to the 1st.
+                                ' Ten-day anchoring. The 15th maps to the 11th, the 25th to the
+                                ' 21st, and the 5th to the 1st.
                                 If rotationdate.Day >= 11 And rotationdate.Day < 21 Then
-                                    adjDate = rotationdate.AddDays(-(rotationdate.Day - 10))
+                                    adjDate = rotationdate.AddDays(-(rotationdate.Day - 11))
                                 ElseIf rotationdate.Day >= 21 Then
-                                    adjDate = rotationdate.AddDays(-(rotationdate.Day - 20))
+                                    adjDate = rotationdate.AddDays(-(rotationdate.Day - 21))
                                 Else
                                     adjDate = rotationdate.AddDays(-rotationdate.Day + 1)
                                 End If
 
                                 If dtPayDate.Day >= 11 And dtPayDate.Day < 21 Then
-                                    toDate = dtPayDate.AddDays(-(dtPayDate.Day - 10))
+                                    toDate = dtPayDate.AddDays(-(dtPayDate.Day - 11))
                                 ElseIf dtPayDate.Day >= 21 Then
-                                    toDate = dtPayDate.AddDays(-(dtPayDate.Day - 20))
+                                    toDate = dtPayDate.AddDays(-(dtPayDate.Day - 21))
                                 Else
                                     toDate = dtPayDate.AddDays(-dtPayDate.Day + 1)
                                 End If
@@ -384,9 +393,9 @@ ErrHand:
                             ' Converting back uses the current culture, so it reads correctly only
                             ' where that culture is day-first.
                             dtPayDate = Format(dtPayDate, "dd/MM/yyyy")
-                            If dtPayDate >= fromDate And dtPayDate <= fromDate Then
-                                sprAttendanceEntry_Sheet1.Cells(introw, 10).Text = rstRotation.Tables(0).Rows(i).Item("ShiftID")
-                                sprAttendanceEntry_Sheet1.Cells(introw, 12).Text = rstRotation.Tables(0).Rows(i).Item("Branch")
+                            If dtPayDate >= fromDate And dtPayDate <= toDate Then
+                                shiftid = rstRotation.Tables(0).Rows(i).Item("ShiftID")
+                                BranchName = rstRotation.Tables(0).Rows(i).Item("Branch")
                                 Exit For
                             End If
                         Next
