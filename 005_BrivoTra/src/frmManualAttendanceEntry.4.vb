@@ -14,6 +14,7 @@ Partial Public Class frmManualAttendanceEntry
 
     Private Sub btnSaveEmpAtt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveEmpAtt.Click
         On Error GoTo SaveError
+        Dim trnAttendance As SqlTransaction = Nothing
         Me.Cursor = Cursors.WaitCursor
         ' Nothing is saved, and the cursor is still restored, when no employee is chosen or either
         ' range date does not parse.
@@ -104,17 +105,26 @@ Partial Public Class frmManualAttendanceEntry
             cmd11.Parameters.AddWithValue("@ToDate", mskToDate.Text)
             ' A timeout of 0 lets the command wait without limit.
             cmd11.CommandTimeout = 0
-            cmd11.ExecuteNonQuery()
             Dim AttendanceBldr As New SqlCommandBuilder
             AttendanceBldr = New SqlCommandBuilder(daDailyAttendance)
-            daDailyAttendance.Update(dsAttendance, "DailyAttendance")
+            daDailyAttendance.InsertCommand = AttendanceBldr.GetInsertCommand()
             Dim TrackerBldr As SqlCommandBuilder
             TrackerBldr = New SqlCommandBuilder(daEmployeeAttendance)
+            daEmployeeAttendance.InsertCommand = TrackerBldr.GetInsertCommand()
+            trnAttendance = cnTpForms.BeginTransaction()
+            cmd11.Transaction = trnAttendance
+            daDailyAttendance.SelectCommand.Transaction = trnAttendance
+            daDailyAttendance.InsertCommand.Transaction = trnAttendance
+            daEmployeeAttendance.SelectCommand.Transaction = trnAttendance
+            daEmployeeAttendance.InsertCommand.Transaction = trnAttendance
+            cmd11.ExecuteNonQuery()
+            daDailyAttendance.Update(dsAttendance, "DailyAttendance")
             daEmployeeAttendance.Update(dsAttendance, "EmployeeAttendance")
+            trnAttendance.Commit()
 
         End If
-        ' Any failure above jumps to SaveError, skips this reset, and leaves the delete committed
-        ' if it had already run.
+        ' Any failure above jumps to SaveError, skips this reset, and rolls back the delete if it
+        ' had already run.
         blnAttendanceChanged = False
 Xit:
         StrSql = Nothing
@@ -122,6 +132,7 @@ Xit:
         Exit Sub
 SaveError:
         ' Resume Xit puts the cursor back after the error is logged.
+        If trnAttendance IsNot Nothing AndAlso trnAttendance.Connection IsNot Nothing Then trnAttendance.Rollback()
         LogError(Err.Description, "frmManualAttendanceEntry - btnSaveEmpAtt_Click", True)
         Resume Xit
     End Sub
@@ -314,6 +325,7 @@ ShowError:
 
     Private Sub PrintSheetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintSheetToolStripMenuItem.Click
         Dim strHeader As String
+        On Error GoTo ShowError
         ' The grid is chosen by the active control's name, so renaming that spread sends printing
         ' to the employee branch.
         If Me.ActiveControl.Name = "sprAttendanceEntry" Then
@@ -333,6 +345,11 @@ ShowError:
             PrintSpreadSheet(sprEmpAttendance, strHeader, "TaxPro" & vbCrLf & "Generated on " & Date.Now.ToString)
         End If
 
+ExitLine:
+        Exit Sub
+ShowError:
+        LogError(Err.Description, "frmManualAttendanceEntry - PrintSheetToolStripMenuItem_Click", True)
+        Resume ExitLine
     End Sub
     Private Sub DeleteRowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteRowToolStripMenuItem.Click
         Dim SelectedRow As Integer
