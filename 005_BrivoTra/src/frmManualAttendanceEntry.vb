@@ -96,7 +96,7 @@ Partial Public Class frmManualAttendanceEntry
                         ' PermittedBranch has a row for this assessee and that branch name. The
                         ' empty Then branch is what leaves it out. VB And does not short-circuit,
                         ' so the Select runs for ADMIN too.
-                        If UCase(strLoginUserName) <> "ADMIN" And PermittedBranch.Tables(0).Select("DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Branchpermitted='" & frmOrganisationIndex.sprBranchInfo_Sheet1.Cells(intCounter, 0).Text & "'").Length = 0 Then
+                        If UCase(strLoginUserName) <> "ADMIN" And PermittedBranch.Tables(0).Select("DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Branchpermitted='" & Replace(frmOrganisationIndex.sprBranchInfo_Sheet1.Cells(intCounter, 0).Text, "'", "''") & "'").Length = 0 Then
 280:                    Else
 290:                        cboBranch.Items.Add(frmOrganisationIndex.sprBranchInfo_Sheet1.Cells(intCounter, 0).Text)
 300:                    End If
@@ -105,7 +105,7 @@ Partial Public Class frmManualAttendanceEntry
 320:        Case 1
 330:            For intCounter = 0 To frmOrganisationIndex.sprSubBranchDetails_Sheet1.NonEmptyRowCount - 1
 340:                If Trim(frmOrganisationIndex.sprSubBranchDetails_Sheet1.Cells(intCounter, 0).Text) <> "" Then
-                        If UCase(strLoginUserName) <> "ADMIN" And PermittedBranch.Tables(0).Select("DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Branchpermitted='" & frmOrganisationIndex.sprSubBranchDetails_Sheet1.Cells(intCounter, 0).Text & "'").Length = 0 Then
+                        If UCase(strLoginUserName) <> "ADMIN" And PermittedBranch.Tables(0).Select("DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Branchpermitted='" & Replace(frmOrganisationIndex.sprSubBranchDetails_Sheet1.Cells(intCounter, 0).Text, "'", "''") & "'").Length = 0 Then
 360:                    Else
 370:                        cboBranch.Items.Add(frmOrganisationIndex.sprSubBranchDetails_Sheet1.Cells(intCounter, 0).Text)
 380:                    End If
@@ -215,7 +215,7 @@ L1:
 120:    strSql = "Select EmployeeId,EmpID,FirstName,MiddleName,LastName,Department,Designation,Class From [EmployeeInfo] Where DeductorId=" & intDeductorId.ToString & ""
 
 130:    Select Case cboGroup.SelectedIndex
-            ' With group ALL, a user other than ADMIN sees only branches listed in
+            ' With any group, a user other than ADMIN sees only branches listed in
             ' UserBranchPermission, unless office type 2 is selected.
             Case -1, 0
 125:            If UCase(strLoginUserName) <> "ADMIN" And Not frmOrganisationIndex.cboOfficeType.SelectedIndex = 2 Then
@@ -227,6 +227,11 @@ L1:
                 End If
 140:        Case Else
 150:            strSql = strSql & " And Upper([Group])=@Group"
+                If UCase(strLoginUserName) <> "ADMIN" And Not frmOrganisationIndex.cboOfficeType.SelectedIndex = 2 Then
+                    strSql = strSql & " And Branch In (Select Branchpermitted From [UserBranchPermission] " & _
+                             "Where UserName=@UserName " & _
+                             "And DeductorAssesseeNo = " & intDeductorAssesseeNo.ToString & ")"
+                End If
 160:    End Select
 
         ' Index 0 is ALL and adds no branch filter. Named branches are compared upper-cased on
