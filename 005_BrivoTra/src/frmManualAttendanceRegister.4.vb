@@ -132,8 +132,8 @@ Partial Public Class frmManualAttendanceRegister
 
          StrSql = "Select * From [LeaveManagement]" & _
                   " Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And " & _
-                  " Convert(nvarchar,FromDate,101)>='" & Format(DateValue(strFromDate), "MM/dd/yyyy") & "' And" & _
-                  " Convert(nvarchar,FromDate,101)<='" & Format(DateValue(strToDate), "MM/dd/yyyy") & "' Order By FromDate"
+                  " Convert(datetime,Convert(nvarchar,ToDate,101),101)>=Convert(datetime,'" & Format(DateValue(strFromDate), "MM/dd/yyyy") & "',101) And" & _
+                  " Convert(datetime,Convert(nvarchar,FromDate,101),101)<=Convert(datetime,'" & Format(DateValue(strToDate), "MM/dd/yyyy") & "',101) Order By FromDate"
          da = New SqlDataAdapter(StrSql, cnTpForms)
          da.Fill(dsLeaveHist, "LeaveManagement")
 
@@ -178,7 +178,7 @@ Partial Public Class frmManualAttendanceRegister
                sprMonthlyRegister_Sheet1.ColumnHeader.Cells(1, intColCount).Tag = dtFromdate
 
                ' Header row 2 shows the first letter of the weekday name.
-               sprMonthlyRegister_Sheet1.ColumnHeader.Cells(2, intColCount).Text = Microsoft.VisualBasic.Left(WeekdayName(DatePart("w", DateValue(dtFromdate), Microsoft.VisualBasic.FirstDayOfWeek.Sunday, Microsoft.VisualBasic.FirstWeekOfYear.Jan1), False, FirstDayOfWeek.System), 1)
+               sprMonthlyRegister_Sheet1.ColumnHeader.Cells(2, intColCount).Text = Microsoft.VisualBasic.Left(WeekdayName(DatePart("w", DateValue(dtFromdate), Microsoft.VisualBasic.FirstDayOfWeek.Sunday, Microsoft.VisualBasic.FirstWeekOfYear.Jan1), False, FirstDayOfWeek.Sunday), 1)
                dtFromdate = dtFromdate.AddDays(1)
             End If
          Next
@@ -232,8 +232,7 @@ Partial Public Class frmManualAttendanceRegister
             StrSql &= " And Upper(A.Branch)=@Branch"
          End If
 
-         ' This ordering is required: grid rows are grouped by consecutive EmployeeIDs, and day
-         ' columns are filled in reader order.
+         ' This ordering is required: grid rows are grouped by consecutive EmployeeIDs.
          StrSql &= " Order By A.EmployeeID,B.AttendanceDate"
 
          sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
@@ -280,6 +279,7 @@ Partial Public Class frmManualAttendanceRegister
                ' A null AttCodeID becomes -1, so the lookup below finds no code and the day cell
                ' keeps its text.
                intAttCodeID = IIf(IsDBNull(sqlReaderTPForms("AttCodeID")), -1, sqlReaderTPForms("AttCodeID"))
+               If Not IsDBNull(sqlReaderTPForms("AttendanceDate")) Then intLeaveCode = 5 + DateDiff(DateInterval.Day, dtFromdate, DateValue(sqlReaderTPForms("AttendanceDate")))
 
                If IsDBNull(sqlReaderTPForms("AttendanceDate")) Then
                   For intColCount = 5 To sprMonthlyRegister_Sheet1.ColumnCount - 1
@@ -362,9 +362,9 @@ Partial Public Class frmManualAttendanceRegister
                   ' colour is not used.
                   If intAttCodeID = 2 And IIf(IsDBNull(sqlReaderTPForms("LeaveCode")), "", sqlReaderTPForms("LeaveCode")) <> "" Then   'Code
                      If IIf(IsDBNull(sqlReaderTPForms("LeaveCode")), "", sqlReaderTPForms("LeaveCode")) = "Unpaid Leaves" Then
-                        strColor = dsAttendanceCode.Tables(0).Select("AttcodeID=8")(0)("AttColor")
+                        strColor = IIf(IsDBNull(dsAttendanceCode.Tables(0).Select("AttcodeID=8")(0)("AttColor")), "", dsAttendanceCode.Tables(0).Select("AttcodeID=8")(0)("AttColor"))
                      Else
-                        strColor = dsAttendanceCode.Tables(0).Select("AttCodeID=4")(0)("Attcolor")
+                        strColor = IIf(IsDBNull(dsAttendanceCode.Tables(0).Select("AttCodeID=4")(0)("Attcolor")), "", dsAttendanceCode.Tables(0).Select("AttCodeID=4")(0)("Attcolor"))
                      End If
                   End If
 
@@ -384,9 +384,8 @@ Partial Public Class frmManualAttendanceRegister
                   sprMonthlyRegister_Sheet1.Cells(intRowCount, intLeaveCode).Tag = IIf(IsDBNull(sqlReaderTPForms("LeaveCode")), "", sqlReaderTPForms("LeaveCode"))
                End If
 
-               ' Day columns are filled by position, not by date. Each reader row for the same
-               ' employee moves one column right, so the Nth attendance row goes in the Nth day
-               ' column from the period start.
+               ' Day columns are chosen by AttendanceDate above, counted in days from the period
+               ' start. This step only advances the position for the next reader row.
                intLeaveCode = intLeaveCode + 1
             End While
          End If
