@@ -4,9 +4,9 @@ Partial Public Class frmManualAttendanceRegister
     Inherits System.Windows.Forms.Form
 
     Public Sub RefreshEmployeeAttendenceAsWeeklyOff()
-        ' Only rules whose WEF falls inside the register period are loaded. A rule that took
-        ' effect before strFromDate is not applied.
-        Dim sqlDaEmployeewiseWeeklyOff As New SqlDataAdapter("select * from EmployeeWiseWeeklyOff where DeductorAssesseeNo=@DeductorAssesseeNo and WEF>=@FromDate and WEF<=@ToDate order by WEF", cnTpForms)
+        ' Rules whose WEF falls inside the register period are loaded, together with each
+        ' employee's latest week-instance rule that took effect before strFromDate.
+        Dim sqlDaEmployeewiseWeeklyOff As New SqlDataAdapter("select * from EmployeeWiseWeeklyOff where DeductorAssesseeNo=@DeductorAssesseeNo and WEF<=@ToDate and (WEF>=@FromDate or (WeeklyOffType=1 and WEF=(select max(W.WEF) from EmployeeWiseWeeklyOff W where W.DeductorAssesseeNo=@DeductorAssesseeNo and W.EmployeeID=EmployeeWiseWeeklyOff.EmployeeID and W.WeeklyOffType=1 and W.WEF<@FromDate))) order by WEF", cnTpForms)
         sqlDaEmployeewiseWeeklyOff.SelectCommand.Parameters.AddWithValue("@DeductorAssesseeNo", CStr(intDeductorAssesseeNo))
         ' The dates go to the server as text, so the server does the date conversion. The
         ' MM/dd/yyyy layout relies on a month-first date order there.
@@ -209,8 +209,8 @@ Partial Public Class frmManualAttendanceRegister
                             If Convert.ToInt32(.Item("EmployeeID")) = Convert.ToInt32(sprMonthlyRegister_Sheet1.Cells(N, 0).Text) Then
                                 sprMonthlyRegister_Sheet1.Cells(N, 4 + i).Text = "WO"
                                 sprMonthlyRegister_Sheet1.Cells(N, 4 + i).BackColor = sprCodeSheet_Sheet1.Cells(2, 2).BackColor
-                                sprMonthlyRegister_Sheet1.Cells(N, 4 + i + 7).Text = "WO"
-                                sprMonthlyRegister_Sheet1.Cells(N, 4 + i + 7).BackColor = sprCodeSheet_Sheet1.Cells(2, 2).BackColor
+                                sprMonthlyRegister_Sheet1.Cells(N, 4 + i + 14).Text = "WO"
+                                sprMonthlyRegister_Sheet1.Cells(N, 4 + i + 14).BackColor = sprCodeSheet_Sheet1.Cells(2, 2).BackColor
                             End If
                         Next
                     End If
