@@ -20,7 +20,7 @@ Partial Public Class frmMasterRollCumWagesRegister
         Dim bytMonthOf As Byte
         Dim StrLastDate As String
         '----
-        If cboMonth.Text = Nothing Or cboMonth.SelectedIndex = -1 Then Exit Sub
+        If cboMonth.Text = Nothing Or cboMonth.SelectedIndex = -1 Then GoTo L0
         Dim intMonth As Integer
         Dim mntMonth As Integer
         intMonth = FindMonth(UCase(cboMonth.Text))
@@ -235,7 +235,7 @@ L1:
                 "/n/c/fz""10""/fb1 [See Rule 27(I)]" &
                 "/n " &
                 "/n/l/fz""9""/fb1       Name of the Establishment: " & " " & strOrgName &
-                "/n/l/fz""9""/fb1       For the Month & Year:  " & "  " & cboMonth.Text & " " & Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4) & " " & "/n"
+                "/n/l/fz""9""/fb1       For the Month & Year:  " & "  " & cboMonth.Text & " " & IIf(cboMonth.SelectedIndex > IIf(intMonthRange = 2, 8, 9), Microsoft.VisualBasic.Right(cboFinancialYear.Text, 4), Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)) & " " & "/n"
                 PrintSpreadSheet(sprMasterCumWagReg, Header, "")
             Case "fpSalarySheet"
                 Header = "/c/fz""12""/fb1 Muster Roll Cum Wages Register" &
