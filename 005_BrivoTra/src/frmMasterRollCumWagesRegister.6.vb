@@ -24,14 +24,14 @@ Partial Public Class frmMasterRollCumWagesRegister
 
     Private Sub loadfromComputation()
         ' Comparing a String with Nothing treats Nothing as an empty string, so each test skips a
-        ' blank box. The last name is appended only when a middle name is also present.
+        ' blank box. The last name is appended whether or not a middle name is present.
         If frmOrganisationIndex.txtFirstName.Text <> Nothing Then
             strOrgName = frmOrganisationIndex.txtFirstName.Text
             If frmOrganisationIndex.txtMiddleName.Text <> Nothing Then
                 strOrgName = strOrgName + " " + frmOrganisationIndex.txtMiddleName.Text
-                If frmOrganisationIndex.txtLastName.Text <> Nothing Then
-                    strOrgName = strOrgName + " " + frmOrganisationIndex.txtLastName.Text
-                End If
+            End If
+            If frmOrganisationIndex.txtLastName.Text <> Nothing Then
+                strOrgName = strOrgName + " " + frmOrganisationIndex.txtLastName.Text
             End If
         End If
         If frmOrganisationIndex.txtAddress1.Text <> Nothing Then
@@ -96,6 +96,7 @@ Partial Public Class frmMasterRollCumWagesRegister
         ' inside the margins.
         rSize.Width = CInt(rSize.Width * 0.96)
         rSize.Height = CInt(rSize.Height * 0.96)
+        e.Graphics.TranslateTransform(e.MarginBounds.Left, e.MarginBounds.Top)
         ' Width is fitted first, and the height test below uses the width-scaled height. A form
         ' that already fits in both directions prints at full size and is never enlarged.
         If bm.Width > rSize.Width Then
@@ -111,7 +112,7 @@ Partial Public Class frmMasterRollCumWagesRegister
             e.Graphics.ScaleTransform(scaleFactor, scaleFactor)
         End If
         e.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.HighQuality
-        e.Graphics.DrawImage(bm, e.MarginBounds.Location)
+        e.Graphics.DrawImage(bm, Point.Empty)
 
         bm.Dispose()
     End Sub
