@@ -228,6 +228,8 @@ Partial Public Class frmMasterRollCumWagesRegister
                     ' Only WeekDayOff1 of the first matching shift row is used, so only that one
                     ' weekday is shaded.
                     W = dsShiftdet.Tables(0).Select("EmployeeId = '" & sprMasterCumWagReg_Sheet1.Cells(k, 0).Text & "'")(0).Item("WeekDayOff1")
+                Else
+                    W = Nothing
                 End If
 
                 ' These conversions use the current culture's date rules. Text that is not a valid
