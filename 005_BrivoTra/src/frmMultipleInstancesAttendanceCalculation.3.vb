@@ -25,14 +25,14 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
             da = New SqlClient.SqlDataAdapter
             ds = New DataSet
             dt = New DataTable
-            ' Dates are compared as text in style 101 (MM/dd/yyyy). The parameters are formatted
-            ' the same way so both sides match.
+            ' Dates are compared as text in style 112 (yyyyMMdd), which sorts in date order. The
+            ' parameters are formatted the same way so both sides match.
             StrSql = "Select EmployeeID as MasterID,EmpID,FirstName,MiddleName,LastName,B.* From [EmployeeInfo] " _
                      & "INNER JOIN  (Select EmployeeID as AttID ,AttendanceDate,TotalWorkinhHr,ExtraWorkingHr," _
                      & "AttendanceStatus,ApproveReqCode,RequestID,AttendanceCodeID From [Daily Attendance Register] " _
                      & "Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And " _
-                     & "Convert(nvarchar(10),AttendanceDate,101)>=@DateFrom And  " _
-                     & "Convert(nvarchar(10),AttendanceDate,101)<=@DateTo) B On EmployeeID=B.AttID " _
+                     & "Convert(nvarchar(8),AttendanceDate,112)>=@DateFrom And  " _
+                     & "Convert(nvarchar(8),AttendanceDate,112)<=@DateTo) B On EmployeeID=B.AttID " _
                      & "Where DeductorID=" & intDeductorId.ToString & " "
 
             ' Index 0 of each combo adds no filter. Upper on the column and UCase on the parameter
@@ -51,8 +51,8 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
             End If
 
             da = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
-            da.SelectCommand.Parameters.AddWithValue("@DateFrom", Format(DateValue(mskDateFrom.Text), "MM/dd/yyyy"))
-            da.SelectCommand.Parameters.AddWithValue("@DateTo", Format(DateValue(mskDateTo.Text), "MM/dd/yyyy"))
+            da.SelectCommand.Parameters.AddWithValue("@DateFrom", Format(DateValue(mskDateFrom.Text), "yyyyMMdd"))
+            da.SelectCommand.Parameters.AddWithValue("@DateTo", Format(DateValue(mskDateTo.Text), "yyyyMMdd"))
             ' Each parameter is added only when its placeholder was appended above. These
             ' conditions must stay in step with that step.
             If cboBranch.SelectedIndex > 0 Then
