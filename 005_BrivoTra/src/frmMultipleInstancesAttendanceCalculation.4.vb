@@ -39,7 +39,7 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
             ' The LEFT JOINs keep employees who have no punch on the date; their punch and shift
             ' columns come back as DBNull. Both dates are compared through convert style 101
             ' (mm/dd/yyyy), so the time part of the stored value is ignored.
-            TPFormMain.StrSql = "Select M.EmployeeID as MasterID,M.FirstName,M.MiddleName,M.LastName,M.EmpID,M.Department as MasterDept,M.Class as MasterClass,M.WeeklyOFF As MasterWeeklyOFF,X.* From [EmployeeInfo] M LEFT JOIN (Select A.EmployeeID,A.AttendanceDate,A.AttendanceStatus,A.AttendanceTime,B.* From [Daily Attendance] A LEFT JOIN (Select Branch as ShiftBranch,ShiftID,Department As ShiftDept,Category as ShiftClass,EmployeeID as DailyEmpID, AttendanceDate As AttDate From [Employee Daily Attendance Details] Where DeductorAssesseeNo=" & TPFormMain.intDeductorAssesseeNo.ToString & ") B On A.EmployeeID=B.DailyEmpID And convert(nvarchar,A.AttendanceDate,101)=Convert(nvarchar,B.AttDate,101) Where  convert(nvarchar,A.AttendanceDate,101)='" & Format(DateValue(mskAttenDate.Text), "MM/dd/yyyy") & "') X On M.EmployeeID=X.EmployeeID Where M.DeductorID=" & TPFormMain.intDeductorId.ToString & " And (M.LeavingDate Is Null Or M.LeavingDate <> '' Or LeavingDate ='  /  /    ') "
+            TPFormMain.StrSql = "Select M.EmployeeID as MasterID,M.FirstName,M.MiddleName,M.LastName,M.EmpID,M.Department as MasterDept,M.Class as MasterClass,M.WeeklyOFF As MasterWeeklyOFF,X.* From [EmployeeInfo] M LEFT JOIN (Select A.EmployeeID,A.AttendanceDate,A.AttendanceStatus,A.AttendanceTime,B.* From [Daily Attendance] A LEFT JOIN (Select Branch as ShiftBranch,ShiftID,Department As ShiftDept,Category as ShiftClass,EmployeeID as DailyEmpID, AttendanceDate As AttDate From [Employee Daily Attendance Details] Where DeductorAssesseeNo=" & TPFormMain.intDeductorAssesseeNo.ToString & ") B On A.EmployeeID=B.DailyEmpID And convert(nvarchar,A.AttendanceDate,101)=Convert(nvarchar,B.AttDate,101) Where  convert(nvarchar,A.AttendanceDate,101)='" & Format(DateValue(mskAttenDate.Text), "MM/dd/yyyy") & "') X On M.EmployeeID=X.EmployeeID Where M.DeductorID=" & TPFormMain.intDeductorId.ToString & " And (M.LeavingDate Is Null Or M.LeavingDate = '' Or LeavingDate ='  /  /    ') "
             ' Index 0 of the branch and department lists means all of them, so a filter is added
             ' only from index 1 on. The values go in as parameters and are compared in upper case
             ' on both sides.
@@ -53,9 +53,9 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
             ' This order sets the order of employees in the grid, because rows are appended as the
             ' employees are read.
             If TPFormMain.blnAlwaysSortEmployeeByCode Then
-                TPFormMain.StrSql = TPFormMain.StrSql & " Order By M.EmpID"
+                TPFormMain.StrSql = TPFormMain.StrSql & " Order By M.EmpID,X.AttendanceTime"
             Else
-                TPFormMain.StrSql = TPFormMain.StrSql & " Order By M.FirstName,M.MiddleName,M.LastName"
+                TPFormMain.StrSql = TPFormMain.StrSql & " Order By M.FirstName,M.MiddleName,M.LastName,X.AttendanceTime"
             End If
 
             dtsAttendance.Clear()
@@ -320,6 +320,7 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                             Dim dtShiftAllowedLunchTimeTo As DateTime = CDate(dsShiftMaster.Tables(0).Select(strSubFilter)(0).Item("LunchTimeTo"))
 
                             strSft = CStr(strYd = "")
+                            strYd = "" : dblLateArrival = 0 : dblEarlyDeparture = 0
                             If blnWeeklyOffChanged = True Then
                             Else
                                 ' The first IN punch is taken as the arrival time. Its text is
@@ -338,8 +339,9 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                             End If
 
                             ' Each IN opens a new grid row and an OUT fills the out column of the
-                            ' row opened by the latest IN. Punches therefore pair up by their
-                            ' order in the table, and repeated INs give rows with no out time.
+                            ' row opened by the latest IN; an OUT as the first punch opens its own
+                            ' row. Punches therefore pair up in time order, and repeated INs give
+                            ' rows with no out time.
                             For r = 0 To dtsAttendance.Tables(0).Select(strFilter).Length - 1
 
                                 dblT1Hrs2 = 0
@@ -350,6 +352,12 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                                     End If
                                     sprDatewise_Sheet1.Cells(k, 6).Value = dtsAttendance.Tables(0).Select(strFilter)(r).Item("AttendanceTime")
                                 ElseIf dtsAttendance.Tables(0).Select(strFilter)(r).Item("AttendanceStatus") = "OUT" Then
+                                    If r = 0 Then
+                                        k = k + 1
+                                        If k >= sprDatewise_Sheet1.RowCount - 1 Then
+                                            sprDatewise_Sheet1.RowCount = sprDatewise_Sheet1.RowCount + 1
+                                        End If
+                                    End If
                                     sprDatewise_Sheet1.Cells(k, 7).Value = dtsAttendance.Tables(0).Select(strFilter)(r).Item("AttendanceTime")
                                 End If
 
@@ -479,9 +487,8 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                                         Continue For
                                     End If
                                 End If
-                            ElseIf TPFormMain.blnExcludeWeeklyOffAttendance = True And (UCase(Format(DateValue(mskAttenDate.Text), "dddd")) = UCase(strWeeklyOff1) Or UCase(Format(DateValue(mskAttenDate.Text), "dddd")) = UCase(strWeeklyOff2)) Or (UCase(Format(DateValue(mskAttenDate.Text), "dddd")) = UCase(strWeeklyOff1) Or UCase(Format(DateValue(mskAttenDate.Text), "dddd")) = UCase(strWeeklyOff2)) Then
+                            ElseIf TPFormMain.blnExcludeWeeklyOffAttendance = True And (UCase(Format(DateValue(mskAttenDate.Text), "dddd")) = UCase(strWeeklyOff1) Or UCase(Format(DateValue(mskAttenDate.Text), "dddd")) = UCase(strWeeklyOff2)) Then
                                 sprDatewise_Sheet1.Cells(k, 14).Text = dsAttendanceCode.Tables(0).Select("AttCodeID=" & eAttendanceCode.WeeklyOff)(0).Item(0)
-                                sprDatewise_Sheet1.Cells(k, 14).Text = dsAttendanceCode.Tables(0).Select("AttCodeID=" & eAttendanceCode.WeeklyOff)(0).Item(2)
                                 strAttCodeColor = dsAttendanceCode.Tables(0).Select("AttCodeID=" & eAttendanceCode.WeeklyOff)(0).Item(1)
                                 If Trim(strAttCodeColor) = "" Then
                                 Else
@@ -505,6 +512,7 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                                     ' Example: brackets at 4 and 8 hours with 9 hours worked
                                     ' select the 8-hour bracket; its NoOfDaysToConsider becomes
                                     ' the status and 9 − 8 = 1 hour is the overtime candidate.
+                                    dbExcessHrAfterDaysCount = 0 : dbFractionHrInIntervals = 0
                                     If dsShiftDayHrsBifurcation.Tables(0).Select(strCommonFilter & " And NoOfHR < =" & dblTotWorkingHrs.ToString & "", "NoOfHr DESC").Length > 0 Then
                                         dbExcessHrAfterDaysCount = CDbl(IIf(IsDBNull(dsShiftDayHrsBifurcation.Tables(0).Select(strCommonFilter & " And NoOfHR < =" & dblTotWorkingHrs.ToString & "", "NoOfHR DESC")(0).Item("NoOfDaysToConsider")), 0, dsShiftDayHrsBifurcation.Tables(0).Select(strCommonFilter & " And NoOfHR < =" & dblTotWorkingHrs.ToString & "", "NoOfHR DESC")(0).Item("NoOfDaysToConsider")))
                                         dbFractionHrInIntervals = CDbl(IIf(IsDBNull(dsShiftDayHrsBifurcation.Tables(0).Select(strCommonFilter & " And NoOfHR < =" & dblTotWorkingHrs.ToString & "", "NoOfHR DESC")(0).Item("NoOfHR")), 0, dsShiftDayHrsBifurcation.Tables(0).Select(strCommonFilter & " And NoOfHR < =" & dblTotWorkingHrs.ToString & "", "NoOfHR DESC")(0).Item("NoOfHR")))
@@ -629,10 +637,10 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                                     sprDatewise_Sheet1.Cells(k, 14).BackColor = System.Drawing.Color.White
                                 End If
                             Else
-                                If dsLeaveManagement.Tables(0).Select("EmployeeID=" & dtAttendanceList.Rows(iCount).Item("MasterID").ToString & " And LeaveDays > 0 And FromDate >='" & DateValue(mskAttenDate.Text) & "' And ToDate <='" & DateValue(mskAttenDate.Text) & "'").Length > 0 Then
+                                If dsLeaveManagement.Tables(0).Select("EmployeeID=" & dtAttendanceList.Rows(iCount).Item("MasterID").ToString & " And LeaveDays > 0 And FromDate <='" & DateValue(mskAttenDate.Text) & "' And ToDate >='" & DateValue(mskAttenDate.Text) & "'").Length > 0 Then
                                     ' The comparison ignores case: "UNPAID LEAVES" gets the Leave
                                     ' code, and every other leave type gets the paid-leave path.
-                                    If UCase(dsLeaveManagement.Tables(0).Select("EmployeeID=" & dtAttendanceList.Rows(iCount).Item("MasterID").ToString & " And LeaveDays > 0 And FromDate >='" & DateValue(mskAttenDate.Text) & "' And ToDate <='" & DateValue(mskAttenDate.Text) & "'")(0).Item("LeaveType")) = "UNPAID LEAVES" Then
+                                    If UCase(dsLeaveManagement.Tables(0).Select("EmployeeID=" & dtAttendanceList.Rows(iCount).Item("MasterID").ToString & " And LeaveDays > 0 And FromDate <='" & DateValue(mskAttenDate.Text) & "' And ToDate >='" & DateValue(mskAttenDate.Text) & "'")(0).Item("LeaveType")) = "UNPAID LEAVES" Then
                                         sprDatewise_Sheet1.Cells(k, 14).Text = dsAttendanceCode.Tables(0).Select("AttCodeID=" & eAttendanceCode.Leave)(0).Item(0)
                                         strAttCodeColor = dsAttendanceCode.Tables(0).Select("AttCodeID=" & eAttendanceCode.Leave)(0).Item(1)
                                         If Trim(strAttCodeColor) <> "" Then
@@ -644,9 +652,9 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                                         sprDatewise_Sheet1.Cells(k, 14).Text = dsAttendanceCode.Tables(0).Select("AttCodeID=" & 1)(0).Item(0)
                                         strAttCodeColor = dsAttendanceCode.Tables(0).Select("AttCodeID=" & eAttendanceCode.PaidLeave)(0).Item(1)
                                         If Trim(strAttCodeColor) <> "" Then
-                                            sprDatewise_Sheet1.Cells(k, 16).BackColor = Color.FromArgb(Convert.ToInt64(strAttCodeColor))
+                                            sprDatewise_Sheet1.Cells(k, 14).BackColor = Color.FromArgb(Convert.ToInt64(strAttCodeColor))
                                         Else
-                                            sprDatewise_Sheet1.Cells(k, 16).BackColor = System.Drawing.Color.White
+                                            sprDatewise_Sheet1.Cells(k, 14).BackColor = System.Drawing.Color.White
                                         End If
                                     End If
                                 End If
