@@ -195,6 +195,7 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
     End Sub
 
     Private Sub SaveDailyAttendanceRegister()
+        Dim trSave As SqlTransaction = Nothing
         Try
 
 
@@ -276,7 +277,8 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
             If strID <> "" Then
                 StrSql = "Delete From [Daily Attendance Register] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Convert(nvarchar(10),AttendanceDate,101)='" & Format(DateValue(mskAttenDate.Text), "MM/dd/yyyy") & "' And EmployeeID In (" & strID & ")"
 
-                sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
+                trSave = cnTpForms.BeginTransaction()
+                sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms, trSave)
                 ' A timeout of 0 makes the delete wait without any time limit.
                 sqlCmdTPForms.CommandTimeout = 0
                 sqlCmdTPForms.ExecuteNonQuery()
@@ -284,13 +286,19 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                 ' The command builder creates the insert command that Update needs from the
                 ' adapter's select query.
                 cbuilder = New SqlCommandBuilder(daDailyAttendanceRegister)
+                daDailyAttendanceRegister.SelectCommand.Transaction = trSave
+                daDailyAttendanceRegister.InsertCommand = cbuilder.GetInsertCommand()
+                daDailyAttendanceRegister.InsertCommand.Transaction = trSave
                 daDailyAttendanceRegister.Update(dsDailyAttendanceRegister, "Daily Attendance")
+                trSave.Commit()
+                trSave = Nothing
             End If
         Catch ex As Exception
             LogError(ex.Message, "SaveDailyAttendanceRegister", True)
-            ' Errors are logged and not rethrown, so a day-by-day recalculation moves on to the
-            ' next day.
-            Exit Sub
+            If trSave IsNot Nothing Then trSave.Rollback()
+            ' Errors are logged and rethrown. A day-by-day recalculation catches them and moves
+            ' on to the next day.
+            Throw
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
@@ -313,11 +321,12 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                     " INNER JOIN (select RotationType,NoOfShift,RotationPeriod,B.* From [RotationMaster] INNER JOIN  " & _
                     " (Select RotationID As RotationDetailsRotationID,Branch,ShiftID,FomDate,ToDate,SrNo" & _
                     " From [RotationDetails]  Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " ) B  On RotationID=B.RotationDetailsRotationID)" & _
-                    " C On  RotationID=C.RotationDetailsRotationID Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Convert(nvarchar(10),RDate,101)<='" & Format(DateValue(mskDateTo.Text), "MM/dd/yyyy") & "'  " & _
+                    " C On  RotationID=C.RotationDetailsRotationID Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And RDate<@NextToDate  " & _
                     " And NoOfShift Is Not Null" & _
                     " Order By EmployeeID,RDate,SrNo"
 
             adShiftDetails = New SqlDataAdapter(StrSql, cnTpForms)
+            adShiftDetails.SelectCommand.Parameters.AddWithValue("@NextToDate", datToDate.Date.AddDays(1))
             adShiftDetails.Fill(dsShiftDetails, "ShiftDetails")
 
             Dim adLoadLeaveManagement As New SqlDataAdapter
@@ -325,13 +334,15 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
             dsLeaveManagement.Clear()
 
             StrSql = "Select * From [LeaveManagement] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY=@FY And LeaveDays > 0 And " & _
-                      " Convert(nvarchar(10),FromDate,101)>='" & Format(DateValue(mskDateFrom.Text), "MM/dd/yyyy") & "' And " & _
-                      "Convert(nvarchar(10),ToDate,101)<='" & Format(DateValue(mskDateTo.Text), "MM/dd/yyyy") & "'" & _
+                      " FromDate>=@FromDate And " & _
+                      "ToDate<@NextToDate" & _
                       " Order By EmployeeID"
             adLoadLeaveManagement = New SqlDataAdapter(StrSql, cnTpForms)
             ' FY is the first four characters of the financial year shown on the organisation
             ' index form.
             adLoadLeaveManagement.SelectCommand.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
+            adLoadLeaveManagement.SelectCommand.Parameters.AddWithValue("@FromDate", datFromDate.Date)
+            adLoadLeaveManagement.SelectCommand.Parameters.AddWithValue("@NextToDate", datToDate.Date.AddDays(1))
 
             adLoadLeaveManagement.Fill(dsLeaveManagement, "LeaveManagement")
             ' Holidays are loaded only on the first run and then reused from dsHoliday.
@@ -355,7 +366,10 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
                 ' This is forced on so that SaveDailyAttendanceRegister does not exit early for
                 ' each recalculated day.
                 blnDailyAttendanceChanged = True
-                SaveDailyAttendanceRegister()
+                Try
+                    SaveDailyAttendanceRegister()
+                Catch exDay As Exception
+                End Try
 
                 datFromDate = datFromDate.AddDays(1)
             Loop
