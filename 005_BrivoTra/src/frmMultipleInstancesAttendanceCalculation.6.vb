@@ -69,6 +69,7 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
         Dim spreadname As FpSpread = Nothing
 
         If cboAttendanceTYPE.SelectedIndex = 0 Then
+            If Not IsDate(mskAttenDate.Text) Then MsgBox("Please enter a valid attendance date.", MsgBoxStyle.Exclamation) : Exit Sub
             ReportTitle = "/c/fz""13""/fb1 Attendance Register" + "/n/c/fz""10""/fb1 " + lblCompanyName.Text + "/n/c" + _
             frmOrganisationIndex.txtAddress1.Text + "," + frmOrganisationIndex.txtAddress2.Text + " " + frmOrganisationIndex.txtAddress3.Text + "/n/c" + _
             frmOrganisationIndex.txtAddress4.Text + "," + frmOrganisationIndex.cboCity.Text + "," + frmOrganisationIndex.cboState.Text + "/n/fz""11""" + "/n/fb1 Attendace Date: " + CDate(mskAttenDate.Text).ToString("dd/MM/yyyy")
@@ -78,6 +79,7 @@ Partial Public Class frmMultipleInstancesAttendanceCalculation
             If LicenseType = License_Type.DEMO_EXPIRED Then MsgBox("Authorisation Faild") : Exit Sub
             spreadname = sprDatewise
         ElseIf cboAttendanceTYPE.SelectedIndex = 1 Then
+            If Not IsDate(mskDateFrom.Text) OrElse Not IsDate(mskDateTo.Text) Then MsgBox("Please enter valid attendance dates.", MsgBoxStyle.Exclamation) : Exit Sub
             ReportTitle = "/c/fz""13""/fb1 Attendance Register" + "/n/c/fz""10""/fb1 " + lblCompanyName.Text + "/n/c" + _
             frmOrganisationIndex.txtAddress1.Text + "," + frmOrganisationIndex.txtAddress2.Text + " " + frmOrganisationIndex.txtAddress3.Text + "/n/c" + _
             frmOrganisationIndex.txtAddress4.Text + "," + frmOrganisationIndex.cboCity.Text + "," + frmOrganisationIndex.cboState.Text + "/n/c/fz""10""/fb1 Attendace Date from : " + CDate(mskDateFrom.Text).ToString("dd/MM/yyyy") + " to " + CDate(mskDateTo.Text).ToString("dd/MM/yyyy")
