@@ -66,7 +66,7 @@ Partial Public Class frmNominationForm
                     sprEPFNominee_Sheet1.Cells(intRowCount, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("NomineeDOB")) = True, "", sqlReaderTPForms.Item("NomineeDOB"))
                     ' The share goes through Val, so text that does not start with a number shows
                     ' as 0. A null share also shows as 0, not blank.
-                    sprEPFNominee_Sheet1.Cells(intRowCount, 4).Text = IIf(IsDBNull(sqlReaderTPForms.Item("NomineeShare")) = True, 0, Val(sqlReaderTPForms.Item("NomineeShare")))
+                    sprEPFNominee_Sheet1.Cells(intRowCount, 4).Text = If(IsDBNull(sqlReaderTPForms.Item("NomineeShare")) = True, 0, Val(sqlReaderTPForms.Item("NomineeShare")))
                     sprEPFNominee_Sheet1.Cells(intRowCount, 5).Text = IIf(IsDBNull(sqlReaderTPForms.Item("MinorDetails")) = True, "", sqlReaderTPForms.Item("MinorDetails"))
                     intRowCount = intRowCount + 1
                     ' Keeps one blank row below the data. For example, with RowCount 5, the fourth
@@ -128,7 +128,9 @@ Partial Public Class frmNominationForm
             StrSql = Nothing
             sqlCmdTPForms = Nothing
             ' The monthly-pension reader is closed only here, not inside the Try block.
-            sqlReaderTPForms.Close()
+            If (sqlReaderTPForms Is Nothing) = False Then
+                sqlReaderTPForms.Close()
+            End If
             blnFormChange = False
             blnEPFNomineeChanges = False
             blnEPFFamilyChange = False
