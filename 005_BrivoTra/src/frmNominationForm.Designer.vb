@@ -601,7 +601,7 @@ Partial Class frmNominationForm
         Me.sprEPSFamilyMember_Sheet1.Columns.Get(2).Label = "4"
         Me.sprEPSFamilyMember_Sheet1.Columns.Get(2).Width = 107.0!
         NumberCellType2.MinimumValue = 0.0R
-        Me.sprEPSFamilyMember_Sheet1.Columns.Get(3).CellType = NumberCellType2
+        Me.sprEPSFamilyMember_Sheet1.Columns.Get(3).CellType = New FarPoint.Win.Spread.CellType.TextCellType()
         Me.sprEPSFamilyMember_Sheet1.Columns.Get(3).Label = "5"
         Me.sprEPSFamilyMember_Sheet1.Columns.Get(3).Width = 147.0!
         Me.sprEPSFamilyMember_Sheet1.RowHeader.Columns.Default.Resizable = True
