@@ -394,12 +394,12 @@ ErrHandler:
         'if work needs to be initialised.
         If blnWorkInitialised Then
             MsgBox("Please update the details.", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo ExitHandler
         End If
 
         If intDeductorAssesseeNo = 0 Then
             MsgBox("Please select the Organisation.", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo ExitHandler
         End If
 
             'checking the user level according to the admin level
@@ -425,7 +425,7 @@ ErrHandler:
             ' exists. A read-only user still gets the screen.
             If blnAdminLevel = False And AccessStatus = 3 Then
                 MsgBox("You are noy authorised user. Contact your administrator.", MsgBoxStyle.Information)
-                Exit Sub
+                GoTo ExitHandler
             End If
 
 
@@ -435,9 +435,10 @@ ErrHandler:
             frmAttendanceAllowanceSlab.BringToFront()
         Else
             frmAttendanceAllowanceSlab.BringToFront()
-            Exit Sub
+            GoTo ExitHandler
         End If
 ExitHandler:
+        Me.Cursor = Cursors.Default
         Exit Sub
 ErrHandler:
         Errors.LogError(Err.Description, "frmOrganizationIndex - btnAttendanceAllowance_Click", True)
