@@ -33,7 +33,7 @@ Partial Public Class frmOrganisationIndex
 
         ' The count starts from OURA=0 and gets every filter the list gets, so under Show_U it
         ' counts exactly the OURA 0 rows the list would show.
-        strSqlCountStatement = "Select Count(*) From [DeductorInfo] Where DeductorID Is Not Null And OURA=0"
+        strSqlCountStatement = "Select Count(*) From [DeductorInfo] Where DeductorID Is Not Null And DeductorId <> 0 And OURA=0"
 
         StrSql = "Select DeductorId,FirstName,MiddleName,LastName,AssesseeNo,[Group],City,TDSCircle From [DeductorInfo] Where DeductorId Is Not Null And DeductorId <> 0 "
 
@@ -274,7 +274,7 @@ PROC_ERR:
         dttOrg.Columns.AddRange(New DataColumn() {New DataColumn("ID", Type.GetType("System.Int64")), _
                                                   New DataColumn("OrgName", Type.GetType("System.String"))})
 
-        strSqlCountStatement = "Select Count(*) From [DeductorInfo] Where DeductorID Is Not Null And OURA=0"
+        strSqlCountStatement = "Select Count(*) From [DeductorInfo] Where DeductorID Is Not Null And DeductorId <> 0 And OURA=0"
 
         StrSql = "Select DeductorId,FirstName,MiddleName,LastName,AssesseeNo,[Group],City,TDSCircle From [DeductorInfo] Where DeductorId Is Not Null And DeductorId <> 0 "
 
@@ -365,6 +365,7 @@ PROC_ERR:
         sqlCmdTPForms.Parameters.AddWithValue("@Search", UCase(txtSearch.Text))
         sqlCmdTPForms.Parameters.AddWithValue("@UserID", UCase(strLoginUserName))
         sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
+        Me.Enabled = False
 
         lstAssesseeDisplay.Clear()
         lstAssesseeDisplay.View = View.Details
@@ -379,8 +380,8 @@ PROC_ERR:
         If sqlReaderTPForms.HasRows Then
             While sqlReaderTPForms.Read
 
-                ' DoEvents keeps the form responsive while rows are read, but user actions can run
-                ' handlers before the loop ends.
+                ' DoEvents keeps the form painting while rows are read. The form is disabled, so
+                ' user actions cannot run handlers before the loop ends.
                 Application.DoEvents()
 
                 strName = sqlReaderTPForms("FirstName").ToString()
@@ -447,6 +448,7 @@ PROC_EXIT:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
         If Not sqlReaderTPForms Is Nothing Then sqlReaderTPForms.Close()
+        Me.Enabled = True
         Me.txtSearch.Text = ""
         Me.Cursor = Cursors.Default
         Exit Sub
