@@ -27,7 +27,7 @@ Partial Public Class frmOrganisationIndex
 
         ' These resets are the values used when no row matches. Flags assigned only inside the
         ' loop, such as blnHideTanBarcode, blnShowPaidHolidaysColumn and blnEmailPassProtSalSlip,
-        ' are not reset here and keep their previous values in that case.
+        ' are reset here as well.
         dblOTRateWorkingHour = 0
         intAutoGenerateEmployeeID = 0
         intPopulateDeductorCommunicationAddr = 0
@@ -86,6 +86,19 @@ Partial Public Class frmOrganisationIndex
         ' give 26 days.
         dblFixedSalaryDays = 26
         FormulaDefinitionParameter = 0
+        blnHideTanBarcode = False
+        blnShowPaidHolidaysColumn = False
+        blnShowLayOffColumn = False
+        blnAutoLoadWeekDayOff = False
+        blnShowOvertimeColumn = False
+        SpecialCommissionApplicable = False
+        AlwaysGiveFixedAmountAllowance = False
+        SpecialDeductionApplicable = False
+        strSpecialAll = ""
+        strSpecialDeduction = ""
+        blnConsiderOTInPFPTESIC = False
+        blnEmailPassProtSalSlip = False
+        blnHourlyAttendanceRegister = False
 
         StrSql = "Select * From [Deductor Option Details] Where DeductorAssesseeNo=" + intDeductorAssesseeNo.ToString + ""
 
