@@ -141,7 +141,7 @@ Partial Public Class frmOrganisationIndex
                     Dim ctrl As Control
                     ctrl = Me.Controls.Item(Ctrlname)
                     InitializeFormSettings(ctrl, Me)
-                    Me.Controls.Item(Ctrlname) = ctrl
+                    Me.Controls.SetChildIndex(ctrl, Ctrlname)
                 Else
 
                     If TypeOf Me.Controls.Item(Ctrlname) Is Button Then
