@@ -87,7 +87,7 @@ L1:     LogError(Err.Description, "frmAI - btnDeductorPTRegDetails_Click", True)
                 AddRowToSpread(sprSubBranchDetails, intCurrentRow)
             Case "sprBank"
                 intCurrentRow = sprBank_Sheet1.ActiveRowIndex
-                AddRowToSpread(sprBank, 1)
+                AddRowToSpread(sprBank, intCurrentRow)
         End Select
     End Sub
     Private Sub mnuDeleteRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteRows.Click
@@ -296,8 +296,9 @@ L1:
 L0:     Me.Cursor = Cursors.Default
         btnLoadAttendanceMachineLogs.Enabled = True
         Exit Sub
-' Errors are not logged here. Resuming at L0 still restores the cursor and re-enables the button.
-L1:     Resume L0
+' Errors are logged here. Resuming at L0 still restores the cursor and re-enables the button.
+L1:     LogError(Err.Description, "btnLoadAttendanceMachineLogs_Click", True)
+        Resume L0
 
     End Sub
 
