@@ -129,8 +129,10 @@ Partial Public Class frmOrganisationIndex
                     StrN = StrN & "," & iEmpName.ToString
                 End If
 
-                For J = 0 To DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "'", "AttendanceDate ASC").Length - 1
-                    drLog = DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "'", "AttendanceDate ASC")(J)
+                Dim drEmpLogs() As DataRow = DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "'", "AttendanceDate ASC")
+                For J = 0 To drEmpLogs.Length - 1
+                    drLog = drEmpLogs(J)
+                    If drLog.RowState = DataRowState.Deleted Then Continue For
                     iDate = drLog.Item("AttendanceDate")
                     ' Shift and lunch values are reset for each log row so nothing carries over
                     ' from the previous one.
@@ -214,16 +216,16 @@ Partial Public Class frmOrganisationIndex
                                             htIn1 = dsNew.Tables(0).Select("EmployeeID=" & iEmpName.ToString & " And RDate<='" & iDate & "'", "RDate DESC")(0).Item("RDate")
                                             iSN = Val(dsNew.Tables(0).Select("EmployeeID=" & iEmpName.ToString & " And RDate<='" & iDate & "'", "RDate DESC")(0).Item("NoOfShift"))
                                             ' Half-month anchors: day 16 or later maps to the
-                                            ' 15th, and days 1 to 15 map to the 1st. Example: an
-                                            ' RDate on the 20th gives the 15th, and one on the 9th
+                                            ' 16th, and days 1 to 15 map to the 1st. Example: an
+                                            ' RDate on the 20th gives the 16th, and one on the 9th
                                             ' gives the 1st.
                                             If htIn1.Day >= 16 Then
-                                                htIn2 = htIn1.AddDays(-(htIn1.Day - 15))
+                                                htIn2 = htIn1.AddDays(-(htIn1.Day - 16))
                                             Else
                                                 htIn2 = htIn1.AddDays(-(htIn1.Day) + 1)
                                             End If
                                             If iDate.Day >= 16 Then
-                                                htOt2 = iDate.AddDays(-(iDate.Day - 15))
+                                                htOt2 = iDate.AddDays(-(iDate.Day - 16))
                                             Else
                                                 htOt2 = iDate.AddDays(-(iDate.Day) + 1)
                                             End If
@@ -317,22 +319,22 @@ Partial Public Class frmOrganisationIndex
                                             htOt2 = (dsNew.Tables(0).Select("EmployeeID=" & iEmpName.ToString & " And RDate<='" & iDate & "'", "RDate DESC")(0).Item("RDate"))
                                             iSN = Val(dsNew.Tables(0).Select("EmployeeID=" & iEmpName.ToString & " And RDate<='" & iDate & "'", "RDate DESC")(0).Item("NoOfShift"))
 
-                                            ' Ten-day anchors: days 11 to 20 map to the 10th, day
-                                            ' 21 or later maps to the 20th, and days 1 to 10 map
-                                            ' to the 1st. Example: the 14th gives the 10th and the
-                                            ' 25th gives the 20th.
+                                            ' Ten-day anchors: days 11 to 20 map to the 11th, day
+                                            ' 21 or later maps to the 21st, and days 1 to 10 map
+                                            ' to the 1st. Example: the 14th gives the 11th and the
+                                            ' 25th gives the 21st.
                                             If htOt2.Day >= 11 And htOt2.Day < 21 Then
-                                                htIn1 = htOt2.AddDays(-(htOt2.Day - 10))
+                                                htIn1 = htOt2.AddDays(-(htOt2.Day - 11))
                                             ElseIf htOt2.Day >= 21 Then
-                                                htIn1 = htOt2.AddDays(-(htOt2.Day - 20))
+                                                htIn1 = htOt2.AddDays(-(htOt2.Day - 21))
                                             Else
                                                 htIn1 = htOt2.AddDays(-(htOt2.Day) + 1)
                                             End If
 
                                             If iDate.Day >= 11 And iDate.Day < 21 Then
-                                                htIn2 = iDate.AddDays(-(iDate.Day - 10))
+                                                htIn2 = iDate.AddDays(-(iDate.Day - 11))
                                             ElseIf iDate.Day >= 21 Then
-                                                htIn2 = iDate.AddDays(-(iDate.Day - 20))
+                                                htIn2 = iDate.AddDays(-(iDate.Day - 21))
                                             Else
                                                 htIn2 = iDate.AddDays(-(iDate.Day) + 1)
                                             End If
@@ -410,8 +412,9 @@ Partial Public Class frmOrganisationIndex
                         End If
                     End If
 GoRoti:
-                    ' Punches are recorded only when both a rotation and a shift were found.
-                    If iRR > 0 And iCRot > 0 Then
+                    ' Punches are recorded only when both a rotation and a shift were found, and
+                    ' a date's punches are recorded once, while this run has no IN/OUT for it.
+                    If iRR > 0 And iCRot > 0 And dtDailyAttendance.Select("EmployeeID=" & iEmpName.ToString & " And AttendanceDate='" & Format(iDate, "dd/MM/yyyy") & "'").Length = 0 Then
                         strHFilterShift = "BranchName='" & StrFilterShift & "' And ShiftID=" & iCRot.ToString & ""
                         For K = 0 To DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "' And AttendanceDate='" + iDate + "'", "AttendanceTime ASC").Length - 1
                             tIn = CDate(DtAttendanceMachineLogs.Select("EmployeeCode='" + DtUniqueEmps.Rows(I).Item(0) + "' And AttendanceDate='" + iDate + "'", "AttendanceTime ASC")(K).Item("AttendanceTime"))
@@ -553,7 +556,7 @@ GoRoti:
                                                     If dsShiftMaster.Tables(0).Select(strHFilterShift).Length > 0 Then
                                                         mShiftName = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("ShiftName")), "", dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("ShiftName"))
                                                         strShiftCode = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("ShiftCode")), "", dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("ShiftCode"))
-                                                        If UCase(dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("HalfDay")) = UCase(Format(stim, "dddd")) Then
+                                                        If UCase(IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("HalfDay")), "", dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("HalfDay"))) = UCase(Format(stim, "dddd")) Then
                                                             htShiftIn = CDate(dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("HalfDayIn"))
                                                             htShiftOut = CDate(dsShiftMaster.Tables(0).Select(strHFilterShift)(0).Item("HalfDayOUT"))
                                                         Else
@@ -736,7 +739,7 @@ GoRoti:
                     ' Saves run in this order: details, then daily attendance, then the log flag.
                     ' A failure before the last Update leaves the log unflagged, so it is read
                     ' again on the next run.
-                    drLog("ImportFlag") = 1
+                    If drLog.RowState <> DataRowState.Deleted Then drLog("ImportFlag") = 1
                     cb = New SqlClient.SqlCommandBuilder(daEmpDailyAttendanceDetails)
                     daEmpDailyAttendanceDetails.Update(dsEmpDailyAttendanceDetails, "EmpDailyAttendance")
                     dsEmpDailyAttendanceDetails.AcceptChanges()
