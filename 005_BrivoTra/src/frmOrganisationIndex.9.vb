@@ -154,7 +154,7 @@ Err_Handler:
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
-        Shell("C:\Program Files\Internet Explorer\IEXPLORE.EXE " & Application.StartupPath & "\TaxPro Enterprize Help Document.pdf", AppWinStyle.MaximizedFocus)
+        Shell("C:\Program Files\Internet Explorer\IEXPLORE.EXE """ & Application.StartupPath & "\TaxPro Enterprize Help Document.pdf""", AppWinStyle.MaximizedFocus)
 Exit_Sub:
         If Not sqlReaderTPForms.IsClosed Then Call sqlReaderTPForms.Close()
         Me.Cursor = Cursors.Default
