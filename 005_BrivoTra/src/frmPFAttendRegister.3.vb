@@ -189,7 +189,9 @@ Partial Public Class frmPFAttendRegister
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If Not sqlReaderTPForms Is Nothing Then
+                sqlReaderTPForms.Close()
+            End If
         End Try
     End Sub
     Private Sub cboFinancialYear_SelectedIndexChanged( _
