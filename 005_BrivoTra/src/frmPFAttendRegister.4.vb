@@ -21,7 +21,7 @@ Partial Public Class frmPFAttendRegister
         Dim strStartDate As String
         Dim strEndDate As String
 
-        If (cboMonth.Text = vbNullString) Or (cboMonth.SelectedIndex = -1) Then Exit Sub
+        If (cboMonth.Text = vbNullString) Or (cboMonth.SelectedIndex = -1) Then GoTo Exit_Handler
 
         Dim intMonth As Integer
         intMonth = FindMonth(UCase(cboMonth.Text))
