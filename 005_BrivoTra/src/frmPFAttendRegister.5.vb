@@ -6,6 +6,7 @@ Imports FarPoint.Win.Spread.Model
 Imports Microsoft.Office.Interop
 Partial Public Class frmPFAttendRegister
     Inherits System.Windows.Forms.Form
+    Private strPayScaleLoadedFor As String = Nothing
     ''' <summary>
     ''' Fills the register sheet for the selected month and year, one row per employee that has a
     ''' salary row for that month and passes the filters. Any unhandled error ends the whole load
@@ -97,9 +98,9 @@ Partial Public Class frmPFAttendRegister
                 sqlReaderTPForms.Close()
             End Try
 
-            ' The pay scale is fetched only while dsPayScale holds no table. Later loads reuse it
-            ' even if the year or month changes.
-            If dsPayScale.Tables.Count = 0 Then
+            ' The pay scale is fetched while dsPayScale holds no table, or when the year or month
+            ' differs from the one it was last fetched for.
+            If dsPayScale.Tables.Count = 0 Or strPayScaleLoadedFor <> cboFinancialYear.Text & "|" & cboMonth.Text Then
                 StrSql = Nothing
                 ' For the first month in the list with this option set, rows from each employee's
                 ' latest AY up to the year before are kept, e.g. "2015-16" gives 2015 - 1 = 2014.
@@ -122,6 +123,7 @@ Partial Public Class frmPFAttendRegister
                 adPayScale.SelectCommand.Parameters.AddWithValue("@AY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
                 dsPayScale.Clear()
                 adPayScale.Fill(dsPayScale, "PayScale")
+                strPayScaleLoadedFor = cboFinancialYear.Text & "|" & cboMonth.Text
             End If
 
             StrSql = ""
@@ -141,8 +143,8 @@ Partial Public Class frmPFAttendRegister
             ' The join date and @DateTo are both read with style 103 (dd/mm/yyyy), so mskDateTo
             ' must hold a date in that form. The filter on A.DeductorId also drops salary rows
             ' that have no matching employee.
-            StrSql = "select A.EmployeeId,A.EmpID,(IsNull(A.FirstName,'') + ' '+ A.MiddleName + ' ' + A.LastName) as FullName,A.Sex,A.JoinDate,A.Designation,A.EmployementType,A.LeavingDate,B.* " & _
-                                  "from [EmployeeInfo] as A Right Join (Select *," & strPFApplicableAllowance & " as PFAllowance From [Monthly Salary Details] Where DeductorAssesseeNo = '" & intDeductorAssesseeNo.ToString & "' AND FY=@FY And Upper(SalMonth)=@SalMonth)" & _
+            StrSql = "select A.EmployeeId,A.EmpID,(IsNull(A.FirstName,'') + ' '+ IsNull(A.MiddleName,'') + ' ' + A.LastName) as FullName,A.Sex,A.JoinDate,A.Designation,A.EmployementType,A.LeavingDate,B.* " & _
+                                  "from [EmployeeInfo] as A Right Join (Select *," & If(strPFApplicableAllowance = "", "0", strPFApplicableAllowance) & " as PFAllowance From [Monthly Salary Details] Where DeductorAssesseeNo = '" & intDeductorAssesseeNo.ToString & "' AND FY=@FY And Upper(SalMonth)=@SalMonth)" & _
                                   " as B on A.EmployeeId = B.EmployeeID where A.DeductorId ='" & intDeductorId.ToString & "' And Convert(Datetime,A.JoinDate,103) <= Convert(datetime,@DateTo,103) "
 
             ' Index 0 of each filter combo means no filter. All four parameters are always added;
@@ -236,7 +238,7 @@ Partial Public Class frmPFAttendRegister
                     ' 7 the lunch break.
                     strSqlShiftTime = "select A.EmployeeID, A.RotationID,B.InTime,B.OutTime,B.HalfDayIn,B.HalfDayOut,B.LunchTimeFrom,B.LunchTimeTo from EmployeeShiftDetails as A Left Join ShiftMaster as B on A.ShiftCode = B.ShiftCode where A.DeductorAssesseeNo = '" & intDeductorAssesseeNo.ToString & "' AND A.EmployeeID = @EmployeeID"
                     Dim dataAdapterShiftTime As New SqlDataAdapter(strSqlShiftTime, cnTpForms)
-                    dataAdapterShiftTime.SelectCommand.Parameters.AddWithValue("@EmployeeID", sprPFAttendRegister_Sheet1.Cells(cntRow, 0).Text)
+                    dataAdapterShiftTime.SelectCommand.Parameters.AddWithValue("@EmployeeID", sprPFAttendRegister_Sheet1.Cells(rowCount, 0).Text)
                     dataTable4.Clear()
                     dataAdapterShiftTime.Fill(dataTable4)
                     Try
@@ -274,7 +276,7 @@ Partial Public Class frmPFAttendRegister
                     ' formats must stay the same.
                     strSqlAttendance = "select convert(nvarchar,AttendanceDate,103) as AttendanceDate,AttendanceStatus,TotalWorkinhHr,ExtraWorkingHr,EmployeeID,ApproveReqCode from [Daily Attendance Register] where EmployeeID = @EmployeeID AND Convert(datetime,AttendanceDate,103) >= convert(datetime,@DateFrom,103) AND Convert(datetime,AttendanceDate,103) <= convert(datetime,@DateTo,103)"
                     Dim dataAdapterdata As New SqlDataAdapter(strSqlAttendance, cnTpForms)
-                    dataAdapterdata.SelectCommand.Parameters.AddWithValue("@EmployeeID", sprPFAttendRegister_Sheet1.Cells(cntRow, 0).Text)
+                    dataAdapterdata.SelectCommand.Parameters.AddWithValue("@EmployeeID", sprPFAttendRegister_Sheet1.Cells(rowCount, 0).Text)
                     dataAdapterdata.SelectCommand.Parameters.AddWithValue("@DateFrom", mskDateFrom.Text)
                     dataAdapterdata.SelectCommand.Parameters.AddWithValue("@DateTo", mskDateTo.Text)
                     dataTable2.Clear()
@@ -314,7 +316,7 @@ Partial Public Class frmPFAttendRegister
                         Next
                     End If
                     If dataTable2.Select("ApproveReqCode = 'PL' AND EmployeeID = '" & sprPFAttendRegister_Sheet1.Cells(rowCount, 0).Text & "'").Length > 0 Then
-                        decTotalHolidayWorked = 0
+                        decTotalPaidLeave = 0
                         For cntTotalPaidLeave As Integer = 0 To (dataTable2.Select("ApproveReqCode = 'PL' AND EmployeeID = '" & sprPFAttendRegister_Sheet1.Cells(rowCount, 0).Text & "'").Length - 1)
                             decTotalPaidLeave = decTotalPaidLeave + 1
                         Next
@@ -326,7 +328,7 @@ Partial Public Class frmPFAttendRegister
 
                     strSqlOT = "select * from [Employee Overtime Details] Where EmployeeID = @EmployeeID AND DeductorAssesseeNo = " & intDeductorAssesseeNo.ToString & " AND OvertimeMonth = @OvertimeMonth AND FY <=@FY"
                     Dim dataAdapterdata2 As New SqlDataAdapter(strSqlOT, cnTpForms)
-                    dataAdapterdata2.SelectCommand.Parameters.AddWithValue("@EmployeeID", sprPFAttendRegister_Sheet1.Cells(cntRow, 0).Text)
+                    dataAdapterdata2.SelectCommand.Parameters.AddWithValue("@EmployeeID", sprPFAttendRegister_Sheet1.Cells(rowCount, 0).Text)
                     dataAdapterdata2.SelectCommand.Parameters.AddWithValue("@OvertimeMonth", cboMonth.Text)
                     dataAdapterdata2.SelectCommand.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
                     dataTable3.Clear()
@@ -381,7 +383,7 @@ Partial Public Class frmPFAttendRegister
                                 ' empty.
                                 If dataTable2.Select("AttendanceDate = '" & Format(dateAttendRegister, "dd/MM/yyyy") & "'").Length > 0 Then
                                     sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text = CStr(IIf(IsDBNull(dataTable2.Select("AttendanceDate = '" & Format(dateAttendRegister, "dd/MM/yyyy") & "'")(0)("AttendanceStatus").ToString) = True, "", dataTable2.Select("AttendanceDate = '" & Format(dateAttendRegister, "dd/MM/yyyy") & "'")(0)("AttendanceStatus").ToString))
-                                    If sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text = "1" Or sprPFAttendRegister_Sheet1.Cells(cntRow, 8 + i).Text = "0.5" Then
+                                    If sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text = "1" Or sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text = "0.5" Then
                                         sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text = "P"
                                     ElseIf sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text = "0" Then
                                         sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text = "A"
@@ -394,9 +396,9 @@ Partial Public Class frmPFAttendRegister
                                         sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).BackColor = Color.FromArgb(249, 101, 94)
                                     ElseIf sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text.Trim = "PL" Then
                                         sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).BackColor = Color.FromArgb(248, 186, 243)
-                                    ElseIf sprPFAttendRegister_Sheet1.Cells(cntRow, 8 + i).Text.Trim = "WH" Then
+                                    ElseIf sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text.Trim = "WH" Then
                                         sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).BackColor = Color.FromArgb(164, 164, 213)
-                                    ElseIf sprPFAttendRegister_Sheet1.Cells(cntRow, 8 + i).Text.Trim = "A" Then
+                                    ElseIf sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text.Trim = "A" Then
                                         sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).BackColor = Color.Gainsboro
                                     ElseIf sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).Text.Trim = "AP" Then
                                         sprPFAttendRegister_Sheet1.Cells(rowCount, 8 + i).BackColor = Color.FromArgb(128, 255, 255)
