@@ -62,6 +62,9 @@ Partial Public Class frmPFAttendRegister
             sprPFAttendRegister_Sheet1.Columns(8 + i).Label = Format(ReqDate, "dd")
             sprPFAttendRegister_Sheet1.Columns(8 + i).Visible = True
         Next
+        For i As Integer = DayDiff + 1 To 30 Step 1
+            sprPFAttendRegister_Sheet1.Columns(8 + i).Visible = False
+        Next
 
         dadData = New SqlDataAdapter
         dtData = New DataTable
