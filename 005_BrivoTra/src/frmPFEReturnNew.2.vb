@@ -82,10 +82,12 @@ Partial Public Class frmPFEReturnNew
         Dim cmdSave As New SqlClient.SqlCommand
         Dim drECR As DataRow
         Dim intRow As Integer
+        Dim trnSave As SqlClient.SqlTransaction = Nothing
 
         ' Saving replaces the whole month: every row for this deductor, year and month is deleted,
-        ' then the grid is inserted again. The delete runs as its own command before the insert,
-        ' so if Update fails afterwards, the month is left with no saved rows.
+        ' then the grid is inserted again. The delete and the insert run in one transaction,
+        ' so if Update fails afterwards, the delete is rolled back.
+        trnSave = cnTpForms.BeginTransaction()
         StrSql = "Delete From " & _
                  "PFUANECR " & _
                  "Where " & _
@@ -93,7 +95,7 @@ Partial Public Class frmPFEReturnNew
                  " And " & _
                  "FY =@FY And " & _
                  "ECRMonth=@ECRMonth"
-        cmdSave = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        cmdSave = New SqlClient.SqlCommand(StrSql, cnTpForms, trnSave)
         ' Rows are keyed by the exact combo text for year and month. Load must use the same text,
         ' or it will not find the saved rows.
         cmdSave.Parameters.AddWithValue("@FY", cboFinancialYear.Text)
@@ -114,9 +116,11 @@ Partial Public Class frmPFEReturnNew
         daECR = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
         daECR.SelectCommand.Parameters.AddWithValue("@FY", cboFinancialYear.Text)
         daECR.SelectCommand.Parameters.AddWithValue("@ECRMonth", cboMonth.Text)
+        daECR.SelectCommand.Transaction = trnSave
         daECR.Fill(dsECR, "ECR")
         dtTableECR = dsECR.Tables("ECR")
         Dim CB_ECR As New SqlClient.SqlCommandBuilder(daECR)
+        CB_ECR.GetInsertCommand().Transaction = trnSave
         ' NonEmptyRowCount stops at the last row that holds any data. A blank row between filled
         ' rows is still inserted, with empty text and zero amounts.
         For intRow = 0 To sprECR_Sheet1.NonEmptyRowCount - 1
@@ -142,12 +146,14 @@ Partial Public Class frmPFEReturnNew
             dtTableECR.Rows.Add(drECR)
         Next intRow
         daECR.Update(dtTableECR)
+        trnSave.Commit()
         MsgBox("Data Saved Successfully")
 
 Err_Exit:
         btnSave.Enabled = True
         Exit Sub
 Err_Handler:
+        If trnSave IsNot Nothing AndAlso trnSave.Connection IsNot Nothing Then trnSave.Rollback()
         MsgBox("Error at frmPFEReturnNew - SaveECRDetails :-" & Err.Description)
         Resume Err_Exit
     End Sub
@@ -162,7 +168,9 @@ Err_Handler:
         Dim cmdSave As New SqlClient.SqlCommand
         Dim drECR As DataRow
         Dim intRow As Integer
+        Dim trnSave As SqlClient.SqlTransaction = Nothing
 
+        trnSave = cnTpForms.BeginTransaction()
         StrSql = "Delete From " & _
                  "PFUANArrearECR " & _
                  "Where " & _
@@ -170,7 +178,7 @@ Err_Handler:
                  " And " & _
                  "FY =@FY And " & _
                  "ECRMonth=@ECRMonth"
-        cmdSave = New SqlClient.SqlCommand(StrSql, cnTpForms)
+        cmdSave = New SqlClient.SqlCommand(StrSql, cnTpForms, trnSave)
         cmdSave.Parameters.AddWithValue("@FY", cboFinancialYear.Text)
         cmdSave.Parameters.AddWithValue("@ECRMonth", cboMonth.Text)
         cmdSave.ExecuteNonQuery()
@@ -186,9 +194,11 @@ Err_Handler:
         daECR = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
         daECR.SelectCommand.Parameters.AddWithValue("@FY", cboFinancialYear.Text)
         daECR.SelectCommand.Parameters.AddWithValue("@ECRMonth", cboMonth.Text)
+        daECR.SelectCommand.Transaction = trnSave
         daECR.Fill(dsECR, "PFUANArrearECR")
         dtTableECR = dsECR.Tables("PFUANArrearECR")
         Dim CB_ECR As New SqlClient.SqlCommandBuilder(daECR)
+        CB_ECR.GetInsertCommand().Transaction = trnSave
         For intRow = 0 To sprArrearECR_Sheet1.NonEmptyRowCount - 1
             drECR = dtTableECR.NewRow()
             drECR.Item("DeductorID") = intDeductorId
@@ -206,12 +216,14 @@ Err_Handler:
             dtTableECR.Rows.Add(drECR)
         Next intRow
         daECR.Update(dtTableECR)
+        trnSave.Commit()
         MsgBox("Data Saved Successfully")
 
 Err_Exit:
         btnSave.Enabled = True
         Exit Sub
 Err_Handler:
+        If trnSave IsNot Nothing AndAlso trnSave.Connection IsNot Nothing Then trnSave.Rollback()
         MsgBox("Error at frmPFEReturnNew - SaveArrearECRDetails :-" & Err.Description)
         Resume Err_Exit
     End Sub
