@@ -12,7 +12,7 @@ Partial Public Class frmPFEReturnNew
 
         Dim cmd As New SqlClient.SqlCommand
         ' Returns when no month is picked, so no dates are built or loaded.
-        If cboMonth.Text = Nothing Or cboMonth.SelectedIndex = -1 Then Exit Sub
+        If cboMonth.Text = Nothing Or cboMonth.SelectedIndex = -1 Then GoTo ExitHandler
 
 
         Dim strDaysCount, strDatefrom, strMonthEndCount As String
