@@ -154,8 +154,8 @@ Partial Public Class frmPFEReturnNew
             ''THIS FOLLOWING CONDITION WAS APPLICABLE FOR MARCH,2020 MONTHLY ECR TILL 20% COMPULSARY DEDUCTION WAS INTRODUCED.
             strUAN = aRow("UAN").ToString
             strAadhaarNo = aRow("AadhaarNo").ToString
-            ' Only a stored "1" marks the employee as flagged.
-            strEligibleForABRY = IIf(aRow("EligibleForABRY").ToString = "1", True, False)
+            ' A stored 1 (the bit column reads back as True) marks the employee as flagged.
+            strEligibleForABRY = IIf(aRow("EligibleForABRY").ToString = "1" Or aRow("EligibleForABRY").ToString = "True", True, False)
 
             dblPFDeducted = Math.Round(Val(aRow("PFDeducted").ToString))
             ' Arrear heads marked PF-applicable are taken out of this month's wages before the
@@ -170,8 +170,9 @@ Partial Public Class frmPFEReturnNew
             End If
 
             ' The organisation-level scheme covers March to August of years 2019-2020 and
-            ' 2020-2021. Only the employee share is claimed here.
-            If dblPFDeducted = 0 And lngEPFWages < 15000 And blnOrgEligibleForPMGKY = True And strUAN <> Nothing And strAadhaarNo <> Nothing And (cboFinancialYear.Text = "2019-2020" Or cboFinancialYear.Text = "2020-2021") And (cboMonth.Text = "MAR" Or cboMonth.Text = "APR" Or cboMonth.Text = "MAY" Or cboMonth.Text = "JUN" Or cboMonth.Text = "JUL" Or cboMonth.Text = "AUG") Then
+            ' 2020-2021, except March of 2020-2021 when it closes the list (March 2021). Only the
+            ' employee share is claimed here.
+            If dblPFDeducted = 0 And lngEPFWages < 15000 And blnOrgEligibleForPMGKY = True And strUAN <> Nothing And strAadhaarNo <> Nothing And (cboFinancialYear.Text = "2019-2020" Or cboFinancialYear.Text = "2020-2021") And (cboMonth.Text = "MAR" Or cboMonth.Text = "APR" Or cboMonth.Text = "MAY" Or cboMonth.Text = "JUN" Or cboMonth.Text = "JUL" Or cboMonth.Text = "AUG") And Not (cboFinancialYear.Text = "2020-2021" And cboMonth.Text = "MAR" And cboMonth.SelectedIndex > 0) Then
                 sprECR_Sheet1.Cells(i, 2).BackColor = Color.LightGreen
                 dblTotalEmplShare = dblTotalEmplShare + Val(sprECR_Sheet1.Cells(i, 7).Value)
             ElseIf dblPFDeducted = 0 And lngEPFWages < 15000 And strEligibleForABRY = True And strUAN <> Nothing And strAadhaarNo <> Nothing And (cboFinancialYear.Text = "2020-2021" And (cboMonth.Text = "OCT" Or cboMonth.Text = "NOV" Or cboMonth.Text = "DEC" Or cboMonth.Text = "JAN" Or cboMonth.Text = "FEB" Or cboMonth.Text = "MAR") Or cboFinancialYear.Text >= "2021-2022") Then
