@@ -33,8 +33,8 @@ Partial Public Class frmPFForm10C
             Dim dtMemberList As DataTable = New DataTable
             ' The LEFT JOIN keeps employees with no fund details, and their PFID and PFAccountNo
             ' come back NULL. An employee with two distinct account numbers appears twice. If any
-            ' name part is NULL, the joined display name is NULL too.
-            StrSql = "Select A.AssesseeNo,A.EmployeeId,A.DeductorId,A.FirstName + ' ' + A.MiddleName + ' ' + A.LastName, " & _
+            ' first or last name is NULL, the joined display name is NULL too.
+            StrSql = "Select A.AssesseeNo,A.EmployeeId,A.DeductorId,A.FirstName + ' ' + ISNULL(A.MiddleName,'') + ' ' + A.LastName, " & _
             " A.DOB,A.LeavingDate,a.JoinDate,A.PhoneNo,A.CellNo ,A.Address1,A.Address2,A.Address3," & _
             " A.City,A.District,A.State,A.PINCode,a.FatherName,B.*" & _
             " From [EmployeeInfo] A LEFT JOIN " & _
