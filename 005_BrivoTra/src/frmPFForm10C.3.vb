@@ -47,7 +47,7 @@ Partial Public Class frmPFForm10C
                 If IIf(IsDBNull(sqlReaderTPForms.Item("AcceptLieuOfWithdrawal")), 0, sqlReaderTPForms.Item("AcceptLieuOfWithdrawal")) = 1 Then
                     chlAcceptLieuWithdrawal.Checked = True
                 Else
-                    chkNotAcceptLieuWithdrawal.Checked = False
+                    chlAcceptLieuWithdrawal.Checked = False
                 End If
 
                 ' Dates go straight into the masked boxes as stored. A null date leaves the
@@ -168,8 +168,10 @@ Partial Public Class frmPFForm10C
             If sqlReaderTPForms.HasRows Then
                 Dim i As Integer = 0
                 While sqlReaderTPForms.Read
+                    If i >= (sprClaimantAfter58_Sheet1.RowCount - 1) Then sprClaimantAfter58_Sheet1.RowCount = sprClaimantAfter58_Sheet1.RowCount + 1
                     sprClaimantAfter58_Sheet1.Cells(i, 0).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Name")), "", sqlReaderTPForms.Item("Name"))
                     sprClaimantAfter58_Sheet1.Cells(i, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("RelationShip")), "", sqlReaderTPForms.Item("RelationShip"))
+                    i = i + 1
                 End While
             End If
             sqlReaderTPForms.Close()
