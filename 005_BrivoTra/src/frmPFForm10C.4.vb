@@ -163,7 +163,17 @@ Partial Public Class frmPFForm10C
                 ' A timeout of 0 makes ADO.NET wait with no limit. A long batch is never cancelled
                 ' on the client side.
                 sqlCmdTPForms.CommandTimeout = 0
-                sqlCmdTPForms.ExecuteNonQuery()
+                ' The deletes and inserts run in one transaction, so a failed insert leaves the
+                ' rows saved earlier in place.
+                Dim trnSave As SqlClient.SqlTransaction = cnTpForms.BeginTransaction
+                sqlCmdTPForms.Transaction = trnSave
+                Try
+                    sqlCmdTPForms.ExecuteNonQuery()
+                    trnSave.Commit()
+                Catch
+                    trnSave.Rollback()
+                    Throw
+                End Try
             End If
 
         Catch ex As Exception
