@@ -19,10 +19,10 @@ Partial Public Class frmPFForm10C
         ' typed.
         SetCrText(crPFForm10c, "txtMemberName", UCase(cboMemberName.Text))
 
-        SetCrText(crPFForm10c, "txtClaimantName1", sprClaimantsDetails_Sheet1.Cells(1, 0).Text)
+        SetCrText(crPFForm10c, "txtClaimantName1", sprClaimantsDetails_Sheet1.Cells(0, 0).Text)
         SetCrText(crPFForm10c, "txtClaimantName2", sprClaimantsDetails_Sheet1.Cells(1, 0).Text)
-        SetCrText(crPFForm10c, "txtClaimantName3", sprClaimantsDetails_Sheet1.Cells(1, 0).Text)
-        SetCrText(crPFForm10c, "txtClaimantName4", sprClaimantsDetails_Sheet1.Cells(1, 0).Text)
+        SetCrText(crPFForm10c, "txtClaimantName3", sprClaimantsDetails_Sheet1.Cells(2, 0).Text)
+        SetCrText(crPFForm10c, "txtClaimantName4", sprClaimantsDetails_Sheet1.Cells(3, 0).Text)
         SetCrText(crPFForm10c, "txtDOB", mskDOB.Text)
         SetCrText(crPFForm10c, "txtFatherName", txtfatherName.Text)
         SetCrText(crPFForm10c, "txtHusbandName", txtHusbandName.Text)
@@ -60,17 +60,17 @@ Partial Public Class frmPFForm10C
         SetCrText(crPFForm10c, "txtDOB2", sprFamilyMembers_Sheet1.Cells(1, 1).Text)
         SetCrText(crPFForm10c, "txtDOB3", sprFamilyMembers_Sheet1.Cells(2, 1).Text)
         SetCrText(crPFForm10c, "txtRelationShip1", sprFamilyMembers_Sheet1.Cells(0, 2).Text)
-        SetCrText(crPFForm10c, "txtRelationShip1", sprFamilyMembers_Sheet1.Cells(1, 2).Text)
-        SetCrText(crPFForm10c, "txtRelationShip1", sprFamilyMembers_Sheet1.Cells(2, 2).Text)
+        SetCrText(crPFForm10c, "txtRelationShip2", sprFamilyMembers_Sheet1.Cells(1, 2).Text)
+        SetCrText(crPFForm10c, "txtRelationShip3", sprFamilyMembers_Sheet1.Cells(2, 2).Text)
 
         SetCrText(crPFForm10c, "txtGurdianName1", sprFamilyMembers_Sheet1.Cells(0, 3).Text)
         SetCrText(crPFForm10c, "txtGurdianName2", sprFamilyMembers_Sheet1.Cells(1, 3).Text)
         SetCrText(crPFForm10c, "txtGurdianName3", sprFamilyMembers_Sheet1.Cells(2, 3).Text)
 
 
-        SetCrText(crPFForm10c, "txtNomineeName1", sprNominee_Sheet1.Cells(0, 3).Text)
-        SetCrText(crPFForm10c, "txtNomineeName2", sprNominee_Sheet1.Cells(1, 3).Text)
-        SetCrText(crPFForm10c, "txtNomineeName3", sprNominee_Sheet1.Cells(2, 3).Text)
+        SetCrText(crPFForm10c, "txtNomineeName1", sprNominee_Sheet1.Cells(0, 0).Text)
+        SetCrText(crPFForm10c, "txtNomineeName2", sprNominee_Sheet1.Cells(1, 0).Text)
+        SetCrText(crPFForm10c, "txtNomineeName3", sprNominee_Sheet1.Cells(2, 0).Text)
 
         SetCrText(crPFForm10c, "txtNomineeDOB1", sprNominee_Sheet1.Cells(0, 1).Text)
         SetCrText(crPFForm10c, "txtNomineeDOB2", sprNominee_Sheet1.Cells(1, 1).Text)
@@ -86,8 +86,8 @@ Partial Public Class frmPFForm10C
 
         SetCrText(crPFForm10c, "txtDeathDate", mskDateofDeath.Text)
         SetCrText(crPFForm10c, "txt58Name1", sprClaimantAfter58_Sheet1.Cells(0, 0).Text)
-        SetCrText(crPFForm10c, "txt58Name1", sprClaimantAfter58_Sheet1.Cells(1, 0).Text)
-        SetCrText(crPFForm10c, "txt58Name1", sprClaimantAfter58_Sheet1.Cells(1, 0).Text)
+        SetCrText(crPFForm10c, "txt58Name2", sprClaimantAfter58_Sheet1.Cells(1, 0).Text)
+        SetCrText(crPFForm10c, "txt58Name3", sprClaimantAfter58_Sheet1.Cells(2, 0).Text)
         SetCrText(crPFForm10c, "txt58RelationShip1", sprClaimantAfter58_Sheet1.Cells(0, 1).Text)
         SetCrText(crPFForm10c, "txt58RelationShip2", sprClaimantAfter58_Sheet1.Cells(1, 1).Text)
         SetCrText(crPFForm10c, "txt58RelationShip3", sprClaimantAfter58_Sheet1.Cells(2, 1).Text)
