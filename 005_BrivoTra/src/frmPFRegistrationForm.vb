@@ -81,9 +81,9 @@ Public Class frmPFRegistrationForm
             End If
             If blnManagerchanged = True Then
                 If StrSql = "" Then
-                    StrSql = "Delete  From [Form 5A Manager Occupier Details] Where DeductorID=" & intDeductorId.ToString & " And DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Status=" & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(intCounter, 0).Text)
+                    StrSql = "Delete  From [Form 5A Manager Occupier Details] Where DeductorID=" & intDeductorId.ToString & " And DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Status In (" & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(0, 0).Text) & "," & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(1, 0).Text) & ")"
                 Else
-                    StrSql = StrSql & vbCrLf & "Delete  From [Form 5A Manager Occupier Details] Where DeductorID=" & intDeductorId.ToString & " And DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Status=" & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(intCounter, 0).Text)
+                    StrSql = StrSql & vbCrLf & "Delete  From [Form 5A Manager Occupier Details] Where DeductorID=" & intDeductorId.ToString & " And DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Status In (" & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(0, 0).Text) & "," & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(1, 0).Text) & ")"
                 End If
                 ' Each grid row is stored with its column 0 label as Status, which is the key
                 ' LoadForm5ADetails filters on. Age goes through Val, so "45" is stored as "45"
@@ -699,6 +699,6 @@ Public Class frmPFRegistrationForm
     End Sub
 
     Private Sub mskClosureDate_TextChanged(sender As Object, e As EventArgs) Handles mskClosureDate.TextChanged, mskVerificationDate.TextChanged
-        blnFormChanged = False
+        blnFormChanged = True
     End Sub
 End Class
