@@ -400,13 +400,14 @@ Public Class frmPFSummaryReport
                 dblEmpConLessThan15000 = 0.0#
                 dblEmpPenConLessThan15000 = 0.0#
                 dblEmpPenConTotal = 0.0#
+                dblEmpConTotal = 0.0#
                 dblEmpConTotal = dblEmpConTotal + Math.Round((dblWage15000 * dblBranchPFContributionRate / 100.0#), 0)
                 If intAge >= 58 Then
                     dblEmpCon = dblWage15000 * dblBranchPFContributionRate / 100.0#
                     dblEmpPenCon = 0.0#
                     dblEmplContriAmountLessThan15000 = dblEmplContriAmountLessThan15000 + Math.Round(dblEmpCon + dblEmpPenCon, 0) + 1250.0#
                     dblEmplContriAmountLessThan15000 = dblEmplContriAmountLessThan15000 + Math.Round(dblEmpCon + dblEmpPenCon, 0) + 1250.0#
-                    dblEmplContriPensionAmountLessThan15000 = 0.0#
+                    dblEmplContriPensionAmountLessThan15000 = dblEmplContriPensionAmountLessThan15000 + 0.0#
                 Else
                     dblEmpCon = Math.Round(dblWage15000 * (dblBranchPFContributionRate / 100.0#), 0) - Math.Round(dblWage15000 * 0.0833, 0)
                     dblEmpPenCon = Math.Round((dblWage15000 - 15000) * 0.0833, 0)
