@@ -257,6 +257,7 @@ Resume_Next:
         Me.Cursor = Cursors.Default
         Exit Sub
 Errlabel:
+        If rsMonth IsNot Nothing AndAlso Not rsMonth.IsClosed Then rsMonth.Close()
         LogError(Err.Description, "frmAttendanceRegister - cboMonth_SelectedIndexChanged", True)
         Resume Resume_Next
     End Sub
