@@ -68,6 +68,7 @@ Partial Public Class frmPFeReturn
             MsgBox("File Generated Succesfully")
         Catch ex As Exception
             LogError(ex.ToString, "frmPFeReturn - btnPrepareFle", True)
+            FileClose(3)
         End Try
     End Sub
 
