@@ -75,6 +75,7 @@ L1:
 
         'This Code is for SQL 2000 to Fire Update Query on Blob Field
         Dim cmdInsertSetting As SqlCommand
+        Dim trnSave As SqlTransaction = Nothing
         Dim strPSFileName As String = Application.StartupPath.ToString + "\Payslip.xml"
         Dim strSpreadFileStream As New System.IO.FileStream(strPSFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
         Dim strSpreadFileReader As New System.IO.BinaryReader(strSpreadFileStream)
@@ -137,7 +138,11 @@ L1:
         cmdInsertSetting.Parameters.Add("@ShowLoanDetails", SqlDbType.NVarChar).Value = IIf(chkShowLoanDetails.Checked, 1, 0)
 
 
+        trnSave = TPFormMain.cnTpForms.BeginTransaction()
+        cmdInsertSetting.Transaction = trnSave
         cmdInsertSetting.ExecuteNonQuery()
+        trnSave.Commit()
+        trnSave = Nothing
         cmdInsertSetting = Nothing
         ' When blnCopy is set, the success message is not shown. It is cleared on every path, so
         ' the next save by the user reports again.
@@ -153,6 +158,7 @@ L0:
 
         Exit Sub
 L1:
+        If trnSave IsNot Nothing Then trnSave.Rollback() : trnSave = Nothing
         LogError(Err.Description, "frmPaySlip - butSave_Click", True)
         Resume L0
 
