@@ -65,7 +65,7 @@ Partial Public Class frmPfWithdrawalForm
                     mskNonemployementDeclarationDate.Text = IIf(IsDBNull(sqlReaderTPForms("NonEmployementDate")) = True, "", sqlReaderTPForms("NonEmployementDate"))
                     ' Unlike the other amounts below, only a negative AdvancedRs is blanked. A
                     ' stored 0 is shown as "0".
-                    txtAdvancedRs.Text = IIf(IIf(IsDBNull(sqlReaderTPForms("AdvancedRs")) = True, 0, sqlReaderTPForms("AdvancedRs")) < 0, "", sqlReaderTPForms("AdvancedRs"))
+                    txtAdvancedRs.Text = IIf(IIf(IsDBNull(sqlReaderTPForms("AdvancedRs")) = True, 0, sqlReaderTPForms("AdvancedRs")) < 0, "", IIf(IsDBNull(sqlReaderTPForms("AdvancedRs")) = True, "", sqlReaderTPForms("AdvancedRs")))
                     txtAdvancedRs1.Text = IIf(IsDBNull(sqlReaderTPForms("AdvancedRs1")) = True, "", sqlReaderTPForms("AdvancedRs1"))
                     txtSRO.Text = IIf(IsDBNull(sqlReaderTPForms("SRO")) = True, "", sqlReaderTPForms("SRO"))
                     ' A null, zero or negative amount shows as blank. For example, UnderRs = 0
@@ -170,7 +170,7 @@ Partial Public Class frmPfWithdrawalForm
             sqlCmdTPForms = Nothing
             ' Closes the leaving-register reader. On the normal path it is still open at this
             ' point.
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
             blnFormChanged = False
             blnContributionChange = False
             blnForm5Change = False
