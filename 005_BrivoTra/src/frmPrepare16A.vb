@@ -1,12 +1,14 @@
 Public Class frmPrepare16A
 
     ''' <summary>
-    ''' Only the clicked button raises Click, so choosing another option later leaves this flag at
-    ''' 1.
+    ''' Only the clicked button raises Click, so each handler also clears the flags of the other
+    ''' two options.
     ''' </summary>
     Private Sub optAnnually_Click(sender As Object, e As EventArgs) Handles optAnnually.Click
         If Me.optAnnually.Checked = True Then
             TPFormMain.intAnnualy = 1
+            TPFormMain.intMonthly = 0
+            TPFormMain.intQuarterly = 0
         Else
             TPFormMain.intAnnualy = 0
         End If
@@ -15,6 +17,8 @@ Public Class frmPrepare16A
     Private Sub optMonthly_Click(sender As Object, e As EventArgs) Handles optMonthly.Click
         If Me.optMonthly.Checked = True Then
             TPFormMain.intMonthly = 1
+            TPFormMain.intAnnualy = 0
+            TPFormMain.intQuarterly = 0
         Else
             TPFormMain.intMonthly = 0
         End If
@@ -23,6 +27,8 @@ Public Class frmPrepare16A
     Private Sub optQuarterly_Click(sender As Object, e As EventArgs) Handles optQuarterly.Click
         If Me.optQuarterly.Checked = True Then
             TPFormMain.intQuarterly = 1
+            TPFormMain.intAnnualy = 0
+            TPFormMain.intMonthly = 0
         Else
             TPFormMain.intQuarterly = 0
         End If
