@@ -122,10 +122,8 @@ Partial Public Class frmPrepareChallan
 
                 LoadChallan(strAy)
 
-                ' The deduction rows are reloaded only when the sheet has at most 10 rows.
-                If sprChallanDetails_Sheet1.NonEmptyRowCount <= 10 Then
-                    Call LoadEmpTDSDetailsFromSaveddata()
-                End If
+                ' The deduction rows are reloaded so the newly linked rows show as linked.
+                Call LoadEmpTDSDetailsFromSaveddata()
                 sprEChallan.Focus()
                 ' The cursor is placed on the cheque-number column of the first challan, ready for
                 ' bank details.
@@ -224,7 +222,7 @@ Partial Public Class frmPrepareChallan
         Finally
             StrSql = Nothing
             sqlCmdTPForms = Nothing
-            sqlReaderTPForms.Close()
+            If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
         End Try
     End Sub
 
