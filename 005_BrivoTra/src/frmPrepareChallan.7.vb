@@ -73,7 +73,7 @@ Partial Public Class frmPrepareChallan
                     inttempvar = InStr(1, strRupeesInWords, " ", CompareMethod.Text)
                     If inttempvar <> 0 Then
                         SetCrText(crChallan281, "txtCrores1", Microsoft.VisualBasic.Left(strRupeesInWords, inttempvar - 1))
-                        SetCrText(crChallan281, "txtCrores1", Mid(strRupeesInWords, inttempvar + 1))
+                        SetCrText(crChallan281, "txtCrores2", Mid(strRupeesInWords, inttempvar + 1))
                     Else
                         SetCrText(crChallan281, "txtCrores1", strRupeesInWords)
                     End If
