@@ -167,21 +167,21 @@ Partial Public Class frmPrepareChallan
 
     ''' <summary>
     ''' Enter (character 13) commits the typed quarter. Quarter 1 always picks the first item.
-    ''' Quarters 2 to 4 are picked only when the list holds exactly that many items; otherwise the
+    ''' Quarters 2 to 4 are picked only when the list holds at least that many items; otherwise the
     ''' panel closes with the selection unchanged.
     ''' </summary>
     Private Sub txtChangeQuarter_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtChangeQuarter.KeyPress
         If Asc(e.KeyChar) = 13 Then
             If Trim(txtChangeQuarter.Text) <> "" Then
-                Select Case txtChangeQuarter.Text
+                Select Case Val(txtChangeQuarter.Text)
                     Case 1
                         cboQuarter.SelectedIndex = 0
                     Case 2
-                        If cboQuarter.Items.Count = 2 Then cboQuarter.SelectedIndex = 1
+                        If cboQuarter.Items.Count >= 2 Then cboQuarter.SelectedIndex = 1
                     Case 3
-                        If cboQuarter.Items.Count = 3 Then cboQuarter.SelectedIndex = 2
+                        If cboQuarter.Items.Count >= 3 Then cboQuarter.SelectedIndex = 2
                     Case 4
-                        If cboQuarter.Items.Count = 4 Then cboQuarter.SelectedIndex = 3
+                        If cboQuarter.Items.Count >= 4 Then cboQuarter.SelectedIndex = 3
                     Case Else
                         MsgBox("Not a valid Quarter.", MsgBoxStyle.Exclamation)
                         ' The panel is hidden on invalid input as well, so the user must reopen it
