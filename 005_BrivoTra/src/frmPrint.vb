@@ -348,6 +348,48 @@ Public Class frmPrint
         ' A form with no Case here keeps the designer defaults: 5 mm margins, 1 copy, pre-printed
         ' unchecked.
         Select Case bytePrintForm
+            Case Print_Forms.Form_01AESIC
+                chkPrePrinted.Checked = IIf(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Annual Factory Inormation Form PrePrinted")) <> 0, True, False)
+                ctlTopMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Annual Factory Inormation Form Top Margin"))
+                ctlLeftMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Annual Factory Inormation Form Left Margin"))
+                ctlNoofCopies.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Annual Factory Inormation Form Copies"))
+
+            Case Print_Forms.Form_5ESIC
+                chkPrePrinted.Checked = IIf(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Return Contibutin Form PrePrinted")) <> 0, True, False)
+                ctlTopMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Return Contibutin Form Top Margin"))
+                ctlLeftMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Return Contibutin Form Left Margin"))
+                ctlNoofCopies.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Return Contibutin Form Copies"))
+
+            Case Print_Forms.Form_5AESIC
+                chkPrePrinted.Checked = IIf(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "ESIC Form PrePrinted")) <> 0, True, False)
+                ctlTopMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "ESIC  Form Top Margin"))
+                ctlLeftMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "ESIC  Form Left Margin"))
+                ctlNoofCopies.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "ESIC  Form Copies"))
+
+            Case Print_Forms.Form_1AESIC
+                chkPrePrinted.Checked = IIf(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Declaration Form PrePrinted")) <> 0, True, False)
+                ctlTopMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Declaration Form Top Margin"))
+                ctlLeftMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Declaration Form Left Margin"))
+                ctlNoofCopies.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Declaration Form Copies"))
+
+            Case Print_Forms.formNo_2ESIC
+                chkPrePrinted.Checked = IIf(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Family Addition\Deletion Form PrePrinted")) <> 0, True, False)
+                ctlTopMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Family Addition\Deletion Form Top Margin"))
+                ctlLeftMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Family Addition\Deletion Form Left Margin"))
+                ctlNoofCopies.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Family Addition\Deletion Form Copies"))
+
+            Case Print_Forms.FormFamilyDeclaration
+                chkPrePrinted.Checked = IIf(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Family Declaration Form PrePrinted")) <> 0, True, False)
+                ctlTopMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Family Declaration Form Top Margin"))
+                ctlLeftMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Family Declaration Form Left Margin"))
+                ctlNoofCopies.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Family Declaration Form Copies"))
+
+            Case Print_Forms.Form_3ESIC
+                chkPrePrinted.Checked = IIf(Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Return Declaration Form PrePrinted")) <> 0, True, False)
+                ctlTopMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Return Declaration Form Top Margin"))
+                ctlLeftMargin.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Return Declaration Form Left Margin"))
+                ctlNoofCopies.Value = Val(GetKeyValue("Software\Northwind Software\TaxPro EnterPrize", "Return Declaration Form Copies"))
+
             Case Print_Forms.Form_24Q
                 ' Any value Val reads as nonzero checks the box. UpdateRegSettings writes
                 ' CheckState, which is 0 for Unchecked and 1 for Checked.
