@@ -36,14 +36,14 @@ Partial Public Class frmRequestApproval
 
                         Dim varChangedDateSrNo As String = CStr(sprApprovalList_Sheet1.Cells(i, 4).Tag)
 
-                        ' Only an existing record that covers the whole requested range counts as
-                        ' a clash. For example, a stored 1–10 range blocks a request for 5–7 but
-                        ' not one for 8–12. Both dates go out as MM/dd/yyyy to match style 101. If
+                        ' Any existing record that overlaps the requested range counts as a
+                        ' clash. For example, a stored 1–10 range blocks a request for 5–7 and
+                        ' one for 8–12. Both dates go out as MM/dd/yyyy to match style 101. If
                         ' DateValue cannot parse column 8 or 9, the row fails and is logged.
                         StrSql = "Select * From [LeaveManagement] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString _
                             & " And EmployeeID=@EmployeeID" _
-                            & " And  Convert(datetime,FromDate,101)<='" & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 8).Text), "MM/dd/yyyy") _
-                            & "' And Convert(datetime,ToDate,101)>='" & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 9).Text), "MM/dd/yyyy") & "'"
+                            & " And  Convert(datetime,FromDate,101)<='" & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 9).Text), "MM/dd/yyyy") _
+                            & "' And Convert(datetime,ToDate,101)>='" & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 8).Text), "MM/dd/yyyy") & "'"
                         CheckDatabaseConnection()
                         sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                         sqlCmdTPForms.CommandTimeout = 0
@@ -122,10 +122,11 @@ Partial Public Class frmRequestApproval
                         End If
                     End If
                 ElseIf (Val(sprApprovalList_Sheet1.Cells(i, 2).Text) = 2) Then
+                    If sprApprovalList_Sheet1.Cells(i, 17).Text = "Y" Then
                     StrSql = "Select * From [LeaveManagement] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString _
                         & " And EmployeeID=@EmployeeID" _
-                        & " And  Convert(datetime,FromDate,101)<='" & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 8).Text), "MM/dd/yyyy") _
-                        & "' And Convert(datetime,ToDate,101)>='" & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 9).Text), "MM/dd/yyyy") & "'"
+                        & " And  Convert(datetime,FromDate,101)<='" & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 9).Text), "MM/dd/yyyy") _
+                        & "' And Convert(datetime,ToDate,101)>='" & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 8).Text), "MM/dd/yyyy") & "'"
                     CheckDatabaseConnection()
                     sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
                     sqlCmdTPForms.CommandTimeout = 0
@@ -179,6 +180,7 @@ Partial Public Class frmRequestApproval
                             sqlCmdTPForms.Parameters.Add("@ApprovalRemark", SqlDbType.NText).Value = sprApprovalList_Sheet1.Cells(i, 18).Text
                             sqlCmdTPForms.ExecuteNonQuery()
                     End Select
+                    End If
                     ' This text is added whatever column 17 holds. It is only sent when column 17
                     ' is "Y".
                     StrMessage = StrMessage & vbCrLf & vbCrLf & "Your Unpaid Leves Request from " & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 8).Text), "dd/MM/yyyy ,ddd") & " to " & Format(DateValue(sprApprovalList_Sheet1.Cells(i, 9).Text), "dd/MM/yyyy ,ddd") & vbCrLf & "has been approved."
