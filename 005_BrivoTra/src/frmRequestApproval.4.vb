@@ -8,6 +8,7 @@ Partial Public Class frmRequestApproval
         Try
 
             Me.Cursor = Cursors.WaitCursor
+            Me.Enabled = False
             ' Resetting to zero first drops the previous rows, including locked approved ones,
             ' before 50 blank rows are given.
             sprApprovalList_Sheet1.RowCount = 0
@@ -148,9 +149,9 @@ Partial Public Class frmRequestApproval
                     sprApprovalList_Sheet1.Cells(RowNo, 14).Value = IIf(IsDBNull(sqlReaderTPForms!COffLeave), "", sqlReaderTPForms!COffLeave)
                     sprApprovalList_Sheet1.Cells(RowNo, 15).Text = IIf(IsDBNull(sqlReaderTPForms!OptionalHoliday), "", sqlReaderTPForms!OptionalHoliday)
                     sprApprovalList_Sheet1.Cells(RowNo, 16).Text = sqlReaderTPForms!Remark.ToString
-                    ' A null status means pending and 1 means approved. Any other non-null value
+                    ' A null or 0 status means pending and 1 means approved. Any other value
                     ' is shown as disapproved. Column 0's Tag carries "", 1 or 2 for this state.
-                    If IsDBNull(sqlReaderTPForms!ApproveStatus) Then
+                    If IsDBNull(sqlReaderTPForms!ApproveStatus) OrElse sqlReaderTPForms!ApproveStatus = 0 Then
                         sprApprovalList_Sheet1.Cells(RowNo, 17).Text = "" 'Pending
                         sprApprovalList_Sheet1.Cells(RowNo, 0).Tag = "" 'Pending
                     ElseIf (sqlReaderTPForms!ApproveStatus = 1) Then
@@ -187,6 +188,7 @@ Partial Public Class frmRequestApproval
             End If
 
             Me.Cursor = Cursors.Default
+            Me.Enabled = True
         End Try
 
     End Sub
