@@ -152,7 +152,8 @@ Partial Public Class frmTDSComputation
 
             StrSql = "Select LeavingDate from EmployeeInfo Where EmployeeID=" & lnEmployeeID.ToString
             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-            dtMonthOfLeaving = sqlCmdTPForms.ExecuteScalar
+            Dim objMonthOfLeaving As Object = sqlCmdTPForms.ExecuteScalar
+            dtMonthOfLeaving = IIf(IsDBNull(objMonthOfLeaving) = True, "", objMonthOfLeaving)
             If String.IsNullOrEmpty(dtMonthOfLeaving) = False And (dtMonthOfLeaving.Contains(strFY.Substring(0, 4)) Or dtMonthOfLeaving.Contains(strFY.Substring(5))) Then
                 intMonthIndexEmp = Convert.ToInt32(dtMonthOfLeaving.Trim.Substring(3, 2))
                 intMonthIndexEmp = GetMonthIndex(intMonthIndexEmp)
@@ -310,7 +311,7 @@ Partial Public Class frmTDSComputation
                             Case "80G"
                                 strDeductionComponent = strDeductionHead
                                 strDeductionHead = "[" & strDeductionHead & "]"
-                                dblInvestment80CCE = dsSalaryCalculated.Tables(0).Compute("Sum(" & strDeductionHead & ")", "EmployeeID=" & lnEmployeeID.ToString & "")
+                                dblInvestment80CCE = IIf(IsDBNull(dsSalaryCalculated.Tables(0).Compute("Sum(" & strDeductionHead & ")", "EmployeeID=" & lnEmployeeID.ToString & "")) = True, 0, dsSalaryCalculated.Tables(0).Compute("Sum(" & strDeductionHead & ")", "EmployeeID=" & lnEmployeeID.ToString & ""))
                                 If dblInvestment80CCE > 0 Then
                                     DonationRow = DonationTable.NewRow
                                     DonationRow("AssesseeNo") = lnEmployeeAssesseeNo
