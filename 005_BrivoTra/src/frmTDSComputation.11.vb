@@ -12,6 +12,7 @@ Partial Public Class frmTDSComputation
         Me.Cursor = Cursors.WaitCursor
         If blnReadOnly = True And blnAdminLevel = False Then
             MsgBox("You are not authorised user.Contact your administrator.", MsgBoxStyle.Information)
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -114,6 +115,7 @@ Partial Public Class frmTDSComputation
                     If sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 6).Value = True Then
                         If MsgBox("If you tick TDS Computation on Y to D basis ,you will not able to compute TDS on Gross Salary for " & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then
                             sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Value = False
+                            Me.Cursor = Cursors.Default
                             Exit Sub
                         End If
                     End If
@@ -138,6 +140,7 @@ Partial Public Class frmTDSComputation
                     If sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Value = True Then
                         If MsgBox("If you tick TDS Computation on Gross Salary, you will not able to compute TDS on Y to D Basis for " & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then
                             sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 6).Value = False
+                            Me.Cursor = Cursors.Default
                             Exit Sub
                         End If
                     End If
@@ -154,6 +157,7 @@ Partial Public Class frmTDSComputation
 
                 ' Details does nothing unless one of the two actual bases is ticked.
                 If sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Value = False And sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 6).Value = False Then
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 End If
                 '--------------------------------
@@ -167,6 +171,7 @@ Partial Public Class frmTDSComputation
                 ' recompute or no financial year is chosen. The prompt appears only when an actual
                 ' figure above zero already exists.
                 If dblActualTDS(e.Row) > 0 AndAlso MsgBox("You have already done the Actual TDS Computation for : " & sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 0).Text & vbCrLf & "You will not able to see the changes that you made in salary in last Actual TDS Computation,as it will recompute Salary Income." & vbCrLf & "Do you want to continue?", MsgBoxStyle.YesNo) = MsgBoxResult.No OrElse cboFinancialYear.Text = Nothing Then
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 End If
                 ' The flag is set before reusing the all-employees handler and is not cleared
@@ -177,6 +182,7 @@ Partial Public Class frmTDSComputation
 
             Case 9
                 If sprEmployeeTDSSheet_Sheet1.NonEmptyRowCount = 0 Then
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 End If
                 Call LoadTDSBifurcations(e.Row)
@@ -189,6 +195,7 @@ Partial Public Class frmTDSComputation
                 ' An adjustment needs one of the three computation types ticked first.
                 If sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 2).Value = False And sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 5).Value = False And sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 6).Value = False Then
                     MsgBox("Please select the TDS Computation Type first , then Adjust the TDS Amount.", MsgBoxStyle.Information)
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 End If
                 ' The row is saved before the adjustment is loaded if it has pending edits or if
