@@ -19,6 +19,10 @@ Partial Public Class frmTDSComputation
                 ' months.
                 If Year(CDate(strDOB)) < Val(Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4)) Then
                     intEstimatedMonth = 12
+                    If Val(sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 3).Text) > intEstimatedMonth Then
+                        MsgBox("Invalid Estimated TDS No. of Months.", MsgBoxStyle.Information)
+                        sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 3).ResetText()
+                    End If
                 Else
                     ' A date after the financial year's last year skips the month check entirely.
                     If Year(CDate(strDOB)) > Val(Microsoft.VisualBasic.Right(cboFinancialYear.Text, 4)) Then
@@ -183,7 +187,7 @@ Partial Public Class frmTDSComputation
                         Array.Clear(dblTDSDeducted, intSelectRow, 1)
                     Next
                     ' Sheet rows are removed only after every database delete in the loop has run.
-                    sprEmployeeTDSSheet_Sheet1.RemoveRows(sprEmployeeTDSSheet_Sheet1.ActiveRowIndex, intSelectRowCount - sprEmployeeTDSSheet_Sheet1.ActiveRowIndex)
+                    sprEmployeeTDSSheet_Sheet1.RemoveRows(sprEmployeeTDSSheet_Sheet1.GetSelections()(0).Row, sprEmployeeTDSSheet_Sheet1.GetSelections()(0).RowCount)
                 Case "sprTDSBifurcations"
 
                     intSelectRow = sprTDSBifurcations_Sheet1.ActiveRowIndex
