@@ -170,13 +170,14 @@ Partial Public Class frmMISReportNew
                 ' Saved settings are matched on the column's Label text. Renaming a label detaches
                 ' it from its saved width and visibility.
                 If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(i).Label & "'").Length > 0 Then
-                    ' A null ColumnVisibleValue counts as False. Only a True value changes the
-                    ' column, and the saved width is applied only to columns switched visible
-                    ' here.
+                    ' A null ColumnVisibleValue counts as False. A True value shows the column
+                    ' at its saved width; any other value hides it.
                     If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(i).Label & "'")(0)("ColumnVisibleValue")), False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(i).Label & "'")(0)("ColumnVisibleValue")) = True Then
                         sprReport_Sheet1.Columns(i).Visible = True
                         ' A null saved width becomes 0.
                         sprReport_Sheet1.Columns(i).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(i).Label & "'")(0)("ColumnWidth")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(i).Label & "'")(0)("ColumnWidth"))
+                    Else
+                        sprReport_Sheet1.Columns(i).Visible = False
                     End If
                 End If
             Next
