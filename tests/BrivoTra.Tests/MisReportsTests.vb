@@ -49,3 +49,53 @@ Public Class MisReportsTests
         Assert.True(f.filterPanel.Contains(f.lblMonth) AndAlso f.filterPanel.Contains(f.cboMonth))
     End Sub
 End Class
+
+''' <summary>The MIS reports (new) screen on the test organisation (see FormsOrg): saved sorts, ages and the increment list.</summary>
+<Collection("Program")>
+Public Class MisReportNewListTests
+
+    ''' <summary>The screen as its menu opens it, the organisation's year starting in April.</summary>
+    Private Shared Function Mis() As frmMISReportNew
+        Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf) Values(@p0,@p1,'APR','01','Month End','1')", FormsOrg.AssesseeNo, FY())
+        RunMenu("MISReportsNewToolStripMenuItem6_Click")
+        Return Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
+    End Function
+
+    <Fact>
+    Public Sub LeftListFollowsItsSavedSort()
+        FormsOrg.Open()
+        FormsOrg.Employee(3, "Zed", "Left", "01/04/2015", "15/06/" & FY())
+        FormsOrg.Employee(4, "Amy", "Left", "01/04/2015", "20/06/" & FY())
+        ' The left list (report 7 of the employee reports) sorted by employee code, as Customize saves it.
+        Exec("Insert Into [Report Structure Settings](DeductorAssesseeNo,ReportParentID,ReportID,ColumnName,ColumnVisibleValue,ColumnWidth,SortOn,SortingOrder,DBColumnName) Values(@p0,0,7,'Emp.ID',1,60,1,1,'EmpID')", FormsOrg.AssesseeNo)
+        Dim f = Mis()
+        f.EmployeesLeftBetweenThePeriodToolStripMenuItem1.PerformClick()
+        Assert.Equal({"E3|Zed Left", "E4|Amy Left"}, {0, 1}.Select(Function(r) f.sprReport_Sheet1.Cells(r, 0).Text & "|" & f.sprReport_Sheet1.Cells(r, 2).Text))
+    End Sub
+
+    <Fact>
+    Public Sub PayScaleListGivesTheAgeInCompletedYears()
+        FormsOrg.Open()
+        FormsOrg.AddHraHead()
+        Dim born = New Date(Today.Year - 30, 12, 31) ' the birthday is still to come this year
+        Exec("Update [EmployeeInfo] Set DOB=@p0 Where DeductorId=@p1 And EmployeeId=1", born.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture), FormsOrg.DeductorId)
+        Dim f = Mis()
+        f.WithTheirCurrentPayScaleToolStripMenuItem1.PerformClick()
+        Assert.Equal("Asha Rao|" & If(Today = born.AddYears(30), 30, 29), f.sprReport_Sheet1.Cells(0, 1).Text & "|" & f.sprReport_Sheet1.Cells(0, 6).Text)
+    End Sub
+
+    <Fact>
+    Public Sub IncrementListKeepsEachEmployeesMonthsUnderOneHeading()
+        FormsOrg.Open()
+        FormsOrg.AddHraHead()
+        FormsOrg.Employee(3, "Asha", "Iyer", "01/04/2015", "")
+        For Each id In {1, 3}
+            Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],[HRA]) Values (@p0,@p1,@p2,@p3,'APR',0,60000,24000),(@p0,@p1,@p2,@p3,'MAY',1,65000,26000)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, id, FY())
+        Next
+        Dim f = Mis()
+        f.SalaryIncrementDetailsToolStripMenuItem2.PerformClick()
+        Dim sh = f.sprReport_Sheet1
+        Dim rows = Enumerable.Range(0, sh.RowCount).Select(Function(r) sh.Cells(r, 0).Text).Where(Function(t) t <> "").Select(Function(t) If(t.Contains(" : Branch"), t.Substring(0, t.IndexOf(" ")), t)).ToList()
+        Assert.Equal({"Asha", "APR", "MAY", "Asha", "APR", "MAY"}, rows)
+    End Sub
+End Class
