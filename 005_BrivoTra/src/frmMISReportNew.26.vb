@@ -109,7 +109,7 @@ Partial Public Class frmMISReportNew
                         ' The entitlement table is joined on employee alone and may hold several
                         ' revisions for an employee. Each salary month row can therefore appear
                         ' once per revision, and an employee can have many rows in ds.
-                        StrSql = "Select D.FirstName+' '+D.MiddleName+ ' '+D.LastName As Name ,D.Department,D.EmpID,D.ERUA,D.SrNo,C.* From [EmployeeInfo] D " & _
+                        StrSql = "Select D.FirstName+' '+IsNull(D.MiddleName,'')+ ' '+IsNull(D.LastName,'') As Name ,D.Department,D.EmpID,D.ERUA,D.SrNo,C.* From [EmployeeInfo] D " & _
                        " INNER JOIN (" & StrSql + ", B.* From  [Monthly Salary Details] " + _
                        " LEFT JOIN (" & strAllwSQL + " From [Deductor Salray Detail] Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
                        " And AY <=@FY ) B " + _
@@ -120,7 +120,7 @@ Partial Public Class frmMISReportNew
                        " On D.EmployeeID =C.EmployeeID" + _
                        " Where D.DeductorID=" & intDeductorId.ToString
                     Else
-                        StrSql = "Select D.FirstName+' '+D.MiddleName+ ' '+D.LastName As Name ,D.Department,D.EmpID,D.ERUA,D.SrNo,C.* From [EmployeeInfo] D " & _
+                        StrSql = "Select D.FirstName+' '+IsNull(D.MiddleName,'')+ ' '+IsNull(D.LastName,'') As Name ,D.Department,D.EmpID,D.ERUA,D.SrNo,C.* From [EmployeeInfo] D " & _
                        " INNER JOIN (" & StrSql + ", B.* From  [Monthly Salary Details] " + _
                        " LEFT JOIN (" & strAllwSQL + " From [Deductor Salray Detail] Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
                        " And AY <=@FY ) B " + _
@@ -339,7 +339,7 @@ Partial Public Class frmMISReportNew
 
                     ' The yearly report has no month or branch filter, so every month of the
                     ' financial year is fetched. Branch is shown as a column instead.
-                    StrSql = "Select D.FirstName+' '+D.MiddleName+ ' '+D.LastName As Name ,D.Department,D.EmpID,D.Branch,D.ERUA,D.SrNo,C.* From [EmployeeInfo] D " & _
+                    StrSql = "Select D.FirstName+' '+IsNull(D.MiddleName,'')+ ' '+IsNull(D.LastName,'') As Name ,D.Department,D.EmpID,D.Branch,D.ERUA,D.SrNo,C.* From [EmployeeInfo] D " & _
                         " INNER JOIN (" & StrSql + ", B.* From  [Monthly Salary Details] " + _
                         " LEFT JOIN (" & strAllwSQL + " From [Deductor Salray Detail] Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & _
                         " And AY <=@FY ) B " + _
