@@ -115,13 +115,15 @@ Partial Public Class frmMISReportNew
 
         ' Saved settings are matched by column label, so renaming a label drops that column's
         ' saved width and visibility. A null visible value counts as hidden, and a null width as
-        ' 0. A column is changed only when its setting is True.
+        ' 0. A column whose setting is not True is hidden.
         If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "").Length > 0 Then
             For intI = 0 To sprReport_Sheet1.ColumnCount - 1
                 If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(intI).Label & "'").Length > 0 Then
                     If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(intI).Label & "'")(0)("ColumnVisibleValue")), False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(intI).Label & "'")(0)("ColumnVisibleValue")) = True Then
                         sprReport_Sheet1.Columns(intI).Visible = True
                         sprReport_Sheet1.Columns(intI).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(intI).Label & "'")(0)("ColumnWidth")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(intI).Label & "'")(0)("ColumnWidth"))
+                    Else
+                        sprReport_Sheet1.Columns(intI).Visible = False
                     End If
                 End If
             Next
