@@ -225,7 +225,7 @@ Partial Public Class frmMISReportNew
                                 intGroupEndRowNo = intGroupStartRowNo
                             End If
                         Case ReportGrouping.DesignationWise
-                            If strDepartmentName <> sqlReaderTPForms.Item("Designation") Then
+                            If strDepartmentName <> sqlReaderTPForms.Item("Designation") OrElse strBranchName <> IIf(IsDBNull(sqlReaderTPForms.Item("Branch")) = True, "", sqlReaderTPForms.Item("Branch")) Then
                                 If intGroupStartRowNo <> 0 Then
                                     If intGroupStartRowNo >= sprReport_Sheet1.RowCount - 1 Then
                                         sprReport_Sheet1.RowCount = sprReport_Sheet1.RowCount + 1
@@ -245,7 +245,7 @@ Partial Public Class frmMISReportNew
                                 intGroupEndRowNo = intGroupStartRowNo
                             End If
                         Case ReportGrouping.ClassWise
-                            If strDepartmentName <> sqlReaderTPForms.Item("Class") Then
+                            If strDepartmentName <> sqlReaderTPForms.Item("Class") OrElse strBranchName <> IIf(IsDBNull(sqlReaderTPForms.Item("Branch")) = True, "", sqlReaderTPForms.Item("Branch")) Then
                                 If intGroupStartRowNo <> 0 Then
                                     If intGroupStartRowNo >= sprReport_Sheet1.RowCount - 1 Then
                                         sprReport_Sheet1.RowCount = sprReport_Sheet1.RowCount + 1
@@ -265,7 +265,7 @@ Partial Public Class frmMISReportNew
                                 intGroupEndRowNo = intGroupStartRowNo
                             End If
                         Case ReportGrouping.EmployeementType
-                            If strDepartmentName <> sqlReaderTPForms.Item("EmployementType") Then
+                            If strDepartmentName <> sqlReaderTPForms.Item("EmployementType") OrElse strBranchName <> IIf(IsDBNull(sqlReaderTPForms.Item("Branch")) = True, "", sqlReaderTPForms.Item("Branch")) Then
                                 If intGroupStartRowNo <> 0 Then
                                     If intGroupStartRowNo >= sprReport_Sheet1.RowCount - 1 Then
                                         sprReport_Sheet1.RowCount = sprReport_Sheet1.RowCount + 1
@@ -285,7 +285,7 @@ Partial Public Class frmMISReportNew
                                 intGroupEndRowNo = intGroupStartRowNo
                             End If
                         Case ReportGrouping.Group
-                            If strDepartmentName <> sqlReaderTPForms.Item("Group") Then
+                            If strDepartmentName <> sqlReaderTPForms.Item("Group") OrElse strBranchName <> IIf(IsDBNull(sqlReaderTPForms.Item("Branch")) = True, "", sqlReaderTPForms.Item("Branch")) Then
                                 If intGroupStartRowNo <> 0 Then
                                     If intGroupStartRowNo >= sprReport_Sheet1.RowCount - 1 Then
                                         sprReport_Sheet1.RowCount = sprReport_Sheet1.RowCount + 1
@@ -305,7 +305,7 @@ Partial Public Class frmMISReportNew
                                 intGroupEndRowNo = intGroupStartRowNo
                             End If
                         Case ReportGrouping.WorkingAt
-                            If strDepartmentName <> sqlReaderTPForms.Item("WorkingAT") Then
+                            If strDepartmentName <> sqlReaderTPForms.Item("WorkingAT") OrElse strBranchName <> IIf(IsDBNull(sqlReaderTPForms.Item("Branch")) = True, "", sqlReaderTPForms.Item("Branch")) Then
                                 If intGroupStartRowNo <> 0 Then
                                     If intGroupStartRowNo >= sprReport_Sheet1.RowCount - 1 Then
                                         sprReport_Sheet1.RowCount = sprReport_Sheet1.RowCount + 1
