@@ -235,4 +235,40 @@ Public Class ReportsAndChallanTests
         Assert.Contains(lines, Function(l) l.Contains("^CD^") AndAlso l.Contains("0510308"))
         Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("ABCPR1238K"))
     End Sub
+    <Fact>
+    Public Sub ShiftReportFollowsAMonthlyRotationToItsLastShift()
+        Exec("Delete From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftID In (93,94); Delete From [RotationMaster] Where DeductorAssesseeNo=@p0 And RotationID=93; Delete From [RotationDetails] Where DeductorAssesseeNo=@p0 And RotationID=93; Delete From [EmployeeShiftDetails] Where DeductorAssesseeNo=@p0 And EmployeeID=609", AssesseeNo)
+        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',93,'Day','D',@p1,@p2),(@p0,'',94,'Night','N',@p2,@p1)", AssesseeNo, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 21, 0, 0))
+        ' Two shifts changing every month, the day shift from April.
+        Exec("Insert Into [RotationMaster](DeductorAssesseeNo,RotationID,PatternName,RotationType,RotationPeriod,NoOfShift) Values(@p0,93,'Monthly',1,2,2)", AssesseeNo)
+        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,SrNo) Values(@p0,93,'',93,1),(@p0,93,'',94,2)", AssesseeNo)
+        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,609,93,@p1,1)", AssesseeNo, New Date(CInt(FY()), 4, 1))
+        Dim f = Mis()
+        Answering(Sub() f.ShiftDetailsOfEmployeeToolStripMenuItem1.PerformClick(), Sub(d)
+                                                                                      d.Controls.OfType(Of TextBox)().First().Text = "15/05/" & FY()
+                                                                                      d.AcceptButton.PerformClick()
+                                                                                  End Sub)
+        Dim sh = f.sprReport_Sheet1
+        Dim row = Enumerable.Range(0, sh.RowCount).First(Function(r) sh.Cells(r, 0).Text = "9")
+        Assert.Equal("Night|N", sh.Cells(row, 7).Text & "|" & sh.Cells(row, 10).Text)
+    End Sub
+
+    <Fact>
+    Public Sub StaffPositionCountsTheStaffWithoutALeavingDate()
+        Exec("Delete From [Employee Department Info] Where DeductorAssesseeNo=@p0 And Departmentname='Stores'", AssesseeNo)
+        Exec("Insert Into [Employee Department Info](DeductorAssesseeNo,Departmentname) Values(@p0,'Stores')", AssesseeNo)
+        Exec("Update [EmployeeInfo] Set Department='Stores',EmployementType='On Payroll' Where EmployeeId=611")
+        Salary(611, "OCT", 7, 25000, 0, 0)
+        Try
+            Dim f = Mis()
+            f.StaffPositionWithTotalPayToolStripMenuItem1.PerformClick()
+            f.cboMonth.SelectedIndex = f.cboMonth.Items.IndexOf("OCT")
+            Dim sh = f.sprReport_Sheet1
+            Dim c = Enumerable.Range(0, sh.ColumnCount).First(Function(i) CStr(sh.ColumnHeader.Cells(0, i).Tag) = "On Payroll:Stores")
+            Assert.Equal("1|25000", sh.Cells(0, c).Text & "|" & sh.Cells(0, c + 1).Text)
+        Finally
+            Exec("Update [EmployeeInfo] Set Department='',EmployementType=Null Where EmployeeId=611")
+            Exec("Delete From [Employee Department Info] Where DeductorAssesseeNo=@p0 And Departmentname='Stores'", AssesseeNo)
+        End Try
+    End Sub
 End Class
