@@ -25,7 +25,7 @@ Partial Public Class frmMISReports
         ' release it, or an Excel process is left running.
         Dim ExcelApp As Excel.Application = New Excel.ApplicationClass
         Dim objBook As Excel.Workbook
-        Dim intRow As Integer, intCol As Int16, intFilterRow As Integer, intFilterCol As Long
+        Dim intRow As Integer, intCol As Integer, intFilterRow As Integer, intFilterCol As Long
         Dim intExcelRow As Integer
         Dim objRange As Excel.Range
 
@@ -55,7 +55,7 @@ Partial Public Class frmMISReports
                         objRange.EntireColumn.ColumnWidth = sprSpread.ActiveSheet.ColumnHeader.Columns(intCol).Width / 5.67
                         ' Every header row gets a fixed height of 28. Wrapped header text beyond
                         ' that height is cut off.
-                        objRange.EntireRow.RowHeight = 28
+                        CType(.Rows(intRow), Excel.Range).RowHeight = 28
 
                         ' The merge covers RowSpan rows down and ColumnSpan columns across,
                         ' starting at the anchor cell. A header cell at grid row 0, column 2 with
@@ -72,7 +72,7 @@ Partial Public Class frmMISReports
                         objRange = .Rows(intRow)
                         objRange = .Columns(intCol + 1)
                         objRange.EntireColumn.ColumnWidth = sprSpread.ActiveSheet.ColumnHeader.Columns(intCol).Width / 5.67
-                        objRange.EntireRow.RowHeight = 28
+                        CType(.Rows(intRow), Excel.Range).RowHeight = 28
                     End If
                 Next intCol
             Next intRow
@@ -83,9 +83,8 @@ Partial Public Class frmMISReports
             ' Both salary-transfer grids are matched by control name only, and they are exported
             ' unfiltered.
             If sprSpread.Name = My.Forms.frmESalaryTransfer.sprEtransferFile.Name Or sprSpread.Name = My.Forms.frmESalaryTransfer.sprFile.Name Then
-                ' From here on, On Error Resume Next replaces the ErrorHandler jump. A failing
-                ' cell write is skipped, and so are errors in the save and file replace below, so
-                ' none of them get logged.
+                ' Until ExportLabel, On Error Resume Next replaces the ErrorHandler jump. A failing
+                ' cell write is skipped and is not logged.
                 On Error Resume Next
                 ' Here intCol counts grid rows, not columns, and each grid row uses one Excel row.
                 ' Only NonEmptyRowCount rows are read, so rows after the last non-empty one are
@@ -267,13 +266,16 @@ Partial Public Class frmMISReports
             End If
         End With
 ExportLabel:
+        On Error GoTo ErrorHandler
         ' The sheet is saved under a fixed temporary name in the startup folder. Excel must close
         ' the workbook before the file can be moved over strFileName.
         objBook.SaveAs(Application.StartupPath & "\" & "ExportReport.xls", Excel.XlFileFormat.xlWorkbookNormal)
         objBook.Close()
+        objBook = Nothing
         ExcelApp.Quit()
         ' Only the Application object is released. Quit must come before the release.
         System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelApp)
+        ExcelApp = Nothing
         ' The copy overwrites the original, so a failed copy leaves the original in place.
         File.Copy(Application.StartupPath & "\" & "ExportReport.xls", strFileName, True)
         ' Once copied, this removes the temporary file.
