@@ -7,7 +7,7 @@ Partial Public Class frmESalaryTransfer
     Private Sub ExportReport(ByVal sprSpread As FarPoint.Win.Spread.FpSpread, ByVal strFileName As String, ByVal intColHeader As Short)
         On Error GoTo Err1
         Dim iCount As Integer
-        Dim iCol As Short
+        Dim iCol As Integer
         Dim iRow As Long
         Dim iRowHead As Integer
         Dim rng As Excel.Range
@@ -32,7 +32,7 @@ Partial Public Class frmESalaryTransfer
                     ' The grid column width is divided by 5.67 to give the Excel width, so a width
                     ' of 113.4 becomes 20.
                     rng.EntireColumn.ColumnWidth = sprSpread.ActiveSheet.ColumnHeader.Columns(iCol).Width / 5.67
-                    rng.EntireRow.RowHeight = 28
+                    CType(xlSheet.Rows(iCount), Excel.Range).RowHeight = 28
                     ' The merged area spans the cell's RowSpan rows and ColumnSpan columns, so row
                     ' 1, column 0 with ColumnSpan 3 merges A1:C1.
                     rng = xlSheet.Range(xlSheet.Cells(iCount, iCol + 1), xlSheet.Cells(iCount + sprSpread.ActiveSheet.ColumnHeader.Cells(iCount - 1, iCol).RowSpan - 1, iCol + sprSpread.ActiveSheet.ColumnHeader.Cells(iCount - 1, iCol).ColumnSpan))
@@ -45,7 +45,7 @@ Partial Public Class frmESalaryTransfer
                     rng = xlSheet.Rows(iCount)
                     rng = xlSheet.Columns(iCol + 1)
                     rng.EntireColumn.ColumnWidth = sprSpread.ActiveSheet.ColumnHeader.Columns(iCol).Width / 5.67
-                    rng.EntireRow.RowHeight = 28
+                    CType(xlSheet.Rows(iCount), Excel.Range).RowHeight = 28
                 End If
             Next
         Next
