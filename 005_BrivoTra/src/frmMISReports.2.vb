@@ -1238,7 +1238,7 @@ Partial Public Class frmMISReports
 L0:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
-        If sqlReaderTPForms.IsClosed = False Then sqlReaderTPForms.Close()
+        If sqlReaderTPForms IsNot Nothing AndAlso sqlReaderTPForms.IsClosed = False Then sqlReaderTPForms.Close()
 
         Exit Sub
 L1:

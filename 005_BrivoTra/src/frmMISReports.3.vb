@@ -472,7 +472,7 @@ Function_Exit:
 
         ' This closes a reader that an error left open, so the next report can run a command on
         ' the same connection.
-        If sqlReaderTPForms.IsClosed = False Then
+        If sqlReaderTPForms IsNot Nothing AndAlso sqlReaderTPForms.IsClosed = False Then
             sqlReaderTPForms.Close()
         End If
 
