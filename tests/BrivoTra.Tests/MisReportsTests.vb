@@ -23,6 +23,25 @@ Public Class MisReportsTests
     End Sub
 
     <Fact>
+    Public Sub EmployeesLeftInTheYearAreListedInTheirSavedSortOrder()
+        Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,Sex,JoinDate,LeavingDate,Branch,Department,Designation) Values (@p0,650,@p1,'50','Left','Rao','Male','01/04/2020',@p2,'','','Clerk')", DeductorId, AssesseeNo, "15/12/" & FY())
+        Exec("Insert Into [Report Structure Settings] (DeductorAssesseeNo,ReportParentID,ReportID,ColumnName,ColumnVisibleValue,SortOn,SortingOrder,DBColumnName) Values (@p0,0,11,'Emp. Code',1,1,1,'EmpID')", AssesseeNo)
+        Try
+            RunMenu("MISReportsToolStripMenuItem_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReports
+            Assert.Empty(Answering(Sub()
+                                       f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(11)
+                                       f.cboFY.SelectedItem = CLng(FY())
+                                   End Sub))
+            Assert.Equal("Employees Left In Year - " & FY() & "-" & (CInt(FY()) + 1), f.lblReportHeading.Text)
+            Assert.Equal("Left Rao", f.sprResult_Sheet1.Cells(0, 2).Text)
+        Finally
+            Exec("Delete From [EmployeeInfo] Where EmployeeId=650")
+            Exec("Delete From [Report Structure Settings] Where DeductorAssesseeNo=@p0 And ReportID=11", AssesseeNo)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NewDesignationWiseReportShowsItsHeadingAndGridInTheMainWindow()
         RunMenu("MISReportsNewToolStripMenuItem6_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
