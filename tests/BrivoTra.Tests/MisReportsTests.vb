@@ -42,6 +42,28 @@ Public Class MisReportsTests
     End Sub
 
     <Fact>
+    Public Sub SalaryProjectionNetPayIsEarningsLessDeductions()
+        Dim year = Right(Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
+        ' The heads' columns, as the salary structure adds them when its heads are saved.
+        For Each head In {"Basic", "Canteen"}
+            If Scalar("Select Column_name From INFORMATION_SCHEMA.COLUMNS Where Table_name='Deductor Salray Detail' And Column_name=@p0", head) Is Nothing Then Exec("Alter Table [Deductor Salray Detail] Add [" & head & "] [float] Null")
+        Next
+        Exec("Insert Into [Deductor Salary Structure] (AssesseeNo,DeductorId,FinancialYear,SalaryDetails,DeductionDetails) Values (@p0,@p1,@p2,'Basic','Canteen')", AssesseeNo, DeductorId, year)
+        Exec("Insert Into [Deductor Salray Detail] (DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic],[Canteen]) Values (@p0,@p1,601,@p2,'APR',0,10000,500)", AssesseeNo, DeductorId, year)
+        Try
+            RunMenu("MISReportsToolStripMenuItem_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReports
+            Assert.Empty(Answering(Sub() f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(13)))
+            Dim sh = f.sprSalaryIncrementDetails_Sheet1
+            Dim row = Enumerable.Range(0, sh.RowCount).First(Function(r) sh.Cells(r, 2).Text = "1")
+            Assert.Equal({"120000", "6000", "114000"}, {sh.Cells(row, sh.ColumnCount - 4).Text, sh.Cells(row, sh.ColumnCount - 2).Text, sh.Cells(row, sh.ColumnCount - 1).Text})
+        Finally
+            Exec("Delete From [Deductor Salary Structure] Where AssesseeNo=@p0 And FinancialYear=@p1", AssesseeNo, year)
+            Exec("Delete From [Deductor Salray Detail] Where DeductorAssesseeNo=@p0 And AY=@p1", AssesseeNo, year)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NewDesignationWiseReportShowsItsHeadingAndGridInTheMainWindow()
         RunMenu("MISReportsNewToolStripMenuItem6_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
