@@ -55,6 +55,24 @@ Public Class EsicFormTests
     End Sub
 
     <Fact>
+    Public Sub Form2PrintSettingsSavedAreShownOnTheNextPrint()
+        OpenOrg()
+        Main.mnuAdditionInFamilyMembers.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmForm2
+        f.cboEmpname.SelectedIndex = f.cboEmpname.FindStringExact(Meera)
+        f.btnPrint.PerformClick()
+        Dim p = BrivoTra.My.MyProject.Forms.frmPrint
+        p.ctlTopMargin.Value = 12.5D
+        Raise(p, "ctlTopMargin_Leave", EventArgs.Empty)
+        p.cmdOk.PerformClick()
+        f.btnPrint.PerformClick()
+        p = BrivoTra.My.MyProject.Forms.frmPrint
+        Assert.Equal(12.5D, p.ctlTopMargin.Value)
+        p.cmdCancel.PerformClick()
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form01AFactoryInformationIsSavedReloadedAndPreviewed()
         OpenOrg()
         Main.mnuAnnualFactoryInformation.PerformClick()
