@@ -578,7 +578,7 @@ ClickErrors:
         On Error Resume Next
 
         ' No message appears if this fails, because On Error Resume Next swallows the Shell error.
-        Shell("C:\Program Files\Internet Explorer\IEXPLORE.EXE " & Application.StartupPath & "\TaxPro Enterprize Help Document.pdf", vbMaximizedFocus)
+        Shell("C:\Program Files\Internet Explorer\IEXPLORE.EXE """ & Application.StartupPath & "\TaxPro Enterprize Help Document.pdf""", vbMaximizedFocus)
     End Sub
 
 End Class

@@ -428,7 +428,7 @@ Partial Public Class frmTaxProMainForm
             End If
             ' The help file is expected in the application's startup folder under this exact name.
             ' A launch failure here is caught and logged, not shown as a crash.
-            Shell("C:\Program Files\Internet Explorer\IEXPLORE.EXE " & Application.StartupPath & "\" & "TaxPro Enterprize Help Document.pdf", AppWinStyle.MaximizedFocus)
+            Shell("C:\Program Files\Internet Explorer\IEXPLORE.EXE """ & Application.StartupPath & "\" & "TaxPro Enterprize Help Document.pdf""", AppWinStyle.MaximizedFocus)
         Catch ex As Exception
             Errors.LogError(ex.Message, "mnuHelp_Click", True)
         End Try
