@@ -172,7 +172,7 @@ Public Class frmPFRegistrationForm
                 Do While sqlReaderTPForms.Read
                     sprLesseeDetails_Sheet1.Cells(intCounter, 0).Text = IIf(IsDBNull(sqlReaderTPForms("Name")) = True, "", sqlReaderTPForms("Name"))
                     ' Val turns a stored age into a number, so a non-numeric value shows as 0.
-                    sprLesseeDetails_Sheet1.Cells(intCounter, 1).Text = IIf(IsDBNull(sqlReaderTPForms("LesseessAge")) = True, "", Val(sqlReaderTPForms("LesseessAge")))
+                    sprLesseeDetails_Sheet1.Cells(intCounter, 1).Text = If(IsDBNull(sqlReaderTPForms("LesseessAge")) = True, "", Val(sqlReaderTPForms("LesseessAge")))
                     sprLesseeDetails_Sheet1.Cells(intCounter, 2).Text = IIf(IsDBNull(sqlReaderTPForms("LesseessFatherName")) = True, "", sqlReaderTPForms("LesseessFatherName"))
                     sprLesseeDetails_Sheet1.Cells(intCounter, 3).Text = IIf(IsDBNull(sqlReaderTPForms("LesseessResidentialAddr")) = True, "", sqlReaderTPForms("LesseessResidentialAddr"))
                     sprLesseeDetails_Sheet1.Cells(intCounter, 4).Text = IIf(IsDBNull(sqlReaderTPForms("LesseessPositionDate")) = True, "", sqlReaderTPForms("LesseessPositionDate"))
@@ -199,7 +199,7 @@ Public Class frmPFRegistrationForm
                 If sqlReaderTPForms.HasRows = True Then
                     Do While sqlReaderTPForms.Read
                         sprManagerDetails_Sheet1.Cells(intCounter, 1).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierName")) = True, "", sqlReaderTPForms("OccupierName"))
-                        sprManagerDetails_Sheet1.Cells(intCounter, 2).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierAge")) = True, "", Val(sqlReaderTPForms("OccupierAge")))
+                        sprManagerDetails_Sheet1.Cells(intCounter, 2).Text = If(IsDBNull(sqlReaderTPForms("OccupierAge")) = True, "", Val(sqlReaderTPForms("OccupierAge")))
                         sprManagerDetails_Sheet1.Cells(intCounter, 3).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierFatherName")) = True, "", sqlReaderTPForms("OccupierFatherName"))
                         sprManagerDetails_Sheet1.Cells(intCounter, 4).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierResAddr")) = True, "", sqlReaderTPForms("OccupierResAddr"))
                         sprManagerDetails_Sheet1.Cells(intCounter, 5).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierPositionDate")) = True, "", sqlReaderTPForms("OccupierPositionDate"))
@@ -216,7 +216,7 @@ Public Class frmPFRegistrationForm
                 intCounter = 0
                 Do While sqlReaderTPForms.Read
                     sprOwnerParticulars_Sheet1.Cells(intCounter, 0).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerName")) = True, "", sqlReaderTPForms("OwnerName"))
-                    sprOwnerParticulars_Sheet1.Cells(intCounter, 1).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerAge")) = True, "", Val(sqlReaderTPForms("OwnerAge")))
+                    sprOwnerParticulars_Sheet1.Cells(intCounter, 1).Text = If(IsDBNull(sqlReaderTPForms("OwnerAge")) = True, "", Val(sqlReaderTPForms("OwnerAge")))
                     sprOwnerParticulars_Sheet1.Cells(intCounter, 2).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerStatus")) = True, "", sqlReaderTPForms("OwnerStatus"))
                     sprOwnerParticulars_Sheet1.Cells(intCounter, 3).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerFatherName")) = True, "", sqlReaderTPForms("OwnerFatherName"))
                     sprOwnerParticulars_Sheet1.Cells(intCounter, 4).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerResidentialAddr")) = True, "", sqlReaderTPForms("OwnerResidentialAddr"))
@@ -235,7 +235,7 @@ Public Class frmPFRegistrationForm
                 intCounter = 0
                 Do While sqlReaderTPForms.Read
                     sprPersonParticulars_Sheet1.Cells(intCounter, 0).Text = IIf(IsDBNull(sqlReaderTPForms("PersonName")) = True, "", sqlReaderTPForms("PersonName"))
-                    sprPersonParticulars_Sheet1.Cells(intCounter, 1).Text = IIf(IsDBNull(sqlReaderTPForms("PersonAge")) = True, "", Val(sqlReaderTPForms("PersonAge")))
+                    sprPersonParticulars_Sheet1.Cells(intCounter, 1).Text = If(IsDBNull(sqlReaderTPForms("PersonAge")) = True, "", Val(sqlReaderTPForms("PersonAge")))
                     sprPersonParticulars_Sheet1.Cells(intCounter, 2).Text = IIf(IsDBNull(sqlReaderTPForms("PersonFatherName")) = True, "", sqlReaderTPForms("PersonFatherName"))
                     sprPersonParticulars_Sheet1.Cells(intCounter, 3).Text = IIf(IsDBNull(sqlReaderTPForms("PersonResAdd")) = True, "", sqlReaderTPForms("PersonResAdd"))
                     sprPersonParticulars_Sheet1.Cells(intCounter, 4).Text = IIf(IsDBNull(sqlReaderTPForms("PersonPositionDate")) = True, "", sqlReaderTPForms("PersonPositionDate"))
