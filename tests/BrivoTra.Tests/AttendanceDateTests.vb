@@ -38,4 +38,37 @@ Public Class AttendanceDateTests
         Assert.Equal({"Emp1 Rao", "12/05/" & FY(), "09:00:00", "18:00:00", "9.00", "P"}, {5, 6, 7, 8, 13, 15}.Select(Function(c) sheet.Cells(0, c).Text))
         Answering(Sub() f.Close())
     End Sub
+
+    ''' <summary>The machine logs of 601 on a day, loaded from the organisation list.</summary>
+    Private Shared Sub LoadLogs(day As Date)
+        GetType(frmOrganisationIndex).GetMethod("UpdateTableInfo", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(OrganisationTests.Org, Nothing)
+        Exec("Delete From [Daily Attendance] Where EmployeeID=601; Delete From [Employee Daily Attendance Details] Where EmployeeID=601; Delete From [AttendanceMachineLogs]")
+        Exec("Insert Into [AttendanceMachineLogs](EmployeeCode,AttendanceDate,AttendanceTime) Values('A1',@p0,@p1),('A1',@p0,@p2)", day.ToString("dd/MM/yyyy"), day.AddHours(9), day.AddHours(18))
+        Raise(OrganisationTests.Org, "btnLoadAttendanceMachineLogs_Click", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Two punches of a day give one IN and one OUT, not a set for each log row.</summary>
+    <Fact>
+    Public Sub EachPunchOfADayIsSavedOnce()
+        ShiftFor601()
+        LoadLogs(New Date(CInt(FY()), 5, 14))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) From [Daily Attendance] Where EmployeeID=601")))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Daily Attendance] Where EmployeeID=601 And AttendanceStatus='IN'")))
+    End Sub
+
+    ''' <summary>With two shifts rotated each half month from 1 May, the punches of 20 May are in the second shift.</summary>
+    <Fact>
+    Public Sub PunchesInTheSecondHalfOfAMonthTakeTheHalfMonthsShift()
+        ShiftFor601()
+        Exec("Delete From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftID=93", AssesseeNo)
+        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',93,'First','F',@p1,@p2)", AssesseeNo, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
+        Exec("Update [RotationMaster] Set RotationPeriod=1, NoOfShift=2 Where DeductorAssesseeNo=@p0 And RotationID=92; Update [RotationDetails] Set ShiftID=93 Where DeductorAssesseeNo=@p0 And RotationID=92", AssesseeNo)
+        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,SrNo) Values(@p0,92,'',92,2)", AssesseeNo)
+        Exec("Update [EmployeeShiftDetails] Set RDate=@p1 Where DeductorAssesseeNo=@p0 And EmployeeID=601", AssesseeNo, New Date(CInt(FY()), 5, 1))
+        LoadLogs(New Date(CInt(FY()), 5, 20))
+        Dim shift = Scalar("Select ShiftID From [Employee Daily Attendance Details] Where EmployeeID=601")
+        Exec("Delete From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftID=93", AssesseeNo)
+        ShiftFor601()
+        Assert.Equal(92, CInt(shift))
+    End Sub
 End Class

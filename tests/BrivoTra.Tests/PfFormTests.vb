@@ -245,6 +245,31 @@ Public Class PfFormTests
         f.Close()
     End Sub
 
+    ''' <summary>A family member's relationship is saved as it was typed.</summary>
+    <Fact>
+    Public Sub NominationSavesTheFamilyMembersRelationship()
+        OpenOrg()
+        Main.ToolStripMenuItem4.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmNominationForm
+        TypeInto(f.sprEPSFamilyMember, 0, 0, "Meera")
+        TypeInto(f.sprEPSFamilyMember, 0, 3, "Wife")
+        f.btnSave.PerformClick()
+        Assert.Equal("Wife", Scalar("Select Relationship From [Employee EPS Details] Where EmployeeID=1"))
+        f.Close()
+    End Sub
+
+    ''' <summary>A nominee stored without a share still opens, and so do the grids after his.</summary>
+    <Fact>
+    Public Sub NominationOpensANomineeStoredWithoutAShare()
+        OpenOrg()
+        Exec("Insert Into [Employee EPF Details](EmployeeID,EmployeeAssesseeNo,NomineeName) Values(1,9001,'Meera')")
+        Exec("Insert Into [Employee EPS Details](EmployeeID,EmployeeAssesseeNo,FamilyMemberName) Values(1,9001,'Kiran')")
+        Main.ToolStripMenuItem4.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmNominationForm
+        Assert.Equal({"Meera", "Kiran"}, {f.sprEPFNominee_Sheet1.Cells(0, 0).Text, f.sprEPSFamilyMember_Sheet1.Cells(0, 0).Text})
+        f.Close()
+    End Sub
+
     ' ---- PF attendance register ----
 
     ''' <summary>The organisation's year settings (April first), an April salary for Asha and her attendance of 2 April; the register opened.</summary>
