@@ -217,6 +217,7 @@ Partial Public Class frmPFeReturn
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             LogError(ex.ToString, "frmPFeReturn - LoadEmpPFDetails", True)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
