@@ -352,6 +352,39 @@ Public Class PfFormTests
         f.Close()
     End Sub
 
+    ''' <summary>An organisation with no PF-applicable salary head and a member with no middle name recorded still gets its register.</summary>
+    <Fact>
+    Public Sub PfRegisterIsComputedWithoutPfHeadsAndMiddleName()
+        Dim f = OpenRegister()
+        Exec("Delete From [Deductor Salary Structure]")
+        Exec("Update [EmployeeInfo] Set MiddleName=Null Where EmployeeId=1")
+        Assert.Contains("Data Computed Succesfully", Answering(Sub() f.btnFillFromComputaion.PerformClick()))
+        Assert.Equal({"Asha  Rao", "0.00"}, {f.sprPFAttendRegister_Sheet1.Cells(0, 2).Text, f.sprPFAttendRegister_Sheet1.Cells(0, 44).Text})
+        f.Close()
+    End Sub
+
+    ''' <summary>Hours worked on a holiday are paid at their overtime rate in a month that also has a paid leave.</summary>
+    <Fact>
+    Public Sub PfRegisterPaysHolidayHoursInAMonthWithPaidLeave()
+        Dim f = OpenRegister()
+        Exec("Insert Into [Daily Attendance Register](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,TotalWorkinhHr,ExtraWorkingHr,ApproveReqCode) Values(@p0,1,@p1,'WH',8,0,''),(@p0,1,@p2,'PL',0,0,'PL')", FormsOrg.AssesseeNo, New Date(CInt(Fy), 4, 3), New Date(CInt(Fy), 4, 4))
+        Exec("Insert Into [Employee Overtime Details](FY,EmployeeID,DeductorAssesseeNo,OvertimeMonth,HolidayWeekDayOnSameDayRate) Values(@p0,1,@p1,'APR',100)", Fy, FormsOrg.AssesseeNo)
+        Answering(Sub() f.btnFillFromComputaion.PerformClick())
+        Assert.Equal("800", f.sprPFAttendRegister_Sheet1.Cells(0, 45).Text) ' 8 hours at 100
+        f.Close()
+    End Sub
+
+    ''' <summary>Back from a 31-day month, a 30-day month hides the 31st day's column again.</summary>
+    <Fact>
+    Public Sub PfRegisterHidesTheDaysPastTheMonth()
+        Dim f = OpenRegister()
+        f.cboMonth.Text = "MAY"
+        Assert.True(f.sprPFAttendRegister_Sheet1.Columns(38).Visible)
+        f.cboMonth.Text = "APR"
+        Assert.False(f.sprPFAttendRegister_Sheet1.Columns(38).Visible)
+        f.Close()
+    End Sub
+
     ' ---- Form 3A (annual return of contributions) ----
 
     ''' <summary>Two PF members, Ravi (account MH/PUN/123/45) with April and May salaries; Form 3A opened.</summary>
