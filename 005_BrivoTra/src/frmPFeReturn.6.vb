@@ -99,9 +99,11 @@ Partial Public Class frmPFeReturn
             MsgBox("Please select the Month.", MsgBoxStyle.Information)
             Exit Sub
         End If
+        Dim trnSave As SqlTransaction = Nothing
         Try
             CheckDatabaseConnection()
-            Dim cmdSave As New SqlCommand("Delete From PFeReturn Where DeductorAssesseeNo=@DeductorAssesseeNo And PFMonth=@PFMonth And FY=@FY", cnTpForms)
+            trnSave = cnTpForms.BeginTransaction()
+            Dim cmdSave As New SqlCommand("Delete From PFeReturn Where DeductorAssesseeNo=@DeductorAssesseeNo And PFMonth=@PFMonth And FY=@FY", cnTpForms, trnSave)
             cmdSave.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
             cmdSave.Parameters.AddWithValue("@PFMonth", cboMonth.Text)
             cmdSave.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(cboFinancialYear.Text, 4))
@@ -118,9 +120,11 @@ Partial Public Class frmPFeReturn
                     cmdSave.ExecuteNonQuery()
                 End If
             Next
+            trnSave.Commit()
             LoadPFReturnDetails()
             MsgBox("Details Saved Sucessfully!", MsgBoxStyle.Information)
         Catch ex As Exception
+            If trnSave IsNot Nothing AndAlso trnSave.Connection IsNot Nothing Then trnSave.Rollback()
             LogError(ex.ToString, "frmPFeReturn - btnSave_Click", True)
         End Try
     End Sub
