@@ -222,6 +222,7 @@ ExitHandler:
         Exit Sub
 Errhand:
         ' Any error is logged here, and Resume ExitHandler then restores the default cursor.
+        If drn IsNot Nothing AndAlso Not drn.IsClosed Then drn.Close()
         Errors.LogError(Err.Description, "frmPFEReturnNew - cboMonth_SelectedIndexChanged", True)
         Resume ExitHandler
     End Sub
