@@ -234,6 +234,7 @@ Exit_Handler:
         Me.Cursor = Cursors.Default
         Exit Sub
 Err_Handler:
+        If myrecordset IsNot Nothing AndAlso Not myrecordset.IsClosed Then myrecordset.Close()
         Errors.LogError(Err.Description, "frmAttendanceRegister - cboMonth_SelectedIndexChanged", True)
         ' Resume Exit_Handler puts the cursor back after an error has been logged.
         Resume Exit_Handler
