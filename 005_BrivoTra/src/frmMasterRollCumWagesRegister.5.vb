@@ -188,7 +188,7 @@ Partial Public Class frmMasterRollCumWagesRegister
             ' LeavingDate is NULL, empty, or the blank mask "  /  /    ". JoinDate and @DateTo are
             ' both converted with style 103, which reads dd/mm/yyyy. strPF and strTotal are
             ' spliced in here as the PFAllowance and TotalAllowance expressions.
-            StrSql = "select A.EmployeeId,A.EmpID,(IsNull(A.FirstName,'') + ' '+ A.MiddleName + ' ' + A.LastName) as FullName,A.Sex,A.JoinDate,A.Designation,A.EmployementType,B.* from [EmployeeInfo] as A Right Join (Select *," & strPF & " as PFAllowance," & strTotal & " as TotalAllowance From [Monthly Salary Details] Where DeductorAssesseeNo = '" & intDeductorAssesseeNo.ToString & "' AND FY=@FY And Upper(SalMonth)=@SalMonth) as B " & _
+            StrSql = "select A.EmployeeId,A.EmpID,(IsNull(A.FirstName,'') + ' '+ IsNull(A.MiddleName,'') + ' ' + A.LastName) as FullName,A.Sex,A.JoinDate,A.Designation,A.EmployementType,B.* from [EmployeeInfo] as A Right Join (Select *," & If(strPF = "", "0", strPF) & " as PFAllowance," & If(strTotal = "", "0", strTotal) & " as TotalAllowance From [Monthly Salary Details] Where DeductorAssesseeNo = '" & intDeductorAssesseeNo.ToString & "' AND FY=@FY And Upper(SalMonth)=@SalMonth) as B " & _
                 "on A.EmployeeId = B.EmployeeID where A.DeductorId ='" & intDeductorId.ToString & "' And Convert(Datetime,A.JoinDate,103) <= Convert(datetime,@DateTo,103) And ( A.LeavingDate IS NULL Or A.LeavingDate = '' Or A.LeavingDate = '  /  /    ')"
             ' Index 0 of each filter combo adds no clause. All four filter parameters are bound
             ' below either way.
