@@ -171,4 +171,31 @@ Public Class PfTests
         Assert.Equal({"0", "0"}, {f.sprECR_Sheet1.Cells(row, 5).Text, f.sprECR_Sheet1.Cells(row, 8).Text}) ' pension wages and pension share
         f.Close()
     End Sub
+
+    ''' <summary>In March 2021 (the last month of 2020-2021) a member eligible for ABRY has his EPS and employer shares
+    ''' in the benefit totals, even when the organisation took part in PMGKY.</summary>
+    <Fact>
+    Public Sub AbryBenefitOfMarch2021CountsAllThreeShares()
+        FormsOrg.Open()
+        Exec("Update [EmployeeInfo] Set UAN='100123456789', AadhaarNo='123456789012', EligibleForABRY=1 Where EmployeeId=1")
+        Exec("Insert Into [Deductor FY Range Info](DeductorAssesseeNo,FinancialYear,MonthStartFrom,MonthEndAT,MonthOf,StartingYear,WeekStartFrom) Values(@p0,'2007','01','Month End',1,'APR','MON')", FormsOrg.AssesseeNo)
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1)", FormsOrg.AssesseeNo)
+        Salary(1, "2020", "MAR", 10000, 0)
+        BrivoTra.TPFormMain.blnOrgEligibleForPMGKY = True ' as the organisation's PMGKY box sets it
+        Try
+            Main.PFEReturnNew.PerformClick()
+            Dim f = BrivoTra.My.MyProject.Forms.frmPFEReturnNew
+            f.cboFinancialYear.Text = "2020-2021"
+            f.cboMonth.Text = "MAR"
+            Answering(Sub() f.btnFillFromSalaryDetails.PerformClick())
+            Answering(Sub() f.btnSave.PerformClick())
+            f.cboMonth.Text = "FEB"
+            f.cboMonth.Text = "MAR" ' the saved return read back, with its totals
+            Assert.Equal({f.sprECR_Sheet1.Cells(0, 8).Text, f.sprECR_Sheet1.Cells(0, 9).Text}, {f.txtTotalEPSContributionAc10Benefit.Text, f.txtEmployerShare1Ac1Benefit.Text})
+            Assert.NotEqual("0", f.txtEmployerShare1Ac1Benefit.Text)
+            f.Close()
+        Finally
+            BrivoTra.TPFormMain.blnOrgEligibleForPMGKY = False
+        End Try
+    End Sub
 End Class
