@@ -196,7 +196,7 @@ Partial Public Class frmPfWithdrawalForm
             txtEsttAddr2.Text = frmOrganisationIndex.txtAddress2.Text
 
             ' The members, as frmPFForm10C lists them: the name is the unaliased column 3.
-            StrSql = "Select A.AssesseeNo,A.EmployeeId,A.DeductorId,A.FirstName + ' ' + A.MiddleName + ' ' + A.LastName, " & _
+            StrSql = "Select A.AssesseeNo,A.EmployeeId,A.DeductorId,A.FirstName + ' ' + ISNULL(A.MiddleName,'') + ' ' + A.LastName, " & _
                      " A.LeavingDate,A.Address1,A.Address2,A.Address3,A.PINCode,A.FatherName,B.*" & _
                      " From [EmployeeInfo] A LEFT JOIN " & _
                      " (Select Distinct EmployeeID As PFID, PFAccountNo From [Employee PFVPF Details] Where DeductorAssesseeNo=@DeductorAssesseeNo) B" & _
