@@ -177,7 +177,7 @@ Partial Public Class frmNominationForm
         ' The LEFT JOIN keeps employees with no PF details; their PFAccountNo is null. An employee
         ' with more than one distinct PFAccountNo appears once per account number. Rows with a
         ' null or zero EmployeeId are excluded.
-        StrSql = "Select A.EmployeeId,A.FirstName + ' ' + A.MiddleName + ' ' + A.LastName ,A.FatherName,A.DOB, A.Sex,A.JoinDate,A.ResidentialAddress1 ,A.ResidentialAddress2 ,A.Address1 ,A.Address2 ,A.AssesseeNo ,B.* From [EmployeeInfo] A LEFT JOIN (Select Distinct EmployeeID AS PFID ,PFAccountNo From [Employee PFVPF Details] Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString() & ") B On A.EmployeeId=B.PFID Where A.DeductorId=" & intDeductorId.ToString & " And  A.EmployeeId Is Not Null And A.EmployeeId <> 0 Order By A.FirstName"
+        StrSql = "Select A.EmployeeId,A.FirstName + ' ' + ISNULL(A.MiddleName,'') + ' ' + A.LastName ,A.FatherName,A.DOB, A.Sex,A.JoinDate,A.ResidentialAddress1 ,A.ResidentialAddress2 ,A.Address1 ,A.Address2 ,A.AssesseeNo ,B.* From [EmployeeInfo] A LEFT JOIN (Select Distinct EmployeeID AS PFID ,PFAccountNo From [Employee PFVPF Details] Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString() & ") B On A.EmployeeId=B.PFID Where A.DeductorId=" & intDeductorId.ToString & " And  A.EmployeeId Is Not Null And A.EmployeeId <> 0 Order By A.FirstName"
         sqlDa = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
         sqlDa.Fill(dSet, "EmployeeList")
         dTable = dSet.Tables("EmployeeList")
