@@ -111,7 +111,17 @@ Public Class frmPFRegistrationForm
                 sqlCmdTPForms.Connection = cnTpForms
                 ' A CommandTimeout of 0 makes ADO.NET wait without limit for the batch to finish.
                 sqlCmdTPForms.CommandTimeout = 0
-                sqlCmdTPForms.ExecuteNonQuery()
+                ' The deletes and inserts run in one transaction, so a failed insert leaves the
+                ' rows saved earlier in place.
+                Dim trnSave As SqlClient.SqlTransaction = cnTpForms.BeginTransaction
+                sqlCmdTPForms.Transaction = trnSave
+                Try
+                    sqlCmdTPForms.ExecuteNonQuery()
+                    trnSave.Commit()
+                Catch
+                    trnSave.Rollback()
+                    Throw
+                End Try
             End If
             ' These resets sit after ExecuteNonQuery inside the Try. If the batch fails, every
             ' flag stays set and the next save rewrites the same sections.
