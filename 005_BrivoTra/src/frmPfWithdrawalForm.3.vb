@@ -130,7 +130,17 @@ Partial Public Class frmPfWithdrawalForm
                 sqlCmdTPForms.Parameters.AddRange(lstParams.ToArray())
                 ' A timeout of 0 lets the batch run with no time limit.
                 sqlCmdTPForms.CommandTimeout = 0
-                sqlCmdTPForms.ExecuteNonQuery()
+                ' The deletes and inserts run in one transaction, so a failed insert leaves the
+                ' rows saved earlier in place.
+                Dim trnSave As SqlClient.SqlTransaction = cnTpForms.BeginTransaction
+                sqlCmdTPForms.Transaction = trnSave
+                Try
+                    sqlCmdTPForms.ExecuteNonQuery()
+                    trnSave.Commit()
+                Catch
+                    trnSave.Rollback()
+                    Throw
+                End Try
             End If
             ' The flags are cleared only after the command succeeds. After an exception the Catch
             ' skips these lines, so the next save writes the same sections again.
