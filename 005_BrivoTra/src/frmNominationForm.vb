@@ -150,7 +150,17 @@ Partial Public Class frmNominationForm
                 sqlCmdTPForms.Parameters.AddRange(sqlParams.ToArray)
                 ' A timeout of zero lets the batch run with no time limit.
                 sqlCmdTPForms.CommandTimeout = 0
-                sqlCmdTPForms.ExecuteNonQuery()
+                ' The deletes and inserts run in one transaction, so a failed insert leaves the
+                ' rows saved earlier in place.
+                Dim trnSave As SqlClient.SqlTransaction = cnTpForms.BeginTransaction
+                sqlCmdTPForms.Transaction = trnSave
+                Try
+                    sqlCmdTPForms.ExecuteNonQuery()
+                    trnSave.Commit()
+                Catch
+                    trnSave.Rollback()
+                    Throw
+                End Try
             End If
             ' The flags are cleared only after the batch has run. If it throws, they stay set and
             ' the next save rebuilds the same sections.
