@@ -473,4 +473,70 @@ Public Class PfFormTests
         Assert.Equal({"Please Select Employee."}, Answering(Sub() f.btnSave.PerformClick()))
         f.Close()
     End Sub
+
+    ' ---- Form 10C, PF registration (Form 5A), PF summary ----
+
+    <Fact>
+    Public Sub Form10CListsAMemberWithNoMiddleName()
+        OpenOrg()
+        Exec("Update [EmployeeInfo] Set MiddleName=Null Where EmployeeId=2")
+        Main.FormNo10CToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFForm10C
+        Assert.Equal({"Asha  Rao", "Ravi  Shah"}, f.cboMemberName.Items.Cast(Of Object)().Select(Function(i) f.cboMemberName.GetItemText(i)).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form10CReloadsAndPrintsEachClaimantAndNominee()
+        OpenOrg()
+        Main.FormNo10CToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFForm10C
+        f.cboMemberName.SelectedIndex = 1
+        TypeInto(f.sprClaimantsDetails, 0, 0, "Meera Rao")
+        TypeInto(f.sprClaimantsDetails, 1, 0, "Kiran Rao")
+        TypeInto(f.sprNominee, 0, 0, "Meera Rao")
+        TypeInto(f.sprClaimantAfter58, 0, 0, "Meera Rao")
+        TypeInto(f.sprClaimantAfter58, 1, 0, "Kiran Rao")
+        Press(f.cmdSave1)
+        f.cboMemberName.SelectedIndex = 0
+        f.cboMemberName.SelectedIndex = 1
+        Assert.Equal({"Meera Rao", "Kiran Rao"}, {f.sprClaimantAfter58_Sheet1.Cells(0, 0).Text, f.sprClaimantAfter58_Sheet1.Cells(1, 0).Text})
+        f.cmdPreview1.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal({"Meera Rao", "Kiran Rao", "Meera Rao", "Kiran Rao"}, {"txtClaimantName1", "txtClaimantName2", "txtNomineeName1", "txt58Name2"}.Select(Function(n) FormsOrg.Text(report, n)).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PfRegistrationKeepsOneManagerRowAndSavesTheVerificationDate()
+        OpenOrg()
+        Main.ToolStripMenuItem16.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmPFRegistrationForm
+        For Each name In {"Anil", "Anil Kumar"}
+            TypeInto(f.sprManagerDetails, 1, 1, name)
+            Press(f.btnSave)
+        Next
+        Assert.Equal("Anil Kumar", Scalar("Select OccupierName From [Form 5A Manager Occupier Details] Where DeductorAssesseeNo=@p0 And Status='Manager'", FormsOrg.AssesseeNo))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) From [Form 5A Manager Occupier Details] Where DeductorAssesseeNo=@p0 And Status='Manager'", FormsOrg.AssesseeNo)))
+        f.mskVerificationDate.Text = "15/05/" & Fy
+        Press(f.btnSave)
+        Assert.Equal("15/05/" & Fy, Scalar("Select VerificationDate From [Form 5A Basic Details] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo))
+        f.Close()
+    End Sub
+
+    ''' <summary>Two members under 58 and one of 58, each on 21000: A/c 1 takes each member's share once, A/c 10 keeps the pension of the two.</summary>
+    <Fact>
+    Public Sub PfSummaryDuesAddEachMembersContributionOnce()
+        OpenOrg()
+        FormsOrg.Employee(3, "Kiran", "Joshi", "01/04/2015", "")
+        Exec("Update [EmployeeInfo] Set DOB='01/01/1950' Where EmployeeId=3")
+        For id = 1 To 3
+            Salary(id, "APR", 21000, 1800)
+        Next
+        Main.ToolStripMenuItem25.PerformClick()
+        Dim sheet = BrivoTra.My.MyProject.Forms.frmPFSummaryReport.sprDues_Sheet1
+        ' A/c 1 under 58: (2520 - 1749 + 500) + (2520 - 69.6); of 58: 2 x (2520 + 1250). A/c 10 under 58: 1250 + 69.6.
+        Assert.Equal("3|63000|14982|2640", String.Join("|", Enumerable.Range(1, 4).Select(Function(c) sheet.Cells(0, c).Text)))
+        BrivoTra.My.MyProject.Forms.frmPFSummaryReport.Close()
+    End Sub
 End Class

@@ -271,4 +271,40 @@ Public Class ReportsAndChallanTests
             Exec("Delete From [Employee Department Info] Where DeductorAssesseeNo=@p0 And Departmentname='Stores'", AssesseeNo)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ChallanForAllOfMoreThanTenDeductionsTakesThemOnlyOnce()
+        Dim ay = CStr(CInt(FY()) + 1)
+        Exec("Delete From [Employee TDS Details] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1", AssesseeNo, ay)
+        For id = 601 To 611
+            Exec("Insert Into [Employee TDS Details](DeductorAssesseeNo,EmployeeID,FY,MonthName,DateOfPayment,TDSDeducted,Surcharge,EducationCess,TaxableAmount) Values(@p0,@p1,@p2,'APR',@p3,'1000',0,40,50000)", AssesseeNo, id, FY(), New Date(CInt(FY()), 4, 30))
+        Next
+        Try
+            RunMenu("ToolStripMenuItem12_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+            f.cboQuarter.SelectedIndex = 0
+            f.chkFillFromMonth.Checked = True
+            Press(f.butSaveTransaction)
+            For Each time In {1, 2}
+                Answering(Sub() f.mnuPrepareChallanForAll.PerformClick(), Sub(d) DirectCast(d.AcceptButton, Button).PerformClick()) ' the payment date asked: today
+            Next
+            Assert.Equal(1, CInt(Scalar("Select Count(*) From Challan Where AssesseeNo=@p0 And AY=@p1", AssesseeNo, ay)))
+            Assert.Equal(11000.0, CDbl(Scalar("Select IncomeTax From Challan Where AssesseeNo=@p0 And AY=@p1", AssesseeNo, ay)))
+        Finally ' the other challan tests start from no challan of the year
+            Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0", AssesseeNo)
+            Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1", AssesseeNo, ay)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChallanQuarterTypedInThePanelIsChosen()
+        RunMenu("ToolStripMenuItem12_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+        f.cboQuarter.SelectedIndex = 0
+        Press(f.btnF2)
+        f.txtChangeQuarter.Text = "3"
+        Raise(f, "txtChangeQuarter_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal("Q3", f.cboQuarter.Text)
+    End Sub
 End Class
