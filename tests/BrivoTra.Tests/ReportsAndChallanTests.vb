@@ -307,4 +307,14 @@ Public Class ReportsAndChallanTests
         Raise(f, "txtChangeQuarter_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal("Q3", f.cboQuarter.Text)
     End Sub
+    <Fact>
+    Public Sub ChallanOfTwentyOneCroresPrintsBothWordsOfTheCrores()
+        RunMenu("ToolStripMenuItem12_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+        f.sprEChallan_Sheet1.Cells(0, 12).Text = "210000000"
+        f.sprEChallan_Sheet1.SetActiveCell(0, 12)
+        f.mnuPreviewChallan.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("Twenty|One", FormsOrg.Text(report, "txtCrores1") & "|" & FormsOrg.Text(report, "txtCrores2"))
+    End Sub
 End Class
