@@ -118,9 +118,9 @@ Partial Public Class frmTDSComputation
         Dim intMnthDiff As Integer = 0 'for pro rata basis deductions of employee
         StrSql = "Select LeavingDate from EmployeeInfo Where EmployeeID=" & lnEmployeeID.ToString
         sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
-        ' A missing employee row gives Nothing, which CStr turns into an empty string, and the
-        ' leaving adjustment is then skipped.
-        Dim strLeavingDate As String = CStr(sqlCmdTPForms.ExecuteScalar)
+        ' A missing employee row or a NULL leaving date gives an empty string, and the leaving
+        ' adjustment is then skipped.
+        Dim strLeavingDate As String = Convert.ToString(sqlCmdTPForms.ExecuteScalar)
         ' The leaving date is used only when its text contains one of the two years of strFY.
         ' Characters 3 and 4 are read as the month, so the stored text must put the day first, as
         ' in dd/MM/yyyy.
