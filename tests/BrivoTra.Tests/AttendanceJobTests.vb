@@ -67,6 +67,51 @@ Public Class AttendanceJobTests
         Assert.Equal(2, CInt(Scalar("Select Count(*) From [Employee Message Management] Where DeductorAssesseeNo=@p0 And ToEmployeeID=602", AssesseeNo)))
     End Sub
 
+    ''' <summary>The approval list of May with one request of 608 (type 1 leave or 2 unpaid) from 13 to 14 May.</summary>
+    Private Shared Function RequestOf608(type As Integer, Optional status As Object = Nothing) As frmRequestApproval
+        Dim may = CInt(FY())
+        Exec("Delete From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Delete From [LeaveManagement] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [Employee Request](DeductorAssesseeNo,EmployeeID,RequestTypeID,LeaveType,NoOfDay,DateFrom,DateTo,RequestDate,ApproveStatus) Values(@p0,608,@p1,'Sick Leave',2,@p2,@p3,@p4,@p5)",
+             AssesseeNo, type, New Date(may, 5, 13), New Date(may, 5, 14), New Date(may, 5, 10), If(status, DBNull.Value))
+        RunMenu("RequestApprovalToolStripMenuItem1_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        f.sprApprovalList_Sheet1.SetActiveCell(0, 4)
+        Return f
+    End Function
+
+    Private Shared Function Granted() As Integer
+        Return CInt(Scalar("Select Count(*) From [LeaveManagement] Where DeductorAssesseeNo=@p0 And EmployeeID=608", AssesseeNo))
+    End Function
+
+    <Fact>
+    Public Sub LeaveOverlappingDaysAlreadyGrantedIsNotGrantedAgain()
+        Dim f = RequestOf608(1)
+        Exec("Insert Into [LeaveManagement](DeductorAssesseeNo,FY,EmployeeID,LeaveType,LeaveDays,FromDate,ToDate,LeaveStatus) Values(@p0,@p1,608,'Sick Leave',3,@p2,@p3,1)",
+             AssesseeNo, FY(), New Date(CInt(FY()), 5, 11), New Date(CInt(FY()), 5, 13)) ' 11 to 13 May granted before
+        Dim said = Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
+        Assert.Contains(said, Function(m) m.Contains("has already taken the leave(s)"))
+        Assert.Equal(1, Granted())
+    End Sub
+
+    <Fact>
+    Public Sub DisapprovedUnpaidLeaveIsNotGranted()
+        Dim f = RequestOf608(2)
+        f.sprApprovalList_Sheet1.Cells(0, 17).Text = "N"
+        Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
+        Assert.Equal(0, Granted())
+        Assert.NotEqual(1, CInt(Scalar("Select IsNull(ApproveStatus,0) From [Employee Request] Where DeductorAssesseeNo=@p0 And EmployeeID=608", AssesseeNo)))
+    End Sub
+
+    <Fact>
+    Public Sub RequestStoredWithStatusZeroIsListedAsPendingAndCanBeApproved()
+        Dim f = RequestOf608(1, 0)
+        Assert.Equal("", f.sprApprovalList_Sheet1.Cells(0, 17).Text)
+        Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
+        Assert.Equal(1, CInt(Scalar("Select ApproveStatus From [Employee Request] Where DeductorAssesseeNo=@p0 And EmployeeID=608", AssesseeNo)))
+    End Sub
+
     <Fact>
     Public Sub ImportedMachinePunchesOfAKnownEmployeeAreTakenInAndABadLineIsMarked()
         AttendanceDateTests.ShiftFor601()

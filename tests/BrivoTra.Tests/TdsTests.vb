@@ -49,4 +49,32 @@ Public Class TdsTests
             TPFormMain.TrialVersionExpired = False
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ActualTdsLinksTheSalaryOfEmployeesEnteredWithoutALeavingDate()
+        ' 601 and 610, the first two rows, were entered with no leaving date (NULL), as current employees are.
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,MonthID,GrossSalary) Values(@p0,601,@p1,'APR',0,30000),(@p0,610,@p1,'APR',0,30000)", AssesseeNo, FY())
+        Try
+            Dim f = Computation()
+            f.sprEmployeeTDSSheet_Sheet1.Cells(0, 5).Value = True ' Y to D basis
+            f.sprEmployeeTDSSheet_Sheet1.Cells(1, 6).Value = True ' gross salary basis
+            Assert.Contains("Salary details linked for income tax computation of 2 employee(s).", Press(f.btnAutocalculateTDSForAllEmployees))
+        Finally
+            Exec("Delete From [Monthly Salary Details] Where DeductorAssesseeNo=@p0 And EmployeeID In (601,610) And FY=@p1 And SalMonth='APR'", AssesseeNo, FY())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeletingTwoSelectedEmployeesTakesBothOffTheSheet()
+        Dim f = Computation()
+        Dim sheet = f.sprEmployeeTDSSheet_Sheet1
+        Dim third = sheet.Cells(2, 8).Text
+        ' The first row clicked and the second shift-clicked: one selection of two rows, the second one active.
+        sheet.SetActiveCell(1, 0)
+        sheet.GetType().GetMethod("AddSelection", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(sheet, New Object() {0, -1, 2, -1})
+        f.ActiveControl = f.sprEmployeeTDSSheet
+        Dim m = f.GetType().GetMethod("mnuDeleteRows_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Answering(Sub() m.Invoke(f, {f, EventArgs.Empty}), answer:="Yes")
+        Assert.Equal(third, sheet.Cells(0, 8).Text)
+    End Sub
 End Class
