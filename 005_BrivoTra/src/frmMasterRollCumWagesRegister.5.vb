@@ -282,6 +282,8 @@ Partial Public Class frmMasterRollCumWagesRegister
                     If dtRosterDate.Rows.Count > 0 Then
                         drRosterDate = dtRosterDate.Rows(0)
                         WeekDayOff1 = IIf(IsDBNull(drRosterDate.Item("WeekDayOff1")), "Sunday", drRosterDate.Item("WeekDayOff1"))
+                    Else
+                        WeekDayOff1 = Nothing
                     End If
 
                     sprMasterCumWagReg_Sheet1.Cells(ExcelCtr, 5).Text = "As Per Shift"
