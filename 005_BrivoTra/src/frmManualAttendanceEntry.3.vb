@@ -106,16 +106,16 @@ Partial Public Class frmManualAttendanceEntry
                             Case 1 'once in two week
                                 rotationdate = dataforstandardemp.Tables(0).Rows(0)("RotationDate")
                                 intNoofshift = Val(dataforstandardemp.Tables(0).Rows(0)("NoOfShift"))
-                                ' Half-month periods: days 16 and later map to the 15th of the
+                                ' Half-month periods: days 16 and later map to the 16th of the
                                 ' month, and earlier days map to the 1st. The current date gets
                                 ' the same mapping below.
                                 If rotationdate.Day >= 16 Then
-                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 15))
+                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 16))
                                 Else
                                     startdate = rotationdate.AddDays(-rotationdate.Day + 1)
                                 End If
                                 If currentdate.Day >= 16 Then
-                                    enddate = currentdate.AddDays(-(currentdate.Day - 15))
+                                    enddate = currentdate.AddDays(-(currentdate.Day - 16))
                                 Else
                                     enddate = currentdate.AddDays(-currentdate.Day + 1)
                                 End If
@@ -176,8 +176,8 @@ Partial Public Class frmManualAttendanceEntry
                                 intcurrentshift = dataforstandardemp.Tables(0).Rows(0)("CurrentShift")
                                 intcurshiftcounter = 0
                                 startdate = rotationdate.AddDays(-(rotationdate.Day) + 1)
-                                ' This loop runs at most N-1 times, not N.
-                                While intcurshiftcounter < (intNoofshift - 1)
+                                ' This loop runs at most N times.
+                                While intcurshiftcounter < intNoofshift
                                     ' A shift matches when the month gap from the candidate month
                                     ' is a multiple of N.
                                     If DateDiff(DateInterval.Month, startdate.AddMonths(1 * intcurshiftcounter), enddate, , ) Mod (intNoofshift * 1) = 0 Then
@@ -193,22 +193,22 @@ Partial Public Class frmManualAttendanceEntry
                                     End If
                                     intcurshiftcounter = intcurshiftcounter + 1
                                 End While
-                            ' Ten-day periods: days 11–20 map to the 10th, days 21 and later to
-                            ' the 20th, and days 1–10 to the 1st.
+                            ' Ten-day periods: days 11–20 map to the 11th, days 21 and later to
+                            ' the 21st, and days 1–10 to the 1st.
                             Case 3
                                 rotationdate = dataforstandardemp.Tables(0).Rows(0)("RotationDate")
                                 intNoofshift = Val(dataforstandardemp.Tables(0).Rows(0)("NoOfShift"))
                                 If rotationdate.Day >= 11 And rotationdate.Day < 21 Then
-                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 10))
+                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 11))
                                 ElseIf rotationdate.Day >= 21 Then
-                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 20))
+                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 21))
                                 Else
                                     startdate = rotationdate.AddDays(-rotationdate.Day + 1)
                                 End If
                                 If currentdate.Day >= 11 And currentdate.Day < 21 Then
-                                    enddate = currentdate.AddDays(-(currentdate.Day - 10))
+                                    enddate = currentdate.AddDays(-(currentdate.Day - 11))
                                 ElseIf currentdate.Day >= 21 Then
-                                    enddate = currentdate.AddDays(-(currentdate.Day - 20))
+                                    enddate = currentdate.AddDays(-(currentdate.Day - 21))
                                 Else
                                     enddate = currentdate.AddDays(-currentdate.Day + 1)
                                 End If
