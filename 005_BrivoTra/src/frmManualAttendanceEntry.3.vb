@@ -328,6 +328,7 @@ ExitHandler:
         Dim lstDeleteEmployeeIDs As New System.Collections.Generic.List(Of String)
         Dim drAttendance As DataRow
         Dim cmdTemp As SqlCommand
+        Dim trnAttendance As SqlTransaction = Nothing
         Me.Cursor = Cursors.WaitCursor
         If blnAttendanceChanged = True Then
             ' Style 103 compares dates only, so rows at any time on that day match. mskDate.Text
@@ -415,15 +416,24 @@ ExitHandler:
                 Next
                 ' 0 removes the time limit on the delete.
                 cmdTemp.CommandTimeout = 0
-                cmdTemp.ExecuteNonQuery()
                 Dim cmdBuilder As New SqlCommandBuilder
                 cmdBuilder = New SqlCommandBuilder(adpEmpAttendance)
+                adpEmpAttendance.InsertCommand = cmdBuilder.GetInsertCommand()
                 ' Each builder generates its commands from the select of its own adapter, so each
                 ' table needs its own builder.
-                adpEmpAttendance.Update(dsEmpAttendance, "DailyAttendance")
-
                 cmdBuilder = New SqlCommandBuilder(adpDailyAttenanceDetails)
+                adpDailyAttenanceDetails.InsertCommand = cmdBuilder.GetInsertCommand()
+                ' The delete and the inserts run in one transaction, so a failure keeps the old rows.
+                trnAttendance = cnTpForms.BeginTransaction()
+                cmdTemp.Transaction = trnAttendance
+                adpEmpAttendance.SelectCommand.Transaction = trnAttendance
+                adpEmpAttendance.InsertCommand.Transaction = trnAttendance
+                adpDailyAttenanceDetails.SelectCommand.Transaction = trnAttendance
+                adpDailyAttenanceDetails.InsertCommand.Transaction = trnAttendance
+                cmdTemp.ExecuteNonQuery()
+                adpEmpAttendance.Update(dsEmpAttendance, "DailyAttendance")
                 adpDailyAttenanceDetails.Update(dsEmpAttendance, "EmployeeAttendance")
+                trnAttendance.Commit()
             End If
         End If
         ' This is reached only on success. After an error the flag stays set, and the next Save
@@ -431,6 +441,7 @@ ExitHandler:
         blnAttendanceChanged = False
         GoTo ExitHandler
 Errhand:
+        If trnAttendance IsNot Nothing AndAlso trnAttendance.Connection IsNot Nothing Then trnAttendance.Rollback()
         LogError(Err.Description, "frmManualAttendanceEntry - btnSave_Click", True)
         Resume ExitHandler
 ExitHandler:
