@@ -72,6 +72,21 @@ Public Class AttendanceTests
     End Sub
 
     <Fact>
+    Public Sub ManualAttendanceRegisterShowsASavedDayInItsDatesColumn()
+        RunMenu("ToolStripMenuItem18_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmManualAttendanceRegister
+        ' Only the 3rd of May is saved for employee 606, with the code list the register keeps.
+        Exec("Delete From [Manual Daily Attendance] Where DeductorAssesseeNo=@p0 And EmployeeID=606", AssesseeNo)
+        Exec("Insert Into [Manual Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttCode,AttCodeID) Select DeductorAssesseeNo,606,@p1,AttCode,AttCodeID From [ManualAttendanceCodes] Where DeductorAssesseeNo=@p0 And AttCode='A'",
+             AssesseeNo, New Date(CInt(FY()), 5, 3))
+        Answering(Sub() f.cboMonth.Text = "JUN")
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Dim sheet = f.sprMonthlyRegister_Sheet1
+        Dim row = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 0).Text = "606")
+        Assert.Equal({"", "A"}, {sheet.Cells(row, 5).Text, sheet.Cells(row, 7).Text})
+    End Sub
+
+    <Fact>
     Public Sub ShiftManagementSavesAShiftAndRefusesOneWithoutTimings()
         RunMenu("ShiftControlToolStripMenuItem_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmShiftManagement

@@ -103,4 +103,28 @@ Public Class LeaveManagementTests
         Assert.Equal(day.AddHours(18), CDate(Scalar("Select AttendanceTime From [Daily Attendance] Where DeductorAssesseeNo=@p0 And EmployeeID=601 And AttendanceStatus='OUT'", AssesseeNo)))
         Assert.Equal(1, CInt(Scalar("Select Count(*) From [Employee Daily Attendance Details] Where DeductorAssesseeNo=@p0 And EmployeeID=601 And ShiftID=91", AssesseeNo)))
     End Sub
+
+    <Fact>
+    Public Sub ManualAttendanceEntryTakesTheShiftOfAShiftChangeRotationThatCoversTheDate()
+        Dim day = New Date(CInt(FY()), 8, 5)
+        ' Employee 605 works shift 93 until July and shift 94 from August, as the rotation screen saves a shift change.
+        Exec("Delete From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftID In (93,94)", AssesseeNo)
+        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',93,'Day Shift','DS',@p1,@p2),(@p0,'',94,'Night Shift','NS',@p2,@p1)", AssesseeNo, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
+        Exec("Delete From [RotationMaster] Where DeductorAssesseeNo=@p0 And RotationID=93", AssesseeNo)
+        Exec("Insert Into [RotationMaster](DeductorAssesseeNo,RotationID,PatternName,RotationType,RotationPeriod,NoOfShift) Values(@p0,93,'Day To Night',2,0,2)", AssesseeNo)
+        Exec("Delete From [RotationDetails] Where DeductorAssesseeNo=@p0 And RotationID=93", AssesseeNo)
+        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,FomDate,ToDate,SrNo) Values(@p0,93,'',93,@p1,@p2,1),(@p0,93,'',94,@p3,Null,2)",
+             AssesseeNo, New Date(CInt(FY()), 4, 1), New Date(CInt(FY()), 7, 31), New Date(CInt(FY()), 8, 1))
+        Exec("Delete From [EmployeeShiftDetails] Where DeductorAssesseeNo=@p0 And EmployeeID=605", AssesseeNo)
+        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,605,93,@p1,1)", AssesseeNo, New Date(CInt(FY()), 4, 1))
+        Exec("Delete From [Daily Attendance] Where DeductorAssesseeNo=@p0 And EmployeeID=605", AssesseeNo)
+
+        RunMenu("ManualAttendanceEntryFormToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmManualAttendanceEntry
+        Dim sheet = f.sprAttendanceEntry_Sheet1
+        f.mskDate.Text = day.ToString("dd/MM/yyyy")
+        Raise(f, "mskDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Dim row = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 0).Text = "605")
+        Assert.Equal({"Night Shift", "94"}, {sheet.Cells(row, 5).Text, sheet.Cells(row, 10).Text})
+    End Sub
 End Class
