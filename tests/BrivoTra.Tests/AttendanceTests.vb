@@ -87,6 +87,22 @@ Public Class AttendanceTests
     End Sub
 
     <Fact>
+    Public Sub ManualAttendanceRegisterMarksTheWeeklyOffsOfARuleFromAnEarlierMonth()
+        ' Employee 607 has had Sundays off since April, as the employee screen saves the pattern.
+        Exec("Delete From [EmployeeWiseWeeklyOff] Where DeductorAssesseeNo=@p0 And EmployeeID=607", AssesseeNo)
+        Exec("Insert Into [EmployeeWiseWeeklyOff](DeductorAssesseeNo,EmployeeID,WeeklyOffType,WeeklyOff,WeeklyOffInstance,WEF) Values(@p0,607,1,'Sunday','Every Week',@p1)", AssesseeNo, New Date(CInt(FY()), 4, 1))
+        RunMenu("ToolStripMenuItem18_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmManualAttendanceRegister
+        Answering(Sub() f.cboMonth.Text = "JUN")
+        Answering(Sub() f.cboMonth.Text = "MAY")
+        Raise(f, "RefreshEmployeeAttendenceAsErToolStripMenuItem_Click", EventArgs.Empty)
+        Dim sheet = f.sprMonthlyRegister_Sheet1
+        Dim row = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 0).Text = "607")
+        Dim sunday = Enumerable.Range(5, sheet.ColumnCount - 5).First(Function(c) CDate(sheet.ColumnHeader.Cells(1, c).Tag).DayOfWeek = DayOfWeek.Sunday)
+        Assert.Equal({"WO", "WO"}, {sheet.Cells(row, sunday).Text, sheet.Cells(row, sunday + 7).Text})
+    End Sub
+
+    <Fact>
     Public Sub ShiftManagementSavesAShiftAndRefusesOneWithoutTimings()
         RunMenu("ShiftControlToolStripMenuItem_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmShiftManagement
