@@ -155,6 +155,27 @@ Public Class AttendanceJobTests
     End Sub
 
     <Fact>
+    Public Sub MultipleInstanceRegisterSaysSavedOnlyWhenTheDayIsSaved()
+        Dim day = New Date(CInt(FY()), 5, 8)
+        Exec("Delete From [Daily Attendance Register] Where DeductorAssesseeNo=@p0 And AttendanceDate=@p1", AssesseeNo, day)
+        Exec("Insert Into [Daily Attendance Register](DeductorAssesseeNo,EmployeeID,AttendanceDate,InTime,OutTime,AttendanceStatus) Values(@p0,602,@p1,@p2,@p3,'P')", AssesseeNo, day, day.AddHours(9), day.AddHours(18))
+        TPFormMain.blnUseMultipleInstanceAttendanceRegister = True
+        Try
+            RunMenu("AttendanceRegisterToolStripMenuItem1_Click")
+        Finally
+            TPFormMain.blnUseMultipleInstanceAttendanceRegister = False
+        End Try
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMultipleInstancesAttendanceCalculation
+        f.mskAttenDate.Text = day.ToString("dd/MM/yyyy")
+        Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        f.sprDatewise_Sheet1.Cells(0, 7).Value = day.AddHours(19) ' the out time corrected
+        Raise(f, "sprDatewise_EditChange", New FarPoint.Win.Spread.EditorNotifyEventArgs(0, 7))
+        Dim said = Raise(f, "btnSaveRegister_Click", EventArgs.Empty)
+        Dim saved = CDate(Scalar("Select Max(OutTime) From [Daily Attendance Register] Where DeductorAssesseeNo=@p0 And EmployeeID=602 And AttendanceDate=@p1", AssesseeNo, day)) = day.AddHours(19)
+        Assert.Equal(saved, said.Contains("Attendance Register Saved Successfully."))
+    End Sub
+
+    <Fact>
     Public Sub TimeTrackShowsTheLastDownloadedLogsAndClearsThemAndTransfersOnlyWithDates()
         Dim punch = New Date(CInt(FY()), 5, 7, 9, 5, 0)
         Exec("Delete From [Temp Attendance Machine Data]")
