@@ -181,13 +181,13 @@ Partial Public Class frmImportAttendance
                                             ' date and the current date are each moved back to the
                                             ' start of their own half.
                                             If dtTOOfLastRotation.Day >= 16 Then
-                                                dtTOOfLastRotationForCurrentNoOfShifts = dtTOOfLastRotation.AddDays(-(dtTOOfLastRotation.Day - 15)) 'Start Date of Previous Fortnight
+                                                dtTOOfLastRotationForCurrentNoOfShifts = dtTOOfLastRotation.AddDays(-(dtTOOfLastRotation.Day - 16)) 'Start Date of Previous Fortnight
                                             Else
                                                 dtTOOfLastRotationForCurrentNoOfShifts = dtTOOfLastRotation.AddDays(-dtTOOfLastRotation.Day + 1) 'Start Date of Previous Month
                                             End If
                                             Dim dtFromForCurrentDateShift As Date
                                             If dtFromDate.Day >= 16 Then
-                                                dtFromForCurrentDateShift = dtFromDate.AddDays(-(dtFromDate.Day - 15)) 'Start date of Current Fortnight
+                                                dtFromForCurrentDateShift = dtFromDate.AddDays(-(dtFromDate.Day - 16)) 'Start date of Current Fortnight
                                             Else
                                                 dtFromForCurrentDateShift = dtFromDate.AddDays(-dtFromDate.Day + 1) 'Start Date of Current Month
                                             End If
@@ -289,17 +289,17 @@ Partial Public Class frmImportAttendance
                                             ' Ten-day periods start on days 1, 11 and 21, and the
                                             ' last one runs to the end of the month.
                                             If dtTOOfLastRotation.Day >= 11 And dtTOOfLastRotation.Day < 21 Then
-                                                dtTOOfLastRotationForCurrentNoOfShifts = dtTOOfLastRotation.AddDays(-(dtTOOfLastRotation.Day - 10)) 'Start Date of Previous TenDate
+                                                dtTOOfLastRotationForCurrentNoOfShifts = dtTOOfLastRotation.AddDays(-(dtTOOfLastRotation.Day - 11)) 'Start Date of Previous TenDate
                                             ElseIf dtTOOfLastRotation.Day >= 21 Then
-                                                dtTOOfLastRotationForCurrentNoOfShifts = dtTOOfLastRotation.AddDays(-(dtTOOfLastRotation.Day - 20)) 'Start Date of Previous TenDate
+                                                dtTOOfLastRotationForCurrentNoOfShifts = dtTOOfLastRotation.AddDays(-(dtTOOfLastRotation.Day - 21)) 'Start Date of Previous TenDate
                                             Else
                                                 dtTOOfLastRotationForCurrentNoOfShifts = dtTOOfLastRotation.AddDays(-dtTOOfLastRotation.Day + 1) 'Start Date of Previous Month
                                             End If
                                             Dim dtFromForCurrentDateShift As Date
                                             If dtFromDate.Day >= 11 And dtFromDate.Day < 21 Then
-                                                dtFromForCurrentDateShift = dtFromDate.AddDays(-(dtFromDate.Day - 10)) 'Start Date of TenDate
+                                                dtFromForCurrentDateShift = dtFromDate.AddDays(-(dtFromDate.Day - 11)) 'Start Date of TenDate
                                             ElseIf dtFromDate.Day >= 21 Then
-                                                dtFromForCurrentDateShift = dtFromDate.AddDays(-(dtFromDate.Day - 20)) 'Start Date of TenDate
+                                                dtFromForCurrentDateShift = dtFromDate.AddDays(-(dtFromDate.Day - 21)) 'Start Date of TenDate
                                             Else
                                                 dtFromForCurrentDateShift = dtFromDate.AddDays(-dtFromDate.Day + 1) 'Start Date of Current Month
                                             End If

@@ -222,17 +222,17 @@ Partial Public Class frmTimeTrackInterface
                                     intNoOfShift = Val(dsShiftDetails.Tables(0).Select("EmployeeID=" & lngEmployeeCode.ToString & " And RDate<='" & datLogDate & "'", "RDate DESC")(0)("NoOfShift"))
 
                                     ' Half-month blocks. Days 1–15 snap to the 1st and later days
-                                    ' snap to the 15th; for example, day 20 becomes the 15th.
+                                    ' snap to the 16th; for example, day 20 becomes the 16th.
                                     ' Datlogtime holds RDate here and is overwritten per punch
                                     ' later.
                                     If datLogTime.Day >= 16 Then
-                                        datFromDate = datLogTime.AddDays(-(datLogTime.Day - 15))
+                                        datFromDate = datLogTime.AddDays(-(datLogTime.Day - 16))
                                     Else
                                         datFromDate = datLogTime.AddDays(-(datLogTime.Day - 1))
                                     End If
 
                                     If datLogDate.Day >= 16 Then
-                                        datToDate = datLogDate.AddDays(-(datLogDate.Day - 15))
+                                        datToDate = datLogDate.AddDays(-(datLogDate.Day - 16))
                                     Else
                                         datToDate = datLogDate.AddDays(-(datLogDate.Day - 1))
                                     End If
@@ -322,20 +322,20 @@ Partial Public Class frmTimeTrackInterface
                                     intNoOfShift = Val(dsShiftDetails.Tables(0).Select("EmployeeID=" & lngEmployeeCode.ToString & " And RDate<='" & datLogDate & "'", "RDate DESC")(0)("NoOfShift"))
 
                                     ' Ten-day blocks. Days 1–10 snap to the 1st, 11–20 to the
-                                    ' 10th, and 21 onward to the 20th. Steps then follow the same
+                                    ' 11th, and 21 onward to the 21st. Steps then follow the same
                                     ' pattern as the half-month case, using 10-day blocks.
                                     If datLogTime.Day >= 11 And datLogTime.Day < 21 Then
-                                        datFromDate = datLogTime.AddDays(-(datLogTime.Day - 10))
+                                        datFromDate = datLogTime.AddDays(-(datLogTime.Day - 11))
                                     ElseIf datLogTime.Day >= 21 Then
-                                        datFromDate = datLogTime.AddDays(-(datLogTime.Day - 20))
+                                        datFromDate = datLogTime.AddDays(-(datLogTime.Day - 21))
                                     Else
                                         datFromDate = datLogTime.AddDays(-(datLogTime.Day - 1))
                                     End If
 
                                     If datLogDate.Day >= 11 And datLogDate.Day < 21 Then
-                                        datToDate = datLogDate.AddDays(-(datLogDate.Day - 10))
+                                        datToDate = datLogDate.AddDays(-(datLogDate.Day - 11))
                                     ElseIf datLogDate.Day >= 21 Then
-                                        datToDate = datLogDate.AddDays(-(datLogDate.Day - 20))
+                                        datToDate = datLogDate.AddDays(-(datLogDate.Day - 21))
                                     Else
                                         datToDate = datLogDate.AddDays(-(datLogDate.Day - 1))
                                     End If

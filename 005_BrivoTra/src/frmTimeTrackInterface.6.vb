@@ -205,19 +205,19 @@ Partial Public Class frmTimeTrackInterface
                                     'Find the beginning of the effective half month For shift
                                     'If shift has started in second half of the month then set beginning of fortnight as the 16th of the month
                                     If dtEffectiveFrom.Day >= 16 Then
-                                        ' For day 20 this is AddDays(-5), giving the 15th; day 16
-                                        ' also gives the 15th. Below the 16th, the next branch
+                                        ' For day 20 this is AddDays(-4), giving the 16th; day 16
+                                        ' also gives the 16th. Below the 16th, the next branch
                                         ' gives the 1st. The attendance side at 193 uses the same
                                         ' rule, so both loop starts and targets fall on the 1st or
-                                        ' the 15th.
-                                        dtEffectiveFromWeek = dtEffectiveFrom.AddDays(-(dtEffectiveFrom.Day - 15))
+                                        ' the 16th.
+                                        dtEffectiveFromWeek = dtEffectiveFrom.AddDays(-(dtEffectiveFrom.Day - 16))
                                     Else
                                         dtEffectiveFromWeek = dtEffectiveFrom.AddDays(-dtEffectiveFrom.Day + 1)
                                     End If
                                     'Find the beginning of the effective half month For shift change
                                     'If date of shift change is in second half of the month then set beginning of current fortnight as the 16th of the month
                                     If dtAttendanceDate.Day >= 16 Then
-                                        dtToDateWeek = dtAttendanceDate.AddDays(-(dtAttendanceDate.Day - 15))
+                                        dtToDateWeek = dtAttendanceDate.AddDays(-(dtAttendanceDate.Day - 16))
                                     Else
                                         dtToDateWeek = dtAttendanceDate.AddDays(-dtAttendanceDate.Day + 1)
                                     End If
@@ -324,21 +324,21 @@ Partial Public Class frmTimeTrackInterface
                                     'Find the beginning for the effective 10 day span For shift
                                     'If shift has started after the 10th of the month then set beginning of decade As the 11th Or 21st of the month
                                     If dtEffectiveFrom.Day >= 11 And dtEffectiveFrom.Day < 21 Then
-                                        ' Day 14 gives AddDays(-4), the 10th; day 25 gives the
-                                        ' 20th; days 1–10 give the 1st. The attendance date at 302
+                                        ' Day 14 gives AddDays(-3), the 11th; day 25 gives the
+                                        ' 21st; days 1–10 give the 1st. The attendance date at 302
                                         ' uses the same mapping.
-                                        dtEffectiveFromWeek = dtEffectiveFrom.AddDays(-(dtEffectiveFrom.Day - 10))
+                                        dtEffectiveFromWeek = dtEffectiveFrom.AddDays(-(dtEffectiveFrom.Day - 11))
                                     ElseIf dtEffectiveFrom.Day >= 21 Then
-                                        dtEffectiveFromWeek = dtEffectiveFrom.AddDays(-(dtEffectiveFrom.Day - 20))
+                                        dtEffectiveFromWeek = dtEffectiveFrom.AddDays(-(dtEffectiveFrom.Day - 21))
                                     Else
                                         dtEffectiveFromWeek = dtEffectiveFrom.AddDays(-dtEffectiveFrom.Day + 1)
                                     End If
                                     'Find the beginning for the effective 10 day span For shift change
                                     'If date of shift change Is after the 10th of the month then set beginning of current decade as the 11th Or 21st of the month
                                     If dtAttendanceDate.Day >= 11 And dtAttendanceDate.Day < 21 Then
-                                        dtToDateWeek = dtAttendanceDate.AddDays(-(dtAttendanceDate.Day - 10))
+                                        dtToDateWeek = dtAttendanceDate.AddDays(-(dtAttendanceDate.Day - 11))
                                     ElseIf dtAttendanceDate.Day >= 21 Then
-                                        dtToDateWeek = dtAttendanceDate.AddDays(-(dtAttendanceDate.Day - 20))
+                                        dtToDateWeek = dtAttendanceDate.AddDays(-(dtAttendanceDate.Day - 21))
                                     Else
                                         dtToDateWeek = dtAttendanceDate.AddDays(-dtAttendanceDate.Day + 1)
                                     End If
