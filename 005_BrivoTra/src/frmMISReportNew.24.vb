@@ -522,16 +522,15 @@ Partial Public Class frmMISReportNew
                     sqlLeft.SelectCommand.Parameters.AddWithValue("@SalMonth", cboMonth.Text)
                     sqlLeft.Fill(dsLeftEmployee, "LeftEmployee")
 
-                    ' Current staff are those who joined before the first of the month and have a
-                    ' blank leaving date. The Case maps a blank date to the day after month end,
-                    ' so it passes the > test. A recorded leaving date gets NULL from the Case,
-                    ' which has no Else, so that employee is not counted here.
+                    ' Current staff are those who joined before the first of the month and leave
+                    ' after its end. The Case maps a blank leaving date to the day after month end,
+                    ' so it passes the > test; a recorded date is compared as it is.
                     TPFormMain.StrSql = "Select S.AssesseeNo,S.OrgName,s.Branch,S.Class,S.Department,S.Class,S.EmployementType  ,Sum(S.GrossSalary) " _
                         & "as GrossSalary,Count(S.EmployeeID) AS EmployeeCount From " _
                         & " (select (X.FirstName+' '+X.MiddleName+' '+X.LastName ) AS OrgName,X.AssesseeNo,y.* From [DeductorInfo] X Left Join " _
                         & " (Select A.DeductorAssesseeNo,A.EmployeeID,B.Branch,B.Class,B.EmployementType,B.Department,A.GrossSalary From [Monthly Salary Details] A,[EmployeeInfo] B Where  " _
                         & " A.Fy=@FY And A.SalMonth=@SalMonth " _
-                        & "And A.EmployeeID=B.EmployeeID And  Convert(datetime,JoinDate,103) < '" & Format(DateValue(strFromDate), "MM/dd/yyyy") & " ' And  Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') then '" & Format(DateValue(strToDate).AddDays(1), "dd/MM/yyyy") & "' end,103) > '" & Format(DateValue(strToDate), "MM/dd/yyyy") & "'"
+                        & "And A.EmployeeID=B.EmployeeID And  Convert(datetime,JoinDate,103) < '" & Format(DateValue(strFromDate), "MM/dd/yyyy") & " ' And  Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') then '" & Format(DateValue(strToDate).AddDays(1), "dd/MM/yyyy") & "' else LeavingDate end,103) > '" & Format(DateValue(strToDate), "MM/dd/yyyy") & "'"
                     Select Case frmOrganisationIndex.varRUSDA
                         Case frmOrganisationIndex.RUSDA.Show_R
                             TPFormMain.StrSql = TPFormMain.StrSql & " And (ERUA=1 Or ERUA Is Null)"
@@ -801,7 +800,7 @@ Partial Public Class frmMISReportNew
                         & " (Select A.DeductorAssesseeNo,A.EmployeeID,B.Branch,B.Class,B.EmployementType,B.Department,A.GrossSalary From [Monthly Salary Details] A,[EmployeeInfo] B Where  " _
                         & " A.Fy=@FY And A.SalMonth=@SalMonth " _
                         & "And A.EmployeeID=B.EmployeeID And  Convert(datetime,JoinDate,103) < '" & Format(DateValue(strFromDate), "MM/dd/yyyy") & " ' And " _
-                        & " Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') then '" & Format(DateValue(strToDate).AddDays(1), "dd/MM/yyyy") & "' end,103) > '" & Format(DateValue(strToDate), "MM/dd/yyyy") & "'"
+                        & " Convert(datetime,case when (LeavingDate Is Null Or LeavingDate = '' Or   LeavingDate = '  /  /    ') then '" & Format(DateValue(strToDate).AddDays(1), "dd/MM/yyyy") & "' else LeavingDate end,103) > '" & Format(DateValue(strToDate), "MM/dd/yyyy") & "'"
                     Select Case frmOrganisationIndex.varRUSDA
                         Case frmOrganisationIndex.RUSDA.Show_R
                             TPFormMain.StrSql = TPFormMain.StrSql & " And (ERUA=1 Or ERUA Is Null)"
