@@ -13,7 +13,7 @@ static class Values
     static readonly Regex IsoRx = new(@"^\d{4}-\d\d-\d\d( \d\d:\d\d(:\d\d(\.\d{1,3})?)?)?$");
     static readonly string[] Mdy = { "M/d/yyyy", "M/d/yyyy h:mm:ss tt", "M/d/yyyy H:mm:ss", "M/d/yyyy h:mm tt", "M/d/yyyy H:mm", "M-d-yyyy", "M.d.yyyy",
         "yyyyMMdd", "yyyy-MM-dd", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm:ss.fff", "yyyy-MM-ddTHH:mm:ss", "yyyy-MM-ddTHH:mm:ss.fff", "yyyy-MM-dd HH:mm",
-        "MMM d yyyy", "MMM d, yyyy", "d MMM yyyy", "MMMM d yyyy", "MMMM d, yyyy", "d MMMM yyyy", "MMM d yyyy h:mmtt", "yyyy/MM/dd", "M/d/yy", "HH:mm:ss", "H:mm", "h:mm:ss tt" };
+        "MMM d yyyy", "MMM d, yyyy", "d MMM yyyy", "d-MMM-yyyy", "MMMM d yyyy", "MMMM d, yyyy", "d MMMM yyyy", "MMM d yyyy h:mmtt", "yyyy/MM/dd", "M/d/yy", "HH:mm:ss", "H:mm", "h:mm:ss tt" };
     static readonly string[] Dmy = { "d/M/yyyy", "d/M/yyyy H:mm:ss", "d/M/yyyy h:mm:ss tt", "d/M/yyyy H:mm", "d-M-yyyy", "d.M.yyyy", "d/M/yy" };
 
     // kept at SQL Server's datetime precision (1/300 s), so values read back and sent again compare equal
