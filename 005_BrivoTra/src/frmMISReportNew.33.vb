@@ -62,13 +62,15 @@ Partial Public Class frmMISReportNew
         If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "").Length > 0 Then
             For I = 0 To sprReport_Sheet1.ColumnCount - 1
                 ' Saved layout rows match on the exact label text, so changing a label above drops
-                ' that column's saved width and visibility. Columns with no matching row, or not
-                ' marked visible, keep their current width and visibility.
+                ' that column's saved width and visibility. Columns with no matching row keep
+                ' their current width and visibility; a column saved as hidden is hidden.
                 If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'").Length > 0 Then
                     If IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'")(0).Item("ColumnVisibleValue")), False, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'")(0).Item("ColumnVisibleValue")) = True Then
                         sprReport_Sheet1.Columns(I).Visible = True
                         ' A null saved width becomes 0.
                         sprReport_Sheet1.Columns(I).Width = IIf(IsDBNull(dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'")(0).Item("ColumnWidth")), 0, dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & " And ColumnName='" & sprReport_Sheet1.Columns(I).Label & "'")(0).Item("ColumnWidth"))
+                    Else
+                        sprReport_Sheet1.Columns(I).Visible = False
                     End If
                 End If
             Next
