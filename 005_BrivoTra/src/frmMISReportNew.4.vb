@@ -44,16 +44,16 @@ Partial Public Class frmMISReportNew
                     sprReport_Sheet1.Columns(inti).Width = 0
                 End If
             Else
-                ' A column with no saved row gets its preferred width, is shown, and gets the
-                ' default row height and font.
+                ' A column with no saved row gets its preferred width and is shown. The default
+                ' row height and font apply only when the report has no saved row at all.
                 sprReport_Sheet1.Columns(inti).Width = sprReport_Sheet1.Columns(inti).GetPreferredWidth
                 sprReport_Sheet1.Columns(inti).Visible = True
-                For intj As Integer = 0 To sprReport.ActiveSheet.NonEmptyRowCount - 1
-                    sprReport.ActiveSheet.Rows(intj).Height = 20
-                Next
-
-                sprReport.Font = New Font("Microsoft Sans Serif", 9, sprReport.Font.Style, GraphicsUnit.Point, 0)
-
+                If dsReportStructure.Tables(0).Select("ReportParentID=" & ParentTag & " And ReportID=" & ChildTag & "").Length = 0 Then
+                    For intj As Integer = 0 To sprReport.ActiveSheet.NonEmptyRowCount - 1
+                        sprReport.ActiveSheet.Rows(intj).Height = 20
+                    Next
+                    sprReport.Font = New Font("Microsoft Sans Serif", 9, sprReport.Font.Style, GraphicsUnit.Point, 0)
+                End If
             End If
         Next
     End Sub
