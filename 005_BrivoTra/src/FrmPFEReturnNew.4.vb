@@ -147,9 +147,9 @@ Partial Public Class frmPFEReturnNew
                 Dim blnABRYEligibility As String
                 strUAN = ReadPFDetails("UAN").ToString
                 strAadhaarNo = ReadPFDetails("AadhaarNo").ToString
-                ' Only the text "1" counts as eligible; any other value is treated as not
-                ' eligible.
-                blnABRYEligibility = IIf(ReadPFDetails("EligibleForABRY").ToString = "1", True, False)
+                ' A stored 1 (the bit column reads back as True) counts as eligible; any other
+                ' value is treated as not eligible.
+                blnABRYEligibility = IIf(ReadPFDetails("EligibleForABRY").ToString = "1" Or ReadPFDetails("EligibleForABRY").ToString = "True", True, False)
                 If chkUseAadhaarName.Checked Then
                     sprECR_Sheet1.Cells(intRowNo, 2).Text = ReadPFDetails("AadhaarName").ToString
                 Else

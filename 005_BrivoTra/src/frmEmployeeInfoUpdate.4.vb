@@ -147,7 +147,7 @@ Partial Public Class frmEmployeeInfoUpdate
             sprEmployeeInfo_Sheet1.Cells(intRowCount, 36).Text = IIf(IsDBNull(sqlCmdTPForms.ExecuteScalar) = True, "", sqlCmdTPForms.ExecuteScalar)
             ' Only the exact text "1" gives "Yes". A null value becomes an empty string and shows
             ' "No".
-            sprEmployeeInfo_Sheet1.Cells(intRowCount, 56).Text = IIf(dsEmployeeDet.Tables("EmployeeInfo").Rows(intRowCount).Item("EligibleForABRY").ToString = "1", "Yes", "No").ToString
+            sprEmployeeInfo_Sheet1.Cells(intRowCount, 56).Text = IIf(dsEmployeeDet.Tables("EmployeeInfo").Rows(intRowCount).Item("EligibleForABRY").ToString = "1" Or dsEmployeeDet.Tables("EmployeeInfo").Rows(intRowCount).Item("EligibleForABRY").ToString = "True", "Yes", "No").ToString
         Next
 L0:
         Exit Sub

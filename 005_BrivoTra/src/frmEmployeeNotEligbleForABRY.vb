@@ -397,7 +397,7 @@ Err_Handler:
                     sprEmployee_Sheet1.Cells(i, 0).Text = row("EmpID").ToString
                     sprEmployee_Sheet1.Cells(i, 1).Text = row("NameOnCheck").ToString
                     sprEmployee_Sheet1.Cells(i, 2).Text = row("UAN").ToString
-                    If row("EligibleForABRY").ToString = "1" Then
+                    If row("EligibleForABRY").ToString = "1" Or row("EligibleForABRY").ToString = "True" Then
                         sprEmployee_Sheet1.Cells(i, 3).Text = "Yes"
                     Else
                         sprEmployee_Sheet1.Cells(i, 3).Text = "No"
