@@ -66,6 +66,18 @@ Public Class MainMenuAndIndexTests
     End Sub
 
     <Fact>
+    Public Sub AnEmployeeEligibleForABRYIsShownSoOnTheUpdateSheet()
+        Dim id = OpenWithEmployee()
+        Exec("Update [EmployeeInfo] Set EligibleForABRY=1 Where EmployeeID=@p0", id)
+        Try
+            Assert.Empty(Answering(Sub() Emp.btnEmployeePFDetails.PerformClick()))
+            Assert.Equal("Yes", Upd.sprEmployeeInfo_Sheet1.Cells(Upd.sprEmployeeInfo_Sheet1.ActiveRowIndex, 56).Text)
+        Finally
+            Exec("Update [EmployeeInfo] Set EligibleForABRY=0 Where EmployeeID=@p0", id)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheESICButtonOpensTheEmployeesESICPanelAndItsSaveKeepsTheRegistration()
         Dim id = OpenWithEmployee()
         Assert.Empty(Answering(Sub() Emp.btnEmployeeESICDetails.PerformClick()))
