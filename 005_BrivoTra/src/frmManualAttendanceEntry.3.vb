@@ -106,16 +106,16 @@ Partial Public Class frmManualAttendanceEntry
                             Case 1 'once in two week
                                 rotationdate = dataforstandardemp.Tables(0).Rows(0)("RotationDate")
                                 intNoofshift = Val(dataforstandardemp.Tables(0).Rows(0)("NoOfShift"))
-                                ' Half-month periods: days 16 and later map to the 15th of the
+                                ' Half-month periods: days 16 and later map to the 16th of the
                                 ' month, and earlier days map to the 1st. The current date gets
                                 ' the same mapping below.
                                 If rotationdate.Day >= 16 Then
-                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 15))
+                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 16))
                                 Else
                                     startdate = rotationdate.AddDays(-rotationdate.Day + 1)
                                 End If
                                 If currentdate.Day >= 16 Then
-                                    enddate = currentdate.AddDays(-(currentdate.Day - 15))
+                                    enddate = currentdate.AddDays(-(currentdate.Day - 16))
                                 Else
                                     enddate = currentdate.AddDays(-currentdate.Day + 1)
                                 End If
@@ -176,8 +176,8 @@ Partial Public Class frmManualAttendanceEntry
                                 intcurrentshift = dataforstandardemp.Tables(0).Rows(0)("CurrentShift")
                                 intcurshiftcounter = 0
                                 startdate = rotationdate.AddDays(-(rotationdate.Day) + 1)
-                                ' This loop runs at most N-1 times, not N.
-                                While intcurshiftcounter < (intNoofshift - 1)
+                                ' This loop runs at most N times.
+                                While intcurshiftcounter < intNoofshift
                                     ' A shift matches when the month gap from the candidate month
                                     ' is a multiple of N.
                                     If DateDiff(DateInterval.Month, startdate.AddMonths(1 * intcurshiftcounter), enddate, , ) Mod (intNoofshift * 1) = 0 Then
@@ -193,22 +193,22 @@ Partial Public Class frmManualAttendanceEntry
                                     End If
                                     intcurshiftcounter = intcurshiftcounter + 1
                                 End While
-                            ' Ten-day periods: days 11–20 map to the 10th, days 21 and later to
-                            ' the 20th, and days 1–10 to the 1st.
+                            ' Ten-day periods: days 11–20 map to the 11th, days 21 and later to
+                            ' the 21st, and days 1–10 to the 1st.
                             Case 3
                                 rotationdate = dataforstandardemp.Tables(0).Rows(0)("RotationDate")
                                 intNoofshift = Val(dataforstandardemp.Tables(0).Rows(0)("NoOfShift"))
                                 If rotationdate.Day >= 11 And rotationdate.Day < 21 Then
-                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 10))
+                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 11))
                                 ElseIf rotationdate.Day >= 21 Then
-                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 20))
+                                    startdate = rotationdate.AddDays(-(rotationdate.Day - 21))
                                 Else
                                     startdate = rotationdate.AddDays(-rotationdate.Day + 1)
                                 End If
                                 If currentdate.Day >= 11 And currentdate.Day < 21 Then
-                                    enddate = currentdate.AddDays(-(currentdate.Day - 10))
+                                    enddate = currentdate.AddDays(-(currentdate.Day - 11))
                                 ElseIf currentdate.Day >= 21 Then
-                                    enddate = currentdate.AddDays(-(currentdate.Day - 20))
+                                    enddate = currentdate.AddDays(-(currentdate.Day - 21))
                                 Else
                                     enddate = currentdate.AddDays(-currentdate.Day + 1)
                                 End If
@@ -328,6 +328,7 @@ ExitHandler:
         Dim lstDeleteEmployeeIDs As New System.Collections.Generic.List(Of String)
         Dim drAttendance As DataRow
         Dim cmdTemp As SqlCommand
+        Dim trnAttendance As SqlTransaction = Nothing
         Me.Cursor = Cursors.WaitCursor
         If blnAttendanceChanged = True Then
             ' Style 103 compares dates only, so rows at any time on that day match. mskDate.Text
@@ -415,15 +416,24 @@ ExitHandler:
                 Next
                 ' 0 removes the time limit on the delete.
                 cmdTemp.CommandTimeout = 0
-                cmdTemp.ExecuteNonQuery()
                 Dim cmdBuilder As New SqlCommandBuilder
                 cmdBuilder = New SqlCommandBuilder(adpEmpAttendance)
+                adpEmpAttendance.InsertCommand = cmdBuilder.GetInsertCommand()
                 ' Each builder generates its commands from the select of its own adapter, so each
                 ' table needs its own builder.
-                adpEmpAttendance.Update(dsEmpAttendance, "DailyAttendance")
-
                 cmdBuilder = New SqlCommandBuilder(adpDailyAttenanceDetails)
+                adpDailyAttenanceDetails.InsertCommand = cmdBuilder.GetInsertCommand()
+                ' The delete and the inserts run in one transaction, so a failure keeps the old rows.
+                trnAttendance = cnTpForms.BeginTransaction()
+                cmdTemp.Transaction = trnAttendance
+                adpEmpAttendance.SelectCommand.Transaction = trnAttendance
+                adpEmpAttendance.InsertCommand.Transaction = trnAttendance
+                adpDailyAttenanceDetails.SelectCommand.Transaction = trnAttendance
+                adpDailyAttenanceDetails.InsertCommand.Transaction = trnAttendance
+                cmdTemp.ExecuteNonQuery()
+                adpEmpAttendance.Update(dsEmpAttendance, "DailyAttendance")
                 adpDailyAttenanceDetails.Update(dsEmpAttendance, "EmployeeAttendance")
+                trnAttendance.Commit()
             End If
         End If
         ' This is reached only on success. After an error the flag stays set, and the next Save
@@ -431,6 +441,7 @@ ExitHandler:
         blnAttendanceChanged = False
         GoTo ExitHandler
 Errhand:
+        If trnAttendance IsNot Nothing AndAlso trnAttendance.Connection IsNot Nothing Then trnAttendance.Rollback()
         LogError(Err.Description, "frmManualAttendanceEntry - btnSave_Click", True)
         Resume ExitHandler
 ExitHandler:

@@ -66,7 +66,7 @@ Partial Public Class frmNominationForm
                     sprEPFNominee_Sheet1.Cells(intRowCount, 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("NomineeDOB")) = True, "", sqlReaderTPForms.Item("NomineeDOB"))
                     ' The share goes through Val, so text that does not start with a number shows
                     ' as 0. A null share also shows as 0, not blank.
-                    sprEPFNominee_Sheet1.Cells(intRowCount, 4).Text = IIf(IsDBNull(sqlReaderTPForms.Item("NomineeShare")) = True, 0, Val(sqlReaderTPForms.Item("NomineeShare")))
+                    sprEPFNominee_Sheet1.Cells(intRowCount, 4).Text = If(IsDBNull(sqlReaderTPForms.Item("NomineeShare")) = True, 0, Val(sqlReaderTPForms.Item("NomineeShare")))
                     sprEPFNominee_Sheet1.Cells(intRowCount, 5).Text = IIf(IsDBNull(sqlReaderTPForms.Item("MinorDetails")) = True, "", sqlReaderTPForms.Item("MinorDetails"))
                     intRowCount = intRowCount + 1
                     ' Keeps one blank row below the data. For example, with RowCount 5, the fourth
@@ -128,7 +128,9 @@ Partial Public Class frmNominationForm
             StrSql = Nothing
             sqlCmdTPForms = Nothing
             ' The monthly-pension reader is closed only here, not inside the Try block.
-            sqlReaderTPForms.Close()
+            If (sqlReaderTPForms Is Nothing) = False Then
+                sqlReaderTPForms.Close()
+            End If
             blnFormChange = False
             blnEPFNomineeChanges = False
             blnEPFFamilyChange = False
@@ -175,7 +177,7 @@ Partial Public Class frmNominationForm
         ' The LEFT JOIN keeps employees with no PF details; their PFAccountNo is null. An employee
         ' with more than one distinct PFAccountNo appears once per account number. Rows with a
         ' null or zero EmployeeId are excluded.
-        StrSql = "Select A.EmployeeId,A.FirstName + ' ' + A.MiddleName + ' ' + A.LastName ,A.FatherName,A.DOB, A.Sex,A.JoinDate,A.ResidentialAddress1 ,A.ResidentialAddress2 ,A.Address1 ,A.Address2 ,A.AssesseeNo ,B.* From [EmployeeInfo] A LEFT JOIN (Select Distinct EmployeeID AS PFID ,PFAccountNo From [Employee PFVPF Details] Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString() & ") B On A.EmployeeId=B.PFID Where A.DeductorId=" & intDeductorId.ToString & " And  A.EmployeeId Is Not Null And A.EmployeeId <> 0 Order By A.FirstName"
+        StrSql = "Select A.EmployeeId,A.FirstName + ' ' + ISNULL(A.MiddleName,'') + ' ' + A.LastName ,A.FatherName,A.DOB, A.Sex,A.JoinDate,A.ResidentialAddress1 ,A.ResidentialAddress2 ,A.Address1 ,A.Address2 ,A.AssesseeNo ,B.* From [EmployeeInfo] A LEFT JOIN (Select Distinct EmployeeID AS PFID ,PFAccountNo From [Employee PFVPF Details] Where  DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString() & ") B On A.EmployeeId=B.PFID Where A.DeductorId=" & intDeductorId.ToString & " And  A.EmployeeId Is Not Null And A.EmployeeId <> 0 Order By A.FirstName"
         sqlDa = New SqlClient.SqlDataAdapter(StrSql, cnTpForms)
         sqlDa.Fill(dSet, "EmployeeList")
         dTable = dSet.Tables("EmployeeList")

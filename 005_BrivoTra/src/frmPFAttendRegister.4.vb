@@ -21,7 +21,7 @@ Partial Public Class frmPFAttendRegister
         Dim strStartDate As String
         Dim strEndDate As String
 
-        If (cboMonth.Text = vbNullString) Or (cboMonth.SelectedIndex = -1) Then Exit Sub
+        If (cboMonth.Text = vbNullString) Or (cboMonth.SelectedIndex = -1) Then GoTo Exit_Handler
 
         Dim intMonth As Integer
         intMonth = FindMonth(UCase(cboMonth.Text))
@@ -234,6 +234,7 @@ Exit_Handler:
         Me.Cursor = Cursors.Default
         Exit Sub
 Err_Handler:
+        If myrecordset IsNot Nothing AndAlso Not myrecordset.IsClosed Then myrecordset.Close()
         Errors.LogError(Err.Description, "frmAttendanceRegister - cboMonth_SelectedIndexChanged", True)
         ' Resume Exit_Handler puts the cursor back after an error has been logged.
         Resume Exit_Handler

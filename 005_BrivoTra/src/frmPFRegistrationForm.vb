@@ -81,9 +81,9 @@ Public Class frmPFRegistrationForm
             End If
             If blnManagerchanged = True Then
                 If StrSql = "" Then
-                    StrSql = "Delete  From [Form 5A Manager Occupier Details] Where DeductorID=" & intDeductorId.ToString & " And DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Status=" & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(intCounter, 0).Text)
+                    StrSql = "Delete  From [Form 5A Manager Occupier Details] Where DeductorID=" & intDeductorId.ToString & " And DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Status In (" & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(0, 0).Text) & "," & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(1, 0).Text) & ")"
                 Else
-                    StrSql = StrSql & vbCrLf & "Delete  From [Form 5A Manager Occupier Details] Where DeductorID=" & intDeductorId.ToString & " And DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Status=" & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(intCounter, 0).Text)
+                    StrSql = StrSql & vbCrLf & "Delete  From [Form 5A Manager Occupier Details] Where DeductorID=" & intDeductorId.ToString & " And DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And Status In (" & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(0, 0).Text) & "," & AddSqlParameter(sqlCmdTPForms, sprManagerDetails_Sheet1.Cells(1, 0).Text) & ")"
                 End If
                 ' Each grid row is stored with its column 0 label as Status, which is the key
                 ' LoadForm5ADetails filters on. Age goes through Val, so "45" is stored as "45"
@@ -111,7 +111,17 @@ Public Class frmPFRegistrationForm
                 sqlCmdTPForms.Connection = cnTpForms
                 ' A CommandTimeout of 0 makes ADO.NET wait without limit for the batch to finish.
                 sqlCmdTPForms.CommandTimeout = 0
-                sqlCmdTPForms.ExecuteNonQuery()
+                ' The deletes and inserts run in one transaction, so a failed insert leaves the
+                ' rows saved earlier in place.
+                Dim trnSave As SqlClient.SqlTransaction = cnTpForms.BeginTransaction
+                sqlCmdTPForms.Transaction = trnSave
+                Try
+                    sqlCmdTPForms.ExecuteNonQuery()
+                    trnSave.Commit()
+                Catch
+                    trnSave.Rollback()
+                    Throw
+                End Try
             End If
             ' These resets sit after ExecuteNonQuery inside the Try. If the batch fails, every
             ' flag stays set and the next save rewrites the same sections.
@@ -172,7 +182,7 @@ Public Class frmPFRegistrationForm
                 Do While sqlReaderTPForms.Read
                     sprLesseeDetails_Sheet1.Cells(intCounter, 0).Text = IIf(IsDBNull(sqlReaderTPForms("Name")) = True, "", sqlReaderTPForms("Name"))
                     ' Val turns a stored age into a number, so a non-numeric value shows as 0.
-                    sprLesseeDetails_Sheet1.Cells(intCounter, 1).Text = IIf(IsDBNull(sqlReaderTPForms("LesseessAge")) = True, "", Val(sqlReaderTPForms("LesseessAge")))
+                    sprLesseeDetails_Sheet1.Cells(intCounter, 1).Text = If(IsDBNull(sqlReaderTPForms("LesseessAge")) = True, "", Val(sqlReaderTPForms("LesseessAge")))
                     sprLesseeDetails_Sheet1.Cells(intCounter, 2).Text = IIf(IsDBNull(sqlReaderTPForms("LesseessFatherName")) = True, "", sqlReaderTPForms("LesseessFatherName"))
                     sprLesseeDetails_Sheet1.Cells(intCounter, 3).Text = IIf(IsDBNull(sqlReaderTPForms("LesseessResidentialAddr")) = True, "", sqlReaderTPForms("LesseessResidentialAddr"))
                     sprLesseeDetails_Sheet1.Cells(intCounter, 4).Text = IIf(IsDBNull(sqlReaderTPForms("LesseessPositionDate")) = True, "", sqlReaderTPForms("LesseessPositionDate"))
@@ -199,7 +209,7 @@ Public Class frmPFRegistrationForm
                 If sqlReaderTPForms.HasRows = True Then
                     Do While sqlReaderTPForms.Read
                         sprManagerDetails_Sheet1.Cells(intCounter, 1).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierName")) = True, "", sqlReaderTPForms("OccupierName"))
-                        sprManagerDetails_Sheet1.Cells(intCounter, 2).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierAge")) = True, "", Val(sqlReaderTPForms("OccupierAge")))
+                        sprManagerDetails_Sheet1.Cells(intCounter, 2).Text = If(IsDBNull(sqlReaderTPForms("OccupierAge")) = True, "", Val(sqlReaderTPForms("OccupierAge")))
                         sprManagerDetails_Sheet1.Cells(intCounter, 3).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierFatherName")) = True, "", sqlReaderTPForms("OccupierFatherName"))
                         sprManagerDetails_Sheet1.Cells(intCounter, 4).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierResAddr")) = True, "", sqlReaderTPForms("OccupierResAddr"))
                         sprManagerDetails_Sheet1.Cells(intCounter, 5).Text = IIf(IsDBNull(sqlReaderTPForms("OccupierPositionDate")) = True, "", sqlReaderTPForms("OccupierPositionDate"))
@@ -216,7 +226,7 @@ Public Class frmPFRegistrationForm
                 intCounter = 0
                 Do While sqlReaderTPForms.Read
                     sprOwnerParticulars_Sheet1.Cells(intCounter, 0).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerName")) = True, "", sqlReaderTPForms("OwnerName"))
-                    sprOwnerParticulars_Sheet1.Cells(intCounter, 1).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerAge")) = True, "", Val(sqlReaderTPForms("OwnerAge")))
+                    sprOwnerParticulars_Sheet1.Cells(intCounter, 1).Text = If(IsDBNull(sqlReaderTPForms("OwnerAge")) = True, "", Val(sqlReaderTPForms("OwnerAge")))
                     sprOwnerParticulars_Sheet1.Cells(intCounter, 2).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerStatus")) = True, "", sqlReaderTPForms("OwnerStatus"))
                     sprOwnerParticulars_Sheet1.Cells(intCounter, 3).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerFatherName")) = True, "", sqlReaderTPForms("OwnerFatherName"))
                     sprOwnerParticulars_Sheet1.Cells(intCounter, 4).Text = IIf(IsDBNull(sqlReaderTPForms("OwnerResidentialAddr")) = True, "", sqlReaderTPForms("OwnerResidentialAddr"))
@@ -235,7 +245,7 @@ Public Class frmPFRegistrationForm
                 intCounter = 0
                 Do While sqlReaderTPForms.Read
                     sprPersonParticulars_Sheet1.Cells(intCounter, 0).Text = IIf(IsDBNull(sqlReaderTPForms("PersonName")) = True, "", sqlReaderTPForms("PersonName"))
-                    sprPersonParticulars_Sheet1.Cells(intCounter, 1).Text = IIf(IsDBNull(sqlReaderTPForms("PersonAge")) = True, "", Val(sqlReaderTPForms("PersonAge")))
+                    sprPersonParticulars_Sheet1.Cells(intCounter, 1).Text = If(IsDBNull(sqlReaderTPForms("PersonAge")) = True, "", Val(sqlReaderTPForms("PersonAge")))
                     sprPersonParticulars_Sheet1.Cells(intCounter, 2).Text = IIf(IsDBNull(sqlReaderTPForms("PersonFatherName")) = True, "", sqlReaderTPForms("PersonFatherName"))
                     sprPersonParticulars_Sheet1.Cells(intCounter, 3).Text = IIf(IsDBNull(sqlReaderTPForms("PersonResAdd")) = True, "", sqlReaderTPForms("PersonResAdd"))
                     sprPersonParticulars_Sheet1.Cells(intCounter, 4).Text = IIf(IsDBNull(sqlReaderTPForms("PersonPositionDate")) = True, "", sqlReaderTPForms("PersonPositionDate"))
@@ -699,6 +709,6 @@ Public Class frmPFRegistrationForm
     End Sub
 
     Private Sub mskClosureDate_TextChanged(sender As Object, e As EventArgs) Handles mskClosureDate.TextChanged, mskVerificationDate.TextChanged
-        blnFormChanged = False
+        blnFormChanged = True
     End Sub
 End Class

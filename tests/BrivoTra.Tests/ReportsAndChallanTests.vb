@@ -235,4 +235,86 @@ Public Class ReportsAndChallanTests
         Assert.Contains(lines, Function(l) l.Contains("^CD^") AndAlso l.Contains("0510308"))
         Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("ABCPR1238K"))
     End Sub
+    <Fact>
+    Public Sub ShiftReportFollowsAMonthlyRotationToItsLastShift()
+        Exec("Delete From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftID In (93,94); Delete From [RotationMaster] Where DeductorAssesseeNo=@p0 And RotationID=93; Delete From [RotationDetails] Where DeductorAssesseeNo=@p0 And RotationID=93; Delete From [EmployeeShiftDetails] Where DeductorAssesseeNo=@p0 And EmployeeID=609", AssesseeNo)
+        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',93,'Day','D',@p1,@p2),(@p0,'',94,'Night','N',@p2,@p1)", AssesseeNo, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 21, 0, 0))
+        ' Two shifts changing every month, the day shift from April.
+        Exec("Insert Into [RotationMaster](DeductorAssesseeNo,RotationID,PatternName,RotationType,RotationPeriod,NoOfShift) Values(@p0,93,'Monthly',1,2,2)", AssesseeNo)
+        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,SrNo) Values(@p0,93,'',93,1),(@p0,93,'',94,2)", AssesseeNo)
+        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,609,93,@p1,1)", AssesseeNo, New Date(CInt(FY()), 4, 1))
+        Dim f = Mis()
+        Answering(Sub() f.ShiftDetailsOfEmployeeToolStripMenuItem1.PerformClick(), Sub(d)
+                                                                                      d.Controls.OfType(Of TextBox)().First().Text = "15/05/" & FY()
+                                                                                      d.AcceptButton.PerformClick()
+                                                                                  End Sub)
+        Dim sh = f.sprReport_Sheet1
+        Dim row = Enumerable.Range(0, sh.RowCount).First(Function(r) sh.Cells(r, 0).Text = "9")
+        Assert.Equal("Night|N", sh.Cells(row, 7).Text & "|" & sh.Cells(row, 10).Text)
+    End Sub
+
+    <Fact>
+    Public Sub StaffPositionCountsTheStaffWithoutALeavingDate()
+        Exec("Delete From [Employee Department Info] Where DeductorAssesseeNo=@p0 And Departmentname='Stores'", AssesseeNo)
+        Exec("Insert Into [Employee Department Info](DeductorAssesseeNo,Departmentname) Values(@p0,'Stores')", AssesseeNo)
+        Exec("Update [EmployeeInfo] Set Department='Stores',EmployementType='On Payroll' Where EmployeeId=611")
+        Salary(611, "OCT", 7, 25000, 0, 0)
+        Try
+            Dim f = Mis()
+            f.StaffPositionWithTotalPayToolStripMenuItem1.PerformClick()
+            f.cboMonth.SelectedIndex = f.cboMonth.Items.IndexOf("OCT")
+            Dim sh = f.sprReport_Sheet1
+            Dim c = Enumerable.Range(0, sh.ColumnCount).First(Function(i) CStr(sh.ColumnHeader.Cells(0, i).Tag) = "On Payroll:Stores")
+            Assert.Equal("1|25000", sh.Cells(0, c).Text & "|" & sh.Cells(0, c + 1).Text)
+        Finally
+            Exec("Update [EmployeeInfo] Set Department='',EmployementType=Null Where EmployeeId=611")
+            Exec("Delete From [Employee Department Info] Where DeductorAssesseeNo=@p0 And Departmentname='Stores'", AssesseeNo)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChallanForAllOfMoreThanTenDeductionsTakesThemOnlyOnce()
+        Dim ay = CStr(CInt(FY()) + 1)
+        Exec("Delete From [Employee TDS Details] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1", AssesseeNo, ay)
+        For id = 601 To 611
+            Exec("Insert Into [Employee TDS Details](DeductorAssesseeNo,EmployeeID,FY,MonthName,DateOfPayment,TDSDeducted,Surcharge,EducationCess,TaxableAmount) Values(@p0,@p1,@p2,'APR',@p3,'1000',0,40,50000)", AssesseeNo, id, FY(), New Date(CInt(FY()), 4, 30))
+        Next
+        Try
+            RunMenu("ToolStripMenuItem12_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+            f.cboQuarter.SelectedIndex = 0
+            f.chkFillFromMonth.Checked = True
+            Press(f.butSaveTransaction)
+            For Each time In {1, 2}
+                Answering(Sub() f.mnuPrepareChallanForAll.PerformClick(), Sub(d) DirectCast(d.AcceptButton, Button).PerformClick()) ' the payment date asked: today
+            Next
+            Assert.Equal(1, CInt(Scalar("Select Count(*) From Challan Where AssesseeNo=@p0 And AY=@p1", AssesseeNo, ay)))
+            Assert.Equal(11000.0, CDbl(Scalar("Select IncomeTax From Challan Where AssesseeNo=@p0 And AY=@p1", AssesseeNo, ay)))
+        Finally ' the other challan tests start from no challan of the year
+            Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0", AssesseeNo)
+            Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1", AssesseeNo, ay)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChallanQuarterTypedInThePanelIsChosen()
+        RunMenu("ToolStripMenuItem12_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+        f.cboQuarter.SelectedIndex = 0
+        Press(f.btnF2)
+        f.txtChangeQuarter.Text = "3"
+        Raise(f, "txtChangeQuarter_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal("Q3", f.cboQuarter.Text)
+    End Sub
+    <Fact>
+    Public Sub ChallanOfTwentyOneCroresPrintsBothWordsOfTheCrores()
+        RunMenu("ToolStripMenuItem12_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+        f.sprEChallan_Sheet1.Cells(0, 12).Text = "210000000"
+        f.sprEChallan_Sheet1.SetActiveCell(0, 12)
+        f.mnuPreviewChallan.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("Twenty|One", FormsOrg.Text(report, "txtCrores1") & "|" & FormsOrg.Text(report, "txtCrores2"))
+    End Sub
 End Class
