@@ -22,7 +22,7 @@ Partial Public Class frmTDSComputation
                                                             Optional ByVal strFilter As String = "", Optional ByVal strSortOrder As String = "", Optional ByVal dblPresentDays As Double = 0, Optional ByVal dblWorkingDays As Double = 30) As Double
         ' Any runtime error skips only the failing statement. When a Select(...)(0) finds no row,
         ' the assignment is skipped and the target keeps its earlier value. dblSalaryTotal is
-        ' declared for the whole call, so it can keep the amount from a previous token.
+        ' cleared for each token, so a failed lookup leaves it at 0.
         On Error Resume Next
         Dim dblReturnValue As Double
         ' The separator is exactly three spaces, so single-spaced operators stay joined to their
@@ -34,6 +34,7 @@ Partial Public Class frmTDSComputation
         Dim stFormulaFlag As String
 
         While I <= arr.Length - 1
+            dblSalaryTotal = 0
 
             Select Case arr(I)
                 Case "("
@@ -147,15 +148,16 @@ Partial Public Class frmTDSComputation
                                         ' operator and the allowance name.
                                         I = I + 1
 
+                                    Else
+                                        I = I + 1
                                     End If
                                 Else
                                     ' Without the branch feature, the row is picked by allowance
-                                    ' name alone. The month-end date only decided entry at the
-                                    ' check above, so the chosen row need not be the one in
-                                    ' effect.
-                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution"))
-                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn"))
-                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula"))
+                                    ' name, taking the latest one dated on or before the month
+                                    ' end.
+                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution"))
+                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn"))
+                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula"))
                                     Dim dblPercentAmount As Double
                                     If Trim(stformula) = "" Then
                                         dblPercentAmount = 0
@@ -228,7 +230,7 @@ Partial Public Class frmTDSComputation
                                     Case "", "MONTHLY", Nothing
 
                                     Case "HALF YEARLY"
-                                        If I = 5 Or I = 11 Then
+                                        If Imonth = 5 Or Imonth = 11 Then
                                             dblSalaryTotal = dblSalaryTotal
 
                                         Else
@@ -236,22 +238,20 @@ Partial Public Class frmTDSComputation
                                         End If
 
                                     Case "ANNUALY"
-                                        If I = 11 Then
+                                        If Imonth = 11 Then
 
                                         Else
                                             dblSalaryTotal = 0
                                         End If
                                     Case Else
                                         ' Any other AllType is read as a comma-separated list of
-                                        ' months. Entries are not trimmed, so "Jan, Feb" holds "
-                                        ' Feb".
-                                        Dim arr1 = Split(stSalaryType, ",")
+                                        ' months. Spaces are removed, so "Jan, Feb" holds "Feb".
+                                        Dim arr1 = Split(Replace(stSalaryType, " ", ""), ",")
 
 
                                         ' The amount is kept only when GetMonth(Imonth) is found
-                                        ' in the list. BinarySearch needs the list stored in
-                                        ' ascending order to find an entry that is present.
-                                        If Array.BinarySearch(arr1, GetMonth(Imonth)) < 0 Then
+                                        ' in the list, in any order.
+                                        If Array.IndexOf(arr1, GetMonth(Imonth)) < 0 Then
 
                                             dblSalaryTotal = 0
 
@@ -566,7 +566,7 @@ Partial Public Class frmTDSComputation
                                     Case "", "MONTHLY", Nothing
 
                                     Case "HALF YEARLY"
-                                        If I = 5 Or I = 11 Then
+                                        If Imonth = 5 Or Imonth = 11 Then
                                             dblSalaryTotal = dblSalaryTotal
 
                                         Else
@@ -574,7 +574,7 @@ Partial Public Class frmTDSComputation
                                         End If
 
                                     Case "ANNUALY"
-                                        If I = 11 Then
+                                        If Imonth = 11 Then
 
                                         Else
                                             dblSalaryTotal = 0
@@ -834,6 +834,8 @@ Partial Public Class frmTDSComputation
                                         dblReturnValue = dblPercentAmount
                                         I = I + 1
 
+                                    Else
+                                        I = I + 1
                                     End If
                                 Else
                                     ' Without the branch feature, the first row for the allowance
