@@ -10,10 +10,9 @@ Partial Public Class frmTDSComputation
     ''Intent                   :   Implements TDS Calculation Logic for provided variables
     ''****************************************************************************************************************************
     Private Function CalculateTax(ByVal PayScale As DataRow, ByVal strGender As String, ByVal SeniorCitizen As Boolean, ByVal intSpreadRow As Integer, ByVal VerySeniorCitizen As Boolean) As Double
-        ' Any failing statement is skipped and execution continues, so a bad cell value, a missing
-        ' column or an employee with no pay-scale rows leaves the affected variable at its
-        ' previous value (usually 0) instead of stopping the calculation.
-        On Error Resume Next
+        ' Errors are not suppressed here, so a bad cell value, a missing column or an employee
+        ' with no pay-scale rows raises an error to the caller instead of producing a tax figure.
+        On Error GoTo 0
         'Tax Calculation
         Dim NetIncome As Double = 0
         Dim lngEmployeeExemption, lngMiddleSlabLimit, lngHigherRateTaxStlimit, lngSurchargeLimit, lngSurchargeUpperLimit As Long
