@@ -15,7 +15,7 @@ Partial Public Class frmTDSComputation
         ' Works out yearly tax for the employee on spreadsheet row intSpreadRow. The employee ID
         ' comes from column 8 of that row. strGender, SeniorCitizen and VerySeniorCitizen are
         ' accepted but never read, so every assessee gets the same slabs.
-        On Error Resume Next
+        On Error GoTo 0
 
         Dim count As Integer
         Dim ActualEarning, ActualDeduction As Double
