@@ -203,7 +203,7 @@ Partial Public Class frmTDSComputation
 								ElseIf dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(intRow, 8).Text.ToString & "").Length > 0 Then
 									If IIf(IsDBNull(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(intRow, 8).Text.ToString & "")(0)("SurchargeApplicable")) = True, 0, dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(intRow, 8).Text.ToString & "")(0)("SurchargeApplicable")) = 1 Then
 										dblTotalTDS = (dblNetTax / 114.4) * 100
-										dblSurcharge = dblTotalTDS * 1
+										dblSurcharge = dblTotalTDS * 0.1
 										dblEducationCess = (dblTotalTDS + dblSurcharge) * 0.04
 									End If
 								End If
@@ -219,7 +219,7 @@ Partial Public Class frmTDSComputation
 								ElseIf dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(intRow, 8).Text.ToString & "").Length > 0 Then
 									If IIf(IsDBNull(dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(intRow, 8).Text.ToString & "")(0)("SurchargeApplicable")) = True, 0, dsPAYScale.Tables(0).Select("EmployeeId=" & sprEmployeeTDSSheet_Sheet1.Cells(intRow, 8).Text.ToString & "")(0)("SurchargeApplicable")) = 1 Then
 										dblTotalTDS = (dblNetTax / 113.3) * 100
-										dblSurcharge = dblTotalTDS * 1
+										dblSurcharge = dblTotalTDS * 0.1
 										dblEducationCess = (dblTotalTDS + dblSurcharge) * 0.03
 
 									End If
@@ -459,11 +459,10 @@ Partial Public Class frmTDSComputation
 						Else
 							intNewTDSAdjustmentMonthID = IIf(IsDBNull(dsSalaryCalculated.Tables(0).Compute("Max(MonthID)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intRow, 8).Text.ToString & "")) = True, -1, dsSalaryCalculated.Tables(0).Compute("Max(MonthID)", "EmployeeID=" & sprEmployeeTDSSheet_Sheet1.Cells(intRow, 8).Text.ToString & ""))
 							intNewTDSAdjustmentMonthID = intNewTDSAdjustmentMonthID + 1
-							' Once all 12 months are calculated, the whole Sub exits. Later rows
-							' in the range and the saved tag below are not reached in this call.
+							' Once all 12 months are calculated, no adjustment row is written for
+							' this row, and it goes straight to the saved tag below.
 							If intNewTDSAdjustmentMonthID >= 12 Then
-								intUpdatedRow = -1
-								Exit Sub
+								GoTo NextTDSRow
 							End If
 						End If
 						If strMonthStart = "MAR" Then
@@ -504,6 +503,7 @@ Partial Public Class frmTDSComputation
 						TPFormMain.sqlCmdTPForms.ExecuteNonQuery()
 					End If
 				End If
+NextTDSRow:
 				' Tag 1 marks the row as saved, even when it had no employee ID.
 				sprEmployeeTDSSheet_Sheet1.Cells(intRow, 0).Tag = 1
 				If EmpForThoseTaxComputedFromPayScale.Contains(intRow) Then
