@@ -12,7 +12,7 @@ Partial Public Class frmTDSComputation
         Try
             ' The last row holds the totals. It is cleared separately below, from column 2 on, so
             ' its label cells stay.
-            sprTDSBifurcations_Sheet1.ClearRange(0, 0, sprTDSBifurcations_Sheet1.RowCount - 2, sprTDSBifurcations_Sheet1.NonEmptyColumnCount, True)
+            sprTDSBifurcations_Sheet1.ClearRange(0, 0, sprTDSBifurcations_Sheet1.RowCount - 1, sprTDSBifurcations_Sheet1.NonEmptyColumnCount, True)
             sprTDSBifurcations_Sheet1.ClearRange(sprTDSBifurcations_Sheet1.RowCount - 1, 2, 1, sprTDSBifurcations_Sheet1.ColumnCount, True)
 
             ' Months with no name, no month number, or a NULL or negative TDS are left out.
