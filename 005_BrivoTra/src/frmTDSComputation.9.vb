@@ -276,6 +276,7 @@ Partial Public Class frmTDSComputation
                                 If blnPreviousFY = True Then
                                     dblAllowance = IIf(IsDBNull(dsPAYScale.Tables(0).Select("EmployeeID=" & lnEmployeeID.ToString & " And AY<'" & Microsoft.VisualBasic.Left(strFY, 4) & "'", "AY DESC,MonthNo DESC")(0).Item(strSalaryComponent)) = True, 0, dsPAYScale.Tables(0).Select("EmployeeID=" & lnEmployeeID.ToString & " And AY<'" & Microsoft.VisualBasic.Left(strFY, 4) & "'", "AY DESC,MonthNo DESC")(0).Item(strSalaryComponent))
                                     'Selection conditions for deductions
+                                    dblExempt = 0
                                     Select Case IIf(IsDBNull(dsSalaryStructure.Tables(0).Rows(i)("ExemptStatus")) = True, -1, dsSalaryStructure.Tables(0).Rows(i)("ExemptStatus"))
                                         Case SalaryExemptStatus.Exempt_on_Rate
 
@@ -333,6 +334,7 @@ Partial Public Class frmTDSComputation
                                             dblAllowance = IIf(dblAllowance <= 0, 0, dblAllowance)
                                         End If
                                         'Selection condition for allowances
+                                        dblExempt = 0
                                         Select Case IIf(IsDBNull(dsSalaryStructure.Tables(0).Rows(i)("ExemptStatus")) = True, -1, dsSalaryStructure.Tables(0).Rows(i)("ExemptStatus"))
                                             Case SalaryExemptStatus.Exempt_on_Rate
                                                 If IIf(IsDBNull(dsSalaryStructure.Tables(0).Rows(i)("ExemptIncomePercentage")) = True, 0, dsSalaryStructure.Tables(0).Rows(i)("ExemptIncomePercentage")) > 0 Then
@@ -364,13 +366,15 @@ Partial Public Class frmTDSComputation
                                         ' The last revision runs from its MonthNo to the end of
                                         ' the twelve months. Example: MonthNo 8 gives 4.
                                         If j + 1 < rowsPayscale.Length Then
-                                            lnSplitMonths = rowsPayscale(j + 1)("MonthNo")
+                                            lnSplitMonths = rowsPayscale(j + 1)("MonthNo") - rowsPayscale(j)("MonthNo")
                                         Else
                                             lnSplitMonths = (12 - rowsPayscale(j)("MonthNo"))
                                         End If
                                         dblAllowanceDeduction = dblAllowanceDeduction + (dblAllowance * lnSplitMonths)
 
-                                        dblExemptTotal = dblExemptTotal * 12
+                                        ' The monthly exempt amount was added once above, and the
+                                        ' remaining months of this revision are added here.
+                                        dblExemptTotal = dblExemptTotal + (dblExempt * (lnSplitMonths - 1))
                                     Next
                                 End If
                                 rowSalAllowances("AssesseeNo") = lnEmployeeAssesseeNo
@@ -622,7 +626,7 @@ Partial Public Class frmTDSComputation
                                             intMonths = 1
                                         End If
                                 End Select
-                                dblAllowance = IIf(dblAllowance - dblExempt = 0, 0, dblAllowance - dblExempt)
+                                dblAllowance = IIf(dblAllowance - dblExempt < 0, 0, dblAllowance - dblExempt)
                                 dblAllowanceDeduction = dblAllowanceDeduction + dblAllowance
                             Next
                             ' Components marked FBPApplicable get processed months only. Months
@@ -792,7 +796,7 @@ Partial Public Class frmTDSComputation
                             End If
                             rowSalAllowances("AssesseeNo") = lnEmployeeAssesseeNo
                             rowSalAllowances("AY") = Microsoft.VisualBasic.Left(strAssesseeMentYear, 4)
-                            If UCase(strSalaryComponent) = "TRANSPORT ALLOWANCE" Or UCase(strSalaryComponent) = "Conveyance Allowance" Then
+                            If UCase(strSalaryComponent) = "TRANSPORT ALLOWANCE" Or UCase(strSalaryComponent) = UCase("Conveyance Allowance") Then
                                 rowSalAllowances("SalComponent") = SalaryHeads.Conveyance_Allowance
                                 rowSalAllowances("strSalComponent") = Microsoft.VisualBasic.Left("Conveyance Allowance", 30)
                                 If blnPhysicallyHandicapped = True Then
@@ -892,7 +896,7 @@ Partial Public Class frmTDSComputation
                             Case "80G"
                                 strDeductionSectionforPT = strDeductionSection
                                 strDeductionSection = "[" & strDeductionSection & "]"
-                                dblInvestment = dsSalaryCalculated.Tables(0).Compute("Sum(" & strDeductionSection & ")", "EmployeeID=" & lnEmployeeID.ToString)
+                                dblInvestment = IIf(IsDBNull(dsSalaryCalculated.Tables(0).Compute("Sum(" & strDeductionSection & ")", "EmployeeID=" & lnEmployeeID.ToString)) = True, 0, dsSalaryCalculated.Tables(0).Compute("Sum(" & strDeductionSection & ")", "EmployeeID=" & lnEmployeeID.ToString))
                                 If lnLastCalculatedMonthID <= 11 Then
                                     If intMnthDiff > 0 Then
                                         lnSpotMonth = intMnthDiff
