@@ -179,12 +179,12 @@ Partial Public Class frmTDSEntryForPayrollOnly
                                 If cboFinancialYear.Text >= "2018-2019" Then
                                     NoOfMonth = 114.4
                                     Tax = PayableTaxWithoutRounding / NoOfMonth * 100
-                                    Surcharge = (Tax) * (1) '100%
+                                    Surcharge = (Tax) * (0.1) '10%
                                     EC = (Tax + Surcharge) * 0.04
                                 Else
                                     NoOfMonth = 113.3
                                     Tax = PayableTaxWithoutRounding / NoOfMonth * 100
-                                    Surcharge = (Tax) * (1) '100%
+                                    Surcharge = (Tax) * (0.1) '10%
                                     EC = (Tax + Surcharge) * 0.03
                                 End If
                             End If
