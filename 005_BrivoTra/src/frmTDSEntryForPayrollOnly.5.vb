@@ -276,9 +276,9 @@ Partial Public Class frmTDSEntryForPayrollOnly
                 cboBranch.DataSource = dtTemp
                 cboBranch.DisplayMember = dtTemp.Columns(0).ColumnName
 
-                ' Both combos share one DataTable and therefore one CurrencyManager under the
-                ' form's BindingContext, so moving the selection in one moves it in the other.
-                cboWorkingAT.DataSource = dtTemp
+                ' Each combo has its own copy of the table and therefore its own CurrencyManager,
+                ' so the two selections move independently.
+                cboWorkingAT.DataSource = dtTemp.Copy()
                 cboWorkingAT.DisplayMember = dtTemp.Columns(0).ColumnName
 
 
