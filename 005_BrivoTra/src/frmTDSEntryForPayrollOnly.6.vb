@@ -14,6 +14,7 @@ Partial Public Class frmTDSEntryForPayrollOnly
     Private dsOtherDeduction As New DataSet
     Private EmpForThoseTaxComputedFromPayScale As New ArrayList
     Private intUpdatedRow As Integer = -1
+    Private intTDSAdjustmentRow As Integer = -1
 
     Private Sub cboWorkingAT_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboWorkingAT.SelectedIndexChanged
         'Raise Finanacial Year Change 
@@ -59,6 +60,7 @@ Partial Public Class frmTDSEntryForPayrollOnly
         Dim dt As New DataTable
         Dim cmdTDSAdjustment As New SqlCommandBuilder
         Dim dr As DataRow
+        Dim trnTDSAdjustment As SqlTransaction = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Read-only users without admin level leave here. The panel stays open and nothing is
@@ -66,14 +68,16 @@ Partial Public Class frmTDSEntryForPayrollOnly
             If blnReadOnly = True And blnAdminLevel = False Then
                 Exit Sub
             End If
-            ' The employee is taken from the row active when OK is pressed, and both the delete
+            ' The employee is taken from the row the panel was opened for, and both the delete
             ' and the insert use it.
-            intSelectedRow = sprEmployeeTDSSheet_Sheet1.ActiveRowIndex()
+            intSelectedRow = intTDSAdjustmentRow
             If blnTDSAdjustmentChanged = True Then
 
                 'FIRST DELETE ALL RECORDS AND THEN ENTER IT ALL AGAIN
+                trnTDSAdjustment = cnTpForms.BeginTransaction()
                 StrSql = "Delete From [Employee TDS Adjustment Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " ANd EmployeeID=@EmployeeID And  FY=@FY"
                 sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
+                sqlCmdTPForms.Transaction = trnTDSAdjustment
                 sqlCmdTPForms.Parameters.AddWithValue("@EmployeeID", sprEmployeeTDSSheet_Sheet1.Cells(intSelectedRow, 0).Text.ToString)
                 sqlCmdTPForms.Parameters.AddWithValue("@FY", Strings.Left(cboFinancialYear.Text, 4))
                 sqlCmdTPForms.ExecuteNonQuery()
@@ -82,6 +86,7 @@ Partial Public Class frmTDSEntryForPayrollOnly
                 ' for NewRow and lets the command builder generate the INSERT used by Update.
                 StrSql = "Select * From [Employee TDS Adjustment Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  EmployeeID=@EmployeeID And FY=@FY"
                 adTDSAdjustment = New SqlDataAdapter(StrSql, cnTpForms)
+                adTDSAdjustment.SelectCommand.Transaction = trnTDSAdjustment
                 adTDSAdjustment.SelectCommand.Parameters.AddWithValue("@EmployeeID", sprEmployeeTDSSheet_Sheet1.Cells(intSelectedRow, 0).Text.ToString)
                 adTDSAdjustment.SelectCommand.Parameters.AddWithValue("@FY", Strings.Left(cboFinancialYear.Text, 4))
                 adTDSAdjustment.Fill(dsTDSAdjustment, "TDSAdjustment")
@@ -107,12 +112,18 @@ Partial Public Class frmTDSEntryForPayrollOnly
                 ' The builder derives the INSERT from the select, so the new DataRows are added by
                 ' Update.
                 Dim cmd As New SqlCommandBuilder(adTDSAdjustment)
+                adTDSAdjustment.InsertCommand = cmd.GetInsertCommand()
+                adTDSAdjustment.InsertCommand.Transaction = trnTDSAdjustment
                 adTDSAdjustment.Update(dsTDSAdjustment, "TDSAdjustment")
+                trnTDSAdjustment.Commit()
             End If
             ' The flag is cleared and the panel hidden even when nothing was edited.
             blnTDSAdjustmentChanged = False
             grpTDSAdjustment.Visible = False
         Catch ex As Exception
+            If trnTDSAdjustment IsNot Nothing AndAlso trnTDSAdjustment.Connection IsNot Nothing Then
+                trnTDSAdjustment.Rollback()
+            End If
             LogError(ex.Message, "btnTDSAdjustmentCancel_Click", True)
         Finally
             StrSql = Nothing
@@ -304,6 +315,7 @@ Partial Public Class frmTDSEntryForPayrollOnly
                 StrSql = Nothing
                 sqlCmdTPForms = Nothing
                 lblEmployeeName.Text = sprEmployeeTDSSheet_Sheet1.Cells(e.Row, 1).Text
+                intTDSAdjustmentRow = e.Row
                 grpTDSAdjustment.Visible = True
                 ' The panel opens with no pending changes, so OK writes nothing unless a cell is
                 ' edited.
