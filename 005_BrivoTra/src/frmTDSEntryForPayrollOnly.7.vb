@@ -7,6 +7,7 @@ Partial Public Class frmTDSEntryForPayrollOnly
     Private Sub mnuDeleteRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteRows.Click
         Dim intRowPosition As Integer
         Dim intDeletedCount As Integer 'Stores how many rows deleted
+        Dim lstDeletedRows As New List(Of Integer) 'Stores the deleted rows, bottom row first
         Try
             Me.Cursor = Cursors.WaitCursor
             ' The action depends on which grid has focus. Any other focused control deletes
@@ -20,9 +21,9 @@ Partial Public Class frmTDSEntryForPayrollOnly
                     If MsgBox("This will delete the TDS Computation for selected employee(s)." & vbNewLine & "There is a possibility of getting mismatch in Payment & TDS Certificates." & vbNewLine & "Do you want to continue?", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                         Exit Sub
                     End If
-                    ' Rows above the active row are never checked, so selected rows above it are
-                    ' not deleted.
-                    For intRowPosition = intRowPosition To sprEmployeeTDSSheet_Sheet1.NonEmptyRowCount - 1
+                    ' Every row is checked from the bottom up, so the deleted rows are listed
+                    ' bottom row first.
+                    For intRowPosition = sprEmployeeTDSSheet_Sheet1.NonEmptyRowCount - 1 To 0 Step -1
                         If sprEmployeeTDSSheet_Sheet1.IsSelected(intRowPosition, 1) = True Then
                             StrSql = "Delete From [Employee TDS Computation Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And  FY=@FY And EmployeeID=@EmployeeID"
                             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
@@ -44,12 +45,14 @@ Partial Public Class frmTDSEntryForPayrollOnly
                             StrSql = Nothing
                             sqlCmdTPForms = Nothing
                             intDeletedCount += 1
+                            lstDeletedRows.Add(intRowPosition)
                         End If
                     Next
-                    ' RemoveRows takes one block starting at the active row. The grid matches the
-                    ' database only when the selected rows form one contiguous block beginning
-                    ' there.
-                    sprEmployeeTDSSheet_Sheet1.RemoveRows(sprEmployeeTDSSheet_Sheet1.ActiveRowIndex, intDeletedCount)
+                    ' The rows leave the grid after the loop, so a removal cannot change which rows
+                    ' read as selected, and bottom row first, so each row still to go keeps its place.
+                    For Each intRowPosition In lstDeletedRows
+                        sprEmployeeTDSSheet_Sheet1.RemoveRows(intRowPosition, 1)
+                    Next
                 Case "sprTDSAdjustment"
                     intRowPosition = sprTDSAdjustment_Sheet1.ActiveRowIndex
                     'check if for this month adjustment the Challan is already paid then can not be deleted. Change its color to tell the User
