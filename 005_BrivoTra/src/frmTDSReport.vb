@@ -243,6 +243,7 @@ Public Class frmTDSReport
             sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
             If sqlReaderTPForms.HasRows = True Then
                 sprTDSReport.Visible = True
+                sprTDSReport_Sheet1.Visible = True
                 Dim intRow As Integer = 0
                 Dim strPreviousSection As String
 
@@ -507,6 +508,7 @@ Public Class frmTDSReport
             sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
             If sqlReaderTPForms.HasRows = True Then
                 sprTDSReport.Visible = True
+                sprTDSReport_Sheet1.Visible = True
                 ' The challan rows are copied into a DataTable and the reader is closed before the
                 ' loop. Each challan then opens its own deductee reader on the same cnTpForms
                 ' connection, and SqlClient allows only one open reader per connection unless
