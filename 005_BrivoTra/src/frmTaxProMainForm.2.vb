@@ -26,7 +26,7 @@ Partial Public Class frmTaxProMainForm
 
             LicenseType = License_Type.DEMO_ACTIVE
 
-            If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 2 Then
+            If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then
                 MsgBox("Another Instance of " & Application.ProductName & " is already running.", MsgBoxStyle.Exclamation)
                 End
             End If
@@ -126,8 +126,10 @@ Partial Public Class frmTaxProMainForm
                 RegistryAccess.SetKeyValue("Software\Chartered Information System\TaxPro Enterprize", "SQlServerName", Trim(strSQLServerName))
             End If
 
-            If Asc(UCase(Strings.Left(strSQLServerName, 1))) >= 65 And Asc(UCase(Strings.Left(strSQLServerName, 1))) <= 90 Or Asc(UCase(Strings.Left(strSQLServerName, 1))) >= 48 And Asc(UCase(Strings.Left(strSQLServerName, 1))) <= 57 Then
-                strSQLServerName = EncryptString(strSQLServerName)
+            If Not String.IsNullOrEmpty(strSQLServerName) Then
+                If Asc(UCase(Strings.Left(strSQLServerName, 1))) >= 65 And Asc(UCase(Strings.Left(strSQLServerName, 1))) <= 90 Or Asc(UCase(Strings.Left(strSQLServerName, 1))) >= 48 And Asc(UCase(Strings.Left(strSQLServerName, 1))) <= 57 Then
+                    strSQLServerName = EncryptString(strSQLServerName)
+                End If
             End If
             strSQLServerName = DecryptString(strSQLServerName)
 
