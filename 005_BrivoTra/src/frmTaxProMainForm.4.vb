@@ -20,8 +20,7 @@ Partial Public Class frmTaxProMainForm
 
     Private Sub AttendanceRegisterToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AttendanceRegisterToolStripMenuItem1.Click
         ' Opens the attendance register. When the multiple-instance flag is set, it opens the
-        ' alternate calculation form instead, and the permission lookup is never run for that
-        ' path.
+        ' alternate calculation form instead, after the same permission lookup.
         On Error GoTo ErrorHandler
         Me.Cursor = Cursors.WaitCursor
         ' The pending-details check runs before the company check, so a user who fails both sees
@@ -33,16 +32,6 @@ Partial Public Class frmTaxProMainForm
             MsgBox("Select Company / Organisation", MsgBoxStyle.Information)
             Me.Cursor = Cursors.Default
         Else
-            ' In this mode the form is shown to any user, because the AccessStatus and
-            ' blnAdminLevel checks below are not reached.
-            If TPFormMain.blnUseMultipleInstanceAttendanceRegister = True Then
-                If frmMultipleInstancesAttendanceCalculation.Visible Then
-                    frmMultipleInstancesAttendanceCalculation.BringToFront()
-                Else
-                    frmMultipleInstancesAttendanceCalculation.Show()
-                    frmMultipleInstancesAttendanceCalculation.BringToFront()
-                End If
-            Else
                 ' AccessStatus is 1 for full access, 2 for read-only and 3 for no permission row.
                 ' The ADMIN level is compared case-insensitively and grants full access without
                 ' reading the permission table.
@@ -77,13 +66,19 @@ Partial Public Class frmTaxProMainForm
                 ' Each screen is a single default form instance. A visible one is raised rather
                 ' than shown again, and BringToFront after Show places a newly opened form above
                 ' this window.
-                If frmAttendanceRegister.Visible Then
+                If TPFormMain.blnUseMultipleInstanceAttendanceRegister = True Then
+                    If frmMultipleInstancesAttendanceCalculation.Visible Then
+                        frmMultipleInstancesAttendanceCalculation.BringToFront()
+                    Else
+                        frmMultipleInstancesAttendanceCalculation.Show()
+                        frmMultipleInstancesAttendanceCalculation.BringToFront()
+                    End If
+                ElseIf frmAttendanceRegister.Visible Then
                     frmAttendanceRegister.BringToFront()
                 Else
                     frmAttendanceRegister.Show()
                     frmAttendanceRegister.BringToFront()
                 End If
-            End If
         End If
 ExitHandler:
         ' Reached both on normal completion and after an error, so the cursor reset belongs here
