@@ -231,11 +231,11 @@ L1:     LogError(Err.Description, "ToolStripMenuItem25_Click", True)
         Me.Cursor = Cursors.WaitCursor
         If frmOrganisationIndex.blnWorkInitialised = True Then
             MsgBox("Please Update the Details.", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo L0
         End If
         If intDeductorAssesseeNo = 0 Then
             MsgBox("Please select the Organisation.", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo L0
         End If
         If UCase(frmOrganisationIndex.strAccessUserLevel) = "ADMIN" Then
             AccessStatus = UserAccessStatus.FullAccess
@@ -273,11 +273,11 @@ L1:     LogError(Err.Description, "frmTaxProMainForm - ShiftControlToolStripMenu
         Me.Cursor = Cursors.WaitCursor
         If frmOrganisationIndex.blnWorkInitialised = True Then
             MsgBox("Please Update the Details.", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo L0
         End If
         If intDeductorAssesseeNo = 0 Then
             MsgBox("Please select the Organisation.", MsgBoxStyle.Information)
-            Exit Sub
+            GoTo L0
         End If
         If UCase(frmOrganisationIndex.strAccessUserLevel) = "ADMIN" Then
             AccessStatus = UserAccessStatus.FullAccess
