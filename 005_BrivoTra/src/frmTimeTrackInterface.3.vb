@@ -110,8 +110,8 @@ L1:
     ''' <summary>
     ''' Reads punches from one terminal at IP over the network and appends those inside the date
     ''' range to the log grid. Returns True after a read attempt, even when the terminal returned no
-    ''' data. Returns False when the connection fails, when an error occurs, or when a non-numeric
-    ''' enroll number hands the read over to GetLogOther.
+    ''' data. Returns False when the connection fails or when an error occurs. When a non-numeric
+    ''' enroll number hands the read over to GetLogOther, its result is returned.
     ''' </summary>
     Public Function GetLog(ByVal IP As String, ByVal MachineNo As Integer) As Boolean
 
@@ -133,6 +133,7 @@ L1:
         ' Appends after the rows already in the grid. Several devices can be read one after
         ' another into the same sheet.
         Dim iLogCounter As Integer = sprLog_Sheet1.NonEmptyRowCount
+        Dim iFirstLogRow As Integer = iLogCounter
         Dim iDeviceLogNo As Integer
         Dim sdwEnrollNumber As String = ""
         Dim Dateformat As Object = 0
@@ -143,8 +144,14 @@ L1:
             Dim iVerifyMode, iInOutMode, iYear, iMonth, iDay, iHour, iMin, iSecond, iWorkCode As Integer
             While (CZkem1.SSR_GetGeneralLogData(MachineNo, sdwEnrollNumber, iVerifyMode, iInOutMode, iYear, iMonth, iDay, iHour, iMin, iSecond, iWorkCode))
                 ' This terminal is treated as one that needs the non-SSR call. The punches written
-                ' so far stay in the grid, and GetLogOther reads the whole log again after them.
+                ' so far are cleared from the grid, and GetLogOther reads the whole log again.
                 If Not (IsNumeric(sdwEnrollNumber)) Then
+                    For r As Integer = iFirstLogRow To iLogCounter - 1
+                        For c As Integer = 0 To 2
+                            sprLog_Sheet1.Cells(r, c).Text = ""
+                        Next
+                        sprLog_Sheet1.Cells(r, 0).Tag = Nothing
+                    Next
                     GoTo L2
                 End If
                 Dim i As Integer = 1
@@ -249,15 +256,16 @@ L2:
         CZkem1.RefreshData(MachineNo)
         CZkem1.EnableDevice(MachineNo, True)
         CZkem1.Disconnect()
-        GetLog = False
-        ' GetLog returns False on this path whatever GetLogOther returns.
-        GetLogOther(IP, MachineNo)
+        ' GetLog returns what GetLogOther returns, so the caller reads the log again with GetLog2
+        ' only when GetLogOther failed.
+        GetLog = GetLogOther(IP, MachineNo)
         Exit Function
 
 L3:
         ' blnContinue is only declared and never set, so any runtime error takes this branch. It
-        ' disconnects and returns False without logging.
+        ' logs the error, disconnects and returns False.
         If blnContinue = False Then
+            LogError(Err.Description, "frmTimeTrackInterface - Getlog", True)
             CZkem1.RefreshData(MachineNo)
             CZkem1.EnableDevice(MachineNo, True)
             CZkem1.Disconnect()
@@ -380,9 +388,10 @@ L3:
         Exit Function
 
 L4:
-        ' blnContinue is never set, so an error here disconnects and returns False without
-        ' logging.
+        ' blnContinue is never set, so an error here is logged, then the device is disconnected
+        ' and False is returned.
         If blnContinue = False Then
+            LogError(Err.Description, "frmTimeTrackInterface - GetlogOther", True)
             CZkem1.RefreshData(MachineNo)
             CZkem1.EnableDevice(MachineNo, True)
             CZkem1.Disconnect()
@@ -481,11 +490,11 @@ L4:
                 End If
             End If
         End While
+        GetLog2 = True
 L0:
         CZkem1.RefreshData(MachineNo)
         CZkem1.EnableDevice(MachineNo, True)
         CZkem1.Disconnect()
-        GetLog2 = True
         lblMachineStatus.Text = " Machine is now disconnected."
         Exit Function
 
