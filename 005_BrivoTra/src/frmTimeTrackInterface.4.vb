@@ -294,7 +294,7 @@ L1:
                 End If
                 ' Index 0 of the branch list applies no filter. Any other choice also requires the
                 ' employee's Branch to match.
-                If cboBranch.SelectedIndex > 0 Then strSearch = strSearch & " And Branch='" & cboBranch.Text & "'"
+                If cboBranch.SelectedIndex > 0 Then strSearch = strSearch & " And Branch='" & cboBranch.Text.Replace("'", "''") & "'"
                 If dsEmployeeInfo.Tables(0).Select(strSearch).Length > 0 Then
 
                     rowNew = dtAttempData.NewRow
@@ -307,7 +307,11 @@ L1:
                     rowNew("AttendanceDate") = Format(varTime, "dd/MM/yyyy")
                     rowNew("EmployeeCode") = CType(sprLog_Sheet1.Cells(lngLop, 1).Value, String).Trim
                     strLine = sprLog_Sheet1.Cells(lngLop, 0).Text.Trim
-                    ConvertoDate(Trim(strLine), varTime, cboDateFormat.Text)
+                    If cboDateFormat.Text <> "" Then
+                        ConvertoDate(Trim(strLine), varTime, cboDateFormat.Text)
+                    Else
+                        ConvertoDate(Trim(strLine), varTime, "dd/MM/yyyy")
+                    End If
                     rowNew("AttendanceTime") = varTime
                     dtAttempData.Rows.Add(rowNew)
                 Else
