@@ -12,6 +12,7 @@ Partial Public Class frmWeeklyPaymentDetails
         Dim strSelectedField As String
         Dim intRow As Integer
         Dim intColumn As Integer
+        Dim lstLockedRows As New System.Collections.Generic.List(Of Integer)
         Try
             Cursor = Cursors.WaitCursor
             objNewAdapter = New SqlDataAdapter
@@ -37,6 +38,7 @@ Partial Public Class frmWeeklyPaymentDetails
                 ' cell locked below, so a row is written once while the grid stays loaded. Later
                 ' edits to a locked row are not picked up.
                 If sprAttaindenceReg_Sheet1.Cells(intRow, 4).Locked = False Then
+                    lstLockedRows.Add(intRow)
                     strSelectedField = "DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString _
                     & " And " & " FY='" & Strings.Left(strFinancialYear, 4) & "' And SalMonth='" & cboMonth.Text & "' And WeekNo=" & cboWeek.SelectedIndex.ToString
                     ' This filter mirrors the query parameters: the first four characters of the
@@ -140,7 +142,14 @@ Partial Public Class frmWeeklyPaymentDetails
             blnWeeklyPaymentDetailsChanged = False
         Catch Exp As Exception
             ' The error is logged and not rethrown, so callers cannot tell a failed save from a
-            ' successful one. Cells locked before the failure stay locked.
+            ' successful one. Cells locked during this call are unlocked again.
+            For Each intRow In lstLockedRows
+                sprAttaindenceReg_Sheet1.Cells(intRow, 4).Locked = False
+                sprAttaindenceReg_Sheet1.Cells(intRow, 7).Locked = False
+                sprAttaindenceReg_Sheet1.Cells(intRow, intSpecialAllowance).Locked = False
+                sprAttaindenceReg_Sheet1.Cells(intRow, intSpecialDeduction).Locked = False
+                sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Locked = False
+            Next
             Errors.LogError(Exp.Message, "SaveWeeklyPaymentDetails", True)
         Finally
             StrSql = Nothing
