@@ -24,13 +24,6 @@ Partial Public Class frmWeeklyPaymentDetails
             ' Rows with no pay structure up to this year are left untouched, including their old
             ' totals.
             If dsPayStructure.Tables(0).Select("EmployeeId=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AY <='" & Microsoft.VisualBasic.Left(strFinancialYear, 4) & "'").Length > 0 Then
-                ' These cells must start at zero because the loop below adds each allowance into
-                ' the gross cell. Recomputing without this reset would add on top of the old
-                ' total.
-                sprAttaindenceReg_Sheet1.Cells(intRow, intGrossSalaryColumn).Text = 0
-                sprAttaindenceReg_Sheet1.Cells(intRow, intSalaryAfterDeduction).Text = 0
-                sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Text = 0
-
                 ' Picks which pay structure row applies. Suppose the latest row is for this year
                 ' but starts after the selected month. Then the latest row from earlier years is
                 ' used. If the latest row is for this year and starts by that month, the latest
@@ -38,8 +31,7 @@ Partial Public Class frmWeeklyPaymentDetails
                 ' row is used.
                 If dsPayStructure.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AY<='" & Microsoft.VisualBasic.Left(strFinancialYear, 4) & "'", "AY DESC")(0)("AY") = Microsoft.VisualBasic.Left(strFinancialYear, 4) Then
                     If Not dsPayStructure.Tables(0).Select("EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AY<='" & Microsoft.VisualBasic.Left(strFinancialYear, 4) & "'", "AY DESC")(0)("MonthNo") <= cboMonth.SelectedIndex Then
-                        ' If no earlier year has a row, the (0) index below throws. The catch then
-                        ' logs it and leaves this row part-filled.
+                        ' If no earlier year has a row, this row is left untouched below.
                         strFilterExpression = "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AY<='" & _
                                               CStr(Convert.ToInt64(Microsoft.VisualBasic.Left(strFinancialYear, 4)) - 1) & "'"
                         strSortExpression = "AY DESC,MonthNo DESC"
@@ -51,6 +43,16 @@ Partial Public Class frmWeeklyPaymentDetails
                     strFilterExpression = "EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString & " And AY<='" & Microsoft.VisualBasic.Left(strFinancialYear, 4) & "'"
                     strSortExpression = "AY DESC,MonthNo DESC"
                 End If
+
+                ' Rows with no pay structure row for the selected month are left untouched.
+                If dsPayStructure.Tables(0).Select(strFilterExpression).Length = 0 Then Exit Sub
+
+                ' These cells must start at zero because the loop below adds each allowance into
+                ' the gross cell. Recomputing without this reset would add on top of the old
+                ' total.
+                sprAttaindenceReg_Sheet1.Cells(intRow, intGrossSalaryColumn).Text = 0
+                sprAttaindenceReg_Sheet1.Cells(intRow, intSalaryAfterDeduction).Text = 0
+                sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Text = 0
 
                 ' *** compute the gross salary
                 dblTotalSalary = Val(sprAttaindenceReg_Sheet1.Cells(intRow, 4).Value) + Val(sprAttaindenceReg_Sheet1.Cells(intRow, 7).Value)
