@@ -156,7 +156,7 @@ Partial Public Class frmWeeklyPaymentDetails
                         sprAttaindenceReg_Sheet1.Cells(i, intGrossSalaryColumn).Text = IIf(IsDBNull(sqlReaderTPForms.Item("GrossSalary")), 0, sqlReaderTPForms.Item("GrossSalary"))
                         For j = intGrossSalaryColumn + 1 To intSpecialDeduction - 1
                             strColumnName = sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, j).Text
-                            sprAttaindenceReg_Sheet1.Cells(i, j).Text = IIf(IsDBNull(sqlReaderTPForms.Item("SPLDeduction")), 0, sqlReaderTPForms.Item("SPLDeduction"))
+                            sprAttaindenceReg_Sheet1.Cells(i, j).Text = IIf(IsDBNull(sqlReaderTPForms.Item(strColumnName)), 0, sqlReaderTPForms.Item(strColumnName))
                         Next
                         sprAttaindenceReg_Sheet1.Cells(i, intSpecialDeduction).Text = IIf(IsDBNull(sqlReaderTPForms.Item("SPLDeduction")), 0, sqlReaderTPForms.Item("SPLDeduction"))
                         sprAttaindenceReg_Sheet1.Cells(i, intSpecialDeduction).Locked = True
@@ -192,7 +192,7 @@ Partial Public Class frmWeeklyPaymentDetails
                             If DateValue(strOrginalDateOfBirth) <= DateValue(strWeekEndDate) Then
                                 strOrignalDateOfLeaving = IIf(IsDBNull(sqlReaderTPForms.Item("LeavingDate")), "", sqlReaderTPForms.Item("LeavingDate"))
                                 If IsDate(strOrignalDateOfLeaving) Then
-                                    If DateValue(strOrignalDateOfLeaving) <= DateValue(strWeekEndDate) Then
+                                    If DateValue(strOrignalDateOfLeaving) >= DateValue(strWeekStartDate) Then
                                         sprAttaindenceReg_Sheet1.Cells(i, 0).Text = sqlReaderTPForms.Item("EmployeeID")
                                         sprAttaindenceReg_Sheet1.Cells(i, 1).Text = IIf(IsDBNull(sqlReaderTPForms.Item("EmpID")), "", sqlReaderTPForms.Item("EmpID"))
                                         sprAttaindenceReg_Sheet1.Cells(i, 2).Text = Trim(strName)
