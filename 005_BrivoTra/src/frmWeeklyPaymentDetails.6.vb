@@ -64,7 +64,9 @@ Partial Public Class frmWeeklyPaymentDetails
                 cboBranch.Items.Add("ALL")
             End If
 
+            cboDepartment.DataSource = Nothing
             cboDepartment.Items.Clear()
+            cboClass.DataSource = Nothing
             cboClass.Items.Clear()
 
             'Department is one of the Sort By Option , so It should be from Deductor's Department
