@@ -75,9 +75,9 @@ Partial Public Class frmWeeklyPaymentDetails
                         sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Locked = True
                         objDataSet.Tables(0).Select(strSelectedField)(0)("Overtime") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeColumn).Value)
                         objDataSet.Tables(0).Select(strSelectedField)(0)("OvertimeHr") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, 8).Value)
-                        ' Salary payable is taken from the third column from the right, so extra
+                        ' Salary payable is taken from the fourth column from the right, so extra
                         ' columns after it shift this source.
-                        objDataSet.Tables(0).Select(strSelectedField)(0)("SalaryPayable") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Value)
+                        objDataSet.Tables(0).Select(strSelectedField)(0)("SalaryPayable") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 4).Value)
                         ' Columns 9 up to the special allowance column are stored under database
                         ' columns named by header row 1. Each header text must match a column of
                         ' the table, or the assignment throws and nothing is saved.
@@ -118,7 +118,7 @@ Partial Public Class frmWeeklyPaymentDetails
                         sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Locked = True
                         objDataRow("Overtime") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeColumn).Value)
                         objDataRow("OvertimeHr") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, 8).Value)
-                        objDataRow("SalaryPayable") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Value)
+                        objDataRow("SalaryPayable") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 4).Value)
                         For intColumn = 9 To intSpecialAllowance - 1 Step 1
                             objDataRow(sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, intColumn).Text) = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intColumn).Value)
                         Next

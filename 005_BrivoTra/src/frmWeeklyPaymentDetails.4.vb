@@ -52,7 +52,7 @@ Partial Public Class frmWeeklyPaymentDetails
                 ' total.
                 sprAttaindenceReg_Sheet1.Cells(intRow, intGrossSalaryColumn).Text = 0
                 sprAttaindenceReg_Sheet1.Cells(intRow, intSalaryAfterDeduction).Text = 0
-                sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Text = 0
+                sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 4).Text = 0
 
                 ' *** compute the gross salary
                 dblTotalSalary = Val(sprAttaindenceReg_Sheet1.Cells(intRow, 4).Value) + Val(sprAttaindenceReg_Sheet1.Cells(intRow, 7).Value)
@@ -171,11 +171,11 @@ Partial Public Class frmWeeklyPaymentDetails
 
                 ' Salary in hand
                 If TPFormMain.blnShowOvertimeColumn Then
-                    ' ColumnCount - 3 is the take-home column. Overtime is added only here,
+                    ' ColumnCount - 4 is the take-home column. Overtime is added only here,
                     ' outside gross, so PF and ESIC are never charged on it.
-                    sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Text = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intSalaryAfterDeduction).Value) - Val(sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Value) + Val(sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeColumn).Value)
+                    sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 4).Text = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intSalaryAfterDeduction).Value) - Val(sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Value) + Val(sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeColumn).Value)
                 Else
-                    sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Text = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intSalaryAfterDeduction).Value) - Val(sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Value)
+                    sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 4).Text = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intSalaryAfterDeduction).Value) - Val(sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Value)
                 End If
             End If
 

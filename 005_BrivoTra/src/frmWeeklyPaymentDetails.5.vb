@@ -167,9 +167,9 @@ Partial Public Class frmWeeklyPaymentDetails
                         sprAttaindenceReg_Sheet1.Cells(i, intAdvanceColumn).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Advance")), 0, sqlReaderTPForms.Item("Advance"))
                         sprAttaindenceReg_Sheet1.Cells(i, intAdvanceColumn).Locked = True
                         sprAttaindenceReg_Sheet1.Cells(i, intOvertimeColumn).Text = IIf(IsDBNull(sqlReaderTPForms.Item("Overtime")), 0, sqlReaderTPForms.Item("Overtime"))
-                        ' SalaryPayable always sits in the third column from the right, which is
+                        ' SalaryPayable always sits in the fourth column from the right, which is
                         ' also the last column the totals loop sums.
-                        sprAttaindenceReg_Sheet1.Cells(i, sprAttaindenceReg_Sheet1.ColumnCount - 3).Text = IIf(IsDBNull(sqlReaderTPForms.Item("SalaryPayable")), 0, sqlReaderTPForms.Item("SalaryPayable"))
+                        sprAttaindenceReg_Sheet1.Cells(i, sprAttaindenceReg_Sheet1.ColumnCount - 4).Text = IIf(IsDBNull(sqlReaderTPForms.Item("SalaryPayable")), 0, sqlReaderTPForms.Item("SalaryPayable"))
 
                         ' PF registration details are filled only when PFApplicable is 1; null
                         ' counts as 0. Tag 1 marks the registration-date cell as PF-applicable.
@@ -250,10 +250,10 @@ Partial Public Class frmWeeklyPaymentDetails
             For i = 0 To sprAttaindenceReg_Sheet1.NonEmptyRowCount - 2
 
 
-                ' Only columns 3 through ColumnCount-3 are totalled; the last two columns are left
+                ' Only columns 3 through ColumnCount-4 are totalled; the last three columns are left
                 ' out. Val turns empty or non-numeric text into 0. The Total row starts empty, so
                 ' its first value is the first data row's value.
-                For j = 3 To sprAttaindenceReg_Sheet1.ColumnCount - 3
+                For j = 3 To sprAttaindenceReg_Sheet1.ColumnCount - 4
                     sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1, j).Text = Val(sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1, j).Text) + Val(sprAttaindenceReg_Sheet1.Cells(i, j).Text)
                 Next
             Next

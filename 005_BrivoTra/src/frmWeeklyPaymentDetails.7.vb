@@ -270,7 +270,7 @@ Partial Public Class frmWeeklyPaymentDetails
 
             ' All later code depends on the column indexes stored above, so the column order built
             ' here must not change without updating every reader of those indexes.
-            sprAttaindenceReg_Sheet1.ColumnCount = intColumn
+            sprAttaindenceReg_Sheet1.ColumnCount = intColumn + 1
 
             ' The comparison ignores case. Any value other than APR, including null, gives a list
             ' that starts at MAR.
@@ -333,7 +333,7 @@ Partial Public Class frmWeeklyPaymentDetails
             ' The flag stays True for all of setup and is reset in Finally even if setup fails.
             blnFormLoading = True
             FormSettings()
-            lblDeductorPayName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & frmOrganisationIndex.txtLastName.Text
+            lblDeductorPayName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & IIf(frmOrganisationIndex.txtMiddleName.Text <> "", Space(1), "") & frmOrganisationIndex.txtLastName.Text
             lblFY.Text = "F.Y. " & frmOrganisationIndex.cboFinancialYear.Text
             strFinancialYear = frmOrganisationIndex.cboFinancialYear.Text
             LoadBranchCombo()

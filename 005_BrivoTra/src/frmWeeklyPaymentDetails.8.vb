@@ -219,8 +219,8 @@ Partial Public Class frmWeeklyPaymentDetails
         ' above it after each edit.
         sprAttaindenceReg_Sheet1.ClearRange(sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1, 3, 1, sprAttaindenceReg_Sheet1.ColumnCount, True)
         For intLoopCounter = 0 To sprAttaindenceReg_Sheet1.NonEmptyRowCount - 2
-            ' The last two columns are not totalled.
-            For intColLoopCounter = 3 To sprAttaindenceReg_Sheet1.ColumnCount - 3
+            ' The last three (hidden) columns are not totalled.
+            For intColLoopCounter = 3 To sprAttaindenceReg_Sheet1.ColumnCount - 4
                 sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1, intColLoopCounter).Text = Val(sprAttaindenceReg_Sheet1.Cells(sprAttaindenceReg_Sheet1.NonEmptyRowCount - 1, intColLoopCounter).Text) + Val(sprAttaindenceReg_Sheet1.Cells(intLoopCounter, intColLoopCounter).Text)
             Next
         Next
