@@ -111,20 +111,18 @@ Partial Public Class frmWeeklyPaymentDetails
             If UCase(Strings.Left(Format(DateValue(strFromDate), "ddd,dd-MMM-yyyy"), 3)) = strWeekStartFrom Then
                 dtWeekStartDate = DateValue(strFromDate)
             Else
-                ' Moves back to this week's intWeekstartFrom day, counting DayOfWeek from Sunday =
-                ' 0. A Wednesday start with intWeekstartFrom 1 goes back two days to Monday. If
-                ' intWeekstartFrom is above the start's DayOfWeek, the result falls after the
-                ' period start.
-                dtWeekStartDate = DateValue(strFromDate).AddDays(-DateValue(strFromDate).DayOfWeek + intWeekstartFrom)
+                ' Moves back to the latest intWeekstartFrom day on or before the start, counting
+                ' DayOfWeek from Sunday = 0. A Wednesday start with intWeekstartFrom 1 goes back two
+                ' days to Monday. A Sunday start with intWeekstartFrom 1 goes back six days.
+                dtWeekStartDate = DateValue(strFromDate).AddDays(-((CInt(DateValue(strFromDate).DayOfWeek) - intWeekstartFrom + 7) Mod 7))
             End If
             ' One week after the start, which is the next week's first day rather than this week's
             ' last.
             dtWeekEndDate = dtWeekStartDate.AddDays(7)
             ' Counts days inclusively from the earlier of week start and period start to period
-            ' end, then rounds to whole weeks. Example: 28 Mar to 30 Apr is 33 + 1 = 34 days, and
-            ' 34 / 7 = 4.86, so 5 weeks. A whole number of days divided by 7 never ends in .5, so
-            ' rounding never hits a tie.
-            intMonthCounter = CInt(Math.Round((CDbl(DateDiff(DateInterval.Day, IIf(dtWeekStartDate > DateValue(strFromDate), DateValue(strFromDate), dtWeekStartDate), DateValue(strToDate), FirstDayOfWeek.Sunday) + 1) / 7)))
+            ' end, then rounds up to whole weeks. Example: 28 Mar to 30 Apr is 33 + 1 = 34 days, and
+            ' 34 / 7 = 4.86, so 5 weeks. Any part week counts as a whole week.
+            intMonthCounter = CInt(Math.Ceiling((CDbl(DateDiff(DateInterval.Day, IIf(dtWeekStartDate > DateValue(strFromDate), DateValue(strFromDate), dtWeekStartDate), DateValue(strToDate), FirstDayOfWeek.Sunday) + 1) / 7)))
             For intLoopCounter As Integer = 1 To intMonthCounter
                 cboWeek.Items.Add("Week " & intLoopCounter.ToString)
             Next
@@ -146,7 +144,8 @@ Partial Public Class frmWeeklyPaymentDetails
         Try
             Me.Cursor = Cursors.WaitCursor
             strWeekStartDate = CStr((strWeekEndDate = ""))
-            lblDateFrom.Text = CStr((lblDateTo.Text = ""))
+            lblDateFrom.Text = ""
+            lblDateTo.Text = ""
             ' Dropping to zero rows clears every loaded row before 20 blank rows are restored.
             sprAttaindenceReg_Sheet1.RowCount = 0
             sprAttaindenceReg_Sheet1.RowCount = 20
