@@ -404,7 +404,7 @@ Partial Public Class frmTDSComputation
                                     Case Nothing, "", "MONTHLY"
 
                                     Case "HALF YEARLY"
-                                        If I = 5 Or I = 11 Then
+                                        If Imonth = 5 Or Imonth = 11 Then
                                             dblSalaryTotal = dblSalaryTotal
 
                                         Else
@@ -412,17 +412,17 @@ Partial Public Class frmTDSComputation
                                         End If
 
                                     Case "ANNUALY"
-                                        If I = 11 Then
+                                        If Imonth = 11 Then
 
                                         Else
                                             dblSalaryTotal = 0
                                         End If
                                     Case Else
-                                        Dim arr1 = Split(stSalaryType, ",")
+                                        Dim arr1 = Split(Replace(stSalaryType, " ", ""), ",")
 
                                         ' The amount is subtracted only when GetMonth(Imonth) is
-                                        ' found in the sorted list.
-                                        If Array.BinarySearch(arr1, GetMonth(Imonth)) < 0 Then
+                                        ' found in the list.
+                                        If Array.IndexOf(arr1, GetMonth(Imonth)) < 0 Then
 
                                             dblSalaryTotal = 0
 
@@ -580,11 +580,11 @@ Partial Public Class frmTDSComputation
                                             dblSalaryTotal = 0
                                         End If
                                     Case Else
-                                        Dim arr1 = Split(stSalaryType, ",")
+                                        Dim arr1 = Split(Replace(stSalaryType, " ", ""), ",")
 
                                         ' A month missing from the list sets the multiplier to 0,
                                         ' which zeroes the running total.
-                                        If Array.BinarySearch(arr1, GetMonth(Imonth)) < 0 Then
+                                        If Array.IndexOf(arr1, GetMonth(Imonth)) < 0 Then
 
                                             dblSalaryTotal = 0
 
@@ -727,7 +727,7 @@ Partial Public Class frmTDSComputation
                                     Case "", "MONTHLY", Nothing
 
                                     Case "HALF YEARLY"
-                                        If I = 5 Or I = 11 Then
+                                        If Imonth = 5 Or Imonth = 11 Then
                                             dblSalaryTotal = dblSalaryTotal
 
                                         Else
@@ -735,16 +735,16 @@ Partial Public Class frmTDSComputation
                                         End If
 
                                     Case "ANNUALY"
-                                        If I = 11 Then
+                                        If Imonth = 11 Then
 
                                         Else
                                             dblSalaryTotal = 0
                                         End If
                                     Case Else
-                                        Dim arr1 = Split(stSalaryType, ",")
+                                        Dim arr1 = Split(Replace(stSalaryType, " ", ""), ",")
 
                                         ' A month missing from the list sets the divisor to 0.
-                                        If Array.BinarySearch(arr1, GetMonth(Imonth)) < 0 Then
+                                        If Array.IndexOf(arr1, GetMonth(Imonth)) < 0 Then
 
                                             dblSalaryTotal = 0
 
@@ -901,7 +901,7 @@ Partial Public Class frmTDSComputation
                                     Case Nothing, "", "MONTHLY"
 
                                     Case "HALF YEARLY"
-                                        If I = 5 Or I = 11 Then
+                                        If Imonth = 5 Or Imonth = 11 Then
                                             dblSalaryTotal = dblSalaryTotal
 
                                         Else
@@ -909,16 +909,16 @@ Partial Public Class frmTDSComputation
                                         End If
 
                                     Case "ANNUALY"
-                                        If I = 11 Then
+                                        If Imonth = 11 Then
 
                                         Else
                                             dblSalaryTotal = 0
                                         End If
                                     Case Else
-                                        Dim arr1 = Split(stSalaryType, ",")
+                                        Dim arr1 = Split(Replace(stSalaryType, " ", ""), ",")
                                         ' The amount is kept only when GetMonth(Imonth) is found
-                                        ' in the sorted list.
-                                        If Array.BinarySearch(arr1, GetMonth(Imonth)) < 0 Then
+                                        ' in the list.
+                                        If Array.IndexOf(arr1, GetMonth(Imonth)) < 0 Then
 
                                             dblSalaryTotal = 0
 
