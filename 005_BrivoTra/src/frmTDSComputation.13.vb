@@ -340,11 +340,11 @@ Partial Public Class frmTDSComputation
                                         I = I + 1
                                     End If
                                 Else
-                                    ' Without the branch feature, the first row for the allowance
-                                    ' name is used regardless of date.
-                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution"))
-                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn"))
-                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula"))
+                                    ' Without the branch feature, the latest row for the allowance
+                                    ' name dated on or before the month end is used.
+                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution"))
+                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn"))
+                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula"))
                                     Dim dblPercentAmount As Double
                                     If Trim(stformula) = "" Then
                                         dblPercentAmount = 0
@@ -506,9 +506,9 @@ Partial Public Class frmTDSComputation
                                         I = I + 1
                                     End If
                                 Else
-                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution"))
-                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn"))
-                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula"))
+                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution"))
+                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn"))
+                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula"))
                                     Dim dblPercentAmount As Double
                                     If Trim(stformula) = "" Then
                                         dblPercentAmount = 0
@@ -668,9 +668,9 @@ Partial Public Class frmTDSComputation
                                         I = I + 1
                                     End If
                                 Else
-                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution"))
-                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn"))
-                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula"))
+                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution"))
+                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn"))
+                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula"))
                                     Dim dblPercentAmount As Double
                                     If Trim(stformula) = "" Then
                                         dblPercentAmount = 0
@@ -838,11 +838,11 @@ Partial Public Class frmTDSComputation
                                         I = I + 1
                                     End If
                                 Else
-                                    ' Without the branch feature, the first row for the allowance
-                                    ' name is used regardless of date.
-                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContribution"))
-                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("PercentContributionOn"))
-                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "'")(0).Item("Formula"))
+                                    ' Without the branch feature, the latest row for the allowance
+                                    ' name dated on or before the month end is used.
+                                    Dim dblPercentContribution As Double = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContribution"))
+                                    Dim stPercentContributionOn As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn")), 0, dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("PercentContributionOn"))
+                                    Dim stformula As String = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula")), "", dsFormula.Tables(0).Select("Allowance='" & stAllowance & "' And FormulaDate<='" & DateValue(GetMonthEndDate(Imonth, strFy)) & "'", "FormulaDate DESC")(0).Item("Formula"))
                                     Dim dblPercentAmount As Double
                                     If Trim(stformula) = "" Then
                                         dblPercentAmount = 0
