@@ -699,12 +699,12 @@ Partial Public Class frmTDSComputation
                                                     End If
                                                 End If
                                             Else
-                                                ' Without branch matching, the first formula row for
-                                                ' the allowance is used. The date was only checked
-                                                ' above to see whether any dated formula exists.
-                                                dblPercentContribution = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "'")(0).Item("PercentContribution")) = True, 0, dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "'")(0).Item("PercentContribution"))
-                                                strPercentExpenditureBase = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "'")(0).Item("PercentContributionOn")) = True, 0, dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "'")(0).Item("PercentContributionOn"))
-                                                strFormula = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "'")(0).Item("Formula")) = True, "", dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "'")(0).Item("Formula"))
+                                                ' Without branch matching, the latest formula row for
+                                                ' the allowance dated on or before the month end is
+                                                ' used.
+                                                dblPercentContribution = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "' And FormulaDate<='" & DateValue(GetMonthEndDate(j, strFY)).ToString & "'", "FormulaDate DESC")(0).Item("PercentContribution")) = True, 0, dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "' And FormulaDate<='" & DateValue(GetMonthEndDate(j, strFY)).ToString & "'", "FormulaDate DESC")(0).Item("PercentContribution"))
+                                                strPercentExpenditureBase = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "' And FormulaDate<='" & DateValue(GetMonthEndDate(j, strFY)).ToString & "'", "FormulaDate DESC")(0).Item("PercentContributionOn")) = True, 0, dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "' And FormulaDate<='" & DateValue(GetMonthEndDate(j, strFY)).ToString & "'", "FormulaDate DESC")(0).Item("PercentContributionOn"))
+                                                strFormula = IIf(IsDBNull(dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "' And FormulaDate<='" & DateValue(GetMonthEndDate(j, strFY)).ToString & "'", "FormulaDate DESC")(0).Item("Formula")) = True, "", dsFormula.Tables(0).Select("Allowance='" & strSalaryComponent & "' And FormulaDate<='" & DateValue(GetMonthEndDate(j, strFY)).ToString & "'", "FormulaDate DESC")(0).Item("Formula"))
                                                 If Trim(strFormula) = "" Then
                                                     dblAllowanceBase = 0
                                                 Else
@@ -757,13 +757,10 @@ Partial Public Class frmTDSComputation
                                                     dblAllowance = 0
                                                 End If
                                             Case Else
-                                                ' Array.BinarySearch finds entries reliably only in
-                                                ' a sorted array. So the month names listed in
-                                                ' AllType must be in the order the default string
-                                                ' comparer sorts them. They must also equal
-                                                ' GetMonth(j) exactly, with no spaces after the
-                                                ' commas.
-                                                If Array.BinarySearch(Split(strAllowanceType, ","), GetMonth(j)) >= 0 Then
+                                                ' The month names listed in AllType may come in any
+                                                ' order, and spaces after the commas are removed.
+                                                ' They must equal GetMonth(j) exactly.
+                                                If Array.IndexOf(Split(Replace(strAllowanceType, " ", ""), ","), GetMonth(j)) >= 0 Then
                                                 Else
                                                     dblAllowance = 0
                                                 End If
