@@ -36,6 +36,16 @@ Public Class TdsDetailsTests
     End Sub
 
     <Fact>
+    Public Sub PayScaleSurchargeInTheMonthlyScheduleIsATenthOfTheTax()
+        Exec("Update [Deductor Salray Detail] Set SurchargeApplicable=1 Where DeductorAssesseeNo=@p0 And EmployeeId=1", FormsOrg.AssesseeNo)
+        Dim f = Details()
+        Raise(f, "btnSave_Click", EventArgs.Empty)
+        f.Close()
+        Dim sum = Function(col As String) CDbl(Scalar("Select Sum(" & col & ") From [Employee TDS Adjustment Details] Where DeductorAssesseeNo=@p0 And EmployeeID=1 And FY=@p1", FormsOrg.AssesseeNo, FY()))
+        Assert.InRange(sum("Surcharge") / sum("Tax"), 0.099, 0.101) ' 10%, not 100%
+    End Sub
+
+    <Fact>
     Public Sub YToDTickedOnTwoRowsOfTheComputationSavesBoth()
         Main.DefineTDSDetailsToolStripMenuItem1.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmTDSComputation
