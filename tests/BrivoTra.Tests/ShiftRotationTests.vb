@@ -82,4 +82,17 @@ Public Class ShiftRotationTests
         Assert.Equal(1, CInt(Scalar("Select NoOfShift From [RotationMaster]")))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub WithNoOrganisationPickedTheMenuSaysSoAndPutsTheCursorBack()
+        Dim no = BrivoTra.TPFormMain.intDeductorAssesseeNo
+        BrivoTra.My.MyProject.Forms.frmOrganisationIndex.blnWorkInitialised = False
+        BrivoTra.TPFormMain.intDeductorAssesseeNo = 0
+        Try
+            Assert.Equal({"Please select the Organisation."}, RunMenu("ShiftRotattionCOntrolToolStripMenuItem_Click"))
+            Assert.Equal(Cursors.Default, BrivoTra.My.MyProject.Forms.frmTaxProMainForm.Cursor)
+        Finally
+            BrivoTra.TPFormMain.intDeductorAssesseeNo = no
+        End Try
+    End Sub
 End Class
