@@ -113,7 +113,7 @@ Partial Public Class frmTimeTrackInterface
                                     "yyyy MM dd HH:mm",
                                     "yyyy MM dd h:mm",
                                     "yyyy MM dd H:mm",
-                                    "{0:yyyy d M HH:mm:ss}", "{0:yyyy d M hh:mm:ss}"}
+                                    "yyyy M d HH:mm:ss", "yyyy M d hh:mm:ss"}
             ' Unknown or empty format names fall here, where day-first and month-first patterns
             ' are mixed. ParseExact takes the first pattern that matches. "03/04/2024" is
             ' therefore read as 3 April, because "dd/MM/yyyy" comes before "MM/dd/yyyy".
@@ -147,9 +147,9 @@ Partial Public Class frmTimeTrackInterface
                             "d/MM/yyyy hh:mm:ss tt",
                             "d/MM/yyyy HH:mm",
                             "d/MM/yyyy H:mm", "h:mm:ss tt",
-                            "{0:d/M/yyyy HH:mm:ss}", "{0:d/M/yyyy hh:mm:ss}",
-                            "{0:M/d/yyyy HH:mm:ss}", "{0:M/d/yyyy hh:mm:ss}",
-                            "{0:yyyy/d/M HH:mm:ss}", "{0:yyyy/d/M hh:mm:ss}",
+                            "d/M/yyyy HH:mm:ss", "d/M/yyyy hh:mm:ss",
+                            "M/d/yyyy HH:mm:ss", "M/d/yyyy hh:mm:ss",
+                            "yyyy/M/d HH:mm:ss", "yyyy/M/d hh:mm:ss",
                             "dd MM yyyy", "MM dd yyyy", "MM dd yy",
                             "MM dd yyyy hh:mm:ss tt",
                             "MM dd yyyy HH:mm:ss",
@@ -175,9 +175,9 @@ Partial Public Class frmTimeTrackInterface
                                     "d MM yyyy hh:mm:ss tt",
                                     "d MM yyyy HH:mm",
                                     "d MM yyyy H:mm", "h:mm:ss tt",
-                                    "{0:d M yyyy HH:mm:ss}", "{0:d M yyyy hh:mm:ss}",
-                                    "{0:M d yyyy HH:mm:ss}", "{0:M d yyyy hh:mm:ss}",
-                                    "{0:yyyy d M HH:mm:ss}", "{0:yyyy d M hh:mm:ss}"}
+                                    "d M yyyy HH:mm:ss", "d M yyyy hh:mm:ss",
+                                    "M d yyyy HH:mm:ss", "M d yyyy hh:mm:ss",
+                                    "yyyy M d HH:mm:ss", "yyyy M d hh:mm:ss"}
 
         End Select
         ' CurrentCulture also supplies the AM/PM designators that "tt" must match.
