@@ -489,6 +489,7 @@ Partial Public Class frmTimeTrackInterface
                                             End If
                                         End If
                                     End If
+                                    strShiftFilter = "BranchName='" & strBranch & "' And ShiftID=" & intShiftID.ToString & ""
                                     ' The punch has now been stored as the previous day's OUT. It
                                     ' is deleted from the source table, and DataTable.Select skips
                                     ' deleted rows. Continue While then reruns the For from index
