@@ -584,6 +584,11 @@ Partial Public Class frmTimeTrackInterface
                                                 End If
                                             End If
                                         Next
+                                        strShiftFilter = "BranchName='" & strBranch & "' And ShiftID=" & intShiftID.ToString & ""
+                                        strShiftName = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strShiftFilter)(0)("ShiftName")), "", dsShiftMaster.Tables(0).Select(strShiftFilter)(0)("ShiftName"))
+                                        strShiftCode = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strShiftFilter)(0)("ShiftCode")), "", dsShiftMaster.Tables(0).Select(strShiftFilter)(0)("ShiftCode"))
+                                        strLunchTimeFrom = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strShiftFilter)(0)("LunchTimeFrom")), "", dsShiftMaster.Tables(0).Select(strShiftFilter)(0)("LunchTimeFrom"))
+                                        strLunchTimeTo = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strShiftFilter)(0)("LunchTimeTo")), "", dsShiftMaster.Tables(0).Select(strShiftFilter)(0)("LunchTimeTo"))
                                     End If
                                 End If
 
