@@ -683,14 +683,13 @@ nextrecord:
                                 End If
 
                                 Dim strFilterShiftIn As String
-                                strFilterShiftIn = "ShiftID=" & intShiftID.ToString
-                                ' In and out times are read through strFilterShift as it was last
-                                ' set. That may be the filter built at 424, 446 or 516 rather than
-                                ' the one at 382. If the filter matches no row, this line throws,
+                                strFilterShiftIn = "BranchName='" & strBranchName & "' And ShiftID=" & intShiftID.ToString
+                                ' In and out times are read for the branch and shift settled for
+                                ' the day. If the filter matches no row, this line throws,
                                 ' and ErrorHandler ends the whole import before anything is
                                 ' deleted or saved.
-                                dtInTime = dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("InTime")
-                                dtOutTime = dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("OutTime")
+                                dtInTime = dsShiftMaster.Tables(0).Select(strFilterShiftIn)(0).Item("InTime")
+                                dtOutTime = dsShiftMaster.Tables(0).Select(strFilterShiftIn)(0).Item("OutTime")
 
                                 'Find the last attendance status of the shift date
                                 If UCase(Strings.Right(Format(dtInTime, "hh:mm:ss tt"), 2)) = "PM" And UCase(Strings.Right(Format(dtOutTime, "hh:mm:ss tt"), 2)) = "AM" And UCase(Strings.Right(Format(dtAttendanceDateTime, "hh:mm:ss tt"), 2)) = "AM" Then
