@@ -776,7 +776,7 @@ nextrecord:
 
         Next
         ' strInID is empty when no device code matched an employee. Nothing is then deleted or
-        ' saved, yet the success message below still shows.
+        ' saved, and the success message below is not shown.
         If strInID <> "" Then
             ' Stored rows for the organisation, range and matched employees are deleted first. The
             ' Update calls then insert the rebuilt rows, so a re-run replaces the period instead
@@ -805,10 +805,11 @@ nextrecord:
             sqlcmbDailyAttendance = New SqlCommandBuilder(adDailyAttendance)
             adDailyAttendance.Update(dsDailyAttendance, "DailyAttendance")
 
+            MsgBox("Attendance Details for the Period from " & mskDateFrom.Text & " to " & mskDateTo.Text & " imported successfully." & vbCrLf & _
+                   "Check Attendance Register from TaxPro -> Attendance -> Attendance Register Menu.", MsgBoxStyle.Information)
+        Else
+            MsgBox("No Attendance Details were imported for the Period from " & mskDateFrom.Text & " to " & mskDateTo.Text & ".", MsgBoxStyle.Information)
         End If
-
-        MsgBox("Attendance Details for the Period from " & mskDateFrom.Text & " to " & mskDateTo.Text & " imported successfully." & vbCrLf & _
-               "Check Attendance Register from TaxPro -> Attendance -> Attendance Register Menu.", MsgBoxStyle.Information)
 
 ' Both success and ErrorHandler arrive here, so the wait cursor is always restored. After an
 ' error, the success message is skipped.
