@@ -756,7 +756,7 @@ NextIteration:
         Next
         ' Only employees with at least one matched punch are in ConStr, so stored rows of other
         ' employees in the range are left alone. With no matched employee nothing is deleted or
-        ' saved, yet the success message still shows.
+        ' saved, and the success message is not shown.
         If ConStr <> "" Then
             StrSql = "Delete From [Daily Attendance] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & " And Convert(datetime,AttendanceDate,103)>= convert(datetime,@FromDate ,103) " & _
                 " And Convert(datetime,AttendanceDate,103)<= convert(datetime,@ToDate,103) And EmployeeID In (" & ConStr & ")"
@@ -778,9 +778,10 @@ NextIteration:
             adEmpDailyAttendance.Update(dsEmpDailyAttendance, "EmpDailyAttendance")
             sqlcmdbldREG = New SqlClient.SqlCommandBuilder(adDailyAttendance)
             adDailyAttendance.Update(dsDailyAttendance, "DailyAttendance")
+            MsgBox("Attendance Details for the Period from " & mskFromDate.Text & " to " & mskToDate.Text & " imported successfully." & vbNewLine & "Check Attendance Register from TaxPro -> Attendance -> Attendance Register Menu.", MsgBoxStyle.Information)
+        Else
+            MsgBox("No Attendance Details were imported for the Period from " & mskFromDate.Text & " to " & mskToDate.Text & ".", MsgBoxStyle.Information)
         End If
-
-        MsgBox("Attendance Details for the Period from " & mskFromDate.Text & " to " & mskToDate.Text & " imported successfully." & vbNewLine & "Check Attendance Register from TaxPro -> Attendance -> Attendance Register Menu.", MsgBoxStyle.Information)
 sdaexit:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
