@@ -529,6 +529,7 @@ nextrecord:
                                             dsTempAttendance.Tables(0).Select("EmployeeCode='" + dtDailyEmployees.Rows(intRowCount3).Item(0) + "' And AttendanceDate='" + dtAttendanceDate + "' And AttendanceTime='" + dtAttendanceDateEmpAppDateSatisfiedBackDateshifts + "'", "AttendanceTime ASC")(intRowCount4).Delete()
                                             GoTo nextrecord
                                         End If
+                                        strFilterShift = "BranchName='" & strBranchName & "' And ShiftID=" & intShiftID.ToString & ""
                                         strShiftName = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftName")), "", dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftName"))
                                         strShiftCode = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftCode")), "", dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftCode"))
                                         Dim blnDatesmet As Boolean = False
