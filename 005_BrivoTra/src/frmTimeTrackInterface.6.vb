@@ -641,6 +641,8 @@ nextrecord:
                                                     End If
                                                 End If
                                             Next
+                                            strFilterShift = "BranchName='" & strBranchName & "' And ShiftID=" & intShiftID.ToString & ""
+                                            strShiftName = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftName")), "", dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftName"))
                                         End If
                                     End If
 
