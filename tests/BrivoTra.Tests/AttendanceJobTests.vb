@@ -191,6 +191,24 @@ Public Class AttendanceJobTests
         Assert.Contains("Please enter the proper dates.", Raise(f, "butTransferData_Click", EventArgs.Empty))
         Assert.Contains("No device list is saved yet.", Raise(f, "Button1_Click", EventArgs.Empty))
     End Sub
+
+    <Fact>
+    Public Sub DownloadFromATerminalWithANonNumericCodeListsEachPunchOnce()
+        Dim device = Path.Combine(Path.GetTempPath(), "device-mixed-codes.txt")
+        File.WriteAllLines(device, {"101,2025-05-12 09:00", "A5,2025-05-12 09:10", "102,2025-05-12 18:00"}) ' A5 hands the read to the fallback reader
+        Environment.SetEnvironmentVariable("ZKEM_LOG_FILE", device)
+        Try
+            Global.BrivoTra.My.MyProject.Forms.frmTimeTrackInterface.Dispose()
+            RunMenu("ToolStripMenuItem5_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmTimeTrackInterface
+            f.sprDevice_Sheet1.Cells(0, 0).Text = "1" : f.sprDevice_Sheet1.Cells(0, 2).Text = "127.0.0.1" : f.sprDevice_Sheet1.Cells(0, 4).Value = True
+            f.mskDateFrom.Text = "11/05/2025" : f.mskDateTo.Text = "13/05/2025"
+            Press(f.btnDownLoadLogs)
+            Assert.Equal(3, f.sprLog_Sheet1.NonEmptyRowCount)
+        Finally
+            Environment.SetEnvironmentVariable("ZKEM_LOG_FILE", Nothing)
+        End Try
+    End Sub
 End Class
 
 ''' <summary>The muster roll cum wages register of an organisation with its year settings and salary structure.</summary>
