@@ -149,4 +149,17 @@ Public Class PayrollTests
         Press(f.btnSave)
         Assert.Equal(6.0, CDbl(Scalar("Select ActualWorkingDays From [Weekly Payment Details] Where DeductorAssesseeNo=@p0 And EmployeeID=612 And FY=@p1 And SalMonth='MAY' And WeekNo=0", AssesseeNo, FY())))
     End Sub
+
+    <Fact>
+    Public Sub WeeklyPaymentDetailsListsAWageEarnerWhoLeavesAfterTheWeek()
+        WeeklyPaymentDetailsSavesTheWeeksWages() ' its structure and May's first week, open
+        Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,JoinDate,LeavingDate,PaymentType,EmployementType) Values (@p0,613,@p1,'13','Wage','Leaver','01/04/2020','31/12/' + @p2,1,'On DailyWages')", DeductorId, AssesseeNo, FY())
+        Try
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmWeeklyPaymentDetails
+            Raise(f, "cboWeek_SelectedIndexChanged", EventArgs.Empty)
+            Assert.Equal("613", f.sprAttaindenceReg_Sheet1.Cells(1, 0).Text)
+        Finally
+            Exec("Delete From [EmployeeInfo] Where EmployeeId=613")
+        End Try
+    End Sub
 End Class
