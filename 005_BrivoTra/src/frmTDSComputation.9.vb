@@ -254,7 +254,7 @@ Partial Public Class frmTDSComputation
                                 Else
                                     For j = 0 To rowsPayscale.Length - 1
                                         If j + 1 < rowsPayscale.Length Then
-                                            lnTotalHRAMonths = rowsPayscale(j + 1)("MonthNo")
+                                            lnTotalHRAMonths = rowsPayscale(j + 1)("MonthNo") - rowsPayscale(j)("MonthNo")
                                         Else
                                             lnTotalHRAMonths = (12 - rowsPayscale(j)("MonthNo"))
                                         End If
@@ -481,7 +481,7 @@ Partial Public Class frmTDSComputation
                                 Else
                                     For j = 0 To rowsPayscale.Length - 1
                                         If j + 1 < rowsPayscale.Length Then
-                                            lnSplitMonths = rowsPayscale(j + 1)("MonthNo")
+                                            lnSplitMonths = rowsPayscale(j + 1)("MonthNo") - rowsPayscale(j)("MonthNo")
                                         Else
                                             lnSplitMonths = (12 - rowsPayscale(j)("MonthNo"))
                                         End If
@@ -514,7 +514,7 @@ Partial Public Class frmTDSComputation
                                 Else
                                     For j = 0 To rowsPayscale.Length - 1
                                         If j + 1 < rowsPayscale.Length Then
-                                            lnSplitMonths = rowsPayscale(j + 1)("MonthNo")
+                                            lnSplitMonths = rowsPayscale(j + 1)("MonthNo") - rowsPayscale(j)("MonthNo")
                                         ElseIf intMnthDiff > 0 Then
                                             ' With a leaving date, the last revision runs only up
                                             ' to the months worked. Example: leaving index 9 and
