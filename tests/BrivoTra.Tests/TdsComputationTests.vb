@@ -54,4 +54,20 @@ Public Class TdsComputationTests
             f.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AnEstimateWithSurchargeSplitsEachMonthIntoTaxATenthOfItAsSurchargeAndCess()
+        FormsOrg.Open()
+        FormsOrg.PaidFromApril(1)
+        Exec("Update [Deductor Salray Detail] Set SurchargeApplicable=1 Where EmployeeId=1")
+        BrivoTra.My.MyProject.Forms.frmTaxProMainForm.DefineTDSDetailsToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmTDSComputation
+        f.chkBifurcateTDS.Checked = True
+        f.sprEmployeeTDSSheet_Sheet1.Cells(0, 4).Text = "137280" ' 12 months of 11440
+        Raise(f, "sprEmployeeTDSSheet_EditChange", New EditorNotifyEventArgs(0, 4))
+        Press(f.btnSaveTDSDetails)
+        f.Close()
+        ' 11440 a month is 10000 tax, 1000 surcharge (10%) and 440 cess (4%).
+        Assert.Equal({10000.0, 1000.0, 440.0}, {"Tax", "Surcharge", "EC"}.Select(Function(c) CDbl(Scalar("Select " & c & " From [Employee TDS Adjustment Details] Where EmployeeID=1 And MonthName='APR'"))))
+    End Sub
 End Class
