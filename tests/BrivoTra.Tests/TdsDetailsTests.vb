@@ -67,4 +67,30 @@ Public Class TdsDetailsTests
         Assert.Equal({"55848", "107744"}, {f.sprEmployeeTDSSheet_Sheet1.Cells(0, 4).Text, f.sprEmployeeTDSSheet_Sheet1.Cells(1, 4).Text})
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub AdjustmentOkSavesTheMonthsOfTheEmployeeThePanelWasOpenedFor()
+        Dim f = Details()
+        Raise(f, "sprEmployeeTDSSheet_ButtonClicked", New EditorNotifyEventArgs(0, 6)) ' Asha's months
+        f.sprTDSAdjustment_Sheet1.Cells(0, 1).Text = "5000"
+        Raise(f, "sprTDSAdjustment_EditChange", New EditorNotifyEventArgs(0, 1))
+        f.sprEmployeeTDSSheet_Sheet1.SetActiveCell(1, 1) ' Ravi's row clicked while the panel is open
+        Press(f.btnTDSAdjustmentOK)
+        Dim count = "Select Count(*) From [Employee TDS Adjustment Details] Where DeductorAssesseeNo=@p0 And FY=@p1 And EmployeeID=@p2 And Tax=5000"
+        Assert.Equal({1, 0}, {CInt(Scalar(count, FormsOrg.AssesseeNo, FY(), 1)), CInt(Scalar(count, FormsOrg.AssesseeNo, FY(), 2))})
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeletingRowsSelectedUpwardsDeletesBoth()
+        Dim f = Details()
+        Raise(f, "btnSave_Click", EventArgs.Empty)
+        Dim sheet = f.sprEmployeeTDSSheet_Sheet1
+        sheet.SetActiveCell(1, 1) ' Ravi's row clicked, then Asha's shift-clicked above it
+        sheet.GetType().GetMethod("AddSelection", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(sheet, New Object() {0, -1, 2, -1})
+        f.ActiveControl = f.sprEmployeeTDSSheet
+        Answering(Sub() f.mnuDeleteRows.PerformClick(), answer:="Yes")
+        Assert.Equal({"0", ""}, {CStr(Scalar("Select Count(*) From [Employee TDS Computation Details] Where DeductorAssesseeNo=@p0 And FY=@p1", FormsOrg.AssesseeNo, FY())), sheet.Cells(0, 1).Text})
+        f.Close()
+    End Sub
 End Class
