@@ -162,4 +162,15 @@ Public Class PayrollTests
             Exec("Delete From [EmployeeInfo] Where EmployeeId=613")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub WeeklyPaymentDetailsWeeksCoverTheWholeMonth()
+        If CInt(Scalar("Select Count(*) From [Deductor Salary Structure] Where AssesseeNo=@p0", AssesseeNo)) = 0 Then WeeklyPaymentDetailsSavesTheWeeksWages()
+        RunMenu("mnuWeeklyPaymentDetails_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmWeeklyPaymentDetails
+        Answering(Sub() f.cboMonth.Text = "NOV") ' 1 Nov 2026 is a Sunday and weeks start on Monday; 30 days
+        Dim first = DateValue(f.lblDateFrom.Text)
+        Answering(Sub() f.cboWeek.SelectedIndex = f.cboWeek.Items.Count - 1)
+        Assert.Equal({True, True}, {first <= New Date(CInt(FY()), 11, 1), DateValue(f.lblDateTo.Text) >= New Date(CInt(FY()), 11, 30)})
+    End Sub
 End Class
