@@ -49,7 +49,7 @@ Public Class SalaryStructureTests
         Dim f = BrivoTra.My.MyProject.Forms.frmWeeklyPaymentDetails
         Answering(Sub() f.cboMonth.Text = "MAY")
         Dim first As New Date(CInt(year), 5, 1)
-        Assert.Equal(Format(first.AddDays(-first.DayOfWeek + DayOfWeek.Wednesday), "ddd,dd-MMM-yyyy"), f.lblDateFrom.Text) ' the week of the 1st, from its Wednesday
+        Assert.Equal(Format(first.AddDays(-((first.DayOfWeek - DayOfWeek.Wednesday + 7) Mod 7)), "ddd,dd-MMM-yyyy"), f.lblDateFrom.Text) ' the week of the 1st, from its Wednesday
         Assert.Equal(3, BrivoTra.TPFormMain.intWeekstartFrom)
         Answering(Sub() f.Close())
     End Sub
