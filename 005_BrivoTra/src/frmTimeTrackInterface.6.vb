@@ -529,6 +529,7 @@ nextrecord:
                                             dsTempAttendance.Tables(0).Select("EmployeeCode='" + dtDailyEmployees.Rows(intRowCount3).Item(0) + "' And AttendanceDate='" + dtAttendanceDate + "' And AttendanceTime='" + dtAttendanceDateEmpAppDateSatisfiedBackDateshifts + "'", "AttendanceTime ASC")(intRowCount4).Delete()
                                             GoTo nextrecord
                                         End If
+                                        strFilterShift = "BranchName='" & strBranchName & "' And ShiftID=" & intShiftID.ToString & ""
                                         strShiftName = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftName")), "", dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftName"))
                                         strShiftCode = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftCode")), "", dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftCode"))
                                         Dim blnDatesmet As Boolean = False
@@ -640,6 +641,8 @@ nextrecord:
                                                     End If
                                                 End If
                                             Next
+                                            strFilterShift = "BranchName='" & strBranchName & "' And ShiftID=" & intShiftID.ToString & ""
+                                            strShiftName = IIf(IsDBNull(dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftName")), "", dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("ShiftName"))
                                         End If
                                     End If
 
@@ -683,14 +686,13 @@ nextrecord:
                                 End If
 
                                 Dim strFilterShiftIn As String
-                                strFilterShiftIn = "ShiftID=" & intShiftID.ToString
-                                ' In and out times are read through strFilterShift as it was last
-                                ' set. That may be the filter built at 424, 446 or 516 rather than
-                                ' the one at 382. If the filter matches no row, this line throws,
+                                strFilterShiftIn = "BranchName='" & strBranchName & "' And ShiftID=" & intShiftID.ToString
+                                ' In and out times are read for the branch and shift settled for
+                                ' the day. If the filter matches no row, this line throws,
                                 ' and ErrorHandler ends the whole import before anything is
                                 ' deleted or saved.
-                                dtInTime = dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("InTime")
-                                dtOutTime = dsShiftMaster.Tables(0).Select(strFilterShift)(0).Item("OutTime")
+                                dtInTime = dsShiftMaster.Tables(0).Select(strFilterShiftIn)(0).Item("InTime")
+                                dtOutTime = dsShiftMaster.Tables(0).Select(strFilterShiftIn)(0).Item("OutTime")
 
                                 'Find the last attendance status of the shift date
                                 If UCase(Strings.Right(Format(dtInTime, "hh:mm:ss tt"), 2)) = "PM" And UCase(Strings.Right(Format(dtOutTime, "hh:mm:ss tt"), 2)) = "AM" And UCase(Strings.Right(Format(dtAttendanceDateTime, "hh:mm:ss tt"), 2)) = "AM" Then
@@ -777,7 +779,7 @@ nextrecord:
 
         Next
         ' strInID is empty when no device code matched an employee. Nothing is then deleted or
-        ' saved, yet the success message below still shows.
+        ' saved, and the success message below is not shown.
         If strInID <> "" Then
             ' Stored rows for the organisation, range and matched employees are deleted first. The
             ' Update calls then insert the rebuilt rows, so a re-run replaces the period instead
@@ -806,10 +808,11 @@ nextrecord:
             sqlcmbDailyAttendance = New SqlCommandBuilder(adDailyAttendance)
             adDailyAttendance.Update(dsDailyAttendance, "DailyAttendance")
 
+            MsgBox("Attendance Details for the Period from " & mskDateFrom.Text & " to " & mskDateTo.Text & " imported successfully." & vbCrLf & _
+                   "Check Attendance Register from TaxPro -> Attendance -> Attendance Register Menu.", MsgBoxStyle.Information)
+        Else
+            MsgBox("No Attendance Details were imported for the Period from " & mskDateFrom.Text & " to " & mskDateTo.Text & ".", MsgBoxStyle.Information)
         End If
-
-        MsgBox("Attendance Details for the Period from " & mskDateFrom.Text & " to " & mskDateTo.Text & " imported successfully." & vbCrLf & _
-               "Check Attendance Register from TaxPro -> Attendance -> Attendance Register Menu.", MsgBoxStyle.Information)
 
 ' Both success and ErrorHandler arrive here, so the wait cursor is always restored. After an
 ' error, the success message is skipped.

@@ -12,6 +12,7 @@ Partial Public Class frmWeeklyPaymentDetails
         Dim strSelectedField As String
         Dim intRow As Integer
         Dim intColumn As Integer
+        Dim lstLockedRows As New System.Collections.Generic.List(Of Integer)
         Try
             Cursor = Cursors.WaitCursor
             objNewAdapter = New SqlDataAdapter
@@ -37,6 +38,7 @@ Partial Public Class frmWeeklyPaymentDetails
                 ' cell locked below, so a row is written once while the grid stays loaded. Later
                 ' edits to a locked row are not picked up.
                 If sprAttaindenceReg_Sheet1.Cells(intRow, 4).Locked = False Then
+                    lstLockedRows.Add(intRow)
                     strSelectedField = "DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And EmployeeID=" & sprAttaindenceReg_Sheet1.Cells(intRow, 0).Text.ToString _
                     & " And " & " FY='" & Strings.Left(strFinancialYear, 4) & "' And SalMonth='" & cboMonth.Text & "' And WeekNo=" & cboWeek.SelectedIndex.ToString
                     ' This filter mirrors the query parameters: the first four characters of the
@@ -73,9 +75,9 @@ Partial Public Class frmWeeklyPaymentDetails
                         sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Locked = True
                         objDataSet.Tables(0).Select(strSelectedField)(0)("Overtime") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeColumn).Value)
                         objDataSet.Tables(0).Select(strSelectedField)(0)("OvertimeHr") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, 8).Value)
-                        ' Salary payable is taken from the third column from the right, so extra
+                        ' Salary payable is taken from the fourth column from the right, so extra
                         ' columns after it shift this source.
-                        objDataSet.Tables(0).Select(strSelectedField)(0)("SalaryPayable") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Value)
+                        objDataSet.Tables(0).Select(strSelectedField)(0)("SalaryPayable") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 4).Value)
                         ' Columns 9 up to the special allowance column are stored under database
                         ' columns named by header row 1. Each header text must match a column of
                         ' the table, or the assignment throws and nothing is saved.
@@ -116,7 +118,7 @@ Partial Public Class frmWeeklyPaymentDetails
                         sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Locked = True
                         objDataRow("Overtime") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intOvertimeColumn).Value)
                         objDataRow("OvertimeHr") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, 8).Value)
-                        objDataRow("SalaryPayable") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 3).Value)
+                        objDataRow("SalaryPayable") = Val(sprAttaindenceReg_Sheet1.Cells(intRow, sprAttaindenceReg_Sheet1.ColumnCount - 4).Value)
                         For intColumn = 9 To intSpecialAllowance - 1 Step 1
                             objDataRow(sprAttaindenceReg_Sheet1.ColumnHeader.Cells(1, intColumn).Text) = Val(sprAttaindenceReg_Sheet1.Cells(intRow, intColumn).Value)
                         Next
@@ -140,7 +142,14 @@ Partial Public Class frmWeeklyPaymentDetails
             blnWeeklyPaymentDetailsChanged = False
         Catch Exp As Exception
             ' The error is logged and not rethrown, so callers cannot tell a failed save from a
-            ' successful one. Cells locked before the failure stay locked.
+            ' successful one. Cells locked during this call are unlocked again.
+            For Each intRow In lstLockedRows
+                sprAttaindenceReg_Sheet1.Cells(intRow, 4).Locked = False
+                sprAttaindenceReg_Sheet1.Cells(intRow, 7).Locked = False
+                sprAttaindenceReg_Sheet1.Cells(intRow, intSpecialAllowance).Locked = False
+                sprAttaindenceReg_Sheet1.Cells(intRow, intSpecialDeduction).Locked = False
+                sprAttaindenceReg_Sheet1.Cells(intRow, intAdvanceColumn).Locked = False
+            Next
             Errors.LogError(Exp.Message, "SaveWeeklyPaymentDetails", True)
         Finally
             StrSql = Nothing
