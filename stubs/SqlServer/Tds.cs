@@ -60,7 +60,7 @@ class Session
 
     (int, int, byte[]) ReadMessage()
     {
-        var body = new MemoryStream(); int type = 0, status = 0, first = -1;
+        var body = new MemoryStream(); int type = 0, first = -1;
         var h = new byte[8];
         while (true)
         {
@@ -72,8 +72,7 @@ class Session
             body.Write(p);
             if ((h[1] & 1) != 0) break;
         }
-        status = first;
-        return (type, status, body.ToArray());
+        return (type, first, body.ToArray());
     }
 
     bool ReadFull(byte[] b, int n)
