@@ -703,7 +703,7 @@ static class Engine
             string name = TableName(s, p, out p);
             string type = what switch { "TABLE" => "table", "TRIGGER" => "trigger", "INDEX" => "index", "VIEW" => "view", _ => throw new SqlError(102, $"Incorrect syntax near '{s[1].S}'.", 15) };
             if (Scalar(ctx.C, "SELECT name FROM sqlite_master WHERE type = @t AND name = @n COLLATE NOCASE", ("@t", type), ("@n", name)) is not string real)
-                throw new SqlError(what == "TABLE" ? 3701 : 3701, $"Cannot drop the {type} '{name}', because it does not exist or you do not have permission.", 11);
+                throw new SqlError(3701, $"Cannot drop the {type} '{name}', because it does not exist or you do not have permission.", 11);
             Ddl(ctx, $"DROP {what} {Lex.Q(real)}");
             if (p < s.Count && s[p].Is("ON")) p = s.Count;
             if (p < s.Count && s[p].K == K.Comma) p++;
