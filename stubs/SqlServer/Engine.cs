@@ -513,7 +513,7 @@ static class Engine
         return t;
     }
 
-    // column definition -> (SQLite text, name, identity, key?) ; p..b
+    // column definition -> (column, identity, key?, identity seed) ; p..b
     static (ColInfo col, bool identity, bool key, long seed) ColumnDef(List<Tok> s, int p, int b, Tx tx)
     {
         var ci = new ColInfo { Name = s[p].S }; p++;

@@ -116,7 +116,7 @@ static class Lex
         throw new SqlError(102, "Incorrect syntax near '('.", 15);
     }
 
-    // top-level (paren depth 0) positions of commas in t[a..b)
+    // items of t[a..b) between top-level (paren depth 0) commas, as (start, end) positions
     public static List<(int, int)> Items(List<Tok> t, int a, int b)
     {
         var r = new List<(int, int)>(); int d = 0, st = a;
