@@ -85,7 +85,7 @@ static class Values
     };
 
     // CONVERT(type, value[, style]) and CAST(value AS type)
-    public static object Convert2(string type, object v, int style)
+    public static object TConvert(string type, object v, int style)
     {
         if (v == null || v is DBNull) return null;
         var m = Regex.Match(type.ToLowerInvariant(), @"^(\w+)(?:\s*\(\s*(\w+)\s*(?:,\s*(\d+))?\))?");
@@ -146,8 +146,8 @@ static class Values
     public static void Register(SqliteConnection c)
     {
         c.CreateCollation("TSQL", (a, b) => string.Compare(a.TrimEnd(' '), b.TrimEnd(' '), StringComparison.OrdinalIgnoreCase));
-        c.CreateFunction("tconv", (string t, object v) => Convert2(t, v, 0), isDeterministic: true);
-        c.CreateFunction("tconv", (string t, object v, long style) => Convert2(t, v, (int)style), isDeterministic: true);
+        c.CreateFunction("tconv", (string t, object v) => TConvert(t, v, 0), isDeterministic: true);
+        c.CreateFunction("tconv", (string t, object v, long style) => TConvert(t, v, (int)style), isDeterministic: true);
         c.CreateFunction("getdate", () => Iso(DateTime.Now), isDeterministic: false);
         c.CreateFunction("len", (object v) => v == null ? (long?)null : Text(v).TrimEnd(' ').Length, isDeterministic: true);
         c.CreateFunction("tleft", (object v, long n) => v == null ? null : Text(v).Substring(0, (int)Math.Clamp(n, 0, Text(v).Length)), isDeterministic: true);
