@@ -27,8 +27,8 @@ static class Program
         int port = int.Parse(args.Length > 0 ? args[0] : Environment.GetEnvironmentVariable("SQLSTANDIN_PORT") ?? "1433");
         string data = args.Length > 1 ? args[1] : Environment.GetEnvironmentVariable("SQLSTANDIN_DATA") ?? Path.Combine(AppContext.BaseDirectory, "sqldata");
         Engine.Init(Path.GetFullPath(data));
-        var loop = new TcpListener(IPAddress.Loopback, port);
-        loop.Start();
+        var loopback = new TcpListener(IPAddress.Loopback, port);
+        loopback.Start();
         // Mono resolves this machine's own name to its interface address, not to 127.0.0.1, so a
         // "<machine>\<instance>" data source is served there too (this machine's addresses only).
         foreach (var a in NetworkInterface.GetAllNetworkInterfaces().SelectMany(n => n.GetIPProperties().UnicastAddresses).Select(u => u.Address)
@@ -39,7 +39,7 @@ static class Program
         }
         new Thread(() => Browser(port)) { IsBackground = true }.Start();
         Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{port}, data in {Engine.DataDir}");
-        Accept(loop);
+        Accept(loopback);
     }
 
     static void Accept(TcpListener listener)
