@@ -164,13 +164,13 @@ class Tx
 
     public Tx(List<Tok> t) { T = t; }
 
-    record struct Op(string Text, Kind Kind, bool IsCol);
+    record struct Expr(string Text, Kind Kind, bool IsCol);
 
     public string Seq(int a, int b) => SeqK(a, b).Text;
 
-    Op SeqK(int a, int b)
+    Expr SeqK(int a, int b)
     {
-        var sb = new StringBuilder(); int save = i; i = a; Op last = new("", Kind.Unknown, false); int chains = 0; bool other = false;
+        var sb = new StringBuilder(); int save = i; i = a; Expr last = new("", Kind.Unknown, false); int chains = 0; bool other = false;
         var caseKinds = new List<Kind>();
         while (i < b)
         {
@@ -190,7 +190,7 @@ class Tx
         i = save;
         var kind = caseKinds.Count > 0 ? (caseKinds.Contains(Kind.Str) ? Kind.Str : caseKinds.Contains(Kind.Date) ? Kind.Date : caseKinds.Contains(Kind.Num) ? Kind.Num : Kind.Unknown)
             : chains == 1 && !other ? last.Kind : Kind.Unknown;
-        return new Op(sb.ToString(), kind, chains == 1 && !other && last.IsCol);
+        return new Expr(sb.ToString(), kind, chains == 1 && !other && last.IsCol);
     }
 
     static void Append(StringBuilder sb, string s)
@@ -215,7 +215,7 @@ class Tx
         return false;
     }
 
-    Op Chain(int b)
+    Expr Chain(int b)
     {
         var first = Group(b); var text = new StringBuilder(first.Text); var kind = first.Kind; bool isCol = first.IsCol; var left = first; int n = 1;
         while (i < b)
@@ -238,7 +238,7 @@ class Tx
                 string op = k.Is("NOT") ? "NOT BETWEEN" : "BETWEEN"; i += k.Is("NOT") ? 2 : 1;
                 var lo = Group(b); if (!T[i].Is("AND")) throw new SqlError(102, "Incorrect syntax near 'BETWEEN'.", 15); i++;
                 var hi = Group(b);
-                string w(Op o) => left.Kind == Kind.Date && o.Kind != Kind.Date ? $"tconv('datetime', {o.Text})" : o.Text;
+                string w(Expr o) => left.Kind == Kind.Date && o.Kind != Kind.Date ? $"tconv('datetime', {o.Text})" : o.Text;
                 text.Append($" {op} {w(lo)} AND {w(hi)}"); kind = Kind.Num; isCol = false;
             }
             else if (k.Is("IS"))
@@ -249,26 +249,26 @@ class Tx
             }
             else break;
         }
-        return new Op(text.ToString(), kind, isCol);
+        return new Expr(text.ToString(), kind, isCol);
     }
 
-    Op Group(int b)
+    Expr Group(int b)
     {
-        var ops = new List<Op> { Operand(b) }; var signs = new List<string>();
+        var ops = new List<Expr> { Operand(b) }; var signs = new List<string>();
         while (i < b && T[i].K == K.Op && T[i].S is "+" or "-" or "*" or "/" or "%") { signs.Add(T[i].S); i++; ops.Add(Operand(b)); }
         if (ops.Count == 1) return ops[0];
         bool concat = signs.Contains("+") && ops.Any(o => o.Kind == Kind.Str);
         var sb = new StringBuilder(ops[0].Text);
         for (int j = 0; j < signs.Count; j++) sb.Append(' ').Append(concat && signs[j] == "+" ? "||" : signs[j]).Append(' ').Append(ops[j + 1].Text);
         var kind = concat ? Kind.Str : ops.Any(o => o.Kind == Kind.Date) ? Kind.Date : Kind.Num;
-        return new Op(sb.ToString(), kind, false);
+        return new Expr(sb.ToString(), kind, false);
     }
 
-    Op Operand(int b)
+    Expr Operand(int b)
     {
         if (i >= b) throw new SqlError(102, "Incorrect syntax near the end of the statement.", 15);
         var k = T[i];
-        Op r;
+        Expr r;
         switch (k.K)
         {
             case K.Str: i++; r = new(Lex.Lit(k.S), Kind.Str, false); break;
@@ -303,7 +303,7 @@ class Tx
         return r;
     }
 
-    Op NameRef(int b)
+    Expr NameRef(int b)
     {
         var parts = new List<string> { T[i].S }; bool star = false; i++;
         while (i < b && T[i].K == K.Dot)
@@ -334,11 +334,11 @@ class Tx
         return p;
     }
 
-    Op Function(int b)
+    Expr Function(int b)
     {
         string name = T[i].S.ToUpperInvariant(); int open = i + 1, close = Lex.Match(T, open); i = close + 1;
         var args = Lex.Items(T, open + 1, close);
-        Op A(int n) => SeqK(args[n].Item1, args[n].Item2);
+        Expr A(int n) => SeqK(args[n].Item1, args[n].Item2);
         string Raw(int a, int e) => string.Concat(T.Skip(a).Take(e - a).Select(x => x.K == K.Comma ? "," : x.S)).ToLowerInvariant();
         Kind TypeKind(string ty) => ty.StartsWith("date") || ty.StartsWith("smalldate") ? Kind.Date : ty.Contains("char") || ty.Contains("text") ? Kind.Str : Kind.Num;
         string Args() => string.Join(", ", args.Select(a => Seq(a.Item1, a.Item2)));
