@@ -184,8 +184,8 @@ namespace FarPoint.Win.Spread
         public VisualStyles VisualStyles { get => D?.VisualStyles ?? VisualStyles.Auto; set => Each(d => d.VisualStyles = value); }
         public CellHorizontalAlignment HorizontalAlignment { get => A.HAlignAt(R, C); set => Each(d => d.HAlign = value); }
         public CellVerticalAlignment VerticalAlignment { get => A.VAlignAt(R, C); set => Each(d => d.VAlign = value); }
-        public int RowSpan { get => D?.RowSpan ?? 1; set { var d = A.Store.Get(R, C); d.RowSpan = Math.Max(1, value); A.Sheet.Repaint(); } }
-        public int ColumnSpan { get => D?.ColumnSpan ?? 1; set { var d = A.Store.Get(R, C); d.ColumnSpan = Math.Max(1, value); A.Sheet.Repaint(); } }
+        public int RowSpan { get => D?.RowSpan ?? 1; set { A.Store.Get(R, C).RowSpan = Math.Max(1, value); A.Sheet.Repaint(); } }
+        public int ColumnSpan { get => D?.ColumnSpan ?? 1; set { A.Store.Get(R, C).ColumnSpan = Math.Max(1, value); A.Sheet.Repaint(); } }
 
         public void ResetText() { Text = ""; }
         public void ResetCellType() => Each(d => d.CellType = null);

@@ -340,8 +340,7 @@ namespace FarPoint.Win.Spread
         {
             base.OnMouseUp(e);
             if (_sizingCol < 0) return;
-            var cl = ColLayout();
-            if (cl.TryGetValue(_sizingCol, out var cx)) S.DataArea.ColAxis[_sizingCol].Size = Math.Max(4, e.X - cx.x);
+            if (ColLayout().TryGetValue(_sizingCol, out var cx)) S.DataArea.ColAxis[_sizingCol].Size = Math.Max(4, e.X - cx.x);
             _sizingCol = -1; Capture = false;
             UpdateScrollBars(); Invalidate();
         }
@@ -402,8 +401,7 @@ namespace FarPoint.Win.Spread
 
         private void ToggleCheck(int r, int c)
         {
-            var old = S.DataArea.ValueAt(r, c);
-            S.DataArea.SetValue(r, c, !CheckBoxCellType.IsChecked(old), false);
+            S.DataArea.SetValue(r, c, !CheckBoxCellType.IsChecked(S.DataArea.ValueAt(r, c)), false);
             ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(r, c));
             Change?.Invoke(this, new ChangeEventArgs(r, c));
         }
@@ -412,8 +410,7 @@ namespace FarPoint.Win.Spread
         {
             base.OnDoubleClick(e);
             if (IsDisposed || Sheets.Count == 0) return; // a pick in a sub-editor list closes it in the handler above
-            var p = PointToClient(MousePosition);
-            if (HitTest(p, out int r, out int c) != Hit.Cell) return;
+            if (HitTest(PointToClient(MousePosition), out int r, out int c) != Hit.Cell) return;
             var ct = S.DataArea.CellTypeAt(r, c);
             if (!(ct is CheckBoxCellType) && !(ct is ButtonCellType) && Editable(r, c)) BeginEdit(r, c, null);
         }
@@ -663,8 +660,7 @@ namespace FarPoint.Win.Spread
             var rect = CellRect(r, c);
             var host = new Form { FormBorderStyle = FormBorderStyle.None, ShowInTaskbar = false, StartPosition = FormStartPosition.Manual, TopMost = true };
             host.Controls.Add(sub); sub.Dock = DockStyle.Fill;
-            var open = new SubEditorOpeningEventArgs(sub, c);
-            SubEditorOpening?.Invoke(this, open);
+            SubEditorOpening?.Invoke(this, new SubEditorOpeningEventArgs(sub, c));
             host.Size = new Size(Math.Max(sub.Width, mc.ListWidth > 0 ? mc.ListWidth : 300), 200);
             host.Location = PointToScreen(new Point(rect.Left, rect.Bottom));
             bool picked = false;
