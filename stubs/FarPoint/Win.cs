@@ -82,7 +82,7 @@ namespace FarPoint.Win
         public ComplexBorder(ComplexBorderSide side)
         {
             var s = side == null ? ComplexBorderSideStyle.None : side.Style;
-            Thickness = s == ComplexBorderSideStyle.None ? 0 : ((s & ComplexBorderSideStyle.Strong) != 0 || (s & (ComplexBorderSideStyle)3) == ComplexBorderSideStyle.ThickLine ? 2 : 1);
+            Thickness = s == ComplexBorderSideStyle.None ? 0 : ((s & ComplexBorderSideStyle.Strong) != 0 || (s & ComplexBorderSideStyle.ThickLine) == ComplexBorderSideStyle.ThickLine ? 2 : 1);
             DoubleLine = (s & ComplexBorderSideStyle.DoubleLine) != 0;
         }
     }
