@@ -31,7 +31,7 @@ namespace SendSMS {
                         49, 
                         131});
             this.m_ConnectionPointContainer.FindConnectionPoint(ref container, out pConnectionPoint);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pConnectionPoint));
+            this.m_ConnectionPoint = pConnectionPoint;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
