@@ -13,9 +13,8 @@ namespace AxSendSMS
         }
         public virtual void Unload()
         {
-            System.EventArgs e = new System.EventArgs();
             // Sender is the host control, not this multicaster.
-            parent.RaiseOnUnload(parent, e);
+            parent.RaiseOnUnload(parent, new System.EventArgs());
         }
     }
 }
