@@ -478,7 +478,7 @@ namespace Microsoft.Office.Interop.Excel
         public object BorderAround(object LineStyle = null, XlBorderWeight Weight = XlBorderWeight.xlThin,
             XlColorIndex ColorIndex = XlColorIndex.xlColorIndexAutomatic, object Color = null)
         {
-            BorderStyle style = (int)Weight == (int)XlBorderWeight.xlMedium ? BorderStyle.Medium
+            BorderStyle style = Weight == XlBorderWeight.xlMedium ? BorderStyle.Medium
                 : (int)Weight == 4 ? BorderStyle.Thick : (int)Weight == 1 ? BorderStyle.Hair : BorderStyle.Thin;
             foreach (ICell cell in AllCells()) { }   // the edge cells must exist for the borders to hold
             var area = new CellRangeAddress(R1 - 1, R2 - 1, C1 - 1, C2 - 1);
