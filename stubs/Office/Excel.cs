@@ -173,7 +173,7 @@ namespace Microsoft.Office.Interop.Excel
             string path = Convert.ToString(Filename);
             bool xls;
             int format = FileFormat == null || FileFormat is Missing ? 0 : Convert.ToInt32(FileFormat);
-            if (format == -4143 || format == 56) xls = true;
+            if (format == (int)XlFileFormat.xlWorkbookNormal || format == 56) xls = true;
             else if (format == 51) xls = false;
             else xls = !path.EndsWith("x", StringComparison.OrdinalIgnoreCase);
             if (xls != Book is HSSFWorkbook)
