@@ -98,14 +98,14 @@ namespace Microsoft.Office.Interop.Excel
 
         public void Quit()
         {
-            foreach (var wb in workbooks.Open_.ToArray()) wb.Close(false);
+            foreach (var wb in workbooks.OpenWorkbooks.ToArray()) wb.Close(false);
         }
     }
 
     internal class WorkbooksImpl : Workbooks
     {
         private readonly ApplicationClass app;
-        internal readonly List<WorkbookClass> Open_ = new List<WorkbookClass>();
+        internal readonly List<WorkbookClass> OpenWorkbooks = new List<WorkbookClass>();
         internal WorkbooksImpl(ApplicationClass app) { this.app = app; }
 
         public Workbook Open(string Filename)
@@ -114,7 +114,7 @@ namespace Microsoft.Office.Interop.Excel
             using (var fs = new FileStream(Filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
                 book = WorkbookFactory.Create(fs);
             var wb = new WorkbookClass(book, app);
-            Open_.Add(wb);
+            OpenWorkbooks.Add(wb);
             app.ActiveWorkbook = wb;
             return wb;
         }
@@ -190,7 +190,7 @@ namespace Microsoft.Office.Interop.Excel
         public void Close(object SaveChanges = null)
         {
             if (App == null) return;
-            ((WorkbooksImpl)App.Workbooks).Open_.Remove(this);
+            ((WorkbooksImpl)App.Workbooks).OpenWorkbooks.Remove(this);
             if (App.ActiveWorkbook == this) App.ActiveWorkbook = null;
         }
 
