@@ -9,7 +9,7 @@ using Microsoft.VisualBasic;
 using TaxProEnterPrizeSQLDBInstaller;
 using Xunit;
 
-// Both test classes make the database file through the stand-in's one scratch database, so they take turns.
+// The test classes make the database file through the stand-in's one scratch database, so they take turns.
 [assembly: CollectionBehavior(DisableTestParallelization = true)]
 
 namespace SQLDBInstaller.Tests
