@@ -162,7 +162,7 @@ Public Class frmConfigureAttendanceManager
         End With
         sqlCmdTPForms.ExecuteNonQuery()
         For Each drEvent As DataRow In tblEvents.Rows
-            ' EventID is an identity column (patch 5); the events keep their IDs, which the photo gallery rows refer to.
+            ' EventID is an identity column (since UpdateDatabaseVersionFrom910To920); the events keep their IDs, which the photo gallery rows refer to.
             sqlCmdTPForms = New SqlCommand("Set IDENTITY_INSERT [Company Event Details] On" & vbCrLf & "Insert Into [Company Event Details] (EventID,DeductorAssesseeNo,EventDate,EventHeading,EventFontName,EventFontSize,EventFontStyle,DisplayEvent)" & _
                                            " Values (@EventID,@DeductorAssesseeNo,@EventDate,@EventHeading,@EventFontName,@EventFontSize,@EventFontStyle,@DisplayEvent)" & vbCrLf & "Set IDENTITY_INSERT [Company Event Details] Off", cnTpForms)
             With sqlCmdTPForms.Parameters

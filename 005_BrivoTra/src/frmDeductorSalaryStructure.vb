@@ -10,7 +10,7 @@ Imports System.Data.SqlClient
 Public Class frmDeductorSalaryStructure
 
     Dim blnFormLoadInProgress As Boolean
-    ' The tables that keep one float column per head: the saved salaries (built by patch 3) and the pay scale.
+    ' The tables that keep one float column per head: the saved salaries (built by UpdateDataBaseFrom830To831) and the pay scale.
     Dim strHeadTables() As String = New String() {"Monthly Salary Details", "Deductor Salray Detail"}
     ' The structure rows as they were loaded, to tell what a save changes.
     Dim dtLoadedHeads As New DataTable
@@ -234,7 +234,7 @@ Public Class frmDeductorSalaryStructure
             cmdColumn.Parameters.AddWithValue("@Table", strTable)
             cmdColumn.Parameters.AddWithValue("@Head", strHead)
             If cmdColumn.ExecuteScalar() Is Nothing Then
-                ' A closing bracket in the name is doubled, so the name stays one quoted identifier, as patch 3 does.
+                ' A closing bracket in the name is doubled, so the name stays one quoted identifier, as UpdateDataBaseFrom830To831 does.
                 cmdColumn = New SqlCommand("Alter Table [" & strTable & "] Add [" & Replace(strHead, "]", "]]") & "] [float] Null", cnTpForms)
                 cmdColumn.CommandTimeout = 0
                 cmdColumn.ExecuteNonQuery()
