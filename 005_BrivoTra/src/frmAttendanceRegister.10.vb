@@ -131,7 +131,7 @@ Partial Public Class frmAttendanceRegister
         If strMonthEnd = "Month End" Then
             dtFrom = DateSerial(intYear, intMonth, 1)
             dtTo = DateSerial(intYear, intMonth + 1, 0)
-        ElseIf MonthStartStatuas = 1 Then
+        ElseIf MonthStartStatuas = MonthStart.From_Cureent_Month Then
             dtFrom = DateSerial(intYear, intMonth, Val(strMonthStart))
             dtTo = DateSerial(intYear, intMonth + 1, Val(strMonthEnd))
         Else

@@ -146,7 +146,7 @@ Partial Public Class frmAttendanceRegister
 
             Dim intShiftRow As Integer = 0
             Dim intShifts As Integer = Math.Min(Val(dtShifts.Rows(0)("NoOfShift").ToString), dtShifts.Rows.Count)
-            If Val(dtShifts.Rows(0)("RotationType").ToString) = 2 Then
+            If Val(dtShifts.Rows(0)("RotationType").ToString) = ShiftRotationPattern.Shift_Datewise_Rotation Then
                 ' Shifts given by date ranges: the row whose range holds the day (an open end runs on).
                 For intIndex As Integer = 0 To dtShifts.Rows.Count - 1
                     If IsDate(dtShifts.Rows(intIndex)("FomDate")) AndAlso CDate(dtShifts.Rows(intIndex)("FomDate")).Date <= dtDay.Date _
