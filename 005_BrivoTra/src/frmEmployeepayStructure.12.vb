@@ -7,8 +7,7 @@ Partial Public Class frmEmployeepayStructure
     ''' from MAR, MAR gives 0 and APR 1. cboMonth lists the year's months after "All".
     ''' </summary>
     Private Function FindMonthIndex(ByVal strMonth As String) As Integer
-        Dim intMonth As Integer = cboMonth.Items.IndexOf(UCase(Strings.Left(Trim(strMonth), 3))) - 1
-        Return intMonth
+        Return cboMonth.Items.IndexOf(UCase(Strings.Left(Trim(strMonth), 3))) - 1
     End Function
 
     ''' <summary>

@@ -53,7 +53,6 @@ Partial Public Class frmEmployeepayStructure
     ''' </summary>
     Private Sub frmEmployeepayStructure_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim dtList As DataTable
-        Dim drAll As DataRow
         Try
             Me.Cursor = Cursors.WaitCursor
             blnFormLoading = True
