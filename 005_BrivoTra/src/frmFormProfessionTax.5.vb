@@ -356,14 +356,14 @@ Partial Public Class frmFormProfessionTax
             sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
             ' The row is stored with the branch exactly as typed, and later deletes match it
             ' case-insensitively.
-            sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = CStr(intDeductorAssesseeNo.ToString)
-            sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = CStr(Strings.Left(cboFY.Text, 4))
-            sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = CStr(cboMonths.Text)
-            sqlCmdTPForms.Parameters.Add("@AssesseeName", SqlDbType.NVarChar).Value = CStr(txtName.Text)
-            sqlCmdTPForms.Parameters.Add("@Address1", SqlDbType.NVarChar).Value = CStr(txtAddress1.Text)
-            sqlCmdTPForms.Parameters.Add("@Address2", SqlDbType.NVarChar).Value = CStr(txtAddress2.Text)
-            sqlCmdTPForms.Parameters.Add("@CertificateNo", SqlDbType.NVarChar).Value = CStr(txtProfessionTaxRegCertfctNo.Text)
-            sqlCmdTPForms.Parameters.Add("@BSTRCNO", SqlDbType.NVarChar).Value = CStr(txtBSTRCNO.Text)
+            sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = intDeductorAssesseeNo.ToString
+            sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+            sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
+            sqlCmdTPForms.Parameters.Add("@AssesseeName", SqlDbType.NVarChar).Value = txtName.Text
+            sqlCmdTPForms.Parameters.Add("@Address1", SqlDbType.NVarChar).Value = txtAddress1.Text
+            sqlCmdTPForms.Parameters.Add("@Address2", SqlDbType.NVarChar).Value = txtAddress2.Text
+            sqlCmdTPForms.Parameters.Add("@CertificateNo", SqlDbType.NVarChar).Value = txtProfessionTaxRegCertfctNo.Text
+            sqlCmdTPForms.Parameters.Add("@BSTRCNO", SqlDbType.NVarChar).Value = txtBSTRCNO.Text
             sqlCmdTPForms.Parameters.Add("@TaxAmount", SqlDbType.Float).Value = Val(txtTaxAmount.Text)
             sqlCmdTPForms.Parameters.Add("@InterestAmount", SqlDbType.Float).Value = Val(txtInterestAmount.Text)
             sqlCmdTPForms.Parameters.Add("@LessExcessTaxPaid", SqlDbType.Float).Value = Val(txtLessExcessPaid.Text)
@@ -383,17 +383,17 @@ Partial Public Class frmFormProfessionTax
             sqlCmdTPForms.Parameters.Add("@Emp7500", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(3, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 3).Text).ToString
             sqlCmdTPForms.Parameters.Add("@Emp10000", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(4, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 4).Text).ToString
             sqlCmdTPForms.Parameters.Add("@EmpGrtThn10000", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(5, 2).Text) - Val(sprEmployeeMonthly_Sheet1.Cells(12, 5).Text).ToString
-            sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = CStr(cboBranch.Text)
-            sqlCmdTPForms.Parameters.Add("@LocOfPTOff", SqlDbType.NVarChar).Value = CStr(CboLocPTtaxOff.Text)
-            sqlCmdTPForms.Parameters.Add("@GRN", SqlDbType.NVarChar).Value = CStr(txtGRN.Text)
-            sqlCmdTPForms.Parameters.Add("@TIN", SqlDbType.NVarChar).Value = CStr(txtTIN.Text)
+            sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = cboBranch.Text
+            sqlCmdTPForms.Parameters.Add("@LocOfPTOff", SqlDbType.NVarChar).Value = CboLocPTtaxOff.Text
+            sqlCmdTPForms.Parameters.Add("@GRN", SqlDbType.NVarChar).Value = txtGRN.Text
+            sqlCmdTPForms.Parameters.Add("@TIN", SqlDbType.NVarChar).Value = txtTIN.Text
             If chkEC.Checked Then
-                sqlCmdTPForms.Parameters.Add("@TypeOfPayment", SqlDbType.TinyInt).Value = CInt(1)
+                sqlCmdTPForms.Parameters.Add("@TypeOfPayment", SqlDbType.TinyInt).Value = 1
             Else
-                sqlCmdTPForms.Parameters.Add("@TypeOfPayment", SqlDbType.TinyInt).Value = CInt(0)
+                sqlCmdTPForms.Parameters.Add("@TypeOfPayment", SqlDbType.TinyInt).Value = 0
             End If
-            sqlCmdTPForms.Parameters.Add("@BankName", SqlDbType.NVarChar).Value = CStr(txtBankName.Text)
-            sqlCmdTPForms.Parameters.Add("@BranchName", SqlDbType.NVarChar).Value = CStr(txtBranchName.Text)
+            sqlCmdTPForms.Parameters.Add("@BankName", SqlDbType.NVarChar).Value = txtBankName.Text
+            sqlCmdTPForms.Parameters.Add("@BranchName", SqlDbType.NVarChar).Value = txtBranchName.Text
             sqlCmdTPForms.ExecuteNonQuery()
 
             'To store the sheet in the TaxesFromEmployement table
@@ -409,13 +409,13 @@ Partial Public Class frmFormProfessionTax
             For i As Integer = 0 To sprTaxesOnEmployments_Sheet1.NonEmptyRowCount - 2
                 StrSql = "Insert Into TaxesFromEmployements (AssesseeNo,FY,ReturnPeriod,NoOfEmployees,TaxDeducted,intRowID,Branch) Values (@AssesseeNo,@FY,@ReturnPeriod,@NoOfEmployees,@TaxDeducted,@intRowID,@Branch)"
                 sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-                sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = CStr(intDeductorAssesseeNo.ToString)
-                sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = CStr(Strings.Left(cboFY.Text, 4))
-                sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = CStr(cboMonths.Text)
+                sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = intDeductorAssesseeNo.ToString
+                sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+                sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
                 sqlCmdTPForms.Parameters.Add("@NoOfEmployees", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(i, 2).Text).ToString
                 sqlCmdTPForms.Parameters.Add("@TaxDeducted", SqlDbType.BigInt).Value = Val(sprTaxesOnEmployments_Sheet1.Cells(i, 3).Text).ToString
                 sqlCmdTPForms.Parameters.Add("@intRowID", SqlDbType.Int).Value = i.ToString
-                sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = CStr(cboBranch.Text)
+                sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = cboBranch.Text
                 sqlCmdTPForms.ExecuteNonQuery()
                 StrSql = Nothing : sqlCmdTPForms = Nothing
             Next
@@ -433,9 +433,9 @@ Partial Public Class frmFormProfessionTax
                 If i = 12 Then
                     StrSql = "Insert Into ProfTaxNoOfEmployees (AssesseeNo,FY,ReturnPeriod,Total2500,Total3500,Total5000,Total10000,TotalBeyond10000,intRowID,Branch)  Values (@AssesseeNo,@FY,@ReturnPeriod,@Total2500,@Total3500,@Total5000,@Total10000,@TotalBeyond10000,@intRowID,@Branch)"
                     sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-                    sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = CStr(intDeductorAssesseeNo.ToString)
-                    sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = CStr(Strings.Left(cboFY.Text, 4))
-                    sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = CStr(cboMonths.Text)
+                    sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = intDeductorAssesseeNo.ToString
+                    sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+                    sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
 
                     sqlCmdTPForms.Parameters.Add("@Total2500", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 0).Text).ToString
                     sqlCmdTPForms.Parameters.Add("@Total3500", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 1).Text).ToString
@@ -443,20 +443,20 @@ Partial Public Class frmFormProfessionTax
                     sqlCmdTPForms.Parameters.Add("@Total10000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 3).Text).ToString
                     sqlCmdTPForms.Parameters.Add("@TotalBeyond10000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 4).Text).ToString
                     sqlCmdTPForms.Parameters.Add("@intRowID", SqlDbType.Int).Value = i.ToString
-                    sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = CStr(cboBranch.Text)
+                    sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = cboBranch.Text
                 Else
                     StrSql = "Insert Into ProfTaxNoOfEmployees (AssesseeNo,FY,ReturnPeriod,DoNotExceed2500,DoNotExcedd2500To3500,DoNotExceed3500To5000,DoNotExceed5000To10000,DonotExceed10000,intRowID,Branch)  Values (@AssesseeNo,@FY,@ReturnPeriod,@DoNotExceed2500,@DoNotExcedd2500To3500,@DoNotExceed3500To5000,@DoNotExceed5000To10000,@DonotExceed10000,@intRowID,@Branch)"
                     sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
-                    sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = CStr(intDeductorAssesseeNo.ToString)
-                    sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = CStr(Strings.Left(cboFY.Text, 4))
-                    sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = CStr(cboMonths.Text)
+                    sqlCmdTPForms.Parameters.Add("@AssesseeNo", SqlDbType.BigInt).Value = intDeductorAssesseeNo.ToString
+                    sqlCmdTPForms.Parameters.Add("@FY", SqlDbType.NVarChar).Value = Strings.Left(cboFY.Text, 4)
+                    sqlCmdTPForms.Parameters.Add("@ReturnPeriod", SqlDbType.NVarChar).Value = cboMonths.Text
                     sqlCmdTPForms.Parameters.Add("@DoNotExceed2500", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 0).Text).ToString
                     sqlCmdTPForms.Parameters.Add("@DoNotExcedd2500To3500", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 1).Text).ToString
                     sqlCmdTPForms.Parameters.Add("@DoNotExceed3500To5000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 2).Text).ToString
                     sqlCmdTPForms.Parameters.Add("@DoNotExceed5000To10000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 3).Text).ToString
                     sqlCmdTPForms.Parameters.Add("@DonotExceed10000", SqlDbType.BigInt).Value = Val(sprEmployeeMonthly_Sheet1.Cells(i, 4).Text).ToString
                     sqlCmdTPForms.Parameters.Add("@intRowID", SqlDbType.Int).Value = i.ToString
-                    sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = CStr(cboBranch.Text)
+                    sqlCmdTPForms.Parameters.Add("@Branch", SqlDbType.NVarChar).Value = cboBranch.Text
                 End If
                 sqlCmdTPForms.ExecuteNonQuery()
                 StrSql = Nothing : sqlCmdTPForms = Nothing
