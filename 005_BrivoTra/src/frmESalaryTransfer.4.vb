@@ -10,7 +10,7 @@ Partial Public Class frmESalaryTransfer
 
         Dim sqlAdapter As New SqlDataAdapter
         Dim dsTable As New DataSet
-        Dim lgTotalAmount As Double
+        Dim dblTotalAmount As Double
         Dim objFolder As New FolderBrowserDialog
         On Error GoTo ErrHandler
         '   Clear spread and assign rows,columns
@@ -127,7 +127,7 @@ Partial Public Class frmESalaryTransfer
 
             strdetline = "0"
             strdetline = IIf(IsDBNull(dsTable.Tables(0).Rows(intindex)("SalaryPayable")) = True, 0, dsTable.Tables(0).Rows(intindex)("SalaryPayable"))
-            lgTotalAmount = lgTotalAmount + IIf(IsDBNull(dsTable.Tables(0).Rows(intindex)("SalaryPayable")) = True, 0, dsTable.Tables(0).Rows(intindex)("SalaryPayable"))
+            dblTotalAmount = dblTotalAmount + IIf(IsDBNull(dsTable.Tables(0).Rows(intindex)("SalaryPayable")) = True, 0, dsTable.Tables(0).Rows(intindex)("SalaryPayable"))
 
             sqlCmdTPForms = Nothing
 
@@ -170,7 +170,7 @@ Partial Public Class frmESalaryTransfer
         ' The header is finished only after the loop because its debit total is the sum of every
         ' credit line. Row 1 of the grid is the header row, so the total and remark go there.
         introwcount = 1
-        strdetline = lgTotalAmount.ToString
+        strdetline = dblTotalAmount.ToString
         strheader = strheader & strdetline
         strheader = strheader & Space(11 - Len(strdetline))
         sprEtransferFile_Sheet1.Cells(introwcount, 4).Text = strdetline

@@ -13,7 +13,7 @@ Partial Public Class frmESalaryTransfer
         On Error GoTo ErrHandler
         Dim objFolder As New FolderBrowserDialog
         Dim dsTable As New DataSet
-        Dim lgTotalAmount As Double = 0
+        Dim dblTotalAmount As Double = 0
         Dim strLines As String = ""
         Dim sheet As FarPoint.Win.Spread.SheetView = IIf(sprFile.Visible, sprFile_Sheet1, sprEtransferFile_Sheet1)
 
@@ -37,18 +37,18 @@ Partial Public Class frmESalaryTransfer
             Dim strAccount As String = drEmployee("AccountNo").ToString.Trim
             Dim dblAmount As Double = Val(drEmployee("SalaryPayable").ToString)
             Dim strName As String = Trim(Trim(drEmployee("FirstName").ToString & " " & drEmployee("MiddleName").ToString) & " " & drEmployee("LastName").ToString)
-            lgTotalAmount = lgTotalAmount + dblAmount
+            dblTotalAmount = dblTotalAmount + dblAmount
             strLines = strLines & strAccount & "|" & dblAmount.ToString & "|CR|" & strName & vbCrLf
             sheet.Cells(intIndex + 1, 0).Text = strAccount
             sheet.Cells(intIndex + 1, 1).Text = dblAmount.ToString
             sheet.Cells(intIndex + 1, 2).Text = strName
         Next
         sheet.Cells(0, 0).Text = strAcNo
-        sheet.Cells(0, 1).Text = lgTotalAmount.ToString
+        sheet.Cells(0, 1).Text = dblTotalAmount.ToString
         sheet.Cells(0, 2).Text = "Salary " & strSalPeriod
 
         FileOpen(1, strFileName, OpenMode.Output)
-        PrintLine(1, strAcNo & "|" & lgTotalAmount.ToString & "|DR|Salary " & strSalPeriod)
+        PrintLine(1, strAcNo & "|" & dblTotalAmount.ToString & "|DR|Salary " & strSalPeriod)
         Print(1, strLines)
         FileClose(1)
         lblFileName.Text = "Your Text file is created on - " & strFileName
