@@ -148,9 +148,9 @@ Line1:
 
         ' Each stored row goes to the sheet row whose slab label matches it; a row with no matching
         ' label goes to the sheet row of its position.
-        For dtRow As Integer = 0 To dt.Rows.Count - 1
-            drRow = dt.Rows(dtRow)
-            Dim iRow As Integer = dtRow
+        For intTableRow As Integer = 0 To dt.Rows.Count - 1
+            drRow = dt.Rows(intTableRow)
+            Dim iRow As Integer = intTableRow
             For r As Integer = 0 To 5
                 If sprComputation_Sheet1.Cells(r, 0).Text = drRow("Slab").ToString Then
                     iRow = r
@@ -169,7 +169,7 @@ Line1:
             sprComputation_Sheet1.Cells(iRow, 11).Text = IIf(IsDBNull(drRow("EmpDec")), "", drRow("EmpDec"))
             sprComputation_Sheet1.Cells(iRow, 12).Text = IIf(IsDBNull(drRow("EmpJan")), "", drRow("EmpJan"))
             sprComputation_Sheet1.Cells(iRow, 13).Text = IIf(IsDBNull(drRow("EmpFeb")), "", drRow("EmpFeb"))
-        Next dtRow
+        Next intTableRow
 
 ExitPath:
         Exit Sub
