@@ -160,7 +160,7 @@ Public Class frmForm1A
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        ' The declaration is the selected employee's member rows (patch 8 dropped the header table and keyed the rows by EmployeeID).
+        ' The declaration is the selected employee's member rows (the database patch from 9.4.0 dropped the header table and keyed the rows by EmployeeID).
         If cboEmpname.SelectedIndex = -1 Then Exit Sub
         StrSql = "DELETE dbo.[FormFamilyDeclaration_ESIC_Details] where EmployeeID=" & cboEmpname.Items(cboEmpname.SelectedIndex)("EmployeeID").ToString
         Dim cmd As New SqlCommand(StrSql, cnTpForms) : cmd.ExecuteScalar()
