@@ -80,8 +80,9 @@ Public Class frmFormO
     End Sub
 
     ''' <summary>
-    ''' Puts the defaults for the selected employee: employer details from frmOrganisationIndex,
-    ''' the employee's name and address, today's date; every other field is emptied.
+    ''' Puts the defaults for the selected employee: employer details and the place of appearing from
+    ''' frmOrganisationIndex, the employee's name as applicant, today's date as the seal date; every
+    ''' other field is emptied.
     ''' </summary>
     Private Sub ClearFields()
         cboApplicantIs.Text = ""

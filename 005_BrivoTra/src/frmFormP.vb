@@ -77,8 +77,8 @@ Public Class frmFormP
     End Sub
 
     ''' <summary>
-    ''' Puts the defaults for the selected employee: employer details from frmOrganisationIndex,
-    ''' the employee's name and address, today's date; every other field is emptied.
+    ''' Puts the defaults for the selected employee: the organisation's name and address from
+    ''' frmOrganisationIndex; every other field is emptied.
     ''' </summary>
     Private Sub ClearFields()
         txtName.Text = frmOrganisationIndex.txtFirstName.Text & Space(1) & frmOrganisationIndex.txtMiddleName.Text & Space(1) & frmOrganisationIndex.txtLastName.Text

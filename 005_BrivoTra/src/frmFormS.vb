@@ -78,7 +78,8 @@ Public Class frmFormS
 
     ''' <summary>
     ''' Puts the defaults for the selected employee: employer details from frmOrganisationIndex,
-    ''' the employee's name and address, today's date; every other field is emptied.
+    ''' "Shri" as the name prefix, today's date as the notice and seal date; every other field is
+    ''' emptied.
     ''' </summary>
     Private Sub ClearFields()
         cboNamePrefix1.Text = "Shri"
