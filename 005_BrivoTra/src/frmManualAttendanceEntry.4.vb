@@ -288,7 +288,7 @@ SaveError:
         Loop
 
         ' The same access rule as the day grid: read-only or no access locks the time columns.
-        If intAttendanceAccessStatus = 3 Or blnAttendanceReadOnly = True Then
+        If intAttendanceAccessStatus = UserAccessStatus.NotAuthorised Or blnAttendanceReadOnly = True Then
             sprEmpAttendance_Sheet1.Columns(10).Locked = True
             sprEmpAttendance_Sheet1.Columns(11).Locked = True
         End If

@@ -26,17 +26,17 @@ Partial Public Class frmTaxProMainForm
             Return False
         End If
         If UCase(frmOrganisationIndex.strAccessUserLevel) = "ADMIN" Then
-            AccessStatus = 1
+            AccessStatus = UserAccessStatus.FullAccess
         ElseIf frmOrganisationIndex.UserPermissions.Tables(0).Select("Securables=" & Convert.ToInt64(intSecurable).ToString).Length = 0 Then
-            AccessStatus = 3
+            AccessStatus = UserAccessStatus.NotAuthorised
         ElseIf frmOrganisationIndex.UserPermissions.Tables(0).Select("Securables=" & Convert.ToInt64(intSecurable).ToString)(0)("ReadWrite") = True Then
-            AccessStatus = 1
+            AccessStatus = UserAccessStatus.FullAccess
             blnReadOnly = False
         Else
-            AccessStatus = 2
+            AccessStatus = UserAccessStatus.ReadOnly
             blnReadOnly = True
         End If
-        If blnAdminLevel = False And AccessStatus = 3 Then
+        If blnAdminLevel = False And AccessStatus = UserAccessStatus.NotAuthorised Then
             MsgBox("You are not authorised user. Contact your administrator.", MsgBoxStyle.Information)
             Return False
         End If
