@@ -492,7 +492,7 @@ PC:
     Private Sub chkEmployeeJoinedRange_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEmployeeJoinedRange.CheckedChanged
         mskFromDate.Enabled = chkEmployeeJoinedRange.Checked
         mskToDate.Enabled = chkEmployeeJoinedRange.Checked
-        If filterPanel.Visible And (CStr(ChildTag) = CStr(EmployeesJoinedBetweenThePeriodToolStripMenuItem1.Tag) Or CStr(ChildTag) = CStr(EmployeesLeftBetweenThePeriodToolStripMenuItem1.Tag)) Then
+        If filterPanel.Visible And (ChildTag = CStr(EmployeesJoinedBetweenThePeriodToolStripMenuItem1.Tag) Or ChildTag = CStr(EmployeesLeftBetweenThePeriodToolStripMenuItem1.Tag)) Then
             If Not chkEmployeeJoinedRange.Checked Or (IsDate(mskFromDate.Text) And IsDate(mskToDate.Text)) Then FilterEmployee()
         End If
     End Sub
@@ -891,9 +891,9 @@ PC:
         If Trim(ChildTag & "") = "" Then Exit Sub
         If (cboMonth.Visible And cboMonth.SelectedIndex <> -1) Or (cboEmp_Ded_Purchaser.Visible And cboEmp_Ded_Purchaser.SelectedIndex <> -1) Then
             RefreshFilteredReport(sender, e)
-        ElseIf CStr(ParentTag) = CStr(TransferDetailsToolStripMenuItem.Tag) Then
+        ElseIf ParentTag = CStr(TransferDetailsToolStripMenuItem.Tag) Then
             LoadTransferLogs()
-        ElseIf CStr(ParentTag) = CStr(ToolStripDropDownButton1.Tag) Then
+        ElseIf ParentTag = CStr(ToolStripDropDownButton1.Tag) Then
             FilterEmployee()
         End If
     End Sub
