@@ -11,7 +11,7 @@ Partial Public Class frmLeaveManagement
         InitializeComponent()
         MdiParent = frmTaxProMainForm
         ' The form sees F5 (Save) first wherever the focus stands, as the payment structure screen sees its F keys;
-        ' without this its KeyDown below never saw it.
+        ' without this its KeyDown below does not see it.
         KeyPreview = True
     End Sub
 

@@ -85,8 +85,7 @@ L1:
 
         'Authorised Signature Save
         If picSignature.BackgroundImage IsNot Nothing Then
-            ' The picture's bytes for the AuthorisedSignature column, written to memory: saved to a
-            ' file in the program folder, the picture went where reading it back did not look here.
+            ' The picture's bytes for the AuthorisedSignature column, written to memory.
             Dim msSignature As New System.IO.MemoryStream
             picSignature.BackgroundImage.Save(msSignature, System.Drawing.Imaging.ImageFormat.Png)
             bytAuthSig = msSignature.ToArray()
