@@ -170,12 +170,12 @@ Partial Public Class frmManualAttendanceEntry
         ' otherwise 2 (read only).
         If UCase(strAccessUserLevel) <> "ADMIN" Then
             If Permissions.Tables(0).Select("Securables=" & Convert.ToInt64(clsEnterPrize_TDS.Securables.Attendance_Entry).ToString).Length = 0 Then
-                intAttendanceAccessStatus = 3
+                intAttendanceAccessStatus = UserAccessStatus.NotAuthorised
             ElseIf Permissions.Tables(0).Select("Securables=" & Convert.ToInt64(clsEnterPrize_TDS.Securables.Attendance_Entry).ToString)(0).Item("ReadWrite") = True Then
-                intAttendanceAccessStatus = 1
+                intAttendanceAccessStatus = UserAccessStatus.FullAccess
                 blnAttendanceReadOnly = False
             Else
-                intAttendanceAccessStatus = 2
+                intAttendanceAccessStatus = UserAccessStatus.ReadOnly
                 blnAttendanceReadOnly = True
             End If
         End If
@@ -366,7 +366,7 @@ L1:
 
         ' Status 3 leaves blnAttendanceReadOnly False, so both tests are needed to lock the edit
         ' columns. An admin keeps status 0 and is never locked here.
-        If intAttendanceAccessStatus = 3 Or blnAttendanceReadOnly = True Then
+        If intAttendanceAccessStatus = UserAccessStatus.NotAuthorised Or blnAttendanceReadOnly = True Then
             sprAttendanceEntry_Sheet1.Columns(8).Locked = True
             sprAttendanceEntry_Sheet1.Columns(9).Locked = True
         End If
