@@ -1,4 +1,4 @@
-''' <summary>Slips of the ESIC forms (issue 33): the challan's employer code.</summary>
+''' <summary>Slips of the ESIC forms: the challan's employer code.</summary>
 <Collection("Program")>
 Public Class EsicSlipTests
     Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm

@@ -1,4 +1,4 @@
-''' <summary>The payroll screens of issue 27: payslip settings, the bank e-transfer file, the old PF e-return, the ESIC
+''' <summary>The payroll screens: payslip settings, the bank e-transfer file, the old PF e-return, the ESIC
 ''' challan and the TDS grids, each opened as the program opens it, with an organisation picked.</summary>
 <Collection("Program")>
 Public Class PayrollScreenTests

@@ -1,4 +1,4 @@
-''' <summary>Slips of the PF forms (issue 33): the challan's A/c 1 total, Form 6A's remittance columns, Form 10's code.</summary>
+''' <summary>Slips of the PF forms: the challan's A/c 1 total, Form 6A's remittance columns, Form 10's code.</summary>
 <Collection("Program")>
 Public Class PfSlipTests
     Private ReadOnly Main As BrivoTra.frmTaxProMainForm = BrivoTra.My.MyProject.Forms.frmTaxProMainForm

@@ -103,7 +103,7 @@ Public Class MisReportNewButtonTests
 
     <Fact>
     Public Sub DesignationWiseListEndsAtItsTotalRow()
-        ' The "Father's Name" column no longer breaks the filter for its saved layout, so the list is cut to its rows.
+        ' The "Father's Name" column does not break the filter for its saved layout, so the list is cut to its rows.
         Dim f = DesignationWise()
         Dim sh = f.sprReport_Sheet1
         Assert.Equal("DesignationWise Employee Report", f.lblHeading.Text)
