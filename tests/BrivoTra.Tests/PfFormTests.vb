@@ -238,7 +238,7 @@ Public Class PfFormTests
         f.sprEPFNominee_Sheet1.SetActiveCell(0, 0)
         Dim m = Message.Create(f.sprEPFNominee.Handle, &H7B, f.sprEPFNominee.Handle, New IntPtr(-1)) ' a right click: WM_CONTEXTMENU
         GetType(Control).GetMethod("WmContextMenu", Flags).Invoke(f.sprEPFNominee, {m})
-        Assert.Contains("Do you want to delete the selected row. ?", Answering(Sub() f.mnuDeleteRows.PerformClick())) ' answered Yes
+        Assert.Contains("Do you want to delete the selected row. ?", Answering(Sub() f.mnuDeleteRows.PerformClick())) ' closed, not answered No
         f.btnSave.PerformClick()
         Assert.Equal("Kiran", Scalar("Select NomineeName From [Employee EPF Details] Where EmployeeID=1"))
         Assert.Equal(1, CInt(Scalar("Select Count(*) From [Employee EPF Details] Where EmployeeID=1")))
