@@ -58,7 +58,7 @@ Public Class RegistersDeletionAndMailTests
 
     <Fact>
     Public Sub EarlyLateReportMailsEachEmployeeHisOwnCount()
-        Dim pickup = Path.Combine(Path.GetTempPath(), "h39b-outlook-" & Guid.NewGuid().ToString("N"))
+        Dim pickup = Path.Combine(Path.GetTempPath(), "tst-outlook-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("OUTLOOK_PICKUP_DIR", pickup)
         Environment.SetEnvironmentVariable("OUTLOOK_ACCOUNTS", "pay@acme.example")
         Try

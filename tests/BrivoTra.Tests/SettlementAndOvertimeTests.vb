@@ -24,7 +24,7 @@ Public Class SettlementAndOvertimeTests
 
     ''' <summary>Presses an Export button and answers its Save As dialog with a new file; the workbook written.</summary>
     Public Shared Function Export(button As Button) As HSSFWorkbook
-        Dim file = Path.Combine(Path.GetTempPath(), "h11-" & Guid.NewGuid().ToString("N") & ".xls")
+        Dim file = Path.Combine(Path.GetTempPath(), "tst-" & Guid.NewGuid().ToString("N") & ".xls")
         Dim said = Answering(Sub() button.PerformClick(),
                              Sub(d)
                                  Dim owner = d.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d)
@@ -184,7 +184,7 @@ Public Class SettlementAndOvertimeTests
 
     ''' <summary>The report's content as the report stand-in writes it out as text.</summary>
     Public Shared Function CrystalText(report As CrystalDecisions.CrystalReports.Engine.ReportDocument) As String
-        Dim file = Path.Combine(Path.GetTempPath(), "h11-" & Guid.NewGuid().ToString("N") & ".txt")
+        Dim file = Path.Combine(Path.GetTempPath(), "tst-" & Guid.NewGuid().ToString("N") & ".txt")
         report.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.Text, file)
         Dim text = System.IO.File.ReadAllText(file)
         System.IO.File.Delete(file)
