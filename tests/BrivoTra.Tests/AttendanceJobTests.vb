@@ -41,11 +41,11 @@ Public Class AttendanceJobTests
 
     <Fact>
     Public Sub ApprovedLeaveRequestIsGrantedAndTheEmployeeIsToldAndAMessageNeedsAText()
-        Dim may = CInt(FY())
+        Dim year = CInt(FY())
         Exec("Delete From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Delete From [LeaveManagement] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Insert Into [Employee Request](DeductorAssesseeNo,EmployeeID,RequestTypeID,LeaveType,NoOfDay,DateFrom,DateTo,RequestDate) Values(@p0,602,1,'Sick Leave',2,@p1,@p2,@p3)",
-             AssesseeNo, New Date(may, 5, 11), New Date(may, 5, 12), New Date(may, 5, 10))
+             AssesseeNo, New Date(year, 5, 11), New Date(year, 5, 12), New Date(year, 5, 10))
         RunMenu("RequestApprovalToolStripMenuItem1_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
         Answering(Sub() f.cboMonth.Text = "MAY")
@@ -69,11 +69,11 @@ Public Class AttendanceJobTests
 
     ''' <summary>The approval list of May with one request of 608 (type 1 leave or 2 unpaid) from 13 to 14 May.</summary>
     Private Shared Function RequestOf608(type As Integer, Optional status As Object = Nothing) As frmRequestApproval
-        Dim may = CInt(FY())
+        Dim year = CInt(FY())
         Exec("Delete From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Delete From [LeaveManagement] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Insert Into [Employee Request](DeductorAssesseeNo,EmployeeID,RequestTypeID,LeaveType,NoOfDay,DateFrom,DateTo,RequestDate,ApproveStatus) Values(@p0,608,@p1,'Sick Leave',2,@p2,@p3,@p4,@p5)",
-             AssesseeNo, type, New Date(may, 5, 13), New Date(may, 5, 14), New Date(may, 5, 10), If(status, DBNull.Value))
+             AssesseeNo, type, New Date(year, 5, 13), New Date(year, 5, 14), New Date(year, 5, 10), If(status, DBNull.Value))
         RunMenu("RequestApprovalToolStripMenuItem1_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
         Answering(Sub() f.cboMonth.Text = "MAY")

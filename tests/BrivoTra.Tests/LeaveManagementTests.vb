@@ -47,10 +47,10 @@ Public Class LeaveManagementTests
         Dim register = Global.BrivoTra.My.MyProject.Forms.frmManualAttendanceRegister
         Answering(Sub() register.cboMonth.Text = "JUL")
         Answering(Sub() register.cboMonth.Text = "AUG")
-        Dim rows = register.sprMonthlyRegister_Sheet1
-        Dim row = Enumerable.Range(0, rows.RowCount).First(Function(r) rows.Cells(r, 0).Text = "603")
-        Assert.Equal({"PL", "PL"}, {rows.Cells(row, 7).Text, rows.Cells(row, 8).Text})
-        Assert.NotEqual("PL", rows.Cells(row, 9).Text)
+        Dim registerSheet = register.sprMonthlyRegister_Sheet1
+        Dim row = Enumerable.Range(0, registerSheet.RowCount).First(Function(r) registerSheet.Cells(r, 0).Text = "603")
+        Assert.Equal({"PL", "PL"}, {registerSheet.Cells(row, 7).Text, registerSheet.Cells(row, 8).Text})
+        Assert.NotEqual("PL", registerSheet.Cells(row, 9).Text)
     End Sub
 
     <Fact>

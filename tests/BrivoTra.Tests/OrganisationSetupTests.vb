@@ -37,9 +37,9 @@ Public Class OrganisationSetupTests
         pf.mskESICRegDate.Text = "01/05/2020"
         pf.txtESICEmployeeContributionRate.Text = "0.75"
         Assert.Empty(Answering(Sub() pf.btnSave.PerformClick()))
-        Dim no = BrivoTra.TPFormMain.intDeductorAssesseeNo
-        Assert.Equal("MHBAN0012345|A1|01/04/2020|10", Scalar("Select CodeNo + '|' + GroupCode + '|' + PFRegistrationDate + '|' + Convert(nvarchar, PFContributionRate) From [Deductor PF Details] Where DeductorAssesseeNo=@p0 And PFState Is Null", no))
-        Assert.Equal(0.75, CDbl(Scalar("Select ESICEmployeeContributionRate From [Establishment ESIC Details] Where DeductorAssesseeNo=@p0 And ESICState Is Null", no)))
+        Dim assesseeNo = BrivoTra.TPFormMain.intDeductorAssesseeNo
+        Assert.Equal("MHBAN0012345|A1|01/04/2020|10", Scalar("Select CodeNo + '|' + GroupCode + '|' + PFRegistrationDate + '|' + Convert(nvarchar, PFContributionRate) From [Deductor PF Details] Where DeductorAssesseeNo=@p0 And PFState Is Null", assesseeNo))
+        Assert.Equal(0.75, CDbl(Scalar("Select ESICEmployeeContributionRate From [Establishment ESIC Details] Where DeductorAssesseeNo=@p0 And ESICState Is Null", assesseeNo)))
 
         Answering(Sub() Main.MonthlyChallanToolStripMenuItem1.PerformClick())
         Dim challan = BrivoTra.My.MyProject.Forms.frmChallanForEmployeePF

@@ -54,13 +54,13 @@ Public Class PfTests
         Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1)", FormsOrg.AssesseeNo)
         Main.PFKYCDetails.PerformClick()
         Dim f = BrivoTra.My.MyProject.Forms.frmPFUAN
-        Dim row = f.sprKYC_Sheet1
-        Assert.Equal(1, row.RowCount)
+        Dim sheet = f.sprKYC_Sheet1
+        Assert.Equal(1, sheet.RowCount)
         For Each bad In {({"10012345678", "", ""}), ({"", "12345678901A", ""}), ({"", "", "ABCDE1234"})}
-            row.Cells(0, 2).Text = bad(0) : row.Cells(0, 3).Text = bad(1) : row.Cells(0, 5).Text = bad(2)
+            sheet.Cells(0, 2).Text = bad(0) : sheet.Cells(0, 3).Text = bad(1) : sheet.Cells(0, 5).Text = bad(2)
             Assert.DoesNotContain("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
         Next
-        row.Cells(0, 2).Text = "100123456789" : row.Cells(0, 3).Text = "123456789012" : row.Cells(0, 5).Text = "abcde1234f"
+        sheet.Cells(0, 2).Text = "100123456789" : sheet.Cells(0, 3).Text = "123456789012" : sheet.Cells(0, 5).Text = "abcde1234f"
         Assert.Contains("Data Saved", Answering(Sub() f.btnSave.PerformClick()))
         Assert.Equal("100123456789", Scalar("Select UAN From [EmployeeInfo] Where EmployeeId=1"))
         Assert.Equal("ABCDE1234F", Scalar("Select PAN From [EmployeeInfo] Where EmployeeId=1"))

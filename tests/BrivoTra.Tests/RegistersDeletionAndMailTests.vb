@@ -95,12 +95,12 @@ Public Class RegistersDeletionAndMailTests
         Dim org = OrganisationTests.Org
         OrganisationTests.AddOrganisation("Alpha")
         OrganisationTests.AddOrganisation("Beta")
-        Dim no = CInt(Scalar("Select AssesseeNo From [DeductorInfo] Where FirstName='Beta'"))
+        Dim deleted = CInt(Scalar("Select AssesseeNo From [DeductorInfo] Where FirstName='Beta'"))
         Dim kept = CInt(Scalar("Select AssesseeNo From [DeductorInfo] Where FirstName='Alpha'"))
-        Exec("Insert Into [Deductor Option Details](DeductorAssesseeNo,City) Values(@p0,'Pune')", no)
-        Exec("Insert Into [RecruitementAgencyDetails](DeductorAssesseeNo,RGroup,Name) Values(@p0,'Agency','Coastal Labour Co')", no)
+        Exec("Insert Into [Deductor Option Details](DeductorAssesseeNo,City) Values(@p0,'Pune')", deleted)
+        Exec("Insert Into [RecruitementAgencyDetails](DeductorAssesseeNo,RGroup,Name) Values(@p0,'Agency','Coastal Labour Co')", deleted)
         ' The work statuses, PT challans and Form 24G spell their key columns otherwise; Alpha's rows stay.
-        For Each o In {no, kept}
+        For Each o In {deleted, kept}
             Dim id = CInt(Scalar("Select DeductorId From [DeductorInfo] Where AssesseeNo=@p0", o))
             Exec("Insert Into [Working Status](DedeductorAssesseeNo,DeducteeStatus,Status,Color) Values(@p0,0,'On Leave',0)", o)
             Exec("Insert Into [PTChallanDetails](AssesseNo,FY,ChalanNo) Values(@p0,@p1,'C1')", o, FY())
@@ -110,11 +110,11 @@ Public Class RegistersDeletionAndMailTests
         Dim delete = GetType(frmOrganisationIndex).GetMethod("PictureBox8_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Answering(Sub() delete.Invoke(org, {org, EventArgs.Empty}), answer:="Yes")
         OrganisationTests.AddOrganisation("Epsilon Traders")
-        Assert.Equal(no, CInt(Scalar("Select AssesseeNo From [DeductorInfo] Where FirstName='Epsilon Traders'")))
-        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Deductor Option Details] Where DeductorAssesseeNo=@p0", no)))
-        Assert.Equal(0, CInt(Scalar("Select Count(*) From [RecruitementAgencyDetails] Where DeductorAssesseeNo=@p0", no)))
+        Assert.Equal(deleted, CInt(Scalar("Select AssesseeNo From [DeductorInfo] Where FirstName='Epsilon Traders'")))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Deductor Option Details] Where DeductorAssesseeNo=@p0", deleted)))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) From [RecruitementAgencyDetails] Where DeductorAssesseeNo=@p0", deleted)))
         For Each t In {"[Working Status] Where DedeductorAssesseeNo", "[PTChallanDetails] Where AssesseNo", "[Form24G] Where AssesseNo"}
-            Assert.Equal({0, 1}, {no, kept}.Select(Function(o) CInt(Scalar("Select Count(*) From " & t & "=@p0", o))))
+            Assert.Equal({0, 1}, {deleted, kept}.Select(Function(o) CInt(Scalar("Select Count(*) From " & t & "=@p0", o))))
         Next
     End Sub
 End Class

@@ -85,14 +85,14 @@ Public Class ShiftRotationTests
 
     <Fact>
     Public Sub WithNoOrganisationPickedTheMenuSaysSoAndPutsTheCursorBack()
-        Dim no = BrivoTra.TPFormMain.intDeductorAssesseeNo
+        Dim assesseeNo = BrivoTra.TPFormMain.intDeductorAssesseeNo
         BrivoTra.My.MyProject.Forms.frmOrganisationIndex.blnWorkInitialised = False
         BrivoTra.TPFormMain.intDeductorAssesseeNo = 0
         Try
             Assert.Equal({"Please select the Organisation."}, RunMenu("ShiftRotattionCOntrolToolStripMenuItem_Click"))
             Assert.Equal(Cursors.Default, BrivoTra.My.MyProject.Forms.frmTaxProMainForm.Cursor)
         Finally
-            BrivoTra.TPFormMain.intDeductorAssesseeNo = no
+            BrivoTra.TPFormMain.intDeductorAssesseeNo = assesseeNo
         End Try
     End Sub
 End Class

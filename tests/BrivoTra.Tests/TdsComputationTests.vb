@@ -35,8 +35,8 @@ Public Class TdsComputationTests
         formula.Columns.Add("PercentContribution", GetType(Double))
         formula.Columns.Add("FormulaDate", GetType(Date))
         formula.Rows.Add("Special", "Pune", "500", "", 0, New Date(2000, 4, 1)) ' Pune's only
-        Dim all = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        DirectCast(f.GetType().GetField("dsFormula", all).GetValue(f), DataSet).Tables.Add(formula)
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        DirectCast(f.GetType().GetField("dsFormula", flags).GetValue(f), DataSet).Tables.Add(formula)
         Dim features = BrivoTra.TPFormMain.FeaturesCollection.Tables(0)
         Dim feature = features.NewRow()
         feature("FeatureID") = BrivoTra.TPFormMain.EncryptString("2") ' formulae defined by branch
@@ -45,7 +45,7 @@ Public Class TdsComputationTests
             Dim culture = Threading.Thread.CurrentThread.CurrentCulture, year = FY() & "-" & (CInt(FY()) + 1), result As Object = Nothing
             Dim run = Threading.Tasks.Task.Run(Sub()
                                                    Threading.Thread.CurrentThread.CurrentCulture = culture
-                                                   result = f.GetType().GetMethod("ComputeAllowanceSlab", all).Invoke(f, {"1000   +   Special", 0, 1L, 0, year, "Mumbai", 0, "", "", 0.0, 30.0})
+                                                   result = f.GetType().GetMethod("ComputeAllowanceSlab", flags).Invoke(f, {"1000   +   Special", 0, 1L, 0, year, "Mumbai", 0, "", "", 0.0, 30.0})
                                                End Sub)
             Assert.True(run.Wait(20000), "the formula is still being worked out")
             Assert.Equal(1000.0, CDbl(result))

@@ -27,12 +27,12 @@ Public Class TransferAndDeleteTests
     <Fact>
     Public Sub TransferredPunchesAreSavedWithTheirDatesAndASecondTransferReplacesThem()
         TwoEmployees()
-        Dim org = TPFormMain.intDeductorAssesseeNo
+        Dim assesseeNo = TPFormMain.intDeductorAssesseeNo
         ' One shift given to both from April 2024, as the shift and rotation screens save it.
-        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',1,'General','G',@p1,@p2)", org, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
-        Exec("Insert Into [RotationMaster](DeductorAssesseeNo,RotationID,PatternName,RotationType,RotationPeriod,NoOfShift) Values(@p0,1,'General',1,0,1)", org)
-        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,SrNo) Values(@p0,1,'',1,1)", org)
-        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,1,1,@p1,1),(@p0,2,1,@p1,1)", org, #4/1/2024#)
+        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',1,'General','G',@p1,@p2)", assesseeNo, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
+        Exec("Insert Into [RotationMaster](DeductorAssesseeNo,RotationID,PatternName,RotationType,RotationPeriod,NoOfShift) Values(@p0,1,'General',1,0,1)", assesseeNo)
+        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,SrNo) Values(@p0,1,'',1,1)", assesseeNo)
+        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,1,1,@p1,1),(@p0,2,1,@p1,1)", assesseeNo, #4/1/2024#)
         Dim device = Path.Combine(Path.GetTempPath(), "device-punches.txt")
         File.WriteAllLines(device, {"101,2025-05-12 09:00", "102,2025-05-12 09:05", "101,2025-05-12 18:00", "102,2025-05-12 17:55",
                                     "101,2025-05-13 09:02", "102,2025-05-13 08:58", "101,2025-05-13 18:01", "102,2025-05-13 18:03"})
@@ -57,12 +57,12 @@ Public Class TransferAndDeleteTests
     <Fact>
     Public Sub DeleteAllEmployeesLeavesNoRowOfThem()
         TwoEmployees()
-        Dim org = TPFormMain.intDeductorAssesseeNo
+        Dim assesseeNo = TPFormMain.intDeductorAssesseeNo
         ' Rows of theirs in tables that each batch of the delete picks through [EmployeeInfo], named before and after it.
         Exec("Insert Into [SalDetail](AssesseeNo,AY) Select AssesseeNo,'2025' From [EmployeeInfo]")
         Exec("Insert Into [Employee TDS Computation Details](EmployeeAssesseeNo,FY) Select AssesseeNo,'2025' From [EmployeeInfo]")
-        Exec("Insert Into [Employee Attached Documents](DeductorAssesseeNo,EmployeeID,DocName) Select @p0,EmployeeID,'offer.txt' From [EmployeeInfo]", org)
-        Exec("Insert Into [LeaveManagement](DeductorAssesseeNo,EmployeeID,LeaveType,LeaveDays) Select @p0,EmployeeID,'Sick Leave',1 From [EmployeeInfo]", org)
+        Exec("Insert Into [Employee Attached Documents](DeductorAssesseeNo,EmployeeID,DocName) Select @p0,EmployeeID,'offer.txt' From [EmployeeInfo]", assesseeNo)
+        Exec("Insert Into [LeaveManagement](DeductorAssesseeNo,EmployeeID,LeaveType,LeaveDays) Select @p0,EmployeeID,'Sick Leave',1 From [EmployeeInfo]", assesseeNo)
         Dim deleteAll = GetType(frmEmployeeIndex).GetMethod("DeleteAllEmployeesToolStripMenuItem_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Assert.Single(Answering(Sub() deleteAll.Invoke(Emp, {Emp, EventArgs.Empty}), answer:="Yes"))
         For Each table In {"EmployeeInfo", "SalDetail", "Employee TDS Computation Details", "Employee Attached Documents", "LeaveManagement"}
