@@ -90,8 +90,7 @@ Public Class AttendanceJobTests
         Dim f = RequestOf608(1)
         Exec("Insert Into [LeaveManagement](DeductorAssesseeNo,FY,EmployeeID,LeaveType,LeaveDays,FromDate,ToDate,LeaveStatus) Values(@p0,@p1,608,'Sick Leave',3,@p2,@p3,1)",
              AssesseeNo, FY(), New Date(CInt(FY()), 5, 11), New Date(CInt(FY()), 5, 13)) ' 11 to 13 May granted before
-        Dim said = Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
-        Assert.Contains(said, Function(m) m.Contains("has already taken the leave(s)"))
+        Assert.Contains(Raise(f, "mnuApproveRequest_Click", EventArgs.Empty), Function(m) m.Contains("has already taken the leave(s)"))
         Assert.Equal(1, Granted())
     End Sub
 
@@ -236,8 +235,7 @@ Public Class MusterRollTests
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [Spread Settings] Where DeductorAssesseeNo=@p0 And SpreadName='sprMasterCumWagReg'", FormsOrg.AssesseeNo)))
         ' The month's saved register is deleted once the question is answered yes.
         Exec("Insert Into [MRCWREmlpoyeeDetails](EmployeeID,DeductorAssesseeNo,Month,FY,FullNameOfEmp) Values(1,@p0,@p1,@p2,'Emp1 Rao')", FormsOrg.AssesseeNo, f.cboMonth.Text, year)
-        Dim said = Press(f.btnDelete)
-        Assert.Contains(said, Function(m) m.StartsWith("Are you sure you want to delete the saved Muster Roll cum Wages Register of "))
+        Assert.Contains(Press(f.btnDelete), Function(m) m.StartsWith("Are you sure you want to delete the saved Muster Roll cum Wages Register of "))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [MRCWREmlpoyeeDetails] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo)))
     End Sub
 End Class

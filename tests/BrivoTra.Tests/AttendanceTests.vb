@@ -19,8 +19,7 @@ Public Class AttendanceTests
         f.sprHolidayList_Sheet1.Cells(0, 0).Text = "Republic Day"
         f.sprHolidayList_Sheet1.Cells(0, 1).Text = "26/01/" & (CInt(FY()) + 1)
         f.sprHolidayList_Sheet1.Cells(0, 3).Value = True
-        Dim said = Press(f.btnSave)
-        Assert.Contains("Holiday list saved.", said)
+        Assert.Contains("Holiday list saved.", Press(f.btnSave))
         Assert.Equal(New Date(CInt(FY()) + 1, 1, 26), CDate(Scalar("Select HDate From [HoliDayMaster] Where DeductorAssesseeNo=@p0 And FY=@p1 And HName='Republic Day'", AssesseeNo, FY())))
         Assert.True(CBool(Scalar("Select HApplicable From [HoliDayPattern] Where DeductorAssesseeNo=@p0 And HDay='Republic Day'", AssesseeNo)))
         Assert.Equal("Republic Day", f.sprHolidayList_Sheet1.Cells(0, 0).Text)
@@ -110,10 +109,9 @@ Public Class AttendanceTests
         sheet.Cells(0, 0).Text = "General"
         sheet.Cells(0, 1).Text = "G"
         sheet.Cells(0, 4).Text = "09:00"
-        Dim said = Press(f.btnSave)
-        Assert.Contains(said, Function(m) m.StartsWith("Improper shift details in Row No.1"))
+        Assert.Contains(Press(f.btnSave), Function(m) m.StartsWith("Improper shift details in Row No.1"))
         sheet.Cells(0, 5).Text = "18:00"
-        said = Press(f.btnSave)
+        Press(f.btnSave)
         Assert.Equal("G", Scalar("Select ShiftCode From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftName='General'", AssesseeNo))
     End Sub
 End Class

@@ -168,8 +168,7 @@ Public Class GratuityTests
         For Each item In forms
             item.Item1.PerformClick()
             Dim f As Form = item.Item2.Invoke()
-            Dim establishment = f.Controls.Find("txtEstablishmentName", True)(0)
-            establishment.Text = "Acme Works Unit 2"
+            f.Controls.Find("txtEstablishmentName", True)(0).Text = "Acme Works Unit 2"
             Assert.Contains("Data Saved", Answering(Sub() DirectCast(f.Controls.Find("btnSave", True)(0), Button).PerformClick()))
             f.Close()
 

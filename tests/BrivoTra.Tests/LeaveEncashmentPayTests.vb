@@ -52,8 +52,7 @@ Public Class LeaveEncashmentPayTests
         Dim cl = Enumerable.Range(field("intPaidLeavesbalanceColumn"), field("intPaidLeaveColumn") - field("intPaidLeavesbalanceColumn")).First(Function(c) att.ColumnHeader.Cells(1, c).Text = "CL")
         Dim ravi = Enumerable.Range(0, att.RowCount).First(Function(r) att.Cells(r, 1).Text.StartsWith("Ravi"))
         att.Cells(ravi, cl).Text = "1"
-        Dim said = Answering(Sub() Org.Raise(f, "sprAttaindenceReg_EditChange", New EditorNotifyEventArgs(ravi, cl)))
-        Assert.Equal({"Maximum Leaves can be utilised are 0"}, said)
+        Assert.Equal({"Maximum Leaves can be utilised are 0"}, Answering(Sub() Org.Raise(f, "sprAttaindenceReg_EditChange", New EditorNotifyEventArgs(ravi, cl))))
         Assert.Equal(0.0, Val(att.Cells(ravi, cl).Text))
         Answering(Sub() f.Close())
     End Sub

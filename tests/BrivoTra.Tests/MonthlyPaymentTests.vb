@@ -73,8 +73,7 @@ Public Class MonthlyPaymentTests
         index.varRUSDA = BrivoTra.frmOrganisationIndex.RUSDA.Show_R
         Try
             Dim delete = f.GetType().GetMethod("btnDelete_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-            Dim said = Answering(Sub() delete.Invoke(f, {f.btnDelete, EventArgs.Empty}), answer:="Yes")
-            Assert.Contains(said, Function(m) m.StartsWith("This will delete the Attendance & Payment details of all Employees for APR"))
+            Assert.Contains(Answering(Sub() delete.Invoke(f, {f.btnDelete, EventArgs.Empty}), answer:="Yes"), Function(m) m.StartsWith("This will delete the Attendance & Payment details of all Employees for APR"))
         Finally
             index.varRUSDA = shown
         End Try

@@ -10,8 +10,7 @@ Public Class PayStructureTests
         Dim year = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
         Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf,WeekStartFrom,WeekEndAt) Values (@p0,@p1,'APR','01','Month End','1','Monday','Sunday')", FormsOrg.AssesseeNo, year)
         Exec("Insert Into [Deductor Salary Structure](AssesseeNo,DeductorId,FinancialYear,SalaryDetails) Values(@p0,@p1,@p2,'Basic Pay*'),(@p0,@p1,@p2,'HRA')", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year)
-        Dim said = Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.ToolStripMenuItem8.PerformClick())
-        Assert.Empty(said)
+        Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.ToolStripMenuItem8.PerformClick()))
         Dim f = BrivoTra.My.MyProject.Forms.frmEmployeepayStructure
         Dim sheet = f.sprPaymentStructure_Sheet1
         Assert.Equal("APR", f.cboMonth.Text)

@@ -101,8 +101,7 @@ Public Class PayrollTests
         f.sprBonus_Sheet1.Cells(1, 3).Value = 1000
         f.sprBonus_Sheet1.Cells(1, 4).Value = 800
         f.sprBonus_Sheet1.Cells(1, 5).Value = 400
-        Dim said = Press(f.btnSave)
-        Assert.Contains(said, Function(m) m.StartsWith("Advance and loan adjusted for Emp2") AndAlso m.EndsWith("are more than the bonus."))
+        Assert.Contains(Press(f.btnSave), Function(m) m.StartsWith("Advance and loan adjusted for Emp2") AndAlso m.EndsWith("are more than the bonus."))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [Bonus Details] Where DeductorAssesseeNo=@p0 And EmployeeID=602", AssesseeNo)))
     End Sub
 
@@ -113,8 +112,7 @@ Public Class PayrollTests
         f.cboMonth.Text = "MAY"
         f.sprTargetSheet_Sheet1.Cells(1, 2).Value = 250
         f.sprTargetSheet_Sheet1.Cells(1, 3).Text = "Units"
-        Dim said = Press(f.btnSave)
-        Assert.Contains("Targets for MAY saved.", said)
+        Assert.Contains("Targets for MAY saved.", Press(f.btnSave))
         Assert.Equal(250.0, CDbl(Scalar("Select Target From [Employee Target Sheet] Where DeductorAssesseeNo=@p0 And FY=@p1 And TargetMonth='MAY' And EmployeeID=602", AssesseeNo, FY())))
     End Sub
 

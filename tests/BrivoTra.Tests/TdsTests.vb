@@ -43,8 +43,7 @@ Public Class TdsTests
         TPFormMain.TrialVersionExpired = True ' as the trial check leaves it after 365 days
         Try
             sheet.Cells(10, 5).Value = True ' Y to D basis on the eleventh employee, then Details
-            Dim said = Raise(f, "sprEmployeeTDSSheet_ButtonClicked", New EditorNotifyEventArgs(10, 7))
-            Assert.Contains(said, Function(m) m.EndsWith("You can perform Actual TDS Computation of 10 Employees only."))
+            Assert.Contains(Raise(f, "sprEmployeeTDSSheet_ButtonClicked", New EditorNotifyEventArgs(10, 7)), Function(m) m.EndsWith("You can perform Actual TDS Computation of 10 Employees only."))
         Finally
             TPFormMain.TrialVersionExpired = False
         End Try
