@@ -98,14 +98,14 @@ namespace Microsoft.Office.Interop.Excel
 
         public void Quit()
         {
-            foreach (var wb in workbooks.Open_.ToArray()) wb.Close(false);
+            foreach (var wb in workbooks.OpenWorkbooks.ToArray()) wb.Close(false);
         }
     }
 
     internal class WorkbooksImpl : Workbooks
     {
         private readonly ApplicationClass app;
-        internal readonly List<WorkbookClass> Open_ = new List<WorkbookClass>();
+        internal readonly List<WorkbookClass> OpenWorkbooks = new List<WorkbookClass>();
         internal WorkbooksImpl(ApplicationClass app) { this.app = app; }
 
         public Workbook Open(string Filename)
@@ -114,7 +114,7 @@ namespace Microsoft.Office.Interop.Excel
             using (var fs = new FileStream(Filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
                 book = WorkbookFactory.Create(fs);
             var wb = new WorkbookClass(book, app);
-            Open_.Add(wb);
+            OpenWorkbooks.Add(wb);
             app.ActiveWorkbook = wb;
             return wb;
         }
@@ -173,7 +173,7 @@ namespace Microsoft.Office.Interop.Excel
             string path = Convert.ToString(Filename);
             bool xls;
             int format = FileFormat == null || FileFormat is Missing ? 0 : Convert.ToInt32(FileFormat);
-            if (format == -4143 || format == 56) xls = true;
+            if (format == (int)XlFileFormat.xlWorkbookNormal || format == 56) xls = true;
             else if (format == 51) xls = false;
             else xls = !path.EndsWith("x", StringComparison.OrdinalIgnoreCase);
             if (xls != Book is HSSFWorkbook)
@@ -190,7 +190,7 @@ namespace Microsoft.Office.Interop.Excel
         public void Close(object SaveChanges = null)
         {
             if (App == null) return;
-            ((WorkbooksImpl)App.Workbooks).Open_.Remove(this);
+            ((WorkbooksImpl)App.Workbooks).OpenWorkbooks.Remove(this);
             if (App.ActiveWorkbook == this) App.ActiveWorkbook = null;
         }
 
@@ -478,7 +478,7 @@ namespace Microsoft.Office.Interop.Excel
         public object BorderAround(object LineStyle = null, XlBorderWeight Weight = XlBorderWeight.xlThin,
             XlColorIndex ColorIndex = XlColorIndex.xlColorIndexAutomatic, object Color = null)
         {
-            BorderStyle style = (int)Weight == (int)XlBorderWeight.xlMedium ? BorderStyle.Medium
+            BorderStyle style = Weight == XlBorderWeight.xlMedium ? BorderStyle.Medium
                 : (int)Weight == 4 ? BorderStyle.Thick : (int)Weight == 1 ? BorderStyle.Hair : BorderStyle.Thin;
             foreach (ICell cell in AllCells()) { }   // the edge cells must exist for the borders to hold
             var area = new CellRangeAddress(R1 - 1, R2 - 1, C1 - 1, C2 - 1);

@@ -41,11 +41,11 @@ Public Class AttendanceJobTests
 
     <Fact>
     Public Sub ApprovedLeaveRequestIsGrantedAndTheEmployeeIsToldAndAMessageNeedsAText()
-        Dim may = CInt(FY())
+        Dim year = CInt(FY())
         Exec("Delete From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Delete From [LeaveManagement] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Insert Into [Employee Request](DeductorAssesseeNo,EmployeeID,RequestTypeID,LeaveType,NoOfDay,DateFrom,DateTo,RequestDate) Values(@p0,602,1,'Sick Leave',2,@p1,@p2,@p3)",
-             AssesseeNo, New Date(may, 5, 11), New Date(may, 5, 12), New Date(may, 5, 10))
+             AssesseeNo, New Date(year, 5, 11), New Date(year, 5, 12), New Date(year, 5, 10))
         RunMenu("RequestApprovalToolStripMenuItem1_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
         Answering(Sub() f.cboMonth.Text = "MAY")
@@ -69,11 +69,11 @@ Public Class AttendanceJobTests
 
     ''' <summary>The approval list of May with one request of 608 (type 1 leave or 2 unpaid) from 13 to 14 May.</summary>
     Private Shared Function RequestOf608(type As Integer, Optional status As Object = Nothing) As frmRequestApproval
-        Dim may = CInt(FY())
+        Dim year = CInt(FY())
         Exec("Delete From [Employee Request] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Delete From [LeaveManagement] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Insert Into [Employee Request](DeductorAssesseeNo,EmployeeID,RequestTypeID,LeaveType,NoOfDay,DateFrom,DateTo,RequestDate,ApproveStatus) Values(@p0,608,@p1,'Sick Leave',2,@p2,@p3,@p4,@p5)",
-             AssesseeNo, type, New Date(may, 5, 13), New Date(may, 5, 14), New Date(may, 5, 10), If(status, DBNull.Value))
+             AssesseeNo, type, New Date(year, 5, 13), New Date(year, 5, 14), New Date(year, 5, 10), If(status, DBNull.Value))
         RunMenu("RequestApprovalToolStripMenuItem1_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
         Answering(Sub() f.cboMonth.Text = "MAY")
@@ -90,8 +90,7 @@ Public Class AttendanceJobTests
         Dim f = RequestOf608(1)
         Exec("Insert Into [LeaveManagement](DeductorAssesseeNo,FY,EmployeeID,LeaveType,LeaveDays,FromDate,ToDate,LeaveStatus) Values(@p0,@p1,608,'Sick Leave',3,@p2,@p3,1)",
              AssesseeNo, FY(), New Date(CInt(FY()), 5, 11), New Date(CInt(FY()), 5, 13)) ' 11 to 13 May granted before
-        Dim said = Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
-        Assert.Contains(said, Function(m) m.Contains("has already taken the leave(s)"))
+        Assert.Contains(Raise(f, "mnuApproveRequest_Click", EventArgs.Empty), Function(m) m.Contains("has already taken the leave(s)"))
         Assert.Equal(1, Granted())
     End Sub
 
@@ -236,8 +235,7 @@ Public Class MusterRollTests
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [Spread Settings] Where DeductorAssesseeNo=@p0 And SpreadName='sprMasterCumWagReg'", FormsOrg.AssesseeNo)))
         ' The month's saved register is deleted once the question is answered yes.
         Exec("Insert Into [MRCWREmlpoyeeDetails](EmployeeID,DeductorAssesseeNo,Month,FY,FullNameOfEmp) Values(1,@p0,@p1,@p2,'Emp1 Rao')", FormsOrg.AssesseeNo, f.cboMonth.Text, year)
-        Dim said = Press(f.btnDelete)
-        Assert.Contains(said, Function(m) m.StartsWith("Are you sure you want to delete the saved Muster Roll cum Wages Register of "))
+        Assert.Contains(Press(f.btnDelete), Function(m) m.StartsWith("Are you sure you want to delete the saved Muster Roll cum Wages Register of "))
         Assert.Equal(0, CInt(Scalar("Select Count(*) From [MRCWREmlpoyeeDetails] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo)))
     End Sub
 End Class
