@@ -210,6 +210,8 @@ Partial Public Class frmEmployeeInfoUpdate
         If IsDate(EndDate) Then mskDateTo.Text = CDate(EndDate).ToString("dd/MM/yyyy")
         LoadEmployeeDetails()
 EndSub:
+        ' A failure while the reader is open skips its Close above, so it is closed here.
+        If dtrMonth IsNot Nothing AndAlso Not dtrMonth.IsClosed Then dtrMonth.Close()
         Me.Cursor = Cursors.Default
         Exit Sub
 Err:

@@ -125,4 +125,22 @@ Public Class MasterTests
         Assert.Equal("Manager|Mumbai", Scalar("Select Designation+'|'+City From [EmployeeInfo] Where EmployeeId=1"))
         Assert.Equal("Clerk|Pune", Scalar("Select Designation+'|'+City From [EmployeeInfo] Where EmployeeId=2"))
     End Sub
+
+    ''' <summary>A month whose year settings fail to read on the employee update sheet leaves the next month's pick working.</summary>
+    <Fact>
+    Public Sub AMonthThatFailsOnTheEmployeeUpdateSheetLeavesTheNextMonthWorking()
+        OrganisationTests.Restart()
+        OrganisationTests.AddOrganisation("Acme Works")
+        Dim year = OrganisationTests.Org.cboFinancialYear.Text.Substring(0, 4)
+        Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf) Values (@p0,@p1,'APR','01','Month End',300)",
+             BrivoTra.TPFormMain.intDeductorAssesseeNo, year)
+        Dim upd = BrivoTra.My.MyProject.Forms.frmEmployeeInfoUpdate
+        upd.Show()
+        upd.cboMonth.SelectedIndex = 1
+        Exec("Update [Deductor FY Range Info] Set MonthOf=1 Where DeductorAssesseeNo=@p0", BrivoTra.TPFormMain.intDeductorAssesseeNo)
+        upd.cboMonth.SelectedIndex = 2
+        Dim shown = upd.cboMonth.Text & "|" & upd.mskDateFrom.Text & "|" & upd.mskDateTo.Text
+        upd.Close()
+        Assert.Equal("JUN|01/06/" & year & "|30/06/" & year, shown)
+    End Sub
 End Class
