@@ -355,10 +355,7 @@ Partial Public Class frmEmployeeIndex
                                 intEntpMessageType = 22
                                 If frmOrganisationIndex.MessageCollection.Tables(0).Select("MessageType=" & intEntpMessageType.ToString & " And DisplayFlag=1").Length = 0 Then dlgEnterPrizeMessage.ShowDialog()
                                 strEmployeeCode = ""
-                                ' The range-exceeded exit returns True while txtEmployeeId stays
-                                ' blank from the start, so a caller cannot treat True alone as
-                                ' proof that a code was produced.
-                                GenerateEmployeeCodeDynamically = True
+                                GenerateEmployeeCodeDynamically = False
                                 Exit Function
                             End If
                         Else

@@ -105,4 +105,36 @@ Public Class EmployeeCodeGenerationTests
             BrivoTra.My.MyProject.Forms.frmOrganisationIndex.EmployeeCodeGenerationType = -1
         End Try
     End Sub
+
+    ''' <summary>Organisation-wise numbering per designation: a designation already full to its range gives no code,
+    ''' and the generator reports that it made none.</summary>
+    <Fact>
+    Public Sub ADesignationFullToItsRangeGivesNoCode()
+        If Emp.Visible Then Emp.Close()
+        OrganisationTests.Restart()
+        OrganisationTests.AddOrganisation("Acme Works")
+        Dim assesseeNo = BrivoTra.TPFormMain.intDeductorAssesseeNo
+        Exec("Insert Into [Employee Designation Info](DeductorAssesseeNo,Designation) Values(@p0,'Clerk')", assesseeNo)
+        Exec("Insert Into [Organisation Wise Code Generation Settings](DeductorAssesseeNo,NoOfdigitInCode,ResetCodition,IDField,IncludeField,SrNo) Values(@p0,3,2,'Organisation Code',0,1)", assesseeNo)
+        Exec("Insert Into [Organisation Wise Code Reset Criteria](DeductorAssesseeNo,ResetType,StartFrom,MaxRange,SrNo) Values(@p0,'Clerk',1,1,1)", assesseeNo)
+        Exec("Insert Into [EmployeeInfo](EmployeeId,DeductorId,AssesseeNo,FirstName,EmpID,Designation) Values(1,@p0,1,'Asha','1','Clerk')", BrivoTra.TPFormMain.intDeductorId)
+        Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.EmployeeDetailsToolStripMenuItem_Click(Nothing, EventArgs.Empty)))
+        Emp.cboDesignation.SelectedIndex = Emp.cboDesignation.FindStringExact("Clerk")
+        BrivoTra.My.MyProject.Forms.frmOrganisationIndex.EmployeeCodeGenerationType = 2
+        Try
+            Dim generated As Boolean
+            Dim shown As New List(Of String)
+            Answering(Sub() generated = CBool(GetType(BrivoTra.frmEmployeeIndex).GetMethod("GenerateEmployeeCodeDynamically", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Emp, Nothing)),
+                      Sub(d)
+                          Dim message = DirectCast(d, BrivoTra.dlgEnterPrizeMessage)
+                          shown.Add(message.lblMessage.Text)
+                          message.btnOK.PerformClick()
+                      End Sub)
+            Assert.Equal({"The employee code has reached the maximum range defined for it. Change the range in the code generation settings."}, shown)
+            Assert.Equal("", Emp.txtEmployeeId.Text)
+            Assert.False(generated)
+        Finally
+            BrivoTra.My.MyProject.Forms.frmOrganisationIndex.EmployeeCodeGenerationType = -1
+        End Try
+    End Sub
 End Class
