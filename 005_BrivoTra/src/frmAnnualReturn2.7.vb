@@ -15,8 +15,8 @@ Partial Public Class frmAnnualReturn2
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Rebuilds the annual return for the selected year: clears earlier records, then writes one
-    ''' contribution row per paid month and one summary row per eligible employee.
+    ''' Rebuilds the annual return for the selected year: clears the year's earlier records, then
+    ''' writes one contribution row per paid month and one summary row per eligible employee.
     ''' </summary>
     Private Sub btnBulkMonPayDet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBulkMonPayDet.Click
 
@@ -60,10 +60,9 @@ Partial Public Class frmAnnualReturn2
         Try
             trnReturn = cnTpForms.BeginTransaction()
             Dim cmdInfo As New SqlCommand
-            ' Clears every year up to and including the selected one for this assessee, not only
-            ' the selected year.
-            StrSql = "Delete From [Annual Return Contribution Info] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY <= @FY"
-            StrSql = StrSql & vbCrLf & "Delete From AnnualReturn2BasicInfo Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And FinancialYear <= @FY"
+            ' Clears the selected year for this assessee; earlier years' returns stay.
+            StrSql = "Delete From [Annual Return Contribution Info] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And FY = @FY"
+            StrSql = StrSql & vbCrLf & "Delete From AnnualReturn2BasicInfo Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And FinancialYear = @FY"
             cmdInfo = New SqlCommand(StrSql, cnTpForms)
             cmdInfo.Transaction = trnReturn
             ' The year key is the first four characters of the year text, e.g. "2015" from

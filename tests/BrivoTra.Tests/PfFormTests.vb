@@ -440,6 +440,17 @@ Public Class PfFormTests
     End Sub
 
     <Fact>
+    Public Sub Form3ABulkFillKeepsTheYearBeforesReturn()
+        Dim f = OpenForm3A()
+        Dim before = (CInt(Fy) - 1).ToString
+        Exec("Insert Into [Annual Return Contribution Info](AssesseeNo,FY,ContributionMonth,AmountOfWages,EPF,EPFDiff,PensionFund,EmployeeID) Values(@p0,@p1,'MAY',5000,600,184,416,2)", FormsOrg.AssesseeNo, before)
+        Exec("Insert Into [AnnualReturn2BasicInfo](AssesseeNo,FinancialYear,AccountNo,EmployeeID) Values(@p0,@p1,'MH/PUN/123/45',2)", FormsOrg.AssesseeNo, before)
+        Assert.Contains("Completed Sucessfully", Answering(Sub() f.btnBulkMonPayDet.PerformClick()))
+        Assert.Equal({1, 1}, {CInt(Scalar("Select Count(*) From [Annual Return Contribution Info] Where AssesseeNo=@p0 And FY=@p1", FormsOrg.AssesseeNo, before)), CInt(Scalar("Select Count(*) From [AnnualReturn2BasicInfo] Where AssesseeNo=@p0 And FinancialYear=@p1", FormsOrg.AssesseeNo, before))})
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form3ASavesTypedContributionsReloadsAndDeletesThem()
         Dim f = OpenForm3A()
         Dim sheet = f.sprContribution_Sheet1
