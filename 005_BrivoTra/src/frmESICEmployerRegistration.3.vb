@@ -65,7 +65,7 @@ Partial Public Class frmESICEmployerRegistration
                 txtPowerConnectionNo.Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms("PowerConnectionNo")), "", TPFormMain.sqlReaderTPForms("PowerConnectionNo"))
                 txtSanctionesPowerLoad.Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms("SanctionedPowerLoad")), "", TPFormMain.sqlReaderTPForms("SanctionedPowerLoad"))
                 txtPowerIssuingAuthority.Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms("PowerIssuingAuthority")), "", TPFormMain.sqlReaderTPForms("PowerIssuingAuthority"))
-                txtnatureOfWork.Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms("NatureOfFactory")), "", TPFormMain.sqlReaderTPForms("NatureOfFactory"))
+                txtFactoryNature.Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms("NatureOfFactory")), "", TPFormMain.sqlReaderTPForms("NatureOfFactory"))
                 txtWorkCarriedThoroughContractor.Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms("WorkCarriedThrouhContractor")), "", TPFormMain.sqlReaderTPForms("WorkCarriedThrouhContractor"))
                 txtContractorbussNature.Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms("ContractorNatureOfWork")), "", TPFormMain.sqlReaderTPForms("ContractorNatureOfWork"))
                 txtEPFCodeNo.Text = IIf(IsDBNull(TPFormMain.sqlReaderTPForms("EPFCodeNo")), "", TPFormMain.sqlReaderTPForms("EPFCodeNo"))

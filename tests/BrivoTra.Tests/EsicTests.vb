@@ -36,6 +36,16 @@ Public Class EsicTests
     End Sub
 
     <Fact>
+    Public Sub EmployerRegistrationShowsTheNatureOfWorkAndOfTheFactoryInTheirOwnBoxes()
+        FormsOrg.Open()
+        Exec("Insert Into [Employer ESIC Registration Form](DeductorAssesseeNo,NatureOfWork,NatureOfFactory) Values(@p0,'Garments','Private Ltd')", FormsOrg.AssesseeNo)
+        Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
+        Assert.Equal({"Garments", "Private Ltd"}, {f.txtnatureOfWork.Text, f.txtFactoryNature.Text})
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form6RegisterIsComputedFromTheSalaries()
         FormsOrg.Open()
         Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
