@@ -204,7 +204,7 @@ Partial Public Class frmESICEmployerRegistration
                 mskLicDate, txtLicIssuingAuthority, mskCommercialTaxNo, txtCommercialIssuingAuthority, mskSalesTaxDate, _
                 txtSalesIssuingAuthority, mskCentralTaxNo, txtCentralTaxIssuingAuthority, mskOtherTaxDate, _
                 OtherTaxIssuingAuthority, txtPowerUsedOrNot, txtLicIssuedUnder2m, txtPowerConnectionNo, _
-                txtSanctionesPowerLoad, txtPowerIssuingAuthority, txtnatureOfWork, txtWorkCarriedThoroughContractor, _
+                txtSanctionesPowerLoad, txtPowerIssuingAuthority, txtFactoryNature, txtWorkCarriedThoroughContractor, _
                 txtContractorbussNature, txtEPFCodeNo, txtEPFissuingAuthority, mskFirstDate, txtVerificationName, _
                 txtVerificationDesignation, mskVerificationDate, txtVerificationPlace}
             Dim strTextColumns() As String = {"EmployerCode", "FactoryName", "Addr1", "Addr2", "Addr3", "PinCode", "TelNo", "FaxNo", "eMail", _

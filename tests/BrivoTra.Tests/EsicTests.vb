@@ -46,6 +46,18 @@ Public Class EsicTests
     End Sub
 
     <Fact>
+    Public Sub EmployerRegistrationSavesTheFactorysNatureFromItsOwnBox()
+        FormsOrg.Open()
+        Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
+        f.txtnatureOfWork.Text = "Garments"
+        f.txtFactoryNature.Text = "Private Ltd"
+        f.btnSave.PerformClick()
+        Assert.Equal("Private Ltd", Scalar("Select NatureOfFactory From [Employer ESIC Registration Form] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form6RegisterIsComputedFromTheSalaries()
         FormsOrg.Open()
         Dim fy = Left(BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text, 4)
