@@ -1277,7 +1277,7 @@ ChallanDetailsEnd:
 
         StrSql = Nothing
         sqlCmdTPForms = Nothing
-        sqlReaderTPForms.Close()
+        If sqlReaderTPForms IsNot Nothing Then sqlReaderTPForms.Close()
 
 
         FileClose(3)
