@@ -191,7 +191,7 @@ Partial Public Class frmESalaryTransfer
 ExitSub:
         StrSql = Nothing
         sqlCmdTPForms = Nothing
-        If sqlReaderTPForms.IsClosed = False Then sqlReaderTPForms.Close()
+        If sqlReaderTPForms IsNot Nothing AndAlso sqlReaderTPForms.IsClosed = False Then sqlReaderTPForms.Close()
         FileClose(1)
         Exit Sub
 ErrHandler:
