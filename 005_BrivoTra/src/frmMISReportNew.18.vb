@@ -54,13 +54,15 @@ Partial Public Class frmMISReportNew
         ' Sums principal, interest and salary deductions per employee, loan name and loan date.
         ' The LEFT JOIN matches an installment's due month to the salary month. An installment
         ' with no salary row adds nothing to LoanDeducted, and ISNULL turns an all-null sum into
-        ' 0.
+        ' 0. Installments falling due in the same month share that month's deduction in
+        ' proportion to their principal and interest.
         StrSql = "Select Emp.EmpID,Emp.FirstName,Emp.MiddleName,Emp.LastName,Emp.Department,EMp.Designation,EmpLoan.* From [EmployeeInfo] Emp INNER JOIN  " & _
                           " (Select Y.LoanAmount ,S.* From [Employee Loan Basic Details] Y INNER JOIN " & _
-                          " (Select X.LEmployeeID,X.LoanName,X.LoanDate,ISNULL(Sum(X.PrincipleSum),0) As LoanPrinciple  ,ISNULL(Sum(X.Inerest),0) As LoanInterest,ISNULL(Sum(X.LoanInstallment),0) As LoanDeducted From " & _
-                          " (Select EmployeeID As LEmployeeID,LoanName,LoanDate,TotalPrinciple,TotalInterest,LoanAmount,C.* From  [Employee Loan Basic Details] INNER JOIN (  Select EmployeeId As loanEmployeeID ,LoanID,LDate,PrincipleSum,Inerest,InstallmentDues,B.* From [Employee Loan Intstallment details] LEFT JOIN " & _
+                          " (Select X.LEmployeeID,X.LoanName,X.LoanDate,ISNULL(Sum(X.PrincipleSum),0) As LoanPrinciple  ,ISNULL(Sum(X.Inerest),0) As LoanInterest,ISNULL(Sum(X.LoanInstallment * (ISNULL(X.PrincipleSum,0) + ISNULL(X.Inerest,0)) / NULLIF(X.DueTotal,0)),0) As LoanDeducted From " & _
+                          " (Select EmployeeID As LEmployeeID,LoanName,LoanDate,TotalPrinciple,TotalInterest,LoanAmount,C.* From  [Employee Loan Basic Details] INNER JOIN (  Select EmployeeId As loanEmployeeID ,LoanID,LDate,PrincipleSum,Inerest,InstallmentDues,B.*,D.DueTotal From [Employee Loan Intstallment details] LEFT JOIN " & _
                           " (select EmployeeId As SalaryId,LoanInstallment,AdvanceMonth From [Monthly Salary Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & ") B On " & _
-                          " InstallmentDues=B.AdvanceMonth And EmployeeID=B.SalaryID Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & ") C On EmployeeID=C.loanEmployeeID And LoanName=C.LoanID And LoanDate=C.LDate Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & ") X Group By " & _
+                          " InstallmentDues=B.AdvanceMonth And EmployeeID=B.SalaryID LEFT JOIN (Select EmployeeId As DueEmployeeID,InstallmentDues As DueMonth,Sum(ISNULL(PrincipleSum,0) + ISNULL(Inerest,0)) As DueTotal From [Employee Loan Intstallment details] Where DeductorAssesseeNo=@DeductorAssesseeNo Group By EmployeeId,InstallmentDues) D On" & _
+                          " InstallmentDues=D.DueMonth And EmployeeID=D.DueEmployeeID Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & ") C On EmployeeID=C.loanEmployeeID And LoanName=C.LoanID And LoanDate=C.LDate Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & ") X Group By " & _
                           " X.LEmployeeID,X.LoanName,X.LoanDate) S On Y.EmployeeID=s.LEmployeeID And Y.LoanName=s.LoanName And Y.LoanDate=s.LoanDate Where Y.DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " ) EmpLoan" & _
                           " On  Emp.EmployeeID=EmpLoan.LEmployeeID Where Emp.EmployeeID Is Not Null "
         ' Show_R keeps employees whose ERUA is 1 or null, and Show_U keeps only ERUA 0. Any other
@@ -80,6 +82,7 @@ Partial Public Class frmMISReportNew
         sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTpForms)
         ' A timeout of 0 makes the command wait without limit for the nested aggregate query.
         sqlCmdTPForms.CommandTimeout = 0
+        sqlCmdTPForms.Parameters.AddWithValue("@DeductorAssesseeNo", intDeductorAssesseeNo)
         sqlReaderTPForms = sqlCmdTPForms.ExecuteReader
         cnt1 = 0
         If sqlReaderTPForms.HasRows = True Then

@@ -139,4 +139,16 @@ Public Class MisReportNewListTests
         Dim rows = Enumerable.Range(0, sh.RowCount).Select(Function(r) sh.Cells(r, 0).Text).Where(Function(t) t <> "").Select(Function(t) If(t.Contains(" : Branch"), t.Substring(0, t.IndexOf(" ")), t)).ToList()
         Assert.Equal({"Asha", "APR", "MAY", "Asha", "APR", "MAY"}, rows)
     End Sub
+
+    <Fact>
+    Public Sub LoanSummaryGivesEachLoanItsOwnShareOfTheMonthsDeduction()
+        FormsOrg.Open()
+        Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Bike','01/04/2025',12000),(1,@p0,'Car','02/04/2025',24000)", FormsOrg.AssesseeNo)
+        Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,Inerest) Values(@p0,1,'Bike','01/04/2025',@p1,1000,0),(@p0,1,'Car','02/04/2025',@p1,2000,0)", FormsOrg.AssesseeNo, "APR-" & FY())
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,AdvanceMonth,LoanInstallment) Values(@p0,1,@p1,'APR',@p2,3000)", FormsOrg.AssesseeNo, FY(), "APR-" & FY())
+        Dim f = Mis()
+        f.EmployeeWiseLoanSummaryReportToolStripMenuItem1.PerformClick()
+        Dim sh = f.sprReport_Sheet1
+        Assert.Equal({"Bike|1000|0", "Car|2000|0"}, {0, 1}.Select(Function(r) sh.Cells(r, 4).Text & "|" & Val(sh.Cells(r, 9).Text) & "|" & Val(sh.Cells(r, 10).Text)))
+    End Sub
 End Class
