@@ -228,7 +228,8 @@ Partial Public Class frmAttendanceRegister
                         "where DeductorAssesseeNo = " & intDeductorAssesseeNo.ToString & " " & _
                         "AND Month = @Month " & _
                         "AND FY = @FY " & _
-                        "AND Type = 'Vertical'"
+                        "AND Type = 'Vertical' " & _
+                        "Order By SrNo"
 
                 CheckDatabaseConnection()
 
@@ -241,7 +242,8 @@ Partial Public Class frmAttendanceRegister
 
                 ' Each employee is stored as five consecutive rows that are merged into one sheet
                 ' row. `/` divides as a real number and the result is rounded to Integer, so 10
-                ' rows give 2 employees. The query must return complete groups of five in order.
+                ' rows give 2 employees. The rows come in SrNo order, the order they were saved, so
+                ' each group of five stays together.
                 NoOfEmp = DSView.Tables(0).Rows.Count / 5
 
                 For i = 0 To NoOfEmp - 1

@@ -93,6 +93,27 @@ Public Class AttendanceRegisterTests
     End Sub
 
     <Fact>
+    Public Sub SavedVerticalRegisterShowsEachEmployeesOwnFiveRows()
+        Exec("Delete From [EmpAtttendenceRegister] Where DeductorAssesseeNo=@p0", AssesseeNo)
+        Using con = Open()
+            ' Two employees' five rows each, stored in another order than they were numbered.
+            Exec(con, "Set IDENTITY_INSERT [EmpAtttendenceRegister] ON")
+            For slot = 1 To 5
+                For Each emp In {1, 2}
+                    Exec(con, "Insert Into [EmpAtttendenceRegister] (SrNo,DeductorAssesseeNo,Code,EmpName,Day1,Month,FY,Type) Values (@p0,@p1,@p2,@p3,@p4,'MAY',@p5,'Vertical')",
+                         (emp - 1) * 5 + slot, AssesseeNo, CStr(emp), "Emp" & emp, If(slot < 4, emp & "-" & slot, ""), FY())
+                Next
+            Next
+        End Using
+        Dim f = Register()
+        f.chkHorizontalFormat.Checked = False
+        f.mskDateTo.Text = "02/05/" & FY()
+        Answering(Sub() GetType(frmAttendanceRegister).GetMethod("LoadAttendanceRegister", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, Nothing))
+        Dim sheet = f.sprMonthlyRegister_Sheet1
+        Assert.Equal({"Emp1|1-1|1-2|1-3", "Emp2|2-1|2-2|2-3"}, {0, 1}.Select(Function(r) String.Join("|", {2, 4, 5, 6}.Select(Function(c) sheet.Cells(r, c).Text))))
+    End Sub
+
+    <Fact>
     Public Sub LoadRegisterRefusesAPeriodEndingBeforeItStartsOrNotADate()
         Dim f = Register()
         f.mskDateFrom.Text = "31/05/" & FY()
