@@ -178,7 +178,8 @@ Err_Handler:
                 Me.lblReportHeading.Text = strFilterStrings
                 Exit Sub
             Else
-                strFilterStrings = strFilter & " for " & e.FilterString
+                strFilterStrings = strFilterStrings & " for " & e.FilterString
+                Me.lblReportHeading.Text = strFilterStrings
             End If
         ElseIf TreeView1.SelectedNode.Text = "Employeewise TDS Report" Then
             strFilterStrings = "TDS Summary Report for F.Y." & frmOrganisationIndex.cboFinancialYear.Text

@@ -64,6 +64,16 @@ Public Class MisReportsTests
     End Sub
 
     <Fact>
+    Public Sub YearlySalarySummaryHeadingNamesTheFilteredValue()
+        RunMenu("MISReportsToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReports
+        Assert.Empty(Answering(Sub() f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(16)))
+        Dim filtered = New FarPoint.Win.Spread.AutoFilteredColumnEventArgs(f.sprSalaryIncrementDetails_Sheet1, 2, "Pune")
+        Assert.Empty(Answering(Sub() GetType(frmMISReports).GetMethod("sprSalaryIncrementDetails_AutoFilteredColumn", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.sprSalaryIncrementDetails, filtered})))
+        Assert.Equal("Yearly Salary Summary for Pune", f.lblReportHeading.Text)
+    End Sub
+
+    <Fact>
     Public Sub NewDesignationWiseReportShowsItsHeadingAndGridInTheMainWindow()
         RunMenu("MISReportsNewToolStripMenuItem6_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
