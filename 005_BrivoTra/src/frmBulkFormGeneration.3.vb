@@ -8,6 +8,7 @@ Partial Public Class frmBulkFormGeneration
 
 #Region "------------------------------ Generate Form 16 (new) ---------------------------------"
     Private Sub GenerateForm16new()
+        Dim trnCertificates As SqlTransaction = Nothing
         Try
             Cursor = Cursors.WaitCursor
 
@@ -97,8 +98,9 @@ Partial Public Class frmBulkFormGeneration
             ' each run rebuilds all certificates rather than merging. The reads above must run
             ' first: the loaded Form16new rows still hold earlier certificate status, issue date
             ' and number for carry-over, and each adapter needs its select to build commands for
-            ' Update. The delete runs only after every certificate is built, so an error on the
-            ' way keeps the earlier certificates.
+            ' Update. The delete runs only after every certificate is built, and in one
+            ' transaction with the saves below, so an error on the way keeps the earlier
+            ' certificates.
             StrSql = "Delete From [FormNo16NewCorp] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
             StrSql = StrSql & vbCrLf & "Delete From [FormNo16newChapVIADeduction] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
             StrSql = StrSql & vbCrLf & "Delete From [FormNo16newTdsBIN] Where AssesseeNo=" & intDeductorAssesseeNo.ToString & " And AY=@AY"
@@ -469,19 +471,27 @@ Partial Public Class frmBulkFormGeneration
             ' this run are Added; rows loaded before the delete stay Unchanged and are not sent.
             ' If one of those loaded rows were edited, Update would issue an UPDATE against a
             ' deleted row, affect zero rows and throw DBConcurrencyException.
+            ' Each builder's insert takes the transaction from its adapter's select.
+            trnCertificates = cnTpForms.BeginTransaction()
+            cmdDeleteOld.Transaction = trnCertificates
             cmdDeleteOld.ExecuteNonQuery()
             cmdBd = New SqlCommandBuilder(taCorp)
+            taCorp.SelectCommand.Transaction = trnCertificates
             intRes = taCorp.Update(dsCorp, "Form16new")
             cmdBd = New SqlCommandBuilder(taChapVIAcorp)
+            taChapVIAcorp.SelectCommand.Transaction = trnCertificates
             intRes = taChapVIAcorp.Update(dsCorp, "ChapterVIA")
 
             cmdBd = New SqlCommandBuilder(taTDS)
+            taTDS.SelectCommand.Transaction = trnCertificates
             intRes = taTDS.Update(dsTDS, "TDS")
 
             cmdBd = New SqlCommandBuilder(taTDSBIN)
+            taTDSBIN.SelectCommand.Transaction = trnCertificates
             intRes = taTDSBIN.Update(dsTDSBIN, "TDSBIN")
 
             cmdBd = New SqlCommandBuilder(taTDSCIN)
+            taTDSCIN.SelectCommand.Transaction = trnCertificates
             intRes = taTDSCIN.Update(dsTDSCIN, "TDSCIN")
 
             ' These strings are empty only when there were no certificates to generate.
@@ -489,6 +499,7 @@ Partial Public Class frmBulkFormGeneration
                 sqlCmdTPForms = New SqlCommand(strSQL16DedUnderSec10, cnTpForms)
                 sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Right(cboFY.Text, 4))
                 sqlCmdTPForms.CommandTimeout = 0
+                sqlCmdTPForms.Transaction = trnCertificates
                 sqlCmdTPForms.ExecuteNonQuery()
             End If
 
@@ -496,12 +507,16 @@ Partial Public Class frmBulkFormGeneration
                 sqlCmdTPForms = New SqlCommand(strSQLOtherDeduction, cnTpForms)
                 sqlCmdTPForms.Parameters.AddWithValue("@AY", Strings.Right(cboFY.Text, 4))
                 sqlCmdTPForms.CommandTimeout = 0
+                sqlCmdTPForms.Transaction = trnCertificates
                 sqlCmdTPForms.ExecuteNonQuery()
             End If
+            trnCertificates.Commit()
+            trnCertificates = Nothing
             MsgBox("All certificates generated successfully from available data in Form No. 24Q For F.Y." & cboFY.Text, MsgBoxStyle.Information)
             ' Exit Sub still runs the Finally block, which restores the cursor.
             Exit Sub
         Catch ex As Exception
+            If Not trnCertificates Is Nothing Then trnCertificates.Rollback()
             Call LogError(ex.Message, "GenerateForm16new", True)
         Finally
             StrSql = Nothing
