@@ -548,9 +548,9 @@ Public Class frmForm5AKarnataka
 
             'Get Grid Data
             Dim strDate As String = "-1"
-            ' Picks slabs effective on or before the month end. The date literal is written as
-            ' MM/dd/yyyy.
-            StrSql = "Select * From [PT Slabs Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And PTWEF <='" & Format(DateValue(dtDueDate), "MM/dd/yyyy") & " 00:00:00' And Upper(State)='KARNATAKA' Order By intRowNO"
+            ' Picks slabs effective on or before the month end, the latest first. The date
+            ' literal is written as MM/dd/yyyy.
+            StrSql = "Select * From [PT Slabs Details] Where DeductorAssesseeNo=" & intDeductorAssesseeNo.ToString & " And PTWEF <='" & Format(DateValue(dtDueDate), "MM/dd/yyyy") & " 00:00:00' And Upper(State)='KARNATAKA' Order By PTWEF Desc, intRowNO"
             sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
             sqlCmdTPForms.CommandTimeout = 0
             sqlReaderTPForms = sqlCmdTPForms.ExecuteReader

@@ -36,6 +36,19 @@ Public Class ProfessionTaxSlabTests
     End Sub
 
     <Fact>
+    Public Sub KarnatakaReturnListsTheLatestSlabsInForce()
+        FormsOrg.Open()
+        Exec("Insert Into [PT Slabs Details] (DeductorAssesseeNo,FromRs,ToRs,PtPayable,intRowNO,State,PTWEF,SlabCount,SlabPeriod) Values (@p0,'0','14999',0,1,'KARNATAKA',@p1,2,0),(@p0,'15000','Above',200,2,'KARNATAKA',@p1,2,0),(@p0,'0','24999',0,1,'KARNATAKA',@p2,2,0),(@p0,'25000','Above',200,2,'KARNATAKA',@p2,2,0)",
+             FormsOrg.AssesseeNo, New Date(2015, 4, 1), New Date(2020, 4, 1))
+        Main.KARNATAKAToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmForm5AKarnataka
+        f.cboMonths.SelectedIndex = 1
+        f.cboMonths.SelectedIndex = 0
+        Assert.Equal({"Rs.0/- to 24999/-", "Rs.25000/- to Above"}, Enumerable.Range(0, f.SprPFTax_Sheet1.RowCount).Select(Function(r) f.SprPFTax_Sheet1.Cells(r, 0).Text))
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub AndhraPradeshReturnChargesAndPrintsTheSeededSlabs()
         SeededSlabsAndSalaries("ANDHRA PRADESH", 18000, 25000)
         Main.AndhraPradeshToolStripMenuItem.PerformClick()
