@@ -42,11 +42,16 @@ Partial Public Class frmBulkFormGeneration
 
             If intCertificateRegister = CERTIFICATEREGISTER.FORM16A Then
 
+                ' A monthly fill below replaces the year's rows in dsCertificate, so the yearly
+                ' and quarterly lists load them again through the year's adapter that
+                ' cboFY_SelectedIndexChanged made.
+                If cboCertificateGenerationType.SelectedIndex < 2 Then
+                    dsCertificate.Clear()
+                    adCertificate.Fill(dsCertificate, "CertificateDetails")
+                End If
                 Select Case cboCertificateGenerationType.SelectedIndex
                     Case 0 ' Yearly
                         strColumnName = {"DudecteePAN", "DudecteeName", "SectionCode"}
-                        ' These cases do not reload dsCertificate. They read whatever it holds
-                        ' now, including rows left by an earlier monthly fill.
                         dtCertificates = dsCertificate.Tables(0).DefaultView.ToTable(True, strColumnName)
 
                         sprCertificateList_Sheet1.DataSource = dtCertificates
@@ -88,7 +93,6 @@ Partial Public Class frmBulkFormGeneration
                         strFromDate = Format(dt_Mnth1, "dd/MM/yyyy").ToString
                         strToDate = Format(dt_Mnth2, "dd/MM/yyyy").ToString
 
-                        adCertificate = Nothing
                         ' Without this Clear, Fill would append this month's rows to the previous
                         ' load. Clear keeps the table schema, so Tables(0) below must be the
                         ' CertificateDetails table filled here.
@@ -111,10 +115,10 @@ Partial Public Class frmBulkFormGeneration
                                 & " And Convert(DATETIME,DateOfTDS,103)<='" & Format(dt_Mnth2, "MM/dd/yyyy") & "'" _
                                 & " Order By A.Quarter,A.ReturnType,A.DudecteePAN,A.DudecteeName"
 
-                        adCertificate = New SqlDataAdapter(StrSql, cnTpForms)
+                        Dim adMonthCertificate As New SqlDataAdapter(StrSql, cnTpForms)
                         ' AY is matched on the right-hand year of cboFY.
-                        adCertificate.SelectCommand.Parameters.AddWithValue("@AY", Strings.Right(cboFY.Text, 4))
-                        adCertificate.Fill(dsCertificate, "CertificateDetails")
+                        adMonthCertificate.SelectCommand.Parameters.AddWithValue("@AY", Strings.Right(cboFY.Text, 4))
+                        adMonthCertificate.Fill(dsCertificate, "CertificateDetails")
 
                         strColumnName = {"DudecteePAN", "DudecteeName", "SectionCode"}
                         dtCertificates = dsCertificate.Tables(0).DefaultView.ToTable(True, strColumnName)

@@ -181,6 +181,25 @@ Public Class ReportsAndChallanTests
     End Sub
 
     <Fact>
+    Public Sub Form16AYearlyListAfterAMonthHoldsTheWholeYearsDeductees()
+        If Scalar("Select Column_name From INFORMATION_SCHEMA.COLUMNS Where Table_name='Form 26Q TDS Details' And Column_name='DateOfTDS'") Is Nothing Then Exec("Alter Table [Form 26Q TDS Details] Add [DateOfTDS] nvarchar(10) Null") ' as the 26Q return keeps it
+        Dim fy = CStr(Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex.FinancialYearRange(0)), ay = Right(fy, 4)
+        Exec("Delete From [Form 26Q Challan Details] Where AssesseeNo=@p0; Delete From [Form 26Q TDS Details] Where AssesseeNo=@p0", AssesseeNo)
+        Exec("Insert Into [Form 26Q Challan Details](AssesseeNo,AY,Quarter,ReturnType,SectionCode,SrNo) Values(@p0,@p1,'Q1','Original','194C',1)", AssesseeNo, ay)
+        Exec("Insert Into [Form 26Q TDS Details](AssesseeNo,AY,Quarter,ReturnType,ChallanRowNo,UpdationMode,DudecteePAN,DudecteeName,DateOfTDS) Values(@p0,@p1,'Q1','Original',1,'Add','AAAPA1111A','Payee A',@p2),(@p0,@p1,'Q1','Original',1,'Add','BBBPB2222B','Payee B',@p3)",
+             AssesseeNo, ay, "15/04/" & Left(fy, 4), "15/05/" & Left(fy, 4))
+        BrivoTra.TPFormMain.intCertificateRegister = BrivoTra.TPFormMain.CERTIFICATEREGISTER.FORM16A
+        Dim g = Global.BrivoTra.My.MyProject.Forms.frmBulkFormGeneration
+        g.Show()
+        g.cboFY.SelectedIndex = 0
+        g.cboCertificateGenerationType.SelectedIndex = 2 ' APR
+        Assert.Equal(1, g.sprCertificateList_Sheet1.RowCount) ' Payee A
+        g.cboCertificateGenerationType.SelectedIndex = 0 ' the year
+        Assert.Equal(2, g.sprCertificateList_Sheet1.RowCount)
+        g.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form27AAndTheReturnFileNeedWhatTheyRestOn()
         RunMenu("ToolStripMenuItem12_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
