@@ -73,7 +73,7 @@ Partial Class frmAttendanceAllowanceSlab
         Me.lblSlabNote.Name = "lblSlabNote"
         Me.lblSlabNote.Size = New System.Drawing.Size(980, 18)
         Me.lblSlabNote.TabIndex = 21
-        Me.lblSlabNote.Text = "Present days: Slab 1 more than 24.25 (February 23.25), Slab 2 23.25 to 24 (22.25 to 23), Slab 3 22 to 23 (21.25 to 22). Production allowance: efficiency above 80% up to 81% earns the 75% amount, 81.01% or more the 100% amount."
+        Me.lblSlabNote.Text = "Present days: Slab 1 24.25 or more (February 23.25), Slab 2 23.25 to 24 (22.25 to 23), Slab 3 22 to 23 (21.25 to 22). Production allowance: efficiency above 80% up to 81% earns the 75% amount, 81.01% or more the 100% amount."
         '
         'lblHeading
         '

@@ -290,9 +290,9 @@ L1:
             ' February uses thresholds one day lower than other months. For example, 23.5 days
             ' earns slab 1 in February but slab 2 in any other month.
             If cboMonth.Text.ToUpper <> "FEB" Then
-                ' Slab 1 needs more than 24.25 days, slab 2 needs 23.25 to 24 days and slab 3
+                ' Slab 1 needs 24.25 days or more, slab 2 needs 23.25 to 24 days and slab 3
                 ' needs 22 to 23 days. Anything else sets both outputs to 0.
-                If dblPresenty > 24.25 Then
+                If dblPresenty >= 24.25 Then
                     dblAttendanceSlab = Val(drTemp("Slab1PerDayAllowance").ToString)
                     dblAddMonthlyFixAmt = Val(drTemp("Slab1AddMonthlyFixAmt").ToString)
                 ElseIf dblPresenty >= 23.25 And dblPresenty <= 24 Then
@@ -307,7 +307,7 @@ L1:
                 End If
                 Exit Sub
             Else
-                If dblPresenty > 23.25 Then
+                If dblPresenty >= 23.25 Then
                     dblAttendanceSlab = Val(drTemp("Slab1PerDayAllowance").ToString)
                     dblAddMonthlyFixAmt = Val(drTemp("Slab1AddMonthlyFixAmt").ToString)
                 ElseIf dblPresenty >= 22.25 And dblPresenty <= 23 Then
@@ -327,7 +327,7 @@ L1:
         If FoundRows.Length > 0 Then
             drTemp = FoundRows(0)
             If cboMonth.Text.ToUpper <> "FEB" Then
-                If dblPresenty > 24.25 Then
+                If dblPresenty >= 24.25 Then
                     dblAttendanceSlab = Val(drTemp("Slab1PerDayAllowance").ToString)
                     dblAddMonthlyFixAmt = Val(drTemp("Slab1AddMonthlyFixAmt").ToString)
                 ElseIf dblPresenty >= 23.25 And dblPresenty <= 24 Then
@@ -342,7 +342,7 @@ L1:
                 End If
                 Exit Sub
             Else
-                If dblPresenty > 23.25 Then
+                If dblPresenty >= 23.25 Then
                     dblAttendanceSlab = Val(drTemp("Slab1PerDayAllowance").ToString)
                     dblAddMonthlyFixAmt = Val(drTemp("Slab1AddMonthlyFixAmt").ToString)
                 ElseIf dblPresenty >= 22.25 And dblPresenty <= 23 Then

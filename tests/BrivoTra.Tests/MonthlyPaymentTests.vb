@@ -157,4 +157,15 @@ Public Class MonthlyPaymentTests
     Public Sub AFormulaWithABracketIsWorkedOutForThePreviousMonth()
         Assert.Equal(10.0, CDbl(Compute("ComputeAllowanceSlabOfPreviousMonth", "1   +   (   2   +   3   )   +   4", 0, "", "", 0.0, 0)))
     End Sub
+
+    <Fact>
+    Public Sub PresentDaysOnSlabOnesLowerBoundEarnSlabOnesAllowance()
+        FormsOrg.Open()
+        Dim f = FormsOrg.PaymentScreen("APR")
+        Exec("Insert Into [Attendance Allowance Slab](DeductorID,EmployeeID,FY,MonthNo,Slab1PerDayAllowance,Slab2PerDayAllowance) Values(@p0,1,@p1,0,30,20)", FormsOrg.DeductorId, f.cboFinancialYear.Text)
+        Dim args As Object() = {"1", 24.25, 0.0, 0.0} ' 24.25 present days in APR
+        f.GetType().GetMethod("GetAttendanceAllowanceSlabRate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, args)
+        Assert.Equal(30.0, CDbl(args(2)))
+        Answering(Sub() f.Close())
+    End Sub
 End Class
