@@ -195,6 +195,7 @@ Partial Public Class frmEmployeepayStructure
                                             dbPercentContribution = 0.0
                                             objSlab = Nothing
                                             intMonth = 0
+                                            dbAllPayable = 0.0
                                             If frmOrganisationIndex.cboOfficeType.Text = "Stand Alone" Or FeaturesCollection.Tables(0).Select("FeatureID='" & EncryptString("2") & "'").Length = 0 Then
                                                 ' Slabs take precedence over formulas. Among rows
                                                 ' dated on or before the increment date, the latest
