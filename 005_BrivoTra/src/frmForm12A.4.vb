@@ -39,6 +39,14 @@ Partial Public Class frmForm12A
         lblStatus.Text = "Filled From Payment Details."
 
         strStateMonthSplit = Split(txtChallanBranch.Text, ",")
+        ' The branch filters below, as quoted SQL literals: the typed branches other than ALL, and the
+        ' selected state's branches (the list after its "ALL" item 0).
+        For Each strBranch As String In strStateMonthSplit
+            If UCase(strBranch) <> "ALL" Then StrDeductorBranchCode = StrDeductorBranchCode & IIf(StrDeductorBranchCode = "", "'", ",'") & Replace(strBranch, "'", "''") & "'"
+        Next
+        For intBranch As Integer = 1 To chklstBranchList.Items.Count - 1
+            strDeductorStateCode = strDeductorStateCode & IIf(strDeductorStateCode = "", "'", ",'") & Replace(CStr(chklstBranchList.Items(intBranch)), "'", "''") & "'"
+        Next
         ' And binds tighter than Or, so this reads as (SEP or later in 2014-2015) or any year text
         ' at or after "2015-2016". The year test is a string comparison, which works only while
         ' the text keeps the yyyy-yyyy shape.

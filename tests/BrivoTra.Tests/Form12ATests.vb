@@ -68,6 +68,29 @@ Public Class Form12ATests
     End Sub
 
     <Fact>
+    Public Sub StatewiseSubscribersCountOnlyTheSelectedStatesBranches()
+        Dim f = OpenForm()
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        index.cboOfficeType.SelectedIndex = 0 ' a head office: the states come from its branches
+        index.sprBranchInfo_Sheet1.Cells(0, 0).Text = "PUNE" : index.sprBranchInfo_Sheet1.Cells(0, 3).Text = "MAHARASHTRA"
+        index.sprBranchInfo_Sheet1.Cells(1, 0).Text = "PANAJI" : index.sprBranchInfo_Sheet1.Cells(1, 3).Text = "GOA"
+        Exec("Update [EmployeeInfo] Set Branch=Case EmployeeId When 1 Then 'PUNE' Else 'PANAJI' End Where DeductorId=@p0", FormsOrg.DeductorId)
+        Exec("Insert Into [Employee PFVPF Details](EmployeeID,DeductorAssesseeNo,PFApplicable) Values(1,@p0,1),(2,@p0,1)", FormsOrg.AssesseeNo)
+        For Each id In {1, 2}
+            Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,Wages,PF,GrossSalary) Values(@p0,@p1,@p2,'APR',10000,1200,10000)", FormsOrg.AssesseeNo, id, Left(f.cboAY.Text, 4))
+        Next
+        f.cboMonth.Text = "MAY"
+        f.cboState.Items.Add("MAHARASHTRA")
+        f.cboState.SelectedIndex = 0
+        f.chkStateWise.Checked = True
+        f.txtChallanBranch.Text = "ALL"
+        ' As a listed return with no saved row fills it: April's salaries of the state's branches are last month's subscribers.
+        GetType(BrivoTra.frmForm12A).GetMethod("FillFromAttreg", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, Nothing)
+        Assert.Equal("1", f.sprSubscribersDetails_Sheet1.Cells(0, 1).Text)
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub SaveNeedsNewAndACodeNumber()
         Dim f = OpenForm()
         f.cboMonth.Text = "APR"
