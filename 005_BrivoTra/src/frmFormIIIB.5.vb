@@ -118,7 +118,7 @@ Partial Public Class frmFormIIIB
     Private Sub btnEReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEReturn.Click
         ' This is a string comparison, not a numeric one, so it orders years correctly only while
         ' every entry keeps the same "yyyy-yyyy" format.
-        If cboFY.Text >= "2022-2023" Then
+        If cboFY.Text >= "2023-2024" Then
             PopulatePTReturnFromFY20232024()
         Else
             PopulatePTReturnUptoFY20222023()

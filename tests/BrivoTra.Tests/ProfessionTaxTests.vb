@@ -122,6 +122,18 @@ Public Class ProfessionTaxTests
     End Sub
 
     <Fact>
+    Public Sub FormIIIBEReturnFor2022To2023TakesTheOlderTemplate()
+        FormsOrg.Open()
+        Main.MAHARASHTRANewReturnToolStripMenuItem.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmFormIIIB
+        f.cboFY.SelectedItem = "2022-2023"
+        ' No template is installed here, so the copy fails and names the template it looked for.
+        Dim shown = String.Join(vbLf, Answering(Sub() f.btnEReturn.PerformClick()))
+        Assert.Contains("FORM-IIIBNew.xls", shown)
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub AStatesStoredRegistrationShowsAndIsSavedUnderThatState()
         FormsOrg.Open()
         Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
