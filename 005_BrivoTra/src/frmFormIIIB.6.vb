@@ -104,20 +104,22 @@ Partial Public Class frmFormIIIB
         oWKSht.Cells(67, 9) = frmOrganisationIndex.txtEmail.Text
         oWKSht.Cells(64, 21) = txtEmployerTelephone.Text
         Dim AmountSubtotal As Double = 0
-        ' Only the first challan row is copied.
-        oWKSht.Cells(35, 2) = sprChallan_Sheet1.Cells(0, 0).Text
-        oWKSht.Cells(35, 9) = sprChallan_Sheet1.Cells(0, 1).Text
-        AmountSubtotal = Val(sprChallan_Sheet1.Cells(0, 1).Text) + AmountSubtotal
-        ' A text that is not a date leaves the cell empty; a valid one is written as dd/MM/yy,
-        ' e.g. "05/04/23".
-        If IsDate(sprChallan_Sheet1.Cells(0, 2).Text) = True Then
+        ' Each challan row up to the last one holding data is copied, starting at sheet row 35.
+        For intRow As Integer = 0 To sprChallan_Sheet1.NonEmptyRowCount - 1
+            oWKSht.Cells(35 + intRow, 2) = sprChallan_Sheet1.Cells(intRow, 0).Text
+            oWKSht.Cells(35 + intRow, 9) = sprChallan_Sheet1.Cells(intRow, 1).Text
+            AmountSubtotal = Val(sprChallan_Sheet1.Cells(intRow, 1).Text) + AmountSubtotal
+            ' A text that is not a date leaves the cell empty; a valid one is written as dd/MM/yy,
+            ' e.g. "05/04/23".
+            If IsDate(sprChallan_Sheet1.Cells(intRow, 2).Text) = True Then
 
 
-            oWKSht.Cells(35, 17) = CDate(sprChallan_Sheet1.Cells(0, 2).Text).ToString("dd/MM/yy")
+                oWKSht.Cells(35 + intRow, 17) = CDate(sprChallan_Sheet1.Cells(intRow, 2).Text).ToString("dd/MM/yy")
 
-        End If
-        oWKSht.Cells(35, 23) = sprChallan_Sheet1.Cells(0, 3).Text
-        oWKSht.Cells(35, 26) = sprChallan_Sheet1.Cells(0, 4).Text
+            End If
+            oWKSht.Cells(35 + intRow, 23) = sprChallan_Sheet1.Cells(intRow, 3).Text
+            oWKSht.Cells(35 + intRow, 26) = sprChallan_Sheet1.Cells(intRow, 4).Text
+        Next
 
         Exit Sub
 ExportError:
