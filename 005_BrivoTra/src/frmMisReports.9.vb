@@ -188,6 +188,7 @@ Err_Handler:
                 Exit Sub
             Else
                 strFilterStrings = strFilterStrings & " of Employee " & e.FilterString
+                Me.lblReportHeading.Text = strFilterStrings
             End If
         ElseIf TreeView1.SelectedNode.Index = 38 Then
             strFilterStrings = "Employeewise Y-to-D Salary Summary of F.Y." & frmOrganisationIndex.cboFinancialYear.Text
