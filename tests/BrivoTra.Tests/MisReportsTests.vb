@@ -64,6 +64,16 @@ Public Class MisReportsTests
     End Sub
 
     <Fact>
+    Public Sub YearlySalarySummaryHeadingNamesTheFilteredValue()
+        RunMenu("MISReportsToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReports
+        Assert.Empty(Answering(Sub() f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(16)))
+        Dim filtered = New FarPoint.Win.Spread.AutoFilteredColumnEventArgs(f.sprSalaryIncrementDetails_Sheet1, 2, "Pune")
+        Assert.Empty(Answering(Sub() GetType(frmMISReports).GetMethod("sprSalaryIncrementDetails_AutoFilteredColumn", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.sprSalaryIncrementDetails, filtered})))
+        Assert.Equal("Yearly Salary Summary for Pune", f.lblReportHeading.Text)
+    End Sub
+
+    <Fact>
     Public Sub NewDesignationWiseReportShowsItsHeadingAndGridInTheMainWindow()
         RunMenu("MISReportsNewToolStripMenuItem6_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReportNew
@@ -138,5 +148,17 @@ Public Class MisReportNewListTests
         Dim sh = f.sprReport_Sheet1
         Dim rows = Enumerable.Range(0, sh.RowCount).Select(Function(r) sh.Cells(r, 0).Text).Where(Function(t) t <> "").Select(Function(t) If(t.Contains(" : Branch"), t.Substring(0, t.IndexOf(" ")), t)).ToList()
         Assert.Equal({"Asha", "APR", "MAY", "Asha", "APR", "MAY"}, rows)
+    End Sub
+
+    <Fact>
+    Public Sub LoanSummaryGivesEachLoanItsOwnShareOfTheMonthsDeduction()
+        FormsOrg.Open()
+        Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Bike','01/04/2025',12000),(1,@p0,'Car','02/04/2025',24000)", FormsOrg.AssesseeNo)
+        Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,Inerest) Values(@p0,1,'Bike','01/04/2025',@p1,1000,0),(@p0,1,'Car','02/04/2025',@p1,2000,0)", FormsOrg.AssesseeNo, "APR-" & FY())
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,AdvanceMonth,LoanInstallment) Values(@p0,1,@p1,'APR',@p2,3000)", FormsOrg.AssesseeNo, FY(), "APR-" & FY())
+        Dim f = Mis()
+        f.EmployeeWiseLoanSummaryReportToolStripMenuItem1.PerformClick()
+        Dim sh = f.sprReport_Sheet1
+        Assert.Equal({"Bike|1000|0", "Car|2000|0"}, {0, 1}.Select(Function(r) sh.Cells(r, 4).Text & "|" & Val(sh.Cells(r, 9).Text) & "|" & Val(sh.Cells(r, 10).Text)))
     End Sub
 End Class
