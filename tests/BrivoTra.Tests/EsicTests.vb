@@ -26,34 +26,14 @@ Public Class EsicTests
         Dim f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
         f.txtEmployerCode.Text = "31000123450001001"
         f.txtFactoryName.Text = "Acme Works"
-        f.btnSave.PerformClick()
-        Assert.Equal("Acme Works", Scalar("Select FactoryName From [Employer ESIC Registration Form] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo))
-        f.Close()
-        Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
-        f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
-        Assert.Equal("31000123450001001", f.txtEmployerCode.Text)
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub EmployerRegistrationShowsTheNatureOfWorkAndOfTheFactoryInTheirOwnBoxes()
-        FormsOrg.Open()
-        Exec("Insert Into [Employer ESIC Registration Form](DeductorAssesseeNo,NatureOfWork,NatureOfFactory) Values(@p0,'Garments','Private Ltd')", FormsOrg.AssesseeNo)
-        Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
-        Dim f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
-        Assert.Equal({"Garments", "Private Ltd"}, {f.txtnatureOfWork.Text, f.txtFactoryNature.Text})
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub EmployerRegistrationSavesTheFactorysNatureFromItsOwnBox()
-        FormsOrg.Open()
-        Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
-        Dim f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
         f.txtnatureOfWork.Text = "Garments"
         f.txtFactoryNature.Text = "Private Ltd"
         f.btnSave.PerformClick()
-        Assert.Equal("Private Ltd", Scalar("Select NatureOfFactory From [Employer ESIC Registration Form] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo))
+        Assert.Equal("Acme Works|Garments|Private Ltd", Scalar("Select FactoryName+'|'+NatureOfWork+'|'+NatureOfFactory From [Employer ESIC Registration Form] Where DeductorAssesseeNo=@p0", FormsOrg.AssesseeNo))
+        f.Close()
+        Main.EmployersRegistrationFormToolStripMenuItem1.PerformClick()
+        f = BrivoTra.My.MyProject.Forms.frmESICEmployerRegistration
+        Assert.Equal({"31000123450001001", "Garments", "Private Ltd"}, {f.txtEmployerCode.Text, f.txtnatureOfWork.Text, f.txtFactoryNature.Text})
         f.Close()
     End Sub
 
