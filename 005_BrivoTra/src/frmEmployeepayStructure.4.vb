@@ -373,38 +373,38 @@ Partial Public Class frmEmployeepayStructure
                                                                     Case "AND"
                                                                         Select Case strFormulaToapply(2).ToString
                                                                             Case "<"
-                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc < objSlab(intJ)("AllTo") _
+                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo") _
                                                                                     And dbAllFrom < dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case "<="
                                                                                 If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo") _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                    And dbAllFrom <= dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case ">"
-                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc > objSlab(intJ)("AllTo") _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo") _
+                                                                                    And dbAllFrom > dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case ">="
-                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc >= objSlab(intJ)("AllTo") _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo") _
+                                                                                    And dbAllFrom >= dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case "="
-                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc = objSlab(intJ)("AllTo") _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo") _
+                                                                                    And dbAllFrom = dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case "<>"
-                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <> objSlab(intJ)("AllTo") _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo") _
+                                                                                    And dbAllFrom <> dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
