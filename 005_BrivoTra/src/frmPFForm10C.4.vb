@@ -62,7 +62,7 @@ Partial Public Class frmPFForm10C
                          addParam(mskLeavingDate.Text) & ", " & _
                          addParam(txtLeavingReason.Text) & "," & _
                          addParam(txtTelNo.Text) & "," & _
-                         addParam(txtMONo.Text) & "," & _
+                         addParam(txtMobile.Text) & "," & _
                          addParam(txtAddressName.Text) & "," & _
                          addParam(txtAddressFather.Text) & ", " & _
                          addParam(txtAddress3.Text) & "," & _
