@@ -93,7 +93,7 @@ Partial Public Class frmPFForm10C
                          addParam(mskAdvancedDate.Text) & "," & _
                          addParam(txtMONo.Text) & ", " & _
                          Val(txtPassedPaymentRS.Text).ToString & "," & _
-                         addParam(txtPassedPaymentRS.Text) & "," & _
+                         addParam(txtPassPaymentInWords.Text) & "," & _
                          Val(txtMOCommission.Text).ToString & "," & _
                          Val(txtNetAmountPaidBtMo.Text).ToString & ", " & _
                          addParam(txtCashCequeNo.Text) & "," & _

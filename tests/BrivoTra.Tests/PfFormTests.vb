@@ -508,12 +508,12 @@ Public Class PfFormTests
         TypeInto(f.sprNominee, 0, 0, "Meera Rao")
         TypeInto(f.sprClaimantAfter58, 0, 0, "Meera Rao")
         TypeInto(f.sprClaimantAfter58, 1, 0, "Kiran Rao")
-        f.txtMobile.Text = "9876543210" : f.txtMONo.Text = "MO-17"
+        f.txtMobile.Text = "9876543210" : f.txtMONo.Text = "MO-17" : f.txtPassedPaymentRS.Text = "1500" : f.txtPassPaymentInWords.Text = "One Thousand Five Hundred"
         Press(f.cmdSave1)
         f.cboMemberName.SelectedIndex = 0
         f.cboMemberName.SelectedIndex = 1
         Assert.Equal({"Meera Rao", "Kiran Rao"}, {f.sprClaimantAfter58_Sheet1.Cells(0, 0).Text, f.sprClaimantAfter58_Sheet1.Cells(1, 0).Text})
-        Assert.Equal({"9876543210", "MO-17"}, {f.txtMobile.Text, f.txtMONo.Text})
+        Assert.Equal({"9876543210", "MO-17", "One Thousand Five Hundred"}, {f.txtMobile.Text, f.txtMONo.Text, f.txtPassPaymentInWords.Text})
         f.cmdPreview1.PerformClick()
         Dim report = FormsOrg.Previewed()
         Assert.Equal({"Meera Rao", "Kiran Rao", "Meera Rao", "Kiran Rao"}, {"txtClaimantName1", "txtClaimantName2", "txtNomineeName1", "txt58Name2"}.Select(Function(n) FormsOrg.Text(report, n)).ToArray())
