@@ -239,8 +239,7 @@ Partial Public Class frmDeductorOptions
                 SearchInSpreadSheet(sprContractorDetails, Keys.F)
             End If
         End If
-        If e.KeyCode = Keys.N Then
-            frmTaxProMainForm.strSearchString = ""
+        If e.Modifiers = Keys.Control And e.KeyCode = Keys.N Then
             SearchInSpreadSheet(sprContractorDetails, Keys.N)
         End If
     End Sub

@@ -127,6 +127,15 @@ Public Class OrganisationSetupTests
         Assert.Equal({"Prime Staffing", "MAHARASHTRA", "411001", "hr@prime.example", "9800000001"}, {0, 6, 7, 8, 9}.Select(Function(c) opts.sprContractorDetails_Sheet1.Cells(0, c).Text))
         opts.cboRecruitementType.Text = "Contractor"
         Assert.Equal("Build Right Contractors", opts.sprContractorDetails_Sheet1.Cells(0, 0).Text)
+        ' N alone is typed text: it neither searches nor forgets the text searched last.
+        Main.strSearchString = "Right"
+        Dim asked = 0
+        Answering(Sub() GetType(BrivoTra.frmDeductorOptions).GetMethod("sprContractorDetails_KeyDown", Flags).Invoke(opts, {opts, New KeyEventArgs(Keys.N)}),
+                  Sub(d)
+                      asked += 1
+                      d.Close()
+                  End Sub)
+        Assert.Equal("Right|0", Main.strSearchString & "|" & asked)
         opts.Close()
     End Sub
 
