@@ -196,15 +196,15 @@ Partial Public Class frmRequestApproval
             If My.Computer.FileSystem.FileExists(Application.StartupPath & "\Request Structure.txt") = True Then
                 Dim strData As String = Trim(My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\Request Structure.txt"))
                 strHiddentColumn = Split(strData, ",")
-                ' An empty file exits here. Finally still runs, but LoadMonthCombo below is then
-                ' skipped. A missing file does not skip it.
-                If Trim(strData) = "" Then Exit Sub
-                ' Columns 0 to 2 are never hidden. The file holds column indexes as
-                ' comma-separated text, so "4,7" hides columns 4 and 7. Matching is exact text, so
-                ' " 7" with a space does not match.
-                For i = 3 To sprApprovalList_Sheet1.ColumnCount - 1
-                    If Array.LastIndexOf(strHiddentColumn, CStr(i)) >= 0 Then sprApprovalList_Sheet1.Columns(i).Visible = False
-                Next
+                ' An empty file, as saved with no column hidden, hides nothing.
+                If Trim(strData) <> "" Then
+                    ' Columns 0 to 2 are never hidden. The file holds column indexes as
+                    ' comma-separated text, so "4,7" hides columns 4 and 7. Matching is exact text, so
+                    ' " 7" with a space does not match.
+                    For i = 3 To sprApprovalList_Sheet1.ColumnCount - 1
+                        If Array.LastIndexOf(strHiddentColumn, CStr(i)) >= 0 Then sprApprovalList_Sheet1.Columns(i).Visible = False
+                    Next
+                End If
 
             End If
 

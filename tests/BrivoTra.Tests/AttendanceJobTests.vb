@@ -112,6 +112,23 @@ Public Class AttendanceJobTests
     End Sub
 
     <Fact>
+    Public Sub ApprovalListCustomisedWithNoColumnHiddenStillPutsJanuaryInTheYearsSecondHalf()
+        RunMenu("RequestApprovalToolStripMenuItem1_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
+        Raise(f, "btnCustomize_Click", EventArgs.Empty)
+        Raise(f, "butOk_Click", EventArgs.Empty) ' nothing ticked: the saved list is empty
+        f.Close()
+        Try
+            RunMenu("RequestApprovalToolStripMenuItem1_Click")
+            f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
+            Answering(Sub() f.cboMonth.Text = "JAN")
+            Assert.Equal("01/01/" & (CInt(FY()) + 1), f.mskFromdate.Text)
+        Finally
+            File.Delete(Path.Combine(Application.StartupPath, "Request Structure.txt"))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ImportedMachinePunchesOfAKnownEmployeeAreTakenInAndABadLineIsMarked()
         AttendanceDateTests.ShiftFor601()
         Dim day = "05/05/" & FY()
