@@ -95,8 +95,8 @@ L1:
         ' error before ExecuteNonQuery leaves the old row as it was.
         TPFormMain.StrSql = "Delete From PayslipSetting Where DeductorAssesseeNo =" & TPFormMain.intDeductorAssesseeNo.ToString
         TPFormMain.StrSql += vbCrLf & "Insert INTO PayslipSetting " _
-            & "(DeductorAssesseeNo,PaperName,PageBreak,MarginLeft,  MarginTop,WidthPaper,HeightPaper,SpreadRowHeight,SpreadFontSize,SpreadFile,ShowLeaveDetails,ShowSignature,AuthorisedSignature,PaidLeavesHeading, PaidLeavesLabel1, PaidLeavesLabel2, PaidLeavesLabel3,LoanHeading,LoanLabel1,LoanLabel2,LoanLabel3,LoanLabel4,LoanLabel5,ShowLoanDetails) Values " _
-            & "(@DeductorAssesseeNo,@PaperName,@PageBreak,@MarginLeft,@MarginTop,@WidthPaper,@HeightPaper,@SpreadRowHeight,@SpreadFontSize,@SpreadFile,@ShowLeaveDetails,@ShowSignature,@AuthorisedSignature,@PaidLeavesHeading, @PaidLeavesLabel1, @PaidLeavesLabel2, @PaidLeavesLabel3,@LoanHeading,@LoanLabel1,@LoanLabel2,@LoanLabel3,@LoanLabel4,@LoanLabel5,@ShowLoanDetails )"
+            & "(DeductorAssesseeNo,PaperName,PageBreak,MarginLeft,  MarginTop,WidthPaper,HeightPaper,SpreadRowHeight,SpreadFontSize,SpreadFile,ShowLeaveDetails,ShowSignature,AuthorisedSignature,PaidLeavesHeading, PaidLeavesLabel1, PaidLeavesLabel2, PaidLeavesLabel3,LoanHeading,LoanLabel1,LoanLabel2,LoanLabel3,LoanLabel4,LoanLabel5,LoanLabel6,ShowLoanDetails) Values " _
+            & "(@DeductorAssesseeNo,@PaperName,@PageBreak,@MarginLeft,@MarginTop,@WidthPaper,@HeightPaper,@SpreadRowHeight,@SpreadFontSize,@SpreadFile,@ShowLeaveDetails,@ShowSignature,@AuthorisedSignature,@PaidLeavesHeading, @PaidLeavesLabel1, @PaidLeavesLabel2, @PaidLeavesLabel3,@LoanHeading,@LoanLabel1,@LoanLabel2,@LoanLabel3,@LoanLabel4,@LoanLabel5,@LoanLabel6,@ShowLoanDetails )"
         cmdInsertSetting = New SqlCommand(TPFormMain.StrSql, TPFormMain.cnTpForms)
 
         cmdInsertSetting.Parameters.Add("@DeductorAssesseeNo", SqlDbType.BigInt).Value = TPFormMain.intDeductorAssesseeNo

@@ -18,6 +18,7 @@ Public Class PayrollScreenTests
         f.cboPaperSize.DisplayMember = "PaperName"
         f.txtFontSize.Text = "11"
         f.txtPaidLeavesHeading.Text = "Paid Leaves"
+        f.txtLoanAcctNo.Text = "Loan A/c No"
         f.chkShowSignature.Checked = True
         f.sprPayslip.ActiveSheet.Cells(1, 0).Text = "Acme Works"
         Assert.Contains("Payslip Setting Saved Successfully", Answering(Sub() f.butSave.PerformClick()))
@@ -25,7 +26,7 @@ Public Class PayrollScreenTests
         f.Close()
         Main.mnuPayslipSettings.PerformClick()
         f = BrivoTra.My.MyProject.Forms.frmPaySlip
-        Assert.Equal({"11", "Paid Leaves", "Acme Works"}, {f.txtFontSize.Text, f.txtPaidLeavesHeading.Text, f.sprPayslip.ActiveSheet.Cells(1, 0).Text})
+        Assert.Equal({"11", "Paid Leaves", "Loan A/c No", "Acme Works"}, {f.txtFontSize.Text, f.txtPaidLeavesHeading.Text, f.txtLoanAcctNo.Text, f.sprPayslip.ActiveSheet.Cells(1, 0).Text})
         Assert.True(f.chkShowSignature.Checked)
         f.Close()
     End Sub
