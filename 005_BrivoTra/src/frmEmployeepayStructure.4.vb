@@ -412,38 +412,38 @@ Partial Public Class frmEmployeepayStructure
                                                                     Case "OR"
                                                                         Select Case strFormulaToapply(2).ToString
                                                                             Case "<"
-                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") Or dbFormulaCtc < objSlab(intJ)("AllTo")) _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo")) _
+                                                                                    Or dbAllFrom < dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case "<="
-                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") Or dbFormulaCtc <= objSlab(intJ)("AllTo")) _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo")) _
+                                                                                    Or dbAllFrom <= dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case ">"
-                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") Or dbFormulaCtc > objSlab(intJ)("AllTo")) _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo")) _
+                                                                                    Or dbAllFrom > dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case ">="
-                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") Or dbFormulaCtc >= objSlab(intJ)("AllTo")) _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo")) _
+                                                                                    Or dbAllFrom >= dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case "="
-                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") Or dbFormulaCtc = objSlab(intJ)("AllTo")) _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo")) _
+                                                                                    Or dbAllFrom = dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If
                                                                             Case "<>"
-                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") Or dbFormulaCtc <> objSlab(intJ)("AllTo")) _
-                                                                                    And dbAllFrom < dbAllTo Then
+                                                                                If (dbFormulaCtc >= objSlab(intJ)("AllFrom") And dbFormulaCtc <= objSlab(intJ)("AllTo")) _
+                                                                                    Or dbAllFrom <> dbAllTo Then
                                                                                     dbAllPayable = objSlab(intJ)("AllPayable")
                                                                                     Exit For
                                                                                 End If

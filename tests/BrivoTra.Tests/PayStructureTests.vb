@@ -93,20 +93,23 @@ Public Class PayStructureTests
         FormsOrg.Open()
         Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.SalaryStructToolStripMenuItem.PerformClick()))
         Dim heads = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
-        heads.lstPredefinedHeads.SelectedItem = "HRA"
-        heads.btnAddEarning.PerformClick()
+        For Each head In {"HRA", "Conveyance Allowance"}
+            heads.lstPredefinedHeads.SelectedItem = head
+            heads.btnAddEarning.PerformClick()
+        Next
         Answering(Sub() heads.btnSave.PerformClick())
         heads.Close()
         Dim fy = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
         Dim year = Left(fy, 4)
         Exec("Insert Into [Pay Scales List](DeductorAssesseeNo,PayScaleName,Payscale) Values(@p0,'S1','5000-100-6000')", FormsOrg.AssesseeNo)
         Exec("Insert Into [Deductor Salray Detail](DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],PayScaleRange,IncremenrDuration,HRAApplicable) Values(@p0,@p1,1,@p2,'APR',0,5000,'S1',@p3,1)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year, "MAY-" & year)
-        ' HRA 700 on a basic of 0 to 20000 when the basic is above 1000, else 900 from 20001 on
-        Exec("Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount,AlternateCodnBoleanOperator,AlternateFormula,AlternateCompareOperator,OtherCompareValue) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,20000,700,2,'AND','Basic Pay*','>',1000),(@p0,'HRA','Basic Pay*','2000-04-01',2,20001,99999,900,2,Null,Null,Null,Null)", FormsOrg.AssesseeNo)
+        ' HRA 700 on a basic of 0 to 20000 when the basic is above 1000, else 900 from 20001 on;
+        ' Conveyance Allowance 400 on a basic of 0 to 20000 or when the basic is above 1000, else 600
+        Exec("Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount,AlternateCodnBoleanOperator,AlternateFormula,AlternateCompareOperator,OtherCompareValue) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,20000,700,2,'AND','Basic Pay*','>',1000),(@p0,'HRA','Basic Pay*','2000-04-01',2,20001,99999,900,2,Null,Null,Null,Null),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',1,0,20000,400,2,'OR','Basic Pay*','>',1000),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',2,20001,99999,600,2,Null,Null,Null,Null)", FormsOrg.AssesseeNo)
         Dim f As New BrivoTra.frmEmployeepayStructure()
-        Assert.Empty(Answering(Sub() f.UpdatePayStructureAccordingToIncrement("MAY", fy, New ArrayList From {"HRA"}, New ArrayList(), "31/5/" & year, 1, "01/5/" & year)))
-        Dim saved = From c In {"Basic Pay*", "HRA"} Select CDbl(Scalar("Select [" & c & "] From [Deductor Salray Detail] Where DeductorId=@p0 And EmployeeId=1 And MonthName='MAY'", FormsOrg.DeductorId))
-        Assert.Equal({5100.0, 700.0}, saved)
+        Assert.Empty(Answering(Sub() f.UpdatePayStructureAccordingToIncrement("MAY", fy, New ArrayList From {"HRA", "Conveyance Allowance"}, New ArrayList(), "31/5/" & year, 1, "01/5/" & year)))
+        Dim saved = From c In {"Basic Pay*", "HRA", "Conveyance Allowance"} Select CDbl(Scalar("Select [" & c & "] From [Deductor Salray Detail] Where DeductorId=@p0 And EmployeeId=1 And MonthName='MAY'", FormsOrg.DeductorId))
+        Assert.Equal({5100.0, 700.0, 400.0}, saved)
         f.Dispose()
     End Sub
 End Class
