@@ -127,14 +127,14 @@ Partial Public Class frmAttendanceRegister
                     sprDatewise_Sheet1.Cells(lngRowCts, 5).Text = Trim(sprDatewise_Sheet1.Cells(lngRowCts, 5).Text) & Space(1) & dr("LastName").ToString
                     sprDatewise_Sheet1.Cells(lngRowCts, 6).Value = dr("AttendanceDate")
 
-                    ' Only the first IN is stored; later INs go to the worked-time total instead.
+                    ' Only the first IN is stored; each later IN adds its delay since the last OUT instead.
                     If dr("AttendanceStatus").ToString() = "IN" And sprDatewise_Sheet1.Cells(lngRowCts, 7).Text = "" Then
                         If IsDBNull(dr("AttendanceTime")) = False Then
                             sprDatewise_Sheet1.Cells(lngRowCts, 7).Value = dr("AttendanceTime")
                         End If
                     ElseIf dr("AttendanceStatus").ToString() = "IN" And sprDatewise_Sheet1.Cells(lngRowCts, 7).Text <> "" Then
-                        If IsDate(sprDatewise_Sheet1.Cells(lngRowCts, 7).Value) = True Then
-                            intHours = (Val(Format(sprDatewise_Sheet1.Cells(lngRowCts, 7).Value, "HH")) * 60) + Val(Format(sprDatewise_Sheet1.Cells(lngRowCts, 7).Value, "mm"))
+                        If IsDate(dr("AttendanceTime")) = True Then
+                            intHours = (Val(Format(dr("AttendanceTime"), "HH")) * 60) + Val(Format(dr("AttendanceTime"), "mm"))
                         Else
                             intHours = 0
                         End If
@@ -143,12 +143,12 @@ Partial Public Class frmAttendanceRegister
                         Else
                             intMinute = 0
                         End If
-                        ' Adds the gap between the IN time in column 7 and the OUT time in column
-                        ' 8 as hours and minutes joined into "H.M" text, not a decimal. For
+                        ' Adds the gap between the last OUT time in column 8 and this IN punch
+                        ' as hours and minutes joined into "H.M" text, not a decimal. For
                         ' example, a 135 minute gap gives "2.15" (not 2.25) and 65 minutes gives
                         ' "1.5". The total builds up over repeated IN punches and is written to
                         ' column 35.
-                        intStartTime = intStartTime + Val(Int((intMinute - intHours) / 60) & "." & intMinute - intHours - (Int((intMinute - intHours) / 60) * 60))
+                        intStartTime = intStartTime + Val(Int((intHours - intMinute) / 60) & "." & intHours - intMinute - (Int((intHours - intMinute) / 60) * 60))
                     ElseIf (LicenseTPCRN = "1000000001" Or LicenseUserId = "sales@vendor.example" Or LicenseTPCRN = "1000000002") And IsDBNull(dr("AttendanceTime")) = False Then
                         sprDatewise_Sheet1.Cells(lngRowCts, 8).Value = dr("AttendanceTime")
                     ElseIf dr("AttendanceStatus").ToString() = "OUT" Then
