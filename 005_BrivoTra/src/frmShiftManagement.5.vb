@@ -53,9 +53,9 @@ Partial Public Class frmShiftManagement
                         End If
                     Next
                 Next
-                ' If every cell is blank nothing is sent, so the rows already stored for this
-                ' branch, department and level stay as they are.
-                If StrSql <> "" Then
+                ' While the grid lists shifts the delete is sent even with every cell blank, so
+                ' a cleared split is removed for this branch, department and level.
+                If sprHrBIfurcation_Sheet1.NonEmptyRowCount > 0 Then
                     ' The delete goes in front of the inserts in the same batch, so the old split
                     ' is removed before the new one is written. Upper on both sides makes the
                     ' match ignore case.
