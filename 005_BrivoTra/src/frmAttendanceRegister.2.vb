@@ -144,11 +144,10 @@ Partial Public Class frmAttendanceRegister
                             intMinute = 0
                         End If
                         ' Adds the gap between the last OUT time in column 8 and this IN punch
-                        ' as hours and minutes joined into "H.M" text, not a decimal. For
-                        ' example, a 135 minute gap gives "2.15" (not 2.25) and 65 minutes gives
-                        ' "1.5". The total builds up over repeated IN punches and is written to
-                        ' column 35.
-                        intStartTime = intStartTime + Val(Int((intHours - intMinute) / 60) & "." & intHours - intMinute - (Int((intHours - intMinute) / 60) * 60))
+                        ' in hours.minutes, not a decimal. For example, a 135 minute gap gives
+                        ' 2.15 (not 2.25) and 65 minutes gives 1.05. The total builds up over
+                        ' repeated IN punches and is written to column 35.
+                        intStartTime = ConvertMinitsToHour(ConvertHoursToMinits(intStartTime) + intHours - intMinute)
                     ElseIf (LicenseTPCRN = "1000000001" Or LicenseUserId = "sales@vendor.example" Or LicenseTPCRN = "1000000002") And IsDBNull(dr("AttendanceTime")) = False Then
                         sprDatewise_Sheet1.Cells(lngRowCts, 8).Value = dr("AttendanceTime")
                     ElseIf dr("AttendanceStatus").ToString() = "OUT" Then

@@ -36,11 +36,11 @@ Public Class AttendanceDateTests
         Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Dim sheet = f.sprDatewise_Sheet1
         Assert.Equal({"Emp1 Rao", "12/05/" & FY(), "09:00:00", "18:00:00", "9.00", "P"}, {5, 6, 7, 8, 13, 15}.Select(Function(c) sheet.Cells(0, c).Text))
-        ' Out at 13:00 and back in at 14:00: the hour away is the delay column's.
-        Exec("Insert Into [Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,AttendanceTime) Values(@p0,601,@p1,'OUT',@p2),(@p0,601,@p1,'IN',@p3)", AssesseeNo, day, day.AddHours(13), day.AddHours(14))
+        ' Out at 13:00 and back in at 14:05: the hour and five minutes away is the delay column's, in hours.minutes.
+        Exec("Insert Into [Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,AttendanceTime) Values(@p0,601,@p1,'OUT',@p2),(@p0,601,@p1,'IN',@p3)", AssesseeNo, day, day.AddHours(13), day.AddMinutes(14 * 60 + 5))
         Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal({"09:00:00", "18:00:00"}, {7, 8}.Select(Function(c) sheet.Cells(0, c).Text))
-        Assert.Equal(1.0, CDbl(sheet.Cells(0, 35).Value))
+        Assert.Equal(1.05, CDbl(sheet.Cells(0, 35).Value))
         Answering(Sub() f.Close())
     End Sub
 
