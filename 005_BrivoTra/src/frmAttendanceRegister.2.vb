@@ -75,7 +75,7 @@ Partial Public Class frmAttendanceRegister
         If blnAlwaysSortEmployeeByCode Then
             StrSql += " Order BY Emp.EmpID,Emp.AttendanceTime"
         Else
-            StrSql += " Order By Emp.FirstName,Emp.MiddleName,Emp.LastName,Emp.AttendanceTime"
+            StrSql += " Order By Emp.FirstName,Emp.MiddleName,Emp.LastName,Emp.EmployeeID,Emp.AttendanceTime"
         End If
 
         CheckDatabaseConnection()

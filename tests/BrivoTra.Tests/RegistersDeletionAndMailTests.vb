@@ -42,6 +42,31 @@ Public Class RegistersDeletionAndMailTests
     End Sub
 
     <Fact>
+    Public Sub DailyRegisterKeepsOneRowForEachOfTwoEmployeesOfTheSameName()
+        AttendanceDateTests.ShiftFor601()
+        Exec("Delete From [EmployeeShiftDetails] Where DeductorAssesseeNo=@p0 And EmployeeID=602", AssesseeNo)
+        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,602,92,@p1,1)", AssesseeNo, New Date(CInt(FY()), 4, 1))
+        Exec("Update [EmployeeInfo] Set EmployeeAttendanceID='A2', FirstName='Emp1' Where EmployeeId=602") ' two of the name Emp1 Rao
+        Try
+            Dim day = New Date(CInt(FY()), 5, 15)
+            GetType(frmOrganisationIndex).GetMethod("UpdateTableInfo", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(OrganisationTests.Org, Nothing)
+            Exec("Delete From [Daily Attendance] Where EmployeeID In (601,602); Delete From [Employee Daily Attendance Details] Where EmployeeID In (601,602); Delete From [AttendanceMachineLogs]; Delete From [Daily Attendance Register] Where DeductorAssesseeNo=@p0", AssesseeNo)
+            Exec("Insert Into [AttendanceMachineLogs](EmployeeCode,AttendanceDate,AttendanceTime) Values('A1',@p0,@p1),('A2',@p0,@p2),('A1',@p0,@p3),('A2',@p0,@p4)", day.ToString("dd/MM/yyyy"), day.AddHours(9), day.AddHours(9.25), day.AddHours(18), day.AddHours(18.25))
+            Raise(OrganisationTests.Org, "btnLoadAttendanceMachineLogs_Click", EventArgs.Empty)
+            RunMenu("AttendanceRegisterToolStripMenuItem1_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmAttendanceRegister
+            Answering(Sub() f.cboAttendanceTYPE.SelectedIndex = 0)
+            f.mskAttenDate.Text = day.ToString("dd/MM/yyyy")
+            Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
+            Dim sheet = f.sprDatewise_Sheet1
+            Assert.Equal({"601|09:00:00|18:00:00", "602|09:15:00|18:15:00"}, Enumerable.Range(0, sheet.NonEmptyRowCount).Where(Function(r) sheet.Cells(r, 0).Text = "601" Or sheet.Cells(r, 0).Text = "602").Select(Function(r) String.Join("|", {0, 7, 8}.Select(Function(c) sheet.Cells(r, c).Text))))
+            Answering(Sub() f.Close())
+        Finally
+            Exec("Update [EmployeeInfo] Set FirstName='Emp2' Where EmployeeId=602")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MonthlyRegisterOpensWithTheDefaultCodesWhenNoneWereSaved()
         Exec("Delete From [AttendanceCode] Where DeductorAssesseeNo=@p0; Delete From [Daily Attendance Register] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Insert Into [Daily Attendance Register] (DeductorAssesseeNo,EmployeeID,Branch,Department,EmpCode,EmpName,AttendanceDate,TotalWorkinhHr,AttendanceStatus,AttendanceCodeID) Values (@p0,605,'','','5','Emp5 Rao',@p1,0,'A',11)",
