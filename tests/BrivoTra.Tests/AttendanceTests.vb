@@ -122,13 +122,17 @@ Public Class AttendanceTests
         Exec("Delete From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftID=95; Delete From [Shift Hour Day Bifurcation] Where DeductorAssesseeNo=@p0", AssesseeNo)
         Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,@p1,95,'Split','S',@p2,@p3)", AssesseeNo, f.cboBranch.Text, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
         Exec("Insert Into [Shift Hour Day Bifurcation](DeductorAssesseeNo,Branch,Department,Level,ShiftID,NoOfHR,NoOfDaysToConsider,HourlyCalculationApplicable) Values(@p0,@p1,'Default Rule','Default Rule',95,8,1,1)", AssesseeNo, f.cboBranch.Text)
-        f.cboDepartmentLevel1.SelectedIndex = 0
-        Raise(f, "cboDepartmentLevel1_SelectedIndexChanged", EventArgs.Empty)
-        Dim sheet = f.sprHrBIfurcation_Sheet1
-        Assert.Equal({"S", "1"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 8).Text})
-        sheet.Cells(0, 8).Text = "" ' the only slab cleared
-        Raise(f, "sprHrBIfurcation_EditChange", New FarPoint.Win.Spread.EditorNotifyEventArgs(0, 8))
-        Press(f.btnSaveRule)
-        Assert.Equal(0, CInt(Scalar("Select Count(*) From [Shift Hour Day Bifurcation] Where DeductorAssesseeNo=@p0", AssesseeNo)))
+        Try
+            f.cboDepartmentLevel1.SelectedIndex = 0
+            Raise(f, "cboDepartmentLevel1_SelectedIndexChanged", EventArgs.Empty)
+            Dim sheet = f.sprHrBIfurcation_Sheet1
+            Assert.Equal({"S", "1"}, {sheet.Cells(0, 0).Text, sheet.Cells(0, 8).Text})
+            sheet.Cells(0, 8).Text = "" ' the only slab cleared
+            Raise(f, "sprHrBIfurcation_EditChange", New FarPoint.Win.Spread.EditorNotifyEventArgs(0, 8))
+            Press(f.btnSaveRule)
+            Assert.Equal(0, CInt(Scalar("Select Count(*) From [Shift Hour Day Bifurcation] Where DeductorAssesseeNo=@p0", AssesseeNo)))
+        Finally
+            Exec("Delete From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftID=95", AssesseeNo) ' the shift screen's other test starts from no shift
+        End Try
     End Sub
 End Class
