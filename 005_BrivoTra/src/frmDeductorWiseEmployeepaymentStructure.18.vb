@@ -153,7 +153,7 @@ CatchError:
         End If
         strFindVal = "EarningsandDeductions='Class'"
         If frmOrganisationIndex.dsAlternativeName.Tables(0).Select(strFindVal).Length > 0 Then
-            SetCrText(crReport, "txtLocation", IIf(IsDBNull(frmOrganisationIndex.dsAlternativeName.Tables(0).Select(strFindVal)(0)("AlternativeName")), "", frmOrganisationIndex.dsAlternativeName.Tables(0).Select(strFindVal)(0)("AlternativeName")))
+            SetCrText(crReport, "txtClass", IIf(IsDBNull(frmOrganisationIndex.dsAlternativeName.Tables(0).Select(strFindVal)(0)("AlternativeName")), "", frmOrganisationIndex.dsAlternativeName.Tables(0).Select(strFindVal)(0)("AlternativeName")))
         End If
         strFindVal = "EarningsandDeductions='PF Account No'"
         If frmOrganisationIndex.dsAlternativeName.Tables(0).Select(strFindVal).Length > 0 Then

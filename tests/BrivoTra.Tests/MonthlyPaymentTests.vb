@@ -159,6 +159,21 @@ Public Class MonthlyPaymentTests
     End Sub
 
     <Fact>
+    Public Sub ThePayslipsClassCaptionTakesTheNameTheOrganisationGivesIt()
+        FormsOrg.Open()
+        Exec("Insert Into [CustomizeEarningsandDeductions](DeductorAssesseeNo,EarningsandDeductions,AlternativeName) Values(@p0,'Class','Grade')", FormsOrg.AssesseeNo)
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        index.dsAlternativeName.Clear()
+        index.adAlternativeName.Fill(index.dsAlternativeName, "AlternativeName")
+        Dim report As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
+        Dim f = FormsOrg.PaymentScreen("APR")
+        f.GetType().GetMethod("CustomizePayslipLabels", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {report})
+        Answering(Sub() f.Close())
+        Dim caption = Function(name As String) DirectCast(report.ReportDefinition.ReportObjects(name), CrystalDecisions.CrystalReports.Engine.TextObject).Text
+        Assert.Equal({"Grade", Nothing}, {caption("txtClass"), caption("txtLocation")}) ' the location keeps the report's own caption
+    End Sub
+
+    <Fact>
     Public Sub PresentDaysOnSlabOnesLowerBoundEarnSlabOnesAllowance()
         FormsOrg.Open()
         Dim f = FormsOrg.PaymentScreen("APR")
