@@ -732,6 +732,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 ISBLoan.SelectCommand.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                 sdsLoan.Clear()
                 ISBLoan.Fill(sdsLoan, "Loan")
+                ' With the leave block hidden, the loan rows were still inserted past the room the
+                ' leave rows would take, so the writing moves past it too.
+                If Not frmPaySlip.chkShowPaidLeaveDetails.Checked Then intRow = intRow + (intPaidLeaveColumn - intPaidLeavesbalanceColumn) + 2
                 intRow = intRow + 1
 
 

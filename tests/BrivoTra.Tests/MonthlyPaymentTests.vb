@@ -173,6 +173,37 @@ Public Class MonthlyPaymentTests
         Assert.Equal({"Grade", Nothing}, {caption("txtClass"), caption("txtLocation")}) ' the location keeps the report's own caption
     End Sub
 
+    ''' <summary>The screen at APR, with the payslip layout saved from the payslip settings (the layout the customised
+    ''' payslips are built from), and those settings left open.</summary>
+    Private Function OpenWithPayslipLayout() As BrivoTra.frmDeductorWiseEmployeepaymentStructure
+        Dim f = OpenAtApril()
+        Main.mnuPayslipSettings.PerformClick()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        Dim papers As New DataTable
+        papers.Columns.Add("PaperName") : papers.Columns.Add("Width") : papers.Columns.Add("Height")
+        papers.Rows.Add("A4", "827", "1169")
+        ps.cboPaperSize.DataSource = papers
+        ps.cboPaperSize.DisplayMember = "PaperName"
+        ps.txtFontSize.Text = "10"
+        Answering(Sub() ps.butSave.PerformClick())
+        f.sprpaymentSummary.Focus()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CustomisedPayslipsShowTheLoansBelowTheNetPayWhenTheLeavesAreHidden()
+        Dim f = OpenWithPayslipLayout()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        ps.chkShowLoanDetails.Checked = True
+        ps.chkShowPaidLeaveDetails.Checked = False
+        ps.txtLoanHead.Text = "Loans"
+        Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+        Dim sheet = ps.sprPayslip.ActiveSheet
+        ' Asha's slip: totals on row 21, net pay 26200 on row 22, and the loan rows inserted from row 25.
+        Assert.Equal({"26200", "1", "Loans"}, {sheet.Cells(22, 5).Text, CStr(sheet.Cells(22, 0).ColumnSpan), sheet.Cells(25, 0).Text})
+        Answering(Sub() f.Close())
+    End Sub
+
     <Fact>
     Public Sub PresentDaysOnSlabOnesLowerBoundEarnSlabOnesAllowance()
         FormsOrg.Open()
