@@ -813,7 +813,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     ' 9 and other months characters 1 to 4. Example: year text AAAA-BBBB and FEB
                     ' give FEB-BBBB.
                     If UCase(cboMonth.Text.Substring(0, 3)) = "JAN" Or UCase(cboMonth.Text.Substring(0, 3)) = "FEB" Or UCase(cboMonth.Text.Substring(0, 3)) = "MAR" Then
-                        intMaxValue = Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(5, 4) & "'")(0).Item("RowID")
+                        If Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(5, 4) & "'").Length > 0 Then intMaxValue = Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(5, 4) & "'")(0).Item("RowID") Else intMaxValue = 0
                     ElseIf Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(0, 4) & "'").Length > 0 Then
                         intMaxValue = Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(0, 4) & "'")(0).Item("RowID")
                     Else

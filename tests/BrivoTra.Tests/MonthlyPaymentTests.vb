@@ -205,6 +205,27 @@ Public Class MonthlyPaymentTests
     End Sub
 
     <Fact>
+    Public Sub CustomisedPayslipsForJanuaryShowNothingPaidOnALoanWithNothingDueThatMonth()
+        Dim f = OpenWithPayslipLayout()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        ps.chkShowLoanDetails.Checked = True
+        ps.chkShowPaidLeaveDetails.Checked = False
+        Dim years = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,LoanInstallment) Values(@p0,1,@p1,'MAY',1000)", FormsOrg.AssesseeNo, Left(years, 4))
+        Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Car','02/04/2025',24000),(1,@p0,'Bike','01/04/2025',12000)", FormsOrg.AssesseeNo)
+        ' The Bike loan's one installment fell due in MAY, the Car loan's falls due in JAN.
+        Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,RowID) Values(@p0,1,'Bike','01/04/2025',@p1,1000,1),(@p0,1,'Car','02/04/2025',@p2,2000,2)", FormsOrg.AssesseeNo, "MAY-" & Left(years, 4), "JAN-" & Mid(years, 6, 4))
+        Answering(Sub() f.cboMonth.Text = "JAN")
+        f.sprpaymentSummary.Focus()
+        Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+        Dim sheet = ps.sprPayslip.ActiveSheet
+        Dim loans = From r In Enumerable.Range(0, sheet.RowCount) Where sheet.Cells(r, 1).Text = "Car" Or sheet.Cells(r, 1).Text = "Bike"
+                    Select String.Join("|", sheet.Cells(r, 1).Text, sheet.Cells(r, 4).Text, sheet.Cells(r, 5).Text)
+        Assert.Equal({"Car|2000.00|22000.00", "Bike|0.00|12000.00"}, loans)
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub PresentDaysOnSlabOnesLowerBoundEarnSlabOnesAllowance()
         FormsOrg.Open()
         Dim f = FormsOrg.PaymentScreen("APR")
