@@ -579,9 +579,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             ' rows (Basic 10000 / PF 1200) and (HRA 0 / PT 200) leave the earning blank beside PT
             ' on the second line.
             For intRow = inttaxpayableRow To inttaxpayableRow + Val(IIf(intTotalIncomeCount > intTotalDedCount, intTotalIncomeCount, intTotalDedCount)) - 1
-                ' From the first time this runs, On Error Resume Next stays in force for the rest
-                ' of the procedure. Later errors, such as a lookup that finds no row for the
-                ' employee, skip the failing statement instead of reaching Err_Renamed.
+                ' An error on these lines skips the failing statement. After the loop errors go to
+                ' Err_Renamed again.
                 On Error Resume Next
                 If intcounter < dsBasicDetails.Tables(0).Select("EmployeeID =" & intemployeeId.ToString).Length Then
                     If Val(dsBasicDetails.Tables(0).Select("EmployeeID =" & intemployeeId.ToString)(intcounter).Item("Income").ToString) > 0 Or blnAlwaysShowAllandDedEveniftheyareZero Then
@@ -601,6 +600,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     intcounter = intcounter + 1
                 End If
             Next
+            On Error GoTo Err_Renamed
             'Grand Total of Income & Dedution
             frmPaySlip.sprPayslip.ActiveSheet.Cells(inttaxpayableRow + IIf(intTotalIncomeCount > intTotalDedCount, intTotalIncomeCount, intTotalDedCount), 2).Value = Math.Round(intGrossPay, 2)
             frmPaySlip.sprPayslip.ActiveSheet.Cells(inttaxpayableRow + IIf(intTotalIncomeCount > intTotalDedCount, intTotalIncomeCount, intTotalDedCount), 5).Value = Math.Round(intDeductionPay, 2)

@@ -205,6 +205,22 @@ Public Class MonthlyPaymentTests
     End Sub
 
     <Fact>
+    Public Sub CustomisedPayslipsLogALookupThatFailsOnALaterSlip()
+        Dim f = OpenWithPayslipLayout()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        ps.sprPayslip.ActiveSheet.Cells(11, 0).Text = "Total Overtime Hrs"
+        ps.sprPayslip.ActiveSheet.Cells(11, 1).Text = "Total Overtime Hrs"
+        Answering(Sub() ps.butSave.PerformClick())
+        ' Asha's attendance is saved for APR, Ravi's is not yet.
+        Exec("Insert Into [Employee Attaindence Register] (DeductorId,DeductorAssesseeNo,EmployeeId,AY,MonthName,OvertimrHrs) Values (@p0,@p1,1,@p2,'APR','2')", FormsOrg.DeductorId, FormsOrg.AssesseeNo, Left(f.cboFinancialYear.Text, 4))
+        Dim log = Path.Combine(Application.StartupPath, "ErrorLog.txt")
+        Dim before = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+        Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+        Assert.Contains("GenerateCustomizePayslipAll", If(File.Exists(log), File.ReadAllText(log).Substring(before), ""))
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub CustomisedPayslipsForJanuaryShowNothingPaidOnALoanWithNothingDueThatMonth()
         Dim f = OpenWithPayslipLayout()
         Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
