@@ -740,11 +740,10 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             ' amount is left blank unless blnAlwaysShowAllandDedEveniftheyareZero is set. It still
             ' uses up its line because count always advances, so blank lines are not closed up.
             For intIndex As Integer = rowIncome To rowIncome + Val(IIf(intIncomeCount > intDeductionCount, intIncomeCount, intDeductionCount)) - 1
-                ' From this point every error in the rest of the procedure resumes at the next
-                ' statement instead of going to L1, because no later On Error statement restores
-                ' the handler. For example, a head name that is not a column of the pay-scale
-                ' table makes the column-2 assignment be skipped, and that cell keeps whatever it
-                ' held.
+                ' An error on these lines resumes at the next statement, and after the loop
+                ' errors go to L1 again. For example, a head name that is not a column of the
+                ' pay-scale table makes the column-2 assignment be skipped, and that cell keeps
+                ' whatever it held.
                 On Error Resume Next
                 If count < dsPaySlip.Tables(0).Select("EmployeeID =" & intEmployeeId.ToString).Length Then
 
@@ -772,6 +771,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     count = count + 1
                 End If
             Next
+            On Error GoTo L1
             ' The totals row is the first row after the head lines. Column 2 holds the
             ' pay-structure total, column 3 the earned total and column 6 the deduction total.
             frmPaySlip.sprPayslipOther.ActiveSheet.Cells(rowIncome + IIf(intIncomeCount > intDeductionCount, intIncomeCount, intDeductionCount), 2).Value = Math.Round(sngLastColIncomeSum, 2)

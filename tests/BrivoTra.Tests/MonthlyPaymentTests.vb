@@ -221,6 +221,27 @@ Public Class MonthlyPaymentTests
     End Sub
 
     <Fact>
+    Public Sub TheOtherCustomisedPayslipLayoutLogsALookupThatFailsOnALaterSlip()
+        BrivoTra.TPFormMain.blnCustomizePayslipVeltetra = True ' the organisation's own payslip layout
+        Try
+            Dim f = OpenWithPayslipLayout()
+            Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+            ps.sprPayslipOther.ActiveSheet.Cells(11, 0).Text = "Total Overtime Hrs"
+            ps.sprPayslipOther.ActiveSheet.Cells(11, 1).Text = "Total Overtime Hrs"
+            Answering(Sub() ps.butSave.PerformClick())
+            ' Asha's attendance is saved for APR, Ravi's is not yet.
+            Exec("Insert Into [Employee Attaindence Register] (DeductorId,DeductorAssesseeNo,EmployeeId,AY,MonthName,OvertimrHrs) Values (@p0,@p1,1,@p2,'APR','2')", FormsOrg.DeductorId, FormsOrg.AssesseeNo, Left(f.cboFinancialYear.Text, 4))
+            Dim log = Path.Combine(Application.StartupPath, "ErrorLog.txt")
+            Dim before = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+            Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+            Assert.Contains("GenerateCustomizePayslipAllVeltetra", If(File.Exists(log), File.ReadAllText(log).Substring(before), ""))
+            Answering(Sub() f.Close())
+        Finally
+            BrivoTra.TPFormMain.blnCustomizePayslipVeltetra = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CustomisedPayslipsForJanuaryShowNothingPaidOnALoanWithNothingDueThatMonth()
         Dim f = OpenWithPayslipLayout()
         Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
