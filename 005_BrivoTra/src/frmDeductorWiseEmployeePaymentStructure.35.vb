@@ -579,9 +579,8 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
             ' rows (Basic 10000 / PF 1200) and (HRA 0 / PT 200) leave the earning blank beside PT
             ' on the second line.
             For intRow = inttaxpayableRow To inttaxpayableRow + Val(IIf(intTotalIncomeCount > intTotalDedCount, intTotalIncomeCount, intTotalDedCount)) - 1
-                ' From the first time this runs, On Error Resume Next stays in force for the rest
-                ' of the procedure. Later errors, such as a lookup that finds no row for the
-                ' employee, skip the failing statement instead of reaching Err_Renamed.
+                ' An error on these lines skips the failing statement. After the loop errors go to
+                ' Err_Renamed again.
                 On Error Resume Next
                 If intcounter < dsBasicDetails.Tables(0).Select("EmployeeID =" & intemployeeId.ToString).Length Then
                     If Val(dsBasicDetails.Tables(0).Select("EmployeeID =" & intemployeeId.ToString)(intcounter).Item("Income").ToString) > 0 Or blnAlwaysShowAllandDedEveniftheyareZero Then
@@ -601,6 +600,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     intcounter = intcounter + 1
                 End If
             Next
+            On Error GoTo Err_Renamed
             'Grand Total of Income & Dedution
             frmPaySlip.sprPayslip.ActiveSheet.Cells(inttaxpayableRow + IIf(intTotalIncomeCount > intTotalDedCount, intTotalIncomeCount, intTotalDedCount), 2).Value = Math.Round(intGrossPay, 2)
             frmPaySlip.sprPayslip.ActiveSheet.Cells(inttaxpayableRow + IIf(intTotalIncomeCount > intTotalDedCount, intTotalIncomeCount, intTotalDedCount), 5).Value = Math.Round(intDeductionPay, 2)
@@ -732,6 +732,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                 ISBLoan.SelectCommand.Parameters.AddWithValue("@FY", Microsoft.VisualBasic.Left(frmOrganisationIndex.cboFinancialYear.Text, 4))
                 sdsLoan.Clear()
                 ISBLoan.Fill(sdsLoan, "Loan")
+                ' With the leave block hidden, the loan rows were still inserted past the room the
+                ' leave rows would take, so the writing moves past it too.
+                If Not frmPaySlip.chkShowPaidLeaveDetails.Checked Then intRow = intRow + (intPaidLeaveColumn - intPaidLeavesbalanceColumn) + 2
                 intRow = intRow + 1
 
 
@@ -810,7 +813,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     ' 9 and other months characters 1 to 4. Example: year text AAAA-BBBB and FEB
                     ' give FEB-BBBB.
                     If UCase(cboMonth.Text.Substring(0, 3)) = "JAN" Or UCase(cboMonth.Text.Substring(0, 3)) = "FEB" Or UCase(cboMonth.Text.Substring(0, 3)) = "MAR" Then
-                        intMaxValue = Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(5, 4) & "'")(0).Item("RowID")
+                        If Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(5, 4) & "'").Length > 0 Then intMaxValue = Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(5, 4) & "'")(0).Item("RowID") Else intMaxValue = 0
                     ElseIf Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(0, 4) & "'").Length > 0 Then
                         intMaxValue = Employeeloan1.Select("LDate='" & frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 2).Text & "' And InstallmentDues='" & UCase(cboMonth.Text.Substring(0, 3)) & "-" & lon.Substring(0, 4) & "'")(0).Item("RowID")
                     Else

@@ -62,7 +62,7 @@ Partial Public Class frmPFForm10C
                          addParam(mskLeavingDate.Text) & ", " & _
                          addParam(txtLeavingReason.Text) & "," & _
                          addParam(txtTelNo.Text) & "," & _
-                         addParam(txtMONo.Text) & "," & _
+                         addParam(txtMobile.Text) & "," & _
                          addParam(txtAddressName.Text) & "," & _
                          addParam(txtAddressFather.Text) & ", " & _
                          addParam(txtAddress3.Text) & "," & _
@@ -93,7 +93,7 @@ Partial Public Class frmPFForm10C
                          addParam(mskAdvancedDate.Text) & "," & _
                          addParam(txtMONo.Text) & ", " & _
                          Val(txtPassedPaymentRS.Text).ToString & "," & _
-                         addParam(txtPassedPaymentRS.Text) & "," & _
+                         addParam(txtPassPaymentInWords.Text) & "," & _
                          Val(txtMOCommission.Text).ToString & "," & _
                          Val(txtNetAmountPaidBtMo.Text).ToString & ", " & _
                          addParam(txtCashCequeNo.Text) & "," & _

@@ -159,6 +159,110 @@ Public Class MonthlyPaymentTests
     End Sub
 
     <Fact>
+    Public Sub ThePayslipsClassCaptionTakesTheNameTheOrganisationGivesIt()
+        FormsOrg.Open()
+        Exec("Insert Into [CustomizeEarningsandDeductions](DeductorAssesseeNo,EarningsandDeductions,AlternativeName) Values(@p0,'Class','Grade')", FormsOrg.AssesseeNo)
+        Dim index = BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        index.dsAlternativeName.Clear()
+        index.adAlternativeName.Fill(index.dsAlternativeName, "AlternativeName")
+        Dim report As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
+        Dim f = FormsOrg.PaymentScreen("APR")
+        f.GetType().GetMethod("CustomizePayslipLabels", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {report})
+        Answering(Sub() f.Close())
+        Dim caption = Function(name As String) DirectCast(report.ReportDefinition.ReportObjects(name), CrystalDecisions.CrystalReports.Engine.TextObject).Text
+        Assert.Equal({"Grade", Nothing}, {caption("txtClass"), caption("txtLocation")}) ' the location keeps the report's own caption
+    End Sub
+
+    ''' <summary>The screen at APR, with the payslip layout saved from the payslip settings (the layout the customised
+    ''' payslips are built from), and those settings left open.</summary>
+    Private Function OpenWithPayslipLayout() As BrivoTra.frmDeductorWiseEmployeepaymentStructure
+        Dim f = OpenAtApril()
+        Main.mnuPayslipSettings.PerformClick()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        Dim papers As New DataTable
+        papers.Columns.Add("PaperName") : papers.Columns.Add("Width") : papers.Columns.Add("Height")
+        papers.Rows.Add("A4", "827", "1169")
+        ps.cboPaperSize.DataSource = papers
+        ps.cboPaperSize.DisplayMember = "PaperName"
+        ps.txtFontSize.Text = "10"
+        Answering(Sub() ps.butSave.PerformClick())
+        f.sprpaymentSummary.Focus()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CustomisedPayslipsShowTheLoansBelowTheNetPayWhenTheLeavesAreHidden()
+        Dim f = OpenWithPayslipLayout()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        ps.chkShowLoanDetails.Checked = True
+        ps.chkShowPaidLeaveDetails.Checked = False
+        ps.txtLoanHead.Text = "Loans"
+        Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+        Dim sheet = ps.sprPayslip.ActiveSheet
+        ' Asha's slip: totals on row 21, net pay 26200 on row 22, and the loan rows inserted from row 25.
+        Assert.Equal({"26200", "1", "Loans"}, {sheet.Cells(22, 5).Text, CStr(sheet.Cells(22, 0).ColumnSpan), sheet.Cells(25, 0).Text})
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub CustomisedPayslipsLogALookupThatFailsOnALaterSlip()
+        Dim f = OpenWithPayslipLayout()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        ps.sprPayslip.ActiveSheet.Cells(11, 0).Text = "Total Overtime Hrs"
+        ps.sprPayslip.ActiveSheet.Cells(11, 1).Text = "Total Overtime Hrs"
+        Answering(Sub() ps.butSave.PerformClick())
+        ' Asha's attendance is saved for APR, Ravi's is not yet.
+        Exec("Insert Into [Employee Attaindence Register] (DeductorId,DeductorAssesseeNo,EmployeeId,AY,MonthName,OvertimrHrs) Values (@p0,@p1,1,@p2,'APR','2')", FormsOrg.DeductorId, FormsOrg.AssesseeNo, Left(f.cboFinancialYear.Text, 4))
+        Dim log = Path.Combine(Application.StartupPath, "ErrorLog.txt")
+        Dim before = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+        Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+        Assert.Contains("GenerateCustomizePayslipAll", If(File.Exists(log), File.ReadAllText(log).Substring(before), ""))
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TheOtherCustomisedPayslipLayoutLogsALookupThatFailsOnALaterSlip()
+        BrivoTra.TPFormMain.blnCustomizePayslipVeltetra = True ' the organisation's own payslip layout
+        Try
+            Dim f = OpenWithPayslipLayout()
+            Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+            ps.sprPayslipOther.ActiveSheet.Cells(11, 0).Text = "Total Overtime Hrs"
+            ps.sprPayslipOther.ActiveSheet.Cells(11, 1).Text = "Total Overtime Hrs"
+            Answering(Sub() ps.butSave.PerformClick())
+            ' Asha's attendance is saved for APR, Ravi's is not yet.
+            Exec("Insert Into [Employee Attaindence Register] (DeductorId,DeductorAssesseeNo,EmployeeId,AY,MonthName,OvertimrHrs) Values (@p0,@p1,1,@p2,'APR','2')", FormsOrg.DeductorId, FormsOrg.AssesseeNo, Left(f.cboFinancialYear.Text, 4))
+            Dim log = Path.Combine(Application.StartupPath, "ErrorLog.txt")
+            Dim before = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+            Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+            Assert.Contains("GenerateCustomizePayslipAllVeltetra", If(File.Exists(log), File.ReadAllText(log).Substring(before), ""))
+            Answering(Sub() f.Close())
+        Finally
+            BrivoTra.TPFormMain.blnCustomizePayslipVeltetra = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomisedPayslipsForJanuaryShowNothingPaidOnALoanWithNothingDueThatMonth()
+        Dim f = OpenWithPayslipLayout()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        ps.chkShowLoanDetails.Checked = True
+        ps.chkShowPaidLeaveDetails.Checked = False
+        Dim years = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,LoanInstallment) Values(@p0,1,@p1,'MAY',1000)", FormsOrg.AssesseeNo, Left(years, 4))
+        Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Car','02/04/2025',24000),(1,@p0,'Bike','01/04/2025',12000)", FormsOrg.AssesseeNo)
+        ' The Bike loan's one installment fell due in MAY, the Car loan's falls due in JAN.
+        Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,RowID) Values(@p0,1,'Bike','01/04/2025',@p1,1000,1),(@p0,1,'Car','02/04/2025',@p2,2000,2)", FormsOrg.AssesseeNo, "MAY-" & Left(years, 4), "JAN-" & Mid(years, 6, 4))
+        Answering(Sub() f.cboMonth.Text = "JAN")
+        f.sprpaymentSummary.Focus()
+        Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+        Dim sheet = ps.sprPayslip.ActiveSheet
+        Dim loans = From r In Enumerable.Range(0, sheet.RowCount) Where sheet.Cells(r, 1).Text = "Car" Or sheet.Cells(r, 1).Text = "Bike"
+                    Select String.Join("|", sheet.Cells(r, 1).Text, sheet.Cells(r, 4).Text, sheet.Cells(r, 5).Text)
+        Assert.Equal({"Car|2000.00|22000.00", "Bike|0.00|12000.00"}, loans)
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub PresentDaysOnSlabOnesLowerBoundEarnSlabOnesAllowance()
         FormsOrg.Open()
         Dim f = FormsOrg.PaymentScreen("APR")
