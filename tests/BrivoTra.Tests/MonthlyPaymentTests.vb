@@ -204,38 +204,32 @@ Public Class MonthlyPaymentTests
         Answering(Sub() f.Close())
     End Sub
 
-    <Fact>
-    Public Sub CustomisedPayslipsLogALookupThatFailsOnALaterSlip()
+    ''' <summary>What the customised payslips of all employees log, with "Total Overtime Hrs" in the layout that the
+    ''' given grid of the payslip settings holds, when Asha's attendance is saved for APR and Ravi's is not yet.</summary>
+    Private Function LoggedWhenALaterSlipHasNoAttendance(layout As Func(Of BrivoTra.frmPaySlip, FarPoint.Win.Spread.FpSpread)) As String
         Dim f = OpenWithPayslipLayout()
         Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
-        ps.sprPayslip.ActiveSheet.Cells(11, 0).Text = "Total Overtime Hrs"
-        ps.sprPayslip.ActiveSheet.Cells(11, 1).Text = "Total Overtime Hrs"
+        layout(ps).ActiveSheet.Cells(11, 0).Text = "Total Overtime Hrs"
+        layout(ps).ActiveSheet.Cells(11, 1).Text = "Total Overtime Hrs"
         Answering(Sub() ps.butSave.PerformClick())
-        ' Asha's attendance is saved for APR, Ravi's is not yet.
         Exec("Insert Into [Employee Attaindence Register] (DeductorId,DeductorAssesseeNo,EmployeeId,AY,MonthName,OvertimrHrs) Values (@p0,@p1,1,@p2,'APR','2')", FormsOrg.DeductorId, FormsOrg.AssesseeNo, Left(f.cboFinancialYear.Text, 4))
         Dim log = Path.Combine(Application.StartupPath, "ErrorLog.txt")
         Dim before = If(File.Exists(log), File.ReadAllText(log).Length, 0)
         Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
-        Assert.Contains("GenerateCustomizePayslipAll", If(File.Exists(log), File.ReadAllText(log).Substring(before), ""))
         Answering(Sub() f.Close())
+        Return If(File.Exists(log), File.ReadAllText(log).Substring(before), "")
+    End Function
+
+    <Fact>
+    Public Sub CustomisedPayslipsLogALookupThatFailsOnALaterSlip()
+        Assert.Contains("GenerateCustomizePayslipAll", LoggedWhenALaterSlipHasNoAttendance(Function(ps) ps.sprPayslip))
     End Sub
 
     <Fact>
     Public Sub TheOtherCustomisedPayslipLayoutLogsALookupThatFailsOnALaterSlip()
         BrivoTra.TPFormMain.blnCustomizePayslipVeltetra = True ' the organisation's own payslip layout
         Try
-            Dim f = OpenWithPayslipLayout()
-            Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
-            ps.sprPayslipOther.ActiveSheet.Cells(11, 0).Text = "Total Overtime Hrs"
-            ps.sprPayslipOther.ActiveSheet.Cells(11, 1).Text = "Total Overtime Hrs"
-            Answering(Sub() ps.butSave.PerformClick())
-            ' Asha's attendance is saved for APR, Ravi's is not yet.
-            Exec("Insert Into [Employee Attaindence Register] (DeductorId,DeductorAssesseeNo,EmployeeId,AY,MonthName,OvertimrHrs) Values (@p0,@p1,1,@p2,'APR','2')", FormsOrg.DeductorId, FormsOrg.AssesseeNo, Left(f.cboFinancialYear.Text, 4))
-            Dim log = Path.Combine(Application.StartupPath, "ErrorLog.txt")
-            Dim before = If(File.Exists(log), File.ReadAllText(log).Length, 0)
-            Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
-            Assert.Contains("GenerateCustomizePayslipAllVeltetra", If(File.Exists(log), File.ReadAllText(log).Substring(before), ""))
-            Answering(Sub() f.Close())
+            Assert.Contains("GenerateCustomizePayslipAllVeltetra", LoggedWhenALaterSlipHasNoAttendance(Function(ps) ps.sprPayslipOther))
         Finally
             BrivoTra.TPFormMain.blnCustomizePayslipVeltetra = False
         End Try

@@ -17,21 +17,30 @@ Public Class RegistersDeletionAndMailTests
         d.AcceptButton.PerformClick()
     End Sub
 
-    <Fact>
-    Public Sub DailyRegisterShowsNoFiguresForAnEmployeeWithoutPunches()
+    ''' <summary>The daily attendance register of the given day of May, with 601 and 602 (attendance codes A1 and A2)
+    ''' on the 09:00-18:00 shift and only the given machine punches (code, hour of the day) loaded.</summary>
+    Private Shared Function DailyRegisterOf(dayOfMay As Integer, ParamArray punches() As Tuple(Of String, Double)) As frmAttendanceRegister
         AttendanceDateTests.ShiftFor601()
         Exec("Delete From [EmployeeShiftDetails] Where DeductorAssesseeNo=@p0 And EmployeeID=602", AssesseeNo)
         Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,602,92,@p1,1)", AssesseeNo, New Date(CInt(FY()), 4, 1))
-        Dim day = New Date(CInt(FY()), 5, 13)
+        Dim day = New Date(CInt(FY()), 5, dayOfMay)
         GetType(frmOrganisationIndex).GetMethod("UpdateTableInfo", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(OrganisationTests.Org, Nothing)
         Exec("Delete From [Daily Attendance] Where EmployeeID In (601,602); Delete From [Employee Daily Attendance Details] Where EmployeeID In (601,602); Delete From [AttendanceMachineLogs]; Delete From [Daily Attendance Register] Where DeductorAssesseeNo=@p0", AssesseeNo)
-        Exec("Insert Into [AttendanceMachineLogs](EmployeeCode,AttendanceDate,AttendanceTime) Values('A1',@p0,@p1),('A1',@p0,@p2)", day.ToString("dd/MM/yyyy"), day.AddHours(9.5), day.AddHours(18))
+        For Each punch In punches
+            Exec("Insert Into [AttendanceMachineLogs](EmployeeCode,AttendanceDate,AttendanceTime) Values(@p0,@p1,@p2)", punch.Item1, day.ToString("dd/MM/yyyy"), day.AddHours(punch.Item2))
+        Next
         Raise(OrganisationTests.Org, "btnLoadAttendanceMachineLogs_Click", EventArgs.Empty)
         RunMenu("AttendanceRegisterToolStripMenuItem1_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmAttendanceRegister
         Answering(Sub() f.cboAttendanceTYPE.SelectedIndex = 0)
         f.mskAttenDate.Text = day.ToString("dd/MM/yyyy")
         Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub DailyRegisterShowsNoFiguresForAnEmployeeWithoutPunches()
+        Dim f = DailyRegisterOf(13, Tuple.Create("A1", 9.5), Tuple.Create("A1", 18.0))
         Dim sheet = f.sprDatewise_Sheet1
         ' Emp1 came at 09:30 for the 09:00-18:00 shift: late 0.30, worked 8.30; Emp2 has no punches that day.
         Assert.Equal({"Emp1 Rao", "0.3", "8.3"}, {5, 9, 13}.Select(Function(c) CStr(If(c = 5, sheet.Cells(0, c).Text, Val(sheet.Cells(0, c).Value)))))
@@ -43,21 +52,9 @@ Public Class RegistersDeletionAndMailTests
 
     <Fact>
     Public Sub DailyRegisterKeepsOneRowForEachOfTwoEmployeesOfTheSameName()
-        AttendanceDateTests.ShiftFor601()
-        Exec("Delete From [EmployeeShiftDetails] Where DeductorAssesseeNo=@p0 And EmployeeID=602", AssesseeNo)
-        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,602,92,@p1,1)", AssesseeNo, New Date(CInt(FY()), 4, 1))
         Exec("Update [EmployeeInfo] Set EmployeeAttendanceID='A2', FirstName='Emp1' Where EmployeeId=602") ' two of the name Emp1 Rao
         Try
-            Dim day = New Date(CInt(FY()), 5, 15)
-            GetType(frmOrganisationIndex).GetMethod("UpdateTableInfo", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(OrganisationTests.Org, Nothing)
-            Exec("Delete From [Daily Attendance] Where EmployeeID In (601,602); Delete From [Employee Daily Attendance Details] Where EmployeeID In (601,602); Delete From [AttendanceMachineLogs]; Delete From [Daily Attendance Register] Where DeductorAssesseeNo=@p0", AssesseeNo)
-            Exec("Insert Into [AttendanceMachineLogs](EmployeeCode,AttendanceDate,AttendanceTime) Values('A1',@p0,@p1),('A2',@p0,@p2),('A1',@p0,@p3),('A2',@p0,@p4)", day.ToString("dd/MM/yyyy"), day.AddHours(9), day.AddHours(9.25), day.AddHours(18), day.AddHours(18.25))
-            Raise(OrganisationTests.Org, "btnLoadAttendanceMachineLogs_Click", EventArgs.Empty)
-            RunMenu("AttendanceRegisterToolStripMenuItem1_Click")
-            Dim f = Global.BrivoTra.My.MyProject.Forms.frmAttendanceRegister
-            Answering(Sub() f.cboAttendanceTYPE.SelectedIndex = 0)
-            f.mskAttenDate.Text = day.ToString("dd/MM/yyyy")
-            Raise(f, "mskAttenDate_KeyPress", New KeyPressEventArgs(ChrW(13)))
+            Dim f = DailyRegisterOf(15, Tuple.Create("A1", 9.0), Tuple.Create("A2", 9.25), Tuple.Create("A1", 18.0), Tuple.Create("A2", 18.25))
             Dim sheet = f.sprDatewise_Sheet1
             Assert.Equal({"601|09:00:00|18:00:00", "602|09:15:00|18:15:00"}, Enumerable.Range(0, sheet.NonEmptyRowCount).Where(Function(r) sheet.Cells(r, 0).Text = "601" Or sheet.Cells(r, 0).Text = "602").Select(Function(r) String.Join("|", {0, 7, 8}.Select(Function(c) sheet.Cells(r, c).Text))))
             Answering(Sub() f.Close())
