@@ -41,7 +41,7 @@ Public Class frmFormJ
         Call SetCrText(crFormJ, "txtEstablishmentName", txtEstablishmentName.Text)
         Call SetCrText(crFormJ, "txtEstablishmentAddress", txtEstablishmentAddress.Text)
 
-        Call SetCrText(crFormJ, "txtEmployeeName", cboApplicantNominee.Text)
+        Call SetCrText(crFormJ, "txtEmployeeName", cboEmployeeName.Text)
         Call SetCrText(crFormJ, "txtEmployeeWorkingEstablishment", txtEmployeeWorkingEstablishment.Text)
         Call SetCrText(crFormJ, "txtEmplyeeDeathDate", txtEmplyeeDeathDate.Text)
         Call SetCrText(crFormJ, "txtServiceOn", txtServiceOn.Text)

@@ -79,6 +79,21 @@ Public Class GratuityPrintAndSlipTests
         Assert.True(f.lblFiilFromSave.Visible)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub FormJPreviewNamesTheEmployeeApartFromTheNomineeApplying()
+        FormsOrg.Open()
+        Nominees()
+        Main.FormJToolStripMenuItem.PerformClick()
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmFormJ
+        f.cboEmployeeName.SelectedIndex = 1
+        f.cboApplicantNominee.SelectedIndex = 1
+        f.btnPreview.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.Equal("Kiran Shah", FormsOrg.Text(report, "txtApplicantName"))
+        Assert.StartsWith("Ravi", FormsOrg.Text(report, "txtEmployeeName"))
+        f.Close()
+    End Sub
 End Class
 
 ''' <summary>The MIS reports (new) screen's own buttons on its designation-wise list, in the test organisation (see Org).</summary>
