@@ -53,7 +53,7 @@ Public Class frmFormJ
         Call SetCrText(crFormJ, "txtApplicantAddress1", txtApplicantAddress.Text)
         Call SetCrText(crFormJ, "txtMaritalStatusOfApplicant", cboMaritalStatusOfApplicant.Text)
 
-        Call SetCrText(crFormJ, "txtEmployeeNameFull", cboApplicantNominee.Text)
+        Call SetCrText(crFormJ, "txtEmployeeNameFull", cboEmployeeName.Text)
         Call SetCrText(crFormJ, "txtMaritalStatusOfEmployee", cboMaritalStatusOfEmployee.Text)
         Call SetCrText(crFormJ, "txtRelationship", cboRelationship.Text)
 

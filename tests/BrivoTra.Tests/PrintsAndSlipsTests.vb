@@ -92,6 +92,7 @@ Public Class GratuityPrintAndSlipTests
         Dim report = FormsOrg.Previewed()
         Assert.Equal("Kiran Shah", FormsOrg.Text(report, "txtApplicantName"))
         Assert.StartsWith("Ravi", FormsOrg.Text(report, "txtEmployeeName"))
+        Assert.StartsWith("Ravi", FormsOrg.Text(report, "txtEmployeeNameFull"))
         f.Close()
     End Sub
 End Class
