@@ -86,7 +86,7 @@ Public Class frmFormN
         SetCrText(crFormN, "txtEmployeeMaritalStatus", cboEmployeeMaritalStatus.Text)
         SetCrText(crFormN, "txtNameofEmployer", txtEmployerName.Text)
         SetCrText(crFormN, "txtAddressOfEmployer", txtEstablishmentAddress.Text)
-        SetCrText(crFormN, "txtAddressOfEmployer", txtEstablishmentAddress2.Text & ", " & txtEstablishmentAddress3.Text)
+        SetCrText(crFormN, "txtAddressOfEmployer", txtEstablishmentAddress.Text & ", " & txtEstablishmentAddress2.Text & ", " & txtEstablishmentAddress3.Text)
         SetCrText(crFormN, "txtDepartment", txtDepartment.Text)
         SetCrText(crFormN, "txtPostWithSerialNo", txtPostWithSerialNo.Text)
         SetCrText(crFormN, "txtAppointmentDate", txtAppointmentDate.Text)

@@ -1,8 +1,8 @@
 Imports BrivoTra
 
 ''' <summary>
-''' The gratuity forms' Print through the print settings dialog, the nominee blocks of Forms F and G and Form J's saved
-''' row, in the organisation of FormsOrg; Ravi Shah (employee 2) has three nominees.
+''' The gratuity forms' Print through the print settings dialog, the nominee blocks of Forms F and G, Form J's saved
+''' row and names and Form N's employer address, in the organisation of FormsOrg; Ravi Shah (employee 2) has three nominees.
 ''' </summary>
 <Collection("Program")>
 Public Class GratuityPrintAndSlipTests
@@ -93,6 +93,18 @@ Public Class GratuityPrintAndSlipTests
         Assert.Equal("Kiran Shah", FormsOrg.Text(report, "txtApplicantName"))
         Assert.StartsWith("Ravi", FormsOrg.Text(report, "txtEmployeeName"))
         Assert.StartsWith("Ravi", FormsOrg.Text(report, "txtEmployeeNameFull"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FormNAnnexureGivesTheWholeEmployerAddress()
+        FormsOrg.Open()
+        Main.FormNToolStripMenuItem.PerformClick()
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmFormN
+        f.btnPreview.PerformClick()
+        Dim report = FormsOrg.Previewed()
+        Assert.StartsWith("1 Mill Road, Bhosari, ", FormsOrg.Text(report, "txtAddressOfEmployer"))
+        Assert.Equal(FormsOrg.Text(report, "txtEmployerAddress"), FormsOrg.Text(report, "txtAddressOfEmployer"))
         f.Close()
     End Sub
 End Class
