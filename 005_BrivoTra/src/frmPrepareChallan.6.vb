@@ -597,7 +597,7 @@ Partial Public Class frmPrepareChallan
             strWriteline = strWriteline & FormatNumber(Val(IIf(IsDBNull(dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("Other")), 0, dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("Other"))), 2, True, False, False) & "^"
 
             ''Cheque Number BSR Code Date of Tranfer Vouhcher Provisional Receipt No be updated . When Deposit By is Transfer Voucher .
-            If dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChqNo") = "" And dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChallanSrNo") = "" Then
+            If dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChqNo").ToString = "" And dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChallanSrNo").ToString = "" Then
                 strWriteline = strWriteline & "0" & "^"
             Else
                 strWriteline = strWriteline & IIf(IsDBNull(dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChqNo")), "", dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChqNo")) & "^"
@@ -605,7 +605,7 @@ Partial Public Class frmPrepareChallan
 
             ' When both the cheque number and the challan serial are empty, "0" and then Y are
             ' written. Otherwise the cheque number and N are written.
-            If dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChqNo") = "" And dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChallanSrNo") = "" Then
+            If dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChqNo").ToString = "" And dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("ChallanSrNo").ToString = "" Then
                 strWriteline = strWriteline & "Y" & "^^"
             Else
                 strWriteline = strWriteline & "N" & "^^"

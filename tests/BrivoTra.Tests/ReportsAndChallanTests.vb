@@ -220,12 +220,17 @@ Public Class ReportsAndChallanTests
     <Fact>
     Public Sub ReturnFileOfTheQuarterIsWrittenFromItsChallansAndDeductions()
         Dim ay = CStr(CInt(FY()) + 1)
-        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1 And ChallanID=50", AssesseeNo, ay)
+        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1 And ChallanID In (50,51)", AssesseeNo, ay)
         Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And Quarter='Q3'", AssesseeNo)
         Exec("Insert Into Challan(ChallanID,AssesseeNo,AY,ChallanNo,Quarter,IncomeTax,Surcharge,EducationCess,Interest,Fees,Penalty,Other,Total,TaxApplicable,ChallanDate,DateOfPayment,BSRCode,ChallanSrNo,ChqNo,ChqDate,DrawnOnBank,BankBranchName,TransferVoucherNo,BookEntry)" &
              " Values(50,@p0,@p1,'ITNS281','Q3',2000,0,80,0,0,0,0,2080,9,@p2,@p2,'0510308','00042','','','','','','')", AssesseeNo, ay, "07/11/" & FY())
         Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
              " Values(@p0,@p1,'Q3',608,50,2,'ABCPR1238K','Emp8 Rao',80,'OCT',2080,2000,0,80,@p2,@p2,@p2,60000,0,'')", AssesseeNo, FY(), "31/10/" & FY())
+        ' A second challan paid in cash, with no cheque number, serial or payment date kept.
+        Exec("Insert Into Challan(ChallanID,AssesseeNo,AY,ChallanNo,Quarter,IncomeTax,Surcharge,EducationCess,Interest,Fees,Penalty,Other,Total,TaxApplicable,ChallanDate,BSRCode)" &
+             " Values(51,@p0,@p1,'ITNS281','Q3',1000,0,40,0,0,0,0,1040,9,@p2,'0510309')", AssesseeNo, ay, "07/12/" & FY())
+        Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
+             " Values(@p0,@p1,'Q3',607,51,2,'ABCPR1237K','Emp7 Rao',81,'NOV',1040,1000,0,40,@p2,@p2,@p2,30000,0,'')", AssesseeNo, FY(), "30/11/" & FY())
         Dim org = Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex
         Dim authority = org.TDSAuthority
         org.TDSAuthority = New DataSet()
@@ -250,8 +255,11 @@ Public Class ReportsAndChallanTests
         End Try
         Dim lines = File.ReadAllLines(returnFile)
         Assert.StartsWith("1^FH^SL1^R^", lines(0))
-        Assert.StartsWith("2^BH^1^1^24Q^", lines(1)) ' one challan
+        Assert.StartsWith("2^BH^1^2^24Q^", lines(1)) ' two challans
         Assert.Contains(lines, Function(l) l.Contains("^CD^") AndAlso l.Contains("0510308"))
+        Dim cash = lines.Single(Function(l) l.Contains("^CD^") AndAlso l.Contains("0510309"))
+        ' With no cheque number or serial kept, "0" and Y are written for the cheque.
+        Assert.Contains("^0^Y^^", cash)
         Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("ABCPR1238K"))
     End Sub
     <Fact>
