@@ -547,6 +547,8 @@ Partial Public Class frmPrepareChallan
             If Val(dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("Total")) > 0 Then
                 If Not IsDBNull(dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("DateOfPayment")) Then
                     strWriteline = strWriteline & ConvertDate(dsChallanDetails.Tables("ChallanDetails").Rows(i).Item("DateOfPayment")) & "^"
+                Else
+                    strWriteline = strWriteline & "^"
                 End If
             Else
                 ' For example, Q1 of "2015-2016" uses "30/06/2015".

@@ -256,9 +256,11 @@ Public Class ReportsAndChallanTests
         Dim lines = File.ReadAllLines(returnFile)
         Assert.StartsWith("1^FH^SL1^R^", lines(0))
         Assert.StartsWith("2^BH^1^2^24Q^", lines(1)) ' two challans
-        Assert.Contains(lines, Function(l) l.Contains("^CD^") AndAlso l.Contains("0510308"))
+        Dim cheque = lines.Single(Function(l) l.Contains("^CD^") AndAlso l.Contains("0510308"))
         Dim cash = lines.Single(Function(l) l.Contains("^CD^") AndAlso l.Contains("0510309"))
-        ' With no cheque number or serial kept, "0" and Y are written for the cheque.
+        ' The undated challan keeps every field in its place: an empty date, then "0" and Y for no cheque.
+        Assert.Equal(cheque.Split("^"c).Length, cash.Split("^"c).Length)
+        Assert.Contains("^0510309^^^^^^1000.00^", cash)
         Assert.Contains("^0^Y^^", cash)
         Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("ABCPR1238K"))
     End Sub
