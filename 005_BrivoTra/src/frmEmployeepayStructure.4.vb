@@ -513,7 +513,7 @@ Partial Public Class frmEmployeepayStructure
                                         rwIncrementDone("RentedHouse") = IIf(IsDBNull(rwPayStructure("RentedHouse")), False, rwPayStructure("RentedHouse"))
                                         rwIncrementDone("RentPaidPerMonth") = IIf(IsDBNull(rwPayStructure("RentPaidPerMonth")), 0, rwPayStructure("RentPaidPerMonth"))
                                         rwIncrementDone("PayGrade") = rwPayStructure("PayGrade").ToString
-                                        rwIncrementDone("HRAApplicable") = rwPayStructure("HRAApplicable").ToString
+                                        rwIncrementDone("HRAApplicable") = rwPayStructure("HRAApplicable")
                                         rwIncrementDone("SurchargeApplicable") = IIf(IsDBNull(rwPayStructure("SurchargeApplicable")), 0, rwPayStructure("SurchargeApplicable"))
                                         dtIncrementDone.Rows.Add(rwIncrementDone)
                                         Dim cbUpdator As New SqlCommandBuilder

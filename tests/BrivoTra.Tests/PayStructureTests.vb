@@ -65,8 +65,8 @@ Public Class PayStructureTests
     End Sub
 
     ''' <summary>The basic, HRA and Conveyance Allowance that the increment to MAY saves for employee 1 (basic 5000 on
-    ''' the scale 5000-100-6000), with the slabs that the given insert writes for @p0, the organisation.</summary>
-    Private Shared Function PayAfterIncrement(slabs As String) As Double()
+    ''' the scale 5000-100-6000, HRA applicable as given), with the slabs that the given insert writes for @p0, the organisation.</summary>
+    Private Shared Function PayAfterIncrement(slabs As String, Optional hraApplicable As Object = 1) As Double()
         FormsOrg.Open()
         Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.SalaryStructToolStripMenuItem.PerformClick()))
         Dim heads = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
@@ -79,7 +79,7 @@ Public Class PayStructureTests
         Dim fy = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
         Dim year = Left(fy, 4)
         Exec("Insert Into [Pay Scales List](DeductorAssesseeNo,PayScaleName,Payscale) Values(@p0,'S1','5000-100-6000')", FormsOrg.AssesseeNo)
-        Exec("Insert Into [Deductor Salray Detail](DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],PayScaleRange,IncremenrDuration,HRAApplicable) Values(@p0,@p1,1,@p2,'APR',0,5000,'S1',@p3,1)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year, "MAY-" & year)
+        Exec("Insert Into [Deductor Salray Detail](DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],PayScaleRange,IncremenrDuration,HRAApplicable) Values(@p0,@p1,1,@p2,'APR',0,5000,'S1',@p3,@p4)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year, "MAY-" & year, hraApplicable)
         Exec(slabs, FormsOrg.AssesseeNo)
         Dim f As New BrivoTra.frmEmployeepayStructure()
         Assert.Empty(Answering(Sub() f.UpdatePayStructureAccordingToIncrement("MAY", fy, New ArrayList From {"HRA", "Conveyance Allowance"}, New ArrayList(), "31/5/" & year, 1, "01/5/" & year)))
@@ -99,5 +99,11 @@ Public Class PayStructureTests
         ' HRA 700 on a basic of 0 to 20000 when the basic is above 1000, else 900 from 20001 on;
         ' Conveyance Allowance 400 on a basic of 0 to 20000 or when the basic is above 1000, else 600
         Assert.Equal({5100.0, 700.0, 400.0}, PayAfterIncrement("Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount,AlternateCodnBoleanOperator,AlternateFormula,AlternateCompareOperator,OtherCompareValue) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,20000,700,2,'AND','Basic Pay*','>',1000),(@p0,'HRA','Basic Pay*','2000-04-01',2,20001,99999,900,2,Null,Null,Null,Null),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',1,0,20000,400,2,'OR','Basic Pay*','>',1000),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',2,20001,99999,600,2,Null,Null,Null,Null)"))
+    End Sub
+
+    <Fact>
+    Public Sub AnIncrementIsSavedForAnEmployeeWhoseHraFlagWasNeverSet()
+        ' HRA 700 and Conveyance Allowance 400 on a basic of 0 to 20000; no HRA without the flag
+        Assert.Equal({5100.0, 0.0, 400.0}, PayAfterIncrement("Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,20000,700,1),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',1,0,20000,400,1)", DBNull.Value))
     End Sub
 End Class
