@@ -226,13 +226,11 @@ Partial Public Class frmEmployeepayStructure
                                                 If PaySlab.Tables(0).Select("SlabAlliwance='" + Allowances(intI) + "' And SlabDate<='" + DateValue(IncrementDate) + "' And Branch='" + strBranchWisePayScale + "'").Length > 0 Then
                                                     strFormulaToapply = PaySlab.Tables(0).Select("SlabAlliwance='" + Allowances(intI) + "' And SlabDate <='" + DateValue(IncrementDate) + "' And Branch='" + strBranchWisePayScale + "'", "SlabDate DESC")(0)("SlabOnAllowance").ToString
                                                     dbPercentContribution = 0.0
-                                                    ' This branch orders rows by RowNo descending, while
-                                                    ' the non-branch lookup orders them ascending. The
-                                                    ' same slab set is therefore tried in the opposite
-                                                    ' order, and the open-ended last-row rule falls on a
-                                                    ' different row.
-                                                    objSlab = PaySlab.Tables(0).Select("SlabAlliwance='" + Allowances(intI) + "' And SlabDate<='" + DateValue(IncrementDate) + "' And Branch='" + strBranchWisePayScale + "'", "SlabDate DESC,RowNo DESC")
-                                                    intMonth = IIf(IsDBNull(PaySlab.Tables(0).Select("SlabAlliwance='" + Allowances(intI) + "' And SlabDate<='" + DateValue(IncrementDate) + "' And Branch='" + strBranchWisePayScale + "'", "SlabDate DESC,RowNo DESC")(0)("MaxSlabCount")), 0, PaySlab.Tables(0).Select("SlabAlliwance='" + Allowances(intI) + "' And SlabDate<='" + DateValue(IncrementDate) + "' And Branch='" + strBranchWisePayScale + "'", "SlabDate DESC,RowNo DESC")(0)("MaxSlabCount"))
+                                                    ' As in the non-branch lookup, rows are tried in
+                                                    ' ascending RowNo, so the open-ended last-row rule
+                                                    ' falls on the same row.
+                                                    objSlab = PaySlab.Tables(0).Select("SlabAlliwance='" + Allowances(intI) + "' And SlabDate<='" + DateValue(IncrementDate) + "' And Branch='" + strBranchWisePayScale + "'", "SlabDate DESC,RowNo ASC")
+                                                    intMonth = IIf(IsDBNull(PaySlab.Tables(0).Select("SlabAlliwance='" + Allowances(intI) + "' And SlabDate<='" + DateValue(IncrementDate) + "' And Branch='" + strBranchWisePayScale + "'", "SlabDate DESC,RowNo ASC")(0)("MaxSlabCount")), 0, PaySlab.Tables(0).Select("SlabAlliwance='" + Allowances(intI) + "' And SlabDate<='" + DateValue(IncrementDate) + "' And Branch='" + strBranchWisePayScale + "'", "SlabDate DESC,RowNo ASC")(0)("MaxSlabCount"))
                                                 ElseIf PayFormula.Tables(0).Select("Allowance='" + Allowances(intI) + "' And Branch='" + strBranchWisePayScale + "'  And FormulaDate<='" + DateValue(IncrementDate) + "'").Length > 0 Then
                                                     strFormulaToapply = PayFormula.Tables(0).Select("Allowance='" + Allowances(intI) + "'  And Branch='" + strBranchWisePayScale + "' And FormulaDate<='" + DateValue(IncrementDate) + "'", "FormulaDate DESC")(0)("Formula")
                                                     dbPercentContribution = PayFormula.Tables(0).Select("Allowance='" + Allowances(intI) + "' And Branch='" + strBranchWisePayScale + "' And FormulaDate<='" + DateValue(IncrementDate) + "'", "FormulaDate DESC")(0)("PercentContribution")

@@ -106,4 +106,18 @@ Public Class PayStructureTests
         ' HRA 700 and Conveyance Allowance 400 on a basic of 0 to 20000; no HRA without the flag
         Assert.Equal({5100.0, 0.0, 400.0}, PayAfterIncrement("Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,20000,700,1),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',1,0,20000,400,1)", DBNull.Value))
     End Sub
+
+    <Fact>
+    Public Sub AnIncrementByBranchPaysTheTopSlabForABasicAboveItsBand()
+        Dim features = BrivoTra.TPFormMain.FeaturesCollection.Tables(0)
+        Dim feature = features.NewRow()
+        feature("FeatureID") = BrivoTra.TPFormMain.EncryptString("2") ' slabs defined by branch
+        features.Rows.Add(feature)
+        Try
+            ' In Pune, HRA 300 on a basic of 0 to 3000 and 700 from 3001 on; Conveyance Allowance 400 on 0 to 20000
+            Assert.Equal({5100.0, 700.0, 400.0}, PayAfterIncrement("Update [EmployeeInfo] Set Branch='Pune' Where EmployeeId=1; Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount,Branch) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,3000,300,2,'Pune'),(@p0,'HRA','Basic Pay*','2000-04-01',2,3001,5000,700,2,'Pune'),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',1,0,20000,400,1,'Pune')"))
+        Finally
+            features.Rows.Remove(feature)
+        End Try
+    End Sub
 End Class
