@@ -320,12 +320,12 @@ Partial Public Class frmEmployeepayStructure
                 If PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'").Length > 0 Then
                     RecentUpdatedData = PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate <='" & DateValue(strEndDate) & "'", "SlabDate DESC")(0)("SlabOnAllowance").ToString
                     PercentContribution = 0
-                    vm = PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo DESC")
+                    vm = PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo ASC")
                     ' vm holds every slab row dated on or before the month end, newest date first,
                     ' and the loop below reads only the first k rows. MaxSlabCount must equal the
                     ' row count of the newest date, or older slabs are tested too. A null
                     ' MaxSlabCount makes k 0, and then no slab row is tested.
-                    k = IIf(IsDBNull(PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo DESC")(0)("MaxSlabCount")), 0, PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo DESC")(0)("MaxSlabCount"))
+                    k = IIf(IsDBNull(PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo ASC")(0)("MaxSlabCount")), 0, PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo ASC")(0)("MaxSlabCount"))
 
                 ElseIf PayFormula.Tables(0).Select("Allowance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And FormulaDate<='" & DateValue(strEndDate) & "'", "FormulaDate DESC").Length > 0 Then
                     RecentUpdatedData = PayFormula.Tables(0).Select("Allowance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And FormulaDate<='" & DateValue(strEndDate) & "'", "FormulaDate DESC")(0)("Formula")
@@ -340,8 +340,8 @@ Partial Public Class frmEmployeepayStructure
                     If PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "'").Length > 0 Then
                         RecentUpdatedData = PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate <='" & DateValue(strEndDate) & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "'", "SlabDate DESC")(0)("SlabOnAllowance").ToString
                         PercentContribution = 0
-                        vm = PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "'", "SlabDate DESC,RowNo DESC")
-                        k = IIf(IsDBNull(PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "'", "SlabDate DESC,RowNo DESC")(0)("MaxSlabCount")), 0, PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "'", "SlabDate DESC,RowNo DESC")(0)("MaxSlabCount"))
+                        vm = PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "'", "SlabDate DESC,RowNo ASC")
+                        k = IIf(IsDBNull(PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "'", "SlabDate DESC,RowNo ASC")(0)("MaxSlabCount")), 0, PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "'", "SlabDate DESC,RowNo ASC")(0)("MaxSlabCount"))
 
                     ElseIf PayFormula.Tables(0).Select("Allowance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "' And FormulaDate <='" & DateValue(strEndDate) & "'").Length > 0 Then
                         RecentUpdatedData = PayFormula.Tables(0).Select("Allowance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And Branch='" & sprPaymentStructure_Sheet1.Cells(intRow, intBranchColumn).Text & "' And FormulaDate <='" & DateValue(strEndDate) & "'", "FormulaDate DESC")(0)("Formula")
@@ -353,9 +353,8 @@ Partial Public Class frmEmployeepayStructure
                     If PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'").Length > 0 Then
                         RecentUpdatedData = PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate <='" & DateValue(strEndDate) & "'", "SlabDate DESC")(0)("SlabOnAllowance").ToString
                         PercentContribution = 0
-                        ' This path sorts RowNo ascending, while the StandAlone and per-branch
-                        ' paths sort it descending, so a different row becomes the open-ended last
-                        ' row.
+                        ' All three paths sort RowNo ascending, so the same row becomes the
+                        ' open-ended last row.
                         vm = PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo ASC")
                         k = IIf(IsDBNull(PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo ASC")(0)("MaxSlabCount")), 0, PaySlab.Tables(0).Select("SlabAlliwance='" & sprPaymentStructure_Sheet1.Columns(intCol).Label & "' And SlabDate<='" & DateValue(strEndDate) & "'", "SlabDate DESC,RowNo ASC")(0)("MaxSlabCount"))
 

@@ -120,4 +120,57 @@ Public Class PayStructureTests
             features.Rows.Remove(feature)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ApplyingTheFormulaeByBranchPaysTheTopSlabForABasicAboveItsBand()
+        FormsOrg.Open()
+        Dim f As New BrivoTra.frmEmployeepayStructure()
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
+        ' As the month's load lays out the sheet: salary in column 8, branch in 9, HRA applicable in 10
+        For Each field In New Dictionary(Of String, Object) From {{"intSalaryColumn", 8}, {"intBranchColumn", 9}, {"intHRAApplicable", 10}, {"strMonthEndDate", "31/05/2025"}}
+            f.GetType().GetField(field.Key, flags).SetValue(f, field.Value)
+        Next
+        Dim slabs As New DataTable()
+        For Each c In {"SlabAlliwance", "SlabOnAllowance", "Branch", "AlternateCodnBoleanOperator", "AlternateFormula", "AlternateCompareOperator"}
+            slabs.Columns.Add(c, GetType(String))
+        Next
+        slabs.Columns.Add("SlabDate", GetType(Date))
+        For Each c In {"RowNo", "MaxSlabCount"}
+            slabs.Columns.Add(c, GetType(Integer))
+        Next
+        For Each c In {"AllFrom", "AllTo", "AllPayable", "OtherCompareValue"}
+            slabs.Columns.Add(c, GetType(Double))
+        Next
+        ' In Pune, Conveyance Allowance 300 on a basic of 0 to 3000 and 700 from 3001 on
+        For Each band In {({1, 0, 3000, 300}), ({2, 3001, 5000, 700})}
+            Dim r = slabs.NewRow()
+            r("SlabAlliwance") = "Conveyance Allowance" : r("SlabOnAllowance") = "Basic Pay*" : r("Branch") = "Pune" : r("SlabDate") = New Date(2000, 4, 1)
+            r("RowNo") = band(0) : r("AllFrom") = band(1) : r("AllTo") = band(2) : r("AllPayable") = band(3) : r("MaxSlabCount") = 2
+            slabs.Rows.Add(r)
+        Next
+        Dim formulae As New DataTable()
+        For Each c In {"Allowance", "Branch", "Formula", "PercentContributionOn"}
+            formulae.Columns.Add(c, GetType(String))
+        Next
+        formulae.Columns.Add("FormulaDate", GetType(Date))
+        formulae.Columns.Add("PercentContribution", GetType(Double))
+        DirectCast(f.GetType().GetField("PaySlab", flags).GetValue(f), DataSet).Tables.Add(slabs)
+        DirectCast(f.GetType().GetField("PayFormula", flags).GetValue(f), DataSet).Tables.Add(formulae)
+        With f.sprPaymentStructure_Sheet1
+            .RowCount = 1 : .ColumnCount = 11
+            .Columns(6).Label = "Basic Pay*" : .Columns(7).Label = "Conveyance Allowance"
+            .Cells(0, 0).Text = "1" : .Cells(0, 6).Text = "5100" : .Cells(0, 9).Text = "Pune"
+        End With
+        Dim features = BrivoTra.TPFormMain.FeaturesCollection.Tables(0)
+        Dim feature = features.NewRow()
+        feature("FeatureID") = BrivoTra.TPFormMain.EncryptString("2") ' slabs defined by branch
+        features.Rows.Add(feature)
+        Try
+            f.GetType().GetMethod("CaculateAllowance", flags).Invoke(f, New Object() {0, 0, 0.0})
+            Assert.Equal("700", f.sprPaymentStructure_Sheet1.Cells(0, 7).Text)
+        Finally
+            features.Rows.Remove(feature)
+            f.Dispose()
+        End Try
+    End Sub
 End Class
