@@ -10,7 +10,7 @@ Partial Public Class frmImportAttendance
 
         Dim strFilterText As String
         Dim dtBaseInTime, dtBaseOutTime As Date
-        Dim intShiftID As Integer
+        Dim intShiftID, intRotationShiftID As Integer
 
         ' The loop bound is evaluated once, while intShiftID is still 0, so rotation rows with
         ' ShiftID 0 are never counted. Rows are newest RDate first, then by SrNo.
@@ -31,6 +31,7 @@ Partial Public Class frmImportAttendance
                 ' Shift timings are looked up by the rotation row's branch and shift.
                 strFilterText = "BranchName='" + dsShiftDetails.Tables(0).Select("EmployeeID=" & lnEmployeeID.ToString & " And RDate<='" & dtCurrentDate & "' And ShiftID <>" & intShiftID.ToString & " ", "RDate DESC,SrNo ASC")(intRotationCnt).Item("Branch") + "'"
                 strFilterText = strFilterText & " And ShiftID=" & dsShiftDetails.Tables(0).Select("EmployeeID=" & lnEmployeeID.ToString & " And RDate<='" & dtCurrentDate & "' And ShiftID <>" & intShiftID.ToString & " ", "RDate DESC,SrNo ASC")(intRotationCnt).Item("ShiftID").ToString & ""
+                intRotationShiftID = CInt(dsShiftDetails.Tables(0).Select("EmployeeID=" & lnEmployeeID.ToString & " And RDate<='" & dtCurrentDate & "' And ShiftID <>" & intShiftID.ToString & " ", "RDate DESC,SrNo ASC")(intRotationCnt).Item("ShiftID"))
 
                 If dsShiftMaster.Tables(0).Select(strFilterText).Length > 0 Then
                     ' On the shift's half-day weekday, the half-day in and out times apply. The
@@ -139,10 +140,10 @@ Partial Public Class frmImportAttendance
             End If
         Next
 
-        ' If no rule chose a shift, the shift master row for the last filter built is returned.
-        ' That is the last rotation row examined.
+        ' If no rule chose a shift, the shift of the last rotation row examined is returned, even
+        ' when the shift master has no row for it. With no rotation row, this is 0.
         If intShiftID = 0 Then
-            FindShiftApplicableToTime = CInt(dsShiftMaster.Tables(0).Select(strFilterText)(0).Item("ShiftID"))
+            FindShiftApplicableToTime = intRotationShiftID
         Else
             FindShiftApplicableToTime = intShiftID
         End If

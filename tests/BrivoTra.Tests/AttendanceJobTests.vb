@@ -150,6 +150,20 @@ Public Class AttendanceJobTests
     End Sub
 
     <Fact>
+    Public Sub ShiftForAPunchNoShiftFitsIsTheRotationsEvenWhenTheShiftMasterLacksIt()
+        Dim rotation As New DataSet, master As New DataSet, daily As New DataTable
+        rotation.Tables.Add().Columns.AddRange({New DataColumn("EmployeeID", GetType(Long)), New DataColumn("RDate", GetType(Date)), New DataColumn("ShiftID", GetType(Integer)), New DataColumn("SrNo", GetType(Integer)), New DataColumn("Branch")})
+        rotation.Tables(0).Rows.Add(1, New Date(2025, 4, 1), 1, 1, "Main")
+        rotation.Tables(0).Rows.Add(1, New Date(2025, 4, 1), 2, 2, "Main") ' shift 2 is not in the shift master
+        master.Tables.Add().Columns.AddRange({New DataColumn("BranchName"), New DataColumn("ShiftID", GetType(Integer)), New DataColumn("HalfDay"), New DataColumn("HalfDayIn", GetType(Date)), New DataColumn("HalfDayOUT", GetType(Date)), New DataColumn("InTime", GetType(Date)), New DataColumn("OutTime", GetType(Date))})
+        master.Tables(0).Rows.Add("Main", 1, "", DBNull.Value, DBNull.Value, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
+        daily.Columns.AddRange({New DataColumn("EmployeeID", GetType(Long)), New DataColumn("AttendanceDate", GetType(Date)), New DataColumn("NightShift", GetType(Integer)), New DataColumn("ShiftID", GetType(Integer))})
+        Dim day = New Date(2025, 5, 5)
+        Assert.Equal(2, frmImportAttendance.FindShiftApplicableToTime(day.AddHours(5), day, rotation, 1, day, daily, master)) ' 05:00 fits neither shift
+        Assert.Equal(0, frmImportAttendance.FindShiftApplicableToTime(day.AddHours(5), day, rotation, 3, day, daily, master)) ' no rotation row
+    End Sub
+
+    <Fact>
     Public Sub MultipleInstanceRegisterOpensOnTodayAndShowsTheDaysInAndOutOnEnter()
         Dim day = New Date(CInt(FY()), 5, 6)
         Exec("Insert Into [Daily Attendance Register](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus) Values(@p0,601,@p1,'P')", AssesseeNo, day)
