@@ -26,9 +26,10 @@ Partial Public Class frmRequestApproval
             ' The greeting is written first. Each branch appends its own approval line to it.
             StrMessage = "Dear " & sprApprovalList_Sheet1.Cells(i, 4).Text
 
-            ' A row with a blank column 3 writes nothing to the request or leave tables. It is
-            ' still locked below.
-            If Not Trim(sprApprovalList_Sheet1.Cells(i, 3).Text) = "" Then
+            ' A row with a blank column 0 writes nothing to the request or leave tables. It is
+            ' still locked below. The request date in column 3 may be blank; a new request then
+            ' takes today's.
+            If Not Trim(sprApprovalList_Sheet1.Cells(i, 0).Text) = "" Then
                 ' Type 1 is leave. It is written only when column 17 is exactly "Y", which is
                 ' case-sensitive here, unlike the first-letter test used for other types.
                 If (Val(sprApprovalList_Sheet1.Cells(i, 2).Text) = 1) Then

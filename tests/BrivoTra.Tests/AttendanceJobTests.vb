@@ -112,6 +112,14 @@ Public Class AttendanceJobTests
     End Sub
 
     <Fact>
+    Public Sub RequestWithItsDateClearedIsStillGrantedWhenApproved()
+        Dim f = RequestOf608(1)
+        f.sprApprovalList_Sheet1.Cells(0, 3).Text = ""
+        Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
+        Assert.Equal(1, Granted())
+    End Sub
+
+    <Fact>
     Public Sub ApprovalListCustomisedWithNoColumnHiddenStillPutsJanuaryInTheYearsSecondHalf()
         RunMenu("RequestApprovalToolStripMenuItem1_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
