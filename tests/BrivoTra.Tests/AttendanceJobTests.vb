@@ -172,6 +172,13 @@ Public Class AttendanceJobTests
     End Sub
 
     <Fact>
+    Public Sub MonthFirstDatesWithAOneDigitDayAreRead()
+        Dim read As Date
+        Assert.True(frmTimeTrackInterface.ConvertoDate("5/3/2025 09:15", read, "MM/dd/yyyy"))
+        Assert.Equal(New Date(2025, 5, 3, 9, 15, 0), read)
+    End Sub
+
+    <Fact>
     Public Sub MultipleInstanceRegisterOpensOnTodayAndShowsTheDaysInAndOutOnEnter()
         Dim day = New Date(CInt(FY()), 5, 6)
         Exec("Insert Into [Daily Attendance Register](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus) Values(@p0,601,@p1,'P')", AssesseeNo, day)
