@@ -176,6 +176,8 @@ Public Class AttendanceJobTests
         Dim read As Date
         Assert.True(frmTimeTrackInterface.ConvertoDate("5/3/2025 09:15", read, "MM/dd/yyyy"))
         Assert.Equal(New Date(2025, 5, 3, 9, 15, 0), read)
+        Assert.True(frmImportAttendance.ConvertoDate("5/3/2025", read, "MM/dd/yyyy"))
+        Assert.Equal(New Date(2025, 5, 3), read)
     End Sub
 
     <Fact>
