@@ -52,124 +52,130 @@ Partial Public Class frmForm1ESIC
         ' This requires a selected employee: with SelectedIndex at -1 the Items lookup throws. The
         ' same AssesseeNo key is read again for the nominee and family queries.
         cmd.Parameters.AddWithValue("@AssesseeNo", Me.cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString)
-        Dim dr As SqlDataReader
-        dr = cmd.ExecuteReader
-        ' Only the first matching row is read; any further declaration rows for the same
-        ' AssesseeNo are ignored.
-        dr.Read()
-        If dr.HasRows = True Then
-            With dr
-                txtFatherName.Text = .Item("FatherName")
-                txtInsuranceNo.Text = .Item("InsuranceNo")
-                mskDOB.Text = .Item("DOB")
-                ' Only U, M and W map to a box; NULL or any other code leaves all three marital
-                ' boxes as they are.
-                If IsDBNull(.Item("MaritalStatus")) = False Then
-                    If .Item("MaritalStatus") = "U" Then
-                        chkUnmarried.Checked = True
-                    ElseIf .Item("MaritalStatus") = "M" Then
-                        chkMarried.Checked = True
-                    ElseIf .Item("MaritalStatus") = "W" Then
-                        chkWidower.Checked = True
+        Dim dr As SqlDataReader = Nothing
+        Try
+            dr = cmd.ExecuteReader
+            ' Only the first matching row is read; any further declaration rows for the same
+            ' AssesseeNo are ignored.
+            dr.Read()
+            If dr.HasRows = True Then
+                With dr
+                    txtFatherName.Text = .Item("FatherName")
+                    txtInsuranceNo.Text = .Item("InsuranceNo")
+                    mskDOB.Text = .Item("DOB")
+                    ' Only U, M and W map to a box; NULL or any other code leaves all three marital
+                    ' boxes as they are.
+                    If IsDBNull(.Item("MaritalStatus")) = False Then
+                        If .Item("MaritalStatus") = "U" Then
+                            chkUnmarried.Checked = True
+                        ElseIf .Item("MaritalStatus") = "M" Then
+                            chkMarried.Checked = True
+                        ElseIf .Item("MaritalStatus") = "W" Then
+                            chkWidower.Checked = True
+                        End If
                     End If
-                End If
-                txtPresentAdd1.Text = .Item("PresentAdd1")
-                txtPresentAdd2.Text = .Item("PresentAdd2")
-                txtPresentPin.Text = .Item("PresentPin")
-                txtBrOffice.Text = .Item("BrOffice")
-                txtPermanentAdd1.Text = .Item("PermanentAdd1")
-                txtPermanentAdd2.Text = .Item("PermanentAdd2")
-                txtPermanentPin.Text = .Item("PermanentPin")
-                txtDispensary.Text = .Item("Dispensary")
-                txtValidity.Text = .Item("Validity")
-                txtPrevInsNo.Text = .Item("PrevInsNo")
-                txtPrevEmployerCode.Text = .Item("PrevEmployersCode")
-                ' EmployerCode, PrevPin and the present and permanent phone and email columns may
-                ' be NULL and load as empty text.
-                txtEmployerCode.Text = IIf(IsDBNull(.Item("EmployerCode")) = True, "", .Item("EmployerCode"))
-                txtPrevEmployerName.Text = .Item("PrevEmployerName")
-                txtPrevEmployerAdd1.Text = .Item("PrevEmployerAdd1")
-                txtEmail.Text = .Item("PrevEmployerEmail")
-                mskDated.Text = .Item("Dated")
-                mskApptDate.Text = .Item("AppDate")
-                txtPrevPin.Text = IIf(IsDBNull(.Item("PrevPin")) = True, "", .Item("PrevPin"))
-                txtPresentPhone.Text = IIf(IsDBNull(.Item("PresentPhone")) = True, "", .Item("PresentPhone"))
-                txtPresentEmail.Text = IIf(IsDBNull(.Item("PresentEmail")) = True, "", .Item("PresentEmail"))
-                txtPermanentPhone.Text = IIf(IsDBNull(.Item("PermanentPhone")) = True, "", .Item("PermanentPhone"))
-                txtPermanentEmail.Text = IIf(IsDBNull(.Item("PermanentEmail")) = True, "", .Item("PermanentEmail"))
-                ' Sex is a bit column: True shows male and False shows female. Checking one also
-                ' unchecks the other through the CheckedChanged handlers.
-                If .Item("Sex") = True Then
-                    chkMale.Checked = True
-                ElseIf .Item("Sex") = False Then
-                    chkFemale.Checked = True
-                End If
+                    txtPresentAdd1.Text = .Item("PresentAdd1")
+                    txtPresentAdd2.Text = .Item("PresentAdd2")
+                    txtPresentPin.Text = .Item("PresentPin")
+                    txtBrOffice.Text = .Item("BrOffice")
+                    txtPermanentAdd1.Text = .Item("PermanentAdd1")
+                    txtPermanentAdd2.Text = .Item("PermanentAdd2")
+                    txtPermanentPin.Text = .Item("PermanentPin")
+                    txtDispensary.Text = .Item("Dispensary")
+                    txtValidity.Text = .Item("Validity")
+                    txtPrevInsNo.Text = .Item("PrevInsNo")
+                    txtPrevEmployerCode.Text = .Item("PrevEmployersCode")
+                    ' EmployerCode, PrevPin and the present and permanent phone and email columns may
+                    ' be NULL and load as empty text.
+                    txtEmployerCode.Text = IIf(IsDBNull(.Item("EmployerCode")) = True, "", .Item("EmployerCode"))
+                    txtPrevEmployerName.Text = .Item("PrevEmployerName")
+                    txtPrevEmployerAdd1.Text = .Item("PrevEmployerAdd1")
+                    txtEmail.Text = .Item("PrevEmployerEmail")
+                    mskDated.Text = .Item("Dated")
+                    mskApptDate.Text = .Item("AppDate")
+                    txtPrevPin.Text = IIf(IsDBNull(.Item("PrevPin")) = True, "", .Item("PrevPin"))
+                    txtPresentPhone.Text = IIf(IsDBNull(.Item("PresentPhone")) = True, "", .Item("PresentPhone"))
+                    txtPresentEmail.Text = IIf(IsDBNull(.Item("PresentEmail")) = True, "", .Item("PresentEmail"))
+                    txtPermanentPhone.Text = IIf(IsDBNull(.Item("PermanentPhone")) = True, "", .Item("PermanentPhone"))
+                    txtPermanentEmail.Text = IIf(IsDBNull(.Item("PermanentEmail")) = True, "", .Item("PermanentEmail"))
+                    ' Sex is a bit column: True shows male and False shows female. Checking one also
+                    ' unchecks the other through the CheckedChanged handlers.
+                    If .Item("Sex") = True Then
+                        chkMale.Checked = True
+                    ElseIf .Item("Sex") = False Then
+                        chkFemale.Checked = True
+                    End If
 
 
-                ' The ID card fields are copied from the text boxes filled above, so they must
-                ' stay after those assignments. The employer address lines come from whatever
-                ' those boxes hold already, because this method never loads them.
-                txtIDCardName.Text = Me.cboempName.Text
-                txtIDCardInsNo.Text = txtInsuranceNo.Text
-                txtIDCardDispesary.Text = txtDispensary.Text
-                txtIDCardBrOffice.Text = txtBrOffice.Text
-                mskIDCardApptDate.Text = mskApptDate.Text
-                txtIDCardEmployersCode.Text = txtEmployerCode.Text
-                txtIDCardEmployerAdd.Text = txtEmployerAdd1.Text
-                txtIDCardEmployerAdd2.Text = txtEmployerAdd2.Text
+                    ' The ID card fields are copied from the text boxes filled above, so they must
+                    ' stay after those assignments. The employer address lines come from whatever
+                    ' those boxes hold already, because this method never loads them.
+                    txtIDCardName.Text = Me.cboempName.Text
+                    txtIDCardInsNo.Text = txtInsuranceNo.Text
+                    txtIDCardDispesary.Text = txtDispensary.Text
+                    txtIDCardBrOffice.Text = txtBrOffice.Text
+                    mskIDCardApptDate.Text = mskApptDate.Text
+                    txtIDCardEmployersCode.Text = txtEmployerCode.Text
+                    txtIDCardEmployerAdd.Text = txtEmployerAdd1.Text
+                    txtIDCardEmployerAdd2.Text = txtEmployerAdd2.Text
+                End With
+
+            End If
+            ' The reader must be closed before the next ExecuteReader on cnTpForms, because SqlClient
+            ' allows only one open reader per connection unless multiple active result sets are
+            ' enabled.
+            dr.Close()
+            StrSql = "SELECT * FROM dbo.[FormNo1_ESIC_NomineeDetails] WHERE AssesseeNo=@AssesseeNo"
+            Dim cmdTmp1 As New SqlCommand(StrSql, cnTpForms)
+            cmdTmp1.Parameters.AddWithValue("@AssesseeNo", Me.cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString.ToString)
+            dr = cmdTmp1.ExecuteReader
+            iRow = 0
+            With dr
+                While dr.Read()
+                    ' The grid grows one row at a time when there are more records than rows, and it
+                    ' is never shrunk here. Rows past the last record keep whatever they held before.
+                    If iRow >= sprNomineeDetails_Sheet1.RowCount Then sprNomineeDetails_Sheet1.RowCount += 1
+                    sprNomineeDetails_Sheet1.Cells(iRow, 0).Text = .Item("Name")
+                    sprNomineeDetails_Sheet1.Cells(iRow, 1).Text = .Item("Relationship")
+                    sprNomineeDetails_Sheet1.Cells(iRow, 2).Text = .Item("Address")
+                    iRow = iRow + 1
+                End While
             End With
+            dr.Close()
+            StrSql = "SELECT *FROM dbo.[FormNo1_ESIC_FamilyDetails] WHERE AssesseeNo=@AssesseeNo"
+            Dim cmdTmp2 As New SqlCommand(StrSql, cnTpForms)
+            cmdTmp2.Parameters.AddWithValue("@AssesseeNo", Me.cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString.ToString)
+            dr = cmdTmp2.ExecuteReader
+            iRow = 0
 
-        End If
-        ' The reader must be closed before the next ExecuteReader on cnTpForms, because SqlClient
-        ' allows only one open reader per connection unless multiple active result sets are
-        ' enabled.
-        dr.Close()
-        StrSql = "SELECT * FROM dbo.[FormNo1_ESIC_NomineeDetails] WHERE AssesseeNo=@AssesseeNo"
-        Dim cmdTmp1 As New SqlCommand(StrSql, cnTpForms)
-        cmdTmp1.Parameters.AddWithValue("@AssesseeNo", Me.cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString.ToString)
-        dr = cmdTmp1.ExecuteReader
-        iRow = 0
-        With dr
-            While dr.Read()
-                ' The grid grows one row at a time when there are more records than rows, and it
-                ' is never shrunk here. Rows past the last record keep whatever they held before.
-                If iRow >= sprNomineeDetails_Sheet1.RowCount Then sprNomineeDetails_Sheet1.RowCount += 1
-                sprNomineeDetails_Sheet1.Cells(iRow, 0).Text = .Item("Name")
-                sprNomineeDetails_Sheet1.Cells(iRow, 1).Text = .Item("Relationship")
-                sprNomineeDetails_Sheet1.Cells(iRow, 2).Text = .Item("Address")
-                iRow = iRow + 1
-            End While
-        End With
-        dr.Close()
-        StrSql = "SELECT *FROM dbo.[FormNo1_ESIC_FamilyDetails] WHERE AssesseeNo=@AssesseeNo"
-        Dim cmdTmp2 As New SqlCommand(StrSql, cnTpForms)
-        cmdTmp2.Parameters.AddWithValue("@AssesseeNo", Me.cboempName.Items(cboempName.SelectedIndex)("AssesseeNo").ToString.ToString)
-        dr = cmdTmp2.ExecuteReader
-        iRow = 0
+            With dr
+                While dr.Read()
+                    If iRow >= sprFamilyParticulars_Sheet1.RowCount Then sprFamilyParticulars_Sheet1.RowCount += 1
 
-        With dr
-            While dr.Read()
-                If iRow >= sprFamilyParticulars_Sheet1.RowCount Then sprFamilyParticulars_Sheet1.RowCount += 1
+                    sprFamilyParticulars_Sheet1.Cells(iRow, 0).Text = .Item("Name")
+                    sprFamilyParticulars_Sheet1.Cells(iRow, 1).Text = .Item("DOB")
+                    sprFamilyParticulars_Sheet1.Cells(iRow, 2).Text = .Item("Relationship")
 
-                sprFamilyParticulars_Sheet1.Cells(iRow, 0).Text = .Item("Name")
-                sprFamilyParticulars_Sheet1.Cells(iRow, 1).Text = .Item("DOB")
-                sprFamilyParticulars_Sheet1.Cells(iRow, 2).Text = .Item("Relationship")
+                    ' ResidingWith True ticks column 3 and anything else ticks column 4. Only one of
+                    ' the pair is written per row, matching the rule kept by
+                    ' sprFamilyParticulars_ButtonClicked.
+                    If .Item("ResidingWith") Then
+                        sprFamilyParticulars_Sheet1.Cells(iRow, 3).Text = True
+                    Else
+                        sprFamilyParticulars_Sheet1.Cells(iRow, 4).Text = True
+                    End If
+                    sprFamilyParticulars_Sheet1.Cells(iRow, 5).Text = .Item("Town")
+                    sprFamilyParticulars_Sheet1.Cells(iRow, 6).Text = .Item("State")
+                    iRow = iRow + 1
 
-                ' ResidingWith True ticks column 3 and anything else ticks column 4. Only one of
-                ' the pair is written per row, matching the rule kept by
-                ' sprFamilyParticulars_ButtonClicked.
-                If .Item("ResidingWith") Then
-                    sprFamilyParticulars_Sheet1.Cells(iRow, 3).Text = True
-                Else
-                    sprFamilyParticulars_Sheet1.Cells(iRow, 4).Text = True
-                End If
-                sprFamilyParticulars_Sheet1.Cells(iRow, 5).Text = .Item("Town")
-                sprFamilyParticulars_Sheet1.Cells(iRow, 6).Text = .Item("State")
-                iRow = iRow + 1
-
-            End While
-        End With
-        dr.Close()
+                End While
+            End With
+            dr.Close()
+        Finally
+            ' A failure while a reader is open (a NULL column read as text, say) skips its Close above,
+            ' so it is closed here and the shared connection stays usable. The callers log the error.
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+        End Try
     End Sub
     Private Sub chkMale_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMale.CheckedChanged
 

@@ -193,6 +193,21 @@ Public Class EsicFormTests
     End Sub
 
     <Fact>
+    Public Sub Form1SavesAfterADeclarationWithAnEmptyFieldFailsToShow()
+        OpenOrg()
+        ' Asha's declaration has no father's name (NULL), which the form does not read.
+        Exec("Insert Into [FormNo1_ESIC](AssesseeNo,InsuranceNo) Values(@p0,'3100111111')", FormsOrg.AssesseeNo)
+        Main.mnuEsicDeclaration.PerformClick()
+        Dim f = BrivoTra.My.MyProject.Forms.frmForm1ESIC
+        Answering(Sub() f.cboempName.SelectedIndex = f.cboempName.FindStringExact("Asha  Rao"))
+        Answering(Sub() f.cboempName.SelectedIndex = f.cboempName.FindStringExact(Meera))
+        f.txtInsuranceNo.Text = "3100456789"
+        Answering(Sub() f.btnSave.PerformClick())
+        Assert.Equal("3100456789", Scalar("Select InsuranceNo From [FormNo1_ESIC] Where AssesseeNo=7003"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub FamilyDeclarationIsSavedReloadedAndDeleted()
         OpenOrg()
         Main.mnuESICFamilyDeclaration.PerformClick()
