@@ -530,7 +530,7 @@ Partial Public Class frmMasterRollCumWagesRegister
             ' ExcelCtr stays 0, and the Total row lands in row 1 with every total at zero.
             If chkSalarySheet.Checked Then
                 ExcelCtr = ExcelCtr + 1
-                If ctrRows >= fpSalarySheet_Sheet1.RowCount - 1 Then
+                If ExcelCtr >= fpSalarySheet_Sheet1.RowCount - 1 Then
                     fpSalarySheet_Sheet1.RowCount += 1
                 End If
                 fpSalarySheet_Sheet1.Rows(ExcelCtr).Border = New FarPoint.Win.LineBorder(System.Drawing.Color.Black, 1, False, True, False, True)

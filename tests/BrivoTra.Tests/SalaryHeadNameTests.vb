@@ -60,12 +60,21 @@ Public Class SalaryHeadNameTests
         Exec("Insert Into [Deductor FY Range Info] (DeductorAssesseeNo,FinancialYear,StartingYear,MonthStartFrom,MonthEndAT,MonthOf,WeekStartFrom,WeekEndAt) Values (@p0,@p1,'APR','01','Month End','1','MON','SUN')", FormsOrg.AssesseeNo, FY())
         Exec("Insert Into [Deductor Salray Detail] (AY,EmployeeID,DeductorAssesseeNo,DeductorId,MonthNo,MonthName,[Basic Pay*],[HRA],[Conveyance Allowance]) Values (@p0,1,@p1,@p2,0,'APR',20000,8000,1600)", FY(), FormsOrg.AssesseeNo, FormsOrg.DeductorId)
         Exec("Insert Into [Monthly Salary Details] (DeductorAssesseeNo,EmployeeID,FY,SalMonth,MonthID,[Basic Pay*],[HRA],[Conveyance Allowance]) Values (@p0,1,@p1,'APR',1,20000,8000,1600)", FormsOrg.AssesseeNo, FY())
+        ' Eight more paid in April: with the break rows after the sixth, the grand Total comes after the sheet's last row.
+        For id = 3 To 9
+            FormsOrg.Employee(id, "Emp" & id, "Rao", "01/04/2015", "")
+        Next
+        For id = 2 To 9
+            Exec("Insert Into [Deductor Salray Detail] (AY,EmployeeID,DeductorAssesseeNo,DeductorId,MonthNo,MonthName,[Basic Pay*]) Values (@p0,@p1,@p2,@p3,0,'APR',10000)", FY(), id, FormsOrg.AssesseeNo, FormsOrg.DeductorId)
+            Exec("Insert Into [Monthly Salary Details] (DeductorAssesseeNo,EmployeeID,FY,SalMonth,MonthID,[Basic Pay*]) Values (@p0,@p1,@p2,'APR',1,10000)", FormsOrg.AssesseeNo, id, FY())
+        Next
         RunMenu("MusterRollCumWagesRegisterToolStripMenuItem_Click")
         Dim f = BrivoTra.My.MyProject.Forms.frmMasterRollCumWagesRegister
         Answering(Sub() f.cboMonth.Text = "APR")
         Assert.Empty(Answering(Sub() f.chkSalarySheet.Checked = True))
         Dim sheet = f.fpSalarySheet_Sheet1
         Assert.Equal({"1", "20000", "0", "8000", "1600"}, {sheet.Cells(1, 0).Text, sheet.Cells(1, 3).Text, sheet.Cells(1, 4).Text, sheet.Cells(1, 10).Text, sheet.Cells(1, 11).Text})
+        Assert.Contains(Enumerable.Range(0, sheet.RowCount), Function(r) sheet.Cells(r, 1).Text = "Total")
         f.Close()
     End Sub
 End Class
