@@ -438,9 +438,12 @@ Err_Handler:
         ' .xls, so the file holds HTML table markup that Excel opens by its extension rather than
         ' a native workbook.
         objSpread.ActiveSheet.SaveHtml(My.Computer.FileSystem.GetParentPath(objFile.FileName) & "\" & strFileName & ".html")
-        ' If a file with the target name already exists, the rename raises an error. Like any
-        ' failure here, it goes to Err_Handler, which logs it and returns through Exit_Sub so the
-        ' cursor is restored.
+        ' Rename raises an error if the target already exists, so an existing .xls of that name
+        ' is deleted first. Any failure here goes to Err_Handler, which logs it and returns
+        ' through Exit_Sub so the cursor is restored.
+        If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.GetParentPath(objFile.FileName) & "\" & strFileName & ".xls") Then
+            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.GetParentPath(objFile.FileName) & "\" & strFileName & ".xls")
+        End If
         Rename(My.Computer.FileSystem.GetParentPath(objFile.FileName) & "\" & strFileName & ".html", My.Computer.FileSystem.GetParentPath(objFile.FileName) & "\" & strFileName & ".xls")
         MsgBox("Report Successfully exported on " & My.Computer.FileSystem.GetParentPath(objFile.FileName) & "\" & strFileName & ".xls", MsgBoxStyle.Information)
 

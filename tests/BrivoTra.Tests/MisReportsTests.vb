@@ -23,6 +23,30 @@ Public Class MisReportsTests
     End Sub
 
     <Fact>
+    Public Sub ExportOverAFileTheUserChoseToReplaceReplacesIt()
+        RunMenu("MISReportsToolStripMenuItem_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmMISReports
+        Answering(Sub() f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(2))
+        Dim file = Path.Combine(Path.GetTempPath(), "mis-" & Guid.NewGuid().ToString("N") & ".xls")
+        IO.File.WriteAllText(file, "an earlier export")
+        Try
+            ' The export is confirmed, and so is replacing the file: the dialog is told not to ask, as its OK/Cancel
+            ' question would be closed as cancelled here.
+            Dim said = Answering(Sub() f.btnExport1.PerformClick(),
+                                 Sub(d)
+                                     DirectCast(d.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d), SaveFileDialog).OverwritePrompt = False
+                                     ChooseFile(d, file)
+                                 End Sub, "Yes")
+            Assert.Contains(said, Function(m) m.StartsWith("Report Successfully exported on "))
+            Assert.Contains("Clerk", IO.File.ReadAllText(file))
+            Assert.False(IO.File.Exists(Path.ChangeExtension(file, ".html")))
+        Finally
+            IO.File.Delete(file)
+            IO.File.Delete(Path.ChangeExtension(file, ".html"))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EmployeesLeftInTheYearAreListedInTheirSavedSortOrder()
         Exec("Insert Into [EmployeeInfo] (DeductorId,EmployeeId,AssesseeNo,EmpID,FirstName,LastName,Sex,JoinDate,LeavingDate,Branch,Department,Designation) Values (@p0,650,@p1,'50','Left','Rao','Male','01/04/2020',@p2,'','','Clerk')", DeductorId, AssesseeNo, "15/12/" & FY())
         Exec("Insert Into [Report Structure Settings] (DeductorAssesseeNo,ReportParentID,ReportID,ColumnName,ColumnVisibleValue,SortOn,SortingOrder,DBColumnName) Values (@p0,0,11,'Emp. Code',1,1,1,'EmpID')", AssesseeNo)
