@@ -183,8 +183,10 @@ Partial Public Class frmMISReportNew
                                 If Trim(sprColumnList_Sheet1.Cells(j, 4).Text) = 0 Then sprColumnList_Sheet1.Cells(j, 4).ResetText()
                             End If
                         End If
-                        ' The width is read from the grid as it is currently displayed.
-                        sprColumnList_Sheet1.Cells(j, 2).Text = .ActiveSheet.Columns(i).Width
+                        ' The width is read from the grid as it is currently displayed. A hidden column,
+                        ' which CustomizeReportStructure leaves at width 0, offers its preferred width, so
+                        ' it shows again when it is ticked.
+                        sprColumnList_Sheet1.Cells(j, 2).Text = IIf(.ActiveSheet.Columns(i).Visible, .ActiveSheet.Columns(i).Width, .ActiveSheet.Columns(i).GetPreferredWidth)
                         j = j + 1
                     Next
                 End If

@@ -149,6 +149,23 @@ Public Class MisReportNewListTests
     End Sub
 
     <Fact>
+    Public Sub AColumnHiddenThroughCustomizeAndTickedAgainShowsWithAWidth()
+        FormsOrg.Open()
+        FormsOrg.Employee(3, "Zed", "Left", "01/04/2015", "15/06/" & FY())
+        ' The left list's Emp.ID column, hidden through Customize before.
+        Exec("Insert Into [Report Structure Settings](DeductorAssesseeNo,ReportParentID,ReportID,ColumnName,ColumnVisibleValue,ColumnWidth,SortOn,SortingOrder,DBColumnName) Values(@p0,0,7,'Emp.ID',0,60,0,0,'EmpID')", FormsOrg.AssesseeNo)
+        Dim f = Mis()
+        f.EmployeesLeftBetweenThePeriodToolStripMenuItem1.PerformClick()
+        Assert.False(f.sprReport_Sheet1.Columns(0).Visible)
+        Answering(Sub() f.btnCustomize.PerformClick())
+        Dim list = f.sprColumnList_Sheet1
+        list.Cells(Enumerable.Range(0, list.RowCount).First(Function(r) list.Cells(r, 0).Text = "Emp.ID"), 1).Value = True
+        Answering(Sub() f.btbApplyReportSettings.PerformClick())
+        Assert.True(f.sprReport_Sheet1.Columns(0).Visible)
+        Assert.True(f.sprReport_Sheet1.Columns(0).Width > 0)
+    End Sub
+
+    <Fact>
     Public Sub PayScaleListGivesTheAgeInCompletedYears()
         FormsOrg.Open()
         FormsOrg.AddHraHead()
