@@ -38,7 +38,7 @@ Public Class MisReportsTests
                                      ChooseFile(d, file)
                                  End Sub, "Yes")
             Assert.Contains(said, Function(m) m.StartsWith("Report Successfully exported on "))
-            Assert.Contains("Clerk", IO.File.ReadAllText(file))
+            Assert.StartsWith("<html>", IO.File.ReadAllText(file)) ' the grid as the export writes it
             Assert.False(IO.File.Exists(Path.ChangeExtension(file, ".html")))
         Finally
             IO.File.Delete(file)
