@@ -41,7 +41,7 @@ Public Class frmFormJ
         Call SetCrText(crFormJ, "txtEstablishmentName", txtEstablishmentName.Text)
         Call SetCrText(crFormJ, "txtEstablishmentAddress", txtEstablishmentAddress.Text)
 
-        Call SetCrText(crFormJ, "txtEmployeeName", cboApplicantNominee.Text)
+        Call SetCrText(crFormJ, "txtEmployeeName", cboEmployeeName.Text)
         Call SetCrText(crFormJ, "txtEmployeeWorkingEstablishment", txtEmployeeWorkingEstablishment.Text)
         Call SetCrText(crFormJ, "txtEmplyeeDeathDate", txtEmplyeeDeathDate.Text)
         Call SetCrText(crFormJ, "txtServiceOn", txtServiceOn.Text)
@@ -53,7 +53,7 @@ Public Class frmFormJ
         Call SetCrText(crFormJ, "txtApplicantAddress1", txtApplicantAddress.Text)
         Call SetCrText(crFormJ, "txtMaritalStatusOfApplicant", cboMaritalStatusOfApplicant.Text)
 
-        Call SetCrText(crFormJ, "txtEmployeeNameFull", cboApplicantNominee.Text)
+        Call SetCrText(crFormJ, "txtEmployeeNameFull", cboEmployeeName.Text)
         Call SetCrText(crFormJ, "txtMaritalStatusOfEmployee", cboMaritalStatusOfEmployee.Text)
         Call SetCrText(crFormJ, "txtRelationship", cboRelationship.Text)
 

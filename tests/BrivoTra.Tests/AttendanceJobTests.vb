@@ -112,6 +112,14 @@ Public Class AttendanceJobTests
     End Sub
 
     <Fact>
+    Public Sub RequestWithItsDateClearedIsStillGrantedWhenApproved()
+        Dim f = RequestOf608(1)
+        f.sprApprovalList_Sheet1.Cells(0, 3).Text = ""
+        Raise(f, "mnuApproveRequest_Click", EventArgs.Empty)
+        Assert.Equal(1, Granted())
+    End Sub
+
+    <Fact>
     Public Sub ApprovalListCustomisedWithNoColumnHiddenStillPutsJanuaryInTheYearsSecondHalf()
         RunMenu("RequestApprovalToolStripMenuItem1_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmRequestApproval
@@ -147,6 +155,29 @@ Public Class AttendanceJobTests
         Assert.Equal(2, CInt(Scalar("Select Count(*) From [Temp Attendance Machine Data] Where EmployeeCode='A1'")))
         Assert.Equal(2, CInt(Scalar("Select Count(*) From [Daily Attendance] Where EmployeeID=601 And AttendanceDate=@p0", CDate(day))))
         Assert.Equal(System.Drawing.Color.Red, f.sprLoadTextFile_Sheet1.Rows(2).BackColor)
+    End Sub
+
+    <Fact>
+    Public Sub ShiftForAPunchNoShiftFitsIsTheRotationsEvenWhenTheShiftMasterLacksIt()
+        Dim rotation As New DataSet, master As New DataSet, daily As New DataTable
+        rotation.Tables.Add().Columns.AddRange({New DataColumn("EmployeeID", GetType(Long)), New DataColumn("RDate", GetType(Date)), New DataColumn("ShiftID", GetType(Integer)), New DataColumn("SrNo", GetType(Integer)), New DataColumn("Branch")})
+        rotation.Tables(0).Rows.Add(1, New Date(2025, 4, 1), 1, 1, "Main")
+        rotation.Tables(0).Rows.Add(1, New Date(2025, 4, 1), 2, 2, "Main") ' shift 2 is not in the shift master
+        master.Tables.Add().Columns.AddRange({New DataColumn("BranchName"), New DataColumn("ShiftID", GetType(Integer)), New DataColumn("HalfDay"), New DataColumn("HalfDayIn", GetType(Date)), New DataColumn("HalfDayOUT", GetType(Date)), New DataColumn("InTime", GetType(Date)), New DataColumn("OutTime", GetType(Date))})
+        master.Tables(0).Rows.Add("Main", 1, "", DBNull.Value, DBNull.Value, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
+        daily.Columns.AddRange({New DataColumn("EmployeeID", GetType(Long)), New DataColumn("AttendanceDate", GetType(Date)), New DataColumn("NightShift", GetType(Integer)), New DataColumn("ShiftID", GetType(Integer))})
+        Dim day = New Date(2025, 5, 5)
+        Assert.Equal(2, frmImportAttendance.FindShiftApplicableToTime(day.AddHours(5), day, rotation, 1, day, daily, master)) ' 05:00 fits neither shift
+        Assert.Equal(0, frmImportAttendance.FindShiftApplicableToTime(day.AddHours(5), day, rotation, 3, day, daily, master)) ' no rotation row
+    End Sub
+
+    <Fact>
+    Public Sub MonthFirstDatesWithAOneDigitDayAreRead()
+        Dim read As Date
+        Assert.True(frmTimeTrackInterface.ConvertoDate("5/3/2025 09:15", read, "MM/dd/yyyy"))
+        Assert.Equal(New Date(2025, 5, 3, 9, 15, 0), read)
+        Assert.True(frmImportAttendance.ConvertoDate("5/3/2025", read, "MM/dd/yyyy"))
+        Assert.Equal(New Date(2025, 5, 3), read)
     End Sub
 
     <Fact>

@@ -65,8 +65,8 @@ Public Class PayStructureTests
     End Sub
 
     ''' <summary>The basic, HRA and Conveyance Allowance that the increment to MAY saves for employee 1 (basic 5000 on
-    ''' the scale 5000-100-6000), with the slabs that the given insert writes for @p0, the organisation.</summary>
-    Private Shared Function PayAfterIncrement(slabs As String) As Double()
+    ''' the scale 5000-100-6000, HRA applicable as given), with the slabs that the given insert writes for @p0, the organisation.</summary>
+    Private Shared Function PayAfterIncrement(slabs As String, Optional hraApplicable As Object = 1) As Double()
         FormsOrg.Open()
         Assert.Empty(Answering(Sub() BrivoTra.My.MyProject.Forms.frmTaxProMainForm.SalaryStructToolStripMenuItem.PerformClick()))
         Dim heads = BrivoTra.My.MyProject.Forms.frmDeductorSalaryStructure
@@ -79,7 +79,7 @@ Public Class PayStructureTests
         Dim fy = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
         Dim year = Left(fy, 4)
         Exec("Insert Into [Pay Scales List](DeductorAssesseeNo,PayScaleName,Payscale) Values(@p0,'S1','5000-100-6000')", FormsOrg.AssesseeNo)
-        Exec("Insert Into [Deductor Salray Detail](DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],PayScaleRange,IncremenrDuration,HRAApplicable) Values(@p0,@p1,1,@p2,'APR',0,5000,'S1',@p3,1)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year, "MAY-" & year)
+        Exec("Insert Into [Deductor Salray Detail](DeductorAssesseeNo,DeductorId,EmployeeId,AY,MonthName,MonthNo,[Basic Pay*],PayScaleRange,IncremenrDuration,HRAApplicable) Values(@p0,@p1,1,@p2,'APR',0,5000,'S1',@p3,@p4)", FormsOrg.AssesseeNo, FormsOrg.DeductorId, year, "MAY-" & year, hraApplicable)
         Exec(slabs, FormsOrg.AssesseeNo)
         Dim f As New BrivoTra.frmEmployeepayStructure()
         Assert.Empty(Answering(Sub() f.UpdatePayStructureAccordingToIncrement("MAY", fy, New ArrayList From {"HRA", "Conveyance Allowance"}, New ArrayList(), "31/5/" & year, 1, "01/5/" & year)))
@@ -99,5 +99,78 @@ Public Class PayStructureTests
         ' HRA 700 on a basic of 0 to 20000 when the basic is above 1000, else 900 from 20001 on;
         ' Conveyance Allowance 400 on a basic of 0 to 20000 or when the basic is above 1000, else 600
         Assert.Equal({5100.0, 700.0, 400.0}, PayAfterIncrement("Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount,AlternateCodnBoleanOperator,AlternateFormula,AlternateCompareOperator,OtherCompareValue) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,20000,700,2,'AND','Basic Pay*','>',1000),(@p0,'HRA','Basic Pay*','2000-04-01',2,20001,99999,900,2,Null,Null,Null,Null),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',1,0,20000,400,2,'OR','Basic Pay*','>',1000),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',2,20001,99999,600,2,Null,Null,Null,Null)"))
+    End Sub
+
+    <Fact>
+    Public Sub AnIncrementIsSavedForAnEmployeeWhoseHraFlagWasNeverSet()
+        ' HRA 700 and Conveyance Allowance 400 on a basic of 0 to 20000; no HRA without the flag
+        Assert.Equal({5100.0, 0.0, 400.0}, PayAfterIncrement("Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,20000,700,1),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',1,0,20000,400,1)", DBNull.Value))
+    End Sub
+
+    <Fact>
+    Public Sub AnIncrementByBranchPaysTheTopSlabForABasicAboveItsBand()
+        Dim features = BrivoTra.TPFormMain.FeaturesCollection.Tables(0)
+        Dim feature = features.NewRow()
+        feature("FeatureID") = BrivoTra.TPFormMain.EncryptString("2") ' slabs defined by branch
+        features.Rows.Add(feature)
+        Try
+            ' In Pune, HRA 300 on a basic of 0 to 3000 and 700 from 3001 on; Conveyance Allowance 400 on 0 to 20000
+            Assert.Equal({5100.0, 700.0, 400.0}, PayAfterIncrement("Update [EmployeeInfo] Set Branch='Pune' Where EmployeeId=1; Insert Into [Allowance Slabs](DeductorAssesseeNo,SlabAlliwance,SlabOnAllowance,SlabDate,RowNo,AllFrom,AllTo,AllPayable,MaxSlabCount,Branch) Values(@p0,'HRA','Basic Pay*','2000-04-01',1,0,3000,300,2,'Pune'),(@p0,'HRA','Basic Pay*','2000-04-01',2,3001,5000,700,2,'Pune'),(@p0,'Conveyance Allowance','Basic Pay*','2000-04-01',1,0,20000,400,1,'Pune')"))
+        Finally
+            features.Rows.Remove(feature)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ApplyingTheFormulaeByBranchPaysTheTopSlabForABasicAboveItsBand()
+        FormsOrg.Open()
+        Dim f As New BrivoTra.frmEmployeepayStructure()
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
+        ' As the month's load lays out the sheet: salary in column 8, branch in 9, HRA applicable in 10
+        For Each field In New Dictionary(Of String, Object) From {{"intSalaryColumn", 8}, {"intBranchColumn", 9}, {"intHRAApplicable", 10}, {"strMonthEndDate", "31/05/2025"}}
+            f.GetType().GetField(field.Key, flags).SetValue(f, field.Value)
+        Next
+        Dim slabs As New DataTable()
+        For Each c In {"SlabAlliwance", "SlabOnAllowance", "Branch", "AlternateCodnBoleanOperator", "AlternateFormula", "AlternateCompareOperator"}
+            slabs.Columns.Add(c, GetType(String))
+        Next
+        slabs.Columns.Add("SlabDate", GetType(Date))
+        For Each c In {"RowNo", "MaxSlabCount"}
+            slabs.Columns.Add(c, GetType(Integer))
+        Next
+        For Each c In {"AllFrom", "AllTo", "AllPayable", "OtherCompareValue"}
+            slabs.Columns.Add(c, GetType(Double))
+        Next
+        ' In Pune, Conveyance Allowance 300 on a basic of 0 to 3000 and 700 from 3001 on
+        For Each band In {({1, 0, 3000, 300}), ({2, 3001, 5000, 700})}
+            Dim r = slabs.NewRow()
+            r("SlabAlliwance") = "Conveyance Allowance" : r("SlabOnAllowance") = "Basic Pay*" : r("Branch") = "Pune" : r("SlabDate") = New Date(2000, 4, 1)
+            r("RowNo") = band(0) : r("AllFrom") = band(1) : r("AllTo") = band(2) : r("AllPayable") = band(3) : r("MaxSlabCount") = 2
+            slabs.Rows.Add(r)
+        Next
+        Dim formulae As New DataTable()
+        For Each c In {"Allowance", "Branch", "Formula", "PercentContributionOn"}
+            formulae.Columns.Add(c, GetType(String))
+        Next
+        formulae.Columns.Add("FormulaDate", GetType(Date))
+        formulae.Columns.Add("PercentContribution", GetType(Double))
+        DirectCast(f.GetType().GetField("PaySlab", flags).GetValue(f), DataSet).Tables.Add(slabs)
+        DirectCast(f.GetType().GetField("PayFormula", flags).GetValue(f), DataSet).Tables.Add(formulae)
+        With f.sprPaymentStructure_Sheet1
+            .RowCount = 1 : .ColumnCount = 11
+            .Columns(6).Label = "Basic Pay*" : .Columns(7).Label = "Conveyance Allowance"
+            .Cells(0, 0).Text = "1" : .Cells(0, 6).Text = "5100" : .Cells(0, 9).Text = "Pune"
+        End With
+        Dim features = BrivoTra.TPFormMain.FeaturesCollection.Tables(0)
+        Dim feature = features.NewRow()
+        feature("FeatureID") = BrivoTra.TPFormMain.EncryptString("2") ' slabs defined by branch
+        features.Rows.Add(feature)
+        Try
+            f.GetType().GetMethod("CaculateAllowance", flags).Invoke(f, New Object() {0, 0, 0.0})
+            Assert.Equal("700", f.sprPaymentStructure_Sheet1.Cells(0, 7).Text)
+        Finally
+            features.Rows.Remove(feature)
+            f.Dispose()
+        End Try
     End Sub
 End Class
