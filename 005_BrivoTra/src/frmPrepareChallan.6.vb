@@ -843,8 +843,7 @@ Partial Public Class frmPrepareChallan
                     dsESalpaeriod.Clear()
 
 
-                    ' At least one salary month is needed. With none, Rows(0) throws, and the
-                    ' error handler ends the whole file preparation.
+                    ' With no salary month saved, the period is the whole year, April to March.
                     StrSql = "Select Distinct MonthID From [Monthly Salary Details] Where EmployeeID=" & dsEmpBasicInfo.Tables(0).Rows(0)(0).ToString & " And FY=@FY And MonthID Is Not Null Order By MonthID ASC"
 
                     sqlADSalPeriod = New SqlDataAdapter(StrSql, cnTpForms)
@@ -853,8 +852,8 @@ Partial Public Class frmPrepareChallan
 
                     ' MonthID is sorted ascending, so the first row is the earliest month and the
                     ' last row is the latest.
-                    Dim intFromMonth As Integer = dsESalpaeriod.Tables(0).Rows(0).Item("MonthID")
-                    Dim intToMonth As Integer = dsESalpaeriod.Tables(0).Rows(dsESalpaeriod.Tables(0).Rows.Count - 1).Item("MonthID")
+                    Dim intFromMonth As Integer = If(dsESalpaeriod.Tables(0).Rows.Count > 0, dsESalpaeriod.Tables(0).Rows(0).Item("MonthID"), 0)
+                    Dim intToMonth As Integer = If(dsESalpaeriod.Tables(0).Rows.Count > 0, dsESalpaeriod.Tables(0).Rows(dsESalpaeriod.Tables(0).Rows.Count - 1).Item("MonthID"), 11)
 
                     strFromSalaryPeriod = FindSalaryPeriodFrom(intFromMonth)
 

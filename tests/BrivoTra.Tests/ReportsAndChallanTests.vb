@@ -264,6 +264,46 @@ Public Class ReportsAndChallanTests
         Assert.Contains("^0^Y^^", cash)
         Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("ABCPR1238K"))
     End Sub
+    ''' <summary>The return file F9 writes for the quarter chosen (0 for Q1), the person responsible given.</summary>
+    Private Shared Function ReturnFile(quarter As Integer) As String()
+        Dim org = Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        Dim authority = org.TDSAuthority
+        org.TDSAuthority = New DataSet()
+        Dim person = org.TDSAuthority.Tables.Add()
+        For Each column In {"PersonResponsibleName", "PersonResponsibleDesignation", "PRFlatNo", "PRBuilding", "PRRoad", "PRArea", "PRCity", "PRState", "PRPIN", "PRSTD", "PRTelephoneNo", "PREmail", "PRMobileNo", "PRPAN", "DeductorType", "Ministry", "MinistryOtherName", "PAOCode", "PAORegistrationNo", "DDONo", "DDoRegistrationNo"}
+            person.Columns.Add(column)
+        Next
+        person.Rows.Add("Asha Rao", "Manager", "1", "Acme House", "MG Road", "Camp", "Pune", "MAHARASHTRA", "411001", "020", "5550100", "asha@example.com", "9999999999", "ABCPR1111K", "Company", "0", "", "", "", "", "")
+        Dim dir = Path.Combine(Path.GetTempPath(), "fvu-test")
+        Directory.CreateDirectory(dir)
+        Dim csi = Path.Combine(dir, "challans.csi"), written = Path.Combine(dir, "return.txt")
+        File.WriteAllText(csi, "")
+        File.Delete(written)
+        Try
+            RunMenu("ToolStripMenuItem12_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+            f.cboQuarter.SelectedIndex = quarter
+            Answering(Sub() f.mnuGenerateFVU.PerformClick(), Sub(d) ChooseFile(d, If(d.Text.Contains("Challan"), csi, written)))
+        Finally
+            org.TDSAuthority = authority
+        End Try
+        Return File.ReadAllLines(written)
+    End Function
+
+    <Fact>
+    Public Sub FourthQuarterReturnGivesAnEmployeeWithNoSalaryMonthsTheWholeYear()
+        Dim ay = CStr(CInt(FY()) + 1)
+        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1 And ChallanID=53", AssesseeNo, ay)
+        Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And Quarter='Q4'", AssesseeNo)
+        Exec("Delete From [Monthly Salary Details] Where EmployeeID=605 And FY=@p0", FY())
+        Exec("Insert Into Challan(ChallanID,AssesseeNo,AY,ChallanNo,Quarter,IncomeTax,Surcharge,EducationCess,Interest,Fees,Penalty,Other,Total,TaxApplicable,ChallanDate,DateOfPayment,BSRCode,ChallanSrNo,ChqNo,ChqDate,DrawnOnBank,BankBranchName,TransferVoucherNo,BookEntry)" &
+             " Values(53,@p0,@p1,'ITNS281','Q4',1500,0,60,0,0,0,0,1560,9,@p2,@p2,'0510310','00043','','','','','','')", AssesseeNo, ay, "07/02/" & ay)
+        ' Tax kept for the quarter, with no salary month saved for the employee.
+        Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
+             " Values(@p0,@p1,'Q4',605,53,2,'ABCPR1235K','Emp5 Rao',83,'JAN',1560,1500,0,60,@p2,@p2,@p2,40000,0,'')", AssesseeNo, FY(), "31/01/" & ay)
+        Dim lines = ReturnFile(3)
+        Assert.Contains(lines, Function(l) l.Contains("^SD^") AndAlso l.Contains("^ABCPR1235K^^Emp5 Rao^G^0104" & FY() & "^3103" & ay & "^"))
+    End Sub
     <Fact>
     Public Sub ShiftReportFollowsAMonthlyRotationToItsLastShift()
         Exec("Delete From [ShiftMaster] Where DeductorAssesseeNo=@p0 And ShiftID In (93,94); Delete From [RotationMaster] Where DeductorAssesseeNo=@p0 And RotationID=93; Delete From [RotationDetails] Where DeductorAssesseeNo=@p0 And RotationID=93; Delete From [EmployeeShiftDetails] Where DeductorAssesseeNo=@p0 And EmployeeID=609", AssesseeNo)
