@@ -814,8 +814,8 @@ Partial Public Class frmPrepareChallan
 
                     dtAYBeginDate = DateValue("01/04/" & Microsoft.VisualBasic.Left(strAY, 4))
 
-                    ' The blank pattern and the empty string both mean no birth date, and the
-                    ' category then comes from Sex alone.
+                    ' The blank pattern, the empty string and a value that is no date all mean no
+                    ' birth date, and the category then comes from Sex alone.
                     If strDOB <> "  /  /    " And strDOB <> "" Then
 
                         If IsDate(strDOB) Then
@@ -833,6 +833,8 @@ Partial Public Class frmPrepareChallan
                                 ' writes G.
                                 strWriteline = strWriteline & IIf(strSex = "Female", "W", "G") & "^"    'sex  S-Senior Citizen G-Male W-Female
                             End If
+                        Else
+                            strWriteline = strWriteline & IIf(strSex = "Female", "W", "G") & "^"    'sex  S-Senior Citizen G-Male W-Female
                         End If
                     Else
                         strWriteline = strWriteline & IIf(strSex = "Female", "W", "G") & "^"    'sex  S-Senior Citizen G-Male W-Female

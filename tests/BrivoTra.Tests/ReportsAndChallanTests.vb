@@ -290,19 +290,35 @@ Public Class ReportsAndChallanTests
         Return File.ReadAllLines(written)
     End Function
 
-    <Fact>
-    Public Sub FourthQuarterReturnGivesAnEmployeeWithNoSalaryMonthsTheWholeYear()
+    ''' <summary>A fourth-quarter challan with the tax kept for the one employee (601 to 611) on it.</summary>
+    Private Shared Sub FourthQuarterTax(employeeId As Integer)
         Dim ay = CStr(CInt(FY()) + 1)
         Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1 And ChallanID=53", AssesseeNo, ay)
         Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And Quarter='Q4'", AssesseeNo)
-        Exec("Delete From [Monthly Salary Details] Where EmployeeID=605 And FY=@p0", FY())
         Exec("Insert Into Challan(ChallanID,AssesseeNo,AY,ChallanNo,Quarter,IncomeTax,Surcharge,EducationCess,Interest,Fees,Penalty,Other,Total,TaxApplicable,ChallanDate,DateOfPayment,BSRCode,ChallanSrNo,ChqNo,ChqDate,DrawnOnBank,BankBranchName,TransferVoucherNo,BookEntry)" &
              " Values(53,@p0,@p1,'ITNS281','Q4',1500,0,60,0,0,0,0,1560,9,@p2,@p2,'0510310','00043','','','','','','')", AssesseeNo, ay, "07/02/" & ay)
-        ' Tax kept for the quarter, with no salary month saved for the employee.
         Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
-             " Values(@p0,@p1,'Q4',605,53,2,'ABCPR1235K','Emp5 Rao',83,'JAN',1560,1500,0,60,@p2,@p2,@p2,40000,0,'')", AssesseeNo, FY(), "31/01/" & ay)
+             " Values(@p0,@p1,'Q4',@p2,53,2,@p3,@p4,83,'JAN',1560,1500,0,60,@p5,@p5,@p5,40000,0,'')", AssesseeNo, FY(), employeeId, "ABCPR123" & (employeeId - 600) & "K", "Emp" & (employeeId - 600) & " Rao", "31/01/" & ay)
+    End Sub
+
+    <Fact>
+    Public Sub FourthQuarterReturnGivesAnEmployeeWithNoSalaryMonthsTheWholeYear()
+        Exec("Delete From [Monthly Salary Details] Where EmployeeID=605 And FY=@p0", FY())
+        FourthQuarterTax(605)
         Dim lines = ReturnFile(3)
-        Assert.Contains(lines, Function(l) l.Contains("^SD^") AndAlso l.Contains("^ABCPR1235K^^Emp5 Rao^G^0104" & FY() & "^3103" & ay & "^"))
+        Assert.Contains(lines, Function(l) l.Contains("^SD^") AndAlso l.Contains("^ABCPR1235K^^Emp5 Rao^G^0104" & FY() & "^3103" & CStr(CInt(FY()) + 1) & "^"))
+    End Sub
+
+    <Fact>
+    Public Sub FourthQuarterReturnWritesTheCategoryOfAnEmployeeWhoseBirthDateIsNoDate()
+        Exec("Update [EmployeeInfo] Set DOB='31/02/1985' Where DeductorId=@p0 And EmployeeId=606", DeductorId)
+        Try
+            FourthQuarterTax(606)
+            Dim lines = ReturnFile(3)
+            Assert.Contains(lines, Function(l) l.Contains("^SD^") AndAlso l.Contains("^ABCPR1236K^^Emp6 Rao^G^0104" & FY() & "^"))
+        Finally
+            Exec("Update [EmployeeInfo] Set DOB='01/01/1985' Where DeductorId=@p0 And EmployeeId=606", DeductorId)
+        End Try
     End Sub
     <Fact>
     Public Sub ShiftReportFollowsAMonthlyRotationToItsLastShift()
