@@ -704,8 +704,8 @@ Partial Public Class frmPrepareChallan
                 strWriteline = strWriteline & FormatNumber(Val(IIf(IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("AmountPaid")), 0, dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("AmountPaid"))), 2, True, False, False) & "^" 'amount Paid / credited
                 If Not IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DateofPayment")) Then
                     strWriteline = strWriteline & ConvertDate(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DateofPayment")) & "^"  'Date of payment/credit
-                    ' This test reads the form-level strReasonForNonDeduction. The row's own
-                    ' ReasonForNonDeduction is what gets written at 626.
+                    ' This test reads the row's own ReasonForNonDeduction, the one written below.
+                    strReasonForNonDeduction = dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("ReasonForNonDeduction").ToString
                     If strReasonForNonDeduction = "A" Or strReasonForNonDeduction = "B" Then
                         strWriteline = strWriteline & "^"
                     Else

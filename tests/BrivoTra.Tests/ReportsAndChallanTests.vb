@@ -290,6 +290,32 @@ Public Class ReportsAndChallanTests
         Return File.ReadAllLines(written)
     End Function
 
+    ''' <summary>A second-quarter challan, paid on 7 August, with no deductee on it yet.</summary>
+    Private Shared Sub SecondQuarterChallan()
+        Dim ay = CStr(CInt(FY()) + 1)
+        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1 And ChallanID=52", AssesseeNo, ay)
+        Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And Quarter='Q2'", AssesseeNo)
+        Exec("Insert Into Challan(ChallanID,AssesseeNo,AY,ChallanNo,Quarter,IncomeTax,Surcharge,EducationCess,Interest,Fees,Penalty,Other,Total,TaxApplicable,ChallanDate,DateOfPayment,BSRCode,ChallanSrNo,ChqNo,ChqDate,DrawnOnBank,BankBranchName,TransferVoucherNo,BookEntry)" &
+             " Values(52,@p0,@p1,'ITNS281','Q2',1000,0,40,0,0,0,0,1040,9,@p2,@p2,'0510311','00044','','','','','','')", AssesseeNo, ay, "07/08/" & FY())
+    End Sub
+
+    ''' <summary>A deductee of that challan (601 to 611), with the reason for no deduction and the dates kept (DBNull for none).</summary>
+    Private Shared Sub SecondQuarterDeductee(employeeId As Integer, reason As String, paid As Object, deducted As Object, deposited As Object)
+        Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
+             " Values(@p0,@p1,'Q2',@p2,52,2,@p3,@p4,@p2,'JUL',1040,1000,0,40,@p5,@p6,@p7,60000,0,@p8)", AssesseeNo, FY(), employeeId, "ABCPR123" & (employeeId - 600) & "K", "Emp" & (employeeId - 600) & " Rao", deducted, paid, deposited, reason)
+    End Sub
+
+    <Fact>
+    Public Sub ReturnFileLeavesOutTheDeductionDateOfADeducteeByItsOwnReasonForNoDeduction()
+        SecondQuarterChallan()
+        SecondQuarterDeductee(601, "", "31/07/" & FY(), "31/07/" & FY(), "07/08/" & FY())
+        SecondQuarterDeductee(602, "B", "31/07/" & FY(), "31/07/" & FY(), "07/08/" & FY())
+        Dim lines = ReturnFile(1)
+        ' Paid on 31 July and deposited on 7 August, as the file dates them.
+        Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("^ABCPR1231K^") AndAlso l.Contains("^60000.00^07/31/" & FY() & "^07/31/" & FY() & "^08/07/" & FY() & "^"))
+        Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("^ABCPR1232K^") AndAlso l.Contains("^60000.00^07/31/" & FY() & "^^08/07/" & FY() & "^"))
+    End Sub
+
     ''' <summary>A fourth-quarter challan with the tax kept for the one employee (601 to 611) on it.</summary>
     Private Shared Sub FourthQuarterTax(employeeId As Integer)
         Dim ay = CStr(CInt(FY()) + 1)
