@@ -709,13 +709,15 @@ Partial Public Class frmPrepareChallan
                     If strReasonForNonDeduction = "A" Or strReasonForNonDeduction = "B" Then
                         strWriteline = strWriteline & "^"
                     Else
-                        strWriteline = strWriteline & ConvertDate(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate")) & "^"
+                        strWriteline = strWriteline & ConvertDate(IIf(IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate")), "", dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate"))) & "^"
                     End If
 
                 End If
 
                 If Not IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate")) Then
-                    strWriteline = strWriteline & ConvertDate(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DepositDate")) & "^^^^^"  'Income tax deposited in Govt
+                    strWriteline = strWriteline & ConvertDate(IIf(IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DepositDate")), "", dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DepositDate"))) & "^^^^^"  'Income tax deposited in Govt
+                Else
+                    strWriteline = strWriteline & "^^^^^"
                 End If
                 'Reason for non deduction
 

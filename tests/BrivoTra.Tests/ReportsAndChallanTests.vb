@@ -316,6 +316,24 @@ Public Class ReportsAndChallanTests
         Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("^ABCPR1232K^") AndAlso l.Contains("^60000.00^07/31/" & FY() & "^^08/07/" & FY() & "^"))
     End Sub
 
+    <Fact>
+    Public Sub ReturnFileKeepsADeducteesFieldsInPlaceWhicheverDatesItLacks()
+        SecondQuarterChallan()
+        SecondQuarterDeductee(601, "", "31/07/" & FY(), "31/07/" & FY(), "07/08/" & FY())
+        SecondQuarterDeductee(602, "B", "31/07/" & FY(), DBNull.Value, DBNull.Value) ' nothing deducted
+        SecondQuarterDeductee(603, "", "31/07/" & FY(), DBNull.Value, DBNull.Value)
+        SecondQuarterDeductee(604, "", "31/07/" & FY(), "31/07/" & FY(), DBNull.Value) ' not deposited yet
+        Dim lines = ReturnFile(1)
+        Dim fields = Function(pan As String) lines.Single(Function(l) l.Contains("^DD^") AndAlso l.Contains("^" & pan & "^")).Split("^"c)
+        Dim whole = fields("ABCPR1231K")
+        For Each pan In {"ABCPR1232K", "ABCPR1233K", "ABCPR1234K"}
+            Assert.Equal(whole.Length, fields(pan).Length)
+            Assert.Equal("07/31/" & FY(), fields(pan)(22))
+        Next
+        Assert.Equal("B", fields("ABCPR1232K")(29))
+        Assert.Equal("07/31/" & FY() & "|", fields("ABCPR1234K")(23) & "|" & fields("ABCPR1234K")(24))
+    End Sub
+
     ''' <summary>A fourth-quarter challan with the tax kept for the one employee (601 to 611) on it.</summary>
     Private Shared Sub FourthQuarterTax(employeeId As Integer)
         Dim ay = CStr(CInt(FY()) + 1)
