@@ -711,7 +711,8 @@ Partial Public Class frmPrepareChallan
                     Else
                         strWriteline = strWriteline & ConvertDate(IIf(IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate")), "", dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate"))) & "^"
                     End If
-
+                Else
+                    strWriteline = strWriteline & "^^"
                 End If
 
                 If Not IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate")) Then

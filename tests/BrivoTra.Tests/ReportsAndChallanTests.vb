@@ -323,6 +323,7 @@ Public Class ReportsAndChallanTests
         SecondQuarterDeductee(602, "B", "31/07/" & FY(), DBNull.Value, DBNull.Value) ' nothing deducted
         SecondQuarterDeductee(603, "", "31/07/" & FY(), DBNull.Value, DBNull.Value)
         SecondQuarterDeductee(604, "", "31/07/" & FY(), "31/07/" & FY(), DBNull.Value) ' not deposited yet
+        SecondQuarterDeductee(605, "", DBNull.Value, "31/07/" & FY(), "07/08/" & FY()) ' no payment date kept
         Dim lines = ReturnFile(1)
         Dim fields = Function(pan As String) lines.Single(Function(l) l.Contains("^DD^") AndAlso l.Contains("^" & pan & "^")).Split("^"c)
         Dim whole = fields("ABCPR1231K")
@@ -332,6 +333,8 @@ Public Class ReportsAndChallanTests
         Next
         Assert.Equal("B", fields("ABCPR1232K")(29))
         Assert.Equal("07/31/" & FY() & "|", fields("ABCPR1234K")(23) & "|" & fields("ABCPR1234K")(24))
+        Assert.Equal(whole.Length, fields("ABCPR1235K").Length)
+        Assert.Equal("08/07/" & FY(), fields("ABCPR1235K")(24))
     End Sub
 
     ''' <summary>A fourth-quarter challan with the tax kept for the one employee (601 to 611) on it.</summary>
