@@ -231,12 +231,12 @@ Partial Public Class frmMISReportNew
                                     dblWorkingHrs = (dblEndTime - dblStartTime) / 60
                                     dblTotalWorkHrs = IIf(dblWorkingHrs < 0, 0, dblWorkingHrs)
                                     sprReport_Sheet1.Cells(EmpSlipDeductonLoopCountFromLeave, 4).Text = Math.Round(dblTotalWorkHrs, 2)
+                                    dblTotalWorkingHrs = Math.Round(dblTotalWorkingHrs + (dblTotalWorkHrs * 60) / 60, 2)
                                     ' After an OUT punch the row index moves on, so a second
                                     ' IN/OUT pair on the same date is written to the following row
                                     ' instead of overwriting the first pair.
                                     EmpSlipDeductonLoopCountFromLeave = EmpSlipDeductonLoopCountFromLeave + 1
                                 End If
-                                dblTotalWorkingHrs = Math.Round(dblTotalWorkingHrs + (dblTotalWorkHrs * 60) / 60, 2)
                             Loop
                         End If
 

@@ -73,6 +73,32 @@ Public Class ReportsAndChallanTests
         Assert.Contains("5|Emp5 Rao|80000|6000|0|240|6240", rows)
         Assert.Contains(rows, Function(r) r.StartsWith("Total|"))
     End Sub
+
+    ''' <summary>The attendance report of Emp9 for April, from the given punches (day of April, status, hour).</summary>
+    Private Shared Function AttendanceReport(ParamArray punches() As Object) As List(Of String)
+        Exec("Delete From [Daily Attendance] Where EmployeeID=609")
+        Try
+            For i = 0 To punches.Length - 1 Step 3
+                Dim day = New Date(CInt(FY()), 4, CInt(punches(i)))
+                Exec("Insert Into [Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,AttendanceTime) Values(@p0,609,@p1,@p2,@p3)", AssesseeNo, day, punches(i + 1), day.AddHours(CInt(punches(i + 2))))
+            Next
+            Dim f = Mis()
+            f.MonthlyReportOfSelectedEmployeeToolStripMenuItem1.PerformClick()
+            f.cboEmp_Ded_Purchaser.SelectedIndex = f.cboEmp_Ded_Purchaser.FindStringExact("Emp9  Rao")
+            f.cboMonth.SelectedIndex = f.cboMonth.Items.IndexOf("APR")
+            Return Enumerable.Range(0, f.sprReport_Sheet1.RowCount).Select(Function(r) Cells(f, r)).ToList()
+        Finally
+            Exec("Delete From [Daily Attendance] Where EmployeeID=609")
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub AttendanceReportCountsEachPairOfADayOnceInTheTotal()
+        Dim rows = AttendanceReport(7, "IN", 9, 7, "OUT", 13, 7, "IN", 14, 7, "OUT", 18)
+        Assert.Equal(2, rows.Where(Function(r) r.EndsWith("|4")).Count())
+        Assert.Contains("|||Total|8", rows)
+    End Sub
+
     Private Shared Function Form16() As frmForm16New
         RunMenu("Form16FY1112ToolStripMenuItem_Click")
         Return Global.BrivoTra.My.MyProject.Forms.frmForm16New
