@@ -227,8 +227,8 @@ Partial Public Class frmMISReportNew
                                     ' With the example above, (1125 - 555) / 60 = 9.5 hours. An
                                     ' out time earlier than the in time, such as a shift that
                                     ' crosses midnight, gives a negative value, which the next
-                                    ' line clamps to 0.
-                                    dblWorkingHrs = (dblEndTime - dblStartTime) / 60
+                                    ' line clamps to 0. A row with no in time gives 0 hours.
+                                    dblWorkingHrs = IIf(Trim(sprReport_Sheet1.Cells(EmpSlipDeductonLoopCountFromLeave, 1).Text) = "", 0, (dblEndTime - dblStartTime) / 60)
                                     dblTotalWorkHrs = IIf(dblWorkingHrs < 0, 0, dblWorkingHrs)
                                     sprReport_Sheet1.Cells(EmpSlipDeductonLoopCountFromLeave, 4).Text = Math.Round(dblTotalWorkHrs, 2)
                                     dblTotalWorkingHrs = Math.Round(dblTotalWorkingHrs + (dblTotalWorkHrs * 60) / 60, 2)

@@ -99,6 +99,12 @@ Public Class ReportsAndChallanTests
         Assert.Contains("|||Total|8", rows)
     End Sub
 
+    <Fact>
+    Public Sub AttendanceReportGivesNoHoursForADayWithAnOutButNoIn()
+        Dim rows = AttendanceReport(7, "IN", 9, 7, "OUT", 18, 8, "OUT", 17)
+        Assert.Contains(rows, Function(r) r.StartsWith("08/04/" & FY() & "||") AndAlso r.EndsWith("|0"))
+        Assert.Contains("|||Total|9", rows)
+    End Sub
     Private Shared Function Form16() As frmForm16New
         RunMenu("Form16FY1112ToolStripMenuItem_Click")
         Return Global.BrivoTra.My.MyProject.Forms.frmForm16New
