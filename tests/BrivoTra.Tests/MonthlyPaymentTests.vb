@@ -257,6 +257,27 @@ Public Class MonthlyPaymentTests
     End Sub
 
     <Fact>
+    Public Sub CustomisedPayslipsMergeTheBalancesOfLoansWithEqualRepaymentsBelowTheirCaption()
+        Dim f = OpenWithPayslipLayout()
+        Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
+        ps.chkShowLoanDetails.Checked = True
+        ps.chkShowPaidLeaveDetails.Checked = False
+        ps.txtLoanBal.Text = "Balance"
+        Dim years = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
+        Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,LoanInstallment) Values(@p0,1,@p1,'APR',2000)", FormsOrg.AssesseeNo, Left(years, 4))
+        Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Car','02/04/2025',12000),(1,@p0,'Bike','01/04/2025',12000)", FormsOrg.AssesseeNo)
+        ' Both loans have 1000 principal due in APR, so both show 1000 paid and 11000 balance.
+        Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,RowID) Values(@p0,1,'Car','02/04/2025',@p1,1000,1),(@p0,1,'Bike','01/04/2025',@p1,1000,1)", FormsOrg.AssesseeNo, "APR-" & Left(years, 4))
+        Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+        Dim sheet = ps.sprPayslip.ActiveSheet
+        Dim first = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 1).Text = "Car")
+        ' The caption row above, then the two loans: paid and balance each merged over the two loan rows.
+        Dim spans = From r In Enumerable.Range(first - 1, 3) Select String.Join("|", sheet.Cells(r, 4).RowSpan, sheet.Cells(r, 5).RowSpan, sheet.Cells(r, 5).Text)
+        Assert.Equal({"1|1|Balance", "2|2|11000.00", "1|1|11000.00"}, spans)
+        Answering(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub PresentDaysOnSlabOnesLowerBoundEarnSlabOnesAllowance()
         FormsOrg.Open()
         Dim f = FormsOrg.PaymentScreen("APR")
