@@ -256,8 +256,9 @@ Public Class MonthlyPaymentTests
         Answering(Sub() f.Close())
     End Sub
 
-    <Fact>
-    Public Sub CustomisedPayslipsMergeTheBalancesOfLoansWithEqualRepaymentsBelowTheirCaption()
+    ''' <summary>The merged cells of the Balance caption row and of two loans with equal amounts and repayments, on the
+    ''' customised payslip that the given menu item builds for Asha.</summary>
+    Private Function LoanSpansOfEqualRepayments(item As Func(Of BrivoTra.frmDeductorWiseEmployeepaymentStructure, ToolStripMenuItem)) As IEnumerable(Of String)
         Dim f = OpenWithPayslipLayout()
         Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
         ps.chkShowLoanDetails.Checked = True
@@ -268,13 +269,25 @@ Public Class MonthlyPaymentTests
         Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Car','02/04/2025',12000),(1,@p0,'Bike','01/04/2025',12000)", FormsOrg.AssesseeNo)
         ' Both loans have 1000 principal due in APR, so both show 1000 paid and 11000 balance.
         Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,RowID) Values(@p0,1,'Car','02/04/2025',@p1,1000,1),(@p0,1,'Bike','01/04/2025',@p1,1000,1)", FormsOrg.AssesseeNo, "APR-" & Left(years, 4))
-        Answering(Sub() f.CustomizePayslipsForAllEmployeesToolStripMenuItem.PerformClick())
+        f.sprpaymentSummary_Sheet1.SetActiveCell(0, 0) ' Asha's row, picked as a user picks it
+        f.sprpaymentSummary_Sheet1.GetType().GetMethod("AddSelection", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.sprpaymentSummary_Sheet1, New Object() {0, -1, 1, -1})
+        Answering(Sub() item(f).PerformClick())
         Dim sheet = ps.sprPayslip.ActiveSheet
         Dim first = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 1).Text = "Car")
-        ' The caption row above, then the two loans: paid and balance each merged over the two loan rows.
-        Dim spans = From r In Enumerable.Range(first - 1, 3) Select String.Join("|", sheet.Cells(r, 4).RowSpan, sheet.Cells(r, 5).RowSpan, sheet.Cells(r, 5).Text)
-        Assert.Equal({"1|1|Balance", "2|2|11000.00", "1|1|11000.00"}, spans)
+        Dim spans = (From r In Enumerable.Range(first - 1, 3) Select String.Join("|", sheet.Cells(r, 4).RowSpan, sheet.Cells(r, 5).RowSpan, sheet.Cells(r, 5).Text)).ToList()
         Answering(Sub() f.Close())
+        Return spans
+    End Function
+
+    ' The caption row above, then the two loans: paid and balance each merged over the two loan rows.
+    <Fact>
+    Public Sub CustomisedPayslipsMergeTheBalancesOfLoansWithEqualRepaymentsBelowTheirCaption()
+        Assert.Equal({"1|1|Balance", "2|2|11000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipsForAllEmployeesToolStripMenuItem))
+    End Sub
+
+    <Fact>
+    Public Sub TheSelectedEmployeesCustomisedPayslipMergesTheBalancesOfLoansWithEqualRepaymentsBelowTheirCaption()
+        Assert.Equal({"1|1|Balance", "2|2|11000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipforSelectedToolStripMenuItem))
     End Sub
 
     <Fact>
