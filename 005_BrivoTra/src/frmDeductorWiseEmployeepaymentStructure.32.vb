@@ -806,7 +806,7 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                             k = k + 1
 
                             frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 4).RowSpan = k
-                            frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 5).RowSpan = k
+                            If frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 5).RowSpan = k - 1 And frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 5).Text = frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 5).Text Then frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 5).RowSpan = k
                         End If
 
 

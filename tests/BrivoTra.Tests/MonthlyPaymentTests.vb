@@ -256,9 +256,9 @@ Public Class MonthlyPaymentTests
         Answering(Sub() f.Close())
     End Sub
 
-    ''' <summary>The merged cells of the Balance caption row and of two loans with equal amounts and repayments, on the
-    ''' customised payslip that the given menu item builds for Asha.</summary>
-    Private Function LoanSpansOfEqualRepayments(item As Func(Of BrivoTra.frmDeductorWiseEmployeepaymentStructure, ToolStripMenuItem)) As IEnumerable(Of String)
+    ''' <summary>The merged cells of the Balance caption row and of two loans with equal repayments, the Car loan of the
+    ''' given amount and the Bike loan of 12000, on the customised payslip that the given menu item builds for Asha.</summary>
+    Private Function LoanSpansOfEqualRepayments(item As Func(Of BrivoTra.frmDeductorWiseEmployeepaymentStructure, ToolStripMenuItem), Optional carAmount As Integer = 12000) As IEnumerable(Of String)
         Dim f = OpenWithPayslipLayout()
         Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
         ps.chkShowLoanDetails.Checked = True
@@ -266,8 +266,8 @@ Public Class MonthlyPaymentTests
         ps.txtLoanBal.Text = "Balance"
         Dim years = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
         Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,LoanInstallment) Values(@p0,1,@p1,'APR',2000)", FormsOrg.AssesseeNo, Left(years, 4))
-        Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Car','02/04/2025',12000),(1,@p0,'Bike','01/04/2025',12000)", FormsOrg.AssesseeNo)
-        ' Both loans have 1000 principal due in APR, so both show 1000 paid and 11000 balance.
+        Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Car','02/04/2025',@p1),(1,@p0,'Bike','01/04/2025',12000)", FormsOrg.AssesseeNo, carAmount)
+        ' Both loans have 1000 principal due in APR, so both show 1000 paid, and the Bike loan 11000 balance.
         Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,RowID) Values(@p0,1,'Car','02/04/2025',@p1,1000,1),(@p0,1,'Bike','01/04/2025',@p1,1000,1)", FormsOrg.AssesseeNo, "APR-" & Left(years, 4))
         f.sprpaymentSummary_Sheet1.SetActiveCell(0, 0) ' Asha's row, picked as a user picks it
         f.sprpaymentSummary_Sheet1.GetType().GetMethod("AddSelection", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.sprpaymentSummary_Sheet1, New Object() {0, -1, 1, -1})
@@ -288,6 +288,17 @@ Public Class MonthlyPaymentTests
     <Fact>
     Public Sub TheSelectedEmployeesCustomisedPayslipMergesTheBalancesOfLoansWithEqualRepaymentsBelowTheirCaption()
         Assert.Equal({"1|1|Balance", "2|2|11000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipforSelectedToolStripMenuItem))
+    End Sub
+
+    ' Paid is merged, while each loan keeps its own balance in sight.
+    <Fact>
+    Public Sub CustomisedPayslipsShowTheBalanceOfEachLoanWithAnEqualRepaymentButAnotherAmount()
+        Assert.Equal({"1|1|Balance", "2|1|23000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipsForAllEmployeesToolStripMenuItem, 24000))
+    End Sub
+
+    <Fact>
+    Public Sub TheSelectedEmployeesCustomisedPayslipShowsTheBalanceOfEachLoanWithAnEqualRepaymentButAnotherAmount()
+        Assert.Equal({"1|1|Balance", "2|1|23000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipforSelectedToolStripMenuItem, 24000))
     End Sub
 
     <Fact>
