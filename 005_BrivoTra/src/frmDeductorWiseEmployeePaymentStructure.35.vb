@@ -839,9 +839,10 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 5).Border = New LineBorder(Color.Black, 1, False, False, True, True)
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 5).Font = New System.Drawing.Font("Arial", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
                     frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 5).CellType = numCellType
-                    ' The first row's paid amount is kept, and each later row with the same paid
-                    ' amount widens a vertical merge. Example: at row r with counter 2, column 4
-                    ' spans rows r-1 to r, and column 5 too while those rows show the same balance.
+                    ' The first row's paid amount is kept, and each next row with the same paid
+                    ' amount widens a vertical merge; a row with another amount starts anew.
+                    ' Example: at row r with counter 2, column 4 spans rows r-1 to r, and column 5
+                    ' too while those rows show the same balance.
                     If TotalPcpAmt = 0 Then
                         TotalPcpAmt = dlbAmount
                     ElseIf (dlbAmount = TotalPcpAmt) Then
@@ -849,6 +850,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                         frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow - (counter - 1), 4).RowSpan = counter
                         If frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow - (counter - 1), 5).RowSpan = counter - 1 And frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow - (counter - 1), 5).Text = frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow, 5).Text Then frmPaySlip.sprPayslip.ActiveSheet.Cells(intRow - (counter - 1), 5).RowSpan = counter
+                    Else
+                        TotalPcpAmt = dlbAmount
+                        counter = 1
                     End If
 
                 Next

@@ -807,6 +807,9 @@ Partial Public Class frmDeductorWiseEmployeepaymentStructure
 
                             frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 4).RowSpan = k
                             If frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 5).RowSpan = k - 1 And frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 5).Text = frmPaySlip.sprPayslip.ActiveSheet.Cells(i, 5).Text Then frmPaySlip.sprPayslip.ActiveSheet.Cells(i - (k - 1), 5).RowSpan = k
+                        Else
+                            nRowspan = nTotalLoanPaid
+                            k = 1
                         End If
 
 

@@ -256,9 +256,10 @@ Public Class MonthlyPaymentTests
         Answering(Sub() f.Close())
     End Sub
 
-    ''' <summary>The merged cells of the Balance caption row and of two loans with equal repayments, the Car loan of the
-    ''' given amount and the Bike loan of 12000, on the customised payslip that the given menu item builds for Asha.</summary>
-    Private Function LoanSpansOfEqualRepayments(item As Func(Of BrivoTra.frmDeductorWiseEmployeepaymentStructure, ToolStripMenuItem), Optional carAmount As Integer = 12000) As IEnumerable(Of String)
+    ''' <summary>Paid principal and balance merges of the Balance caption row and of the loans below it, on the customised
+    ''' payslip that the given menu item builds for Asha, with her loans listed in the given order, each with its amount
+    ''' and the principal due in APR.</summary>
+    Private Function LoanSpans(item As Func(Of BrivoTra.frmDeductorWiseEmployeepaymentStructure, ToolStripMenuItem), ParamArray loans As Integer()()) As IEnumerable(Of String)
         Dim f = OpenWithPayslipLayout()
         Dim ps = BrivoTra.My.MyProject.Forms.frmPaySlip
         ps.chkShowLoanDetails.Checked = True
@@ -266,39 +267,52 @@ Public Class MonthlyPaymentTests
         ps.txtLoanBal.Text = "Balance"
         Dim years = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.cboFinancialYear.Text
         Exec("Insert Into [Monthly Salary Details](DeductorAssesseeNo,EmployeeID,FY,SalMonth,LoanInstallment) Values(@p0,1,@p1,'APR',2000)", FormsOrg.AssesseeNo, Left(years, 4))
-        Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,'Car','02/04/2025',@p1),(1,@p0,'Bike','01/04/2025',12000)", FormsOrg.AssesseeNo, carAmount)
-        ' Both loans have 1000 principal due in APR, so both show 1000 paid, and the Bike loan 11000 balance.
-        Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,RowID) Values(@p0,1,'Car','02/04/2025',@p1,1000,1),(@p0,1,'Bike','01/04/2025',@p1,1000,1)", FormsOrg.AssesseeNo, "APR-" & Left(years, 4))
+        For n = 0 To loans.Length - 1
+            Dim loanDate = "0" & (n + 1) & "/04/2025"
+            Exec("Insert Into [Employee Loan Basic Details](EmployeeId,DeductorAssesseeNo,LoanName,LoanDate,LoanAmount) Values(1,@p0,@p1,@p2,@p3)", FormsOrg.AssesseeNo, "Loan " & n, loanDate, loans(n)(0))
+            Exec("Insert Into [Employee Loan Intstallment details](DeductorAssesseeNo,EmployeeID,LoanID,LDate,InstallmentDues,PrincipleSum,RowID) Values(@p0,1,@p1,@p2,@p3,@p4,1)", FormsOrg.AssesseeNo, "Loan " & n, loanDate, "APR-" & Left(years, 4), loans(n)(1))
+        Next
         f.sprpaymentSummary_Sheet1.SetActiveCell(0, 0) ' Asha's row, picked as a user picks it
         f.sprpaymentSummary_Sheet1.GetType().GetMethod("AddSelection", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.sprpaymentSummary_Sheet1, New Object() {0, -1, 1, -1})
         Answering(Sub() item(f).PerformClick())
         Dim sheet = ps.sprPayslip.ActiveSheet
-        Dim first = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 1).Text = "Car")
-        Dim spans = (From r In Enumerable.Range(first - 1, 3) Select String.Join("|", sheet.Cells(r, 4).RowSpan, sheet.Cells(r, 5).RowSpan, sheet.Cells(r, 5).Text)).ToList()
+        Dim first = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 1).Text = "Loan 0")
+        Dim spans = (From r In Enumerable.Range(first - 1, loans.Length + 1) Select String.Join("|", sheet.Cells(r, 4).RowSpan, sheet.Cells(r, 4).Text, sheet.Cells(r, 5).RowSpan, sheet.Cells(r, 5).Text)).ToList()
         Answering(Sub() f.Close())
         Return spans
     End Function
 
-    ' The caption row above, then the two loans: paid and balance each merged over the two loan rows.
+    ' Two loans of 12000 with 1000 due: paid and balance each merged over the two loan rows, below the caption row.
     <Fact>
     Public Sub CustomisedPayslipsMergeTheBalancesOfLoansWithEqualRepaymentsBelowTheirCaption()
-        Assert.Equal({"1|1|Balance", "2|2|11000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipsForAllEmployeesToolStripMenuItem))
+        Assert.Equal({"1||1|Balance", "2|1000.00|2|11000.00", "1|1000.00|1|11000.00"}, LoanSpans(Function(f) f.CustomizePayslipsForAllEmployeesToolStripMenuItem, {12000, 1000}, {12000, 1000}))
     End Sub
 
     <Fact>
     Public Sub TheSelectedEmployeesCustomisedPayslipMergesTheBalancesOfLoansWithEqualRepaymentsBelowTheirCaption()
-        Assert.Equal({"1|1|Balance", "2|2|11000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipforSelectedToolStripMenuItem))
+        Assert.Equal({"1||1|Balance", "2|1000.00|2|11000.00", "1|1000.00|1|11000.00"}, LoanSpans(Function(f) f.CustomizePayslipforSelectedToolStripMenuItem, {12000, 1000}, {12000, 1000}))
     End Sub
 
     ' Paid is merged, while each loan keeps its own balance in sight.
     <Fact>
     Public Sub CustomisedPayslipsShowTheBalanceOfEachLoanWithAnEqualRepaymentButAnotherAmount()
-        Assert.Equal({"1|1|Balance", "2|1|23000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipsForAllEmployeesToolStripMenuItem, 24000))
+        Assert.Equal({"1||1|Balance", "2|1000.00|1|23000.00", "1|1000.00|1|11000.00"}, LoanSpans(Function(f) f.CustomizePayslipsForAllEmployeesToolStripMenuItem, {24000, 1000}, {12000, 1000}))
     End Sub
 
     <Fact>
     Public Sub TheSelectedEmployeesCustomisedPayslipShowsTheBalanceOfEachLoanWithAnEqualRepaymentButAnotherAmount()
-        Assert.Equal({"1|1|Balance", "2|1|23000.00", "1|1|11000.00"}, LoanSpansOfEqualRepayments(Function(f) f.CustomizePayslipforSelectedToolStripMenuItem, 24000))
+        Assert.Equal({"1||1|Balance", "2|1000.00|1|23000.00", "1|1000.00|1|11000.00"}, LoanSpans(Function(f) f.CustomizePayslipforSelectedToolStripMenuItem, {24000, 1000}, {12000, 1000}))
+    End Sub
+
+    ' The first and last loans repay the same, the one between them another amount: nothing is merged.
+    <Fact>
+    Public Sub CustomisedPayslipsShowThePaidPrincipalOfEachLoanAfterOneThatRepaysAnotherAmount()
+        Assert.Equal({"1||1|Balance", "1|1000.00|1|11000.00", "1|500.00|1|11500.00", "1|1000.00|1|11000.00"}, LoanSpans(Function(f) f.CustomizePayslipsForAllEmployeesToolStripMenuItem, {12000, 1000}, {12000, 500}, {12000, 1000}))
+    End Sub
+
+    <Fact>
+    Public Sub TheSelectedEmployeesCustomisedPayslipShowsThePaidPrincipalOfEachLoanAfterOneThatRepaysAnotherAmount()
+        Assert.Equal({"1||1|Balance", "1|1000.00|1|11000.00", "1|500.00|1|11500.00", "1|1000.00|1|11000.00"}, LoanSpans(Function(f) f.CustomizePayslipforSelectedToolStripMenuItem, {12000, 1000}, {12000, 500}, {12000, 1000}))
     End Sub
 
     <Fact>
