@@ -421,6 +421,8 @@ namespace TaxProEnterPrizeSQLDBInstaller
                                "INDICATEPROGRESS=\"False\"",
                                "; Define an Instance name",
                                "INSTANCENAME=\"" + TaxProInstanceName + "\"",
+                               "; Enable TCP/IP, so clients on other machines can connect",
+                               "TCPENABLED=\"1\"",
                                "; Specify non-default data file directory ",
                                "; INSTALLSQLDATADIR=\"" + TaxProMSSQLDataFolder + "\"",
                                "SECURITYMODE=\"SQL\"",
