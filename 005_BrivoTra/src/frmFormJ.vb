@@ -113,9 +113,11 @@ Public Class frmFormJ
         cboEmployeeName.DisplayMember = dt.Columns(0).ColumnName
 
         ' Relies on data binding having selected the first row. With no employees SelectedIndex is
-        ' -1 and this indexer throws.
-        intEmployeeId = cboEmployeeName.Items(cboEmployeeName.SelectedIndex)(6)
-        LoadNomineeList(intEmployeeId)
+        ' -1, so no employee or nominee list is taken.
+        If cboEmployeeName.SelectedIndex <> -1 Then
+            intEmployeeId = cboEmployeeName.Items(cboEmployeeName.SelectedIndex)(6)
+            LoadNomineeList(intEmployeeId)
+        End If
 
         ' Establishment details come from the controls of frmOrganisationIndex as they currently
         ' stand. Blank address parts leave ", , " gaps.

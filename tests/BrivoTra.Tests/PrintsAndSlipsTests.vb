@@ -97,6 +97,18 @@ Public Class GratuityPrintAndSlipTests
     End Sub
 
     <Fact>
+    Public Sub FormJOpensForAnOrganisationWithNoEmployeesYet()
+        FormsOrg.Open()
+        Exec("Delete From [EmployeeInfo] Where DeductorId=@p0", FormsOrg.DeductorId)
+        Main.FormJToolStripMenuItem.PerformClick()
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmFormJ
+        Assert.True(f.Visible)
+        Assert.Equal(0, f.cboEmployeeName.Items.Count)
+        Assert.StartsWith("Acme Works", f.txtEstablishmentName.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub FormNAnnexureGivesTheWholeEmployerAddress()
         FormsOrg.Open()
         Main.FormNToolStripMenuItem.PerformClick()
