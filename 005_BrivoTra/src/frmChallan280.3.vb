@@ -124,7 +124,7 @@ Partial Public Class frmChallan280
                                 optTaxOtherCompany.Checked = True
 
                             Case TaxApplicable.TAX_ON_INCOME
-                                optDomesticCompTax.Checked = True
+                                optTaxOnCompany.Checked = True
                         End Select
                     End If
 

@@ -37,6 +37,19 @@ Public Class ChallanAndJoinedTests
     End Sub
 
     <Fact>
+    Public Sub AdvanceTaxChallanOfIncomeTaxOnCompaniesShowsThatChoiceWhenLoaded()
+        Exec("Delete From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS280'", AssesseeNo)
+        Exec("Insert Into [Challan] (ChallanID,AssesseeNo,AY,ChallanNo,ChallanDate,TaxApplicable,TypeOfPayment,IncomeTax,Total) Values (1,@p0,@p1,'ITNS280','10/06/2026',1,'100',5000,5000)", AssesseeNo, FY())
+        RunMenu("Challan280ToolStripMenuItem6_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan280
+        Raise(f, "cboChallanList1_SelectedIndexChanged", EventArgs.Empty) ' the year's only challan, as a click picks it
+        Assert.Equal("5000", f.txtTax.Text)
+        Assert.True(f.optTaxOnCompany.Checked)
+        Assert.False(f.optTaxOtherCompany.Checked)
+        Assert.True(f.optadvetax.Checked)
+    End Sub
+
+    <Fact>
     Public Sub AdvanceTaxChallanPreviewWritesTheWholeTotalInItsAmountBoxes()
         RunMenu("Challan280ToolStripMenuItem6_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan280
