@@ -16,12 +16,14 @@ Public Class frmAttaindenceRegForm
     Dim blnFormLoading As Boolean
     Dim blnLoadTheme As Boolean
     Dim blnNewTheme As Boolean
+    Dim imgButtonMousehover As System.Drawing.Image
     ''' <summary>
-    ''' The hover and leave effects copy whatever background Button5 and Button6 hold. So the images
-    ''' the load step places there are what other buttons show.
+    ''' The hover effect copies the mouse hover image that the load step keeps, and the leave effect
+    ''' copies whatever background Button6 holds. So the images the load step places there are what
+    ''' other buttons show.
     ''' </summary>
     Public Sub BtnMouseoverEffect(ByVal myBtn As System.Windows.Forms.Button)
-        myBtn.BackgroundImage = Button5.BackgroundImage
+        myBtn.BackgroundImage = imgButtonMousehover
     End Sub
     Public Sub btmMouseLeaveEffect(ByVal myBtn As System.Windows.Forms.Button)
         myBtn.BackgroundImage = Button6.BackgroundImage
@@ -379,6 +381,7 @@ Public Class frmAttaindenceRegForm
                 btnbackGround.BackgroundImage = Nothing
                 Button5.BackgroundImage = Nothing  'Form Background.
                 Button6.BackgroundImage = Nothing ''Button Default BackGround Parameter 
+                imgButtonMousehover = Nothing
             End If
         Catch ex As Exception
             Errors.LogError(ex.Message, "frmAttaindenceRegForm_Load", True)
@@ -455,12 +458,13 @@ Public Class frmAttaindenceRegForm
             mBitmap = New System.Drawing.Bitmap(memImageData)
             btnSetButtonMouseHoverBackground.BackgroundImage = mBitmap
             ' blnLoadTheme is true only while the form loads and the saved theme name matched.
-            ' Only then are the theme images copied onto btnbackGround, Button5 and Button6. Later
-            ' selections change the preview alone.
+            ' Only then are the theme images copied onto btnbackGround, Button5, Button6 and the
+            ' mouse hover image. Later selections change the preview alone.
             If blnLoadTheme Then
                 btnbackGround.BackgroundImage = btnSetTopPanelBackground.BackgroundImage
                 Button5.BackgroundImage = btnSetFormBackground.BackgroundImage
                 Button6.BackgroundImage = btnSetButtonDefaultBackground.BackgroundImage
+                imgButtonMousehover = btnSetButtonMouseHoverBackground.BackgroundImage
 
             End If
         Else

@@ -241,6 +241,39 @@ Public Class StartUpFormTests
         File.Delete(book)
     End Sub
 
+    ''' <summary>With colour themes on and a saved theme chosen in Settings > Set Theme, a button of the organisation
+    ''' list shows the theme's mouse hover image while the mouse rests on it, and its own button image after.</summary>
+    <Fact>
+    Public Sub ThemedButtonShowsTheHoverImageOfTheChosenTheme()
+        StartTests.StartProgram()
+        Dim png = Function(colour As Drawing.Color)
+                      Using b As New Drawing.Bitmap(4, 4), g = Drawing.Graphics.FromImage(b), m As New MemoryStream()
+                          g.Clear(colour)
+                          b.Save(m, Drawing.Imaging.ImageFormat.Png)
+                          Return m.ToArray()
+                      End Using
+                  End Function
+        Exec("Insert Into [EnterPrize Theme Collection](ThemeName,TopPanelBackground,FormBackground,ButtonDefaultBackground,ButtonMouseHoverBackground) Values('Blue',@p0,@p1,@p2,@p3)",
+             png(Drawing.Color.Navy), png(Drawing.Color.Green), png(Drawing.Color.Blue), png(Drawing.Color.Red))
+        Dim settings = Application.StartupPath & "\" & "GalreRen Background.txt"
+        File.WriteAllText(settings, "Blue***0***0")
+        Dim themes = BrivoTra.My.MyProject.Forms.frmAttaindenceRegForm
+        Try
+            themes.frmAttaindenceRegForm_Load(Nothing, EventArgs.Empty) ' as the start reads the saved choice
+            BrivoTra.TPFormMain.blnApplyColorTheme = True
+            Dim button = BrivoTra.My.MyProject.Forms.frmOrganisationIndex.btnSalaryTDS
+            Dim colour = Function() DirectCast(button.BackgroundImage, Drawing.Bitmap).GetPixel(1, 1).ToArgb()
+            GetType(Control).GetMethod("OnMouseHover", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(button, New Object() {EventArgs.Empty})
+            Assert.Equal(Drawing.Color.Red.ToArgb(), colour())
+            GetType(Control).GetMethod("OnMouseLeave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(button, New Object() {EventArgs.Empty})
+            Assert.Equal(Drawing.Color.Blue.ToArgb(), colour())
+        Finally
+            BrivoTra.TPFormMain.blnApplyColorTheme = False
+            File.Delete(settings)
+            themes.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>Attendance > Attendance Manager keeps the company heading and the dated events, shown again when it
     ''' opens; an event needs a heading.</summary>
     <Fact>
