@@ -142,6 +142,9 @@ Partial Public Class frmChallan280
                             Case "106"
                                 optDomesticCompTax.Checked = True
 
+                            Case "107"
+                                optDistributedIncomTax.Checked = True
+
                             Case "400"
                                 optRegularAssTax.Checked = True
                         End Select

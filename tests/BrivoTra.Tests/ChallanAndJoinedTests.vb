@@ -50,6 +50,20 @@ Public Class ChallanAndJoinedTests
     End Sub
 
     <Fact>
+    Public Sub ChallanOfTaxOnDistributedIncomeKeepsItsTypeOfPaymentWhenLoadedAndSavedAgain()
+        Exec("Delete From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS280'", AssesseeNo)
+        Exec("Insert Into [Challan] (ChallanID,AssesseeNo,AY,ChallanNo,ChallanDate,TaxApplicable,TypeOfPayment,IncomeTax,Total) Values (1,@p0,@p1,'ITNS280','10/06/2026',1,'107',5000,5000)", AssesseeNo, FY())
+        RunMenu("Challan280ToolStripMenuItem6_Click")
+        Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan280
+        Raise(f, "cboChallanList1_SelectedIndexChanged", EventArgs.Empty) ' the year's only challan, as a click picks it
+        Assert.True(f.optDistributedIncomTax.Checked)
+        f.txtTax.Text = "6000"
+        Answering(Sub() f.butSave.PerformClick(), answer:="Yes")
+        Assert.Equal("107", CStr(Scalar("Select TypeOfPayment From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS280'", AssesseeNo)))
+        Assert.Equal(6000.0, CDbl(Scalar("Select IncomeTax From [Challan] Where AssesseeNo=@p0 And ChallanNo='ITNS280'", AssesseeNo)))
+    End Sub
+
+    <Fact>
     Public Sub AdvanceTaxChallanPreviewWritesTheWholeTotalInItsAmountBoxes()
         RunMenu("Challan280ToolStripMenuItem6_Click")
         Dim f = Global.BrivoTra.My.MyProject.Forms.frmChallan280
