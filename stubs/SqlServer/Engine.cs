@@ -81,6 +81,13 @@ static class Engine
 
     public static string FindDatabase(string name) { lock (L) return Scalar(master, "SELECT name FROM sysdb WHERE name = @n", ("@n", name.Trim())) as string; }
 
+    // BEGIN, COMMIT or ROLLBACK of a client's transaction (SqlTransaction) on the database's
+    // connection, which all sessions share: what others write meanwhile joins the transaction.
+    public static void Transaction(string db, string verb)
+    {
+        lock (L) try { Exec(Conn(db), verb); } catch (SqliteException e) { throw Map(e.Message); }
+    }
+
     static SqliteConnection Conn(string db)
     {
         if (conns.TryGetValue(db, out var c)) return c;

@@ -52,6 +52,7 @@ class Session
                 case 16: Login(data); break;
                 case 1: Batch(Encoding.Unicode.GetString(data, SkipHeaders(data), data.Length - SkipHeaders(data))); break;
                 case 3: Rpc(data); break;
+                case 14: Transaction(data); break;
                 case 6: { var w = new MemoryStream(); Done(w, 0xFD, 0x20, 0, 0); Send(w); break; }
                 default: { var w = new MemoryStream(); Done(w, 0xFD, 0, 0, 0); Send(w); break; }
             }
@@ -166,6 +167,26 @@ class Session
         else if (lp.EndsWith("sp_reset_connection")) { Database = LoginDatabase; Token(w, 0x79, BitConverter.GetBytes(0)); Done(w, 0xFE, 0, 0, 0); }
         else { Error(w, new SqlError(2812, $"Could not find stored procedure '{proc}'.")); Done(w, 0xFE, 2, 0, 0); }
         FmtOnly = BrowseMode = false;
+        Send(w);
+    }
+
+    // Transaction manager request: begin (5), commit (7) or rollback (8) of a local transaction,
+    // answered with the ENVCHANGE (8, 9 or 10) that tells the client its transaction's state.
+    void Transaction(byte[] d)
+    {
+        int req = BitConverter.ToUInt16(d, SkipHeaders(d));
+        var w = new MemoryStream();
+        try
+        {
+            byte env = req switch { 5 => 8, 7 => 9, 8 => 10, _ => throw new SqlError(8000, $"Transaction request {req} is not supported by the stand-in.") };
+            Engine.Transaction(Database, env == 8 ? "BEGIN" : env == 9 ? "COMMIT" : "ROLLBACK");
+            var m = new MemoryStream(); m.WriteByte(env);
+            if (env == 8) { m.WriteByte(8); m.Write(BitConverter.GetBytes(1L)); m.WriteByte(0); }
+            else { m.WriteByte(0); m.WriteByte(8); m.Write(BitConverter.GetBytes(1L)); }
+            Token(w, 0xE3, m.ToArray());
+            Done(w, 0xFD, 0, 0, 0);
+        }
+        catch (SqlError e) { Error(w, e); Done(w, 0xFD, 2, 0, 0); }
         Send(w);
     }
 
