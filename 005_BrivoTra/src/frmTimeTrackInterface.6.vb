@@ -10,6 +10,7 @@ Partial Public Class frmTimeTrackInterface
     ''' </summary>
     Private Sub SaveDailyAttendance()
         Dim strInID As String
+        Dim trnDailyAttendance As SqlTransaction = Nothing
         On Error GoTo ErrorHandler
         Cursor = Cursors.WaitCursor
         Dim adDailyShiftDetails As New SqlDataAdapter
@@ -788,16 +789,18 @@ nextrecord:
                         "  And Convert(datetime,AttendanceDate,103)<= convert(datetime,@DateTo,103) And EmployeeID In (" & strInID & ")"
             StrSql = StrSql + vbCrLf & "Delete From [Employee Daily Attendance Details] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & " And Convert(datetime,AttendanceDate,103)>= convert(datetime,@DateFrom,103)" & _
                             " And   Convert(datetime,AttendanceDate,103)<= convert(datetime,@DateTo,103) And EmployeeID In (" & strInID & ")"
-            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTPForms)
+            trnDailyAttendance = cnTPForms.BeginTransaction()
+            sqlCmdTPForms = New SqlClient.SqlCommand(StrSql, cnTPForms, trnDailyAttendance)
             sqlCmdTPForms.Parameters.AddWithValue("@DateFrom", mskDateFrom.Text)
             sqlCmdTPForms.Parameters.AddWithValue("@DateTo", mskDateTo.Text)
             ' A timeout of 0 lets the delete run without a time limit.
             sqlCmdTPForms.CommandTimeout = 0
-            ' The delete and the two updates run as separate commands. If an update fails,
-            ' ErrorHandler logs it and the deleted range is not refilled.
+            ' The delete and the two updates run in one transaction. If an update fails,
+            ' ErrorHandler rolls it back, so the deleted range keeps its stored rows.
             sqlCmdTPForms.ExecuteNonQuery()
 
             Dim sqlcmbEmpDaliyAttendance As New SqlCommandBuilder
+            adEMpDailyAttendance.SelectCommand.Transaction = trnDailyAttendance
             sqlcmbEmpDaliyAttendance = New SqlCommandBuilder(adEMpDailyAttendance)
             ' The tables were emptied with Clear and Rows.Clear, which remove rows rather than
             ' mark them deleted. Update therefore only issues inserts for the rows added in this
@@ -805,8 +808,10 @@ nextrecord:
             adEMpDailyAttendance.Update(dsEMpDailyAttendance, "EmpDailyAttendance")
 
             Dim sqlcmbDailyAttendance As SqlCommandBuilder
+            adDailyAttendance.SelectCommand.Transaction = trnDailyAttendance
             sqlcmbDailyAttendance = New SqlCommandBuilder(adDailyAttendance)
             adDailyAttendance.Update(dsDailyAttendance, "DailyAttendance")
+            trnDailyAttendance.Commit()
 
             MsgBox("Attendance Details for the Period from " & mskDateFrom.Text & " to " & mskDateTo.Text & " imported successfully." & vbCrLf & _
                    "Check Attendance Register from TaxPro -> Attendance -> Attendance Register Menu.", MsgBoxStyle.Information)
@@ -821,9 +826,10 @@ ExitProc:
         sqlCmdTPForms = Nothing
         Cursor = Cursors.Default
         Exit Sub
-' Any error before 677 leaves the database untouched, because the delete and updates have not run
-' yet.
+' Any error leaves the database untouched: before the delete nothing has run yet, and after it
+' the transaction is rolled back.
 ErrorHandler:
+        If trnDailyAttendance IsNot Nothing AndAlso trnDailyAttendance.Connection IsNot Nothing Then trnDailyAttendance.Rollback()
         Call LogError(Err.Description, "SaveDailyAttendance", True)
         Resume ExitProc
 

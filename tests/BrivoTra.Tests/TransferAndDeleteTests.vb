@@ -10,6 +10,38 @@ Public Class TransferAndDeleteTests
         End Get
     End Property
 
+    ''' <summary>One shift given to both employees from April 2024, as the shift and rotation screens save it.</summary>
+    Private Shared Sub OneShiftForBoth()
+        Dim assesseeNo = TPFormMain.intDeductorAssesseeNo
+        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',1,'General','G',@p1,@p2)", assesseeNo, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
+        Exec("Insert Into [RotationMaster](DeductorAssesseeNo,RotationID,PatternName,RotationType,RotationPeriod,NoOfShift) Values(@p0,1,'General',1,0,1)", assesseeNo)
+        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,SrNo) Values(@p0,1,'',1,1)", assesseeNo)
+        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,1,1,@p1,1),(@p0,2,1,@p1,1)", assesseeNo, #4/1/2024#)
+    End Sub
+
+    ''' <summary>
+    ''' Runs a save of Asha's punches of the day while the database refuses her day row: another organisation has her
+    ''' employee number on that day under a unique index. Returns the messages and whether her attendance stored
+    ''' before for that day (an IN at 07:00) is still there.
+    ''' </summary>
+    Private Shared Function SaveRefusedKeepsTheDay(day As Date, save As Func(Of frmTimeTrackInterface, List(Of String))) As (said As List(Of String), kept As Boolean)
+        TwoEmployees()
+        OneShiftForBoth()
+        Dim assesseeNo = TPFormMain.intDeductorAssesseeNo
+        Exec("Insert Into [Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,AttendanceTime) Values(@p0,1,@p1,'IN',@p2)", assesseeNo, day, day.AddHours(7))
+        Exec("Insert Into [Employee Daily Attendance Details](DeductorAssesseeNo,EmployeeID,AttendanceDate,ShiftID,RotationID) Values(@p0,1,@p1,1,1)", assesseeNo + 1, day)
+        Exec("Create Unique Index [IX_EmployeeDay] On [Employee Daily Attendance Details](EmployeeID,AttendanceDate)")
+        Try
+            Global.BrivoTra.My.MyProject.Forms.frmTimeTrackInterface.Dispose()
+            RunMenu("ToolStripMenuItem5_Click")
+            Dim said = save(Global.BrivoTra.My.MyProject.Forms.frmTimeTrackInterface)
+            Return (said, CInt(Scalar("Select Count(*) From [Daily Attendance] Where DeductorAssesseeNo=@p0 And AttendanceTime=@p1", assesseeNo, day.AddHours(7))) = 1)
+        Finally
+            Exec("Drop Index [IX_EmployeeDay] On [Employee Daily Attendance Details]")
+            Exec("Delete From [Employee Daily Attendance Details] Where DeductorAssesseeNo=@p0", assesseeNo + 1)
+        End Try
+    End Function
+
     ''' <summary>A fresh start, Acme Works picked, Asha and Ravi added with the device codes 101 and 102.</summary>
     Private Shared Sub TwoEmployees()
         EmployeeTests.OpenEmployees()
@@ -27,12 +59,7 @@ Public Class TransferAndDeleteTests
     <Fact>
     Public Sub TransferredPunchesAreSavedWithTheirDatesAndASecondTransferReplacesThem()
         TwoEmployees()
-        Dim assesseeNo = TPFormMain.intDeductorAssesseeNo
-        ' One shift given to both from April 2024, as the shift and rotation screens save it.
-        Exec("Insert Into [ShiftMaster](DeductorAssesseeNo,BranchName,ShiftID,ShiftName,ShiftCode,InTime,OutTime) Values(@p0,'',1,'General','G',@p1,@p2)", assesseeNo, New Date(1900, 1, 1, 9, 0, 0), New Date(1900, 1, 1, 18, 0, 0))
-        Exec("Insert Into [RotationMaster](DeductorAssesseeNo,RotationID,PatternName,RotationType,RotationPeriod,NoOfShift) Values(@p0,1,'General',1,0,1)", assesseeNo)
-        Exec("Insert Into [RotationDetails](DeductorAssesseeNo,RotationID,Branch,ShiftID,SrNo) Values(@p0,1,'',1,1)", assesseeNo)
-        Exec("Insert Into [EmployeeShiftDetails](DeductorAssesseeNo,EmployeeID,RotationID,RDate,CurrentShift) Values(@p0,1,1,@p1,1),(@p0,2,1,@p1,1)", assesseeNo, #4/1/2024#)
+        OneShiftForBoth()
         Dim device = Path.Combine(Path.GetTempPath(), "device-punches.txt")
         File.WriteAllLines(device, {"101,2025-05-12 09:00", "102,2025-05-12 09:05", "101,2025-05-12 18:00", "102,2025-05-12 17:55",
                                     "101,2025-05-13 09:02", "102,2025-05-13 08:58", "101,2025-05-13 18:01", "102,2025-05-13 18:03"})
@@ -52,6 +79,25 @@ Public Class TransferAndDeleteTests
             Next
             Assert.Equal(8, CInt(Scalar("Select Count(*) From [Daily Attendance]")))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub TransferTheDatabaseRefusesKeepsTheAttendanceStoredForThePeriod()
+        Dim device = Path.Combine(Path.GetTempPath(), "device-one-day.txt")
+        File.WriteAllLines(device, {"101,2025-05-12 09:00", "101,2025-05-12 18:00"})
+        Environment.SetEnvironmentVariable("ZKEM_LOG_FILE", device)
+        Try
+            Dim r = SaveRefusedKeepsTheDay(#5/12/2025#, Function(f)
+                                                            f.sprDevice_Sheet1.Cells(0, 0).Text = "1" : f.sprDevice_Sheet1.Cells(0, 2).Text = "127.0.0.1" : f.sprDevice_Sheet1.Cells(0, 4).Value = True
+                                                            f.mskDateFrom.Text = "12/05/2025" : f.mskDateTo.Text = "13/05/2025"
+                                                            Assert.Contains("Logs Downloaded Successfully", Press(f.btnDownLoadLogs))
+                                                            Return Press(f.butTransferData)
+                                                        End Function)
+            Assert.DoesNotContain(r.said, Function(m) m.StartsWith("Attendance Details for the Period"))
+            Assert.True(r.kept)
+        Finally
+            Environment.SetEnvironmentVariable("ZKEM_LOG_FILE", Nothing)
+        End Try
     End Sub
 
     <Fact>
