@@ -78,6 +78,7 @@ Partial Public Class frmTimeTrackInterface
         Dim dsFromTimeWatch As DataSet
         Dim datTempLogDate As Date
         Dim strShiftStartingTime As String
+        Dim trnAutoSave As SqlTransaction = Nothing
 
         blnExcludeLunchTimeFromDailyAttendance = blnExcludeBreakTimeFromDailyAttendance
 
@@ -681,6 +682,8 @@ Partial Public Class frmTimeTrackInterface
             End If
         Next
 
+        ' The deletes and inserts below, up to the last download record, run in one transaction.
+        trnAutoSave = cnTpForms.BeginTransaction()
         ' This runs only when at least one punch code matched an employee. The stored rows for
         ' exactly those employees across the whole range are deleted and then replaced by the rows
         ' built above. Employees with no match keep their stored attendance.
@@ -692,7 +695,7 @@ Partial Public Class frmTimeTrackInterface
             " And Convert(nvarchar(10),AttendanceDate,101)>='" & Format(DateValue(strFromDate), "MM/dd/yyyy") & "' And   Convert(nvarchar(10),AttendanceDate,101)<='" & _
             Format(DateValue(strToDate), "MM/dd/yyyy") & "' And EmployeeID In (" & strEmployeeIDs & ")"
 
-            sqlCmd = New SqlCommand(StrSql, cnTpForms)
+            sqlCmd = New SqlCommand(StrSql, cnTpForms, trnAutoSave)
             sqlCmd.Parameters.AddWithValue("@FromDate", If(strFromDate, ""))
             sqlCmd.Parameters.AddWithValue("@ToDate", If(strToDate, ""))
             ' A CommandTimeout of 0 means the command never times out.
@@ -704,17 +707,19 @@ Partial Public Class frmTimeTrackInterface
             ' rows without marking them deleted, which is why the stored rows are deleted
             ' explicitly before these Updates.
             Dim cbLatestEmpDailyAttendance As New SqlCommandBuilder
+            adEmpDailyAttendance.SelectCommand.Transaction = trnAutoSave
             cbLatestEmpDailyAttendance = New SqlCommandBuilder(adEmpDailyAttendance)
             adEmpDailyAttendance.Update(dsEmpDailyAttendance, "EmpDailyAttendance")
 
             Dim cbLatestDailyAttendance As SqlCommandBuilder
+            adDailyAttendance.SelectCommand.Transaction = trnAutoSave
             cbLatestDailyAttendance = New SqlCommandBuilder(adDailyAttendance)
             adDailyAttendance.Update(dsDailyAttendance, "DailyAttendance")
         End If
 
         'code for last downloaded attendance date
         StrSql = "Delete From [Last Attendance Download] Where OrganizationID = " & intDeductorId.ToString & " And DeviceIP = @DeviceIP"
-        sqlCmd = New SqlCommand(StrSql, cnTpForms)
+        sqlCmd = New SqlCommand(StrSql, cnTpForms, trnAutoSave)
         ' Column 0 of the last non-empty log row holds the device address in its Tag and the
         ' download date in its Text.
         sqlCmd.Parameters.AddWithValue("@DeviceIP", If(CStr(sprLog_Sheet1.Cells(sprLog_Sheet1.NonEmptyRowCount - 1, 0).Tag), ""))
@@ -731,10 +736,11 @@ Partial Public Class frmTimeTrackInterface
         ' The date is written through ToString and read back with style 103, so this needs a
         ' day-first culture. LogDate and LogTime receive the same value.
         StrSql = "Insert INTO [Last Attendance Download] (OrganizationID,DeviceIP,Logdate,LogTime) Values (" & intDeductorId.ToString & ", @DeviceIP,Convert(datetime,'" & dtLastAttendanceDownloadDate.ToString & "',103),convert(datetime,'" & dtLastAttendanceDownloadDate.ToString & "',103))"
-        sqlCmd = New SqlCommand(StrSql, cnTpForms)
+        sqlCmd = New SqlCommand(StrSql, cnTpForms, trnAutoSave)
         sqlCmd.Parameters.AddWithValue("@DeviceIP", If(CStr(sprLog_Sheet1.Cells(sprLog_Sheet1.NonEmptyRowCount - 1, 0).Tag), ""))
         sqlCmd.CommandTimeout = 0
         sqlCmd.ExecuteNonQuery()
+        trnAutoSave.Commit()
         MsgBox("Attendance Imported Successfully", MsgBoxStyle.Information)
         'code for last downloaded attendance date over
 
@@ -745,8 +751,9 @@ L1:     StrSql = Nothing
         Thread.Sleep(3000)
         Exit Sub
 ' Any error is logged and execution resumes at L1, so nothing is thrown to the caller. The rest of
-' the work is skipped, and deletes or updates already run stay in place.
-L2:     LogError(Err.Description, "frmTimeTrackInterface - AutoSaveAttendance", True)
+' the work is skipped, and deletes or updates already run are rolled back.
+L2:     If trnAutoSave IsNot Nothing AndAlso trnAutoSave.Connection IsNot Nothing Then trnAutoSave.Rollback()
+        LogError(Err.Description, "frmTimeTrackInterface - AutoSaveAttendance", True)
         Resume L1
     End Sub
 

@@ -101,6 +101,23 @@ Public Class TransferAndDeleteTests
     End Sub
 
     <Fact>
+    Public Sub DownloadWhoseSaveTheDatabaseRefusesKeepsTodaysStoredAttendance()
+        Dim device = Path.Combine(Path.GetTempPath(), "device-today.txt")
+        File.WriteAllLines(device, {"101," & Today.ToString("yyyy-MM-dd") & " 09:00", "101," & Today.ToString("yyyy-MM-dd") & " 18:00"})
+        Environment.SetEnvironmentVariable("ZKEM_LOG_FILE", device)
+        Try
+            Dim r = SaveRefusedKeepsTheDay(Today, Function(f)
+                                                      f.sprDevice_Sheet1.Cells(0, 0).Text = "1" : f.sprDevice_Sheet1.Cells(0, 2).Text = "127.0.0.1" : f.sprDevice_Sheet1.Cells(0, 4).Value = True
+                                                      Return Answering(Sub() f.DownloadLog(Nothing))
+                                                  End Function)
+            Assert.DoesNotContain("Attendance Imported Successfully", r.said)
+            Assert.True(r.kept)
+        Finally
+            Environment.SetEnvironmentVariable("ZKEM_LOG_FILE", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DeleteAllEmployeesLeavesNoRowOfThem()
         TwoEmployees()
         Dim assesseeNo = TPFormMain.intDeductorAssesseeNo
