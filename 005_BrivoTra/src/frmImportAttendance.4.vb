@@ -17,6 +17,7 @@ Partial Public Class frmImportAttendance
         Dim STime, ETime As Date
         Dim strShiftName1, strShiftCode, StrFromDate1, StrToDate1 As String
         Dim dtFromTime, dtToTime As Date
+        Dim trnSave As SqlTransaction = Nothing
 
         On Error GoTo sdaerr
         Me.Cursor = Cursors.WaitCursor
@@ -762,22 +763,26 @@ NextIteration:
                 " And Convert(datetime,AttendanceDate,103)<= convert(datetime,@ToDate,103) And EmployeeID In (" & ConStr & ")"
             StrSql = StrSql & vbNewLine & "Delete From [Employee Daily Attendance Details] Where DeductorAssesseeNo=" & intOrganisationAssesseeNo.ToString & " And Convert(datetime,AttendanceDate,103)>= convert(datetime,@FromDate,103)" & _
                " And   Convert(datetime,AttendanceDate,103)<= convert(datetime,@ToDate,103) And EmployeeID In (" & ConStr & ")"
-            sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms)
+            trnSave = cnTpForms.BeginTransaction()
+            sqlCmdTPForms = New SqlCommand(StrSql, cnTpForms, trnSave)
             sqlCmdTPForms.Parameters.AddWithValue("@FromDate", mskFromDate.Text)
             sqlCmdTPForms.Parameters.AddWithValue("@ToDate", mskToDate.Text)
             sqlCmdTPForms.CommandTimeout = 0
-            ' The delete and the two Updates run without a transaction. If an Update fails after
-            ' this, the period's stored rows stay deleted and the error goes to sdaerr.
+            ' The delete and the two Updates run in one transaction. If an Update fails after
+            ' this, sdaerr rolls it back, so the period's stored rows are kept.
             ' CommandTimeout 0 means the command never times out.
             sqlCmdTPForms.ExecuteNonQuery()
 
             Dim sqlcmdbldREG As New SqlClient.SqlCommandBuilder
+            adEmpDailyAttendance.SelectCommand.Transaction = trnSave
             sqlcmdbldREG = New SqlClient.SqlCommandBuilder(adEmpDailyAttendance)
             ' Every row in both tables was added during this run, so Update issues inserts only,
             ' built by the command builder from each adapter's select command.
             adEmpDailyAttendance.Update(dsEmpDailyAttendance, "EmpDailyAttendance")
+            adDailyAttendance.SelectCommand.Transaction = trnSave
             sqlcmdbldREG = New SqlClient.SqlCommandBuilder(adDailyAttendance)
             adDailyAttendance.Update(dsDailyAttendance, "DailyAttendance")
+            trnSave.Commit()
             MsgBox("Attendance Details for the Period from " & mskFromDate.Text & " to " & mskToDate.Text & " imported successfully." & vbNewLine & "Check Attendance Register from TaxPro -> Attendance -> Attendance Register Menu.", MsgBoxStyle.Information)
         Else
             MsgBox("No Attendance Details were imported for the Period from " & mskFromDate.Text & " to " & mskToDate.Text & ".", MsgBoxStyle.Information)
@@ -790,6 +795,7 @@ sdaexit:
 sdaerr:
         ' After logging, Resume sdaexit resets the cursor, and nothing after the failing line
         ' runs.
+        If trnSave IsNot Nothing AndAlso trnSave.Connection IsNot Nothing Then trnSave.Rollback()
         Errors.LogError(Err.Description, "SaveDailyAttendance", True) : Resume sdaexit
     End Sub
 End Class

@@ -158,6 +158,30 @@ Public Class AttendanceJobTests
     End Sub
 
     <Fact>
+    Public Sub ImportTheDatabaseRefusesKeepsTheAttendanceStoredForThePeriod()
+        AttendanceDateTests.ShiftFor601()
+        Dim day = New Date(CInt(FY()), 5, 9)
+        Exec("Insert Into [Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,AttendanceTime) Values(@p0,601,@p1,'IN',@p2)", AssesseeNo, day, day.AddHours(7))
+        ' The database refuses the day row: another organisation has the employee number on that day under a unique index.
+        Exec("Insert Into [Employee Daily Attendance Details](DeductorAssesseeNo,EmployeeID,AttendanceDate) Values(@p0,601,@p1)", AssesseeNo + 1, day)
+        Exec("Create Unique Index [IX_EmployeeDay] On [Employee Daily Attendance Details](EmployeeID,AttendanceDate)")
+        Try
+            RunMenu("ImportAttendanceToolStripMenuItem1_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmImportAttendance
+            f.mskFromDate.Text = day.ToString("dd/MM/yyyy") : f.mskToDate.Text = day.ToString("dd/MM/yyyy")
+            For Each punch In {"09:15", "18:05"}
+                Dim row = f.sprLoadTextFile_Sheet1.NonEmptyRowCount
+                f.sprLoadTextFile_Sheet1.Cells(row, 0).Text = f.mskFromDate.Text : f.sprLoadTextFile_Sheet1.Cells(row, 1).Text = "A1" : f.sprLoadTextFile_Sheet1.Cells(row, 2).Text = punch
+            Next
+            Assert.DoesNotContain(Press(f.butImportAttendanceData), Function(m) m.StartsWith("Attendance Details for the Period"))
+            Assert.Equal(1, CInt(Scalar("Select Count(*) From [Daily Attendance] Where DeductorAssesseeNo=@p0 And EmployeeID=601 And AttendanceTime=@p1", AssesseeNo, day.AddHours(7))))
+        Finally
+            Exec("Drop Index [IX_EmployeeDay] On [Employee Daily Attendance Details]")
+            Exec("Delete From [Employee Daily Attendance Details] Where DeductorAssesseeNo=@p0", AssesseeNo + 1)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ShiftForAPunchNoShiftFitsIsTheRotationsEvenWhenTheShiftMasterLacksIt()
         Dim rotation As New DataSet, master As New DataSet, daily As New DataTable
         rotation.Tables.Add().Columns.AddRange({New DataColumn("EmployeeID", GetType(Long)), New DataColumn("RDate", GetType(Date)), New DataColumn("ShiftID", GetType(Integer)), New DataColumn("SrNo", GetType(Integer)), New DataColumn("Branch")})
