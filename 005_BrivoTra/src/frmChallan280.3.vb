@@ -124,7 +124,7 @@ Partial Public Class frmChallan280
                                 optTaxOtherCompany.Checked = True
 
                             Case TaxApplicable.TAX_ON_INCOME
-                                optDomesticCompTax.Checked = True
+                                optTaxOnCompany.Checked = True
                         End Select
                     End If
 
@@ -141,6 +141,9 @@ Partial Public Class frmChallan280
 
                             Case "106"
                                 optDomesticCompTax.Checked = True
+
+                            Case "107"
+                                optDistributedIncomTax.Checked = True
 
                             Case "400"
                                 optRegularAssTax.Checked = True

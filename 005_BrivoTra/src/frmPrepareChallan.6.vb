@@ -704,18 +704,21 @@ Partial Public Class frmPrepareChallan
                 strWriteline = strWriteline & FormatNumber(Val(IIf(IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("AmountPaid")), 0, dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("AmountPaid"))), 2, True, False, False) & "^" 'amount Paid / credited
                 If Not IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DateofPayment")) Then
                     strWriteline = strWriteline & ConvertDate(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DateofPayment")) & "^"  'Date of payment/credit
-                    ' This test reads the form-level strReasonForNonDeduction. The row's own
-                    ' ReasonForNonDeduction is what gets written at 626.
+                    ' This test reads the row's own ReasonForNonDeduction, the one written below.
+                    strReasonForNonDeduction = dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("ReasonForNonDeduction").ToString
                     If strReasonForNonDeduction = "A" Or strReasonForNonDeduction = "B" Then
                         strWriteline = strWriteline & "^"
                     Else
-                        strWriteline = strWriteline & ConvertDate(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate")) & "^"
+                        strWriteline = strWriteline & ConvertDate(IIf(IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate")), "", dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate"))) & "^"
                     End If
-
+                Else
+                    strWriteline = strWriteline & "^^"
                 End If
 
                 If Not IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DeductionDate")) Then
-                    strWriteline = strWriteline & ConvertDate(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DepositDate")) & "^^^^^"  'Income tax deposited in Govt
+                    strWriteline = strWriteline & ConvertDate(IIf(IsDBNull(dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DepositDate")), "", dsEmployeeDetail.Tables("EMPTDSDetails").Rows(j).Item("DepositDate"))) & "^^^^^"  'Income tax deposited in Govt
+                Else
+                    strWriteline = strWriteline & "^^^^^"
                 End If
                 'Reason for non deduction
 
@@ -814,8 +817,8 @@ Partial Public Class frmPrepareChallan
 
                     dtAYBeginDate = DateValue("01/04/" & Microsoft.VisualBasic.Left(strAY, 4))
 
-                    ' The blank pattern and the empty string both mean no birth date, and the
-                    ' category then comes from Sex alone.
+                    ' The blank pattern, the empty string and a value that is no date all mean no
+                    ' birth date, and the category then comes from Sex alone.
                     If strDOB <> "  /  /    " And strDOB <> "" Then
 
                         If IsDate(strDOB) Then
@@ -833,6 +836,8 @@ Partial Public Class frmPrepareChallan
                                 ' writes G.
                                 strWriteline = strWriteline & IIf(strSex = "Female", "W", "G") & "^"    'sex  S-Senior Citizen G-Male W-Female
                             End If
+                        Else
+                            strWriteline = strWriteline & IIf(strSex = "Female", "W", "G") & "^"    'sex  S-Senior Citizen G-Male W-Female
                         End If
                     Else
                         strWriteline = strWriteline & IIf(strSex = "Female", "W", "G") & "^"    'sex  S-Senior Citizen G-Male W-Female
@@ -843,8 +848,7 @@ Partial Public Class frmPrepareChallan
                     dsESalpaeriod.Clear()
 
 
-                    ' At least one salary month is needed. With none, Rows(0) throws, and the
-                    ' error handler ends the whole file preparation.
+                    ' With no salary month saved, the period is the whole year, April to March.
                     StrSql = "Select Distinct MonthID From [Monthly Salary Details] Where EmployeeID=" & dsEmpBasicInfo.Tables(0).Rows(0)(0).ToString & " And FY=@FY And MonthID Is Not Null Order By MonthID ASC"
 
                     sqlADSalPeriod = New SqlDataAdapter(StrSql, cnTpForms)
@@ -853,8 +857,8 @@ Partial Public Class frmPrepareChallan
 
                     ' MonthID is sorted ascending, so the first row is the earliest month and the
                     ' last row is the latest.
-                    Dim intFromMonth As Integer = dsESalpaeriod.Tables(0).Rows(0).Item("MonthID")
-                    Dim intToMonth As Integer = dsESalpaeriod.Tables(0).Rows(dsESalpaeriod.Tables(0).Rows.Count - 1).Item("MonthID")
+                    Dim intFromMonth As Integer = If(dsESalpaeriod.Tables(0).Rows.Count > 0, dsESalpaeriod.Tables(0).Rows(0).Item("MonthID"), 0)
+                    Dim intToMonth As Integer = If(dsESalpaeriod.Tables(0).Rows.Count > 0, dsESalpaeriod.Tables(0).Rows(dsESalpaeriod.Tables(0).Rows.Count - 1).Item("MonthID"), 11)
 
                     strFromSalaryPeriod = FindSalaryPeriodFrom(intFromMonth)
 

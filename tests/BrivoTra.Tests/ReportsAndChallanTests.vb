@@ -73,6 +73,38 @@ Public Class ReportsAndChallanTests
         Assert.Contains("5|Emp5 Rao|80000|6000|0|240|6240", rows)
         Assert.Contains(rows, Function(r) r.StartsWith("Total|"))
     End Sub
+
+    ''' <summary>The attendance report of Emp9 for April, from the given punches (day of April, status, hour).</summary>
+    Private Shared Function AttendanceReport(ParamArray punches() As Object) As List(Of String)
+        Exec("Delete From [Daily Attendance] Where EmployeeID=609")
+        Try
+            For i = 0 To punches.Length - 1 Step 3
+                Dim day = New Date(CInt(FY()), 4, CInt(punches(i)))
+                Exec("Insert Into [Daily Attendance](DeductorAssesseeNo,EmployeeID,AttendanceDate,AttendanceStatus,AttendanceTime) Values(@p0,609,@p1,@p2,@p3)", AssesseeNo, day, punches(i + 1), day.AddHours(CInt(punches(i + 2))))
+            Next
+            Dim f = Mis()
+            f.MonthlyReportOfSelectedEmployeeToolStripMenuItem1.PerformClick()
+            f.cboEmp_Ded_Purchaser.SelectedIndex = f.cboEmp_Ded_Purchaser.FindStringExact("Emp9  Rao")
+            f.cboMonth.SelectedIndex = f.cboMonth.Items.IndexOf("APR")
+            Return Enumerable.Range(0, f.sprReport_Sheet1.RowCount).Select(Function(r) Cells(f, r)).ToList()
+        Finally
+            Exec("Delete From [Daily Attendance] Where EmployeeID=609")
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub AttendanceReportCountsEachPairOfADayOnceInTheTotal()
+        Dim rows = AttendanceReport(7, "IN", 9, 7, "OUT", 13, 7, "IN", 14, 7, "OUT", 18)
+        Assert.Equal(2, rows.Where(Function(r) r.EndsWith("|4")).Count())
+        Assert.Contains("|||Total|8", rows)
+    End Sub
+
+    <Fact>
+    Public Sub AttendanceReportGivesNoHoursForADayWithAnOutButNoIn()
+        Dim rows = AttendanceReport(7, "IN", 9, 7, "OUT", 18, 8, "OUT", 17)
+        Assert.Contains(rows, Function(r) r.StartsWith("08/04/" & FY() & "||") AndAlso r.EndsWith("|0"))
+        Assert.Contains("|||Total|9", rows)
+    End Sub
     Private Shared Function Form16() As frmForm16New
         RunMenu("Form16FY1112ToolStripMenuItem_Click")
         Return Global.BrivoTra.My.MyProject.Forms.frmForm16New
@@ -263,6 +295,109 @@ Public Class ReportsAndChallanTests
         Assert.Contains("^0510309^^^^^^1000.00^", cash)
         Assert.Contains("^0^Y^^", cash)
         Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("ABCPR1238K"))
+    End Sub
+    ''' <summary>The return file F9 writes for the quarter chosen (0 for Q1), the person responsible given.</summary>
+    Private Shared Function ReturnFile(quarter As Integer) As String()
+        Dim org = Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex
+        Dim authority = org.TDSAuthority
+        org.TDSAuthority = New DataSet()
+        Dim person = org.TDSAuthority.Tables.Add()
+        For Each column In {"PersonResponsibleName", "PersonResponsibleDesignation", "PRFlatNo", "PRBuilding", "PRRoad", "PRArea", "PRCity", "PRState", "PRPIN", "PRSTD", "PRTelephoneNo", "PREmail", "PRMobileNo", "PRPAN", "DeductorType", "Ministry", "MinistryOtherName", "PAOCode", "PAORegistrationNo", "DDONo", "DDoRegistrationNo"}
+            person.Columns.Add(column)
+        Next
+        person.Rows.Add("Asha Rao", "Manager", "1", "Acme House", "MG Road", "Camp", "Pune", "MAHARASHTRA", "411001", "020", "5550100", "asha@example.com", "9999999999", "ABCPR1111K", "Company", "0", "", "", "", "", "")
+        Dim dir = Path.Combine(Path.GetTempPath(), "fvu-test")
+        Directory.CreateDirectory(dir)
+        Dim csi = Path.Combine(dir, "challans.csi"), written = Path.Combine(dir, "return.txt")
+        File.WriteAllText(csi, "")
+        File.Delete(written)
+        Try
+            RunMenu("ToolStripMenuItem12_Click")
+            Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
+            f.cboQuarter.SelectedIndex = quarter
+            Answering(Sub() f.mnuGenerateFVU.PerformClick(), Sub(d) ChooseFile(d, If(d.Text.Contains("Challan"), csi, written)))
+        Finally
+            org.TDSAuthority = authority
+        End Try
+        Return File.ReadAllLines(written)
+    End Function
+
+    ''' <summary>A second-quarter challan, paid on 7 August, with no deductee on it yet.</summary>
+    Private Shared Sub SecondQuarterChallan()
+        Dim ay = CStr(CInt(FY()) + 1)
+        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1 And ChallanID=52", AssesseeNo, ay)
+        Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And Quarter='Q2'", AssesseeNo)
+        Exec("Insert Into Challan(ChallanID,AssesseeNo,AY,ChallanNo,Quarter,IncomeTax,Surcharge,EducationCess,Interest,Fees,Penalty,Other,Total,TaxApplicable,ChallanDate,DateOfPayment,BSRCode,ChallanSrNo,ChqNo,ChqDate,DrawnOnBank,BankBranchName,TransferVoucherNo,BookEntry)" &
+             " Values(52,@p0,@p1,'ITNS281','Q2',1000,0,40,0,0,0,0,1040,9,@p2,@p2,'0510311','00044','','','','','','')", AssesseeNo, ay, "07/08/" & FY())
+    End Sub
+
+    ''' <summary>A deductee of that challan (601 to 611), with the reason for no deduction and the dates kept (DBNull for none).</summary>
+    Private Shared Sub SecondQuarterDeductee(employeeId As Integer, reason As String, paid As Object, deducted As Object, deposited As Object)
+        Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
+             " Values(@p0,@p1,'Q2',@p2,52,2,@p3,@p4,@p2,'JUL',1040,1000,0,40,@p5,@p6,@p7,60000,0,@p8)", AssesseeNo, FY(), employeeId, "ABCPR123" & (employeeId - 600) & "K", "Emp" & (employeeId - 600) & " Rao", deducted, paid, deposited, reason)
+    End Sub
+
+    <Fact>
+    Public Sub ReturnFileLeavesOutTheDeductionDateOfADeducteeByItsOwnReasonForNoDeduction()
+        SecondQuarterChallan()
+        SecondQuarterDeductee(601, "", "31/07/" & FY(), "31/07/" & FY(), "07/08/" & FY())
+        SecondQuarterDeductee(602, "B", "31/07/" & FY(), "31/07/" & FY(), "07/08/" & FY())
+        Dim lines = ReturnFile(1)
+        ' Paid on 31 July and deposited on 7 August, as the file dates them.
+        Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("^ABCPR1231K^") AndAlso l.Contains("^60000.00^07/31/" & FY() & "^07/31/" & FY() & "^08/07/" & FY() & "^"))
+        Assert.Contains(lines, Function(l) l.Contains("^DD^") AndAlso l.Contains("^ABCPR1232K^") AndAlso l.Contains("^60000.00^07/31/" & FY() & "^^08/07/" & FY() & "^"))
+    End Sub
+
+    <Fact>
+    Public Sub ReturnFileKeepsADeducteesFieldsInPlaceWhicheverDatesItLacks()
+        SecondQuarterChallan()
+        SecondQuarterDeductee(601, "", "31/07/" & FY(), "31/07/" & FY(), "07/08/" & FY())
+        SecondQuarterDeductee(602, "B", "31/07/" & FY(), DBNull.Value, DBNull.Value) ' nothing deducted
+        SecondQuarterDeductee(603, "", "31/07/" & FY(), DBNull.Value, DBNull.Value)
+        SecondQuarterDeductee(604, "", "31/07/" & FY(), "31/07/" & FY(), DBNull.Value) ' not deposited yet
+        SecondQuarterDeductee(605, "", DBNull.Value, "31/07/" & FY(), "07/08/" & FY()) ' no payment date kept
+        Dim lines = ReturnFile(1)
+        Dim fields = Function(pan As String) lines.Single(Function(l) l.Contains("^DD^") AndAlso l.Contains("^" & pan & "^")).Split("^"c)
+        Dim whole = fields("ABCPR1231K")
+        For Each pan In {"ABCPR1232K", "ABCPR1233K", "ABCPR1234K"}
+            Assert.Equal(whole.Length, fields(pan).Length)
+            Assert.Equal("07/31/" & FY(), fields(pan)(22))
+        Next
+        Assert.Equal("B", fields("ABCPR1232K")(29))
+        Assert.Equal("07/31/" & FY() & "|", fields("ABCPR1234K")(23) & "|" & fields("ABCPR1234K")(24))
+        Assert.Equal(whole.Length, fields("ABCPR1235K").Length)
+        Assert.Equal("08/07/" & FY(), fields("ABCPR1235K")(24))
+    End Sub
+
+    ''' <summary>A fourth-quarter challan with the tax kept for the one employee (601 to 611) on it.</summary>
+    Private Shared Sub FourthQuarterTax(employeeId As Integer)
+        Dim ay = CStr(CInt(FY()) + 1)
+        Exec("Delete From Challan Where AssesseeNo=@p0 And AY=@p1 And ChallanID=53", AssesseeNo, ay)
+        Exec("Delete From [Employee Quarterly TDS Details] Where DeductorAssesseeNo=@p0 And Quarter='Q4'", AssesseeNo)
+        Exec("Insert Into Challan(ChallanID,AssesseeNo,AY,ChallanNo,Quarter,IncomeTax,Surcharge,EducationCess,Interest,Fees,Penalty,Other,Total,TaxApplicable,ChallanDate,DateOfPayment,BSRCode,ChallanSrNo,ChqNo,ChqDate,DrawnOnBank,BankBranchName,TransferVoucherNo,BookEntry)" &
+             " Values(53,@p0,@p1,'ITNS281','Q4',1500,0,60,0,0,0,0,1560,9,@p2,@p2,'0510310','00043','','','','','','')", AssesseeNo, ay, "07/02/" & ay)
+        Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
+             " Values(@p0,@p1,'Q4',@p2,53,2,@p3,@p4,83,'JAN',1560,1500,0,60,@p5,@p5,@p5,40000,0,'')", AssesseeNo, FY(), employeeId, "ABCPR123" & (employeeId - 600) & "K", "Emp" & (employeeId - 600) & " Rao", "31/01/" & ay)
+    End Sub
+
+    <Fact>
+    Public Sub FourthQuarterReturnGivesAnEmployeeWithNoSalaryMonthsTheWholeYear()
+        Exec("Delete From [Monthly Salary Details] Where EmployeeID=605 And FY=@p0", FY())
+        FourthQuarterTax(605)
+        Dim lines = ReturnFile(3)
+        Assert.Contains(lines, Function(l) l.Contains("^SD^") AndAlso l.Contains("^ABCPR1235K^^Emp5 Rao^G^0104" & FY() & "^3103" & CStr(CInt(FY()) + 1) & "^"))
+    End Sub
+
+    <Fact>
+    Public Sub FourthQuarterReturnWritesTheCategoryOfAnEmployeeWhoseBirthDateIsNoDate()
+        Exec("Update [EmployeeInfo] Set DOB='31/02/1985' Where DeductorId=@p0 And EmployeeId=606", DeductorId)
+        Try
+            FourthQuarterTax(606)
+            Dim lines = ReturnFile(3)
+            Assert.Contains(lines, Function(l) l.Contains("^SD^") AndAlso l.Contains("^ABCPR1236K^^Emp6 Rao^G^0104" & FY() & "^"))
+        Finally
+            Exec("Update [EmployeeInfo] Set DOB='01/01/1985' Where DeductorId=@p0 And EmployeeId=606", DeductorId)
+        End Try
     End Sub
     <Fact>
     Public Sub ShiftReportFollowsAMonthlyRotationToItsLastShift()
