@@ -263,29 +263,7 @@ Public Class ReportsAndChallanTests
              " Values(51,@p0,@p1,'ITNS281','Q3',1000,0,40,0,0,0,0,1040,9,@p2,'0510309')", AssesseeNo, ay, "07/12/" & FY())
         Exec("Insert Into [Employee Quarterly TDS Details](DeductorAssesseeNo,FinancialYear,Quarter,EmployeeID,ChallanID,ChallanFlag,EmployeePan,EmployeeName,TransactionID,MonthName,TotalTDS,TDS,Surcharge,EducationCess,DeductionDate,DateofPayment,DepositDate,AmountPaid,SrNo,ReasonForNonDeduction)" &
              " Values(@p0,@p1,'Q3',607,51,2,'ABCPR1237K','Emp7 Rao',81,'NOV',1040,1000,0,40,@p2,@p2,@p2,30000,0,'')", AssesseeNo, FY(), "30/11/" & FY())
-        Dim org = Global.BrivoTra.My.MyProject.Forms.frmOrganisationIndex
-        Dim authority = org.TDSAuthority
-        org.TDSAuthority = New DataSet()
-        Dim person = org.TDSAuthority.Tables.Add()
-        For Each column In {"PersonResponsibleName", "PersonResponsibleDesignation", "PRFlatNo", "PRBuilding", "PRRoad", "PRArea", "PRCity", "PRState", "PRPIN", "PRSTD", "PRTelephoneNo", "PREmail", "PRMobileNo", "PRPAN", "DeductorType", "Ministry", "MinistryOtherName", "PAOCode", "PAORegistrationNo", "DDONo", "DDoRegistrationNo"}
-            person.Columns.Add(column)
-        Next
-        person.Rows.Add("Asha Rao", "Manager", "1", "Acme House", "MG Road", "Camp", "Pune", "MAHARASHTRA", "411001", "020", "5550100", "asha@example.com", "9999999999", "ABCPR1111K", "Company", "0", "", "", "", "", "")
-        Dim dir = Path.Combine(Path.GetTempPath(), "fvu-test")
-        Directory.CreateDirectory(dir)
-        Dim csi = Path.Combine(dir, "challans.csi"), returnFile = Path.Combine(dir, "return.txt")
-        File.WriteAllText(csi, "")
-        File.Delete(returnFile)
-        Try
-            RunMenu("ToolStripMenuItem12_Click")
-            Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
-            f.cboQuarter.SelectedIndex = 2
-            ' The challan file the portal gives, then where the return goes; the validation utility is not installed here.
-            Answering(Sub() f.mnuGenerateFVU.PerformClick(), Sub(d) ChooseFile(d, If(d.Text.Contains("Challan"), csi, returnFile)))
-        Finally
-            org.TDSAuthority = authority
-        End Try
-        Dim lines = File.ReadAllLines(returnFile)
+        Dim lines = ReturnFile(2)
         Assert.StartsWith("1^FH^SL1^R^", lines(0))
         Assert.StartsWith("2^BH^1^2^24Q^", lines(1)) ' two challans
         Dim cheque = lines.Single(Function(l) l.Contains("^CD^") AndAlso l.Contains("0510308"))
@@ -315,6 +293,7 @@ Public Class ReportsAndChallanTests
             RunMenu("ToolStripMenuItem12_Click")
             Dim f = Global.BrivoTra.My.MyProject.Forms.frmPrepareChallan
             f.cboQuarter.SelectedIndex = quarter
+            ' The challan file the portal gives, then where the return goes; the validation utility is not installed here.
             Answering(Sub() f.mnuGenerateFVU.PerformClick(), Sub(d) ChooseFile(d, If(d.Text.Contains("Challan"), csi, written)))
         Finally
             org.TDSAuthority = authority
